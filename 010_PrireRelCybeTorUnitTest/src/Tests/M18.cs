@@ -1,0 +1,12 @@
+using NUnit.Framework;
+
+namespace PrireRel.CybeTor.UnitTest.Tests
+{
+    /// <summary>
+    /// Holds no tests of its own and gains only what BaseUIPTest declares.
+    /// </summary>
+    [TestFixture]
+    class M18 : BaseUIPTest
+    {
+    }
+}

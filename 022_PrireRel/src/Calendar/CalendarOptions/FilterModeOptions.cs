@@ -1,0 +1,13 @@
+namespace PrireRel.Calendar.CalendarOptions
+{
+    /// <summary>
+    /// Chooses which resource set the calendar loads entries for.
+    /// </summary>
+    public enum FilterModeOptions
+    {
+        ClinicSingleDentist = 0,
+        Clinic = 1,
+        Chair = 2,
+        Dentist = 3
+    }
+}

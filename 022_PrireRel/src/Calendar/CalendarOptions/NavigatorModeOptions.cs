@@ -1,0 +1,8 @@
+namespace PrireRel.Calendar.CalendarOptions
+{
+    public enum NavigatorModeOptions
+    {
+        Mouse,
+        Keyboard
+    }
+}

@@ -1,0 +1,10 @@
+namespace PrireRel.Calendar.Interfaces
+{
+    public interface ICalendarResource
+    {
+        int CalendarResourceId { get; }
+
+        string CalendarResourceName { get; }
+
+    }
+}

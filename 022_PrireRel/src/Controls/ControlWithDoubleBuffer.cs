@@ -1,0 +1,47 @@
+using System;
+using System.Drawing;
+using System.Windows.Forms;
+
+namespace PrireRel.Controls
+{
+    /// <summary>
+    /// 拥有双缓冲的Control
+    /// </summary>
+    public class ControlWithDoubleBuffer : UserControl
+    {
+        private Graphics BufferGraphics;
+
+        public ControlWithDoubleBuffer()
+        {
+            // AllPaintingInWmPaint skips background erasing. Together with DoubleBuffer, this
+            // stops the flicker between erasing and painting.
+            this.SetStyle(ControlStyles.DoubleBuffer, true);
+            this.SetStyle(ControlStyles.AllPaintingInWmPaint, true);//双缓冲
+            this.Resize += new EventHandler(ControlWithDoubleBuffer_Resize);
+        }
+
+        public Graphics Graphics()
+        {
+            return BufferGraphics;
+        }
+
+        protected override void OnPaint(PaintEventArgs e)
+        {
+            
+            base.OnPaint(e);
+            // Graphics() returns null until the first paint has happened.
+            BufferGraphics = e.Graphics;
+            BufferGraphics.SetClip(e.ClipRectangle);
+        }
+        
+        /// <summary>
+        /// 缩放时通知自已重绘，如果不调用Invalidate()无法触发OnPaint
+        /// </summary>
+        /// <param name="sender"></param>
+        /// <param name="e"></param>
+        private void ControlWithDoubleBuffer_Resize(object sender, EventArgs e)
+        {
+            this.Invalidate();
+        }
+    }
+}

@@ -1,0 +1,100 @@
+using System;
+using PrireRel.Data.Filters;
+using System.Collections;
+
+namespace PrireRel.Data
+{	
+	/// <summary>
+	/// Filter to use when on generic dataobjects.
+	/// This filter can be used on any dataobject to carry and apply the criteria a certain object may contain.
+	/// </summary>
+	public class GenericCriteriaFilter : DataFilter
+	{		
+		/// <summary>
+		/// Holds the key/value criteria. Each key must also be present on a record, with a matching
+		/// value, for IsIncluded to accept it.
+		/// </summary>
+		private System.Collections.Hashtable _items;
+        public System.Collections.Hashtable Items
+        {
+            get { return _items; }
+            set { _items = value; }
+        }
+		
+		public GenericCriteriaFilter()
+		{
+			Items = new Hashtable();
+		}
+		
+		/// <summary>
+		/// This shares the criteria's Hashtable rather than copying it, so later changes on either
+		/// side are visible to the other.
+		/// </summary>
+		public GenericCriteriaFilter(ref DataObject Criteria)
+		{
+			Items = Criteria.Items;
+		}
+		
+		public override void SetCriteriaValues(ref DataObject Criteria)
+		{
+			foreach (string key in Items.Keys)
+			{
+				// Hashtable.Add throws if the criteria already has any of these keys.
+				Criteria.Items.Add(key, Items[key]);
+			}
+		}
+		
+		/// <summary>
+		/// A record is included only if it has every criteria key with an equal value. An empty
+		/// criteria includes every record. A null criteria value throws on GetType.
+		/// </summary>
+		public override bool IsIncluded(DataObject DataObj)
+		{
+			foreach(string key in Items.Keys)
+			{
+				if(DataObj.Items.ContainsKey(key))
+				{
+					object oVC1 = Items[key];
+					object oVC2 = DataObj.Items[key];
+					
+					//Handling of ArrayLists for the comparing of two criterias					
+					if(!(oVC1.GetType().ToString().Equals(oVC2.GetType().ToString())))
+					{
+						return false;
+					}
+					
+					// For ArrayLists the method returns immediately and the remaining keys are not
+					// checked. The criteria list must be strictly longer than the record's list,
+					// and then only the first elements are compared as text.
+					if(oVC1.GetType().ToString().Equals(new System.Collections.ArrayList().GetType().ToString()))
+					{
+						if(!(((System.Collections.ArrayList)oVC1).Count>((System.Collections.ArrayList)oVC2).Count))
+						{
+							return false;
+						}
+						if(((System.Collections.ArrayList)oVC1).Count==0)
+						{
+							return true;
+						}
+						if(((System.Collections.ArrayList)oVC1)[0].ToString()==((System.Collections.ArrayList)oVC2)[0].ToString())
+						{
+							return true;
+						}
+						else
+						{
+							return false;
+						}
+					}
+					
+				    if (!object.Equals(Items[key], DataObj.Items[key]))
+						return false;
+				}
+				else
+				{
+					return false;
+				}
+			}
+			return true;
+		}
+	}
+}

@@ -1,0 +1,10 @@
+namespace PrireRel.Framework
+{
+    /// <summary>
+    /// A module known by its ID.
+    /// </summary>
+    public interface IModule
+    {
+        string ID { get; }
+    }
+}

@@ -1,0 +1,66 @@
+namespace PrireRel.MedCom.DL.HospitalReferral {
+    using System.Xml.Serialization;
+
+    [System.SerializableAttribute()]
+    [System.Xml.Serialization.XmlTypeAttribute(Namespace = "http://rep.oio.dk/sundcom.dk/medcom.dk/xml/schemas/2005/08/07/")]
+    [System.Diagnostics.DebuggerStepThroughAttribute()]
+    [System.CodeDom.Compiler.GeneratedCodeAttribute("xsd", "4.0.30319.18020")]
+    [System.ComponentModel.DesignerCategoryAttribute("code")]
+    public class MicrobiologyReportCCReceiverType {
+
+        private string identifierField;
+
+        private IdentifierCodeType identifierCodeField;
+
+        private string organisationNameField;
+
+        private string departmentNameField;
+
+        private string unitNameField;
+
+        public string Identifier {
+            get {
+                return this.identifierField;
+            }
+            set {
+                this.identifierField = value;
+            }
+        }
+
+        public IdentifierCodeType IdentifierCode {
+            get {
+                return this.identifierCodeField;
+            }
+            set {
+                this.identifierCodeField = value;
+            }
+        }
+
+        public string OrganisationName {
+            get {
+                return this.organisationNameField;
+            }
+            set {
+                this.organisationNameField = value;
+            }
+        }
+
+        public string DepartmentName {
+            get {
+                return this.departmentNameField;
+            }
+            set {
+                this.departmentNameField = value;
+            }
+        }
+
+        public string UnitName {
+            get {
+                return this.unitNameField;
+            }
+            set {
+                this.unitNameField = value;
+            }
+        }
+    }
+}

@@ -1,0 +1,33 @@
+using PrireRel.MetaAdmin.BM;
+using System.Windows.Forms;
+using PrireRel.ObdeRa;
+using PrireRel;
+using PrireRel.Controls;
+using PrireRel.ObdeRa.Controls;
+using PrireRel.ObdeRa.ExceptionHandling;
+using PrireRel.ObdeRa.Framework;
+using PrireRel.Data;
+using PrireRel.Security.Client;
+using ActivityDL = PrireRel.ObdeRa.Activity.DL;
+using ActivityBM = PrireRel.ObdeRa.Activity.BM;
+using MetaView = PrireRel.ObdeRa.Administration;
+using PrireRel.ObdeRa.Institution.BM;
+using CaseStatus = RenmenoCare.Api.Client.CaseStatus;
+using ParentChildView = PrireRel.ObdeRa.Child.BM.ParentChildView;
+namespace PrireRel.ObdeRa.Activity.UI.ManageActivity
+{
+    /// <summary>
+    /// Scope the activity manager works in; None is last, so adding a member before it shifts its
+    /// underlying value.
+    /// </summary>
+    public enum enumMode
+    {
+        All,
+        Child,
+        Group,
+        Class,
+        Institution,
+        Parent,
+        None
+    }
+}

@@ -1,0 +1,46 @@
+using System.Windows.Forms;
+using SharedComponent.Enums;
+using SharedComponent.Managers;
+using PrireRel.Sundhedsplatform;
+using PrireRel.ObdeRa.DTO.Business;
+using PrireRel.ObdeRa.DTO.Business.cs;
+using PrireRel.ObdeRa.DTO.Business.Infants;
+using PrireRel.ObdeRa.DTO.Business.Infants.DevChart;
+using PrireRel.ObdeRa.DTO.Utils;
+using PrireRel.ObdeRa.DTO.ViewModels;
+using PrireRel.ObdeRa.Sundhedsplatform;
+using PrireRel.ObdeRa.Sundhedsplatform.Models;
+using DataRow = PrireRel.ObdeRa.DTO.Business.Infants.DevChart.DataRow;
+
+namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
+{
+    public partial class ctrlDevChartPage2 : DevChartPageBase
+    {
+        /// <summary>
+        /// Each handler passes its own section's detail panel to the shared handling, so every tick
+        /// box array and its panel must stay paired; wiring one to another section's panel would
+        /// apply the change to the wrong section.
+        /// </summary>
+        private void cbaEyeHandCordinationNormal_ArrayCheckedChange(object sender, ArrayEventArgs e)
+        {
+            // The sender and event arguments are passed on unchanged with the panel.
+            StandardCheckedChangeHandling(sender, e, panelEyeHandCordination);
+        }
+        private void cbaVisionNormal_ArrayCheckedChange(object sender, ArrayEventArgs e)
+        {
+            StandardCheckedChangeHandling(sender, e, panelVision);
+        }
+        private void cbaCommunicationNormal_ArrayCheckedChange(object sender, ArrayEventArgs e)
+        {
+            StandardCheckedChangeHandling(sender, e, panelCommunication);
+        }
+        private void cbaTaktilSansNormal_ArrayCheckedChange(object sender, ArrayEventArgs e)
+        {
+            StandardCheckedChangeHandling(sender, e, panelTaktilSans);
+        }
+        private void cbaMalformationsNormal_ArrayCheckedChange(object sender, ArrayEventArgs e)
+        {
+            StandardCheckedChangeHandling(sender, e, panelMalformations);
+        }
+    }
+}

@@ -1,0 +1,13 @@
+using System.Windows.Forms;
+using PrireRel.ObdeRa.DL;
+
+namespace PrireRel.ObdeRa.Class.UI
+{
+    public class ClassUIHelper
+    {
+        /// <summary>
+        /// Marker level for merged classes; lists show an empty grade for it.
+        /// </summary>
+        public const int UNIONCLASS_CLASS_LEVEL = -10;
+    }
+}

@@ -1,0 +1,88 @@
+using System;
+using System.Drawing;
+using System.ComponentModel;
+using System.Resources;
+using CrystalDecisions.CrystalReports.Engine;
+
+using CrystalDecisions.Shared;
+using CrystalDecisions.ReportSource;
+
+namespace PrireRel.ObdeRa.Print.Reports.Journal.MaternityVisit
+{
+
+/// <summary>
+/// Cache wrapper that creates MaternityVisit reports on demand.
+/// </summary>
+[ToolboxBitmap(typeof(ExportOptions), "report.bmp")]
+public class CachedMaternityVisit : Component, ICachedReport
+{
+	public CachedMaternityVisit()
+	{
+	}
+	
+	[Browsable(false)]
+	[DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
+	public virtual bool IsCacheable 
+	{
+		// Always cacheable; the setter is ignored.
+		get
+		{
+			return true;
+		}
+		set
+		{
+			// do nothing
+		}
+	}
+	
+	[Browsable(false)]
+	[DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
+	public virtual bool ShareDBLogonInfo
+	{
+		get
+		{
+			return false;
+		}
+		set
+		{
+			// do nothing
+		}
+	}
+	
+	[Browsable(false)]
+	[DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
+	public virtual TimeSpan CacheTimeOut
+	{
+		get
+		{
+			return CachedReportConstants.DEFAULT_TIMEOUT;
+		}
+		set
+		{
+			// do nothing
+		}
+	}
+
+	/// <summary>
+	/// A new report per call, carrying this component's Site.
+	/// </summary>
+	public virtual ReportDocument CreateReport()
+	{
+		MaternityVisit rpt = new MaternityVisit();
+		rpt.Site = Site;	
+		return rpt;
+	}
+
+	/// <summary>
+	/// Null keeps the default cache key.
+	/// </summary>
+	public virtual string GetCustomizedCacheKey(RequestContext request)
+	{
+		// The default cache key
+		// To return a different cache key, return that string here.
+		return null;
+	}
+}
+
+
+}

@@ -1,0 +1,18 @@
+using PrireRel.Data;
+using PrireRel.Data.XMLCommands;
+using PrireRel.Data.Interfaces;
+using PrireRel.Data.ServerInterface;
+using PrireRel.Data.Statics;
+
+namespace PrireRel.CybeTor.FamilyMember.DL
+{
+    /// <summary>
+    /// Search criteria type; filled with the same fields as FamilyMemberObject and sent as the
+    /// query.
+    /// </summary>
+    public class FamilyMemberCriteria : FamilyMemberObject
+    {
+        public FamilyMemberCriteria() { }
+
+    }
+}

@@ -1,0 +1,17 @@
+using PrireRel.CybeTor.Journal.BM.Model;
+
+namespace PrireRel.CybeTor.Journal.BM.Backend
+{
+    class ApproveInterventionStatusOperation : ApproveStatusOperation
+    {
+        /// <summary>
+        /// Takes its targets from the shared status-approval constructor and sets only the
+        /// operation kind.
+        /// </summary>
+        public ApproveInterventionStatusOperation(BaseStatusItem item) : base(item)
+        {
+            Operation = JournalOperation.approveInterventionStatus;
+        }
+
+    }
+}

@@ -1,0 +1,9 @@
+using PrireRel.CybeTor.Util.BT;
+
+namespace PrireRel.CybeTor.Journal.BM.Model
+{
+    /// <summary>
+    /// Raised with the owning intervention and the new diagnosis.
+    /// </summary>
+    public delegate void DiagnoseAdded(InterventionItem sender, DiagnoseItem diagnose);
+}

@@ -1,0 +1,14 @@
+using ZedGraph;
+using PrireRel.CybeTor.Journal.DataModel;
+
+namespace PrireRel.CybeTor.Journal.UI.GrowthChart.ChartGenerators
+{
+	/// <summary>
+	/// Selects which chart the generator builds.
+	/// </summary>
+	public enum ChartType
+	{
+		HeightVsAge,
+		SpeedOfGrowthVsAge
+	}
+}

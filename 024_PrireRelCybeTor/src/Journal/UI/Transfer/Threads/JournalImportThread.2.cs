@@ -1,0 +1,21 @@
+using System;
+using System.Data.SqlClient;
+using System.Windows.Forms;
+
+using PrireRel.CybeTor.Journal.BM.Interfaces;
+using PrireRel.CybeTor.Journal.BM.Model;
+using PrireRel.CybeTor.Journal.BM.SKS;
+using PrireRel.CybeTor.Journal.DataModel;
+using PrireRel.CybeTor.Patient.BM;
+using PrireRel.CybeTor.Patient.UI.Transfer;
+
+using MessageBox = PrireRel.Windows.Forms.MessageBox;
+
+namespace PrireRel.CybeTor.Journal.UI.Transfer.Threads
+{
+    /// <summary>
+    /// Raised when the import thread ends; a handler must marshal to the UI thread before touching
+    /// controls.
+    /// </summary>
+    internal delegate void JournalImportThreadDoneEventHandler(Object sender, JournalImportThreadDoneEventArgs e);
+}

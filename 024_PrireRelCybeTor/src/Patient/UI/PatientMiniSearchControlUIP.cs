@@ -1,0 +1,20 @@
+using System.Windows.Forms;
+using PrireRel.Controls;
+using PrireRel.Data;
+using PrireRel.Data.Filters;
+using PrireRel.Framework;
+using PrireRel.General;
+using PrireRel.CybeTor.Data.DataManagerTandplejeCharts;
+using PrireRel.CybeTor.Framework;
+using PrireRel.CybeTor.UI.UIElements.ForAdministration;
+
+namespace PrireRel.CybeTor.Patient.UI
+{
+    /// <summary>
+    /// Adds nothing to BlankContextUIPBase; construction goes straight to the base constructor.
+    /// </summary>
+    internal class PatientMiniSearchControlUIP : BlankContextUIPBase
+    {
+        public PatientMiniSearchControlUIP() : base() { }
+    }
+}

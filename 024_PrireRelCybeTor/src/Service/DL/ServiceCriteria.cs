@@ -1,0 +1,11 @@
+using PrireRel.Data;
+
+namespace PrireRel.CybeTor.Service.DL {
+    /// <summary>
+    /// Holds no state; the constructor does nothing, so instances are interchangeable.
+    /// </summary>
+    public class ServiceCriteria {
+        public ServiceCriteria() {
+        }
+    }
+}

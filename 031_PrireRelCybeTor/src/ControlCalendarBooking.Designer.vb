@@ -1,0 +1,12 @@
+Partial Class ControlCalendarBooking
+    Inherits ControlCalendar
+
+    Private Sub InitializeComponent()
+        '
+        'ControlCalendarBooking
+        '
+        Me.Name = "ControlCalendarBooking"
+
+    End Sub
+
+End Class

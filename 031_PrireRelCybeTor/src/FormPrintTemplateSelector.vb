@@ -1,0 +1,9 @@
+Imports PrireRel.Data
+Imports PrireRel.Data.Cache
+
+''' <summary>
+''' Shown with ShowDialog, the Vælg and Annuller buttons close it through DialogResult.
+''' </summary>
+Public Class FormPrintTemplateSelector
+
+End Class

@@ -1,0 +1,9 @@
+Public Class FormTodaysWork
+    Inherits PrireRel.CybeTor.Controls.FormSuper
+
+
+    Protected Overrides Sub OnLoad(ByVal e As System.EventArgs)
+        ' The title names the current user as the last editor.
+        Me.Text = "Oversigt over aftaler " & Framework.Statics.TMCUser.UserName & " var den sidste til at rette"
+    End Sub
+End Class

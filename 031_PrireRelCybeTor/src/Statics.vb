@@ -1,0 +1,9 @@
+''' <summary>
+''' Shared state that Main fills in during startup. Only the message handler exists before that.
+''' </summary>
+Public Module Statics
+    Public LORVAFENConfiguration As ConfigurationManager
+    Public LORVAFENResourcePool As ResourcePool
+    Public LORVAFENClinics As FormFindClinics
+    Public LORVAFENMessageHandler As New MessageHandler
+End Module
