@@ -4,7 +4,6 @@ using System.Data.SqlClient;
 using System.Globalization;
 using log4net;
 using System.Reflection;
-using DAL;
 
 namespace PrireRel.CybeTor.PRIDANIA.Export.Client.Base
 {
@@ -95,7 +94,7 @@ namespace PrireRel.CybeTor.PRIDANIA.Export.Client.Base
 	    /// </summary>
 	    public static string GetCPRFromPatientId(int patientId)
 	    {
-	        SqlConnection cnn = DAL.DataManager.ActiveConnection("PrireRel");
+	        SqlConnection cnn = DataManager.ActiveConnection("PrireRel");
             SqlDataAdapter adp = new SqlDataAdapter("SELECT cpr FROM Patient WHERE PatientId = " + patientId, cnn);
             DataTable dtb = new DataTable();
             adp.Fill(dtb);
@@ -108,7 +107,7 @@ namespace PrireRel.CybeTor.PRIDANIA.Export.Client.Base
         /// </summary>
         public static string GetRiskProfileFromPatientId(int patientId)
         {
-            SqlConnection cnn = DAL.DataManager.ActiveConnection("PrireRel");
+            SqlConnection cnn = DataManager.ActiveConnection("PrireRel");
             SqlDataAdapter adp = new SqlDataAdapter("SELECT RiskProfile FROM Patient WHERE PatientId = " + patientId, cnn);
             DataTable dtb = new DataTable();
             adp.Fill(dtb);
@@ -140,8 +139,8 @@ namespace PrireRel.CybeTor.PRIDANIA.Export.Client.Base
         {
             // An empty table makes MAX return NULL, which ToString turns into "", so the check
             // below returns 0 in that case.
-            SqlConnection con = DAL.DataManager.ActiveConnection("ElbeTo");
-            DataTable dtb = DAL.DataManager.Execute("SELECT MAX(PRIDANIAInvoiceExportId) AS PRIDANIAInvoiceExportId " + "FROM PRIDANIAInvoiceExport", con);
+            SqlConnection con = DataManager.ActiveConnection("ElbeTo");
+            DataTable dtb = DataManager.Execute("SELECT MAX(PRIDANIAInvoiceExportId) AS PRIDANIAInvoiceExportId " + "FROM PRIDANIAInvoiceExport", con);
             string maxPRIDANIAInvoiceExportId = dtb.Rows[0]["PRIDANIAInvoiceExportId"].ToString();
 
             if (!maxPRIDANIAInvoiceExportId.Equals(""))
@@ -156,8 +155,8 @@ namespace PrireRel.CybeTor.PRIDANIA.Export.Client.Base
         /// </summary>
         public static int GetMaxTransactionId()
         {
-            SqlConnection con = DAL.DataManager.ActiveConnection("ElbeTo");
-            DataTable dtb = DAL.DataManager.Execute("SELECT MAX(PRIDANIAInvoiceExportItemId) AS PRIDANIAInvoiceExportItemId " + "FROM PRIDANIAInvoiceExportItem", con);
+            SqlConnection con = DataManager.ActiveConnection("ElbeTo");
+            DataTable dtb = DataManager.Execute("SELECT MAX(PRIDANIAInvoiceExportItemId) AS PRIDANIAInvoiceExportItemId " + "FROM PRIDANIAInvoiceExportItem", con);
             string maxPRIDANIAInvoiceExportItemId = dtb.Rows[0][ELBETOITEM_BKTINVOICEEXPORTITEMID].ToString();
 
             if (!maxPRIDANIAInvoiceExportItemId.Equals(""))
@@ -234,7 +233,7 @@ namespace PrireRel.CybeTor.PRIDANIA.Export.Client.Base
 		/// </summary>
 		public static string GetEmailFromPatientId(string patientId)
 		{
-			SqlConnection con = DAL.DataManager.ActiveConnection("PrireRel");
+			SqlConnection con = DataManager.ActiveConnection("PrireRel");
 			SqlDataAdapter dad = new SqlDataAdapter("SELECT email FROM Patient WHERE PatientId = @patientId", con);
 			dad.SelectCommand.Parameters.AddWithValue("@patientId", (object)patientId ?? DBNull.Value);
 			DataTable dtb = new DataTable();
@@ -254,7 +253,7 @@ namespace PrireRel.CybeTor.PRIDANIA.Export.Client.Base
         /// </summary>
         public static PatientClinicInfo GetPatientClincInfoFromInvoiceId(string invoiceId)
         {
-            SqlConnection con = DAL.DataManager.ActiveConnection("PrireRel");
+            SqlConnection con = DataManager.ActiveConnection("PrireRel");
             SqlDataAdapter dad = new SqlDataAdapter("SELECT CLINIC.name, CLINIC.streetAddress, DENTIST.name AS treatmentprovider, CLINIC.phoneNumber, CLINIC.clinicId, CLINIC.email " +
                                                     "FROM          DENTIST INNER JOIN PATIENT    ON DENTIST.dentistId   = PATIENT.dentistId " +
                                                     "RIGHT OUTER JOIN PRIDANIAInvoice ON PATIENT.patientId   = PRIDANIAInvoice.patientId LEFT OUTER JOIN CLINIC     ON PRIDANIAInvoice.clinicId = CLINIC.clinicId WHERE       (PRIDANIAInvoice.invoiceId = @invoiceId)", con);

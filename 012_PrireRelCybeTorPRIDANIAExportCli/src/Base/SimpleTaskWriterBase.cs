@@ -68,10 +68,10 @@ namespace PrireRel.CybeTor.PRIDANIA.Export.Client.Base
                 throw new NullReferenceException("Missing values");
             }
             // The path is joined by plain concatenation, so the directory needs a trailing
-            // backslash. For example, "C:\out" and "a.txt" become "C:\out\a.txt".
-            if (!outputDir.EndsWith("\\"))
+            // separator. For example, "C:\out" and "a.txt" become "C:\out\a.txt".
+            if (!outputDir.EndsWith(Path.DirectorySeparatorChar.ToString()))
             {
-                outputDir = outputDir + "\\";
+                outputDir = outputDir + Path.DirectorySeparatorChar;
             }
             outputFilePath = outputDir + outputFile;
             if (!System.IO.Directory.Exists(outputDir))
