@@ -1,0 +1,47 @@
+// Stand-in for the company's care API (the REST service behind the SolteqCare/RenmenoCare API client
+// stand-in in stubs/CareApiClient): stores the JSON it is sent, keyed by path.
+using System.Collections.Generic;
+using System.IO;
+using System.Linq;
+using System.Text;
+
+namespace AppServer
+{
+    public class CareApi
+    {
+        private readonly string folder;
+
+        public CareApi(string dataFolder)
+        {
+            folder = Path.Combine(dataFolder, "careapi");
+        }
+
+        /// <summary>
+        /// A request with a body stores it under the path and is answered with it; GET answers what
+        /// is stored under the path, DELETE removes it; nothing stored gives JSON null.
+        /// </summary>
+        public string Handle(string method, string path, string body)
+        {
+            string file = Path.Combine(folder, FileName(path));
+            if (method == "DELETE")
+            {
+                string removed = File.Exists(file) ? File.ReadAllText(file, Encoding.UTF8) : "null";
+                File.Delete(file);
+                return removed;
+            }
+            if (!string.IsNullOrWhiteSpace(body))
+            {
+                Directory.CreateDirectory(folder);
+                File.WriteAllText(file, body, new UTF8Encoding(false));
+                return body;
+            }
+            return File.Exists(file) ? File.ReadAllText(file, Encoding.UTF8) : "null";
+        }
+
+        private static string FileName(string path)
+        {
+            IEnumerable<char> name = path.Trim('/').Select(c => char.IsLetterOrDigit(c) || c == '-' || c == '.' ? c : '_');
+            return new string(name.ToArray()) + ".json";
+        }
+    }
+}

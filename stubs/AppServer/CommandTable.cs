@@ -1,0 +1,95 @@
+// Stand-in for the application server's command dispatch: the command table (commands.xml) that maps
+// each command name of the clients to an operation, entity tag, criteria tag and key fields.
+using System;
+using System.Collections.Generic;
+using System.Linq;
+using System.Xml.Linq;
+
+namespace AppServer
+{
+    public class CommandInfo
+    {
+        public string Name;
+        public string Op;
+        public string Entity;
+        public string Criteria;
+        public string[] Keys = new string[0];
+        /// <summary>Renamed request fields, "resultIds=interventionsResultatID".</summary>
+        public Dictionary<string, string> Params = new Dictionary<string, string>();
+        /// <summary>Answer with an empty body (the caller ignores the reply).</summary>
+        public bool NoReply;
+        /// <summary>Lookup through a link store: its records that match give the keys of the answer.</summary>
+        public string Via;
+    }
+
+    public class CommandTable
+    {
+        private readonly Dictionary<string, CommandInfo> commands = new Dictionary<string, CommandInfo>(StringComparer.OrdinalIgnoreCase);
+
+        private static readonly (string Prefix, string Op)[] Verbs =
+        {
+            ("Create", "create"), ("Add", "create"), ("Save", "update"), ("Update", "update"), ("Set", "update"),
+            ("Remove", "remove"), ("Remov", "remove"), ("Delete", "remove"), ("Find", "find"), ("Get", "find")
+        };
+
+        public CommandTable(string file)
+        {
+            foreach (XElement c in XDocument.Load(file).Root.Elements("command"))
+            {
+                CommandInfo info = new CommandInfo
+                {
+                    Name = (string)c.Attribute("name"),
+                    Op = (string)c.Attribute("op"),
+                    Entity = (string)c.Attribute("entity"),
+                    Criteria = (string)c.Attribute("criteria"),
+                    NoReply = (string)c.Attribute("reply") == "none",
+                    Via = (string)c.Attribute("via")
+                };
+                string keys = (string)c.Attribute("keys");
+                if (!string.IsNullOrEmpty(keys))
+                {
+                    info.Keys = keys.Split(',');
+                }
+                string parameters = (string)c.Attribute("params");
+                if (!string.IsNullOrEmpty(parameters))
+                {
+                    foreach (string pair in parameters.Split(';'))
+                    {
+                        string[] parts = pair.Split('=');
+                        info.Params[parts[0]] = parts[1];
+                    }
+                }
+                commands[info.Name] = info;
+            }
+        }
+
+        public int Count => commands.Count;
+
+        /// <summary>
+        /// The table entry of the command, else one made from its verb prefix (Create/Add, Save/Update/Set,
+        /// Remove/Remov/Delete, Find/Get), with the first object in the body (an element with fields, else
+        /// an empty one) as the entity (a trailing "Criteria" taken off) and key tag + "Id"; null when
+        /// neither gives an answer.
+        /// </summary>
+        public CommandInfo Get(string name, XElement body)
+        {
+            if (commands.TryGetValue(name, out CommandInfo info))
+            {
+                return info;
+            }
+            var verb = Verbs.FirstOrDefault(v => name.StartsWith(v.Prefix, StringComparison.Ordinal));
+            List<XElement> elements = body?.Elements().Where(e => e.Name.LocalName != XmlProtocol.TAG_CACHE_HEADERS).ToList() ?? new List<XElement>();
+            XElement first = elements.FirstOrDefault(e => e.HasElements) ?? elements.FirstOrDefault(e => e.Value.Length == 0);
+            if (verb.Op == null || first == null)
+            {
+                return null;
+            }
+            string tag = first.Name.LocalName;
+            if (tag.EndsWith("Criteria", StringComparison.Ordinal) && tag.Length > "Criteria".Length)
+            {
+                tag = tag.Substring(0, tag.Length - "Criteria".Length);
+            }
+            return new CommandInfo { Name = name, Op = verb.Op, Entity = tag, Criteria = first.Name.LocalName, Keys = new[] { tag + "Id" } };
+        }
+    }
+}

@@ -1,0 +1,332 @@
+// Stand-in for the application server: answers the XML requests of the clients' data layer
+// (PrireRel.Data.XMLRequest) per the protocol in README.md.
+using System;
+using System.Collections.Generic;
+using System.Globalization;
+using System.Linq;
+using System.Text;
+using System.Xml.Linq;
+
+namespace AppServer
+{
+    public class XmlProtocol
+    {
+        public const string TAG_ENVELOPE = "LORVAFENEnvelope";
+        public const string TAG_HEADER = "header";
+        public const string TAG_BODY = "body";
+        public const string TAG_COMMAND = "command";
+        public const string TAG_TOKEN = "token";
+        public const string TAG_CACHE_HEADERS = "cacheHeaders";
+        public const string TAG_VALID_SINCE = "validSince";
+        public const string TAG_REMOVED_IDS = "removedIds";
+
+        public const string STORE_USER = "user";
+        public const string STORE_DENTIST = "dentist";
+
+        public const int FAULT_GENERAL = 1;
+        public const int FAULT_UNKNOWN_COMMAND = 2;
+
+        private readonly Stores stores;
+        private readonly CommandTable table;
+        private readonly Journal journal;
+        private readonly Dictionary<string, string> sessions = new Dictionary<string, string>();
+
+        public XmlProtocol(Stores stores, CommandTable table)
+        {
+            this.stores = stores;
+            this.table = table;
+            journal = new Journal(stores);
+        }
+
+        /// <summary>
+        /// Answers one request document; summary gets a short text for the log line.
+        /// </summary>
+        public string Handle(string requestXml, string userName, string password, out string summary)
+        {
+            string command = "?";
+            try
+            {
+                XDocument request = XDocument.Parse(requestXml);
+                command = request.Descendants(TAG_COMMAND).FirstOrDefault()?.Value.Trim() ?? "";
+                XElement body = request.Descendants(TAG_BODY).FirstOrDefault() ?? new XElement(TAG_BODY);
+                XElement reply = new XElement(TAG_BODY);
+
+                CommandInfo info = table.Get(command, body);
+                if (info == null)
+                {
+                    summary = command + " -> fault " + FAULT_UNKNOWN_COMMAND + " unknown command";
+                    return Fault(command, FAULT_UNKNOWN_COMMAND, "Unknown command: " + command, "");
+                }
+                summary = command + " " + info.Op + (info.Entity != null ? " " + info.Entity : "");
+                List<XElement> objects = Run(info, request, body, userName, password, reply);
+                if (info.NoReply)
+                {
+                    reply.RemoveNodes();
+                }
+                else if (objects != null && objects.Count > 0)
+                {
+                    reply.AddFirst(objects.Select(Outgoing),
+                        new XElement(TAG_VALID_SINCE, string.Join(",", objects.Select(o => EntityStore.StampOf(o).ToString(CultureInfo.InvariantCulture)))));
+                }
+                summary += " -> " + (objects != null ? objects.Count + " object(s)"
+                    : info.Op == "login" ? (reply.HasElements ? "token issued" : "refused")
+                    : reply.HasElements ? "reply" : "empty reply");
+                if (info.Op == "ignore" && body.HasElements)
+                {
+                    string sent = string.Join(" ", body.Descendants().Where(d => !d.HasElements).Select(d => d.Name.LocalName + "=" + d.Value));
+                    summary += " [" + (sent.Length > 200 ? sent.Substring(0, 200) + "..." : sent) + "]";
+                }
+                return Envelope(command, reply);
+            }
+            catch (Exception e)
+            {
+                summary = command + " -> fault " + FAULT_GENERAL + " " + e.Message;
+                return Fault(command, FAULT_GENERAL, e.Message, e.ToString());
+            }
+        }
+
+        /// <summary>
+        /// Carries out the command; returns the stored objects to answer with (they get validSince
+        /// stamps), or null when the reply body was filled directly.
+        /// </summary>
+        private List<XElement> Run(CommandInfo info, XDocument request, XElement body, string userName, string password, XElement reply)
+        {
+            switch (info.Op)
+            {
+                case "login":
+                    Login(userName, password, reply);
+                    return null;
+                case "logout":
+                    string token = body.Element(TAG_TOKEN)?.Value ?? request.Descendants(TAG_TOKEN).FirstOrDefault()?.Value;
+                    if (token != null)
+                    {
+                        sessions.Remove(token);
+                    }
+                    return null;
+                case "create":
+                    return Create(info, body);
+                case "update":
+                    return Update(info, body);
+                case "remove":
+                    return Remove(info, body);
+                case "find":
+                case "lookup":
+                    return Find(info, body, reply);
+                case "echo":
+                    reply.Add(ObjectsIn(info.Entity, body).Select(o => new XElement(o)));
+                    return null;
+                case "ignore":
+                    return null;
+                case "journalChanges":
+                    reply.Add(journal.ApplyChanges(body));
+                    return null;
+                case "patientJournal":
+                    return new List<XElement> { journal.GetPatientJournal(Criteria(info, body)) };
+                default:
+                    throw new InvalidOperationException("Unknown operation " + info.Op + " for " + info.Name);
+            }
+        }
+
+        private void Login(string userName, string password, XElement reply)
+        {
+            if (string.IsNullOrEmpty(userName))
+            {
+                return;
+            }
+            XElement user = stores[STORE_USER].Records.FirstOrDefault(u =>
+                string.Equals(EntityStore.Value(u, "loginId"), userName, StringComparison.OrdinalIgnoreCase)
+                && EntityStore.Value(u, "password") == (password ?? ""));
+            if (user == null)
+            {
+                return;
+            }
+            string dentistId = EntityStore.Value(user, "dentistId");
+            XElement dentist = stores[STORE_DENTIST].Records.FirstOrDefault(d => Matcher.SameValue(EntityStore.Value(d, "dentistId") ?? "", dentistId ?? ""));
+            string token = Guid.NewGuid().ToString("N");
+            sessions[token] = EntityStore.Value(user, "loginId");
+            reply.Add(
+                new XElement(TAG_TOKEN, token),
+                new XElement("dentistId", dentistId),
+                new XElement("name", (dentist != null ? EntityStore.Value(dentist, "name") : null) ?? EntityStore.Value(user, "loginId")),
+                new XElement("initials", (dentist != null ? EntityStore.Value(dentist, "initials") : null) ?? ""),
+                new XElement("loginId", EntityStore.Value(user, "loginId")),
+                new XElement("roles", (user.Element("roles")?.Elements("role") ?? Enumerable.Empty<XElement>()).Select(r => new XElement("role", r.Value))));
+        }
+
+        private List<XElement> Create(CommandInfo info, XElement body)
+        {
+            EntityStore store = stores[info.Entity];
+            List<XElement> created = new List<XElement>();
+            foreach (XElement o in ObjectsIn(info.Entity, body))
+            {
+                XElement record = new XElement(o);
+                store.AssignKeys(info.Keys, record);
+                created.Add(store.Put(info.Keys, record));
+            }
+            store.Save();
+            return created;
+        }
+
+        /// <summary>
+        /// Merges each sent object into the stored one with the same key; one not stored yet is added.
+        /// </summary>
+        private List<XElement> Update(CommandInfo info, XElement body)
+        {
+            EntityStore store = stores[info.Entity];
+            List<XElement> updated = new List<XElement>();
+            foreach (XElement o in ObjectsIn(info.Entity, body))
+            {
+                XElement stored = info.Keys.Length > 0 ? store.FindByKey(info.Keys, o) : null;
+                if (stored == null)
+                {
+                    XElement record = new XElement(o);
+                    store.AssignKeys(info.Keys, record);
+                    updated.Add(store.Put(info.Keys, record));
+                }
+                else
+                {
+                    EntityStore.Merge(stored, o);
+                    updated.Add(stored);
+                }
+            }
+            store.Save();
+            return updated;
+        }
+
+        private List<XElement> Remove(CommandInfo info, XElement body)
+        {
+            EntityStore store = stores[info.Entity];
+            List<XElement> removed = new List<XElement>();
+            foreach (XElement o in ObjectsIn(info.Entity, body))
+            {
+                XElement stored = store.FindByKey(info.Keys, o);
+                if (stored != null)
+                {
+                    store.Records.Remove(stored);
+                    removed.Add(stored);
+                }
+            }
+            store.Save();
+            return removed;
+        }
+
+        private List<XElement> Find(CommandInfo info, XElement body, XElement reply)
+        {
+            EntityStore store = stores[info.Entity];
+            List<XElement> criteria = Criteria(info, body);
+            List<XElement> found;
+            if (info.Via != null)
+            {
+                // The link store's matching records name the keys of the objects to answer with.
+                EntityStore links = stores[info.Via];
+                List<XElement> linked = links.Records.Where(l => Matcher.Matches(l, criteria, links)).ToList();
+                found = store.Records.Where(r => linked.Any(l => EntityStore.SameKey(info.Keys, r, l))).ToList();
+            }
+            else
+            {
+                found = store.Records.Where(r => Matcher.Matches(r, criteria, store)).ToList();
+            }
+
+            XElement cacheHeaders = body.Element(TAG_CACHE_HEADERS);
+            if (cacheHeaders != null && info.Keys.Length == 1)
+            {
+                string key = info.Keys[0];
+                IEnumerable<string> gone = cacheHeaders.Elements().Select(h => (string)h.Attribute("key"))
+                    .Where(k => k != null && !store.Records.Any(r => Matcher.SameValue(EntityStore.Value(r, key) ?? "", k))).ToList();
+                if (gone.Any())
+                {
+                    reply.Add(new XElement(TAG_REMOVED_IDS, string.Join(",", gone)));
+                }
+            }
+            return found;
+        }
+
+        /// <summary>
+        /// The criteria of a find: the fields of the criteria object in the body (named by the
+        /// criteria or entity tag, else the first element with fields), or else the body's plain
+        /// parameters (&lt;klassTypeId&gt;…); request names are renamed per the table's params.
+        /// </summary>
+        private static List<XElement> Criteria(CommandInfo info, XElement body)
+        {
+            List<XElement> candidates = body.Elements().Where(e => e.Name.LocalName != TAG_CACHE_HEADERS && e.Name.LocalName != TAG_COMMAND).ToList();
+            XElement criteriaObject = candidates.FirstOrDefault(e => e.Name.LocalName == info.Criteria || e.Name.LocalName == info.Entity)
+                ?? candidates.FirstOrDefault(e => e.HasElements);
+            IEnumerable<XElement> fields = criteriaObject != null ? criteriaObject.Elements() : candidates;
+            List<XElement> criteria = new List<XElement>();
+            foreach (XElement field in fields)
+            {
+                XElement criterion = new XElement(field);
+                if (info.Params.TryGetValue(field.Name.LocalName, out string renamed))
+                {
+                    criterion.Name = renamed;
+                }
+                criteria.Add(criterion);
+            }
+            return criteria;
+        }
+
+        /// <summary>
+        /// The objects a create/update/remove/echo sends: the body's elements of the entity tag, else
+        /// every body element with fields, else (RemoveACLEntry's &lt;commandId&gt;) one object made of
+        /// the body's plain parameters.
+        /// </summary>
+        private static List<XElement> ObjectsIn(string entity, XElement body)
+        {
+            List<XElement> elements = body.Elements().Where(e => e.Name.LocalName != TAG_COMMAND && e.Name.LocalName != TAG_CACHE_HEADERS).ToList();
+            List<XElement> objects = elements.Where(e => e.Name.LocalName == entity).ToList();
+            if (objects.Count == 0)
+            {
+                objects = elements.Where(e => e.HasElements).SelectMany(e => e.Elements().Any(c => c.Name.LocalName == entity) ? e.Elements(entity) : new[] { e }).ToList();
+            }
+            if (objects.Count == 0 && elements.Count > 0)
+            {
+                objects.Add(new XElement(entity, elements.Select(e => new XElement(e))));
+            }
+            return objects;
+        }
+
+        /// <summary>
+        /// A stored object as sent: without its stamp; an aclEntry's role "r1;r2" is given both as
+        /// role elements (read by GetACL's CommandACL) and as roles/role (read by FindACLEntries).
+        /// </summary>
+        private static XElement Outgoing(XElement record)
+        {
+            XElement o = EntityStore.Plain(record);
+            if (o.Name.LocalName == "aclEntry")
+            {
+                string[] roles = (o.Element("role")?.Value ?? "").Split(new[] { ';' }, StringSplitOptions.RemoveEmptyEntries);
+                o.Elements("role").Remove();
+                o.Elements("roles").Remove();
+                o.Add(roles.Select(r => new XElement("role", r)));
+                o.Add(new XElement("roles", roles.Select(r => new XElement("role", r))));
+            }
+            return o;
+        }
+
+        public static string Envelope(string command, XElement body)
+        {
+            XDocument reply = new XDocument(new XDeclaration("1.0", "utf-8", null),
+                new XElement(TAG_ENVELOPE, new XElement(TAG_HEADER, new XElement(TAG_COMMAND, command)), body));
+            StringBuilder text = new StringBuilder();
+            using (System.IO.StringWriter writer = new Utf8StringWriter(text))
+            {
+                reply.Save(writer, SaveOptions.DisableFormatting);
+            }
+            return text.ToString();
+        }
+
+        public static string Fault(string command, int code, string message, string systemMessage)
+        {
+            return Envelope(command, new XElement(TAG_BODY,
+                new XElement("faultCode", code),
+                new XElement("faultMessage", message),
+                new XElement("systemMessage", systemMessage)));
+        }
+
+        private class Utf8StringWriter : System.IO.StringWriter
+        {
+            public Utf8StringWriter(StringBuilder builder) : base(builder, CultureInfo.InvariantCulture) { }
+            public override Encoding Encoding => Encoding.UTF8;
+        }
+    }
+}
