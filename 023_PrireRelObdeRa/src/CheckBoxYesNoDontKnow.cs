@@ -5,7 +5,7 @@ using System.ComponentModel;
 
 using PrireRel.ObdeRa.Controls;
 
-namespace PrireRel.ObdeRa
+namespace PrireRel.ObdeRa.Controls
 {
 	/// <summary>
 	/// Summary description for CheckBoxYesNoDontKnow.

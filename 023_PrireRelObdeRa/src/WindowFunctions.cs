@@ -6,7 +6,6 @@ namespace PrireRel.ObdeRa
 	using System.Runtime.InteropServices;
 	using System.Security.Principal;
 	using System.Windows.Forms;
-	using PrireRel.Util;
 
 	/// <summary>
 	/// Wrapper class DLLIMPORTs

@@ -1,5 +1,6 @@
 using PrireRel.Calendar.Interfaces;
 using PrireRel.Data;
+using PrireRel.General;
 using System;
 using System.Collections.Generic;
 using System.Globalization;

@@ -1,6 +1,7 @@
 using PrireRel.Calendar.Interfaces;
-using PrireRel.Configuration.Statics;
+using static PrireRel.Configuration.Statics;
 using PrireRel.Data;
+using PrireRel.General;
 using PrireRel.Data.Filters;
 using PrireRel.Data.XMLCommands;
 using System;
@@ -97,7 +98,7 @@ namespace PrireRel.Calendar
 		public override int GetTimeOutValue()
 		{
 			// Basic data timeout in seconds, converted to milliseconds.
-			return CALRERAServerConfig.BasicDataTimeout * 1000;
+			return TMCServerConfig.BasicDataTimeout * 1000;
 		}
 		#endregion
         #region ICalendarEntryManager members

@@ -1,6 +1,7 @@
 using PrireRel.Calendar;
 using PrireRel.Calendar.Interfaces;
 using PrireRel.Data;
+using PrireRel.General;
 using System;
 using System.Collections.Generic;
 using System.Globalization;

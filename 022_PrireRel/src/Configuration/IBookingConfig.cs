@@ -2,7 +2,6 @@ namespace PrireRel.Configuration
 {
     using System.Drawing;
     using System.IO.IsolatedStorage;
-    using PrireRel.Controls.Statics;
 
     /// <summary>
     /// Booking and calendar settings, saved through Save.

@@ -3,7 +3,6 @@ namespace PrireRel.Configuration
     using System;
     using System.Drawing;
     using System.IO.IsolatedStorage;
-    using PrireRel.Controls.Statics;
 
     public interface IGeneralConfig
     {

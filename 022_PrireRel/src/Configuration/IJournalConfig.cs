@@ -2,7 +2,6 @@ namespace PrireRel.Configuration
 {
     using System.Collections;
     using System.IO.IsolatedStorage;
-    using PrireRel.Controls.Statics;
 
     /// <summary>
     /// Journal phrases and standard elements, saved through Save.

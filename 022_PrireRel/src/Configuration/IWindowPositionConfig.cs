@@ -1,7 +1,6 @@
 namespace PrireRel.Configuration
 {
     using PrireRel.Configuration;
-    using PrireRel.Controls.Statics;
 
     /// <summary>
     /// Holds saved window positions.

@@ -14,7 +14,7 @@ namespace PrireRel.Configuration
         public static ISplitContainerConfigProvider TMCSplitContainerConfigProvider;
         public static IGLacialListviewConfigProvider TMCSimpleConfigProvider;
         public static IWindowPositionConfig TMCWindowPositionConfig;
-        public static ISolteqCareApiConfig SolteqCareApiConfig;
+        public static IRenmenoCareApiConfig RenmenoCareApiConfig;
 
         /// <summary>
         /// Sets the default printer settings on print document.

@@ -22,6 +22,17 @@ namespace PrireRel.Controls
 		public enum FlatControlStyle
 		{
 			FlatStylePrireRelDentist, // default dentist
+			Flat,
+			Standard,
+			Normal,
+			Default,
+			System,
+			Traditional,
+			Professional,
+			Office2003,
+			Office2003WithoutGrip,
+			Blue,
+			Green,
 		}
         private FlatControlStyle m_style = FlatControlStyle.FlatStylePrireRelDentist;
 

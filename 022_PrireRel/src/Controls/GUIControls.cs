@@ -1,7 +1,6 @@
 using System;
 using System.Drawing;
 using System.Windows.Forms;
-using PrireRel.Utils;
 using System.Windows.Forms.Design;
 using System.Drawing.Design;
 using System.Runtime.InteropServices;

@@ -7,5 +7,10 @@ namespace PrireRel.Data
     {
         UPDATE = 0,
         REMOVE = 1,
+
+        // Other names callers use: an update covers both added and changed items.
+        Added = UPDATE,
+        Updated = UPDATE,
+        AddOrUpdate = UPDATE,
     }
 }

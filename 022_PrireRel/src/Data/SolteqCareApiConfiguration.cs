@@ -21,7 +21,7 @@ namespace PrireRel.Data {
                 defaultHeaders: new Dictionary<string, string>(),
                 apiKey: new Dictionary<string, string>() {  { "Authorization", Framework.Statics.TMCUser.Token }  },
                 apiKeyPrefix: new Dictionary<string, string>() { { "Authorization", "Bearer" } },
-                basePath: Configuration.Statics.SolteqCareApiConfig.BaseUrl
+                basePath: Configuration.Statics.RenmenoCareApiConfig.BaseUrl
             );
             return config;
         }

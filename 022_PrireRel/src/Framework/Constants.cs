@@ -3,7 +3,6 @@ namespace PrireRel.Framework
     using System;
     using System.Collections;
     using System.Xml.Serialization;
-    using PrireRel.Utility;
 
     /// <summary>
     /// Constants used throughout application

@@ -1148,7 +1148,9 @@ namespace PrireRel.Framework
             // scaled down to fit while keeping its aspect ratio.
             Bitmap bmp = new Bitmap(f.Width, f.Height);
             f.DrawToBitmap(bmp, new System.Drawing.Rectangle(0, 0, f.Width, f.Height));
-            iTextSharp.text.Image img = iTextSharp.text.Image.GetInstance(bmp, System.Drawing.Imaging.ImageFormat.Bmp);
+            System.IO.MemoryStream bmpStream = new System.IO.MemoryStream();
+            bmp.Save(bmpStream, System.Drawing.Imaging.ImageFormat.Bmp);
+            iTextSharp.text.Image img = iTextSharp.text.Image.GetInstance(bmpStream.ToArray());
             float pageheight = doc.PageSize.Height - doc.TopMargin - doc.BottomMargin;
             float pagewidth = doc.PageSize.Width - doc.LeftMargin - doc.RightMargin;
             // Only images that are too big are scaled, so smaller captures keep their 1:1

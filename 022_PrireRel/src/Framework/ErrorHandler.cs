@@ -273,7 +273,7 @@ namespace PrireRel.Framework
 				_dumpAppender.Pause = false;
 
 				// Load the error dialog.
-				FormError frmError = new FormError(wrappedException);
+				Form frmError = (Form)Activator.CreateInstance(Statics.FormErrorType, wrappedException);
 				frmError.BringToFront();
 				frmError.ShowDialog();
 			}

@@ -3,7 +3,7 @@ using System.Data;
 using System.Drawing;
 using System.Windows.Forms;
 using System.Runtime.InteropServices;
-using PrireRel.Configuration.Statics;
+using static PrireRel.Configuration.Statics;
 
 namespace PrireRel.Framework
 {

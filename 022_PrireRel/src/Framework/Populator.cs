@@ -5,7 +5,6 @@ using System.Linq;
 using log4net;
 using System.Reflection;
 using System.Windows.Forms;
-using PrireRel.Print;
 
 namespace PrireRel.Framework
 {

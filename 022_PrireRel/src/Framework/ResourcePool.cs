@@ -1,7 +1,7 @@
 using System;
 using System.Xml;
 using System.Collections;
-using PrireRel.Configuration.Statics;
+using static PrireRel.Configuration.Statics;
 
 
 namespace PrireRel.Framework

@@ -3,14 +3,10 @@ using System.Reflection;
 using log4net;
 
 using PrireRel.Configuration;
-using PrireRel.Configuration.Statics;
+using static PrireRel.Configuration.Statics;
 using PrireRel.Data;
 using PrireRel.Data.ServerInterface;
 using PrireRel.General;
-using PrireRel.Net;
-using PrireRel.Reports;
-using PrireRel.Reports.Statics;
-using PrireRel.Costumes;
 using PrireRel.Framework;
 using PrireRel.Framework.Exceptions;
 using PrireRel.Framework.dk.aldetix.www;
@@ -47,6 +43,12 @@ namespace PrireRel.Framework
 		public static AbstractResourcePool TMCResourcePool = new AbstractResourcePool();
 
         public static bool TMCIsRunning = false;
+
+        /// <summary>
+        /// The error dialog the ErrorHandler shows, set by the program at start: a Form with a
+        /// constructor taking the ErrorWrapper.
+        /// </summary>
+        public static Type FormErrorType;
 
 
         #endregion

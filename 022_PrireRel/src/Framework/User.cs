@@ -4,12 +4,11 @@ using System.Xml;
 using System.Reflection;
 using log4net;
 using PrireRel.Framework.Exceptions;
-using PrireRel.Configuration.Statics;
+using static PrireRel.Configuration.Statics;
 using PrireRel.Data;
 using PrireRel.General.XMLCommands;
 using PrireRel.General;
 using PrireRel.Data.ServerInterface;
-using PrireRel.Reports.Statics;
 using PrireRel.Identity;
 
 namespace PrireRel.Framework

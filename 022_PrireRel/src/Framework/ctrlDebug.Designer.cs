@@ -1,4 +1,3 @@
-using PrireRel.Framework.Helpers;
 
 using PrireRel.Framework;
 

@@ -11,10 +11,9 @@ using log4net.Appender;
 using log4net.Config;
 using log4net.Repository.Hierarchy;
 using log4net.Layout;
-using PrireRel.Framework.Helpers;
 using PrireRel.Controls;
 using PrireRel.Data;
-using PrireRel.Data.Statics;
+using static PrireRel.Data.Statics;
 using System.Xml;
 
 namespace PrireRel.Framework {

@@ -8,14 +8,10 @@ using PrireRel.Data;
 using PrireRel.Data.Filters;
 using PrireRel.Data.Interfaces;
 using PrireRel.Data.ServerInterface;
-using PrireRel.Data.Statics;
+using static PrireRel.Data.Statics;
 using PrireRel.Data.XMLCommands;
-using PrireRel.Administrator;
-using PrireRel.Data.dsIORETableAdapters;
-using PrireRel.User;
 using log4net;
-using PrireRel.Calendar.Events;
-using PrireRel.Configuration.Statics;
+using static PrireRel.Configuration.Statics;
 
 namespace PrireRel.General
 {

@@ -5,10 +5,8 @@ using PrireRel.Data;
 using PrireRel.Data.Filters;
 using PrireRel.Data.XMLCommands;
 using System.Xml;
-using PrireRel.Data.Statics;
-using PrireRel.Access;
-using PrireRel.Utilities;
-using PrireRel.Configuration.Statics;
+using static PrireRel.Data.Statics;
+using static PrireRel.Configuration.Statics;
 
 namespace PrireRel.General
 {

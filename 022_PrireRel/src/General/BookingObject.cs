@@ -2,7 +2,6 @@ using System;
 using System.Collections.Generic;
 using System.Linq;
 using PrireRel.Data;
-using PrireRel.Communication.XmlReadWrite;
 using PrireRel.Data.Filters;
 using System.Reflection;
 using PrireRel.Calendar.Interfaces;

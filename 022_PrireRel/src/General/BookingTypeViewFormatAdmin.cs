@@ -1,7 +1,5 @@
 using System;
-using PrireRel.Utilities;
 using PrireRel.Controls;
-using PrireRel.Localization;
 
 namespace PrireRel.General
 {

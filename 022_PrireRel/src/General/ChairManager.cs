@@ -6,7 +6,7 @@ using PrireRel.Data;
 using PrireRel.Data.Filters;
 using PrireRel.Calendar.Interfaces;
 using PrireRel.Data.XMLCommands;
-using PrireRel.Configuration.Statics;
+using static PrireRel.Configuration.Statics;
 
 namespace PrireRel.General
 {

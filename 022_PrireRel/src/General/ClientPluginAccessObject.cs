@@ -1,8 +1,7 @@
 using PrireRel.Data;
-using PrireRel.Data.DictionaryConverters;
 using PrireRel.Data.Filters;
 using PrireRel.Data.XMLCommands;
-using PrireRel.Configuration.Statics;
+using static PrireRel.Configuration.Statics;
 
 namespace PrireRel.General
 {

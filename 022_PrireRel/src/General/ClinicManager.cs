@@ -3,7 +3,7 @@ namespace PrireRel.General
   using System;
   using PrireRel.Data;
   using PrireRel.Data.Filters;
-  using PrireRel.Configuration.Statics;
+  using static PrireRel.Configuration.Statics;
 
 
   /// <summary>

@@ -10,7 +10,7 @@ namespace PrireRel.General
   using PrireRel.Data;
   using PrireRel.Data.Filters;
   using PrireRel.Controls;
-  using PrireRel.Configuration.Statics;
+  using static PrireRel.Configuration.Statics;
 
   #endregion
 

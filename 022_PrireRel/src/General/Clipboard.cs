@@ -5,7 +5,6 @@ namespace PrireRel.General
   using System.Collections.Generic;
   using System.Threading;
 
-  using PrireRel.Window;
 
   using PrireRel.Data;
   using PrireRel.Calendar.Interfaces;

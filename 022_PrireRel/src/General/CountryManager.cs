@@ -5,7 +5,7 @@ namespace PrireRel.General
   using PrireRel.Data;
   
   using PrireRel.Data.Filters;
-  using PrireRel.Configuration.Statics;
+  using static PrireRel.Configuration.Statics;
 
   #endregion
 

@@ -6,7 +6,7 @@ namespace PrireRel.General
   using log4net;
   using PrireRel.Data;
   using PrireRel.Data.Filters;
-  using PrireRel.Configuration.Statics;
+  using static PrireRel.Configuration.Statics;
 
   #endregion
 

@@ -1,5 +1,5 @@
 using PrireRel.Calendar.Interfaces;
-using PrireRel.Configuration.Statics;
+using static PrireRel.Configuration.Statics;
 using PrireRel.Data;
 using PrireRel.Data.XMLCommands;
 
@@ -91,7 +91,7 @@ namespace PrireRel.General
         {
             // DataTimeout is in seconds; multiplying by 1000 gives milliseconds, e.g. 30 becomes
             // 30000.
-            return CALRERAServerConfig.DataTimeout * 1000;
+            return TMCServerConfig.DataTimeout * 1000;
         }
     }
 }

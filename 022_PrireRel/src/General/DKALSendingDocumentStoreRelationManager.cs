@@ -1,5 +1,5 @@
 using PrireRel.General.DocumentStore;
-using PrireRel.Configuration.Statics;
+using static PrireRel.Configuration.Statics;
 using PrireRel.Data;
 using PrireRel.Data.XMLCommands;
 
@@ -92,7 +92,7 @@ namespace PrireRel.General
         public override int GetTimeOutValue()
         {
             // Converts the configured seconds to milliseconds, e.g. 30 becomes 30000.
-            return CALRERAServerConfig.DataTimeout * 1000;
+            return TMCServerConfig.DataTimeout * 1000;
         }
     }
 }

@@ -3,9 +3,7 @@ namespace PrireRel.General
   using System.Xml;
   using log4net;
   using PrireRel.Data;
-  using PrireRel.Functions;
-  using PrireRel.Math;
-  using PrireRel.Configuration.Statics;
+  using static PrireRel.Configuration.Statics;
   using System.Collections.Generic;
 
 

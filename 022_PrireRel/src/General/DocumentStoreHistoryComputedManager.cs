@@ -1,8 +1,8 @@
 using System;
 using System.Collections.Generic;
-using PrireRel.Configuration.Statics;
+using static PrireRel.Configuration.Statics;
 using PrireRel.Data;
-using PrireRel.Data.Statics;
+using static PrireRel.Data.Statics;
 using PrireRel.Data.XMLCommands;
 using PrireRel.General.DocumentStore;
 
@@ -47,7 +47,7 @@ namespace PrireRel.General
             criteria.DocumentId = DocumentId;
             // Builds the command directly because GetFindCommand throws for this manager.
             var command = new FindCommand(DocumentStoreHistoryComputedManager.XML_COMMAND_FIND_HISTORY).BuildXML(criteria);
-            var doc = CALRERARequest.DoRequest(command);
+            var doc = TMCRequest.DoRequest(command);
 
             if (doc != null)
             {
@@ -87,7 +87,7 @@ namespace PrireRel.General
         {
             // Uses the basic data timeout rather than the document-relation timeout, converted
             // from seconds to milliseconds.
-            return CALRERAServerConfig.BasicDataTimeout * 1000;
+            return TMCServerConfig.BasicDataTimeout * 1000;
         }
     }
 }

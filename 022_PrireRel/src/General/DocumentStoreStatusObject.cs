@@ -22,6 +22,12 @@ namespace PrireRel.General
 		public const string ITEM_SENTTONEMSMS		= "sentToNemSMS";
 		public const string ITEM_SENTTONEMSMSBY		= "sentToNemSMSBy";
 
+		// Values of DocumentStoreStatusId.
+		public const int STATUSID_CURRENT		= 0;
+		public const int STATUSID_APPROVED		= 1;
+		public const int STATUSID_DELETED		= 2;
+		public const int STATUSID_PROTECTED		= 3;
+
 		/// <summary>
 		/// ctor.
 		/// </summary>

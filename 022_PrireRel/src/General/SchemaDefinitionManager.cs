@@ -2,7 +2,7 @@ using System;
 using System.Collections;
 using System.Xml;
 using PrireRel.Data;
-using PrireRel.Data.Statics;
+using static PrireRel.Data.Statics;
 using PrireRel.Data.XMLCommands;
 
 namespace PrireRel.General

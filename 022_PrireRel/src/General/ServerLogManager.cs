@@ -2,7 +2,7 @@ using System;
 using System.Xml;
 using PrireRel.Data;
 using PrireRel.Data.XMLCommands;
-using PrireRel.Configuration.Statics;
+using static PrireRel.Configuration.Statics;
 
 namespace PrireRel.General
 {

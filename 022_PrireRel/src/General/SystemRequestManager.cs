@@ -1,7 +1,7 @@
 using System.Collections;
 using System.Xml;
 using PrireRel.Data;
-using PrireRel.Data.Statics;
+using static PrireRel.Data.Statics;
 
 namespace PrireRel.General
 {

@@ -18,5 +18,15 @@ namespace PrireRel.Interfaces
         TSPatient = 7,
         ContactPerson = 8,
         Team = 9,
+        PatientRecord = 10,
+        Person = 11,
+
+        // Other names callers use for the same kinds.
+        CHILD = Child,
+        GUARDIAN = Parent,
+        CLASS = Class,
+        ClassType = Class,
+        INSTITUTION = Institution,
+        InstitutionType = Institution,
     }
 }

@@ -2,7 +2,6 @@ using System;
 
 using PrireRel.Data;
 using PrireRel.Data.Filters;
-using PrireRel.Data.Xml;
 
 namespace PrireRel.Journal
 {

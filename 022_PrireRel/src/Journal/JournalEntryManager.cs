@@ -4,20 +4,20 @@ using System.Data;
 using System.Collections;
 using System.Xml;
 using PrireRel.Data;
+using DataObject = PrireRel.Data.DataObject;
 using PrireRel.General;
 using System.ComponentModel;
 using System.Windows.Forms;
 using Microsoft.VisualBasic;
 using log4net;
-using PrireRel.Configuration.DataObjects;
 using System.Collections.Specialized;
-using PrireRel.Configuration.Statics;
+using static PrireRel.Configuration.Statics;
 using PrireRel.Journal.XMLCommands;
 using PrireRel.Data.Interfaces;
 using PrireRel.Data.XMLCommands;
 using PrireRel.Data.Filters;
 using PrireRel.Data.ServerInterface;
-using PrireRel.Data.Statics;
+using static PrireRel.Data.Statics;
 
 
 namespace PrireRel.Journal

@@ -1,11 +1,9 @@
 using System;
 using System.Windows.Forms;
 using PrireRel.Data;
-using PrireRel.Data.DataList;
 using PrireRel.Data.Filters;
-using PrireRel.Data.Entity;
 using PrireRel.Framework;
-using PrireRel.Framework.Statics;
+using static PrireRel.Framework.Statics;
 
 namespace PrireRel.Journal
 {

@@ -3,12 +3,10 @@ using System.Collections.Generic;
 using System.Windows.Forms;
 
 using PrireRel.Data;
-using PrireRel.Data.DataList;
 using PrireRel.Data.Filters;
-using PrireRel.Data.Entity;
 
 using PrireRel.Framework;
-using PrireRel.Framework.Statics;
+using static PrireRel.Framework.Statics;
 
 using PrireRel.Journal.ArcheTypes;
 

@@ -4,11 +4,9 @@ using System.Collections.Generic;
 using System.Data;
 using System.Windows.Forms;
 using PrireRel.Data;
-using PrireRel.Data.DataList;
 using PrireRel.Data.Filters;
-using PrireRel.Data.Entity;
 using PrireRel.Framework;
-using PrireRel.Framework.Statics;
+using static PrireRel.Framework.Statics;
 
 namespace PrireRel.Journal
 {

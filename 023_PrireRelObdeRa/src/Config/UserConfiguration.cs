@@ -4,7 +4,7 @@ using System.Xml;
 using System.Windows.Forms;
 
 using PrireRel.General;
-using PrireRel.Framework.Statics;
+using static PrireRel.Framework.Statics;
 using PrireRel.Configuration;
 using log4net;
 using System.Reflection;

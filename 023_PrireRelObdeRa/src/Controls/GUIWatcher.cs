@@ -47,16 +47,16 @@ namespace PrireRel.ObdeRa.Controls
                 return;
             }
 
-            if (typeof(PrireRel.ObdeRa.CheckBoxYesNo).IsAssignableFrom(control.GetType()))
+            if (typeof(PrireRel.ObdeRa.Controls.CheckBoxYesNo).IsAssignableFrom(control.GetType()))
             {
-                ((PrireRel.ObdeRa.CheckBoxYesNo)control).ValueChanged += new EventHandler(OnContentChanged);
+                ((PrireRel.ObdeRa.Controls.CheckBoxYesNo)control).ValueChanged += new EventHandler(OnContentChanged);
                 ctrls.Add(control, value);
                 return;
             }
 
-            if (typeof(PrireRel.ObdeRa.CheckBoxYesNoDontKnow).IsAssignableFrom(control.GetType()))
+            if (typeof(PrireRel.ObdeRa.Controls.CheckBoxYesNoDontKnow).IsAssignableFrom(control.GetType()))
             {
-                ((PrireRel.ObdeRa.CheckBoxYesNoDontKnow)control).ValueChanged += new EventHandler(OnContentChanged);
+                ((PrireRel.ObdeRa.Controls.CheckBoxYesNoDontKnow)control).ValueChanged += new EventHandler(OnContentChanged);
                 ctrls.Add(control, value);
                 return;
             }
@@ -126,10 +126,10 @@ namespace PrireRel.ObdeRa.Controls
         /// </summary>
         public override bool CanExtend(object extendee)
         {
-            if (extendee is PrireRel.ObdeRa.CheckBoxYesNo)
+            if (extendee is PrireRel.ObdeRa.Controls.CheckBoxYesNo)
                 return true;
 
-            if (extendee is PrireRel.ObdeRa.CheckBoxYesNoDontKnow)
+            if (extendee is PrireRel.ObdeRa.Controls.CheckBoxYesNoDontKnow)
                 return true;
 
             if (extendee is GenericListSelector)

@@ -2,7 +2,6 @@ namespace PrireRel.ObdeRa.Data
 {
     using System.Reflection;
     using System.Windows.Forms;
-    using Global.RemoteInterface;
     using log4net;
     using PrireRel;
     using PrireRel.Data;
@@ -12,28 +11,16 @@ namespace PrireRel.ObdeRa.Data
     using PrireRel.General.MedCom;
     using PrireRel.Interfaces;
     using PrireRel.Journal;
-    using PrireRel.Menus;
-    using PrireRel.MVC.DL;
     using PrireRel.NemSMS.DL;
-    using PrireRel.ServerLog.DL;
     using PrireRel.ObdeRa.Activity;
     using PrireRel.ObdeRa.Activity.DL;
-    using PrireRel.ObdeRa.Appointment;
     using PrireRel.ObdeRa.Child.DL;
-    using PrireRel.ObdeRa.Class.BL;
     using PrireRel.ObdeRa.Class.DL;
-    using PrireRel.ObdeRa.ClassJournal.BL;
-    using PrireRel.ObdeRa.DocStore;
-    using PrireRel.ObdeRa.Group.BL;
     using PrireRel.ObdeRa.Group.DL;
-    using PrireRel.ObdeRa.Group.GUI;
     using PrireRel.ObdeRa.Institution;
-    using PrireRel.ObdeRa.Institution.BL;
     using PrireRel.ObdeRa.Institution.DL;
-    using PrireRel.ObdeRa.Parent.BL;
     using PrireRel.ObdeRa.Parent.DL;
     using PrireRel.ObdeRa.Person.DL;
-    using PrireRel.ObdeRa.Relation.BL;
     using PrireRel.ObdeRa.Relation.DL;
 
     /// <summary>

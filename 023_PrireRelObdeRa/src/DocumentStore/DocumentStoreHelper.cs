@@ -1,8 +1,7 @@
 using System;
 using System.IO;
-using PrireRel.DocumentStore;
 using PrireRel.Framework;
-using PrireRel.Framework.Statics;
+using static PrireRel.Framework.Statics;
 using PrireRel.ObdeRa.Data;
 using PrireRel.ObdeRa.Person.DL;
 

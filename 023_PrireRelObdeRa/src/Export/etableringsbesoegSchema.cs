@@ -1,11 +1,8 @@
 using System.Linq;
 using System.Text;
 using PrireRel.Data;
-using PrireRel.Shared;
-using PrireRel.Utility;
 using PrireRel.ObdeRa.Child.DL;
 using PrireRel.ObdeRa.Data;
-using PrireRel.ObdeRa.Core;
 using log4net;
 
 namespace PrireRel.ObdeRa.Export 

@@ -5,15 +5,10 @@ using PrireRel;
 using PrireRel.General;
 using PrireRel.ObdeRa;
 using PrireRel.ObdeRa.Data;
-using PrireRel.ObdeRa.Child.BL;
 using PrireRel.ObdeRa.Child.DL;
-using PrireRel.ObdeRa.Parent.BL;
 using PrireRel.ObdeRa.Parent.DL;
 using PrireRel.ObdeRa.ChildDetails.DL;
-using PrireRel.ObdeRa.KommuneDataService.BM;
 
-using PrireRel.ObdeRa.Appointment.BL;
-using PrireRel.UI.Agenda;
 using System.Collections;
 using PrireRel.ObdeRa.Parent.BM.PregnancySchema;
 

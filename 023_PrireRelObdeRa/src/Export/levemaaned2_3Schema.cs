@@ -5,14 +5,9 @@ using PrireRel.ObdeRa.Child.BM;
 using PrireRel.ObdeRa.Data;
 using PrireRel.ObdeRa.Parent.BM;
 using PrireRel.ObdeRa.Child.BM.TwoToThreeMonthVisitSchema;
-using PrireRel.ObdeRa.Export.Schemas;
 using PrireRel.ObdeRa.Parent.BM.ParentWelfareMotherSchema;
 using PrireRel.ObdeRa.Parent.BM.ParentWelfareFatherSchema;
 using PrireRel.ObdeRa.ChildDetails.DL;
-using PrireRel.ObdeRa.Caretaker.BM;
-using PrireRel.ObdeRa.Child.BM.FirstVisitSchema.HouseholdInformationBetweenVisitsSchema;
-using PrireRel.ObdeRa.Child.BM.FirstVisitSchema;
-using PrireRel.ObdeRa.Import;
 
 namespace PrireRel.ObdeRa.Export
 {

@@ -5,7 +5,6 @@ using System.Collections;
 using System.Globalization;
 using System.Runtime.CompilerServices;
 using System.Text;
-using PrireRel.Core.Collections;
 using PrireRel.Framework;
 using PrireRel.Journal.ArcheTypes;
 using PrireRel.ObdeRa.Activity.DL;
@@ -18,11 +17,8 @@ using PrireRel.ObdeRa.ChildDetails.DL;
 using PrireRel.ObdeRa.Data;
 using PrireRel.ObdeRa.Framework;
 using PrireRel.ObdeRa.Group.DL;
-using PrireRel.ObdeRa.Parent.BM.Addressbook;
 using PrireRel.ObdeRa.Parent.DL;
-using PrireRel.ObdeRa.WindowsUI;
 using NullableTypes;
-using PrireRel.ObdeRa.LoginWindow;
 
 namespace PrireRel.ObdeRa.Export
 {

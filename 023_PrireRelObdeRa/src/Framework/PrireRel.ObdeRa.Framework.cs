@@ -2,15 +2,9 @@ using System.Windows.Forms;
 using System;
 using PrireRel.Data;
 using PrireRel.Controls;
-using PrireRel.ObdeRa.Framework.Config;
-using PrireRel.MetaAdmin.BM;
 using PrireRel.ObdeRa.Controls;
 using MetaView = PrireRel.ObdeRa.Administration;
 using PrireRel.ObdeRa.Administration.UI.Generic;
-using PrireRel.ObdeRa.Framework.Main.Module.Heltid;
-using PrireRel.ObdeRa.Framework.Main.Module.Dagtilbud;
-using PrireRel.ObdeRa.Framework.Main.Module.Institution;
-using PrireRel.Security.Client;
 using PrireRel.Framework;
 
 namespace PrireRel.ObdeRa.Framework

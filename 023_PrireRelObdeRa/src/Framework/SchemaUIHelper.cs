@@ -1,9 +1,8 @@
 using System;
 using System.Windows.Forms;
 
-using PrireRel.Framework.Statics;
+using static PrireRel.Framework.Statics;
 using PrireRel.General;
-using PrireRel.Tools;
 using PrireRel.Journal;
 
 

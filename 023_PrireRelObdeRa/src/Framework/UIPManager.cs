@@ -3,16 +3,12 @@ using System.Collections;
 using System.Collections.Generic;
 using System.Windows.Forms;
 using System.Text;
-using Delegates;
+using static PrireRel.ObdeRa.Framework.Delegates;
 using PrireRel.Data;
 using PrireRel.ObdeRa.Framework;
 using PrireRel.ObdeRa.Controls;
 using PrireRel.ObdeRa.Data;
-using PrireRel.ObdeRa.Data.CodeTables;
-using PrireRel.ObdeRa.Data.ReferenceTables;
 using PrireRel.Framework;
-using PrireRel.Framework.CachingHandlers;
-using PrireRel.ObdeRa.Test;
 using log4net;
 
 namespace PrireRel.ObdeRa.Framework

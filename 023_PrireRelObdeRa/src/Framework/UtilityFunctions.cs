@@ -4,16 +4,16 @@ namespace PrireRel.ObdeRa.Framework
     using System.Data.SqlClient;
     using System.Diagnostics;
     using System.Windows.Forms;
-    using PrireRel.Data.Statics;
+    using static PrireRel.Data.Statics;
     using PrireRel.Journal;
     using PrireRel.ObdeRa.Activity.DL;
     using PrireRel.ObdeRa.Data;
     using PrireRel.General;
     using PrireRel.General.MedCom;
     using PrireRel.NemSMS.DL;
+    using PrireRel.HelpText.DL;
     using PrireRel.ObdeRa.Person.DL;
     using PrireRel.ObdeRa.ChildDetails.DL;
-    using PrireRel.HelpText.DL;
     using PrireRel.ObdeRa.ActivityNotificationTemplate.DL;
     using log4net;
     using Child.DL;

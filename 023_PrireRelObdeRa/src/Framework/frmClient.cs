@@ -7,16 +7,11 @@ using PrireRel.Framework;
 using PrireRel.Controls;
 using PrireRel.Controls.Interfaces;
 using PrireRel.ObdeRa.Framework;
-using PrireRel.ObdeRa.Registration;
 using PrireRel.ObdeRa.Config;
 using PrireRel.ObdeRa.Config.UI;
 using Debug=PrireRel.ObdeRa.Utils.Debug;
-using PrireRel.ObdeRa.Registration.AppModel;
-using PrireRel.Registration.Utils;
-using PrireRel.ObdeRa.Media;
 using PrireRel.ObdeRa.Controls;
 using CrystalDecisions.Shared;
-using PrireRel.ObdeRa.Views;
 
 namespace PrireRel.ObdeRa.Framework
 {

@@ -10,12 +10,6 @@ using PrireRel.ObdeRa.Config.UI;
 using PrireRel.ObdeRa.Controls;
 using PrireRel.ObdeRa.Data;
 using PrireRel.ObdeRa.Framework;
-using PrireRel.ObdeRa.Model;
-using PrireRel.ObdeRa.Validator;
-using PrireRel.Framework.Localisation;
-using PrireRel.ObdeRa.Log;
-using PrireRel.ObdeRa.CustomConfiguration;
-using PrireRel.ObdeRa.GlobalData;
 using PrireRel.Identity;
 using PrireRel.Configuration;
 

@@ -9,7 +9,6 @@ using NPOI.HSSF.Util;
 using NPOI.HSSF.Model;
 using NPOI.HSSF.UserModel;
 
-using PrireRel.Controllers;
 using PrireRel.Framework;
 
 using PrireRel.ObdeRa.Child.DL;

@@ -6,26 +6,18 @@ using System.Windows.Forms;
 using System.Linq;
 using PrireRel.ObdeRa.Data;
 using PrireRel.ObdeRa.Child.DL;
-using PrireRel.ObdeRa.Class.BL;
 using PrireRel.ObdeRa.Activity.DL;
 
 using System.Diagnostics;
 using PrireRel.ObdeRa.Child.BM;
-using PrireRel.ObdeRa.Data.ChildDataManager;
-using PrireRel.ObdeRa.Param.BL;
 using PrireRel.ObdeRa.Child.BM.Statistics;
-using PrireRel.ObdeRa.StatisticResult.DL;
-using PrireRel.ObdeRa.StatisticResult.BL;
-using PrireRel.ObdeRa.StatisticResult.BM;
 using PrireRel.ObdeRa.Relation.DL;
 using PrireRel.ObdeRa.Parent.DL;
-using PrireRel.ObdeRa.Participant.DL;
 using PrireRel.ObdeRa.Class.DL;
 using PrireRel.Data;
 using PrireRel.Interfaces;
 using PrireRel.Data.Filters;
 using PrireRel.ObdeRa.Journal.BM;
-using PrireRel.ObdeRa.Activity.BL;
 
 namespace PrireRel.ObdeRa.Print
 {

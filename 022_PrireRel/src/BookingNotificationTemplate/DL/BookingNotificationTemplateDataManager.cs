@@ -1,6 +1,6 @@
 using PrireRel.Data;
 using PrireRel.Data.XMLCommands;
-using PrireRel.Configuration.Statics;
+using static PrireRel.Configuration.Statics;
 
 namespace PrireRel.BookingNotificationTemplate.DL
 {

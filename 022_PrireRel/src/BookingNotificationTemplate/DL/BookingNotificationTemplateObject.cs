@@ -1,7 +1,6 @@
 using System;
 
 using PrireRel.Data;
-using PrireRel.Utils;
 
 namespace PrireRel.BookingNotificationTemplate.DL
 {

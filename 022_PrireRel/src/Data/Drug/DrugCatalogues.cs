@@ -7,6 +7,13 @@ namespace PrireRel.Data.Drug
     {
         Full = 0,
         Local = 1,
-        Magistral = 2
+        Magistral = 2,
+        HERBAL = 3,
+
+        // Other names callers use for the same catalogues.
+        ALL = Full,
+        LMS = Full,
+        Medicine = Full,
+        TAND = Local
     }
 }

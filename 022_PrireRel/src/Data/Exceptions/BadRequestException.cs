@@ -1,7 +1,7 @@
 using System;
 using PrireRel.Data;
 using PrireRel.Framework.Exceptions;
-using PrireRel.Framework.Statics;
+using static PrireRel.Framework.Statics;
 
 namespace PrireRel.Data.Exceptions
 {

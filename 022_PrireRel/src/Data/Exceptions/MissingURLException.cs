@@ -1,5 +1,5 @@
 using PrireRel.Framework.Exceptions;
-using PrireRel.Framework.Statics;
+using static PrireRel.Framework.Statics;
 
 namespace PrireRel.Data.Exceptions
 {

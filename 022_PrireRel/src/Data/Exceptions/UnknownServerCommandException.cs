@@ -1,6 +1,6 @@
 using PrireRel.Data;
 using PrireRel.Framework.Exceptions;
-using PrireRel.Framework.Statics;
+using static PrireRel.Framework.Statics;
 
 namespace PrireRel.Data.Exceptions
 {

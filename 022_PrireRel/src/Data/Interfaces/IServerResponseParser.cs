@@ -3,8 +3,6 @@ namespace PrireRel.Data.Interfaces
     using System.IO;
 
     using PrireRel.Data;
-    using PrireRel.Data.Session;
-    using PrireRel.Logger;
 
     /// <summary>
     /// Set the stream and factory object, then call ParseToObjects before reading any results.

@@ -1,7 +1,6 @@
 using PrireRel.Data;
 using PrireRel.Data.XMLCommands;
 using PrireRel.Data.Filters;
-using PrireRel.Reports;
 
 namespace PrireRel.EntityRelation.DL {
     /// <summary>

@@ -3,7 +3,6 @@ using System;
 using PrireRel.Data;
 using PrireRel.Data.XMLCommands;
 using PrireRel.Data.Filters;
-using PrireRel.Reports;
 
 namespace PrireRel.General.DocumentStore {
 

@@ -3,9 +3,9 @@
 using System.Collections.Generic;
 using System.Xml;
 
-using PrireRel.Configuration.Statics;
+using static PrireRel.Configuration.Statics;
 using PrireRel.Data;
-using PrireRel.Data.Statics;
+using static PrireRel.Data.Statics;
 using PrireRel.Data.XMLCommands;
 
 #endregion

@@ -66,7 +66,24 @@ namespace PrireRel.General.MedCom
             ReceivedUnread = 3,
             ReceivedRead = 4,
             SentReceivedWithError = 5,
-            SendingError = 6
+            SendingError = 6,
+
+            // Other names callers use for the same states.
+            Opret = Created,
+            Outgoing = Created,
+            Sendt = Sent,
+            Sending = Sent,
+            Leveret = SentReceived,
+            New = ReceivedUnread,
+            Unread = ReceivedUnread,
+            Modtaget = ReceivedUnread,
+            Read = ReceivedRead,
+            ModtagetOpretet = ReceivedRead,
+            Sendtmedfejl = SentReceivedWithError,
+            ReplyFailed = SentReceivedWithError,
+            Rejected = SentReceivedWithError,
+            Opretmedfejl = SendingError,
+            Error = SendingError
         }
 
         #endregion

@@ -1,6 +1,6 @@
 #region
 
-using PrireRel.Configuration.Statics;
+using static PrireRel.Configuration.Statics;
 using PrireRel.Data;
 using PrireRel.Data.XMLCommands;
 

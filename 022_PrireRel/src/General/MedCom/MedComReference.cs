@@ -13,7 +13,7 @@ namespace PrireRel.General.MedCom
         /// <summary>
         /// The reference type is fixed at construction and cannot be changed afterwards.
         /// </summary>
-        public enum ReferenceType { URL, SUP, BIN, JOURNAL };
+        public enum ReferenceType { URL, SUP, BIN, JOURNAL, FILE, CLINICAL, MEDCOM, FreeText, Url, Sup, SupEmail, BinFile };
 
         ReferenceType type;
         ObjectCodeType binType;

@@ -26,7 +26,6 @@ namespace  PrireRel.Journal.Parser
 	
 	using JournalEntry                      = PrireRel.Journal.Parser.Model.JournalEntry;
 	using JournalLine           = PrireRel.Journal.Parser.Model.JournalLine;
-	using JournalItem           = PrireRel.Journal.Parser.Model.JournalItem;
 	using MedMaterial           = PrireRel.Journal.Parser.Model.MedMaterial;
 	using MedSpec               = PrireRel.Journal.Parser.Model.MedSpec;
 	using MedDosage         = PrireRel.Journal.Parser.Model.MedDosage;

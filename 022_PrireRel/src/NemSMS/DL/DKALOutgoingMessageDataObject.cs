@@ -1,11 +1,9 @@
 using NullableTypes;
-using PrireRel.Configuration.Statics;
+using static PrireRel.Configuration.Statics;
 using PrireRel.Data;
-using PrireRel.Data.Fields;
 using PrireRel.Data.Filters;
 using PrireRel.Data.XMLCommands;
 using PrireRel.General;
-using PrireRel.Utility;
 
 namespace PrireRel.NemSMS.DL
 {

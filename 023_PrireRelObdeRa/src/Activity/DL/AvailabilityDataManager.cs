@@ -1,7 +1,6 @@
 using PrireRel;
 using PrireRel.Data;
 using PrireRel.General;
-using PrireRel.REST;
 using RenmenoCare.Api.Client;
 
 namespace PrireRel.ObdeRa.Activity.DL

@@ -1,7 +1,6 @@
 using PrireRel.Calendar.Interfaces;
 using PrireRel.Controls;
 using PrireRel.General;
-using PrireRel.REST;
 
 namespace PrireRel.ObdeRa.Activity.DL
 {

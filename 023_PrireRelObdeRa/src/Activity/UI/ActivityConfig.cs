@@ -1,5 +1,4 @@
 using PrireRel.ObdeRa.Config;
-using PrireRel.Framework.ComponentModel;
 
 namespace PrireRel.ObdeRa.Activity.UI
 {

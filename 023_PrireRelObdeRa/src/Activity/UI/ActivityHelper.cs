@@ -11,7 +11,6 @@ using PrireRel.ObdeRa.Group.DL;
 using PrireRel.ObdeRa.Institution.DL;
 using PrireRel.ObdeRa.Class.DL;
 using PrireRel.ObdeRa.Parent.DL;
-using PrireRel.ObdeRa.Container.FWC;
 using PrireRel.ObdeRa.Person.UI;
 
 namespace PrireRel.ObdeRa.Activity.UI

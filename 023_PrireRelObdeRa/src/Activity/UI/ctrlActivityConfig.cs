@@ -7,12 +7,9 @@ using System.Windows.Forms;
 using PrireRel.ObdeRa.Framework;
 using PrireRel.ObdeRa.Controls;
 using PrireRel.ObdeRa.Data;
-using PrireRel.ObdeRa.Data.Lists;
 using PrireRel.ObdeRa.Config;
 using PrireRel.ObdeRa.Config.UI;
 using PrireRel.ObdeRa.Activity;
-using PrireRel.ObdeRa.CRM;
-using PrireRel.ObdeRa.Database;
 using ZedGraph;
 
 namespace PrireRel.ObdeRa.Activity.UI

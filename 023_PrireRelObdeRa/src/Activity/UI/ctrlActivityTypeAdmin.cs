@@ -9,7 +9,6 @@ using PrireRel.Controls;
 using PrireRel.Data;
 using PrireRel.Data.Filters;
 using PrireRel.Framework;
-using PrireRel.Framework.Localisation;
 
 using PrireRel.ObdeRa.Framework;
 

@@ -2,8 +2,6 @@ using System;
 using System.ComponentModel;
 using PrireRel.Framework;
 using PrireRel.BookingNotificationTemplate.DL;
-using PrireRel.BookingType.DL;
-using PrireRel.Booking.DL;
 
 namespace PrireRel.ObdeRa.ActivityNotificationTemplate.DL
 {

@@ -8,7 +8,6 @@ using PrireRel.ObdeRa.LocalArea.DL;
 using PrireRel.ObdeRa.ActivityNotificationTemplate.DL;
 using PrireRel.ObdeRa.Administration.UI.Generic;
 using PrireRel.ObdeRa.Data;
-using PrireRel.ObdeRa.Data.Filters;
 using PrireRel.ObdeRa.Controls;
 
 
@@ -17,10 +16,10 @@ using System.Collections.Generic;
 using System.Reflection;
 using System.Linq;
 using PrireRel.Framework;
-using PrireRel.Framework.Statics;
+using static PrireRel.Framework.Statics;
 using PrireRel.BookingNotificationTemplate.DL;
 using PrireRel.Data;
-using PrireRel.Configuration.Statics;
+using static PrireRel.Configuration.Statics;
 using PrireRel.Data.Filters;
 
 namespace PrireRel.ObdeRa.ActivityNotificationTemplate.UI

@@ -6,7 +6,6 @@ using PrireRel.General;
 using PrireRel.ObdeRa.Data;
 using PrireRel.BookingNotificationTemplate.DL;
 using PrireRel.Framework;
-using PrireRel.BookingType.DL;
 using PrireRel.Controls;
 
 namespace PrireRel.ObdeRa.ActivityNotificationTemplate.UI

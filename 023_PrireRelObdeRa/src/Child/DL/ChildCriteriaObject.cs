@@ -1,5 +1,4 @@
 using System;
-using PrireRel.Data.DataObject;
 
 namespace PrireRel.ObdeRa.Child.DL
 {

@@ -6,7 +6,7 @@ namespace PrireRel.ObdeRa.Child.DL
 	using PrireRel.Data;
 	using PrireRel.Data.XMLCommands;
 	using PrireRel.Data.ServerInterface;
-	using PrireRel.Data.Statics;
+	using static PrireRel.Data.Statics;
 	using System.Collections.Generic;
 	using PrireRel.Data.Interfaces;
 

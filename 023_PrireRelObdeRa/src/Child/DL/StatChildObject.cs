@@ -1,7 +1,5 @@
 using PrireRel.Data;
 using System.Collections;
-using PrireRel.ObdeRa.General.DL;
-using PrireRel.ObdeRa.Child.BL;
 
 namespace PrireRel.ObdeRa.Child.DL
 {

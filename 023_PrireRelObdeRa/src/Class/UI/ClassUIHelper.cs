@@ -1,5 +1,4 @@
 using System.Windows.Forms;
-using PrireRel.ObdeRa.DL;
 
 namespace PrireRel.ObdeRa.Class.UI
 {

@@ -1,6 +1,6 @@
 using System;
-using PrireRel.Configuration.Statics;
-using PrireRel.Framework.Statics;
+using static PrireRel.Configuration.Statics;
+using static PrireRel.Framework.Statics;
 using System.IO;
 using PrireRel.Framework.Exceptions;
 using System.Configuration;

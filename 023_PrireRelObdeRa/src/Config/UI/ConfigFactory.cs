@@ -93,12 +93,12 @@ namespace PrireRel.ObdeRa.Config.UI
 		/// <param name="probingPath"></param>
 		public void scan(string probingPath)
 		{
-			Object[] objs = ClassLoader.LoadInstances(probingPath, "PrireRel.ObdeRa*.dll", typeof( PrireRel.ObdeRa.Config.UI.BaseConfig));
+			Object[] objs = ClassLoader.LoadInstances(probingPath, "PrireRel.ObdeRa*.dll", typeof( PrireRel.ObdeRa.Config.BaseConfig));
 			
 			// Rebuilt on each scan, so a later scan drops sections loaded earlier. Two sections
 			// with the same FunctionID make Add throw.
 			_configurations = new Hashtable();
-			foreach (PrireRel.ObdeRa.Config.UI.BaseConfig c in objs)
+			foreach (PrireRel.ObdeRa.Config.BaseConfig c in objs)
 			{
 				_configurations.Add(c.FunctionID, c);
 			}

@@ -2,9 +2,6 @@
 
 using System;
 using PrireRel.Configuration;
-using PrireRel.Data.Configuration;
-using PrireRel.ObdeRa.District.Data;
-using PrireRel.ObdeRa.LocalArea.Data;
 
 #endregion
 

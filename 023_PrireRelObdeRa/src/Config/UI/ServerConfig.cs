@@ -3,7 +3,6 @@
 using System.Text;
 using System.Xml.Serialization;
 using PrireRel.Configuration;
-using PrireRel.ObdeRa.CurrentUser;
 
 #endregion
 

@@ -7,14 +7,12 @@ namespace PrireRel.ObdeRa.DocumentStore.UI
     using System.Windows.Forms;
 
     using PrireRel.Data;
-    using PrireRel.Data.Model;
     using PrireRel.Controls;
     using PrireRel.Controls.Interfaces;
 
     using PrireRel.ObdeRa.Framework;
     using PrireRel.ObdeRa.Data;
     using PrireRel.ObdeRa.Controls;
-    using PrireRel.ObdeRa.Pwc;
 
     using Nullable = NullableTypes;
     using General = PrireRel.General;

@@ -11,7 +11,6 @@ namespace PrireRel.ObdeRa.DocumentStore.UI
     using PrireRel.ObdeRa.Controls;
     using PrireRel.ObdeRa.Data;
     using PrireRel.ObdeRa.Framework;
-    using PrireRel.ObdeRa.Pwc;
 
     public class DocumentStoreHistoryUIP : BaseUIP
     {

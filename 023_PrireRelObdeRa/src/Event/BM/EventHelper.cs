@@ -6,10 +6,8 @@ using System.Reflection;
 
 using PrireRel.Data;
 using PrireRel.Data.Filters;
-using PrireRel.Data.Searchers;
 
 using PrireRel.Framework;
-using PrireRel.Framework.Services;
 
 using PrireRel.ObdeRa;
 using PrireRel.ObdeRa.Data;

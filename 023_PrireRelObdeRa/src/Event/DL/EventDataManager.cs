@@ -2,7 +2,6 @@ using System.ComponentModel;
 using System.Data.SqlClient;
 using Microsoft.Win32;
 using PrireRel.Framework;
-using PrireRel.Framework.Services;
 using PrireRel.Data;
 using PrireRel.Data.Filters;
 using PrireRel.ObdeRa;

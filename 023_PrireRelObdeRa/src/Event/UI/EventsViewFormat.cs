@@ -4,8 +4,6 @@ using System.Collections.Generic;
 using PrireRel.General;
 using PrireRel.Data;
 using PrireRel.Data.Filters;
-using PrireRel.Data.Searchers;
-using PrireRel.Framework.Services;
 using PrireRel.Controls;
 using PrireRel.Framework;
 using PrireRel.ObdeRa;

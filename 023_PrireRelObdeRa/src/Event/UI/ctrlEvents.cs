@@ -8,7 +8,6 @@ using System.Windows.Forms;
 using PrireRel.ObdeRa.Framework;
 using PrireRel.Controls;
 using PrireRel.Data;
-using PrireRel.Utility;
 using PrireRel.ObdeRa.Controls;
 
 #endregion

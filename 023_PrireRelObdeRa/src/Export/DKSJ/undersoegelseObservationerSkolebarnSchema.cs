@@ -4,19 +4,16 @@ using System.Text;
 using PrireRel.ObdeRa.Child.BM.IntroductorySchoolingSchema;
 using PrireRel.ObdeRa.Child.BM.PreSchoolHealthSchema;
 using PrireRel.ObdeRa.Child.DL;
-using PrireRel.Shared;
 using PrireRel.Journal;
 using System.Reflection;
 using log4net;
 using System.Xml.Serialization;
 using System.Reflection.Emit;
-using PrireRel.Settings;
 using log4net.Core;
 using NullableTypes;
 
 using PrireRel.ObdeRa.Data;
 using PrireRel.ObdeRa.ChildDetails.DL;
-using PrireRel.ObdeRa.SubjectTable;
 
 
 namespace PrireRel.ObdeRa.Export.DKSJ

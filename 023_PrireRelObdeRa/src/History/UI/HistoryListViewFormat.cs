@@ -6,7 +6,7 @@ using PrireRel.Framework;
 using PrireRel.General;
 using System.Windows.Forms;
 using NullableTypes;
-using PrireRel.Framework.Statics;
+using static PrireRel.Framework.Statics;
 using PrireRel.ObdeRa.Controls;
 
 namespace PrireRel.ObdeRa.History.UI

@@ -3,7 +3,7 @@ using System.Windows.Forms;
 using System.Collections.Generic;
 using log4net;
 using PrireRel.Framework;
-using PrireRel.Framework.Statics;
+using static PrireRel.Framework.Statics;
 using PrireRel.Data;
 using PrireRel.Data.Filters;
 using PrireRel.Interfaces;

@@ -3,7 +3,7 @@ using System;
 using System.Collections.Generic;
 using System.Linq;
 using PrireRel.Data;
-using PrireRel.Framework.Statics;
+using static PrireRel.Framework.Statics;
 using PrireRel.Journal;
 using PrireRel.ObdeRa.Data;
 using PrireRel.ObdeRa.Person.DL;

@@ -1,7 +1,7 @@
 using log4net;
 using System;
 using PrireRel.Framework;
-using PrireRel.Framework.Statics;
+using static PrireRel.Framework.Statics;
 using PrireRel.Journal;
 using PrireRel.ObdeRa.Data;
 using PrireRel.ObdeRa.Person.DL;

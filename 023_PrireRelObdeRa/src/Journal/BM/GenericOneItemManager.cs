@@ -4,7 +4,7 @@ using log4net;
 using System.Reflection;
 using PrireRel.Data;
 using PrireRel.Data.Filters;
-using PrireRel.Framework.Statics;
+using static PrireRel.Framework.Statics;
 using PrireRel.Journal;
 
 namespace PrireRel.ObdeRa.Journal.BM

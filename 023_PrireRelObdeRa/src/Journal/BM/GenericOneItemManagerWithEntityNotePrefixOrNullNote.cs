@@ -2,7 +2,7 @@ using System;
 using System.Reflection;
 using log4net;
 using PrireRel.Journal;
-using PrireRel.Framework.Statics;
+using static PrireRel.Framework.Statics;
 
 namespace PrireRel.ObdeRa.Journal.BM
 {

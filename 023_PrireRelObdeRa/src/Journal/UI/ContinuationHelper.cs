@@ -1,6 +1,4 @@
-using PrireRel.ObdeRa.Journal.BL;
 using PrireRel.ObdeRa.Framework;
-using PrireRel.ObdeRa.Authority;
 using System.Windows.Forms;
 
 namespace PrireRel.ObdeRa.Journal.UI

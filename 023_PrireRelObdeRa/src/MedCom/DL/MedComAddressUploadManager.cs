@@ -2,7 +2,7 @@ using System;
 using PrireRel.Data;
 using PrireRel.Data.Interfaces;
 using PrireRel.Data.ServerInterface;
-using PrireRel.Data.Statics;
+using static PrireRel.Data.Statics;
 using PrireRel.Data.XMLCommands;
 
 namespace PrireRel.ObdeRa.MedCom.DL

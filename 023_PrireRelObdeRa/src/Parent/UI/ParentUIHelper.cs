@@ -1,9 +1,7 @@
 using System.Windows.Forms;
 
 using PrireRel.Data;
-using PrireRel.Framework.REST;
-using PrireRel.Framework.Statics;
-using PrireRel.ObdeRa.Clinic.DL;
+using static PrireRel.Framework.Statics;
 using PrireRel.ObdeRa.Data;
 using PrireRel.ObdeRa.District.DL;
 using PrireRel.ObdeRa.Framework;
@@ -11,8 +9,6 @@ using PrireRel.ObdeRa.LocalArea.DL;
 using PrireRel.ObdeRa.Parent;
 using PrireRel.ObdeRa.Parent.DL;
 using PrireRel.ObdeRa.Person.DL;
-using PrireRel.ObdeRa.SawMeeting.DL;
-using PrireRel.UI;
 using PrireRel.ObdeRa.Config.UI;
 
 namespace PrireRel.ObdeRa.Parent.UI

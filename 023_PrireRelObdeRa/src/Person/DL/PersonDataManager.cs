@@ -4,7 +4,7 @@ using log4net;
 using PrireRel.Data;
 using PrireRel.Data.Filters;
 using PrireRel.Data.ServerInterface;
-using PrireRel.Data.Statics;
+using static PrireRel.Data.Statics;
 using PrireRel.General;
 using PrireRel.ObdeRa.Data;
 

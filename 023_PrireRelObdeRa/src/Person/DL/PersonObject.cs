@@ -1,7 +1,6 @@
 using System.Collections.Generic;
 using System.Reflection;
 
-using PrireRel.Data.DataObject;
 using PrireRel.ObdeRa.LocalArea.DL;
 
 namespace PrireRel.ObdeRa.Person.DL

@@ -1,6 +1,5 @@
 using System;
 using System.Data;
-using PrireRel.ObdeRa.Administration.BM.FormSchema;
 using PrireRel.ObdeRa.Child.BM.IntroductorySchoolingSchema;
 
 namespace PrireRel.ObdeRa.Print.DataSets

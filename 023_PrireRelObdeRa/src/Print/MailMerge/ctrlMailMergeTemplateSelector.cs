@@ -2,7 +2,6 @@ using System;
 using System.Drawing;
 using System.ComponentModel;
 
-using PrireRel.ObdeRa.Configuration;
 using PrireRel.ObdeRa.Controls;
 using log4net;
 

@@ -4,8 +4,7 @@ using log4net;
 using PrireRel.Data;
 using PrireRel.ObdeRa.Config.UI;
 using PrireRel.ObdeRa.Data;
-using PrireRel.ObdeRa.ReportTemplate;
-using PrireRel.Framework.Statics;
+using static PrireRel.Framework.Statics;
 
 namespace PrireRel.ObdeRa.Activity.DL.OutlookSync
 {

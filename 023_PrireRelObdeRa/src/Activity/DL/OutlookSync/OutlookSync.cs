@@ -10,16 +10,13 @@ using Microsoft.Office.Interop.Outlook;
 
 using PrireRel.Data;
 using PrireRel.Data.Filters;
-using PrireRel.Framework.Diagnostics;
-using PrireRel.Framework.Statics;
-using PrireRel.Integration.OutlookCalendarSync;
+using static PrireRel.Framework.Statics;
 using PrireRel.Interfaces;
 using PrireRel.ObdeRa.Config.UI;
 using PrireRel.ObdeRa.Data;
 using PrireRel.ObdeRa.Framework;
 using PrireRel.ObdeRa.Child.DL;
 using PrireRel.ObdeRa.Parent.DL;
-using PrireRel.ObdeRa.Constants;
 using PrireRel.ObdeRa.Activity.DL;
 
 

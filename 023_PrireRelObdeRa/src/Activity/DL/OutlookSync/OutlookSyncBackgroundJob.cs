@@ -4,8 +4,7 @@ using System.Threading;
 using System.Windows.Forms;
 using PrireRel.ObdeRa.Config.UI;
 using PrireRel.ObdeRa.Data;
-using PrireRel.ObdeRa.Framework.Statics;
-using PrireRel.ObdeRa.Framework.Utils;
+using static PrireRel.ObdeRa.Framework.Statics;
 
 namespace PrireRel.ObdeRa.Activity.DL.OutlookSync
 {

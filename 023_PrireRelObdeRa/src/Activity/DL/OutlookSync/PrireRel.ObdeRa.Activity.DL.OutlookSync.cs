@@ -1,9 +1,6 @@
 using System.Diagnostics;
 using System.Timers;
 using Microsoft.Win32;
-using PrireRel.ObdeRa.Schedule.DL;
-using PrireRel.ObdeRa.Settings;
-using PrireRel.MetaAdmin.BM;
 using MetaView = PrireRel.ObdeRa.Administration;
 using MetaDL = PrireRel.ObdeRa.Activity.DL;
 

@@ -16,7 +16,7 @@ using PrireRel.ObdeRa.Config.UI;
 using PrireRel.ObdeRa.Controls;
 using PrireRel.ObdeRa.Data;
 using PrireRel.ObdeRa.District.DL;
-using PrireRel.ObdeRa.Framework.Statics;
+using static PrireRel.ObdeRa.Framework.Statics;
 using PrireRel.ObdeRa.Person.DL;
 using Button = PrireRel.ObdeRa.Controls.Button;
 using ComboBox = PrireRel.ObdeRa.Controls.ComboBox;

@@ -22,13 +22,12 @@ using PrireRel.ObdeRa.Controls;
 using PrireRel.ObdeRa.Data;
 using PrireRel.ObdeRa.District.DL;
 using PrireRel.ObdeRa.Framework;
-using PrireRel.ObdeRa.Framework.Delegates;
+using static PrireRel.ObdeRa.Framework.Delegates;
 using PrireRel.ObdeRa.Group.DL;
 using PrireRel.ObdeRa.Institution.DL;
 using PrireRel.ObdeRa.LocalArea.DL;
 using PrireRel.ObdeRa.Parent.DL;
 using PrireRel.ObdeRa.Person.DL;
-using PrireRel.ObdeRa.ProvidedDesign.DL;
 
 namespace PrireRel.ObdeRa.Activity.UI.ManageActivity
 {

@@ -1,17 +1,13 @@
-using PrireRel.MetaAdmin.BM;
 using System.Windows.Forms;
 using PrireRel.ObdeRa;
 using PrireRel;
 using PrireRel.Controls;
 using PrireRel.ObdeRa.Controls;
-using PrireRel.ObdeRa.ExceptionHandling;
 using PrireRel.ObdeRa.Framework;
 using PrireRel.Data;
-using PrireRel.Security.Client;
 using ActivityDL = PrireRel.ObdeRa.Activity.DL;
 using ActivityBM = PrireRel.ObdeRa.Activity.BM;
 using MetaView = PrireRel.ObdeRa.Administration;
-using PrireRel.ObdeRa.Institution.BM;
 using CaseStatus = RenmenoCare.Api.Client.CaseStatus;
 using ParentChildView = PrireRel.ObdeRa.Child.BM.ParentChildView;
 namespace PrireRel.ObdeRa.Activity.UI.ManageActivity

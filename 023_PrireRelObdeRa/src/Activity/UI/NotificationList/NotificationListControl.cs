@@ -7,7 +7,6 @@ using PrireRel.General;
 using PrireRel.ObdeRa.Framework;
 using PrireRel.Controls;
 using PrireRel.Data;
-using PrireRel.Library;
 
 namespace PrireRel.ObdeRa.Activity.UI.NotificationList
 {

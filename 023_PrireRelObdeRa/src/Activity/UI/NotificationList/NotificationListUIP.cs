@@ -4,7 +4,6 @@ using System.Reflection;
 using System.Windows.Forms;
 using PrireRel.ObdeRa.Framework;
 using PrireRel.Data.Filters;
-using PrireRel.Library;
 using System.Collections.Generic;
 using PrireRel.Controls;
 using PrireRel.Data;

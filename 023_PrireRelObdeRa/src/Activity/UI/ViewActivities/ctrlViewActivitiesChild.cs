@@ -7,10 +7,9 @@ namespace PrireRel.ObdeRa.Activity.UI.ViewActivities
     using UI = PrireRel.ObdeRa.Activity.UI;
     using PrireRel.Controls;
     using PrireRel.ObdeRa.Controls;
-    using PrireRel.ObdeRa.Framework.Statics;
+    using static PrireRel.ObdeRa.Framework.Statics;
     using System.Collections.Generic;
     using PrireRel.Controls.Interfaces;
-    using PrireRel.ObdeRa.Gui.lib.UI;
 
     public class ctrlViewActivitiesChild : UserControl
     {

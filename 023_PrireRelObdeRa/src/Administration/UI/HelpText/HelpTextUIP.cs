@@ -2,7 +2,6 @@ using System;
 using System.Collections.Generic;
 using System.Linq;
 using System.Windows.Forms;
-using PrireRel.ObdeRa.PR;
 using PrireRel.ObdeRa.Framework;
 using System.IO;
 using System.Reflection;
@@ -10,13 +9,10 @@ using log4net;
 using PrireRel.Framework;
 using PrireRel.Data;
 using PrireRel.Data.Filters;
-using PrireRel.Data.Sorting;
 
 using PrireRel.ObdeRa.Controls;
-using PrireRel.HelpText.DL;
-using PrireRel.Utils;
-using PrireRel.ObdeRa.Framework.GUIFramework;
 using PrireRel.ObdeRa.Data;
+using PrireRel.HelpText.DL;
 
 namespace PrireRel.ObdeRa.Administration.UI.HelpText
 {

@@ -4,7 +4,6 @@ using PrireRel;
 using PrireRel.Journal;
 using PrireRel.ObdeRa.Journal.BM;
 using PrireRel.Journal.ArcheTypes;
-using PrireRel.Utility;
 
 namespace PrireRel.ObdeRa.Child.BM.BOEL
 {

@@ -1,10 +1,6 @@
 using NullableTypes;
 using PrireRel.ObdeRa.Data;
-using PrireRel.ObdeRa.Data.Schema.JournalSchemaDevelopmentSchema;
-using PrireRel.ObdeRa.Object;
-using PrireRel.Utility;
 using PrireRel.ObdeRa.Child.DL;
-using PrireRel.ObdeRa.Data.Schema.JournalSchema;
 namespace PrireRel.ObdeRa.Child.BM.DevelopmentSchema
 {
     /// <summary>

@@ -1,9 +1,6 @@
 using System.Collections.Generic;
 using PrireRel.Journal;
-using PrireRel.ObdeRa.Child.DB;
 using PrireRel.ObdeRa.Journal.BM;
-using PrireRel.ObdeRa.Journal.DB;
-using PrireRel.Utilities;
 
 namespace PrireRel.ObdeRa.Child.BM.EightToTenMonthVisitSchema
 {

@@ -1,6 +1,4 @@
 using PrireRel.Journal;
-using PrireRel.ObdeRa.Data.DL;
-using PrireRel.ObdeRa.Journal.DL;
 using PrireRel.ObdeRa.Journal.BM;
 
 namespace PrireRel.ObdeRa.Child.BM.GrowthChart

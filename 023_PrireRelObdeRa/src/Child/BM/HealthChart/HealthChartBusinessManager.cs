@@ -1,10 +1,6 @@
 using System.Collections.Generic;
 using PrireRel.Journal;
 using PrireRel.ObdeRa.Journal.BM;
-using PrireRel.ObdeRa.Diagnostics.Data;
-using PrireRel.Diagnostics.Data;
-using PrireRel.ObdeRa.InterventionConcepts.MasterData;
-using PrireRel.TM7;
 using PrireRel.Framework;
 
 namespace PrireRel.ObdeRa.Child.BM.HealthChart

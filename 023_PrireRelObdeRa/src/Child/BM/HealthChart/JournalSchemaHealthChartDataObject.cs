@@ -3,7 +3,6 @@ using System;
 using System.Collections;
 using System.Data.SqlClient;
 using NullableTypes;
-using PrireRel.Util;
 using PrireRel;
 
 

@@ -1,7 +1,6 @@
 using System.Collections.Generic;
 
 using PrireRel.Journal;
-using PrireRel.Data.Shared.SKS;
 using PrireRel.ObdeRa.Journal.BM;
 
 namespace PrireRel.ObdeRa.Child.BM.IntroductorySchoolingSchema

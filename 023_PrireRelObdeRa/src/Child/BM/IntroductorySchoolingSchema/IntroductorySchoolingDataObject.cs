@@ -1,11 +1,9 @@
 using System;
 using System.Collections.Generic;
 using PrireRel.Journal;
-using PrireRel.Common;
 using PrireRel.Journal.ArcheTypes;
 
 
-using PrireRel.DAL;
 using PrireRel.Data;
 
 using System.Windows.Forms;

@@ -1,6 +1,5 @@
 using System.Collections.Generic;
 using NullableTypes;
-using PrireRel.Utilities;
 
 namespace PrireRel.ObdeRa.Child.BM.MaternityVisitSchema
 {

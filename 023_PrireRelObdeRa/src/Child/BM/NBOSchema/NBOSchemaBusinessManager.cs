@@ -3,8 +3,6 @@ using System.Linq;
 using System.Text;
 using PrireRel.Journal;
 using PrireRel.ObdeRa.Child.DL;
-using PrireRel.ObdeRa.Data.DL;
-using PrireRel.ObdeRa.Journal.DL;
 using PrireRel.ObdeRa.Journal.BM;
 
 namespace PrireRel.ObdeRa.Child.BM.NBOSchema

@@ -1,8 +1,6 @@
 using System;
 using PrireRel.Journal;
 using PrireRel.ObdeRa.Child.DL;
-using PrireRel.ObdeRa.Data.DL;
-using PrireRel.ObdeRa.Journal.DL;
 using PrireRel.ObdeRa.Journal.BM;
 
 namespace PrireRel.ObdeRa.Child.BM.PUFSchema

@@ -3,9 +3,7 @@ using System.Text;
 using PrireRel.Journal;
 using PrireRel.Journal.ArcheTypes;
 using PrireRel.ObdeRa.Data;
-using PrireRel.ObdeRa.Data.BM;
 using PrireRel.ObdeRa.Child.DL;
-using PrireRel.ObdeRa.Journal.DL;
 
 namespace PrireRel.ObdeRa.Child.BM.PUFSchema
 {

@@ -3,7 +3,6 @@ using System.Linq;
 using System.Windows.Forms;
 using PrireRel.Journal;
 using PrireRel.ObdeRa.Journal.BM;
-using PrireRel.WindowsControls.TMControls_Trees.BaseClasses;
 
 namespace PrireRel.ObdeRa.Child.BM.PreSchoolHealthSchema
 {

@@ -4,7 +4,6 @@ using System.Collections.Generic;
 using NullableTypes;
 using PrireRel.Journal;
 using PrireRel.Journal.ArcheTypes;
-using PrireRel.Security;
 using log4net;
 
 namespace PrireRel.ObdeRa.Child.BM.PreSchoolHealthSchema

@@ -3,7 +3,6 @@ using System.Collections.Generic;
 
 using PrireRel;
 using PrireRel.Journal;
-using PrireRel.Journal.Schema;
 using PrireRel.Journal.ArcheTypes;
 using NullableTypes;
 namespace PrireRel.ObdeRa.Child.BM.PreSchoolQuestionSchema

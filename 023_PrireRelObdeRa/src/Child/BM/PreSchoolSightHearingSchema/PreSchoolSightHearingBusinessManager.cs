@@ -2,7 +2,6 @@ using System;
 using System.Collections.Generic;
 using PrireRel.Framework;
 using PrireRel.Journal;
-using PrireRel.ObdeRa.Journal.Base;
 using PrireRel.ObdeRa.Journal.BM;
 using NullableTypes;
 

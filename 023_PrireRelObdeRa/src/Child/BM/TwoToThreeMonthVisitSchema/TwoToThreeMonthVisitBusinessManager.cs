@@ -1,10 +1,8 @@
 using System.Collections.Generic;
 using PrireRel.Framework;
 using PrireRel.Journal;
-using PrireRel.ObdeRa.Journal.Base;
 using PrireRel.ObdeRa.Journal.BM;
 using NullableTypes;
-using PrireRel.Common;
 
 
 namespace PrireRel.ObdeRa.Child.BM.TwoToThreeMonthVisitSchema

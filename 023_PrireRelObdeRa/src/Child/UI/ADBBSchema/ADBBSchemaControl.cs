@@ -6,7 +6,6 @@ using System.Reflection;
 using System.Windows.Forms;
 
 using PrireRel.General;
-using PrireRel.OB;
 using PrireRel.ObdeRa.Child.BM.ADBBSchema;
 
 using PrireRel.ObdeRa.Data;

@@ -3,7 +3,7 @@ namespace PrireRel.ObdeRa.Child.UI.ADBBSchema
     using PrireRel.Journal;
     using System;
     using PrireRel.ObdeRa.Framework;
-    using PrireRel.ObdeRa.Framework.Statics;
+    using static PrireRel.ObdeRa.Framework.Statics;
     using System.Windows.Forms;
     using PrireRel.ObdeRa.Child.BM.ADBBSchema;
     using PrireRel.ObdeRa.Child.DL;

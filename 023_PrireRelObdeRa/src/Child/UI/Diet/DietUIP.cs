@@ -9,7 +9,6 @@ using log4net;
 using PrireRel.Journal;
 using PrireRel.General;
 using NullableTypes;
-using PrireRel.ObdeRa.District.BL;
 using PrireRel.ObdeRa.District.DL;
 using PrireRel.ObdeRa.Framework;
 using PrireRel.ObdeRa.Child.DL;

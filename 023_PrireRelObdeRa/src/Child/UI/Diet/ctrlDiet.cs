@@ -8,11 +8,8 @@ namespace PrireRel.ObdeRa.Child.UI.Diet
     using PrireRel.ObdeRa;
     using PrireRel.Controls;
     using PrireRel.ObdeRa.Controls;
-    using PrireRel.ObdeRa.Controls.Child.UI;
     using PrireRel.ObdeRa.Framework;
-    using PrireRel.ObdeRa.Utils;
     using PrireRel.ObdeRa.Child.BM;
-    using PrireRel.ObdeRa.Child.BM.ScreeningSessionBM;
     using PrireRel.ObdeRa.Child.BM.DietSchema;
 
     /// <summary>

@@ -6,15 +6,8 @@ using System.ComponentModel;
 using System.Drawing;
 using PrireRel.ObdeRa.Framework;
 using PrireRel.ObdeRa.Controls;
-using PrireRel.ObdeRa.Child.BusinessLogic;
 using PrireRel.ObdeRa.Data;
-using DateControl;
-using PrireRel.ObdeRa.Erp;
-using PrireRel.ObdeRa.Sms;
 using log4net;
-using PrireRel.Controls.CustomEventArgs_and_Delegates;
-using PrireRel.Controls.MessageBox;
-using PrireRel.Utility.Misc;
 
 #endregion
 

@@ -1,9 +1,6 @@
 using System.Drawing;
 using System.Windows.Forms;
-using PrireRel.ObdeRa.Child.BLL;
-using PrireRel.ObdeRa.Child.WS;
 using PrireRel.ObdeRa.Framework;
-using PrireRel.ObdeRa.Framework.UI;
 
 namespace PrireRel.ObdeRa.Child.UI.EditChild
 {

@@ -1,15 +1,11 @@
 using System.Collections.Generic;
 using System.Net.Http.Headers;
 using System.Windows.Forms;
-using PrireRel.ObdeRa.Child.UI.EditChild.Models;
 using PrireRel.ObdeRa.Framework;
 
 namespace PrireRel.ObdeRa.Child.UI.EditChild
 {
     using System.Drawing;
-    using PrireRel.ObdeRa.Child.custom.UserControls;
-    using PrireRel.ObdeRa.Child.DataAccess;
-    using PrireRel.ObdeRa.Child.UserControls;
 
     public partial class EditChildControl : System.Windows.Forms.UserControl
     {

@@ -8,40 +8,19 @@ using System.Security.Principal;
 
 using Microsoft.Win32;
 
-using SYRERIO.Framework.Logging;
-using SYRERIO.Framework.Common;
-using SYRERIO.Framework.CPR;
-using SYRERIO.Framework.CVR;
 
-using SYRERIO.Framework.ControlObjects;
 using PrireRel.ObdeRa.Framework;
-using PrireRel.ObdeRa.Framework.DetailsItems;
 
-using PrireRel.ObdeRa.Child.BLL;
 
-using PrireRel.ObdeRa.Child.Reports.Functions;
-using PrireRel.ObdeRa.Child.Reports;
 
-using PrireRel.ObdeRa.Framework.Voucher;
-using PrireRel.ObdeRa.Framework.Evaluering;
 
 using System.Security.Cryptography;
 
-using Schedule;
 
-using PrireRel.Common.ExternalService;
-using PrireRel.Common.ExternalService.DataStructures;
-using PrireRel.Common.ExternalService.Services;
-using PrireRel.Common.ExternalService.Exceptions;
 
-using PrireRel.SDM.REST.Proxy;
-using PrireRel.SDM.REST.DTO;
-using PrireRel.ObdeRa.Framework.MedCom;
-using PrireRel.ObdeRa.Framework.Grunddata;
 using Index = PrireRel.ObdeRa.Framework.MedCom.Index;
 using Code = PrireRel.ObdeRa.Framework.MedCom.Code;
 
-using PrireRel.ObdeRa.Child.EditChild.Events;
 
 using System.Net.Http;
 using System.Net.Http.Headers;

@@ -2,14 +2,6 @@ using System.Drawing;
 using System.ComponentModel;
 using System.Windows.Forms;
 using System.ServiceModel;
-using PrireRel.ObdeRa.Utility;
-using PrireRel.CrudExWS;
-using PrireRel.WS;
-using PrireRel.DataHandling;
-using PrireRel.GUIHelper;
-using PrireRel.ObdeRa.Logic;
-using RenmenoCare.Api.Client.Subscriptions;
-using RenmenoCare.Api.Client.Partners;
 
 namespace PrireRel.ObdeRa.Child.UI.EditChild
 {

@@ -3,12 +3,8 @@ using System.Windows.Forms;
 using PrireRel.ObdeRa.Child.DL;
 using PrireRel.ObdeRa.ChildDetails.DL;
 using PrireRel.ObdeRa.Framework;
-using PrireRel.ObdeRa.Caregiver.DL;
-using PrireRel.ObdeRa.CrossFramework;
-using PrireRel.ObdeRa.CrossFramework.SystemUser_;
 using System.Diagnostics;
 using log4net;
-using PrireRel.ObdeRa.Child.BL;
 
 namespace PrireRel.ObdeRa.Child.UI.EditChild {
     public partial class EditChildControl : UserControl {

@@ -6,10 +6,10 @@ using System.Windows.Forms;
 using PrireRel.General;
 using PrireRel.Data;
 using PrireRel.Data.Filters;
-using PrireRel.Framework.Statics;
+using static PrireRel.Framework.Statics;
 
 using PrireRel.ObdeRa.Framework;
-using PrireRel.ObdeRa.Framework.Delegates;
+using static PrireRel.ObdeRa.Framework.Delegates;
 using PrireRel.ObdeRa.Data;
 using PrireRel.ObdeRa.Child;
 using PrireRel.ObdeRa.Child.DL;
@@ -19,7 +19,6 @@ using PrireRel.ObdeRa.Person.DL;
 using PrireRel.ObdeRa.District.DL;
 using PrireRel.ObdeRa.Config.UI;
 using PrireRel.ObdeRa.Relation.DL;
-using PrireRel.ObdeRa.NemSMS.BM;
 
 namespace PrireRel.ObdeRa.Child.UI.EditChild
 {

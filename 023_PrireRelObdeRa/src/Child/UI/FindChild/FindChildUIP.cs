@@ -10,23 +10,17 @@ using PrireRel.ObdeRa.Child.DL;
 using PrireRel.Data;
 using PrireRel.ObdeRa.Framework;
 using PrireRel.Framework;
-using PrireRel.General.UI;
 using PrireRel.ObdeRa.Journal.UI;
 using PrireRel.ObdeRa.Config.UI;
 using PrireRel.Data.Filters;
 using PrireRel.ObdeRa.Child.UI.FindChild.Filters;
 using PrireRel.ObdeRa.Export;
-using PrireRel.ObdeRa.Framework.Statics;
+using static PrireRel.ObdeRa.Framework.Statics;
 using PrireRel.General;
 using PrireRel.ObdeRa.Class.DL;
 using PrireRel.ObdeRa.District.DL;
-using PrireRel.Data.ListViews;
 using PrireRel.Controls;
-using PrireRel.ObdeRa.Data.Constants;
-using PrireRel.General.Classes;
 using System.Linq;
-using PrireRel.ObdeRa.TmcSocialSecurityNumber.Constants;
-using PrireRel.ObdeRa.TmcSocialSecurityNumber.Models;
 
 namespace PrireRel.ObdeRa.Child.UI.FindChild
 {

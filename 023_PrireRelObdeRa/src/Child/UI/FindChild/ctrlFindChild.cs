@@ -3,7 +3,6 @@ using System.Collections;
 using System.ComponentModel;
 using System.Windows.Forms;
 using PrireRel.ObdeRa.Child.DL;
-using PrireRel.ObdeRa.Child.UI.ActiveChildren;
 using PrireRel.ObdeRa.Config.UI;
 using PrireRel.ObdeRa.Controls;
 using PrireRel.ObdeRa.Framework;

@@ -8,8 +8,6 @@ using System.Reflection;
 
 
 using PrireRel.ObdeRa.Framework;
-using PrireRel.ObdeRa.Framework.DL;
-using PrireRel.ObdeRa.Framework.BM;
 
 using PrireRel.ObdeRa.Child.DL;
 using PrireRel.ObdeRa.Child.BM;

@@ -6,7 +6,6 @@ using System.Windows.Forms;
 using ZedGraph;
 using PrireRel.Controls.Graph;
 using PrireRel.Data;
-using PrireRel.Utility;
 using PrireRel.ObdeRa.Framework;
 using PrireRel.ObdeRa.Child.BM.BirthInformation;
 using PrireRel.ObdeRa.Controls;

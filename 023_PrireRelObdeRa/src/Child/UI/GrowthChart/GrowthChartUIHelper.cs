@@ -3,7 +3,7 @@ using System.Collections.Generic;
 using System.Windows.Forms;
 using PrireRel.Controls;
 using PrireRel.Controls.Graph;
-using PrireRel.Framework.Statics;
+using static PrireRel.Framework.Statics;
 using PrireRel.Journal;
 using PrireRel.ObdeRa;
 using PrireRel.ObdeRa.Child.BM.GrowthChart;

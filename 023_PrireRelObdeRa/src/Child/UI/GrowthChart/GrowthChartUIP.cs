@@ -20,8 +20,6 @@ using PrireRel.ObdeRa.Framework;
 using PrireRel.ObdeRa.Journal.BM;
 using PrireRel.ObdeRa.Parent.DL;
 using PrireRel.ObdeRa.Print;
-using PrireRel.ObdeRa.Utility;
-using PrireRel.Utility;
 using ZedGraph;
 using PrireRel.ObdeRa.Relation.DL;
 

@@ -1,4 +1,3 @@
-using PrireRel.BM;
 using PrireRel.Controls;
 using System;
 

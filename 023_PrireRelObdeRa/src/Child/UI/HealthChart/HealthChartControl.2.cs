@@ -5,12 +5,10 @@ namespace PrireRel.ObdeRa.Child.UI.HealthChart
 
     using NullableTypes;
 
-    using PrireRel.ObdeRa.ChildFramework;
     using PrireRel.ObdeRa.Controls;
     using PrireRel.ObdeRa.Framework;
     using PrireRel.ObdeRa.Child.BM;
     using PrireRel.ObdeRa.Child.BM.HealthChart;
-    using PrireRel.ObdeRa.Education;
 
     public partial class HealthChartControl : UserControl
     {

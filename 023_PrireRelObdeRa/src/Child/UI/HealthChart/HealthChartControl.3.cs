@@ -1,13 +1,10 @@
 using System;
 using PrireRel.ObdeRa.Child.BM.HealthChart;
-using PrireRel.ObdeRa.Child.BM.SkoleHelbredsjournal;
 using PrireRel.ObdeRa.Child.DL;
-using PrireRel.ObdeRa.Child.DL.HealthChart;
 using PrireRel.ObdeRa.Framework;
 using System.Windows.Forms;
 using log4net;
 using System.Reflection;
-using PrireRel.ObdeRa.Framework.Authorization.DL;
 using PrireRel.ObdeRa.Person.DL;
 using NullableTypes;
 

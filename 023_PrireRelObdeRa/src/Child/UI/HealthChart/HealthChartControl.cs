@@ -7,13 +7,8 @@ namespace PrireRel.ObdeRa.Child.UI.HealthChart
     using System.Windows.Forms;
     using PrireRel.Controls.Interfaces;
     using PrireRel.Data;
-    using PrireRel.Data.Manager;
-    using PrireRel.ObdeRa.Child.Entity;
     using PrireRel.ObdeRa.Controls;
     using PrireRel.ObdeRa.Framework;
-    using PrireRel.ObdeRa.Framework.Types;
-    using PrireRel.ObdeRa.SOSI.Core.Generated;
-    using PrireRel.ObdeRa.SosiFactory;
     public partial class HealthChartControl : UserControl
     {
         /// <summary>

@@ -7,15 +7,12 @@ using PrireRel.Data;
 using PrireRel.Data.Filters;
 using PrireRel.Framework;
 using PrireRel.Journal;
-using PrireRel.PMR;
 using PrireRel.ObdeRa.Child.BM.HealthChart;
 using PrireRel.ObdeRa.Child.DL;
 using PrireRel.ObdeRa.Data;
 using PrireRel.ObdeRa.Framework;
-using PrireRel.ObdeRa.Framework.Statics;
-using PrireRel.Utility;
+using static PrireRel.ObdeRa.Framework.Statics;
 using System.Threading;
-using PrireRel.ObdeRa.Interfaces;
 
 namespace PrireRel.ObdeRa.Child.UI.HealthChart
 {

@@ -14,7 +14,7 @@ namespace PrireRel.ObdeRa.Child.UI.Infants
 	using PrireRel.ObdeRa.Child.DL;
 	using PrireRel.ObdeRa.Data;
 	using PrireRel.ObdeRa.Framework;
-	using PrireRel.ObdeRa.Framework.Delegates;
+	using static PrireRel.ObdeRa.Framework.Delegates;
 
 	/// <summary>
 	/// Hosts the infant visit forms as child functions inside its own content panel.

@@ -6,7 +6,6 @@ using System.Reflection;
 using System.Windows.Forms;
 using PrireRel.Controls;
 using PrireRel.General;
-using PrireRel.ObdeRa.Child.BM.ManageRelations;
 using PrireRel.ObdeRa.Child.DL;
 using PrireRel.ObdeRa.Data;
 using PrireRel.ObdeRa.Parent.DL;

@@ -5,9 +5,7 @@ using System.Drawing;
 using System.Windows.Forms;
 
 using PrireRel.Data;
-using PrireRel.Utility;
 using PrireRel.ObdeRa.Parent.DL;
-using PrireRel.ObdeRa.BusinessTasks.ParentChildRelation;
 
 namespace PrireRel.ObdeRa.Child.UI.ManageRelations
 {

@@ -5,17 +5,12 @@ using System.Windows.Forms;
 
 using log4net;
 
-using PrireRel.Framework.Statics;
-using PrireRel.ObdeRa.Child.BM.Funcs;
-using PrireRel.ObdeRa.Child.BM.Formulars;
+using static PrireRel.Framework.Statics;
 using PrireRel.ObdeRa.Child.BM.NBOSchema;
-using PrireRel.ObdeRa.Child.BM.SEDAPSchema;
 using PrireRel.ObdeRa.Child.UI.GrowthChart;
 using PrireRel.ObdeRa.Controls;
 using PrireRel.ObdeRa.Data;
 using PrireRel.ObdeRa.Framework;
-using PrireRel.ObdeRa.Framework.Application;
-using PrireRel.ObdeRa.Framework.Exceptions;
 
 namespace PrireRel.ObdeRa.Child.UI.NBOSchema
 {

@@ -9,7 +9,7 @@ using PrireRel.ObdeRa.ChildDetails.DL;
 using PrireRel.ObdeRa.Child.BM.NBOSchema;
 using PrireRel.ObdeRa.Child.BM.BirthInformation;
 using PrireRel.ObdeRa.Data;
-using PrireRel.ObdeRa.Framework.Statics;
+using static PrireRel.ObdeRa.Framework.Statics;
 using PrireRel.ObdeRa.Journal.BM;
 
 using System.Reflection;

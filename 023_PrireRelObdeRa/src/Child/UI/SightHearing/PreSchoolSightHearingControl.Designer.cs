@@ -2,11 +2,8 @@ namespace PrireRel.ObdeRa.Child.UI.SightHearing {
     using System;
     using System.Collections.Generic;
     using System.Windows.Forms;
-    using PrireRel.EasyControlBinding;
-    using PrireRel.ObdeRa.BM;
     using PrireRel.ObdeRa.Child.BM.PreSchoolSightHearingSchema;
     using PrireRel.ObdeRa.Controls;
-    using PrireRel.ObdeRa.SelectionEntry;
     using NullableTypes;
 
     public partial class PreSchoolSightHearingControl : UserControl {

@@ -1,6 +1,5 @@
 using System;
 using System.Windows.Forms;
-using PrireRel.ObdeRa.Child.BL;
 using PrireRel.ObdeRa.Framework;
 
 namespace PrireRel.ObdeRa.Child.UI.SightHearing

@@ -7,7 +7,7 @@ using PrireRel.Data.Filters;
 using PrireRel.ObdeRa.Class.DL;
 using PrireRel.ObdeRa.Data;
 using PrireRel.ObdeRa.Framework;
-using PrireRel.ObdeRa.Framework.Statics;
+using static PrireRel.ObdeRa.Framework.Statics;
 using PrireRel.ObdeRa.Person.DL;
 using PrireRel.ObdeRa.Relation.DL;
 

@@ -10,12 +10,8 @@ using PrireRel.Framework;
 using PrireRel.Controls;
 using PrireRel.Controls.Interfaces;
 using PrireRel.Data;
-using PrireRel.Services;
 using PrireRel.ObdeRa;
 using PrireRel.ObdeRa.Controls;
-using PrireRel.ObdeRa.ObjectBrokers;
-using PrireRel.ObdeRa.Class.BL;
-using PrireRel.ObdeRa.Controls.Extensions;
 
 
 namespace PrireRel.ObdeRa.Class.UI.SearchClass

@@ -10,7 +10,6 @@ using log4net;
 using PrireRel.ObdeRa.Acadre.PWS.V6;
 
 using PrireRel.ObdeRa.Framework;
-using PrireRel.ObdeRa.Framework.Forms;
 
 using PrireRel.General;
 using PrireRel.ObdeRa.Data;
@@ -18,7 +17,6 @@ using PrireRel.ObdeRa.Data;
 using PrireRel.Data;
 using PrireRel.Framework;
 
-using PrireRel.Framework.Utility;
 using PrireRel.Controls;
 
 namespace PrireRel.ObdeRa.DocumentStore.UI.Acadre

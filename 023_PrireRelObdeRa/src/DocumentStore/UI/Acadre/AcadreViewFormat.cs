@@ -3,7 +3,7 @@ using System.Collections.Generic;
 
 using PrireRel.ObdeRa.Acadre.PWS.V6;
 using System.Windows.Forms;
-using PrireRel.Framework.Statics;
+using static PrireRel.Framework.Statics;
 using PrireRel.Controls;
 
 namespace PrireRel.ObdeRa.DocumentStore.UI.Acadre

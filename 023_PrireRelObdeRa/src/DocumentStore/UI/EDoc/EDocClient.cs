@@ -3,7 +3,6 @@ using System.Collections.Generic;
 using System.Net;
 
 using PrireRel.ObdeRa.DocumentStore.UI.EDoc.Types.GetDocumentList;
-using PrireRel.ObdeRa.DocumentStore.UI.EDoc.Types.SearchCaseFile;
 using System.Xml.Serialization;
 using System.IO;
 using System.Xml;

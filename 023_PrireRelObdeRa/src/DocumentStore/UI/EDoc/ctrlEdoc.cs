@@ -9,11 +9,7 @@ using PrireRel.General;
 using PrireRel.ObdeRa.Data;
 using PrireRel.ObdeRa.Framework;
 using PrireRel.ObdeRa.Controls;
-using PrireRel.ObdeRa.Data.UI;
 using PrireRel.Data;
-using PrireRel.ObdeRa.Clinics.UI.Search;
-using PrireRel.Security;
-using PrireRel.Data.Conditions;
 
 
 

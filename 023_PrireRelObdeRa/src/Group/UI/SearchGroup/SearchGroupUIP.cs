@@ -6,17 +6,15 @@ using System.Windows.Forms;
 using PrireRel.Data.Filters;
 using PrireRel.ObdeRa.Data;
 using PrireRel.ObdeRa.Framework;
-using PrireRel.ObdeRa.Framework.Statics;
+using static PrireRel.ObdeRa.Framework.Statics;
 using PrireRel.ObdeRa.Group.DL;
 using PrireRel.ObdeRa.Relation.DL;
 using log4net;
 using PrireRel.Data;
 using PrireRel.Interfaces;
 using PrireRel.ObdeRa.Child.DL;
-using PrireRel.ObdeRa.Child.UI.ChildInfo;
 using PrireRel.ObdeRa.Parent.DL;
-using PrireRel.ObdeRa.Parent.UI.ParentInfo;
-using PrireRel.ObdeRa.Framework.Delegates;
+using static PrireRel.ObdeRa.Framework.Delegates;
 
 namespace PrireRel.ObdeRa.Group.UI.SearchGroup
 {

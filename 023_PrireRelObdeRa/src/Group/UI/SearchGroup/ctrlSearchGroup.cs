@@ -7,11 +7,9 @@ using FMK=WinMan.FormManager;
 
 using PrireRel.Controls;
 using PrireRel.Data;
-using PrireRel.ObdeRa.BL.StaticChilds;
 
 using PrireRel.ObdeRa.Controls;
 
-using PrireRel.ObdeRa.Family.UI.SearchGroup;
 
 namespace PrireRel.ObdeRa.Group.UI.SearchGroup
 {

@@ -7,11 +7,11 @@ using PrireRel.General;
 using PrireRel.Interfaces;
 using PrireRel.ObdeRa.Data;
 using PrireRel.ObdeRa.Framework;
-using PrireRel.ObdeRa.Framework.Statics;
+using static PrireRel.ObdeRa.Framework.Statics;
 using PrireRel.ObdeRa.Institution.DL;
 using PrireRel.ObdeRa.Person.DL;
 using PrireRel.Controls;
-using PrireRel.ObdeRa.Framework.Delegates;
+using static PrireRel.ObdeRa.Framework.Delegates;
 using Keyword = PrireRel.General.Keyword;
 
 namespace PrireRel.ObdeRa.Institution.UI.SearchInstitution

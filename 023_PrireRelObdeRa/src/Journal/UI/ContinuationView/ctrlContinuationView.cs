@@ -9,10 +9,7 @@ using PrireRel.Controls.Interfaces;
 using PrireRel.Data;
 using PrireRel.ObdeRa;
 using PrireRel.ObdeRa.Controls;
-using PrireRel.ObdeRa.Datalayer;
 using PrireRel.ObdeRa.Framework;
-using PrireRel.ObdeRa.Schedule;
-using PrireRel.ObdeRa.Schemas;
 using PrireRel.ObdeRa.Journal.BM;
 
 namespace PrireRel.ObdeRa.Journal.UI.ContinuationView

@@ -2,8 +2,6 @@ using System.Windows.Forms;
 using System.ComponentModel;
 using System.Resources;
 using PrireRel.ObdeRa.Controls;
-using PrireRel.CCRSRBServices;
-using PrireRel.ObdeRa.Social.Data;
 using PrireRel.Data;
 using PrireRel.Controls;
 

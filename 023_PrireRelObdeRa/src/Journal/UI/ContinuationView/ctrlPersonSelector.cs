@@ -5,14 +5,10 @@ using System.Drawing;
 using System.Resources;
 using System.Windows.Forms;
 
-using PrireRel.CCRSRBServices;
-using PrireRel.Controls.Util;
 using PrireRel.Controls;
 using PrireRel.Data;
 using PrireRel.ObdeRa.Controls;
 using PrireRel.ObdeRa.Framework;
-using PrireRel.ObdeRa.Journal.Data;
-using PrireRel.ObdeRa.Social.Data;
 
 namespace PrireRel.ObdeRa.Journal.UI.ContinuationView
 {

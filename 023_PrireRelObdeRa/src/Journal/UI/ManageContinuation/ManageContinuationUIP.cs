@@ -8,9 +8,8 @@ using PrireRel.ObdeRa.Activity.DL;
 using PrireRel.ObdeRa.Child.DL;
 using PrireRel.ObdeRa.Data;
 using PrireRel.ObdeRa.Framework;
-using PrireRel.ObdeRa.Framework.Delegates;
+using static PrireRel.ObdeRa.Framework.Delegates;
 using PrireRel.ObdeRa.Journal.BM;
-using PrireRel.ObdeRa.Journal.UI.Controls;
 using PrireRel.ObdeRa.Print;
 using PrireRel.ObdeRa.Relation.DL;
 

@@ -8,7 +8,7 @@ using PrireRel.Data.Filters;
 using PrireRel.ObdeRa.Data;
 using PrireRel.ObdeRa.Framework;
 using PrireRel.ObdeRa.MedCom.DL;
-using PrireRel.ObdeRa.Framework.Delegates;
+using static PrireRel.ObdeRa.Framework.Delegates;
 
 namespace PrireRel.ObdeRa.MedCom.UI.Address
 {

@@ -1,7 +1,7 @@
 using System;
 using System.Windows.Forms;
 using PrireRel.ObdeRa.Framework;
-using PrireRel.ObdeRa.Framework.Delegates;
+using static PrireRel.ObdeRa.Framework.Delegates;
 using PrireRel.Interfaces;
 using PrireRel.General.MedCom;
 using PrireRel.General.MedCom.XML.ClinicalEmail;

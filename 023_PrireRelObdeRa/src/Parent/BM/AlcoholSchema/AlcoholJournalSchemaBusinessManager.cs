@@ -1,6 +1,4 @@
 using PrireRel.Journal;
-using PrireRel.ObdeRa.Administration.BL;
-using PrireRel.ObdeRa.Child.BM.ChildJournalSchema1;
 using PrireRel.ObdeRa.Journal.BM;
 using PrireRel.ObdeRa.Parent.DL;
 

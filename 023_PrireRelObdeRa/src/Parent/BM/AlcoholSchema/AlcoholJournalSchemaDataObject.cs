@@ -7,10 +7,8 @@ using PrireRel.Journal.ArcheTypes;
 using PrireRel.General;
 using PrireRel.ObdeRa.Journal.BM;
 using PrireRel.ObdeRa.Data;
-using PrireRel.ObdeRa.General.BL;
 using PrireRel.ObdeRa.Child.DL;
 using PrireRel.ObdeRa.Parent.DL;
-using PrireRel.ObdeRa.Regional;
 
 namespace PrireRel.ObdeRa.Parent.BM.AlcoholSchema
 {

@@ -6,8 +6,6 @@ using PrireRel.Journal;
 using PrireRel.ObdeRa.Data;
 using PrireRel.ObdeRa.Child.DL;
 using PrireRel.ObdeRa.Parent.BM.BrilatoSchema;
-using PrireRel.ObdeRa.Diagnosis.BM;
-using PrireRel.ObdeRa.Diagnosis.DL;
 using ArcheTypes = PrireRel.Journal.ArcheTypes;
 
 namespace PrireRel.ObdeRa.Parent.BM.BrilatoSchema

@@ -1,10 +1,7 @@
 using System.Web;
 using PrireRel.Journal;
-using PrireRel.Jounal;
 using PrireRel.ObdeRa.Data;
 using PrireRel.ObdeRa.Journal.BM;
-using PrireRel.ObdeRa.Journal.Objects;
-using PrireRel.ObdeRa.Localization;
 using log4net;
 using NullableTypes;
 

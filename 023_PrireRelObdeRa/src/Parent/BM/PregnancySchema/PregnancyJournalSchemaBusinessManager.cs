@@ -3,14 +3,10 @@ using System.Collections.Generic;
 using System.Linq;
 using System.Web;
 using PrireRel.Journal;
-using PrireRel.Jounal;
 using PrireRel.ObdeRa.Data;
 using PrireRel.ObdeRa.Journal.BM;
-using PrireRel.ObdeRa.Journal.Objects;
-using PrireRel.ObdeRa.Localization;
 using log4net;
 using System.Reflection;
-using PrireRel.ObdeRa.General;
 
 namespace PrireRel.ObdeRa.Parent.BM.PregnancySchema
 {

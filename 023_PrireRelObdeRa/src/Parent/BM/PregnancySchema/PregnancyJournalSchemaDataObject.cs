@@ -1,7 +1,6 @@
 using PrireRel.Journal;
 using System;
 using System.Collections.Generic;
-using PrireRel.ObdeRa.Data.DataObjects;
 using PrireRel.ObdeRa.Framework;
 using PrireRel.Journal.ArcheTypes;
 using PrireRel.ObdeRa.Data;

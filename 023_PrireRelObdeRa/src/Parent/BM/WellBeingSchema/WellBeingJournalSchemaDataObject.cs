@@ -1,7 +1,6 @@
 using System;
 using Microsoft.SqlServer.Server;
 using NullableTypes;
-using PrireRel.Custom.DCF;
 using PrireRel.Journal;
 using PrireRel.Journal.ArcheTypes;
 using PrireRel.ObdeRa.Child.DL;

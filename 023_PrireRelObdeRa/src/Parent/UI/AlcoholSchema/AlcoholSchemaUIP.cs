@@ -5,7 +5,7 @@ using System.Windows.Forms;
 using PrireRel.Journal;
 using PrireRel.ObdeRa.Child.DL;
 using PrireRel.ObdeRa.Framework;
-using PrireRel.ObdeRa.Framework.Statics;
+using static PrireRel.ObdeRa.Framework.Statics;
 using PrireRel.ObdeRa.Journal.BM;
 using PrireRel.ObdeRa.Parent.BM.AlcoholSchema;
 using PrireRel.ObdeRa.Parent.DL;

@@ -6,13 +6,8 @@ using System.Text;
 using System.Windows.Forms;
 
 using NullableTypes;
-using PrireRel.ObdeRa.Application;
-using PrireRel.ObdeRa.Model;
-using PrireRel.ObdeRa.Service;
 using PrireRel.ObdeRa.Framework;
 using PrireRel.ObdeRa.Controls;
-using PrireRel.ObdeRa.Localization;
-using PrireRel.ObdeRa.Reports;
 
 namespace PrireRel.ObdeRa.Parent.UI.BrilatoSchema
 {

@@ -7,7 +7,6 @@ using System.ComponentModel;
 using PrireRel.ObdeRa.Framework;
 using PrireRel.ObdeRa.Data;
 using PrireRel.General;
-using PrireRel.ObdeRa.Utils;
 using PrireRel.ObdeRa.Parent.DL;
 using PrireRel.ObdeRa.Parent.BM.BrilatoSchema;
 

@@ -3,18 +3,7 @@ using System.ComponentModel;
 using System.Drawing.Drawing2D;
 using System.Windows.Forms;
 
-using PrireRel.ObdeRa.BusinessLogic.PersonModule;
-using PrireRel.ObdeRa.BusinessLogic.Cqi2.Transaction;
-using PrireRel.ObdeRa.BusinessLogic.Lookup;
-using PrireRel.ObdeRa.BusinessLogic.Family;
-using PrireRel.ObdeRa.BusinessLogic.Grid;
-using PrireRel.ObdeRa.BusinessLogic.Transaction;
-using PrireRel.ObdeRa.BusinessLogic.Service;
-using PrireRel.ObdeRa.BusinessLogic.Common;
-using PrireRel.ObdeRa.Controls.Extensions;
-using PrireRel.ObdeRa.BusinessLogic.Unit;
 using PrireRel.Controls;
-using PrireRel.ObdeRa.Report.UI.Report;
 
 namespace PrireRel.ObdeRa.Parent.UI.BrilatoSchema
 {

@@ -1,9 +1,7 @@
 using System;
 using System.Collections.Generic;
 using System.Windows.Forms;
-using PrireRel.Config;
 using PrireRel.Journal;
-using PrireRel.ObdeRa.BusinessModuleBase.UI;
 using PrireRel.ObdeRa.Child.DL;
 using PrireRel.ObdeRa.Data;
 using PrireRel.ObdeRa.Journal.BM;
@@ -11,7 +9,6 @@ using PrireRel.ObdeRa.Parent.BM;
 using PrireRel.ObdeRa.Parent.BM.BrilatoSchema;
 using PrireRel.ObdeRa.Parent.DL;
 using PrireRel.ObdeRa.Parent.UI.ParentSchemaWrapper;
-using PrireRel.ObdeRa.Parent.UI.SchemaOverview;
 using System.Reflection;
 using log4net;
 using PrireRelConstants = PrireRel.Constants;

@@ -1,8 +1,6 @@
 using System;
 using System.Windows.Forms;
 
-using PrireRel.Shares.DAB_Client.Data.DataAccess;
-using PrireRel.RenmenoCareData;
 using PrireRel.Data;
 using PrireRel.Data.Filters;
 using PrireRel.ObdeRa.Data;

@@ -2,10 +2,7 @@ using System;
 using System.ComponentModel;
 using System.Windows.Forms;
 using PrireRel.ObdeRa;
-using PrireRel.ObdeRa.BM;
-using PrireRel.ObdeRa.BM.ContactSchema;
 using PrireRel.ObdeRa.Controls;
-using PrireRel.ObdeRa.Common;
 using NullableTypes;
 
 namespace PrireRel.ObdeRa.Parent.UI.EPDSSchema

@@ -4,10 +4,6 @@ using PrireRel.Journal;
 using PrireRel.ObdeRa.Child.DL;
 using PrireRel.ObdeRa.Controls;
 using PrireRel.ObdeRa.Parent.BM.EPDSSchema;
-using PrireRel.ObdeRa.Schema.Data;
-using PrireRel.ObdeRa.Schema.UI;
-using PrireRel.ObdeRa.UserService.BM;
-using PrireRel.ObdeRa.UserService.DL;
 using CheckBox = PrireRel.ObdeRa.Controls.CheckBox;
 
 namespace PrireRel.ObdeRa.Parent.UI.EPDSSchema

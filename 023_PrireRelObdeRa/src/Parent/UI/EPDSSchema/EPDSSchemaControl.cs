@@ -1,13 +1,10 @@
 #region Using
 
 using PrireRel.General;
-using PrireRel.ObdeRa.Common;
-using PrireRel.ObdeRa.Common.Helpers;
 using PrireRel.ObdeRa.Controls;
 using PrireRel.ObdeRa.Data;
 using PrireRel.ObdeRa.Framework;
 using PrireRel.ObdeRa.Parent.BM.EPDSSchema;
-using PrireRel.ObdeRa.UI.TandplejeJournals;
 using System;
 using System.Windows.Forms;
 using log4net;

@@ -2,12 +2,11 @@ using System;
 using PrireRel.Journal;
 using PrireRel.ObdeRa.Child.DL;
 using PrireRel.ObdeRa.Framework;
-using PrireRel.ObdeRa.Framework.Statics;
+using static PrireRel.ObdeRa.Framework.Statics;
 using PrireRel.ObdeRa.Journal;
 using PrireRel.ObdeRa.Journal.BM;
 using PrireRel.ObdeRa.Parent.BM.EPDSSchema;
 using PrireRel.ObdeRa.Parent.DL;
-using PrireRel.ObdeRa.Schema.Data;
 
 namespace PrireRel.ObdeRa.Parent.UI.EPDSSchema
 {

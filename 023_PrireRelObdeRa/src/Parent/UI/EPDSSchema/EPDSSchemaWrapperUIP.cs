@@ -4,8 +4,6 @@ using PrireRel.Journal;
 using PrireRel.ObdeRa.Child.DL;
 using PrireRel.ObdeRa.Parent.BM.EPDSSchema;
 using PrireRel.ObdeRa.Parent.DL;
-using PrireRel.ObdeRa.Schema.Data;
-using PrireRel.ObdeRa.Journal.BM.InterventionResult;
 using PrireRel.ObdeRa.Data;
 
 namespace PrireRel.ObdeRa.Parent.UI.EPDSSchema

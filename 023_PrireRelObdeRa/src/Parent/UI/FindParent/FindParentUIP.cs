@@ -9,12 +9,11 @@ using PrireRel.Data.Filters;
 using PrireRel.Framework;
 using PrireRel.ObdeRa.Data;
 using PrireRel.ObdeRa.Framework;
-using PrireRel.ObdeRa.Framework.Delegates;
-using PrireRel.ObdeRa.Framework.Statics;
+using static PrireRel.ObdeRa.Framework.Delegates;
+using static PrireRel.ObdeRa.Framework.Statics;
 using PrireRel.ObdeRa.Journal.UI;
 using PrireRel.ObdeRa.Parent.DL;
 using PrireRel.ObdeRa.Parent.UI.FindParent.Filters;
-using PrireRel.ObdeRa.Parent.UI.ParentList;
 using PrireRel.ObdeRa.Person.DL;
 
 namespace PrireRel.ObdeRa.Parent.UI.FindParent

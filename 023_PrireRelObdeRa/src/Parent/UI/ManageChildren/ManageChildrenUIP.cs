@@ -6,9 +6,8 @@ using PrireRel.Data;
 using PrireRel.ObdeRa.Child.DL;
 using PrireRel.ObdeRa.Data;
 using PrireRel.ObdeRa.Framework;
-using PrireRel.ObdeRa.Framework.Delegates;
+using static PrireRel.ObdeRa.Framework.Delegates;
 using PrireRel.ObdeRa.Parent.DL;
-using PrireRel.ObdeRa.Shared.UI.ViewPort;
 
 namespace PrireRel.ObdeRa.Parent.UI.ManageChildren {
 	/// <summary>

@@ -3,8 +3,7 @@ using PrireRel.ObdeRa.Child.DL;
 using PrireRel.ObdeRa.Journal.BM;
 using PrireRel.Journal;
 using PrireRel.ObdeRa.Parent.DL;
-using PrireRel.Framework.Statics;
-using PrireRel.ObdeRa.Journal.UI.JournalSchema;
+using static PrireRel.Framework.Statics;
 
 namespace PrireRel.ObdeRa.Parent.UI.ParentSchemaWrapper
 {

@@ -5,22 +5,16 @@ using log4net;
 using PrireRel.ObdeRa.Framework;
 using PrireRel.ObdeRa.Child.DL;
 using PrireRel.Journal;
-using PrireRel.ObdeRa.Journal.UI.ProxyListProvider;
 using System.ServiceModel;
 using PrireRel.ObdeRa.Journal.BM;
-using PrireRel.ObdeRa.Journal.UI.ViewSchemaWrapper;
-using PrireRel.UI;
-using PrireRel.ObdeRa.AbstractProvider.DL;
 using PrireRel.ObdeRa.Child.BM;
 using Resources = PrireRel.ObdeRa.Parent.UI.Resources.ParentSchemaWrapper;
 using System.Windows.Forms;
 using PrireRel.ObdeRa.Parent.DL;
 using System.Reflection;
-using PrireRel.ProcessKernel;
 using static PrireRel.ObdeRa.Child.Utilities.ChildMemoryManager;
-using PrireRel.Child.Utilities.Tasks;
 using PrireRel.Framework;
-using PrireRel.Framework.Statics;
+using static PrireRel.Framework.Statics;
 using PrireRel.Data;
 
 namespace PrireRel.ObdeRa.Parent.UI.ParentSchemaWrapper

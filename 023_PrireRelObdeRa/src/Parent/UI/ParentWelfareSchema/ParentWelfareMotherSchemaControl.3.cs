@@ -3,14 +3,10 @@
 using System.Windows.Forms;
 
 using PrireRel.ObdeRa.Child.DL;
-using PrireRel.ObdeRa.Child.IT;
 using PrireRel.ObdeRa.Journal.BM;
 using PrireRel.ObdeRa.Parent.BM;
 using PrireRel.ObdeRa.Parent.BM.ParentWelfareMotherSchema;
 using PrireRel.ObdeRa.Parent.DL;
-using PrireRel.ObdeRa.Parent.IT;
-using PrireRel.ObdeRa.Parent.UI.ContactCardSchema;
-using PrireRel.ObdeRa.Person.IT;
 using PrireRel.Journal;
 using PrireRel.ObdeRa.Data;
 

@@ -1,15 +1,12 @@
 using System;
 using PrireRel.Journal;
-using PrireRel.Journal.BM;
 using PrireRel.ObdeRa.Child.DL;
 using PrireRel.ObdeRa.Data;
-using PrireRel.ObdeRa.DataTransferObjects;
 using PrireRel.ObdeRa.Framework;
 using PrireRel.ObdeRa.Journal.BM;
 using PrireRel.ObdeRa.Parent.BM;
 using PrireRel.ObdeRa.Parent.BM.ParentWelfareMotherSchema;
 using PrireRel.ObdeRa.Parent.DL;
-using PrireRel.ObdeRa.Parent.DL.Mapper;
 
 namespace PrireRel.ObdeRa.Parent.UI.ParentWelfareSchema
 {

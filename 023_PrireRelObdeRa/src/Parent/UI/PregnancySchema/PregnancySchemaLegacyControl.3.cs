@@ -1,29 +1,10 @@
-using BusinessLogic.CommonControls;
-using BusinessLogic.DBServices;
-using BusinessLogic.GlobalLists;
-using BusinessLogic.SchemaHandling.SchemaElementHandling;
-using DataLayer;
-using DataLayer.ApplicationHandling;
-using DataLayer.DBMapping.EntityCollections;
-using DataLayer.DBMapping.EntityObjects;
-using DataLayer.ObjectFieldHandling;
-using DataLayer.SchemaHandling;
-using DataLayer.WebServiceHandling;
 using System;
 using System.Security.Cryptography;
 using System.Windows.Forms;
 using PrireRel.ObdeRa.Controls;
 using PrireRel.ObdeRa.Parent.UI;
-using PrireRel.ObdeRa.Parent.UI.Steps;
-using PrireRel.ObdeRa.Screens;
-using PrireRel.ObdeRa.Screens.Steps.v1_59;
-using PrireRel.ObdeRa.Screens.UserControls;
-using PrireRel.Helpers;
 using PrireRel.ObdeRa;
-using SundCommonModelLib;
 using NullableTypes;
-using SolteqMessaging;
-using DBServices;
 
 namespace PrireRel.ObdeRa.Parent.UI.PregnancySchema
 {

@@ -1,26 +1,17 @@
 using System;
 using System.Reflection;
 using System.Windows.Forms;
-using PrireRel.Framework.Statics;
+using static PrireRel.Framework.Statics;
 using PrireRel.General;
 using PrireRel.Journal;
 using PrireRel.ObdeRa.Data;
-using PrireRel.ObdeRa.DL;
 using PrireRel.ObdeRa.Framework;
 using PrireRel.ObdeRa.Parent.BM.PregnancySchema;
-using PrireRel.ObdeRa.Parent.Customized;
-using PrireRel.ObdeRa.Parent.Customized.FuncLibrary;
-using PrireRel.ObdeRa.Parent.Customized.Statics;
 using PrireRel.ObdeRa.Parent.DL;
-using PrireRel.ObdeRa.Parent.UI.VaccinationOverview;
 using log4net;
 using NullableTypes;
 using DataManagerFactory = PrireRel.ObdeRa.Data.DataManagerFactory;
-using PrireRel.ObdeRa.Parent.DL.Screening;
-using Tandlaegejournalen.Framework;
 using PrireRel.Data;
-using PrireRel.ObdeRa.Parent.Customized.BMVariant;
-using PrireRel.ObdeRa.Parent.UIA.ScreenParent;
 
 namespace PrireRel.ObdeRa.Parent.UI.PregnancySchema
 {

@@ -1,18 +1,7 @@
 using System.Drawing.Printing;
 using System.Windows.Forms;
 using NullableTypes;
-using OpenHtmlToPdf;
 using PrireRel.Data;
-using PrireRel.Data.ProxyOld;
-using PrireRel.DBEntities;
-using PrireRel.Domain.Entities.PrintFiles;
-using PrireRel.Domain.Entities.Textboxes;
-using PrireRel.Services.ObdeRaService;
-using PrireRel.Shared.BindingModels;
-using PrireRel.Shared.Helpers;
-using PrireRel.ObdeRa.Localization.Lang;
-using PrireRel.ObdeRa.Parent.UI.ParentStart.ParentStartCoordinatorForm;
-using PrireRel.ObdeRa.SearchForm;
 using ReportClass = PrireRel.ObdeRa.Shared.ReportClass;
 
 namespace PrireRel.ObdeRa.Parent.UI.PregnancySchema

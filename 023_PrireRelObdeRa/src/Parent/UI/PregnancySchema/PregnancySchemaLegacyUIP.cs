@@ -1,27 +1,18 @@
 using System;
 using System.Linq;
 using System.Windows.Forms;
-using PrireRel.Framework.Statics;
+using static PrireRel.Framework.Statics;
 using PrireRel.ObdeRa.Data;
 using PrireRel.ObdeRa.Framework;
 using PrireRel.ObdeRa.Parent.BM.PregnancySchema;
 using PrireRel.Journal;
-using PrireRel.ObdeRa.Framework.Statics;
-using PrireRel.ObdeRa.Parent.BM.Development;
+using static PrireRel.ObdeRa.Framework.Statics;
 using PrireRel.ObdeRa.Parent.DL;
-using PrireRel.ObdeRa.Parent.Customized.FuncLibrary;
-using PrireRel.ObdeRa.Parent.Customized;
-using PrireRel.ObdeRa.Parent.Customized.Statics;
 using log4net;
 using System.Reflection;
 using PrireRel.Data;
 using PrireRel.ObdeRa.Controls;
-using PrireRel.ObdeRa.Parent.UI.Customized.UIA.BMVariant;
-using PrireRel.ObdeRa.Parent.DL.Screening;
-using Tandlaegejournalen.Framework;
 using PrireRel.General;
-using PrireRel.ObdeRa.Parent.Customized.BMVariant;
-using PrireRel.ObdeRa.Parent.UIA.PrintParent;
 
 namespace PrireRel.ObdeRa.Parent.UI.PregnancySchema
 {

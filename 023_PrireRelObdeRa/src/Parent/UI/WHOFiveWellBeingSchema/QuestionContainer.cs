@@ -1,8 +1,6 @@
 using PrireRel.ObdeRa.Controls;
-using PrireRel.ObdeRa.JournalSchemaModule;
 using PrireRel.ObdeRa.Parent.BM.WellBeingSchema;
 using PrireRel.ObdeRa.Parent.BM.WHOFiveWellBeingSchemaSchema;
-using PrireRel.ObdeRa.Parent.BM.WHOFiveWellBeingSchemaSchema.Validators;
 using PrireRel.ObdeRa.Parent.DL;
 
 namespace PrireRel.ObdeRa.Parent.UI.WHOFiveWellBeingSchema

@@ -5,7 +5,6 @@ using PrireRel.Journal;
 using PrireRel.ObdeRa.Data;
 using PrireRel.ObdeRa.Framework;
 using PrireRel.ObdeRa.Journal.BM;
-using PrireRel.ObdeRa.JournalSchemaModule;
 using PrireRel.ObdeRa.Parent.BM.WellBeingSchema;
 using PrireRel.ObdeRa.Parent.BM.WHOFiveWellBeingSchemaSchema;
 using PrireRel.ObdeRa.Parent.DL;

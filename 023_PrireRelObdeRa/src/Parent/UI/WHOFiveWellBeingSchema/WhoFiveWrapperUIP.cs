@@ -9,7 +9,6 @@ using PrireRel.ObdeRa.Framework;
 using PrireRel.ObdeRa.Parent.BM.WellBeingSchema;
 using PrireRel.ObdeRa.Parent.BM.WHOFiveWellBeingSchemaSchema;
 using PrireRel.ObdeRa.Parent.DL;
-using PrireRel.ObdeRa.Parent.UI.ActivityBubbleList;
 using PrireRel.ObdeRa.Parent.UI.ParentSchemaWrapper;
 
 namespace PrireRel.ObdeRa.Parent.UI.WHOFiveWellBeingSchema

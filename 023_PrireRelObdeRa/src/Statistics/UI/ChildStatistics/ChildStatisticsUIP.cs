@@ -4,8 +4,6 @@ using System.Linq;
 using System.Windows.Forms;
 using PrireRel.ObdeRa.Framework;
 using PrireRel.ObdeRa.Config.UI;
-using PrireRel.ObdeRa.DBService;
-using PrireRel.Components;
 using log4net;
 using System.Reflection;
 

@@ -6,7 +6,7 @@ using System.Linq;
 using System.Reflection;
 using System.Windows.Forms;
 using PrireRel.Data.Filters;
-using PrireRel.Framework.Statics;
+using static PrireRel.Framework.Statics;
 using PrireRel.ObdeRa.Child.BM.Statistics;
 using PrireRel.ObdeRa.Child.BM.ChildStatistic;
 using PrireRel.ObdeRa.Child.DL;

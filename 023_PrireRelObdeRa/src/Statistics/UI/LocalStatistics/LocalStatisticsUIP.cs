@@ -7,7 +7,7 @@ using System.Reflection;
 using PrireRel.Controls;
 using PrireRel.Data;
 using PrireRel.Data.Filters;
-using PrireRel.Framework.Statics;
+using static PrireRel.Framework.Statics;
 using PrireRel.ObdeRa.Child.BM.Statistics;
 using PrireRel.ObdeRa.Child.DL;
 using PrireRel.ObdeRa.Config.UI;
@@ -18,7 +18,6 @@ using PrireRel.ObdeRa.LocalArea.DL;
 using PrireRel.ObdeRa.Person.DL;
 using PrireRel.ObdeRa.Print;
 using PrireRel.ObdeRa.Print.DataSets;
-using PrireRel.ObdeRa.Print.Docs.A3.PDF;
 
 namespace PrireRel.ObdeRa.Statistics.UI.LocalStatistics
 {

@@ -7,7 +7,6 @@ using PrireRel.ObdeRa.Data;
 using PrireRel.ObdeRa.Person.DL;
 using PrireRel.ObdeRa.Child.DL;
 using PrireRel.Data.Filters;
-using PrireRel.ObdeRa.User.DL;
 using PrireRel.ObdeRa.LocalArea.DL;
 using PrireRel.ObdeRa.District.DL;
 

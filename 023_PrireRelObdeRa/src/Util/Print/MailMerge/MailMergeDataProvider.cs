@@ -11,7 +11,6 @@ namespace PrireRel.ObdeRa.Util.Print.MailMerge
     using PrireRel.ObdeRa;
     using PrireRel.ObdeRa.Activity.DL;
     using PrireRel.ObdeRa.Child.DL;
-    using PrireRel.ObdeRa.Class.BL;
     using PrireRel.ObdeRa.Class.DL;
     using PrireRel.ObdeRa.ChildDetails;
     using PrireRel.ObdeRa.ChildDetails.DL;
@@ -22,7 +21,6 @@ namespace PrireRel.ObdeRa.Util.Print.MailMerge
     using PrireRel.ObdeRa.Parent.DL;
     using PrireRel.ObdeRa.Person.DL;
     using PrireRel.ObdeRa.Print.MailMerge;
-    using PrireRel.ObdeRa.Relation.BL;
     using PrireRel.ObdeRa.Relation.DL;
 
     /// <summary>

@@ -5,7 +5,6 @@ using PrireRel.ObdeRa.Child.BM.DevelopmentSchema;
 using PrireRel.ObdeRa.Data;
 using PrireRel.Journal;
 using PrireRel.ObdeRa.Framework;
-using PrireRel.HL7;
 using log4net;
 using System.Reflection;
 using PrireRel.Data;

@@ -4,7 +4,6 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
     using System.Windows.Forms;
     using PrireRel.ObdeRa;
     using log4net;
-    using PrireRel.ObdeRa.Controls.Templates;
 
     public partial class ctrlDevChartPage1 : DevChartPageBase
     {

@@ -1,8 +1,6 @@
 using System;
 using System.Windows.Forms;
-using PrireRel.ObdeRa.UI;
 using PrireRel.ObdeRa.Child.BM;
-using PrireRel.ObdeRa.Entity;
 using PrireRel.ObdeRa.Controls;
 using PrireRel.ObdeRa.Child.BM.DevelopmentSchema;
 using PrireRel.ObdeRa.Framework;

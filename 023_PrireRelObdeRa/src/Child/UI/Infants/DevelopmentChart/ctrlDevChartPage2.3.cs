@@ -1,15 +1,4 @@
 using System.Windows.Forms;
-using SharedComponent.Enums;
-using SharedComponent.Managers;
-using PrireRel.Sundhedsplatform;
-using PrireRel.ObdeRa.DTO.Business;
-using PrireRel.ObdeRa.DTO.Business.cs;
-using PrireRel.ObdeRa.DTO.Business.Infants;
-using PrireRel.ObdeRa.DTO.Business.Infants.DevChart;
-using PrireRel.ObdeRa.DTO.Utils;
-using PrireRel.ObdeRa.DTO.ViewModels;
-using PrireRel.ObdeRa.Sundhedsplatform;
-using PrireRel.ObdeRa.Sundhedsplatform.Models;
 using DataRow = PrireRel.ObdeRa.DTO.Business.Infants.DevChart.DataRow;
 
 namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart

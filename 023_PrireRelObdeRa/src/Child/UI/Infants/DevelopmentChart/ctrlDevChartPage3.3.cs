@@ -1,5 +1,4 @@
 using System;
-using App.ExceptionHandling;
 using System.Windows.Forms;
 using PrireRel.Data;
 using OurBaseBM = PrireRel.ObdeRa.Base.BM;

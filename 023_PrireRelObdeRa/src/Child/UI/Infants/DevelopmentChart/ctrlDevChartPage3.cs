@@ -3,8 +3,6 @@ using PrireRel.ObdeRa.Child.BM;
 using PrireRel.ObdeRa.Child.BM.DevelopmentSchema;
 using PrireRel.ObdeRa.Controls;
 using PrireRel.ObdeRa.Framework;
-using PrireRel.ObdeRa.Services;
-using RenmenoCare.Extension.NullableTypes;
 using CheckBox = System.Windows.Forms.CheckBox;
 
 namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart

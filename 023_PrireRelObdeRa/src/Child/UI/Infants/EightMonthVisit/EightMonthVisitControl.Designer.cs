@@ -4,7 +4,6 @@ using System.ComponentModel;
 using System.Windows.Forms;
 using PrireRel.ObdeRa.Controls;
 using PrireRel.ObdeRa.Framework;
-using PrireRel.ObdeRa.UI;
 using PrireRel.ObdeRa.Data;
 using log4net;
 using System.Reflection;

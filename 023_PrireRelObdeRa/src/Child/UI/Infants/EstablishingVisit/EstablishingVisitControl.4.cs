@@ -5,7 +5,7 @@ using PrireRel.Journal;
 
 using log4net;
 using PrireRel.ObdeRa.Controls;
-using PrireRel.ObdeRa.Framework.Statics;
+using static PrireRel.ObdeRa.Framework.Statics;
 using PrireRel.ObdeRa.Data;
 using PrireRel.ObdeRa.Child.BM.EstablishingVisitationSchema;
 using PrireRel.ObdeRa.Child.DL;

@@ -3,12 +3,8 @@
 using System.ComponentModel;
 using System.Windows.Forms;
 
-using PrireRel.Shared;
-using PrireRel.Shared.Lookup;
 using PrireRel.ObdeRa;
 using PrireRel.ObdeRa.Controls;
-using PrireRel.ObdeRa.DomUtils;
-using PrireRel.ObdeRa.Child.Service.DTO;
 using PrireRel.ObdeRa.Framework;
 
 #endregion Namespaces

@@ -1,7 +1,6 @@
 using System;
 using PrireRel.ObdeRa.Framework;
-using PrireRel.ObdeRa.Framework.Statics;
-using PrireRel.ObdeRa.Framework.BM;
+using static PrireRel.ObdeRa.Framework.Statics;
 using PrireRel.ObdeRa.Child.BM.EstablishingVisitationSchema;
 using PrireRel.ObdeRa.Child.DL;
 using PrireRel.Journal;

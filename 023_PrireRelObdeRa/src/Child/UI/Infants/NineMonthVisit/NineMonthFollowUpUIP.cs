@@ -4,7 +4,6 @@ using System.ComponentModel;
 using PrireRel.ObdeRa.Child.BM.NineMonthFollowUpSchema;
 using System.Threading;
 using PrireRel.Journal;
-using PrireRel.ObdeRa.UI.Shared;
 using PrireRel.ObdeRa.Child.DL;
 using Enums = PrireRel.Journal.JournalSchemaCourseObject;
 

@@ -7,8 +7,6 @@ using PrireRel.ObdeRa.Child.DL;
 using PrireRel.ObdeRa.Controls;
 using PrireRel.ObdeRa.Data;
 using PrireRel.ObdeRa.Framework;
-using PrireRel.ObdeRa.Framework.Configuration;
-using PrireRel.ObdeRa.Parent.BM.ParentSchemaDomain;
 using PrireRel.ObdeRa.Parent.BM.ParentWelfareFatherSchema;
 using PrireRel.ObdeRa.Parent.DL;
 

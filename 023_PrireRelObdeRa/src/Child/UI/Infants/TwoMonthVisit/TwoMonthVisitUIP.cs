@@ -14,8 +14,6 @@ using PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart;
 using PrireRel.ObdeRa.Data;
 using PrireRel.ObdeRa.Framework;
 using PrireRel.ObdeRa.Parent.DL;
-using PrireRel.ObdeRa.ParentWelfare.UI.Mother.ParentWellfare;
-using PrireRel.ObdeRa.ParentWelfare.UI.Father;
 using PrireRel.ObdeRa.Relation.DL;
 
 namespace PrireRel.ObdeRa.Child.UI.Infants.TwoMonthVisit

@@ -5,8 +5,6 @@ using System.Reflection;
 using System.Windows.Forms;
 using log4net;
 using PrireRel.ObdeRa.Controls;
-using PrireRel.ObdeRa.ExaminationArchive;
-using PrireRel.ObdeRa.Child.UI.School.Interfaces;
 
 #endregion
 

@@ -3,23 +3,9 @@ using PrireRel.Controls;
 using PrireRel.ObdeRa.Child;
 using PrireRel.ObdeRa.Child.UI.School;
 using PrireRel.ObdeRa.Controls;
-using PrireRel.ObdeRa.Child.Business;
 using System.Security;
-using PrireRel.ObdeRa.DataAccess;
 using PrireRel.ObdeRa.Child.UI.School.BasicSchoolData;
-using PrireRel.Security;
 using System.Drawing.Printing;
-using PrireRel.ObdeRa.Child.UI.Visits;
-using PrireRel.ObdeRa.BaseSupportClasses.EventArguments;
-using PrireRel.ObdeRa.Core;
-using PrireRel.ObdeRa.Child.UI.School.ChildCertificate.Reports;
-using PrireRel.ObdeRa.Utility.Security;
-using PrireRel.ObdeRa.Child.TreeOverview;
-using PrireRel.ObdeRa.Child.UI.Hearing;
-using PrireRel.ObdeRa.Utility.Strings;
-using PrireRel.ObdeRa.TextBoxValidation;
-using PrireRel.ObdeRa.Child.UI.Vision;
-using PrireRel.ObdeRa.Child.UI.Vision.VisionControlPanel_Classes;
 
 namespace PrireRel.ObdeRa.Child.UI.School.BasicSchoolData
 {

@@ -5,10 +5,8 @@ using PrireRel.ObdeRa.Child.DL;
 using PrireRel.ObdeRa.Journal.BM;
 using PrireRel.Journal;
 using PrireRel.ObdeRa.Data;
-using PrireRel.Framework.ObjectDataLayer;
 using PrireRel.ObdeRa.ChildDetails;
 using PrireRel.ObdeRa.ChildDetails.DL;
-using PrireRel.ObdeRa.Controls.Templates;
 using System.Windows.Forms;
 
 

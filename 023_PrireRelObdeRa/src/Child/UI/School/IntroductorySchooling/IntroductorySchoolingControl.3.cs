@@ -1,7 +1,6 @@
 using System;
 using System.Windows.Forms;
 using PrireRel.General;
-using PrireRel.General.Data.DataObjects;
 using PrireRel.ObdeRa.Child.BM.IntroductorySchoolingSchema;
 using PrireRel.ObdeRa.Controls;
 using PrireRel.ObdeRa.Data;

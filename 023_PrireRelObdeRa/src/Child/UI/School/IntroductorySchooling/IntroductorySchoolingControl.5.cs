@@ -2,14 +2,9 @@ using System;
 using System.Reflection;
 using System.Windows.Forms;
 using log4net;
-using PrireRel.Framework.ObjectDataLayer;
 using PrireRel.Journal;
-using PrireRel.Journal.BM.JournalInterventionResult;
-using PrireRel.Journal.DL.JournalIR;
-using PrireRel.Journal.DL.JournalIR.TestIRDL;
 using PrireRel.ObdeRa.Child.BM.IntroductorySchoolingSchema;
 using PrireRel.ObdeRa.Child.DL;
-using PrireRel.ObdeRa.Controls.Templates;
 using PrireRel.ObdeRa.Data;
 
 namespace PrireRel.ObdeRa.Child.UI.School.IntroductorySchooling

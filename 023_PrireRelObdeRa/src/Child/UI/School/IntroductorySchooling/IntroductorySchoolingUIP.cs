@@ -5,9 +5,7 @@ using PrireRel.ObdeRa.Child.DL;
 using PrireRel.ObdeRa.Journal.BM;
 using PrireRel.Journal;
 using PrireRel.ObdeRa.Data;
-using PrireRel.Framework.ObjectDataLayer;
 using PrireRel.ObdeRa.ChildDetails;
-using PrireRel.ObdeRa.Controls.Templates;
 using System.Windows.Forms;
 
 namespace PrireRel.ObdeRa.Child.UI.School.IntroductorySchooling

@@ -1,26 +1,19 @@
 using System;
 using System.ComponentModel;
 using System.Threading;
-using PrireRel.Activities;
 using PrireRel.Data;
 using PrireRel.Data.Filters;
 using PrireRel.Framework;
 using PrireRel.Interfaces;
 using PrireRel.Journal;
-using PrireRel.Relation;
 using PrireRel.ObdeRa.Child.BM.LeavingSchoolSchema;
 using PrireRel.ObdeRa.Child.DL;
 using PrireRel.ObdeRa.ChildDetails.DL;
 using PrireRel.ObdeRa.Class.DL;
 using PrireRel.ObdeRa.Data;
 using PrireRel.ObdeRa.Framework;
-using PrireRel.ObdeRa.Framework.Statics;
-using PrireRel.ObdeRa.Health.BM;
-using PrireRel.ObdeRa.Health.DL;
-using PrireRel.ObdeRa.Health.UI.General.Shared;
-using PrireRel.ObdeRa.Interfaces;
+using static PrireRel.ObdeRa.Framework.Statics;
 using PrireRel.ObdeRa.Relation.DL;
-using PrireRel.Utility;
 
 namespace PrireRel.ObdeRa.Child.UI.School.LeavingSchool
 {

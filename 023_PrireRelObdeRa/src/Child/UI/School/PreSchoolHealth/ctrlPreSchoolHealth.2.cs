@@ -1,7 +1,6 @@
 using System;
 using System.ComponentModel;
 using System.Windows.Forms;
-using PrireRel.ObdeRa.Child.BL;
 using PrireRel.ObdeRa.Child.BM;
 using PrireRel.ObdeRa.Controls;
 using NullableTypes;

@@ -1,15 +1,8 @@
 using System.ComponentModel;
 using System.Windows.Forms;
 using PrireRel.Controls;
-using PrireRel.Shared;
-using PrireRel.ObdeRa.ApplicationLog;
 using PrireRel.ObdeRa.Controls;
-using PrireRel.ObdeRa.Misc;
-using PrireRel.ObdeRa.Model.Language;
-using PrireRel.ObdeRa.Model.Adult;
-using PrireRel.ObdeRa.Projections;
 using System.Resources;
-using PrireRel.ObdeRa.Child.Shared;
 
 namespace PrireRel.ObdeRa.Child.UI.School.PreSchoolHealth
 {

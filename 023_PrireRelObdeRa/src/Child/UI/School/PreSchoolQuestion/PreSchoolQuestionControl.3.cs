@@ -5,13 +5,10 @@ using System.ComponentModel;
 using System.Reflection;
 using System.Windows.Forms;
 using log4net;
-using PrireRel.Framework.Security;
 using PrireRel.ObdeRa.Child.BM.PreSchoolQuestionSchema;
 using PrireRel.ObdeRa.ChildDetails.DL;
-using PrireRel.ObdeRa.ChildDetails.UI;
 using PrireRel.ObdeRa.Data;
-using PrireRel.ObdeRa.Framework.Statics;
-using PrireRel.ObdeRa.HealthBasis;
+using static PrireRel.ObdeRa.Framework.Statics;
 
 #endregion
 

@@ -1,12 +1,6 @@
 using System.ComponentModel;
 using System.Windows.Forms;
-using PrireRel.ObdeRa.Business.Logic;
-using PrireRel.ObdeRa.Common.Logic;
-using PrireRel.MVP;
 using PrireRel.ObdeRa.Controls;
-using PrireRel.ObdeRa.Presentation.DataContract;
-using PrireRel.ObdeRa.Presentation.DataContractPorValue;
-using PrireRel.ObdeRa.Utils.Logic;
 
 namespace PrireRel.ObdeRa.Child.UI.School.PreSchoolQuestion
 {

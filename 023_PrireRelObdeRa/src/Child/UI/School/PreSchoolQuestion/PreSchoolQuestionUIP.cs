@@ -10,7 +10,7 @@ using PrireRel.ObdeRa.Child.DL;
 using PrireRel.ObdeRa.ChildDetails.DL;
 using PrireRel.ObdeRa.Data;
 using PrireRel.ObdeRa.Framework;
-using PrireRel.ObdeRa.Framework.Statics;
+using static PrireRel.ObdeRa.Framework.Statics;
 
 #endregion
 

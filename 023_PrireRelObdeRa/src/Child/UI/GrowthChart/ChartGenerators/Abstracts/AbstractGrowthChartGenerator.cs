@@ -8,7 +8,6 @@ using System.Reflection;
 using PrireRel.Controls.Graph;
 using PrireRel.ObdeRa.Child.BM.GrowthChart;
 using PrireRel.ObdeRa.Child.DL;
-using PrireRel.Utils;
 using ZedGraph;
 
 namespace PrireRel.ObdeRa.Child.UI.GrowthChart.ChartGenerators.Abstracts

@@ -1,0 +1,638 @@
+namespace PrireRel.Controls
+{
+    using System;
+    using System.Collections;
+    using System.Collections.Generic;
+    using System.ComponentModel;
+    using System.Drawing;
+    using System.Linq;
+    using System.Windows.Forms;
+    using PrireRel.Controls.Interfaces;
+    using PrireRel.Data;
+    using DataObject = PrireRel.Data.DataObject;
+
+    /// <summary>
+    /// A details list of objects (usually data objects). Each row is a CleverListViewItem tagged
+    /// with its object and filled by a ListViewFormat; Bind follows a DataList and refreshes the
+    /// rows when the list changes. Columns sort on click (on the items' sort values), rows may
+    /// alternate between AltColor1 and AltColor2, and with a ConfigName the column order and
+    /// widths are saved and restored through Configuration.Statics.TMCListViewConfigProvider.
+    /// Subclasses choose fonts, brushes and pens through the Create... methods.
+    /// </summary>
+    public class ListView : System.Windows.Forms.ListView
+    {
+        private ListViewFormat _listViewFormat;
+        private DataList _dataList;
+        private bool _columnConfigAutoLoaded = false;
+        private ColumnHeader _sortedColumnHeader;
+        private bool _sortAscending = true;
+        private ArrayList _checkedDataObjects = new ArrayList();
+
+        public ListView()
+        {
+            View = View.Details;
+            FullRowSelect = true;
+            HideSelection = false;
+            OwnerDraw = true;
+            AllowColumnSort = true;
+            AllowColumnToggling = false;
+            UseColoredList = true;
+            AltColor1 = Color.White;
+            AltColor2 = Color.FromArgb(242, 248, 253);
+            DefaultSortedColumnIndex = -1;
+            Title = "";
+        }
+
+        #region Properties
+
+        [DefaultValue(true)]
+        public bool AllowColumnSort { get; set; }
+
+        [DefaultValue(false)]
+        public bool AllowColumnToggling { get; set; }
+
+        public Color AltColor1 { get; set; }
+
+        public Color AltColor2 { get; set; }
+
+        /// <summary>
+        /// When true, rows alternate between AltColor1 and AltColor2.
+        /// </summary>
+        [DefaultValue(true)]
+        public bool UseColoredList { get; set; }
+
+        /// <summary>
+        /// When true, a double click on a row toggles its check box.
+        /// </summary>
+        public bool CheckChangeOnDoubleClick { get; set; }
+
+        /// <summary>
+        /// The column sorted on when rows are first filled; -1 for none.
+        /// </summary>
+        [DefaultValue(-1)]
+        public int DefaultSortedColumnIndex { get; set; }
+
+        /// <summary>
+        /// When true, typing in the list selects the first row starting with the typed text.
+        /// </summary>
+        public bool EnableSearch { get; set; }
+
+        /// <summary>
+        /// The heading used when the list is printed, and whether it is printed to page width.
+        /// </summary>
+        public string Title { get; set; }
+
+        public bool FitToPage { get; set; }
+
+        /// <summary>
+        /// Name under which the column layout is saved; none is saved when it is empty.
+        /// </summary>
+        public string ConfigName { get; set; }
+
+        public IStatusMessageHandler StatusMessageHandler { get; set; }
+
+        public bool ColumnConfigAutoLoaded
+        {
+            get { return _columnConfigAutoLoaded; }
+        }
+
+        public ColumnHeader SortedColumnHeader
+        {
+            get { return _sortedColumnHeader; }
+        }
+
+        public ListViewFormat ListViewFormat
+        {
+            get { return _listViewFormat; }
+            set
+            {
+                _listViewFormat = value;
+                if (_listViewFormat != null)
+                {
+                    _listViewFormat.ListView = this;
+                }
+            }
+        }
+
+        /// <summary>
+        /// The data list the rows follow; setting it fills the rows with the current format.
+        /// </summary>
+        [Browsable(false)]
+        [DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
+        public DataList DataList
+        {
+            get { return _dataList; }
+            set
+            {
+                if (_dataList != null)
+                {
+                    _dataList.DataListChanged -= new EventHandler<DataListChangedEventArgs>(OnDataListChanged);
+                }
+                _dataList = value;
+                if (_dataList != null)
+                {
+                    _dataList.DataListChanged += new EventHandler<DataListChangedEventArgs>(OnDataListChanged);
+                    Populate(_dataList, _listViewFormat);
+                }
+                else
+                {
+                    Items.Clear();
+                }
+            }
+        }
+
+        /// <summary>
+        /// The data objects of the checked rows; set to check the rows of these objects.
+        /// </summary>
+        public ArrayList CheckedDataObjects
+        {
+            get
+            {
+                if (!CheckBoxes)
+                {
+                    return _checkedDataObjects;
+                }
+                ArrayList list = new ArrayList();
+                foreach (ListViewItem item in CheckedItems)
+                {
+                    if (item.Tag is DataObject)
+                    {
+                        list.Add(item.Tag);
+                    }
+                }
+                return list;
+            }
+            set
+            {
+                _checkedDataObjects = value ?? new ArrayList();
+                foreach (ListViewItem item in Items)
+                {
+                    item.Checked = _checkedDataObjects.Contains(item.Tag);
+                }
+            }
+        }
+
+        [Browsable(false)]
+        public ArrayList SelectedDataObjects
+        {
+            get
+            {
+                ArrayList list = new ArrayList();
+                foreach (ListViewItem item in SelectedItems)
+                {
+                    if (item.Tag is DataObject)
+                    {
+                        list.Add(item.Tag);
+                    }
+                }
+                return list;
+            }
+        }
+
+        /// <summary>
+        /// The data object of the first selected row, or null.
+        /// </summary>
+        [Browsable(false)]
+        public DataObject SelectedDataObject
+        {
+            get
+            {
+                ArrayList selected = SelectedDataObjects;
+                return selected.Count > 0 ? (DataObject)selected[0] : null;
+            }
+        }
+
+        /// <summary>
+        /// The objects of the selected rows.
+        /// </summary>
+        [Browsable(false)]
+        public ArrayList SelectedObjects
+        {
+            get
+            {
+                ArrayList list = new ArrayList();
+                foreach (ListViewItem item in SelectedItems)
+                {
+                    list.Add(item.Tag);
+                }
+                return list;
+            }
+        }
+
+        /// <summary>
+        /// The objects of all rows.
+        /// </summary>
+        [Browsable(false)]
+        public ArrayList Objects
+        {
+            get
+            {
+                ArrayList list = new ArrayList();
+                foreach (ListViewItem item in Items)
+                {
+                    list.Add(item.Tag);
+                }
+                return list;
+            }
+        }
+
+        #endregion
+
+        #region Filling
+
+        /// <summary>
+        /// Shows the data list with the given format.
+        /// </summary>
+        public void Bind(DataList list, ListViewFormat format)
+        {
+            ListViewFormat = format;
+            DataList = list;
+        }
+
+        public void Bind(DataList list)
+        {
+            DataList = list;
+        }
+
+        /// <summary>
+        /// Fills the rows with the given objects, one row each, through the format.
+        /// </summary>
+        public void Populate(IEnumerable objects, ListViewFormat format)
+        {
+            ListViewFormat = format;
+            BeginUpdate();
+            try
+            {
+                Items.Clear();
+                if (objects != null && format != null)
+                {
+                    foreach (object obj in objects)
+                    {
+                        Items.Add(format.GenerateCleverListViewItem(obj));
+                    }
+                }
+                if (_sortedColumnHeader == null && DefaultSortedColumnIndex >= 0 && DefaultSortedColumnIndex < Columns.Count)
+                {
+                    _sortedColumnHeader = Columns[DefaultSortedColumnIndex];
+                }
+                ApplySort();
+                ApplyCheckedDataObjects();
+            }
+            finally
+            {
+                EndUpdate();
+            }
+        }
+
+        private void OnDataListChanged(object sender, DataListChangedEventArgs e)
+        {
+            if (InvokeRequired)
+            {
+                BeginInvoke(new EventHandler<DataListChangedEventArgs>(OnDataListChanged), sender, e);
+                return;
+            }
+            Populate(_dataList, _listViewFormat);
+        }
+
+        private void ApplyCheckedDataObjects()
+        {
+            if (!CheckBoxes || _checkedDataObjects.Count == 0)
+            {
+                return;
+            }
+            foreach (ListViewItem item in Items)
+            {
+                item.Checked = _checkedDataObjects.Contains(item.Tag);
+            }
+        }
+
+        #endregion
+
+        #region Selection
+
+        public IEnumerable<T> SelectedObjectsOfType<T>()
+        {
+            return SelectedObjects.OfType<T>();
+        }
+
+        /// <summary>
+        /// The first selected object of the type, or the type's default when there is none.
+        /// </summary>
+        public T SelectedObjectOfType<T>()
+        {
+            return SelectedObjectsOfType<T>().FirstOrDefault();
+        }
+
+        public IEnumerable<T> ObjectsOfType<T>()
+        {
+            return Objects.OfType<T>();
+        }
+
+        public void SelectAll()
+        {
+            foreach (ListViewItem item in Items)
+            {
+                item.Selected = true;
+            }
+        }
+
+        /// <summary>
+        /// Selects the row of the object (and only that row) and scrolls it into view.
+        /// </summary>
+        public void SelectObject(object obj)
+        {
+            foreach (ListViewItem item in Items)
+            {
+                item.Selected = Equals(item.Tag, obj);
+                if (item.Selected)
+                {
+                    item.EnsureVisible();
+                }
+            }
+        }
+
+        protected override void OnDoubleClick(EventArgs e)
+        {
+            if (CheckChangeOnDoubleClick && CheckBoxes)
+            {
+                foreach (ListViewItem item in SelectedItems)
+                {
+                    item.Checked = !item.Checked;
+                }
+            }
+            base.OnDoubleClick(e);
+        }
+
+        protected override void OnKeyPress(KeyPressEventArgs e)
+        {
+            base.OnKeyPress(e);
+            if (EnableSearch && !Char.IsControl(e.KeyChar))
+            {
+                ListViewItem found = FindItemWithText(e.KeyChar.ToString(), true, 0, true);
+                if (found != null)
+                {
+                    SelectedItems.Clear();
+                    found.Selected = true;
+                    found.Focused = true;
+                    found.EnsureVisible();
+                }
+            }
+        }
+
+        #endregion
+
+        #region Columns
+
+        /// <summary>
+        /// The columns in the order they are shown.
+        /// </summary>
+        public IEnumerable<ColumnHeader> ColumnHeadersOrdered()
+        {
+            return Columns.Cast<ColumnHeader>().OrderBy(c => c.DisplayIndex).ToList();
+        }
+
+        /// <summary>
+        /// The cell of the row under the given column.
+        /// </summary>
+        public ListViewItem.ListViewSubItem GetVisibleSubItemAt(ListViewItem item, ColumnHeader column)
+        {
+            return item.SubItems[column.Index];
+        }
+
+        /// <summary>
+        /// Sizes every column to its content.
+        /// </summary>
+        public void AutoSizeColumns()
+        {
+            AutoResizeColumns(ColumnHeaderAutoResizeStyle.ColumnContent);
+        }
+
+        /// <summary>
+        /// Restores the saved column order and widths for ConfigName, once.
+        /// </summary>
+        public void LoadColumnConfig()
+        {
+            _columnConfigAutoLoaded = true;
+            if (String.IsNullOrEmpty(ConfigName) || PrireRel.Configuration.Statics.TMCListViewConfigProvider == null)
+            {
+                return;
+            }
+            ColumnHeader[] possible = Columns.Cast<ColumnHeader>().ToArray();
+            ColumnHeader[] saved = PrireRel.Configuration.Statics.TMCListViewConfigProvider.GetColumns(ConfigName, possible);
+            if (saved == null)
+            {
+                return;
+            }
+            int displayIndex = 0;
+            foreach (ColumnHeader column in saved)
+            {
+                if (column != null)
+                {
+                    column.DisplayIndex = displayIndex++;
+                }
+            }
+        }
+
+        private void SaveColumnConfig()
+        {
+            if (String.IsNullOrEmpty(ConfigName) || PrireRel.Configuration.Statics.TMCListViewConfigProvider == null || !_columnConfigAutoLoaded)
+            {
+                return;
+            }
+            PrireRel.Configuration.Statics.TMCListViewConfigProvider.SetColumns(ConfigName, ColumnHeadersOrdered().ToArray());
+        }
+
+        protected override void OnColumnWidthChanged(ColumnWidthChangedEventArgs e)
+        {
+            base.OnColumnWidthChanged(e);
+            SaveColumnConfig();
+        }
+
+        protected override void OnColumnReordered(ColumnReorderedEventArgs e)
+        {
+            base.OnColumnReordered(e);
+            BeginInvoke(new MethodInvoker(SaveColumnConfig));
+        }
+
+        protected override void OnColumnClick(ColumnClickEventArgs e)
+        {
+            base.OnColumnClick(e);
+            if (!AllowColumnSort)
+            {
+                return;
+            }
+            ColumnHeader clicked = Columns[e.Column];
+            _sortAscending = clicked == _sortedColumnHeader ? !_sortAscending : true;
+            _sortedColumnHeader = clicked;
+            ApplySort();
+        }
+
+        private void ApplySort()
+        {
+            if (_sortedColumnHeader == null || _sortedColumnHeader.ListView != this)
+            {
+                ListViewItemSorter = null;
+                return;
+            }
+            ListViewItemSorter = new ItemComparer(_sortedColumnHeader.Index, _sortAscending);
+            Sort();
+        }
+
+        /// <summary>
+        /// Compares rows on the sort value of one column (CleverListViewItem.SortValues), else on
+        /// the shown text.
+        /// </summary>
+        private class ItemComparer : IComparer
+        {
+            private readonly int _column;
+            private readonly bool _ascending;
+
+            public ItemComparer(int column, bool ascending)
+            {
+                _column = column;
+                _ascending = ascending;
+            }
+
+            public int Compare(object x, object y)
+            {
+                int result = Comparer.Default.Compare(SortValue((ListViewItem)x), SortValue((ListViewItem)y));
+                return _ascending ? result : -result;
+            }
+
+            private object SortValue(ListViewItem item)
+            {
+                CleverListViewItem clever = item as CleverListViewItem;
+                if (clever != null && clever.SortValues != null && _column < clever.SortValues.Length)
+                {
+                    object value = clever.SortValues[_column];
+                    return value is IComparable ? value : (value == null ? null : value.ToString());
+                }
+                return _column < item.SubItems.Count ? item.SubItems[_column].Text : null;
+            }
+        }
+
+        #endregion
+
+        #region Drawing
+
+        protected virtual Brush CreateFontBrush()
+        {
+            return new SolidBrush(ForeColor);
+        }
+
+        protected virtual Brush CreateSelectedFontBrush()
+        {
+            return new SolidBrush(SystemColors.HighlightText);
+        }
+
+        protected virtual Font CreateFont()
+        {
+            return new Font(Font, FontStyle.Regular);
+        }
+
+        protected virtual Font CreateHeaderFont()
+        {
+            return new Font(Font, FontStyle.Bold);
+        }
+
+        protected virtual Pen CreateBorderPen()
+        {
+            return new Pen(SystemColors.ControlDark);
+        }
+
+        protected virtual Brush CreateBackColorBrush()
+        {
+            return new SolidBrush(SystemColors.Highlight);
+        }
+
+        protected override void OnDrawColumnHeader(DrawListViewColumnHeaderEventArgs e)
+        {
+            e.DrawBackground();
+            using (Font font = CreateHeaderFont())
+            using (Brush brush = CreateFontBrush())
+            using (Pen border = CreateBorderPen())
+            {
+                Rectangle bounds = e.Bounds;
+                e.Graphics.DrawString(e.Header.Text, font, brush, new RectangleF(bounds.X + 2, bounds.Y + 2, bounds.Width - 4, bounds.Height - 2));
+                e.Graphics.DrawLine(border, bounds.Right - 1, bounds.Top, bounds.Right - 1, bounds.Bottom);
+                e.Graphics.DrawLine(border, bounds.Left, bounds.Bottom - 1, bounds.Right, bounds.Bottom - 1);
+            }
+        }
+
+        protected override void OnDrawItem(DrawListViewItemEventArgs e)
+        {
+            if (View != View.Details)
+            {
+                e.DrawDefault = true;
+            }
+        }
+
+        protected override void OnDrawSubItem(DrawListViewSubItemEventArgs e)
+        {
+            Color back;
+            if (e.Item.Selected)
+            {
+                back = Color.Empty;
+            }
+            else if (!e.Item.UseItemStyleForSubItems && e.SubItem.BackColor != BackColor && e.SubItem.BackColor != Color.Empty)
+            {
+                back = e.SubItem.BackColor;
+            }
+            else if (e.Item.BackColor != BackColor && e.Item.BackColor != Color.Empty)
+            {
+                back = e.Item.BackColor;
+            }
+            else if (UseColoredList)
+            {
+                back = e.ItemIndex % 2 == 0 ? AltColor1 : AltColor2;
+            }
+            else
+            {
+                back = BackColor;
+            }
+
+            if (e.Item.Selected)
+            {
+                using (Brush selected = CreateBackColorBrush())
+                {
+                    e.Graphics.FillRectangle(selected, e.Bounds);
+                }
+            }
+            else
+            {
+                using (Brush brush = new SolidBrush(back))
+                {
+                    e.Graphics.FillRectangle(brush, e.Bounds);
+                }
+            }
+
+            Rectangle textBounds = e.Bounds;
+            if (e.ColumnIndex == 0 && CheckBoxes)
+            {
+                CheckBoxRenderer.DrawCheckBox(e.Graphics, new Point(textBounds.X + 2, textBounds.Y + (textBounds.Height - 13) / 2), e.Item.Checked ? System.Windows.Forms.VisualStyles.CheckBoxState.CheckedNormal : System.Windows.Forms.VisualStyles.CheckBoxState.UncheckedNormal);
+                textBounds = new Rectangle(textBounds.X + 18, textBounds.Y, textBounds.Width - 18, textBounds.Height);
+            }
+
+            Font font = e.Item.UseItemStyleForSubItems ? e.Item.Font : e.SubItem.Font;
+            Color foreColor = e.Item.UseItemStyleForSubItems ? e.Item.ForeColor : e.SubItem.ForeColor;
+            using (Brush textBrush = e.Item.Selected ? CreateSelectedFontBrush() : (foreColor != ForeColor ? new SolidBrush(foreColor) : CreateFontBrush()))
+            {
+                StringFormat format = new StringFormat(StringFormatFlags.NoWrap);
+                format.Trimming = StringTrimming.EllipsisCharacter;
+                format.LineAlignment = StringAlignment.Center;
+                e.Graphics.DrawString(e.SubItem.Text, font ?? Font, textBrush, new RectangleF(textBounds.X + 2, textBounds.Y, textBounds.Width - 2, textBounds.Height), format);
+            }
+        }
+
+        #endregion
+
+        protected override void Dispose(bool disposing)
+        {
+            if (disposing && _dataList != null)
+            {
+                _dataList.DataListChanged -= new EventHandler<DataListChangedEventArgs>(OnDataListChanged);
+            }
+            base.Dispose(disposing);
+        }
+    }
+}
