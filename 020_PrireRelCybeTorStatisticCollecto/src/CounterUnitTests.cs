@@ -5,11 +5,8 @@ using NUnit.Framework;
 using System.Collections.Generic;
 using PrireRel.CybeTor.Data;
 using PrireRel.CybeTor.Journal.BM.Backend;
-using PrireRel.CybeTor.Data.Common;
-using PrireRel.CybeTor.Planning;
 using PrireRel.CybeTor.Statistics;
-using PrireRel.CybeTor.Planning.DM;
-using PrireRel.Framework.Statics;
+using static PrireRel.Framework.Statics;
 using PrireRel.CybeTor.StatisticCollector;
 
 namespace PrireRel.CybeTor.StatisticCollector

@@ -116,6 +116,16 @@ namespace PrireRel.CybeTor.StatisticCollector
 			return mySqlCommand;
 		}
 
+		public override int runWeek(DateTime week)
+		{
+			throw new NotImplementedException();
+		}
+
+		public override int runDay(DateTime day)
+		{
+			throw new NotImplementedException();
+		}
+
 
 		/// <summary>
 		/// This writes one row per diagnose type per day for diagnoses decided with status

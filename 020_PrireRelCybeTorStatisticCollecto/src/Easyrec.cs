@@ -1,7 +1,6 @@
 using System;
 using System.Collections.Generic;
 using System.Linq;
-using PrireRel.CybeTor.TreatmentPlan.DL;
 using PrireRel.CybeTor.Journal.BM.Model;
 using System.IO;
 using System.Windows.Forms;

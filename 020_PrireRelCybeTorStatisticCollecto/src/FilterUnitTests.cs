@@ -3,7 +3,7 @@ using System.Collections.Generic;
 using NUnit.Framework;
 using PrireRel.CybeTor.Journal.BM;
 using PrireRel.CybeTor.Journal.BM.Model;
-using PrireRel.Framework.Statics;
+using static PrireRel.Framework.Statics;
 using PrireRel.CybeTor.Data;
 using System.Linq;
 using PrireRel.CybeTor.Journal.BM.Backend;

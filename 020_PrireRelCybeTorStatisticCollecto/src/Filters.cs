@@ -2,19 +2,14 @@ using System;
 using System.Collections.Generic;
 using System.Data.SqlClient;
 using System.Xml.XPath;
-using PrireRel.CybeTor.Clinic.BM;
 using PrireRel.CybeTor.Data;
 using PrireRel.CybeTor.Journal.BM;
 using PrireRel.CybeTor.Patient.DL;
-using PrireRel.DiagnosisTreatment;
-using PrireRel.CybeTor.Journal.DL;
 using PrireRel.CybeTor.Journal.BM.Model;
 using PrireRel.CybeTor.Journal.BM.Model.Status;
 using PrireRel.Data;
 using PrireRel.Configuration;
 using PrireRel.Framework;
-using PrireRel.Authentication;
-using PrireRel.Status;
 
 namespace PrireRel.CybeTor.StatisticCollector {
 	/// <summary>

@@ -3,13 +3,7 @@ using System.Collections.Generic;
 using System.Data.SqlClient;
 using System.Linq;
 using PrireRel.Journal;
-using PrireRel.CybeTor.Competence.DL;
 using PrireRel.CybeTor.Data;
-using PrireRel.CybeTor.Data.Services;
-using PrireRel.CybeTor.Diagnosis.DL;
-using PrireRel.CybeTor.Diagnosis.DL.Xml;
-using PrireRel.CybeTor.Intervention.DL;
-using PrireRel.CybeTor.Intervention.DL.Xml;
 using PrireRel.CybeTor.Journal.BM;
 using PrireRel.CybeTor.Journal.BM.Model;
 using PrireRel.CybeTor.Patient.DL;
@@ -138,7 +132,7 @@ namespace PrireRel.CybeTor.StatisticCollector
 
 			mySqlCommand = prepareStatements(mySqlCommand);
 
-			DiagnosisCollection diagnoses = cbm.Diagnoses;
+			DiagnoseCollection diagnoses = cbm.Diagnoses;
 			InterventionCollection interventions = cbm.Interventions;
 
 			try {

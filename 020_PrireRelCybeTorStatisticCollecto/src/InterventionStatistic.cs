@@ -10,9 +10,7 @@ using PrireRel.CybeTor.Journal.BM.Model;
 using PrireRel.CybeTor.Journal.BM.Model.Status;
 using PrireRel.Framework;
 using PrireRel.Data;
-using PrireRel.DiagnosisTreatment;
 using PrireRel.Configuration;
-using PrireRel.Authentication;
 using PrireRel.Clinic.BM;
 
 namespace PrireRel.CybeTor.StatisticCollector {

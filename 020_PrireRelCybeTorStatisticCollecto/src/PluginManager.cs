@@ -58,7 +58,7 @@ public class PluginManager
       }
       catch (System.IO.FileNotFoundException)
       {
-        string BomDocument = "";
+        string BomDocument = "<config><plugins><load>InterventionStatistic, InterventionPatientDagsOptaelning, DiagnoseStatistic, DiagnosePatientDagsOptaelning, ProduktionsStatistik, Easyrec</load></plugins></config>";
         xdoc.LoadXml(BomDocument);
         xdoc.Save(confMgr.ConfigFolder + "\\LORVAFENStatisticCollector.xml");
       }
@@ -102,7 +102,7 @@ public class PluginManager
       }
       catch (System.IO.FileNotFoundException)
       {
-        string BomDocument = "";
+        string BomDocument = "<config><plugins><load>InterventionStatistic, InterventionPatientDagsOptaelning, DiagnoseStatistic, DiagnosePatientDagsOptaelning, ProduktionsStatistik, Easyrec</load></plugins></config>";
         xdoc.LoadXml(BomDocument);
       }
 

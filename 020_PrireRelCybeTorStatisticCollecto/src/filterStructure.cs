@@ -1,5 +1,4 @@
 using System.Collections.Generic;
-using PrireRel.CybeTor.TreatmentPlan.DL;
 
 namespace PrireRel.CybeTor.StatisticCollector
 {
