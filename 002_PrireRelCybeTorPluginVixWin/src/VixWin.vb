@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Configuration
 
 Public Class VixWin
-    Inherits PrireRel.CybeTor.Plugin.BasePatientPlugin
+    Inherits PrireRel.CybeTor.BasePatientPlugin
 
     Public Overrides Function Execute(PatientId As String, FirstName As String, LastName As String) As Object
 

@@ -1,7 +1,6 @@
 using System;
 using System.IO;
 using System.Windows.Forms;
-using PrireRel.CybeTor.Core;
 using System.Diagnostics;
 using System.Text;
 using log4net;

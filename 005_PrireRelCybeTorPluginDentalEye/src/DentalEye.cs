@@ -74,7 +74,7 @@ namespace PrireRel.CybeTor.Plugin.DentalEye
                     //Check configuration
                     MainFolder = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles) + "\\DentalEye\\";
                     string PluginConfigFolder = PluginFolder;
-                    string PluginConfigFolderKeyword = KM != null ? KM.GetKeyword("DentalEyePath") : string.Empty;
+                    string PluginConfigFolderKeyword = KM != null ? Convert.ToString(KM.GetKeyword("DentalEyePath")) : string.Empty;
 
                     if (PluginConfigFolder == string.Empty)
                         PluginConfigFolder = MainFolder;

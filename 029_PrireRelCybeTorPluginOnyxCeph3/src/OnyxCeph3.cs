@@ -9,11 +9,8 @@ using System.Reflection;
 using PrireRel.CybeTor.Data;
 using PrireRel.CybeTor.Patient;
 using PrireRel.CybeTor.Patient.DL;
-using PrireRel.CybeTor.View;
 using PrireRel.Data.Filters;
-using PrireRel.CybeTor.Configuration;
 using PrireRel.Data;
-using PrireRel.CTI;
 using System.IO;
 using PrireRel.Data.PropertyAttributes;
 

@@ -1,4 +1,3 @@
-using PrireRel.CybeTor.UI;
 using PrireRel.CybeTor.WebSchemas.Properties;
 
 namespace PrireRel.CybeTor.Framework

@@ -113,9 +113,9 @@ namespace PrireRel.CybeTor.WebSchema.UI
             // to 1.
             var patientList = new ArrayList();
             patientList.Add(patientObject);
-            var progressBar = new FormProgress();
+            dynamic progressBar = Activator.CreateInstance(PrireRel.CybeTor.Framework.Statics.FormProgressType);
             progressBar.SetProgress(0, patientList.Count, 0, "Klargører data til print");
-            PatientPrintDataGenerator patientPrintDataGenerator = new PatientPrintDataGenerator();
+            dynamic patientPrintDataGenerator = Activator.CreateInstance(PrireRel.CybeTor.Framework.Statics.PatientPrintDataGeneratorType);
             System.Xml.XmlDocument xml = patientPrintDataGenerator.PrepareDataForPrint(patientList, progressBar);
             PrintHelper.PrintJournal(patientObject, xml, functionID, null);
         }

@@ -3,13 +3,12 @@ using System.Collections.Generic;
 using System.Linq;
 using System.Windows.Forms;
 using CefSharp;
-using PrireRel.Authentication;
 using PrireRel.Framework;
-using PrireRel.CybeTor.Access;
 using PrireRel.CybeTor.Framework;
 using PrireRel.CybeTor.Journal;
 using PrireRel.CybeTor.Journal.BM.Model;
 using PrireRel.CybeTor.WebSchema.UI;
+using Statics = PrireRel.Framework.Statics;
 
 namespace PrireRel.CybeTor.WebSchema.HealthSchema.UI
 {

@@ -3,7 +3,6 @@ using System.Linq;
 using System.Reflection;
 using System.Windows.Forms;
 using log4net;
-using PrireRel.CybeTor.Access;
 using PrireRel.CybeTor.Framework;
 using PrireRel.CybeTor.Journal;
 using PrireRel.CybeTor.Journal.BM.Model;
