@@ -1,7 +1,7 @@
 Partial Class FormJournalParserPhrasesEdit
     Inherits PrireRel.CybeTor.Controls.FormSuper
 
-    Friend WithEvents PIStd As PrireRel.CybeTor.Controls.ParserInput
+    Friend WithEvents PIStd As ParserInput
 
     'Form overrides dispose to clean up the component list.
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)

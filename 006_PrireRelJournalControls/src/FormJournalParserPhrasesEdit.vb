@@ -10,14 +10,14 @@ Public Class FormJournalParserPhrasesEdit
     ''' Builds the ParserInput in code rather than in the designer. Dispose removes and disposes it,
     ''' then sets PIStd to Nothing.
     ''' </summary>
-    Public Sub New(ByVal DataProvider As PrireRel.Journal.Controls.IJournalSearchDataProvider)
+    Public Sub New(ByVal DataProvider As PrireRel.Journal.IJournalSearchDataProvider)
         MyBase.New()
 
         'This call is required by the Windows Form Designer.
         InitializeComponent()
 
         'Add any initialization after the InitializeComponent() call.
-        PIStd = New CybeTor.Controls.ParserInput
+        PIStd = New ParserInput
         PIStd.BackColor = System.Drawing.Color.FromArgb(CType(231, Byte), CType(243, Byte), CType(255, Byte))
         PIStd.DebugMode = False
         PIStd.Name = "PIStd"

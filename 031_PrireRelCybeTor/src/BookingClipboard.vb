@@ -101,7 +101,7 @@ Public Class BookingClipboard
         'You are not a LORVAFENAdmin, and are trying to move/copy more than 30 booking at a time!
         '...this is not a hack, but it will prevent users from making hugemistakes, such as moving/copying 500+ bookings.
         '...this warning will prevent users from causing the system to halt unexpectedly
-        If Me.Mode = Clipboard.Modes.Move AndAlso Not Statics.TMCUser.Roles.Contains("LORVAFENAdmin") AndAlso Me.ElementCount > 30 Then
+        If Me.Mode = Clipboard.Modes.Move AndAlso Not PrireRel.Framework.Statics.TMCUser.Roles.Contains("LORVAFENAdmin") AndAlso Me.ElementCount > 30 Then
             If MessageBox.Show("Du flytter over 30 aftaler på een gang. Ønsker du at fortsætte?", "Advarsel", MessageBoxButtons.YesNo, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1) = DialogResult.No Then
                 Return False
             End If

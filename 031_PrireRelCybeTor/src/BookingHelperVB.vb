@@ -17,7 +17,7 @@ Public Class BookingHelperVB
     Private Const MIN_CHARS_IN_NAME_BEFORE_SEARCH As Integer = 3
     Private Const MIN_CHARS_IN_CPR_BEFORE_SEARCH As Integer = 6
 
-    Public Sub SendNotifications(Booking As BookingObject)
+    Public Sub SendNotifications(Booking As BookingObject) Implements IBookingHelperVB.SendNotifications
         SendNotifications(New List(Of BookingObject) From {Booking})
     End Sub
 

@@ -16,7 +16,7 @@ Public MustInherit Class Clipboard
     Private _Objects As New ArrayList
     Public UndoManager As UndoManager
 
-    Public ReadOnly Property ElementCount() As Integer
+    Public ReadOnly Property ElementCount() As Integer Implements Framework.IClipboard.ElementCount
         Get
             If (Objects Is Nothing) Then
                 Return 0
@@ -100,7 +100,7 @@ Public MustInherit Class Clipboard
     ''' Set Objects so the form doesn't have to reload the data 
     ''' from the database, can use clipboard objects directly.
     ''' </remarks>
-    Public Function Paste(ByVal NewValues As Hashtable) As ArrayList Implements Framework.IClipboard.Paste
+    Public Function Paste(ByVal NewValues As Hashtable) As ArrayList
         ' Reset on every call, so the result holds only objects created by this paste.
         ACopyOfTheCreatedObjects = New ArrayList
 

@@ -474,7 +474,7 @@ Public Class ConfigurationManager
         End Set
     End Property
 
-    Public Property JournalShowNotes() As Boolean Implements IJournalConfig.JournalShowNotes
+    Public Property JournalShowNotes() As Boolean
         Get
             Return GetBoolean(XMLConfig, "Journal", "ShowNotes", True)
         End Get
@@ -1544,7 +1544,7 @@ Public Class ConfigurationManager
                                                        ConfigFileName,
                                                        ConfigFolder)
             XMLConfig = New XmlDocument
-            XMLConfig.Load(ConfigFolderClientProper & "\" & ConfigFileName)
+            XMLConfig.Load(System.IO.Path.Combine(ConfigFolderClientProper, ConfigFileName))
             ' These copies must come after Load, because each property reads XMLConfig. From
             ' here on the booking setters keep Framework.Statics in step with the document.
             CybeTor.Framework.Statics.BookingWarningStatusChangeFutureOffset = Me.BookingWarningStatusChangeFutureOffset
@@ -1566,7 +1566,7 @@ Public Class ConfigurationManager
                                                        ServerFileName,
                                                        ConfigFolder)
             XMLServer = New XmlDocument
-            XMLServer.Load(ConfigFolderClientProper & "\" & ServerFileName)
+            XMLServer.Load(System.IO.Path.Combine(ConfigFolderClientProper, ServerFileName))
         Catch ex As Exception
             Statics.LORVAFENMessageHandler.ShowMessageAndError(Statics.LORVAFENResourcePool.GetString("ERR_READ_SERVER_CONFIG"), ex, MsgBoxStyle.Critical)
             Application.Exit()
@@ -1579,7 +1579,7 @@ Public Class ConfigurationManager
                                                        StatisticsFileName,
                                                        ConfigFolder)
             XMLStatistics = New XmlDocument
-            XMLStatistics.Load(ConfigFolderClientProper & "\" & StatisticsFileName)
+            XMLStatistics.Load(System.IO.Path.Combine(ConfigFolderClientProper, StatisticsFileName))
         Catch ex As Exception
             Statics.LORVAFENMessageHandler.ShowMessageAndError(Statics.LORVAFENResourcePool.GetString("ERR_READ_STATISTICS_CONFIG"), ex, MsgBoxStyle.Critical)
             Application.Exit()
@@ -1593,42 +1593,42 @@ Public Class ConfigurationManager
     Public Sub LoadSchemaTemplates()
         Try
             XMLPatient = New XmlDocument
-            XMLPatient.Load(ConfigFolder & "\" & PatientFileName)
+            XMLPatient.Load(System.IO.Path.Combine(ConfigFolder, PatientFileName))
         Catch ex As Exception
             Statics.LORVAFENMessageHandler.ShowMessageAndError(Statics.LORVAFENResourcePool.GetString("ERR_READ_SCHEMA"), ex, MsgBoxStyle.Critical)
             Application.Exit()
         End Try
         Try
             XMLClinic = New XmlDocument
-            XMLClinic.Load(ConfigFolder & "\" & ClinicFileName)
+            XMLClinic.Load(System.IO.Path.Combine(ConfigFolder, ClinicFileName))
         Catch ex As Exception
             Statics.LORVAFENMessageHandler.ShowMessageAndError(Statics.LORVAFENResourcePool.GetString("ERR_READ_SCHEMA"), ex, MsgBoxStyle.Critical)
             Application.Exit()
         End Try
         Try
             XMLCounty = New XmlDocument
-            XMLCounty.Load(ConfigFolder & "\" & CountyFileName)
+            XMLCounty.Load(System.IO.Path.Combine(ConfigFolder, CountyFileName))
         Catch ex As Exception
             Statics.LORVAFENMessageHandler.ShowMessageAndError(Statics.LORVAFENResourcePool.GetString("ERR_READ_SCHEMA"), ex, MsgBoxStyle.Critical)
             Application.Exit()
         End Try
         Try
             XMLDentist = New XmlDocument
-            XMLDentist.Load(ConfigFolder & "\" & DentistFileName)
+            XMLDentist.Load(System.IO.Path.Combine(ConfigFolder, DentistFileName))
         Catch ex As Exception
             Statics.LORVAFENMessageHandler.ShowMessageAndError(Statics.LORVAFENResourcePool.GetString("ERR_READ_SCHEMA"), ex, MsgBoxStyle.Critical)
             Application.Exit()
         End Try
         Try
             XMLPatientFamilyMember = New XmlDocument
-            xmlPatientFamilyMember.Load(ConfigFolder & "\" & PatientFamilyMemberFileName)
+            xmlPatientFamilyMember.Load(System.IO.Path.Combine(ConfigFolder, PatientFamilyMemberFileName))
         Catch ex As Exception
             Statics.LORVAFENMessageHandler.ShowMessageAndError(Statics.LORVAFENResourcePool.GetString("ERR_READ_SCHEMA"), ex, MsgBoxStyle.Critical)
             Application.Exit()
         End Try
         Try
             xmlPatientEvent = New XmlDocument
-            xmlPatientEvent.Load(ConfigFolder & "\" & PatientEventFileName)
+            xmlPatientEvent.Load(System.IO.Path.Combine(ConfigFolder, PatientEventFileName))
         Catch ex As Exception
             Statics.LORVAFENMessageHandler.ShowMessageAndError(Statics.LORVAFENResourcePool.GetString("ERR_READ_SCHEMA"), ex, MsgBoxStyle.Critical)
             Application.Exit()
@@ -1654,7 +1654,7 @@ Public Class ConfigurationManager
     ''' </summary>
     Public Sub SaveServerConfiguration()
         Try
-            XMLServer.Save(ConfigFolderClientProper & "\" & ServerFileName)
+            XMLServer.Save(System.IO.Path.Combine(ConfigFolderClientProper, ServerFileName))
         Catch ex As Exception
             Statics.LORVAFENMessageHandler.ShowMessageAndError(Statics.LORVAFENResourcePool.GetString("ERR_SAVE_SERVER_CONFIG"), ex, MsgBoxStyle.Critical)
         End Try
@@ -1662,7 +1662,7 @@ Public Class ConfigurationManager
 
     Public Sub SaveClientConfiguration()
         Try
-            XMLConfig.Save(ConfigFolderClientProper & "\" & ConfigFileName)
+            XMLConfig.Save(System.IO.Path.Combine(ConfigFolderClientProper, ConfigFileName))
         Catch ex As Exception
             Statics.LORVAFENMessageHandler.ShowMessageAndError(Statics.LORVAFENResourcePool.GetString("ERR_SAVE_CLIENT_CONFIG"), ex, MsgBoxStyle.Critical)
         End Try
@@ -1670,7 +1670,7 @@ Public Class ConfigurationManager
 
     Public Sub SaveStatisticsConfiguration()
         Try
-            XMLStatistics.Save(ConfigFolderClientProper & "\" & StatisticsFileName)
+            XMLStatistics.Save(System.IO.Path.Combine(ConfigFolderClientProper, StatisticsFileName))
         Catch ex As Exception
             Statics.LORVAFENMessageHandler.ShowMessageAndError(Statics.LORVAFENResourcePool.GetString("ERR_SAVE_STATISTICS_CONFIG"), ex, MsgBoxStyle.Critical)
         End Try
@@ -1705,7 +1705,7 @@ Public Class ConfigurationManager
     End Sub
 #End Region
 #Region "Properties"
-    Property Language As Integer Implements IGeneralConfig.Language
+    Property Language As Integer
         Get
             Return _sLanguage
         End Get
@@ -1713,7 +1713,7 @@ Public Class ConfigurationManager
             _sLanguage = Value
         End Set
     End Property
-    Property ProgramFolder As String Implements IGeneralConfig.ProgramFolder
+    Property ProgramFolder As String
         Get
             Return _sProgramFolder
         End Get
@@ -1749,7 +1749,7 @@ Public Class ConfigurationManager
         End Set
     End Property
 
-    Property ImageFolder As String Implements IGeneralConfig.ImageFolder
+    Property ImageFolder As String
         Get
             Return _sImageFolder
         End Get
@@ -1778,7 +1778,7 @@ Public Class ConfigurationManager
     ''' append "\" themselves. Example: "D:\Cfg\" gives "D:\Cfg", but "D:\Cfg\\" still ends in
     ''' one backslash.
     ''' </summary>
-    Property ConfigFolderClientProper As String Implements IGeneralConfig.ConfigFolderClientProper
+    Property ConfigFolderClientProper As String
         Get
             If _configFolderClient IsNot Nothing Then
                 If _configFolderClient.EndsWith("\") Then
@@ -1895,7 +1895,7 @@ Public Class ConfigurationManager
     ''' Each read builds a new ClinicDataManager and asks it for the clinic. With no
     ''' DefaultClinicId the result is Nothing, and no lookup is made.
     ''' </summary>
-    Public ReadOnly Property GetDefaultClinic As Clinic.DL.ClinicObject Implements IGeneralConfig.GetDefaultClinic
+    Public ReadOnly Property GetDefaultClinic As Clinic.DL.ClinicObject
         Get
             If DefaultClinicId.HasValue Then
                 Return New Clinic.DL.ClinicDataManager().GetObjectByID(DefaultClinicId.Value)
@@ -1965,7 +1965,7 @@ Public Class ConfigurationManager
     ''' If true, a patientcard can only be opened if the patients
     ''' current default clinic matches the currently logged user
     ''' </summary>
-    Public Property LimitDefaultClinic As Boolean Implements IGeneralConfig.LimitDefaultClinic
+    Public Property LimitDefaultClinic As Boolean
         Get
             ' Written as "True" or "False" by CStr, the same text SetBoolean would store,
             ' directly under the root.
@@ -1980,7 +1980,7 @@ Public Class ConfigurationManager
     ''' If true, a patientcard can only be opened if the patients
     ''' current home county matches the currently logged user
     ''' </summary>
-    Public Property LimitDefaultHomeCounty As Boolean Implements IGeneralConfig.LimitDefaultHomeCounty
+    Public Property LimitDefaultHomeCounty As Boolean
         Get
             Return GetBoolean(XMLConfig, Nothing, "LimitDefaultHomeCounty", False)
         End Get
@@ -1989,7 +1989,7 @@ Public Class ConfigurationManager
         End Set
     End Property
 
-    Public Sub Save() Implements IServerConfig.Save
+    Public Sub Save() Implements IJournalConfig.Save
     End Sub
 
     ''' <summary>

@@ -474,7 +474,7 @@ Partial Public MustInherit Class ControlAdminDataManager
     ''' No and Cancel are returned for the caller to act on. With Save disabled nothing is asked and
     ''' DialogResult.None is returned.
     ''' </summary>
-    Public Function CloseQuery() As DialogResult
+    Public Function CloseQuery() As DialogResult Implements PrireRel.CybeTor.Admin.UI.IAdminInterface.CloseQuery
         Dim Result As DialogResult
         If ButtonSave.Enabled = True Then
             Result = MessageBox.Show("Der er ændringer der ikke er gemt. Vil du gemme ændringer først?", _

@@ -269,7 +269,7 @@ Public Class ControlBookingBase
         FuncArgs.Add("bookingObject", BDO)
         ' The booking is passed to "M212" under the key "bookingObject".
         Dim LaunchArgs As LaunchFunctionEventAgrs = New LaunchFunctionEventAgrs("M212", FuncArgs)
-        Statics.UIPLinker.LaunchUIP(LaunchArgs)
+        Framework.Statics.UIPLinker.LaunchUIP(LaunchArgs)
 
     End Sub
 

@@ -82,7 +82,7 @@ Public Class ControlCalendar
         ' A non-admin dentist under the limit is put into dentist mode and loses both mode
         ' buttons, so the mode cannot be left. CycleChair checks the same condition.
         If LimitDentistToUser() Then
-            If PermissionManager.IsNonAdminDentist(Statics.TMCUser) Then
+            If PermissionManager.IsNonAdminDentist(PrireRel.Framework.Statics.TMCUser) Then
                 Me.SwitchDentistMode()
                 Me.ButtonDentistMode.Visible = False
                 Me.ButtonChairMode.Visible = False
@@ -133,7 +133,7 @@ Public Class ControlCalendar
     Public Sub CycleChair()
         ' Same stepping as CycleDentist, but refused entirely for a non-admin dentist when
         ' LimitDentistToUser is True.
-        If Not (LimitDentistToUser() And PermissionManager.IsNonAdminDentist(Statics.TMCUser)) Then
+        If Not (LimitDentistToUser() And PermissionManager.IsNonAdminDentist(PrireRel.Framework.Statics.TMCUser)) Then
             If CalendarView.FilterMode <> ControlCalendarView.FilterModeOptions.Chair Then
                 SetMode(ControlCalendarView.FilterModeOptions.Chair)
             ElseIf ComboBoxChairs.SelectedIndex < ComboBoxChairs.Items.Count - 1 Then

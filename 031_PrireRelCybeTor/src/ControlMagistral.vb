@@ -33,7 +33,7 @@ Public Class ControlMagistral
     ''' DirtyStateChanged or ValidatedChanged enables it again.
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Dim garanti As BaseUIP = Statics.UIPLinker.getUIP(editor)
+        Dim garanti As BaseUIP = Framework.Statics.UIPLinker.getUIP(editor)
         If garanti.IsDirty Then
             garanti.SaveChanges()
             Me.Button1.Enabled = False
@@ -48,13 +48,13 @@ Public Class ControlMagistral
             Dim args As New FunctionArguments
             Dim launchargs As New LaunchFunctionEventAgrs(ModuleID, args)
             launchargs.ViewPort = Panel1
-            Statics.UIPLinker.LaunchUIP(launchargs)
+            Framework.Statics.UIPLinker.LaunchUIP(launchargs)
             editor = launchargs.LaunchedGuid
             Me.Button1.Enabled = False
             Me.Button2.Enabled = True
 
             loaded = True
-            Dim b As BaseUIP = Statics.UIPLinker.getUIP(editor)
+            Dim b As BaseUIP = Framework.Statics.UIPLinker.getUIP(editor)
             ' Both events share one handler because saving needs dirty and validated together.
             AddHandler b.DirtyStateChanged, AddressOf DirtyStateChanged
             AddHandler b.ValidatedChanged, AddressOf DirtyStateChanged
@@ -63,7 +63,7 @@ Public Class ControlMagistral
     End Sub
 
     Private Sub DirtyStateChanged(ByVal sender As Object, ByVal e As System.EventArgs)
-        Dim b As BaseUIP = Statics.UIPLinker.getUIP(editor)
+        Dim b As BaseUIP = Framework.Statics.UIPLinker.getUIP(editor)
         If b.IsDirty And b.IsValidated Then
             Me.Button1.Enabled = True
         Else

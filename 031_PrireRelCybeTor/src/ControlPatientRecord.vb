@@ -26,8 +26,8 @@ Public Class ControlPatientRecord
 
 #Region " Public Events "
 
-    Public Event ContentChangedEvent As EventHandler
-    Public Event RequestGlobalRefresh As EventHandler
+    Public Event ContentChangedEvent As EventHandler Implements PrireRel.CybeTor.Patient.UI.IPatientControl.ContentChangedEvent
+    Public Event RequestGlobalRefresh As EventHandler Implements PrireRel.CybeTor.Patient.UI.IPatientControl.RequestGlobalRefresh
 
 #End Region
 
@@ -235,7 +235,7 @@ Public Class ControlPatientRecord
             funArgs.Add("entityObject", P)
             Dim launchEventAgrs As New LaunchFunctionEventAgrs("F4600", funArgs)
             launchEventAgrs.ViewPort = TabPagePatientMessages
-            messageUip = Statics.UIPLinker.LaunchUIP(launchEventAgrs)
+            messageUip = Framework.Statics.UIPLinker.LaunchUIP(launchEventAgrs)
         End If
     End Sub
 

@@ -19,7 +19,7 @@ Public Class ControlPatientRecordDocumentStore
             ev.ViewPort = Me
             ' Each call replaces this Guid with the newly launched module, so uploadFile always
             ' targets the module for the latest patient.
-            docStoreGuid = Statics.UIPLinker.LaunchUIP(ev)
+            docStoreGuid = Framework.Statics.UIPLinker.LaunchUIP(ev)
             Me.DockPadding.Left = -4
             Me.DockPadding.Right = 2
             Me.DockPadding.Top = 15
@@ -42,7 +42,7 @@ Public Class ControlPatientRecordDocumentStore
     Public Sub uploadFile(ByVal filename As String)
         Dim fargs As New FunctionArguments
         fargs.Add("filename", filename)
-        Statics.UIPLinker.NotifyEnvironmentChange(docStoreGuid, fargs)
+        Framework.Statics.UIPLinker.NotifyEnvironmentChange(docStoreGuid, fargs)
     End Sub
 
 End Class

@@ -57,7 +57,7 @@ Public Class ControlPatientRecordEvents
         End If
     End Sub
 
-    Public Event ContentChangedEvent As EventHandler Implements IPatientControl.ContentChanged
+    Public Event ContentChangedEvent As EventHandler Implements IPatientControl.ContentChangedEvent
     Public Event RequestGlobalRefresh As EventHandler Implements IPatientControl.RequestGlobalRefresh
 
 #End Region

@@ -891,7 +891,7 @@ Public Class ControlPatientRecordGeneralInfo
         fctArgs.Add("patientObject", P)
         ' Passes the bound patient. The button stays disabled until ResolveNemSMSOption has seen a
         ' patient.
-        Statics.UIPLinker.LaunchUIP(New LaunchFunctionEventAgrs("M1110", fctArgs))
+        Framework.Statics.UIPLinker.LaunchUIP(New LaunchFunctionEventAgrs("M1110", fctArgs))
 
     End Sub
 
@@ -906,7 +906,7 @@ Public Class ControlPatientRecordGeneralInfo
         Dim fctArgs As New FunctionArguments
         fctArgs.Add("patientObject", P)
         ' Opens with this form as owner and calls back OnM1100Return when done.
-        Statics.UIPLinker.LaunchUIP(Me.FindForm(), New LaunchFunctionEventAgrs("M1100", True, New Framework.Delegates.UIPCallBackDelegate(AddressOf OnM1100Return), fctArgs))
+        Framework.Statics.UIPLinker.LaunchUIP(Me.FindForm(), New LaunchFunctionEventAgrs("M1100", True, New Framework.Delegates.UIPCallBackDelegate(AddressOf OnM1100Return), fctArgs))
 
     End Sub
 

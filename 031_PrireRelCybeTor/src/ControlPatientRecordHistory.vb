@@ -48,7 +48,7 @@ Public Class ControlPatientRecordHistory
 		End If
 	End Sub
 
-	Public Event ContentChangedEvent(sender As Object, e As EventArgs) Implements Patient.UI.IPatientControl.ContentChanged
+	Public Event ContentChangedEvent(sender As Object, e As EventArgs) Implements Patient.UI.IPatientControl.ContentChangedEvent
 	Public Event RequestGlobalRefresh(sender As Object, e As EventArgs) Implements Patient.UI.IPatientControl.RequestGlobalRefresh
 	Public Sub DataObjectSynced(ByRef P As PatientObject) Implements Patient.UI.IPatientControl.DataObjectSynced
 		' The filter list is built only on the first sync; later syncs only refresh it, so it

@@ -22,7 +22,7 @@ Public Class ControlPatientRecordInvoice
         ControlInvoiceButtons1.Enabled = True
     End Sub
 
-    Public Event ContentChangedEvent(ByVal sender As Object, ByVal e As System.EventArgs) Implements Patient.UI.IPatientControl.ContentChanged
+    Public Event ContentChangedEvent(ByVal sender As Object, ByVal e As System.EventArgs) Implements Patient.UI.IPatientControl.ContentChangedEvent
 
     Public Event RequestGlobalRefresh(ByVal sender As Object, ByVal e As System.EventArgs) Implements Patient.UI.IPatientControl.RequestGlobalRefresh
 

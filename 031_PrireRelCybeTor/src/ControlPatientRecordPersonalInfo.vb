@@ -170,7 +170,7 @@ Public Class ControlPatientRecordPersonalInfo
         End If
     End Sub
 
-    Public Event ContentChangedEvent As EventHandler
+    Public Event ContentChangedEvent As EventHandler Implements PrireRel.CybeTor.Patient.UI.IPatientControl.ContentChangedEvent
     Public Event RequestGlobalRefresh As EventHandler Implements IPatientControl.RequestGlobalRefresh
 
     ''' <summary>

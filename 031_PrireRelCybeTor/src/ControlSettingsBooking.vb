@@ -10,7 +10,7 @@ Public Class ControlSettingsBooking
         InitializeComponent()
 
         ' Add any initialization after the InitializeComponent() call.
-        If Statics.TMCUser.Authenticated Then
+        If PrireRel.Framework.Statics.TMCUser.Authenticated Then
             ComboBoxDefaultBookingType.Enabled = True
             CheckBoxUseDefaultBookingType.Enabled = True
             ComboBoxDefaultBookingStatus.Enabled = True
@@ -66,7 +66,7 @@ Public Class ControlSettingsBooking
     Public Sub SaveItems() Implements ISettingsControl.SaveItems
         ' For users who are not signed in, nothing is written and every setting keeps its stored
         ' value.
-        If Statics.TMCUser.Authenticated = True Then
+        If PrireRel.Framework.Statics.TMCUser.Authenticated = True Then
             ' Save which value has been selected in the combobox.
             Statics.LORVAFENConfiguration.UseDefaultBookingType = CheckBoxUseDefaultBookingType.Checked
 

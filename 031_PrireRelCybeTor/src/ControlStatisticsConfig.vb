@@ -110,11 +110,11 @@ Public Class ControlStatisticsConfig
         Try
             Dim conn As New SqlConnection(sb.ConnectionString)
             conn.Open()
-            Statics.MessageHandler.ShowMessage("Forbindelsen virker!", caption, MessageBoxIcon.Information)
+            Framework.Statics.MessageHandler.ShowMessage("Forbindelsen virker!", caption, MessageBoxIcon.Information)
         Catch ex As Exception
             log.Warn("Connection error", ex)
             Dim message As String = "Forbindelsestesten fejlede!" & ControlChars.NewLine & "Undersøg om server og database er korrekte og om du har et korrekt database login."
-            Statics.MessageHandler.ShowMessage(message, caption, MessageBoxIcon.Exclamation)
+            Framework.Statics.MessageHandler.ShowMessage(message, caption, MessageBoxIcon.Exclamation)
         End Try
 
     End Sub

@@ -33,7 +33,7 @@ Partial Public Class ControlToothCard
     Private Sub Init()
         ' At design time PanelMain is not added, the teeth stay Nothing and InitDone stays False.
         ' Dispose checks for Nothing for this reason.
-        If Main.IsRunning() Then
+        If Main.IsRunning Then
             Dim UseBackgroundColor As Color = Color.FromArgb(242, 248, 253)
             PanelPad.DockPadding.Left = 10
             PanelPad.DockPadding.Right = 10

@@ -258,7 +258,7 @@ Public Class FormBooking
             UpdateKnownConfigFiles(objSFD.FileName)
 
         Catch ex As Exception
-            Statics.MessageHandler.ShowMessage("Der opstod en fejl, konfigurationen blev måske ikke gemt!", "Fejl", MessageBoxIcon.Error)
+            Framework.Statics.MessageHandler.ShowMessage("Der opstod en fejl, konfigurationen blev måske ikke gemt!", "Fejl", MessageBoxIcon.Error)
         End Try
 
     End Sub

@@ -34,7 +34,7 @@ Public Class FormCalendarBookingPasteSpecial
     'Form functions
 
     Private Sub Init()
-        If Main.IsRunning() Then
+        If Main.IsRunning Then
 
             CheckedListBoxDentists.ThreeDCheckBoxes = False
 

@@ -146,7 +146,7 @@ Public Class FormFamilyMemberEditor
         Dim args As New FunctionArguments()
         args.Add("familyMemberObject", Member)
         Dim eventArgs As New LaunchFunctionEventAgrs("M1100", args)
-        Statics.UIPLinker.LaunchUIP(eventArgs)
+        Framework.Statics.UIPLinker.LaunchUIP(eventArgs)
     End Sub
 
     Protected Overrides Sub OnClosing(ByVal e As System.ComponentModel.CancelEventArgs)

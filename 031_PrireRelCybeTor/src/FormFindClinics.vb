@@ -63,7 +63,7 @@ Public Class FormFindClinics
     End Property
 
 
-    Public Overloads Function ShowDialog() As System.Windows.Forms.DialogResult Implements PrireRel.CybeTor.Controls.IFindClinics.ShowDialog
+    Public Overloads Function ShowDialog() As System.Windows.Forms.DialogResult
 
 
         '' Fjern lige alle evt. selected - ellers får vi sikkert en exception
@@ -71,7 +71,7 @@ Public Class FormFindClinics
         Return MyBase.ShowDialog()
     End Function
 
-    Public Overloads Function ShowDialog(ByRef form As Form) As Object Implements PrireRel.CybeTor.Controls.IFindClinics.ShowDialog
+    Public Overloads Function ShowDialog(ByRef form As Form) As Object
         Return MyBase.ShowDialog(form)
     End Function
 
@@ -243,7 +243,7 @@ Public Class FormFindClinics
         End If
     End Sub
 
-    Sub LoadClinicTypes() Implements PrireRel.CybeTor.Controls.IFindClinics.LoadClinicTypes
+    Sub LoadClinicTypes()
 
         KeywordDataManager.Populate("clinicType", ComboBoxType, "")
 

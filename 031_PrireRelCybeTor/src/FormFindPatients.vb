@@ -34,14 +34,14 @@ Partial Public Class FormFindPatients
         MyBase.New()
         ' c is created only by InitializeComponent, so when Main.IsRunning is false c stays
         ' Nothing and every use of it must stay inside this check.
-        If Main.IsRunning() Then
+        If Main.IsRunning Then
             'This call is required by the Windows Form Designer.
             InitializeComponent()
         End If
     End Sub
     Public Sub New(ByVal Mode As CybeTor.Patient.UI.ctrlFindPatients.Modes)
         MyBase.New()
-        If Main.IsRunning() Then
+        If Main.IsRunning Then
             'This call is required by the Windows Form Designer.
             InitializeComponent()
             c.SetModeAndDefaultValues(Mode)
@@ -50,7 +50,7 @@ Partial Public Class FormFindPatients
 
     Public Sub New(ByVal Mode As CybeTor.Patient.UI.ctrlFindPatients.Modes, ByVal sFind As String, ByVal DoSearchNow As Boolean)
         MyBase.New()
-        If Main.IsRunning() Then
+        If Main.IsRunning Then
             'This call is required by the Windows Form Designer.
             InitializeComponent()
 
@@ -64,7 +64,7 @@ Partial Public Class FormFindPatients
     End Sub
     Public Sub New(ByVal Mode As CybeTor.Patient.UI.ctrlFindPatients.Modes, ByVal sPatientName As String, ByVal sPatientCpr As String, ByVal DoSearchNow As Boolean)
         MyBase.New()
-        If Main.IsRunning() Then
+        If Main.IsRunning Then
             'This call is required by the Windows Form Designer.
             InitializeComponent()
 
@@ -92,7 +92,7 @@ Partial Public Class FormFindPatients
 
 
 
-        If Main.IsRunning() Then
+        If Main.IsRunning Then
             'This call is required by the Windows Form Designer.
             InitializeComponent()
             c.SetModeAndDefaultValues(Mode)
@@ -168,7 +168,7 @@ Partial Public Class FormFindPatients
     End Sub
 
     Private Sub FormFindPatients_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
-        If Main.IsRunning() Then
+        If Main.IsRunning Then
             c.TextPatientCPR().Focus()
 
             c.DateTimePickerWithoutBookingsAfterDate().Value = Today

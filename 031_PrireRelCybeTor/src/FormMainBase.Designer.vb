@@ -26,8 +26,8 @@ Partial Class FormMainBase
 
 				LORVAFENStatusMessageHandler.RemoveListener(SBM)
 				LORVAFENFormContainer.Remove(Me)
-				RemoveHandler Statics.UserLoggedIn, AddressOf UserLoggedIn
-				RemoveHandler Statics.CurrentDeciderChanged, AddressOf DeciderChanged
+				RemoveHandler PrireRel.Framework.Statics.UserLoggedIn, AddressOf UserLoggedIn
+				RemoveHandler PrireRel.Framework.Statics.CurrentDeciderChanged, AddressOf DeciderChanged
 
 				Dim idx As Integer = 1
 				Dim f As Form

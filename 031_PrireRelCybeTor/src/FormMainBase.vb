@@ -53,8 +53,8 @@ Public Class FormMainBase
 				SBM.Dock = DockStyle.Bottom
 				SBM.BringToFront()
 
-				AddHandler Statics.UserLoggedIn, AddressOf UserLoggedIn
-				AddHandler Statics.CurrentDeciderChanged, AddressOf DeciderChanged
+				AddHandler PrireRel.Framework.Statics.UserLoggedIn, AddressOf UserLoggedIn
+				AddHandler PrireRel.Framework.Statics.CurrentDeciderChanged, AddressOf DeciderChanged
 
 				If Main.IsRunning Then
 
@@ -155,7 +155,7 @@ Public Class FormMainBase
 		If Main.IsRunning Then
 			Dim args As New PrireRel.CybeTor.Framework.FunctionArguments
 			Dim lfevargs As New PrireRel.CybeTor.Framework.LaunchFunctionEventAgrs("M900", args)
-			Statics.UIPLinker.LaunchUIP(lfevargs)
+			Framework.Statics.UIPLinker.LaunchUIP(lfevargs)
 		End If
 	End Sub
 
@@ -163,13 +163,13 @@ Public Class FormMainBase
 		If Main.IsRunning Then
 			' M901 is reused when one is already open, whereas M900 above is launched again on
 			' every click.
-			Dim guid As Guid = Statics.UIPLinker.getFirstUIPGuid("M901")
+			Dim guid As Guid = Framework.Statics.UIPLinker.getFirstUIPGuid("M901")
 			If guid = Guid.Empty Then
 				Dim args As New PrireRel.CybeTor.Framework.FunctionArguments
 				Dim lfevargs As New PrireRel.CybeTor.Framework.LaunchFunctionEventAgrs("M901", args)
-				Statics.UIPLinker.LaunchUIP(lfevargs)
+				Framework.Statics.UIPLinker.LaunchUIP(lfevargs)
 			Else
-				Statics.UIPLinker.activateUIP(guid)
+				Framework.Statics.UIPLinker.activateUIP(guid)
 			End If
 		End If
 	End Sub
@@ -285,9 +285,9 @@ Public Class FormMainBase
 		Else
 			If Main.CloseForms_Economy_And_Administration Then
 				Main.LORVAFENUserConfiguration.Save()
-				Main.TMCUser.Logout()
+				PrireRel.Framework.Statics.TMCUser.Logout()
 				If Main.Login() Then
-					Main.UIPLinker.DisplayLoginFunction()
+					Framework.Statics.UIPLinker.DisplayLoginFunction()
 					Main.InitUIPSystem()
 					Main.LORVAFENUserConfiguration.Load()
 				End If
@@ -298,14 +298,14 @@ Public Class FormMainBase
 		' FormFront.
 		Dim ff As FormFront = TryCast(Me, FormFront)
 		If ff Is Nothing Then
-			Main.MessageHandler.ShowMessage("TM Tand hovedvinduet kunne ikke lokaliseres - og der kunne derfor ikke skiftes til 'normal-tilstand'", "Fejl ved lokalisering af Hovedvindue", MessageBoxIcon.Error)
+			Framework.Statics.MessageHandler.ShowMessage("TM Tand hovedvinduet kunne ikke lokaliseres - og der kunne derfor ikke skiftes til 'normal-tilstand'", "Fejl ved lokalisering af Hovedvindue", MessageBoxIcon.Error)
 			Return
 		End If
 		ff.ChangeModus(False)
 	End Sub
 
 	Protected Function ValidateQuit() As Boolean
-		If Not Main.LORVAFENMessageHandler.ShouldQuitApp Then Return False
+		If Not Statics.LORVAFENMessageHandler.ShouldQuitApp Then Return False
 		' If other forms refuse to close, quitting is still allowed when exactly two forms are
 		' tracked and one of them is a FormFindPatients.
 		If Not Main.CloseAllFormsButFront Then
@@ -346,7 +346,7 @@ Public Class FormMainBase
 	Private Sub menuItemModule_Click(ByVal sender As Object, ByVal e As System.EventArgs)
 		Dim mi As MenuItem = DirectCast(sender, MenuItem)
 		Dim lfevargs As New PrireRel.CybeTor.Framework.LaunchFunctionEventAgrs(mi.Text, Nothing)
-		Statics.UIPLinker.LaunchUIP(lfevargs)
+		Framework.Statics.UIPLinker.LaunchUIP(lfevargs)
 	End Sub
 
 	Public Sub menuItemBooking_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItemBooking.Click
@@ -374,12 +374,12 @@ Public Class FormMainBase
 					Else
 						Dim args As New PrireRel.CybeTor.Framework.FunctionArguments
 						Dim lfevargs As New PrireRel.CybeTor.Framework.LaunchFunctionEventAgrs("M1020", args)
-						Statics.UIPLinker.LaunchUIP(lfevargs)
+						Framework.Statics.UIPLinker.LaunchUIP(lfevargs)
 					End If
 				Else
 					Dim args As New PrireRel.CybeTor.Framework.FunctionArguments
 					Dim lfevargs As New PrireRel.CybeTor.Framework.LaunchFunctionEventAgrs(CStr(adminForm.Tag), args)
-					Statics.UIPLinker.LaunchUIP(lfevargs)
+					Framework.Statics.UIPLinker.LaunchUIP(lfevargs)
 				End If
 			Else
 				MessageBox.Show("Du har ikke adgang til administrations delen.", "Administration", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -433,7 +433,7 @@ Public Class FormMainBase
 
 	Private Sub MenuItemWorkingList_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItemWorkingList.Click
 		Dim lfevargs As New PrireRel.CybeTor.Framework.LaunchFunctionEventAgrs("M800", Nothing)
-		Statics.UIPLinker.LaunchUIP(lfevargs)
+		Framework.Statics.UIPLinker.LaunchUIP(lfevargs)
 
 	End Sub
 
@@ -451,7 +451,7 @@ Public Class FormMainBase
 			Dim f As New FormStatisticsMain()
 			f.Show()
 		Else
-			Main.MessageHandler.ShowMessage("Du skal være tilknyttet Reporter rollen for at kunne generere rapporter.", "Statistikmodul", MessageBoxIcon.Error)
+			Framework.Statics.MessageHandler.ShowMessage("Du skal være tilknyttet Reporter rollen for at kunne generere rapporter.", "Statistikmodul", MessageBoxIcon.Error)
 		End If
 	End Sub
 
@@ -478,7 +478,7 @@ Public Class FormMainBase
 		If newVersion Then
 			Dim args As New PrireRel.CybeTor.Framework.FunctionArguments
 			Dim lfevargs As New PrireRel.CybeTor.Framework.LaunchFunctionEventAgrs("M710", args)
-			Statics.UIPLinker.LaunchUIP(lfevargs)
+			Framework.Statics.UIPLinker.LaunchUIP(lfevargs)
 		Else
 			' The older path needs a default clinic. If the "Henvisning" item of the
 			' patientEventType keyword cannot be converted to an integer, a warning is shown
@@ -511,7 +511,7 @@ Public Class FormMainBase
 			If HasUnsavedChanges Then
 				' No closes without saving, and Cancel keeps the window open. Yes closes only
 				' when Save returns True.
-				Select Case Main.LORVAFENMessageHandler.ShouldSaveChanges()
+				Select Case Statics.LORVAFENMessageHandler.ShouldSaveChanges()
 					Case DialogResult.No
 					Case DialogResult.Cancel
 						e.Cancel = True
@@ -561,7 +561,7 @@ Public Class FormMainBase
 		Dim args As New PrireRel.CybeTor.Framework.FunctionArguments
 		args.Add("schemaClassDescriptor", lorvafenDFSchemaDescriptor)
 		Dim lfevargs As New PrireRel.CybeTor.Framework.LaunchFunctionEventAgrs("M80", args)
-		Statics.UIPLinker.LaunchUIP(lfevargs)
+		Framework.Statics.UIPLinker.LaunchUIP(lfevargs)
 	End Sub
 
 	Private Sub MenuItemPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItemPrint.Click
@@ -578,7 +578,7 @@ Public Class FormMainBase
 	Private Sub MenuItem13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem13.Click
 		If TMCUser.Roles.Contains("LORVAFENAdmin") Then
 			Dim args As New PrireRel.CybeTor.Framework.LaunchFunctionEventAgrs("M4040", Nothing)
-			Statics.UIPLinker.LaunchUIP(args)
+			Framework.Statics.UIPLinker.LaunchUIP(args)
 		Else
 			MessageBox.Show("Du har ikke adgang til Skema designeren.", "Skema designer", MessageBoxButtons.OK, MessageBoxIcon.Information)
 		End If
@@ -586,21 +586,21 @@ Public Class FormMainBase
 
 	Private Sub MenuItem12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem12.Click
 		Dim args As New PrireRel.CybeTor.Framework.LaunchFunctionEventAgrs("M160F", Nothing)
-		Statics.UIPLinker.LaunchUIP(args)
+		Framework.Statics.UIPLinker.LaunchUIP(args)
 	End Sub
 
 	Private Sub menuItemBKTPD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuItemBKTPD.Click
 		Dim args As New PrireRel.CybeTor.Framework.LaunchFunctionEventAgrs("M0010_A", Nothing)
-		Statics.UIPLinker.LaunchUIP(args)
+		Framework.Statics.UIPLinker.LaunchUIP(args)
 	End Sub
 
 	Private Sub menuItemBKTFO_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuItemBKTFO.Click
 		Dim args As New PrireRel.CybeTor.Framework.LaunchFunctionEventAgrs("M0020", Nothing)
-		Statics.UIPLinker.LaunchUIP(args)
+		Framework.Statics.UIPLinker.LaunchUIP(args)
 	End Sub
 
 	Private Sub MenuItemFindBookings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItemFindBookings.Click
-		Statics.UIPLinker.LaunchUIP(New PrireRel.CybeTor.Framework.LaunchFunctionEventAgrs("M4500", Nothing))
+		Framework.Statics.UIPLinker.LaunchUIP(New PrireRel.CybeTor.Framework.LaunchFunctionEventAgrs("M4500", Nothing))
 	End Sub
 
 	'''<summary>
@@ -672,7 +672,7 @@ Public Class FormMainBase
 				Dim funcArgs As New FunctionArguments()
 				funcArgs.Add("POSDevice", posDevice)
 				Dim scanEvents As New LaunchFunctionEventAgrs("M619", funcArgs)
-				Statics.UIPLinker.LaunchUIP(scanEvents)
+				Framework.Statics.UIPLinker.LaunchUIP(scanEvents)
 			End If
 		End If
 	End Sub

@@ -18,7 +18,7 @@ Public Class FormSelectDentist
     Public Sub New()
         MyBase.New()
         InitializeComponent()
-        Me.SelectedDeciderDentist = DataManagerFactory.DentistDataManager.GetObjectByID(Statics.CurrentDecider.UserId.ToString())
+        Me.SelectedDeciderDentist = DataManagerFactory.DentistDataManager.GetObjectByID(PrireRel.Framework.Statics.CurrentDecider.UserId.ToString())
     End Sub
     Private _SelectedDeciderDentistOld As Dentist.DL.DentistObject
     Private _SelectedDeciderDentist As Dentist.DL.DentistObject

@@ -37,19 +37,19 @@ Public Class FormSplash
         Update()
     End Sub
 
-    Public Overloads Sub SetStatusProgress(ByVal index As Integer, ByVal msg As String) Implements Framework.IFormSplash.SetStatusProgress
+    Public Overloads Sub SetStatusProgress(ByVal index As Integer, ByVal msg As String)
         ProgressBarStatus.Value = index
         LabelStatus.Text = msg
         Update()
     End Sub
 
     
-    Public Overloads Sub SetStatusMessage(ByVal msg As String) Implements Framework.IFormSplash.SetStatusMessage
+    Public Overloads Sub SetStatusMessage(ByVal msg As String)
         LabelStatus.Text = msg
         Update()
     End Sub
 
-    Public Sub cmdClose() Implements Framework.IFormSplash.cmdClose
+    Public Sub cmdClose()
         Me.Visible = False
         Me.Close()
         Me.Finalize()

@@ -73,7 +73,7 @@ Public Class JournalUtils
 
            ' The folder of the running executable with a trailing backslash, e.g.
            ' "...\bin\prog.exe" gives "...\bin\".
-           Dim runningpath As String = Application.ExecutablePath.Substring(0, Application.ExecutablePath.LastIndexOf("\")) & "\"
+           Dim runningpath As String = System.IO.Path.GetDirectoryName(Application.ExecutablePath) & System.IO.Path.DirectorySeparatorChar
 
 
            Dim fileNames As ArrayList = Main.LORVAFENTools.DirSearch(runningpath, "*.dll")

@@ -74,6 +74,13 @@ Public Module Main
     End Sub
 
     ''' <summary>
+    ''' The program's start: a normal start without auto-login.
+    ''' </summary>
+    Public Sub Main(vCmdLineParam() As String)
+        Main(vCmdLineParam, False, "", "")
+    End Sub
+
+    ''' <summary>
     ''' Logging is configured first so that every later startup step is logged.
     ''' </summary>
     Public Sub Main(vCmdLineParam() As String, autoLogin As Boolean, autoLoginUsername As String, autoLoginPassword As String)
@@ -147,7 +154,7 @@ Public Module Main
 
         Framework.Statics.FormPatientFactory = New FormPatientFactory()
 
-        LORVAFENPatientPluginManager.LoadPlugins(Application.StartupPath + "\PatientPlugins\")
+        LORVAFENPatientPluginManager.LoadPlugins(System.IO.Path.Combine(Application.StartupPath, "PatientPlugins") + System.IO.Path.DirectorySeparatorChar)
 
 
         LORVAFENFormSplash.SetStatusProgress(10, LORVAFENResourcePool.GetString("STS_LOGIN"))
@@ -267,7 +274,7 @@ Public Module Main
         PrireRel.Configuration.Statics.TMCJournalConfig = LORVAFENConfiguration
         PrireRel.Configuration.Statics.TMCPrinterConfig = LORVAFENConfiguration
         PrireRel.Configuration.Statics.TMCServerConfig = LORVAFENConfiguration
-        PrireRel.Configuration.Statics.SolteqCareApiConfig = LORVAFENConfiguration
+        PrireRel.Configuration.Statics.RenmenoCareApiConfig = LORVAFENConfiguration
     End Sub
 
     Private Sub EnableBusyIndicators()

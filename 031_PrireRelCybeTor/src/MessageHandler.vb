@@ -15,7 +15,7 @@ Public Class MessageHandler
 
     Private _Name As String = "TMTUIMessageHandler"
 
-    Public ReadOnly Property ClassName As String Implements PrireRel.CybeTor.Framework.IMessageHandler.ClassName
+    Public ReadOnly Property ClassName As String
         Get
             Return _Name
         End Get
@@ -46,7 +46,7 @@ Public Class MessageHandler
     Private Shared Function TweakedLoadIcon(ByVal hInstance As Integer, ByVal lpIconName As Integer) As IntPtr
     End Function
 
-    Public Function LoadClinicEvents(ClinicId As String, ClinicName As String) As Boolean Implements Framework.IMessageHandler.LoadClinicEvents
+    Public Function LoadClinicEvents(ClinicId As String, ClinicName As String) As Boolean
         ' LoadClinicEvents
         Dim Title As String = Statics.LORVAFENConfiguration.FormText & Statics.LORVAFENResourcePool.GetString("WTL_LOAD_CLINIC_EVENTS")
         ' Placeholder {0} receives two blank lines followed by the clinic, e.g. "North (12)" for
@@ -57,7 +57,7 @@ Public Class MessageHandler
                                MessageBoxIcon.Information).Equals(DialogResult.Yes)
     End Function
 
-    Public Function SearchWithoutCriteria() As Boolean Implements Framework.IMessageHandler.SearchWithoutCriteria
+    Public Function SearchWithoutCriteria() As Boolean
         Dim Title As String = Statics.LORVAFENConfiguration.FormText & Statics.LORVAFENResourcePool.GetString("WTL_NO_PATIENT_SEARCH_CRITERIA")
         ' Both placeholders receive a blank line, so the resource text must use {0} and {1}.
         Return MessageBox.Show(String.Format(Statics.LORVAFENResourcePool.GetString("MSG_NO_PATIENT_SEARCH_CRITERIA"), vbCrLf & vbCrLf, vbCrLf & vbCrLf),
@@ -69,7 +69,7 @@ Public Class MessageHandler
     ''' <summary>
     ''' Returns the DialogResult as an integer: Yes is 6, No is 7 and Cancel is 2.
     ''' </summary>
-    Public Function ShouldSaveChanges() As Integer Implements Framework.IMessageHandler.ShouldSaveChanges
+    Public Function ShouldSaveChanges() As Integer
         Dim Title As String = Statics.LORVAFENConfiguration.FormText & Statics.LORVAFENResourcePool.GetString("WTL_SAVE_CHANGES")
         Return CInt(MessageBox.Show(String.Format(Statics.LORVAFENResourcePool.GetString("MSG_SAVE_CHANGES"), vbCrLf & vbCrLf),
                                       Title,
@@ -77,7 +77,7 @@ Public Class MessageHandler
                                       MessageBoxIcon.Warning))
     End Function
 
-    Public Function ShouldSaveEventChanges() As Integer Implements Framework.IMessageHandler.ShouldSaveEventChanges
+    Public Function ShouldSaveEventChanges() As Integer
         Dim Title As String = Statics.LORVAFENConfiguration.FormText & Statics.LORVAFENResourcePool.GetString("WTL_PATIENTEVENTS_NOT_SAVED")
         Return CInt(MessageBox.Show(String.Format(Statics.LORVAFENResourcePool.GetString("MSG_PATIENTEVENTS_NOT_SAVED"), vbCrLf & vbCrLf),
                                       Title,
@@ -85,7 +85,7 @@ Public Class MessageHandler
                                       MessageBoxIcon.Warning))
     End Function
 
-    Public Function ShouldQuitApp() As Boolean Implements Framework.IMessageHandler.ShouldQuitApp
+    Public Function ShouldQuitApp() As Boolean
         ' Stop the app or not ?
         Dim Title As String = Statics.LORVAFENConfiguration.FormText & Statics.LORVAFENResourcePool.GetString("WTL_QUIT_APP")
         Dim Result As DialogResult = MessageBox.Show(String.Format(Statics.LORVAFENResourcePool.GetString("MSG_QUIT_APP"), vbCrLf & vbCrLf),
@@ -105,7 +105,7 @@ Public Class MessageHandler
         MessageBox.Show(sErr, sHeader, MessageBoxButtons.OK, ErrorType)
     End Sub
 
-    Public Sub ShowMessageAndError(sMsg As String, Ex As Exception, Icon As Integer) Implements Framework.IMessageHandler.ShowMessageAndError
+    Public Sub ShowMessageAndError(sMsg As String, Ex As Exception, Icon As Integer)
 
         ' Create a new instance
         Dim Err As New FormError

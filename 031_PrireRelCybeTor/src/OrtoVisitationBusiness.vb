@@ -116,13 +116,13 @@ Public MustInherit Class GenericOneItemBusinessManager
         ' Now is read separately on each line, so the decided and documented times can differ by a
         ' few ticks.
         newJEO.DiagnosisStatusDecided = Now
-        newJEO.DiagnosisStatusDocumentedBy = Statics.TMCUser.UserId
+        newJEO.DiagnosisStatusDocumentedBy = PrireRel.Framework.Statics.TMCUser.UserId
         newJEO.DiagnosisStatusDocumented = Now
 
         newJEO.InterventionStatusClassId = JournalSchemaCourseObject.courseStatusToKlassId(Status)
         newJEO.InterventionStatusDecidedBy = DeciderId
         newJEO.InterventionStatusDecided = Now
-        newJEO.InterventionStatusDocumentedBy = Statics.TMCUser.UserId
+        newJEO.InterventionStatusDocumentedBy = PrireRel.Framework.Statics.TMCUser.UserId
         newJEO.InterventionStatusDocumented = Now
         newJEO.InterventionLocation = 313
         newJEO.InterventionClassId = getInterventionCode()

@@ -498,7 +498,7 @@ Public Class PatientPrintDataGenerator
         Dim curUser As Xml.XmlNode
         curUser = doc.CreateElement("currentUser")
         ' Exactly one currentUser element is written per document, after all lookup rows.
-        AddPrintElement(doc, curUser, "currentUser", Statics.CurrentUser.Name)
+        AddPrintElement(doc, curUser, "currentUser", PrireRel.Framework.Statics.CurrentUser.Name)
         doc.DocumentElement.AppendChild(curUser)
         Return doc
     End Function

@@ -16,7 +16,7 @@ Public Class ResourcePool
 
         ' Loading throws if the file is missing or not well-formed XML, so the pool cannot be
         ' constructed.
-        XD.Load(Statics.LORVAFENConfiguration.ConfigFolder & "\LORVAFENStrings.xml")
+        XD.Load(System.IO.Path.Combine(Statics.LORVAFENConfiguration.ConfigFolder, "LORVAFENStrings.xml"))
 
         HT = New Hashtable
         ' If the root is not LORVAFENStrings, the pool stays empty and every lookup returns an empty

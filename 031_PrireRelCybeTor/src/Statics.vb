@@ -6,4 +6,10 @@ Public Module Statics
     Public LORVAFENResourcePool As ResourcePool
     Public LORVAFENClinics As FormFindClinics
     Public LORVAFENMessageHandler As New MessageHandler
+
+    Public Enum JournalDefaultAction As Byte
+        SpørgBruger = 1
+        TilføjAltid = 2
+        TilføjAldrig = 3
+    End Enum
 End Module

@@ -5,18 +5,19 @@ using System.Drawing;
 using System.Windows.Forms;
 
 using PrireRel.Framework;
+using PropertySort = PrireRel.Framework.PropertySort;
 
 namespace PrireRel.Controls
 {
 	public class GenericListSelector : System.Windows.Forms.UserControl
 	{
 		private System.Windows.Forms.ListBox listBoxSource;
-		private Button buttonMoveToSource;
-		private Button buttonMoveToDestination;
-		private Label labelSource;
-		private Panel panelSource;
-		private Panel panelDestination;
-		private Label labelDestination;
+		private System.Windows.Forms.Button buttonMoveToSource;
+		private System.Windows.Forms.Button buttonMoveToDestination;
+		private System.Windows.Forms.Label labelSource;
+		private System.Windows.Forms.Panel panelSource;
+		private System.Windows.Forms.Panel panelDestination;
+		private System.Windows.Forms.Label labelDestination;
 		private System.Windows.Forms.ListBox listBoxDestination;
 		private System.Collections.ArrayList _sourceList;
 		private System.Collections.ArrayList _destinationList;

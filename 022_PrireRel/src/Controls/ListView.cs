@@ -187,6 +187,13 @@ namespace PrireRel.Controls
                 }
                 return list;
             }
+            set
+            {
+                foreach (ListViewItem item in Items)
+                {
+                    item.Selected = value != null && value.Contains(item.Tag);
+                }
+            }
         }
 
         /// <summary>
@@ -199,6 +206,10 @@ namespace PrireRel.Controls
             {
                 ArrayList selected = SelectedDataObjects;
                 return selected.Count > 0 ? (DataObject)selected[0] : null;
+            }
+            set
+            {
+                SelectedDataObjects = value == null ? null : new ArrayList { value };
             }
         }
 

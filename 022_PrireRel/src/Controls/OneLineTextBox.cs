@@ -11,8 +11,8 @@ namespace PrireRel.Controls
     /// </summary>
     public class OneLineTextBox : UserControl
     {
-        private TextBox textBoxOneLine;
-        private Button buttonShowAllText;
+        private System.Windows.Forms.TextBox textBoxOneLine;
+        private System.Windows.Forms.Button buttonShowAllText;
         private struct POINTAPI
         {
             public int x;
@@ -132,7 +132,7 @@ namespace PrireRel.Controls
         /// </summary>
         private void textBoxOneLine_TextChanged(object sender, EventArgs e)
         {
-            TextBox textBox = (TextBox)sender;
+            System.Windows.Forms.TextBox textBox = (System.Windows.Forms.TextBox)sender;
             // Text with no line break, or empty text, has at most one line and shows no scrollbar.
             if (textBox.Lines.Length > 1)
                 textBox.ScrollBars = ScrollBars.Vertical;

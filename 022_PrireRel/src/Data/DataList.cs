@@ -24,7 +24,29 @@ namespace PrireRel.Data
         {
             manager = Manager;
             this.Filters = Filters;
-            manager.CacheDataChanged += manager_CacheDataChanged;
+            Follow(Manager, new WeakReference<DataList>(this));
+        }
+
+        /// <summary>
+        /// Lists are made on every lookup, so the manager holds them only weakly; a collected
+        /// list unsubscribes at the next cache change.
+        /// </summary>
+        private static void Follow(DataManager Manager, WeakReference<DataList> List)
+        {
+            EventHandler<CacheDataChangedEventArgs> handler = null;
+            handler = (sender, e) =>
+            {
+                DataList list;
+                if (List.TryGetTarget(out list))
+                {
+                    list.manager_CacheDataChanged(sender, e);
+                }
+                else
+                {
+                    Manager.CacheDataChanged -= handler;
+                }
+            };
+            Manager.CacheDataChanged += handler;
         }
 
         public DataFilterList Filters { get; set; }

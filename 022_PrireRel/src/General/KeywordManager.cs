@@ -173,6 +173,11 @@ namespace PrireRel.General
 			get { return IsPositive(KEYWORD_GLOBAL_SETTINGS, "CheckPatientHasBookingInFuture"); }
 		}
 
+		public bool ShowNonStandardOrtoStatus
+		{
+			get { return IsPositive(KEYWORD_GLOBAL_SETTINGS, "ShowNonStandardOrtoStatus"); }
+		}
+
 		#endregion
 
 		#region Populate

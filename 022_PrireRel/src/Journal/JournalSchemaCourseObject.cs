@@ -138,7 +138,7 @@ namespace PrireRel.Journal
                 JournalEntryObject changer = new JournalEntryObject();
                 changer.DiagnosisGepjId = _JEO.DiagnosisGepjId;
                 changer.DiagnosisStatusDecidedBy = DeciderID;
-                changer.DiagnosisStatusDocumentedBy = Statics.TMCUser.UserId;
+                changer.DiagnosisStatusDocumentedBy = Framework.Statics.TMCUser.UserId;
                 changer.DiagnosisStatusClassId = diagnosenodeStatus;
                 changer.PatientId = _JEO.PatientId;
                 Statics.TMCJournalEntryManager.SetStatus(changer);

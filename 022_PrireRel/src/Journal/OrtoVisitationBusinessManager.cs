@@ -4,6 +4,7 @@ using System.Collections.Generic;
 using System.Data;
 using System.Windows.Forms;
 using PrireRel.Data;
+using DataObject = PrireRel.Data.DataObject;
 using PrireRel.Data.Filters;
 using PrireRel.Framework;
 using static PrireRel.Framework.Statics;
@@ -115,14 +116,14 @@ namespace PrireRel.Journal
             JEM.DiagnosisStatusClassId = "TMTABA01";
             JEM.DiagnosisStatusDecidedBy = DeciderId;
             JEM.DiagnosisStatusDecided = DateTime.Now;
-            JEM.DiagnosisStatusDocumentedBy = Statics.TMCUser.UserId;
+            JEM.DiagnosisStatusDocumentedBy = Framework.Statics.TMCUser.UserId;
             JEM.DiagnosisStatusDocumented = DateTime.Now;
 
             // Status for intervensionsnode
             JEM.InterventionStatusClassId = JournalSchemaCourseObject.courseStatusToKlassId(Status);
             JEM.InterventionStatusDecidedBy = DeciderId;
             JEM.InterventionStatusDecided = DateTime.Now;
-            JEM.InterventionStatusDocumentedBy = Statics.TMCUser.UserId;
+            JEM.InterventionStatusDocumentedBy = Framework.Statics.TMCUser.UserId;
             JEM.InterventionStatusDocumented = DateTime.Now;
 
             // Intervensionsnode (FK)

@@ -2,7 +2,6 @@ using System;
 using System.Drawing;
 using PrireRel.Configuration;
 using PrireRel.Framework;
-using PrireRel.Utility;
 
 namespace PrireRel.CybeTor.Config
 {

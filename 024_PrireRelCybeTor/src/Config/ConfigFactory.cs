@@ -6,7 +6,6 @@ using System.IO;
 using System.Windows.Forms;
 using System.Xml.Serialization;
 using PrireRel.Framework;
-using PrireRel.Utility;
 
 namespace PrireRel.CybeTor.Config
 {

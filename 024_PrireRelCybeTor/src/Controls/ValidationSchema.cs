@@ -7,19 +7,6 @@ using PrireRel.Data.Filters ;
 
 namespace PrireRel.CybeTor.Controls
 {
-	public enum ValidationMethod 
-	{
-		CPR,
-        PartialCPR,
-		Email,
-		Blank,
-		Integer,
-        ZIPCode,
-        Phone,
-        ToothLocation,
-		Undefined,
-	}
-
 	/// <summary>
 	/// Validation rules attached to one control; the flags are combined, and IsValid reports the
 	/// last failing check's message.

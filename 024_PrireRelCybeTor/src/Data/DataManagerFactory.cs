@@ -1,8 +1,6 @@
-using PrireRel.CybeTor.Misc.DL;
 using PrireRel.CybeTor.Patient.DL;
 using PrireRel.CybeTor.Dentist.DL;
 using PrireRel.CybeTor.Booking.DL;
-using PrireRel.CybeTor.General.DL;
 using PrireRel.CybeTor.Clinic.DL;
 using PrireRel.CybeTor.MedCom.DL;
 using PrireRel.CybeTor.Journal.BM;
@@ -10,13 +8,13 @@ using PrireRel.CybeTor.Journal.BM.Backend;
 using PrireRel.CybeTor.Drug.DL;
 using PrireRel.CybeTor.Invoice.DL;
 using PrireRel.CybeTor.FamilyMember.DL;
-using PrireRel.CybeTor.NemSMS.DL;
 using PrireRel.General;
 using PrireRel.NemSMS.DL;
 using PrireRel.Data.Drug;
 using PrireRel.Journal;
 using PrireRel.EntityRelation.DL;
 using PrireRel.Data;
+using PrireRel.Calendar;
 
 namespace PrireRel.CybeTor.Data
 {

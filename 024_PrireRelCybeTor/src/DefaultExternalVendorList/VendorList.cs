@@ -1,7 +1,5 @@
 using System.Windows.Forms;
 using System.Collections;
-using PrireRel.CybeTor.Observation;
-using PrireRel.CybeTor.DL;
 using PrireRel.CybeTor.Framework;
 using PrireRel.Framework;
 using PrireRel.Controls.Interfaces;

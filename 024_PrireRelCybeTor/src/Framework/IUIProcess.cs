@@ -5,7 +5,6 @@ using System.Drawing;
 using log4net;
 
 using PrireRel.Framework;
-using PrireRel.CybeTor.Framework.BusinessObjects;
 
 namespace PrireRel.CybeTor.Framework
 {

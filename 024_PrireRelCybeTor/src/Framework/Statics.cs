@@ -3,16 +3,11 @@ using log4net;
 using System.Drawing;
 using System.Reflection;
 using System.Windows.Forms;
-using PrireRel.Read.BB;
 using PrireRel.CybeTor.Patient.BM;
-using PrireRel.Representations;
-using PrireRel.CybeTor.Patient.Clipboard;
-using PrireRel.Configuration.Statics;
-using PrireRel.CybeTor.Framework.StatusBar;
+using static PrireRel.Configuration.Statics;
 using PrireRel.CybeTor.Patient.DL;
 using System.Collections;
 using PrireRel.CybeTor.Patient;
-using PrireRel.Resources;
 using System.Collections.Generic;
 using PrireRel.General;
 

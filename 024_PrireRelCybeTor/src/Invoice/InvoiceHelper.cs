@@ -7,7 +7,6 @@ using PrireRel.CybeTor.Data;
 using PrireRel.Data.Filters;
 using PrireRel.Data;
 using System.Data.SqlTypes;
-using PrireRel.CybeTor.Log.CustomLogging;
 
 namespace PrireRel.CybeTor.Invoice
 {

@@ -9,7 +9,7 @@ using System.Text;
 using System.Windows.Forms;
 using log4net;
 using PrireRel.Configuration;
-using PrireRel.Configuration.Statics;
+using static PrireRel.Configuration.Statics;
 using PrireRel.Data;
 using PrireRel.Data.Filters;
 using PrireRel.Framework;
@@ -22,8 +22,8 @@ using PrireRel.CybeTor.Dentist.DL;
 using PrireRel.CybeTor.Framework;
 using PrireRel.CybeTor.Journal.BM;
 using PrireRel.CybeTor.Journal.BM.Model;
-using PrireRel.CybeTor.NemSMS.BM;
 using PrireRel.CybeTor.Patient.DL;
+using DentistObject = PrireRel.General.DentistObject;
 
 namespace PrireRel.CybeTor.Journal
 {

@@ -1,7 +1,7 @@
 using System;
 using System.Data;
 using PrireRel.Interfaces;
-using PrireRel.Framework.Statics;
+using static PrireRel.Framework.Statics;
 using PrireRel.CybeTor.Data;
 using PrireRel.CybeTor.Journal.BM;
 using PrireRel.CybeTor.Journal.BM.Model;

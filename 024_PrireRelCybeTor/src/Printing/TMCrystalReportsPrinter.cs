@@ -592,7 +592,7 @@ namespace PrireRel.CybeTor.Printing
 			JournalItemFilterAND filterItems = new JournalItemFilterAND();
 			// This filter instance sits inside filterItems. Setting DeptJournal changes which
 			// items the next dataset contains, so the dataset must be built after each assignment.
-			FilterJournalItemsByDeptJournal journalFilter = new FilterJournalItemsByDeptJournal(null);
+			FilterJournalItemsByDeptJournal journalFilter = new FilterJournalItemsByDeptJournal((DiagnoseItem)null);
 			alreadyAddedDeptJournals.Add(journalFilter.DeptJournal);
 
 

@@ -1,5 +1,4 @@
 using PrireRel.Data.Filters;
-using PrireRel.MessageBus.Messages;
 using PrireRel.CybeTor.Framework;
 
 namespace PrireRel.CybeTor.Booking.UI
@@ -9,13 +8,11 @@ namespace PrireRel.CybeTor.Booking.UI
     using System.Reflection;
     using log4net;
     using PrireRel.Calendar.Interfaces;
-    using PrireRel.Clinic.BL;
-    using PrireRel.Collections.Generic;
-    using PrireRel.Configuration.Statics;
+    using static PrireRel.Configuration.Statics;
     using PrireRel.Controls;
     using PrireRel.Data;
     using PrireRel.Data.Filters;
-    using PrireRel.Framework.Statics;
+    using static PrireRel.Framework.Statics;
     using PrireRel.General;
     using PrireRel.General.Dentist;
     using PrireRel.CybeTor.Controls;

@@ -7,7 +7,6 @@ namespace PrireRel.CybeTor.Booking.UI
   using System.Windows.Forms;
   using PrireRel.General;
   using PrireRel.Data;
-  using PrireRel.CybeTor.Booking.BM;
   using PrireRel.CybeTor.Booking.DL;
   using PrireRel.CybeTor.Clinic.DL;
   using PrireRel.CybeTor.Data;
@@ -20,8 +19,11 @@ namespace PrireRel.CybeTor.Booking.UI
   using PrireRel.CybeTor.Controls;
   using SolteqCare.Api.Client.Api;
   using SolteqCare.Api.Client.Model;
-  using PrireRel.Configuration.Statics;
+  using static PrireRel.Configuration.Statics;
   using PrireRel.CybeTor.Journal;
+  using BookingObject = PrireRel.CybeTor.Booking.DL.BookingObject;
+  using ClinicObject = PrireRel.CybeTor.Clinic.DL.ClinicObject;
+  using DentistObject = PrireRel.CybeTor.Dentist.DL.DentistObject;
   using SiblingBooking = PrireRel.CybeTor.Booking.DL.SiblingBooking;
 
   public class ManageBookingUIP : BlankContextUIPBase

@@ -7,7 +7,7 @@ using System.Windows.Forms;
 using log4net;
 using PrireRel.Controls;
 using PrireRel.Data;
-using PrireRel.Framework.Statics;
+using static PrireRel.Framework.Statics;
 using PrireRel.CybeTor.Booking.DL;
 using PrireRel.CybeTor.Data;
 using PrireRel.CybeTor.Framework;

@@ -15,7 +15,7 @@ namespace PrireRel.CybeTor.Booking.UI
     {
         internal PrireRel.Controls.ListView listView1;
         internal PrireRel.Controls.Button ButtonOk;
-        private Panel panel1;
+        private System.Windows.Forms.Panel panel1;
         private ColumnHeader columnHeaderDate;
         private ColumnHeader columnHeaderWarnings;
         /// <summary>

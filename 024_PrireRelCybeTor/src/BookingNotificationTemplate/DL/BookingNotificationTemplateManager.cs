@@ -1,5 +1,5 @@
 using System.ComponentModel;
-using PrireRel.Configuration.Statics;
+using static PrireRel.Configuration.Statics;
 using PrireRel.Data;
 using PrireRel.Data.XMLCommands;
 

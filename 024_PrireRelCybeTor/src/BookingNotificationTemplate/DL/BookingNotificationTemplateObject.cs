@@ -1,7 +1,6 @@
 using System;
 using System.ComponentModel;
 using PrireRel.Data;
-using PrireRel.Data.XMLGenerationService;
 
 namespace PrireRel.CybeTor.BookingNotificationTemplate.DL
 {

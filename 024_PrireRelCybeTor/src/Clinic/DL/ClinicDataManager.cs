@@ -1,7 +1,6 @@
 using PrireRel.Data;
 using PrireRel.General;
 using PrireRel.CybeTor.Data;
-using PrireRel.CybeTor.Log;
 
 namespace PrireRel.CybeTor.Clinic.DL
 {

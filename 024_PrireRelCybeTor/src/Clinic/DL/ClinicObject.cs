@@ -1,7 +1,6 @@
 using System.Collections;
 using PrireRel.Data;
 using PrireRel.CybeTor.Framework;
-using PrireRel.CybeTor.Log;
 
 namespace PrireRel.CybeTor.Clinic.DL
 {

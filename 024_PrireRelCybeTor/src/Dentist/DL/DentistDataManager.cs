@@ -1,5 +1,5 @@
 using System;
-using PrireRel.Data.Statics;
+using static PrireRel.Data.Statics;
 using System.Xml;
 using PrireRel.General;
 using log4net;

@@ -5,11 +5,8 @@ using System.ComponentModel;
 using System.Windows.Forms;
 
 using PrireRel.Controls;
-using PrireRel.Controls.Framework;
-using PrireRel.DAO;
 using PrireRel.Data;
 using PrireRel.CybeTor.Data;
-using PrireRel.CybeTor.Dentist.BM;
 using PrireRel.CybeTor.Framework;
 
 namespace PrireRel.CybeTor.Dentist.UI

@@ -1,8 +1,7 @@
 using PrireRel.Data;
 using PrireRel.Data.Filters;
-using PrireRel.DocumentStore;
 using PrireRel.Framework;
-using PrireRel.Framework.Statics;
+using static PrireRel.Framework.Statics;
 using PrireRel.General;
 using PrireRel.General.DocumentStore;
 using PrireRel.Interfaces;

@@ -9,8 +9,6 @@ using PrireRel.General;
 using PrireRel.General.DocumentStore;
 using PrireRel.CybeTor.Data;
 
-using PrireRel.Communication.Text;
-using PrireRel.Communication.Nem;
 
 //NCPILLS-205: M110 DKAL message content/details/properties extensions (ListViewFormat).
 namespace PrireRel.CybeTor.DocumentStore.UI

@@ -13,7 +13,6 @@ using log4net;
 
 using PrireRel.Data;
 using PrireRel.Data.Filters;
-using PrireRel.DocumentStore;
 using PrireRel.Framework;
 using PrireRel.General;
 using PrireRel.General.DocumentStore;
@@ -21,7 +20,6 @@ using PrireRel.Interfaces;
 using PrireRel.NemSMS.DL;
 using PrireRel.CybeTor.Data;
 using PrireRel.CybeTor.Framework;
-using PrireRel.CybeTor.Framework.UIpackages;
 using Statics = PrireRel.Framework.Statics;
 
 namespace PrireRel.CybeTor.DocumentStore.UI

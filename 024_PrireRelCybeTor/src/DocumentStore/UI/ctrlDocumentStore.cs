@@ -12,9 +12,6 @@ using PrireRel.Framework;
 using PrireRel.CybeTor.Framework;
 
 using PrireRel.CybeTor.Data;
-using PrireRelIface;
-using PrireRel.Communication.Nem;
-using PrireRel.Communication.Text;
 
 //NCPILLS-205, 207: DKAL Messages (reply etc.)
 namespace PrireRel.CybeTor.DocumentStore.UI

@@ -1,11 +1,10 @@
 using PrireRel.Data;
-using PrireRel.Data.Q3Interface.QueryObjects;
 using PrireRel.Data.ServerInterface;
 using PrireRel.Data.XMLCommands;
 
 namespace PrireRel.CybeTor.Drug.DL
 {
-  using PrireRel.Data.Statics;
+  using static PrireRel.Data.Statics;
   /// <summary>
   /// Maps ordination records to the server commands named below; each operation sends its matching
   /// command name.

@@ -1,5 +1,4 @@
 using PrireRel.Data;
-using PrireRel.Data.Q3Interface.QueryObjects;
 using PrireRel.Data.XMLCommands;
 using PrireRel.Data.ServerInterface;
 

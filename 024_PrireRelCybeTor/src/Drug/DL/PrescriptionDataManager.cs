@@ -1,13 +1,12 @@
 using System.Collections;
 using PrireRel.Data;
-using PrireRel.Data.Q3Interface.QueryObjects;
 using PrireRel.Data.XMLCommands;
 using PrireRel.Data.ServerInterface;
 using System.Xml;
 
 namespace PrireRel.CybeTor.Drug.DL
 {
-  using PrireRel.Data.Statics;
+  using static PrireRel.Data.Statics;
   /// <summary>
   /// Besides the standard commands, this manager keeps the link between prescriptions and
   /// ordinations through its own server commands.

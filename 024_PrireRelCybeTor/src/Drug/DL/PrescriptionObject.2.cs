@@ -8,7 +8,7 @@ namespace PrireRel.CybeTor.Drug.DL
     /// Prescription record stored as a keyed item bag in the base class; each property reads and
     /// writes one entry under its ITEM_ constant.
     /// </summary>
-    public class PrescriptionObject : DataObject
+    public partial class PrescriptionObject : DataObject
     {
         #region Members
         /// <summary>

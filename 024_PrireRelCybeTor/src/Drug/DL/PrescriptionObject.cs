@@ -1,71 +1,24 @@
 using System;
 using System.Collections;
 using PrireRel.Data;
-using PrireRel.Data.Statics;
+using static PrireRel.Data.Statics;
 
 namespace PrireRel.CybeTor.Drug.DL
 {
   /// <summary>
-  /// Prescription record stored in the Items hashtable; Signed, PrescriptionDate, PharmacyId and
-  /// DoctorId are non-nullable and throw on read if never set.
+  /// Prescription record stored in the Items hashtable; Signed, PrescriptionDate and DoctorId
+  /// are non-nullable and throw on read if never set.
   /// </summary>
-  public class PrescriptionObject : DataObject
+  public partial class PrescriptionObject : DataObject
   {
-    public const string XMLTAG_ENTITY = "prescription";
-    public const string ITEM_ID = "prescriptionId";
-    public const string ITEM_PATIENT_ID = "patientId";
     public const string ITEM_PRESCRIPTION_NO = "prescriptionNo";
     public const string ITEM_DOCTOR = "doctor";
     public const string ITEM_DOCTOR_ID = "doctorId";
     public const string ITEM_SIGNED = "signed";
     public const string ITEM_SENT = "sent";
     public const string ITEM_PRESCRIPTION_DATE = "prescriptionDate";
-    public const string ITEM_PHARMACY_ID = "pharmacyId";
-    public const string ITEM_PRINTED = "printed";
     public const string ITEM_REMOVED = "removed";
     public const string ITEM_REMOVED_BY = "removedBy";
-
-    /// <summary>
-    /// The getter throws if no id is set. The setter stores a string under the id item, which the
-    /// int Id getter cannot then cast.
-    /// </summary>
-    public override string UniqueKey
-    {
-      get
-      {
-        return ((Hashtable)Items)[ITEM_ID].ToString();
-      }
-      set
-      {
-        ((Hashtable)Items)[ITEM_ID] = value;
-      }
-    }
-
-    [DatabaseField(ITEM_ID)]
-    public int Id
-    {
-      get
-      {
-        return (int)((Hashtable)Items)[ITEM_ID];
-      }
-      set
-      {
-        ((Hashtable)Items)[ITEM_ID] = value;
-      }
-    }
-
-    [DatabaseField(ITEM_PATIENT_ID)]
-    public int PatientId
-    {
-      get
-      {
-        return (int)((Hashtable)Items)[ITEM_PATIENT_ID];
-      }
-      set
-      {
-        ((Hashtable)Items)[ITEM_PATIENT_ID] = value;
-      }
-    }
 
     [DatabaseField(ITEM_PRESCRIPTION_NO)]
     public string PrescriptionNo
@@ -145,32 +98,6 @@ namespace PrireRel.CybeTor.Drug.DL
       }
     }
 
-    [DatabaseField(ITEM_PHARMACY_ID)]
-    public int PharmacyId
-    {
-      get
-      {
-        return (int)((Hashtable)Items)[ITEM_PHARMACY_ID];
-      }
-      set
-      {
-        ((Hashtable)Items)[ITEM_PHARMACY_ID] = value;
-      }
-    }
-
-    [DatabaseField(ITEM_PRINTED)]
-    public DateTime? Printed
-    {
-      get
-      {
-        return (DateTime?)((Hashtable)Items)[ITEM_PRINTED];
-      }
-      set
-      {
-        ((Hashtable)Items)[ITEM_PRINTED] = value;
-      }
-    }
-
     /// <summary>
     /// Removed and RemovedBy are nullable; null means the prescription has not been removed.
     /// </summary>
@@ -200,14 +127,5 @@ namespace PrireRel.CybeTor.Drug.DL
       }
     }
 
-    public override string EntityTag()
-    {
-      return XMLTAG_ENTITY;
-    }
-
-    public override string[] KeyTags
-    {
-      get { return new string[] { ITEM_ID }; }
-    }
   }
 }

@@ -2,7 +2,7 @@ using PrireRel.Data;
 using PrireRel.Data.XMLCommands;
 using PrireRel.Data.Interfaces;
 using PrireRel.Data.ServerInterface;
-using PrireRel.Data.Statics;
+using static PrireRel.Data.Statics;
 
 namespace PrireRel.CybeTor.FamilyMember.DL
 {

@@ -5,7 +5,7 @@ using PrireRel.Data.XMLCommands;
 using System.Xml;
 using PrireRel.Data.Interfaces;
 using PrireRel.Data.ServerInterface;
-using PrireRel.Data.Statics;
+using static PrireRel.Data.Statics;
 
 namespace PrireRel.CybeTor.FamilyMember.DL
 {

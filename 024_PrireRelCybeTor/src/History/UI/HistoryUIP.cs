@@ -1,6 +1,5 @@
 using System;
 using System.Windows.Forms;
-using PrireRel.CybeTor.DL;
 using PrireRel.Interfaces;
 using PrireRel.CybeTor.Framework;
 using PrireRel.Framework;

@@ -3,7 +3,7 @@ using System.Collections;
 using System.Collections.Generic;
 using log4net;
 using PrireRel.Data;
-using PrireRel.Configuration.Statics;
+using static PrireRel.Configuration.Statics;
 
 namespace PrireRel.CybeTor.Invoice.DL
 {

@@ -1,10 +1,7 @@
 using System.Collections;
 
-using PrireRel.CybeTor.Journal.Common;
 using PrireRel.CybeTor.Journal.DL;
 using PrireRel.Interfaces;
-using PrireRel.Common;
-using PrireRel.DL;
 
 
 namespace PrireRel.CybeTor.Journal.BM

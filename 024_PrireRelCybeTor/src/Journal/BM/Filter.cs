@@ -4,24 +4,6 @@ using System.Collections.Generic;
 
 namespace PrireRel.CybeTor.Journal.BM
 {
-	/// <summary>
-	/// Filter over journal items that can hold child filters and raise Update when its result may
-	/// change.
-	/// </summary>
-	public interface IJournalItemFilter
-	{
-		string Name { get; set; }
-		bool IsIncluded(PrireRel.CybeTor.Journal.BM.Model.JournalBaseItem jbm);
-		int Priority { get; set; }
-		List<IJournalItemFilter> ChildFilters { get;}
-
-		void Invalidate();
-		void SuspendUpdate();
-		void ResumeUpdate();
-
-		event EventHandler Update;
-	}
-
 	public abstract class BaseJournalItemFilter : IJournalItemFilter
 	{
 		private string _strName;
@@ -148,10 +130,13 @@ namespace PrireRel.CybeTor.Journal.BM
 		}
 
 		/// <summary>
-		/// Returns this without removing anything.
+		/// Removes the first child filter with this name.
 		/// </summary>
 		public IJournalItemFilter Remove(string name)
 		{
+			IJournalItemFilter fil = _arrlChildFilters.Find(f => f.Name == name);
+			if (fil != null)
+				Remove(fil);
 			return this;
 		}
 		#endregion

@@ -1,7 +1,6 @@
 using PrireRel.Data;
 using PrireRel.Data.Filters;
 using PrireRel.Data.XMLCommands;
-using PrireRel.DL;
 
 namespace PrireRel.CybeTor.MedCom.DL
 {

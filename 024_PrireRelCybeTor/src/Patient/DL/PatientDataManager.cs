@@ -1,4 +1,4 @@
-using PrireRel.Configuration.Statics;
+using static PrireRel.Configuration.Statics;
 using PrireRel.Data;
 using PrireRel.Data.XMLCommands;
 

@@ -6,8 +6,6 @@ using System.Drawing;
 using System.Windows.Forms;
 using PrireRel.Framework;
 using PrireRel.CybeTor.Framework;
-using PrireRel.CybeTor.Framework.Attributes;
-using PrireRel.CybeTor.Helper.UI;
 using PrireRel.CybeTor.Journal.BM;
 using PrireRel.CybeTor.Journal.BM.Filters;
 using PrireRel.CybeTor.Journal.BM.Filters.JournalKlassFilters;

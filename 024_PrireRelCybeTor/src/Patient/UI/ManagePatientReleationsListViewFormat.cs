@@ -5,15 +5,11 @@ using System.Windows.Forms;
 using PrireRel.Controls;
 using PrireRel.Data;
 using PrireRel.Framework;
-using PrireRel.CybeTor.Data.DataManagerPatientEvent;
 using PrireRel.CybeTor.Data;
-using PrireRel.CybeTor.Framework.Statics;
+using static PrireRel.CybeTor.Framework.Statics;
 using PrireRel.CybeTor.FamilyMember;
 using PrireRel.CybeTor.FamilyMember.DL;
 using PrireRel.CybeTor.Patient.DL;
-using PrireRel.CybeTor.UI.UIElements.ForFamilyMember;
-using PrireRel.CybeTor.UI.UIElements.ForRelations;
-using PrireRel.CybeTor.Filters;
 
 namespace PrireRel.CybeTor.Patient.UI
 {

@@ -4,7 +4,6 @@ using PrireRel.Controls;
 using PrireRel.Framework;
 using PrireRel.General;
 using PrireRel.CybeTor.Data;
-using PrireRel.CybeTor.UI;
 
 namespace PrireRel.CybeTor.Patient.UI
 {

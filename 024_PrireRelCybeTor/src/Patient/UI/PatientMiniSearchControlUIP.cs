@@ -4,9 +4,7 @@ using PrireRel.Data;
 using PrireRel.Data.Filters;
 using PrireRel.Framework;
 using PrireRel.General;
-using PrireRel.CybeTor.Data.DataManagerTandplejeCharts;
 using PrireRel.CybeTor.Framework;
-using PrireRel.CybeTor.UI.UIElements.ForAdministration;
 
 namespace PrireRel.CybeTor.Patient.UI
 {

@@ -1,7 +1,5 @@
 using PrireRel.Data;
-using PrireRel.Data.Cache;
 using PrireRel.Data.Exceptions;
-using PrireRel.Data.Criteria;
 using PrireRel.Data.PropertyAttributes;
 
 namespace PrireRel.CybeTor.Service.DL {

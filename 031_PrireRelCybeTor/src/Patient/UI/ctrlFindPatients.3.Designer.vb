@@ -3,6 +3,28 @@ Partial Public Class ctrlFindPatients
 
     Inherits System.Windows.Forms.UserControl
 
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+    End Sub
+
+    Private components As System.ComponentModel.IContainer
+    Friend WithEvents ColumnCPR As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnFirstName As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnLastName As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ContextMenuSearch As System.Windows.Forms.ContextMenu
+    Friend WithEvents MenuItemShowPatient As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem11 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem12 As System.Windows.Forms.MenuItem
+    Friend WithEvents ErrorProvider As System.Windows.Forms.ErrorProvider
+    Friend WithEvents ToolTip As System.Windows.Forms.ToolTip
+    Friend WithEvents PrintDocument1 As System.Drawing.Printing.PrintDocument
+    Friend WithEvents PanelMain As System.Windows.Forms.Panel
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents PanelButtons As System.Windows.Forms.Panel
+    Friend WithEvents LabelRiskProfile As PrireRel.Controls.Label
+    Friend WithEvents LabelHomeCountyCode As PrireRel.Controls.Label
+
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
     'Do not modify it using the code editor.

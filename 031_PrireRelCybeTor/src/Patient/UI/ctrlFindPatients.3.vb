@@ -13,6 +13,7 @@ Partial Public Class ctrlFindPatients
         Normal
         SelectSingleAndClose
         SelectMultipleAndClose
+        ChooseMultiSearchMode
     End Enum
 
     Enum DoSearch

@@ -24,6 +24,7 @@ Partial Public Class ctrlFindPatients
     Friend WithEvents CLV As PrireRel.Controls.ListView
     Friend WithEvents ButtonOpenPatients As PrireRel.Controls.Button
 
+    Private ReadOnly log As log4net.ILog = log4net.LogManager.GetLogger(System.Reflection.MethodBase.GetCurrentMethod().DeclaringType)
     Private JEDM As PrireRel.Journal.JournalEntryManager
     Private _mode As Modes
     Public Property Mode() As Modes

@@ -25,7 +25,7 @@ namespace PrireRel.CybeTor.Admin.UI.BookingNotificationTemplate
             return Data.DataManagerFactory.BookingNotificationTemplateDataManager;
         }
 
-        protected override Controls.ListViewFormat GetDataViewFormat()
+        protected override PrireRel.Controls.ListViewFormat GetDataViewFormat()
         {
             return new BookingNotificationTemplateAdminViewFormat();
         }

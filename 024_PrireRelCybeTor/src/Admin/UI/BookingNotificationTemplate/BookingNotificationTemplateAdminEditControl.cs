@@ -1,7 +1,6 @@
 #region
 
 using PrireRel.Controls;
-using PrireRel.Controls.ExceptionHandling;
 using PrireRel.Data;
 using PrireRel.Data.Filters;
 using PrireRel.Framework;

@@ -9,7 +9,7 @@ using PrireRel.CybeTor.Data;
 
 namespace PrireRel.CybeTor.Admin.UI.BookingNotificationTemplate
 {
-    public class BookingNotificationTemplateAdminViewFormat : Controls.ListViewFormat
+    public class BookingNotificationTemplateAdminViewFormat : PrireRel.Controls.ListViewFormat
     {
 
         private Keyword kw;
@@ -21,7 +21,7 @@ namespace PrireRel.CybeTor.Admin.UI.BookingNotificationTemplate
         }
 
         #region ListViewFormat Members
-        public override void Populate(Controls.CleverListViewItem CLVI)
+        public override void Populate(PrireRel.Controls.CleverListViewItem CLVI)
         {
             // Tag must hold a BookingNotificationTemplateObject, or this cast throws
             // InvalidCastException.

@@ -38,7 +38,7 @@ namespace PrireRel.CybeTor.Admin.UI.BookingType
 
 		internal PrireRel.Controls.TextBox TextBoxPrinterExplanation;
 
-		internal GUIWatcher GuiWatcher1;
+		internal PrireRel.CybeTor.Controls.GUIWatcher GuiWatcher1;
 
 		internal PrireRel.Controls.CheckBox CheckBoxAllowMultiBook;
 
@@ -60,7 +60,7 @@ namespace PrireRel.CybeTor.Admin.UI.BookingType
 
 		internal PrireRel.Controls.Label Label1;
 
-		internal Button ButtonColor;
+		internal System.Windows.Forms.Button ButtonColor;
 
 		internal PrireRel.Controls.Label Label3;
 
@@ -88,7 +88,7 @@ namespace PrireRel.CybeTor.Admin.UI.BookingType
 
 		internal PrireRel.Controls.TextBox textBoxRequestHealthSchemaDefaultCheckDays;
 
-		private GUIValidator guiValidator1;
+		private PrireRel.Controls.GUIValidator guiValidator1;
 
 		public BookingTypeAdminEditControl()
 			: base()

@@ -1,7 +1,6 @@
 using System;
 
 using PrireRel.CybeTor.Framework;
-using PrireRel.CybeTor.Logic;
 using log4net;
 using System.Reflection;
 

@@ -1,6 +1,5 @@
 using PrireRel.CybeTor.Framework;
 using PrireRel.General;
-using PrireRel.CybeTor.Functions.Calendar;
 using PrireRel.CybeTor.Data;
 using System.Windows.Forms;
 

@@ -1,17 +1,14 @@
 using System;
 using System.Collections;
 
-using PrireRel.Gui;
 using PrireRel.CybeTor.Framework;
-using PrireRel.CybeTor.Logic;
-using PrireRel.Data.Admin;
 using PrireRel.Data.Drug;
 using PrireRel.CybeTor.Data;
 using log4net;
 using System.Reflection;
 using PrireRel.Controls;
 using System.Windows.Forms;
-using PrireRel.CybeTor.Framework.Delegates;
+using static PrireRel.CybeTor.Framework.Delegates;
 
 namespace PrireRel.CybeTor.Admin.UI.LocalDrugCatalog
 {

@@ -4,7 +4,6 @@ using System.Windows.Forms;
 using PrireRel.Data;
 using PrireRel.General;
 using PrireRel.CybeTor.Framework;
-using PrireRel.CybeTor.Log;
 
 namespace PrireRel.CybeTor.Clinic.UI.ClinicSelector
 {

@@ -14,7 +14,7 @@ using PrireRel.CybeTor.DynamicSchema.BM;
 using PrireRel.CybeTor.DynamicSchema.UI.DynamicQs.Backend;
 using PrireRel.CybeTor.DynamicSchema.UI.DynamicQs.Designer;
 using PrireRel.CybeTor.Framework;
-using PrireRel.CybeTor.Framework.Delegates;
+using static PrireRel.CybeTor.Framework.Delegates;
 using PrireRel.CybeTor.Properties;
 
 namespace PrireRel.CybeTor.DynamicSchema.UI.Designer

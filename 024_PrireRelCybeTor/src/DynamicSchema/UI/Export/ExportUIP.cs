@@ -8,12 +8,7 @@ using PrireRel.General;
 using PrireRel.General.SchemaData;
 using PrireRel.CybeTor.Data;
 using PrireRel.CybeTor.DynamicSchema.BM;
-using PrireRel.CybeTor.DynamicSchema.UI.DynamicQs.SchemaDesigner;
-using PrireRel.CybeTor.DynamicSchema.UI.DynamicQs.Tools;
 using PrireRel.CybeTor.Framework;
-using PrireRel.GeneralTools.ListViewHandling;
-using PrireRel.CybeTor.DynamicSchema.UI.General;
-using PrireRel.CybeTor.DynamicSchema.UI.General.ImportExport;
 
 namespace PrireRel.CybeTor.DynamicSchema.UI.Export
 {

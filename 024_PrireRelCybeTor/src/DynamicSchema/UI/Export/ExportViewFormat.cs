@@ -3,7 +3,6 @@ using System.Windows.Forms;
 using PrireRel.CybeTor.Data;
 using PrireRel.Controls;
 using PrireRel.Data;
-using PrireRel.CybeTor.Framework.Components;
 
 using PrireRel.General;
 

@@ -2,19 +2,16 @@ using System;
 using System.Collections;
 using System.Collections.Generic;
 using System.IO;
-using XMLTags;
 using System.Windows.Forms;
 using System.Drawing;
 using PrireRel.Data;
 using PrireRel.CybeTor.DynamicSchema.BM;
-using PrireRel.CybeTor.DynamicSchema.UI.DynamicQs.Tools;
 using PrireRel.CybeTor.Framework;
 using PrireRel.Data.Filters;
 
 using PrireRel.General;
 using System.Xml.Serialization;
 using System.Globalization;
-using PrireRel.CybeTor.Framework.Components;
 using PrireRel.Controls;
 
 namespace PrireRel.CybeTor.DynamicSchema.UI.Import

@@ -4,13 +4,10 @@ using System.Linq;
 using System.Text;
 using Microsoft.Win32;
 using PrireRel.CybeTor.DynamicSchema.BM;
-using PrireRel.CybeTor.DynamicSchema.UI.DynamicQs.Tools;
 using PrireRel.CybeTor.Framework;
 using PrireRel.CybeTor.Journal.BM;
 using PrireRel.CybeTor.Journal.BM.Model;
 using PrireRel.CybeTor.DynamicSchema.UI.DynamicQs.View;
-using PrireRel.CybeTor.Utility;
-using PrireRel.CybeTor.Framework.Components;
 using PrireRel.General;
 using PrireRel.General.SchemaData;
 
@@ -420,7 +417,7 @@ namespace PrireRel.CybeTor.DynamicSchema.UI.Print
 		{
 			HashSet<string> matchingResults = new HashSet<string>();
 			IJournalItemFilter iJIF = new JournalItemFilterAND();
-			iJIF.Add(new FilterJournalItemsByDeptJournal(null));
+			iJIF.Add(new FilterJournalItemsByDeptJournal((DiagnoseItem)null));
 
 			foreach (DiagnoseItem di in cbm.Diagnoses)
 			{

@@ -4,7 +4,7 @@ using System.Collections;
 using System.Drawing;
 using System.Reflection;
 using System.Windows.Forms;
-using PrireRel.Framework.PrintTools;
+using static PrireRel.Framework.PrintTools;
 using PrireRel.CybeTor.DynamicSchema;
 using PrireRel.CybeTor.DynamicSchema.BM;
 using PrireRel.CybeTor.DynamicSchema.UI.DynamicQs.View;

@@ -1,4 +1,3 @@
-using PrireRel.CybeTor.BusinessObjects;
 
 namespace PrireRel.CybeTor.Invoice.UI.Invoice
 {

@@ -5,13 +5,10 @@ using System.Text;
 using System.Windows.Forms;
 
 using PrireRel.Controls;
-using PrireRel.Framework.Logging;
 using PrireRel.CybeTor;
 using PrireRel.CybeTor.Booking;
 using PrireRel.CybeTor.Data;
 using PrireRel.CybeTor.Framework;
-using PrireRel.CybeTor.Framework.LockManagement;
-using PrireRel.CybeTor.Invoice.BM;
 using PrireRel.CybeTor.Invoice.DL;
 using PrireRel.CybeTor.Journal.BM;
 using PrireRel.CybeTor.Patient.BM;
@@ -24,12 +21,11 @@ using PrireRel.CybeTor.Journal.BM.Model;
 using PrireRel.CybeTor.Invoice.UI.ListViewEx;
 using PrireRel.Data;
 using PrireRel.Data.Filters;
-using PrireRel.CybeTor.Invoice.BM.Model;
-using PrireRel.CybeTor.Framework.DataEditing;
 
 
 using log4net;
 using PrireRel.CybeTor.Controls;
+using ClinicObject = PrireRel.CybeTor.Clinic.DL.ClinicObject;
 
 
 namespace PrireRel.CybeTor.Invoice.UI.Invoice

@@ -6,7 +6,7 @@ using PrireRel.Controls;
 using PrireRel.CybeTor.Controls;
 using PrireRel.CybeTor.Data;
 using PrireRel.CybeTor.Framework;
-using PrireRel.CybeTor.Framework.Delegates;
+using static PrireRel.CybeTor.Framework.Delegates;
 using PrireRel.CybeTor.Invoice.DL;
 using PrireRel.CybeTor.Invoice.UI.InvoiceOverview;
 using PrireRel.CybeTor.Patient.DL;

@@ -15,10 +15,11 @@ using PrireRel.General.Dentist;
 using PrireRel.CybeTor.Clinic.DL;
 using PrireRel.CybeTor.Data;
 using PrireRel.CybeTor.Framework;
-using PrireRel.CybeTor.Framework.Delegates;
+using static PrireRel.CybeTor.Framework.Delegates;
 using PrireRel.CybeTor.Invoice.DL;
 using PrireRel.CybeTor.Invoice.UI.InvoiceOverview;
 using PrireRel.CybeTor.Patient.DL;
+using ClinicObject = PrireRel.CybeTor.Clinic.DL.ClinicObject;
 
 
 namespace PrireRel.CybeTor.Invoice.UI.PatientDataCard {

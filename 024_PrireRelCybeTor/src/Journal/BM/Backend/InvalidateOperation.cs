@@ -1,6 +1,6 @@
 using System;
 using PrireRel.CybeTor.Journal.BM.Model;
-using PrireRel.Framework.Statics;
+using static PrireRel.Framework.Statics;
 
 namespace PrireRel.CybeTor.Journal.BM.Backend
 {

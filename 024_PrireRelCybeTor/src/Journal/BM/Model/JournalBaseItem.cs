@@ -1,6 +1,5 @@
 using System;
 using PrireRel.Journal;
-using PrireRel.Journal.Service;
 
 namespace PrireRel.CybeTor.Journal.BM.Model
 {

@@ -1,4 +1,3 @@
-using PrireRel.CybeTor.Util.BT;
 
 namespace PrireRel.CybeTor.Journal.BM.Model
 {

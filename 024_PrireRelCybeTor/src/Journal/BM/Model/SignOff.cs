@@ -4,7 +4,6 @@ using log4net;
 using System.Reflection;
 using PrireRel.CybeTor.Data;
 using PrireRel.Journal;
-using PrireRel.CybeTor.Users;
 
 namespace PrireRel.CybeTor.Journal.BM.Model
 {

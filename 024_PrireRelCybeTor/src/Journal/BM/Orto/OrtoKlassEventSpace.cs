@@ -1,5 +1,4 @@
 using PrireRel.Journal;
-using PrireRel.Nomenclature;
 using PrireRel.CybeTor.Data;
 
 namespace PrireRel.CybeTor.Journal.BM.Orto

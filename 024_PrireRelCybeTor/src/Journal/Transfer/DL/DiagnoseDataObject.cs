@@ -3,7 +3,7 @@ using PrireRel.Data;
 namespace PrireRel.CybeTor.Journal.Transfer.DL
 {
 	using System.Collections;
-	using PrireRel.Data.Statics;
+	using static PrireRel.Data.Statics;
 
 	namespace DataObjects
 	{

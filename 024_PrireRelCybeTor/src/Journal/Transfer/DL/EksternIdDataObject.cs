@@ -1,6 +1,5 @@
 using PrireRel.Data;
 using System.Collections;
-using PrireRel.Data.DBCommunication;
 
 
 namespace PrireRel.CybeTor.Journal.Transfer.DL

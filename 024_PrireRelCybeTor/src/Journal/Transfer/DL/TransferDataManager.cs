@@ -3,9 +3,8 @@ using System.Collections.Generic;
 using PrireRel.Data;
 using PrireRel.Data.XMLCommands;
 using System.Xml;
-using PrireRel.Data.Logging;
 using PrireRel.Data.ServerInterface;
-using PrireRel.Data.Statics;
+using static PrireRel.Data.Statics;
 using PrireRel.Data.Interfaces;
 
 namespace PrireRel.CybeTor.Journal.Transfer.DL

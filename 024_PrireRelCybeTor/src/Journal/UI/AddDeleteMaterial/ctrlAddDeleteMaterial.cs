@@ -5,9 +5,6 @@ using System.ComponentModel;
 using System.Windows.Forms;
 using PrireRel.Data;
 using PrireRel.Controls;
-using PrireRel.Utility;
-using PrireRel.Communication;
-using PrireRel.Capability;
 
 namespace PrireRel.CybeTor.Journal.UI.AddDeleteMaterial
 {

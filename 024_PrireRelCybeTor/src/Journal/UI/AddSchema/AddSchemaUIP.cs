@@ -292,9 +292,9 @@ namespace PrireRel.CybeTor.Journal.UI.AddSchema
 			}
 		}
 
-		private class SchemaListViewFormat : Controls.ListViewFormat
+		private class SchemaListViewFormat : PrireRel.Controls.ListViewFormat
 		{
-			public override void Populate(Controls.CleverListViewItem CLVI)
+			public override void Populate(PrireRel.Controls.CleverListViewItem CLVI)
 			{
 				SchemaDefinitionObject schema = CLVI.Tag as SchemaDefinitionObject;
 				// Only the name is shown, so different codes with the same name look identical in

@@ -7,28 +7,23 @@ using System.Runtime.InteropServices;
 using System.Windows.Forms;
 using System.Data;
 using PrireRel.CybeTor.Framework;
-using PrireRel.CybeTor.Framework.Delegates;
+using static PrireRel.CybeTor.Framework.Delegates;
 using PrireRel.CybeTor.Data;
 using PrireRel.CybeTor.Journal.DL;
 using PrireRel.CybeTor.Journal.BM;
 using PrireRel.CybeTor.Journal.BM.Model;
 using PrireRel.CybeTor.Journal.BM.Filters;
-using PrireRel.CybeTor.Ortho.BM;
-using PrireRel.CybeTor.Clinic.Statics;
-using PrireRel.CybeTor.Clinic.BM;
 using PrireRel.CybeTor.Clinic.DL;
 using PrireRel.CybeTor.NemSMS.UI;
 using PrireRel.CybeTor.Printing;
 
 using PrireRel.Data;
 using PrireRel.Interfaces;
-using PrireRel.Collections;
 using PrireRel.General;
-using PrireRel.Configuration.Statics;
+using static PrireRel.Configuration.Statics;
 using PrireRel.CybeTor.Properties;
 
-using PrireRel.CybeTor.ClinicalInterface.BM;
-using PrireRel.Framework.Statics;
+using static PrireRel.Framework.Statics;
 
 using log4net;
 

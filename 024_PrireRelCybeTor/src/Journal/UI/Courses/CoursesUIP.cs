@@ -4,11 +4,10 @@ using System.Collections;
 using log4net;
 using System.Reflection;
 
-using PrireRel.CybeTor.Journal.BM.BMInterfaces;
 using PrireRel.CybeTor.Data;
 
 using PrireRel.CybeTor.Framework;
-using PrireRel.CybeTor.Framework.Delegates;
+using static PrireRel.CybeTor.Framework.Delegates;
 
 using PrireRel.Interfaces;
 using PrireRel.CybeTor.Journal.BM.Model;

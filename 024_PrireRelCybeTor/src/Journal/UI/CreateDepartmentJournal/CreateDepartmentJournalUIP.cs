@@ -6,11 +6,8 @@ using System.Reflection;
 using log4net;
 
 using PrireRel.CybeTor.Data;
-using PrireRel.CybeTor.Framework.Document;
-using PrireRel.CybeTor.Framework.Delegates;
-using PrireRel.CybeTor.Journal.DO;
+using static PrireRel.CybeTor.Framework.Delegates;
 using PrireRel.CybeTor.Journal.BM.Model;
-using PrireRel.CybeTor.Journal.BM.BMInterfaces;
 
 using PrireRel.CybeTor.Framework;
 

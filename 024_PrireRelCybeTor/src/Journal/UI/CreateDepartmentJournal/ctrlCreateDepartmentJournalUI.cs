@@ -4,7 +4,6 @@ using System.Collections;
 using System.ComponentModel;
 using System.Windows.Forms;
 
-using PrireRel.CybeTor.Journal.BM.BMInterfaces;
 using PrireRel.CybeTor.Journal.BM.Model;
 
 
@@ -16,10 +15,10 @@ namespace PrireRel.CybeTor.Journal.UI.CreateDepartmentJournal
 	/// </summary>
 	public class ctrlCreateDepartmentJournalUI : System.Windows.Forms.UserControl
 	{
-		internal Controls.ComboBox comboBoxDepartmentJournals;
-		internal Controls.ComboBox comboBoxParentJournals;
-		private Controls.Label label1;
-		private Controls.Label label2;
+		internal PrireRel.Controls.ComboBox comboBoxDepartmentJournals;
+		internal PrireRel.Controls.ComboBox comboBoxParentJournals;
+		private PrireRel.Controls.Label label1;
+		private PrireRel.Controls.Label label2;
 		
 		internal ArrayList _arlDepartmentJournals;
         internal ArrayList _arlCreatedJournals;

@@ -9,10 +9,7 @@ using PrireRel.CybeTor.Data;
 using PrireRel.CybeTor.Framework;
 using PrireRel.CybeTor.Journal.BM;
 using PrireRel.CybeTor.Journal.BM.Model;
-using PrireRel.CybeTor.Journal.DAL.Enums;
-using PrireRel.CybeTor.Journal.UI.Forms;
 using PrireRel.CybeTor.Journal.UI.SchemaView;
-using PrireRel.CybeTor.Models;
 
 namespace PrireRel.CybeTor.Journal.UI.DiagnosesView
 {
@@ -716,7 +713,7 @@ namespace PrireRel.CybeTor.Journal.UI.DiagnosesView
     /// <summary>
     /// Builds one row from a DiagnoseItem, one cell per column in the current column order.
     /// </summary>
-    public override void Populate(Controls.CleverListViewItem CLVI)
+    public override void Populate(PrireRel.Controls.CleverListViewItem CLVI)
     {
         // The item's Tag must be a DiagnoseItem, or the cast throws.
         DiagnoseItem continuation = (DiagnoseItem)CLVI.Tag;

@@ -4,7 +4,7 @@ using System.Collections.Generic;
 using System.Windows.Forms;
 using PrireRel.CybeTor.Journal.BM;
 using PrireRel.CybeTor.Framework;
-using PrireRel.CybeTor.Framework.Delegates;
+using static PrireRel.CybeTor.Framework.Delegates;
 using PrireRel.Controls;
 using PrireRel.CybeTor.Journal.BM.Filters;
 using System.Reflection;

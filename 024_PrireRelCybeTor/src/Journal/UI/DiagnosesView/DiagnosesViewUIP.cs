@@ -3,7 +3,6 @@
 using System;
 
 using PrireRel.CybeTor.Framework;
-using PrireRel.CybeTor.Journal.UI.DiagnosesUI;
 using PrireRel.CybeTor.Properties;
 
 #endregion

@@ -9,12 +9,10 @@ using PrireRel.CybeTor.Journal.BM.Model;
 using PrireRel.General;
 using PrireRel.Framework;
 using PrireRel.Interfaces;
-using PrireRel.CybeTor.Framework.Delegates;
+using static PrireRel.CybeTor.Framework.Delegates;
 using PrireRel.CybeTor.Data;
 using PrireRel.CybeTor.DocumentStore.UI;
 using PrireRel.CybeTor.Journal.UI;
-using PrireRel.DocumentStore;
-using PrireRel.CybeTor.Data.Common;
 
 namespace PrireRel.CybeTor.Journal.UI.Epicrise
 {

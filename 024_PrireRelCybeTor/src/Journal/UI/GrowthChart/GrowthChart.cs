@@ -1,6 +1,5 @@
 using System;
 using System.Windows.Forms;
-using PrireRel.CybeTor.Journal.DataModel;
 using PrireRel.CybeTor.Journal.UI.GrowthChart.ChartGenerators;
 
 namespace PrireRel.CybeTor.Journal.UI.GrowthChart

@@ -1,6 +1,6 @@
 using System;
 using System.Windows.Forms;
-using PrireRel.CybeTor.Framework.Delegates;
+using static PrireRel.CybeTor.Framework.Delegates;
 using PrireRel.CybeTor.Journal.UI.GrowthChart.ChartGenerators;
 using PrireRel.CybeTor.Controls.Graph;
 using System.Reflection;

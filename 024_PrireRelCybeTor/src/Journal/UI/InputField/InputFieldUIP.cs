@@ -5,11 +5,10 @@ using System.IO;
 
 using System.Windows.Forms;
 using PrireRel.CybeTor.Framework;
-using PrireRel.CybeTor.Framework.Delegates;
+using static PrireRel.CybeTor.Framework.Delegates;
 using PrireRel.CybeTor.Journal.BM;
 using PrireRel.Journal;
 
-using PrireRel.Logging;
 using PrireRel.CybeTor.Properties;
 using PrireRel.CybeTor.Journal.UI.InputField.TextProcessors;
 using PrireRel.CybeTor.Journal.UI.InputField.Control;

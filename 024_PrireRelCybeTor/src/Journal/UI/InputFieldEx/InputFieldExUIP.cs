@@ -2,7 +2,6 @@ using System;
 using System.Reflection;
 using log4net;
 using PrireRel.CybeTor.Framework;
-using PrireRel.CybeTor.Journal.BM.Move;
 using PrireRel.CybeTor.Journal.UI.InputField;
 
 namespace PrireRel.CybeTor.Journal.UI.InputFieldEx

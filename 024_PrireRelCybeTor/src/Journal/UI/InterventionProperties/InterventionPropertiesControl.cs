@@ -6,7 +6,6 @@ using System.Windows.Forms;
 using PrireRel.Controls;
 using log4net;
 using PrireRel.CybeTor.Journal.BM;
-using PrireRel.CybeTor.Journal.DM;
 using PrireRel.CybeTor.Journal.BM.Model;
 
 namespace PrireRel.CybeTor.Journal.UI.InterventionProperties

@@ -1,5 +1,4 @@
 using PrireRel.CybeTor.Framework;
-using PrireRel.CybeTor.Journal.DM.Helpers;
 using System;
 using System.Windows.Forms;
 using System.Drawing;

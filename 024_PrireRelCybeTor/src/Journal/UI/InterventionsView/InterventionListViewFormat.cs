@@ -6,9 +6,7 @@ using NullableTypes;
 
 using PrireRel.CybeTor;
 using PrireRel.CybeTor.Journal;
-using PrireRel.CybeTor.Journal.Business;
 using PrireRel.CybeTor.Framework;
-using PrireRel.CybeTor.Framework.Logger;
 
 namespace PrireRel.CybeTor.Journal.UI.InterventionsView
 {

@@ -9,20 +9,15 @@ using PrireRel.CybeTor.Journal.DL;
 using PrireRel.CybeTor.Journal.BM;
 using PrireRel.CybeTor.Journal.BM.Model;
 using PrireRel.CybeTor.Journal.BM.Filters;
-using PrireRel.CybeTor.Framework.Delegates;
+using static PrireRel.CybeTor.Framework.Delegates;
 using PrireRel.CybeTor.Framework;
-using PrireRel.Case.Base.DL;
 using PrireRel.Data;
 using PrireRel.Controls;
-using PrireRel.Localization;
-using PrireRel.Exceptions;
 using PrireRel.CybeTor.Data;
 using PrireRel.CybeTor.Dentist.DL;
-using PrireRel.CybeTor.Dentist.BM;
 using PrireRel.CybeTor.Clinic.DL;
 
 using PrireRel.Journal;
-using PrireRel.CybeTor.Journal.BM.BusinessRules;
 
 namespace PrireRel.CybeTor.Journal.UI.InterventionsView
 {

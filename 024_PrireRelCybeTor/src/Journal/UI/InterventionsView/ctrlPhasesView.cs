@@ -6,7 +6,6 @@ using NullableTypes;
 using PrireRel.CybeTor;
 using PrireRel.CybeTor.Journal;
 using PrireRel.CybeTor.Journal.UI;
-using PrireRel.CybeTor.Journal.Business;
 using PrireRel.CybeTor.Data;
 using PrireRel.CybeTor.Framework;
 using PrireRel.Controls;

@@ -9,9 +9,6 @@ using PrireRel.Framework;
 using PrireRel.CybeTor.Framework;
 using PrireRel.CybeTor.Journal.BM;
 using PrireRel.CybeTor.Journal.BM.Model;
-using PrireRel.CybeTor.Journal.DM.Model;
-using PrireRel.CybeTor.Journal.DM.Queries;
-using PrireRel.CybeTor.ServiceAccess;
 using System.Windows.Forms;
 
 namespace PrireRel.CybeTor.Journal.UI.MaterialProperties

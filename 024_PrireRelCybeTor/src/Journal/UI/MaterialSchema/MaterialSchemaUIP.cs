@@ -10,10 +10,6 @@ using PrireRel.CybeTor.Journal.BM;
 using PrireRel.CybeTor.Journal.BM.MaterialSchema;
 using PrireRel.CybeTor.Journal.BM.Model;
 using PrireRel.CybeTor.Util;
-using PrireRel.Authentication;
-using PrireRel.Services.Journal;
-using PrireRel.Journals.BM;
-using PrireRel.Services.FMK;
 using PrireRel.CybeTor.Printing;
 using PrireRel.Framework;
 

@@ -66,7 +66,7 @@ namespace PrireRel.CybeTor.Journal.UI.MaterialSchema
 
         #endregion
 
-        internal Controls.GroupBox grpQuestions;
-        private Controls.Grid gridQuestions;
+        internal PrireRel.Controls.GroupBox grpQuestions;
+        private PrireRel.Controls.Grid gridQuestions;
     }
 }

@@ -9,13 +9,12 @@ using PrireRel.CybeTor.Journal.BM.Model;
 using PrireRel.CybeTor.Data;
 using PrireRel.CybeTor.Journal.BM.Filters;
 using PrireRel.CybeTor.Journal.UI.NotesView;
-using PrireRel.CybeTor.Framework.UI;
 using PrireRel.CybeTor.Journal;
 using System.Reflection;
 using log4net;
 using PrireRel.CybeTor.Dentist.DL;
 using PrireRel.Framework;
-using PrireRel.CybeTor.Framework.Delegates;
+using static PrireRel.CybeTor.Framework.Delegates;
 using PrireRel.Interfaces;
 
 
@@ -697,9 +696,9 @@ namespace PrireRel.CybeTor.Journal.UI.MaterialsView
     /// Each cell adds a display string and a sort key at the same index, so the two lists must stay
     /// the same length as the column count; the default case adds "?" to both for that reason.
     /// </summary>
-    public class MaterialListViewFormat : Controls.ListViewFormat
+    public class MaterialListViewFormat : PrireRel.Controls.ListViewFormat
     {
-        public override void Populate(Controls.CleverListViewItem CLVI)
+        public override void Populate(PrireRel.Controls.CleverListViewItem CLVI)
         {
             MaterialItem mi = CLVI.Tag as MaterialItem;
             if (mi == null)

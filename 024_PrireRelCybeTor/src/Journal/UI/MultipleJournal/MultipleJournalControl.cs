@@ -9,18 +9,11 @@ using System.Text;
 using System.Windows.Forms;
 using PrireRel.Controls;
 using PrireRel.Journal;
-using PrireRel.JournalSchema.Core.Json.Forms;
-using PrireRel.JournalSchema.Core.Json.Items;
-using PrireRel.JournalSchema.Core.Json.Results;
 using PrireRel.CybeTor.Booking.DL;
 using PrireRel.CybeTor.Controls;
-using PrireRel.CybeTor.Controls.Schema.Files;
 using PrireRel.CybeTor.Data;
 using PrireRel.CybeTor.Framework;
-using PrireRel.CybeTor.Framework.UIP.Files;
 using PrireRel.CybeTor.Patient.DL;
-using PrireRel.CybeTor.Treatment.DL;
-using PrireRel.CybeTor.Treatment.Form.Printing;
 using static PrireRel.CybeTor.Controls.PatientMiniSearch;
 
 namespace PrireRel.CybeTor.Journal.UI.MultipleJournal

@@ -7,13 +7,10 @@ using NullableTypes;
 using log4net;
 using PrireRel.Interfaces;
 using PrireRel.CybeTor.Journal.BM;
-using PrireRel.CybeTor.Journal.BM.Controller;
 using PrireRel.CybeTor.Journal.BM.Model;
 using PrireRel.CybeTor.Journal.UI;
-using PrireRel.CybeTor.Journal.UI.PocheSchema.Arrays;
 using PrireRel.CybeTor.Journal.UI.PocheSchema.Data;
 using PrireRel.CybeTor.Journal.UI.PocheSchema.InterfacesAndEnums;
-using PrireRel.CybeTor.Journal.UI.PocheSchema.View;
 using PrireRel.Journal;
 using PrireRel.CybeTor.Journal.UI.Orto;
 

@@ -1,11 +1,9 @@
 using System;
 using System.Windows.Forms;
 using PrireRel.Data.Filters;
-using PrireRel.GUI.Helpers;
 using PrireRel.CybeTor.Framework;
 using PrireRel.General;
 using PrireRel.CybeTor.Data;
-using PrireRel.Utils;
 
 namespace PrireRel.CybeTor.Journal.UI.Phrases
 {

@@ -3,8 +3,6 @@ using System.Drawing;
 using System.Collections;
 using System.ComponentModel;
 using System.Windows.Forms;
-using PrireRel.CybeTor.Data.Managers;
-using PrireRel.CybeTor.Data.DataObjects;
 using PrireRel.Data;
 using PrireRel.Data.Filters;
 using PrireRel.CybeTor.Framework;

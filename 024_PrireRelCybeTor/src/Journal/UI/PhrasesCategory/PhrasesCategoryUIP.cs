@@ -9,7 +9,6 @@ using PrireRel.Data.Filters;
 using PrireRel.General;
 using PrireRel.CybeTor.Data;
 using PrireRel.CybeTor.Framework;
-using PrireRel.CybeTor.Framework.UIP;
 
 namespace PrireRel.CybeTor.Journal.UI.PhrasesCategory
 {

@@ -5,14 +5,10 @@ using System.Windows.Forms;
 using PrireRel.CybeTor.Journal.UI.PocheSchema.InterfacesAndEnums;
 using PrireRel.CybeTor.Journal.UI.PocheSchema.Events;
 using PrireRel.CybeTor.Journal.UI.PocheSchema.Grid;
-using PrireRel.CybeTor.Journal.UI.PocheSchema.Graphics.HolesUI;
-using PrireRel.CybeTor.Journal.UI.PocheSchema.Commands;
 using PrireRel.CybeTor.Journal.UI.PocheSchema.Graphics.Layers;
 using PrireRel.Controls.Interfaces;
 using PrireRel.Controls;
 using PrireRel.CybeTor.Journal.UI.PocheSchema.Graphics.Support;
-using PrireRel.CybeTor.Journal.Interfaces;
-using PrireRel.CybeTor.Journal.UI.PocheSchema.Graphics.UI;
 using PrireRel.CybeTor.Journal.UI.PocheSchema.Data;
 
 namespace PrireRel.CybeTor.Journal.UI.PocheSchema 

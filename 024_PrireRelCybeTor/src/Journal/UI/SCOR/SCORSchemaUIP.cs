@@ -8,13 +8,11 @@ using PrireRel.Controls;
 using PrireRel.Framework;
 using PrireRel.Interfaces;
 using PrireRel.Journal;
-using PrireRel.CybeTor.NemSMS.BM;
 using PrireRel.CybeTor.Data;
 using PrireRel.CybeTor.Framework;
 using PrireRel.CybeTor.Journal.BM;
 using PrireRel.CybeTor.Journal.BM.Model;
 using PrireRel.CybeTor.Journal.BM.SCOR;
-using PrireRel.CybeTor.Journal.UI.SCOR.SCORSchema;
 using PrireRel.CybeTor.Printing;
 
 namespace PrireRel.CybeTor.Journal.UI.SCOR

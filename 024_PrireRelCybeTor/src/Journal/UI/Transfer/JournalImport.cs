@@ -10,7 +10,6 @@ using PrireRel.Configuration;
 using PrireRel.Controls;
 using PrireRel.Controls.Interfaces;
 using PrireRel.Data;
-using PrireRel.Security.DL;
 using PrireRel.CybeTor.Journal.BM;
 using PrireRel.CybeTor.Journal.Transfer.UI;
 using PrireRel.CybeTor.Journal.Transfer.UI.Schema;

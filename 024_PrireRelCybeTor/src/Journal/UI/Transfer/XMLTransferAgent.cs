@@ -6,9 +6,7 @@ using System.Runtime.Serialization.Formatters.Binary;
 
 using System.Windows.Forms;
 
-using PrireRel.CybeTor.BusinessManagers;
 using PrireRel.CybeTor.Journal.BM.Model;
-using PrireRel.CybeTor.Journal.BM.SKS;
 using MessageBox = PrireRel.Windows.Forms.MessageBox;
 
 namespace PrireRel.CybeTor.Journal.UI.Transfer

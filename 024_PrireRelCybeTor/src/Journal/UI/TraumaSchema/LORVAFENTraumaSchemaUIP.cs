@@ -11,7 +11,7 @@ using PrireRel.Framework;
 using PrireRel.Interfaces;
 using PrireRel.Journal;
 using PrireRel.CybeTor.Framework;
-using PrireRel.CybeTor.Framework.Delegates;
+using static PrireRel.CybeTor.Framework.Delegates;
 using PrireRel.CybeTor.Journal.BM;
 using PrireRel.CybeTor.Journal.BM.Model;
 using PrireRel.CybeTor.Journal.BM.Trauma;

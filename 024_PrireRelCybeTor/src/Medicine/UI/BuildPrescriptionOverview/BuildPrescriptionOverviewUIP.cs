@@ -11,12 +11,8 @@ using PrireRel.Interfaces;
 using PrireRel.Data;
 
 using PrireRel.CybeTor.Framework;
-using PrireRel.CybeTor.Framework.Delegates;
-using PrireRel.CybeTor.UI;
+using static PrireRel.CybeTor.Framework.Delegates;
 using PrireRel.CybeTor.Data;
-using PrireRel.CybeTor.Security.DL;
-using PrireRel.CybeTor.Security.UI;
-using PrireRel.CybeTor.Reporting.UI;
 using PrireRel.CybeTor.Drug.DL;
 using PrireRel.CybeTor.Patient.DL;
 

@@ -4,7 +4,7 @@ using System.Collections;
 
 using PrireRel.CybeTor.Data;
 using PrireRel.CybeTor.Framework;
-using PrireRel.CybeTor.Framework.Delegates;
+using static PrireRel.CybeTor.Framework.Delegates;
 using PrireRel.Data.Drug;
 using PrireRel.Data.Filters;
 using PrireRel.Controls;

@@ -3,7 +3,6 @@ using System.Windows.Forms;
 
 using PrireRel.CybeTor.Patient;
 using PrireRel.CybeTor.Framework;
-using PrireRel.LookUp;
 
 namespace PrireRel.CybeTor.Patient.UI.ReferralCard
 {

@@ -55,7 +55,7 @@ Public Class FormAdmin
 
         Dim ea As New LaunchFunctionEventAgrs("F13200", args)
         ea.ViewPort = pnlTmp
-        Statics.UIPLinker.LaunchUIP(ea)
+        Framework.Statics.UIPLinker.LaunchUIP(ea)
         ' Keeping the launched guid lets Dispose release the keyword UIP when the window closes.
         Me.uipGuid = ea.LaunchedGuid
 

@@ -70,7 +70,7 @@ Namespace Modules.Economy.Forms
         Private Sub ButtonRemoveInvoice_Click(sender As Object, e As EventArgs) Handles ButtonRemoveInvoice.Click
             'We only remove databases records and not completed invoices
             ' Check user permissions
-            If Not PermissionManager.IsAccountant(Statics.TMCUser) Then
+            If Not PermissionManager.IsAccountant(PrireRel.Framework.Statics.TMCUser) Then
                 MessageBox.Show("Kun regnskabsansvarlige og administratorer kan slette regninger i systemet", "Slet faktura", MessageBoxButtons.OK, MessageBoxIcon.Information)
             ElseIf InvoiceControl1.ListView.SelectedItems.Count = 0 Then
                 MessageBox.Show("Vælg venligst den faktura der skal slettes", "Slet faktura", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -88,7 +88,7 @@ Namespace Modules.Economy.Forms
         Private Sub ButtonSendToFinancialSystem_Click(sender As Object, e As EventArgs) Handles ButtonSendToFinancialSystem.Click
             'We put invoices to the financial system (export them)
             ' Check user permissions
-            If Not PermissionManager.IsAccountant(Statics.TMCUser) Then
+            If Not PermissionManager.IsAccountant(PrireRel.Framework.Statics.TMCUser) Then
                 MessageBox.Show("Kun regnskabsansvarlige og administratorer kan overføre regninger til økonomisystemet", "Overfør faktura", MessageBoxButtons.OK, MessageBoxIcon.Information)
             ElseIf InvoiceControl1.ListView.SelectedItems.Count = 0 Then
                 MessageBox.Show("Vælg venligst den faktura der er sendt til økonomisystemet", "Sendt til økonomisystem", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -98,14 +98,14 @@ Namespace Modules.Economy.Forms
             End If
         End Sub
         Private Sub ButtonNewInvoice_Click(sender As Object, e As EventArgs) Handles ButtonNewInvoice.Click
-            If PermissionManager.IsAccountant(Statics.TMCUser) Then
+            If PermissionManager.IsAccountant(PrireRel.Framework.Statics.TMCUser) Then
                 InvoiceControl1.CreateInvoice(False)
             Else
                 MessageBox.Show("Kun regnskabsansvarlige og administratorer kan oprette nye regninger i systemet", "Opret faktura", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
         End Sub
         Private Sub ButtonNewSpecialTreatmentInvoice_Click(sender As Object, e As EventArgs) Handles ButtonNewSpecialTreatmentInvoice.Click
-            If PermissionManager.IsAccountant(Statics.TMCUser) Then
+            If PermissionManager.IsAccountant(PrireRel.Framework.Statics.TMCUser) Then
                 InvoiceControl1.CreateInvoice(True)
             Else
                 MessageBox.Show("Kun regnskabsansvarlige og administratorer kan oprette nye regninger i systemet", "Opret faktura", MessageBoxButtons.OK, MessageBoxIcon.Information)

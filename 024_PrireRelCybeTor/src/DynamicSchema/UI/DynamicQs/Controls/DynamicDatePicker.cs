@@ -17,7 +17,7 @@ namespace PrireRel.CybeTor.DynamicSchema.UI.DynamicQs.Controls
 	/// </summary>
 	public class DynamicDatePicker : AnswerControlBase
 	{
-		private DateTimePicker dateTimePicker1;
+		private System.Windows.Forms.DateTimePicker dateTimePicker1;
 		private System.ComponentModel.Container components = null;
 		
 		private string SKSCode;
@@ -49,7 +49,7 @@ namespace PrireRel.CybeTor.DynamicSchema.UI.DynamicQs.Controls
 		/// </summary>
 		private void InitializeComponent()
 		{
-			this.dateTimePicker1 = new DateTimePicker();
+			this.dateTimePicker1 = new System.Windows.Forms.DateTimePicker();
             this.SuspendLayout();
 			// 
 			// dateTimePicker1

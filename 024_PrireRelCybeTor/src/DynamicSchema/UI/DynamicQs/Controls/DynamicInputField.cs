@@ -10,7 +10,6 @@ namespace PrireRel.CybeTor.DynamicSchema.UI.DynamicQs.Controls
 	using PrireRel.CybeTor.DynamicSchema.BM;
 
 	using PrireRel.CybeTor.Framework;
-	using PrireRel.CybeTor.Journal.IO;
 
 	/// <summary>
 	/// Hosts function "M70" inside a questionnaire.

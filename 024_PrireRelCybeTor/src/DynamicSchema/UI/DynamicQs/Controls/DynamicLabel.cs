@@ -5,6 +5,7 @@ using System.ComponentModel;
 using System.Windows.Forms;
 using PrireRel.CybeTor.DynamicSchema.UI.DynamicQs.Backend;
 using PrireRel.CybeTor.DynamicSchema.BM;
+using PrireRel.CybeTor.Controls;
 namespace PrireRel.CybeTor.DynamicSchema.UI.DynamicQs.Controls
 {
 	/// <summary>

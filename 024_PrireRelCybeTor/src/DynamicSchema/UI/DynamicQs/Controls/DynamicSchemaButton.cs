@@ -7,16 +7,13 @@ using System.Windows.Forms;
 using PrireRel.Data;
 using PrireRel.Data.Filters;
 using PrireRel.Interfaces;
-using PrireRel.ModuleFramework.Context;
 using PrireRel.CybeTor.Data;
 using PrireRel.CybeTor.DynamicSchema.BM;
 using PrireRel.CybeTor.DynamicSchema.UI.DynamicQs.Backend;
 using PrireRel.CybeTor.DynamicSchema.UI.DynamicQs.View;
 using PrireRel.CybeTor.Framework;
-using PrireRel.CybeTor.Data.DataManagers;
 using PrireRel.CybeTor.Journal.BM;
 using PrireRel.CybeTor.Journal.BM.Model;
-using PrireRel.ModuleFramework.Context;
 
 namespace PrireRel.CybeTor.DynamicSchema.UI.DynamicQs.Controls
 {

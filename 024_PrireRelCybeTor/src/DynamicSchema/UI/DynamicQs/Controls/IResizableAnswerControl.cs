@@ -1,7 +1,9 @@
+using PrireRel.CybeTor.Controls;
+
 namespace PrireRel.CybeTor.DynamicSchema.UI.DynamicQs.Controls
 {
 	/// <summary>
-	/// The same three-phase resize events, using this namespace's own delegate type.
+	/// The same three-phase resize events, using the delegate type of PrireRel.CybeTor.Controls.
 	/// </summary>
 	public interface IResizableAnswerControl
 	{

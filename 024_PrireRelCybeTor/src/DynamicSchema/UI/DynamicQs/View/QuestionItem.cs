@@ -9,6 +9,7 @@ using PrireRel.CybeTor.DynamicSchema.BM;
 using PrireRel.CybeTor.DynamicSchema.UI.DynamicQs.Backend;
 using PrireRel.CybeTor.DynamicSchema.UI.DynamicQs.Controls;
 using SizeChangeEventHandler = PrireRel.CybeTor.DynamicSchema.UI.DynamicQs.Controls.SizeChangeEventHandler;
+using PrireRel.CybeTor.Controls;
 
 namespace PrireRel.CybeTor.DynamicSchema.UI.DynamicQs.View
 {

@@ -11,6 +11,7 @@ using PrireRel.Controls;
 using PrireRel.CybeTor.Journal.BM.Model;
 using IO = System.IO;
 using GroupBox = PrireRel.Controls.GroupBox;
+using PrireRel.CybeTor.Controls;
 
 namespace PrireRel.CybeTor.DynamicSchema.UI.DynamicQs.View
 {

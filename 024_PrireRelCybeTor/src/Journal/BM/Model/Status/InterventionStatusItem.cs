@@ -1,6 +1,5 @@
 using System;
 using log4net;
-using PrireRel.CybeTor.Users;
 using PrireRel.CybeTor.Data;
 using PrireRel.General;
 

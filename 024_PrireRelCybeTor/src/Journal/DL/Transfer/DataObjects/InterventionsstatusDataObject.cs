@@ -40,7 +40,7 @@ namespace PrireRel.CybeTor.Journal.DL.Transfer.DataObjects
 
         // Fields
         public const string ITEM_KONTEKST_ID = "kontekstID";
-        [Data.DataObject.DatabaseFieldAttribute("kontekstID")]
+        [PrireRel.Data.DataObject.DatabaseFieldAttribute("kontekstID")]
         public int KontekstID
         {
             get
@@ -56,7 +56,7 @@ namespace PrireRel.CybeTor.Journal.DL.Transfer.DataObjects
         }
 
         public const string ITEM_UDFOERENDE_ENHED = "udfoerendeEnhed";
-        [Data.DataObject.DatabaseFieldAttribute("udfoerendeEnhed")]
+        [PrireRel.Data.DataObject.DatabaseFieldAttribute("udfoerendeEnhed")]
         public int? UdfoerendeEnhed
         {
             get
@@ -76,7 +76,7 @@ namespace PrireRel.CybeTor.Journal.DL.Transfer.DataObjects
         /// or checked here.
         /// </summary>
         public const string ITEM_FORVENTET_START = "forventetStart";
-        [Data.DataObject.DatabaseFieldAttribute("forventetStart")]
+        [PrireRel.Data.DataObject.DatabaseFieldAttribute("forventetStart")]
         public string ForventetStart
         {
             get
@@ -93,7 +93,7 @@ namespace PrireRel.CybeTor.Journal.DL.Transfer.DataObjects
         /// The duration is a nullable int with no unit or range checks applied in this class.
         /// </summary>
         public const string ITEM_FORVENTET_VARIGHED = "forventetVarighed";
-        [Data.DataObject.DatabaseFieldAttribute("forventetVarighed")]
+        [PrireRel.Data.DataObject.DatabaseFieldAttribute("forventetVarighed")]
         public int? ForventetVarighed
         {
             get
@@ -107,7 +107,7 @@ namespace PrireRel.CybeTor.Journal.DL.Transfer.DataObjects
         }
 
         public const string ITEM_PRIORITET = "prioritet";
-        [Data.DataObject.DatabaseFieldAttribute("prioritet")]
+        [PrireRel.Data.DataObject.DatabaseFieldAttribute("prioritet")]
         public string Prioritet
         {
             get
@@ -121,7 +121,7 @@ namespace PrireRel.CybeTor.Journal.DL.Transfer.DataObjects
         }
 
         public const string ITEM_UDFOER_LOKATION = "udfoerLokation";
-        [Data.DataObject.DatabaseFieldAttribute("udfoerLokation")]
+        [PrireRel.Data.DataObject.DatabaseFieldAttribute("udfoerLokation")]
         public string UdfoerLokation
         {
             get
@@ -135,7 +135,7 @@ namespace PrireRel.CybeTor.Journal.DL.Transfer.DataObjects
         }
 
         public const string ITEM_ART = "art";
-        [Data.DataObject.DatabaseFieldAttribute("art")]
+        [PrireRel.Data.DataObject.DatabaseFieldAttribute("art")]
         public string Art
         {
             get
@@ -149,7 +149,7 @@ namespace PrireRel.CybeTor.Journal.DL.Transfer.DataObjects
         }
 
         public const string ITEM_AARSAG = "aarsag";
-        [Data.DataObject.DatabaseFieldAttribute("aarsag")]
+        [PrireRel.Data.DataObject.DatabaseFieldAttribute("aarsag")]
         public string Aarsag
         {
             get
@@ -167,7 +167,7 @@ namespace PrireRel.CybeTor.Journal.DL.Transfer.DataObjects
         /// null, and the two cannot be told apart.
         /// </summary>
         public const string ITEM_GEPJ_ID = "gEpjID";
-        [Data.DataObject.DatabaseFieldAttribute("gEpjID")]
+        [PrireRel.Data.DataObject.DatabaseFieldAttribute("gEpjID")]
         public int? GEpjID
         {
             get
@@ -181,7 +181,7 @@ namespace PrireRel.CybeTor.Journal.DL.Transfer.DataObjects
         }
 
         public const string ITEM_AFLOESER = "afloeser";
-        [Data.DataObject.DatabaseFieldAttribute("afloeser")]
+        [PrireRel.Data.DataObject.DatabaseFieldAttribute("afloeser")]
         public int? Afloeser
         {
             get
@@ -195,7 +195,7 @@ namespace PrireRel.CybeTor.Journal.DL.Transfer.DataObjects
         }
 
         public const string ITEM_DOKUMENTERET = "dokumenteret";
-        [Data.DataObject.DatabaseFieldAttribute("dokumenteret")]
+        [PrireRel.Data.DataObject.DatabaseFieldAttribute("dokumenteret")]
         public string Dokumenteret
         {
             get
@@ -209,7 +209,7 @@ namespace PrireRel.CybeTor.Journal.DL.Transfer.DataObjects
         }
 
         public const string ITEM_DOKUMENTERET_AF = "dokumenteretAf";
-        [Data.DataObject.DatabaseFieldAttribute("dokumenteretAf")]
+        [PrireRel.Data.DataObject.DatabaseFieldAttribute("dokumenteretAf")]
         public string DokumenteretAf
         {
             get
@@ -223,7 +223,7 @@ namespace PrireRel.CybeTor.Journal.DL.Transfer.DataObjects
         }
 
         public const string ITEM_BESLUTTET = "besluttet";
-        [Data.DataObject.DatabaseFieldAttribute("besluttet")]
+        [PrireRel.Data.DataObject.DatabaseFieldAttribute("besluttet")]
         public string Besluttet
         {
             get
@@ -237,7 +237,7 @@ namespace PrireRel.CybeTor.Journal.DL.Transfer.DataObjects
         }
 
         public const string ITEM_BESLUTTET_AF = "besluttetAf";
-        [Data.DataObject.DatabaseFieldAttribute("besluttetAf")]
+        [PrireRel.Data.DataObject.DatabaseFieldAttribute("besluttetAf")]
         public string BesluttetAf
         {
             get
@@ -251,7 +251,7 @@ namespace PrireRel.CybeTor.Journal.DL.Transfer.DataObjects
         }
 
         public const string ITEM_EJER_ART = "ejerArt";
-        [Data.DataObject.DatabaseFieldAttribute("ejerArt")]
+        [PrireRel.Data.DataObject.DatabaseFieldAttribute("ejerArt")]
         public string EjerArt
         {
             get
@@ -269,7 +269,7 @@ namespace PrireRel.CybeTor.Journal.DL.Transfer.DataObjects
         /// keeps them in step.
         /// </summary>
         public const string ITEM_NUMERISK_PRIORITET = "numeriskPrioritet";
-        [Data.DataObject.DatabaseFieldAttribute("numeriskPrioritet")]
+        [PrireRel.Data.DataObject.DatabaseFieldAttribute("numeriskPrioritet")]
         public int? NumeriskPrioritet
         {
             get

@@ -1,6 +1,4 @@
 using PrireRel.Data;
-using PrireRel.Data.Transfer.DataObjects;
-using PrireRel.DL.Remote;
 using PrireRel.Interfaces;
 
 

@@ -1,5 +1,4 @@
 using ZedGraph;
-using PrireRel.CybeTor.Journal.DataModel;
 
 namespace PrireRel.CybeTor.Journal.UI.GrowthChart.ChartGenerators
 {

@@ -1,7 +1,6 @@
 using System;
 using System.Runtime.InteropServices;
 using System.Windows.Forms;
-using PrireRel.Win.Helper;
 
 namespace PrireRel.CybeTor.Journal.UI.InputField.Control
 {

@@ -6,7 +6,6 @@ using System.Windows.Forms;
 using PrireRel.Controls;
 using PrireRel.CybeTor.Journal.BM;
 using PrireRel.CybeTor.Journal.BM.Orto;
-using PrireRel.Utils;
 
 namespace PrireRel.CybeTor.Journal.UI.Orto.OrtoSchema
 {

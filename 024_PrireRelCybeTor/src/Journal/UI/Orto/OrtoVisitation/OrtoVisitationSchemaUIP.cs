@@ -6,15 +6,13 @@ using System.Collections.Generic;
 using System.Reflection;
 using System.Linq;
 
-using PrireRel.Framework.Settings;
 using PrireRel.Interfaces;
 using PrireRel.CybeTor.Framework;
-using PrireRel.CybeTor.Framework.Delegates;
+using static PrireRel.CybeTor.Framework.Delegates;
 using PrireRel.CybeTor.Journal.BM;
 using PrireRel.CybeTor.Journal.BM.Model;
 using PrireRel.CybeTor.Journal.BM.OrtoVisitation;
 using PrireRel.CybeTor.Journal.UI.Orto.OrtoVisitation;
-using PrireRel.CybeTor.Printing.Resultitem;
 
 using log4net;
 using PrireRel.Data;

@@ -4,7 +4,6 @@ using System.Runtime.Serialization;
 using System.Drawing;
 using log4net;
 using NullableTypes;
-using PrireRel.CybeTor.Journal.UI.PocheSchema.Arrays;
 using PrireRel.CybeTor.Journal.UI.PocheSchema.InterfacesAndEnums;
 using PrireRel.CybeTor.Journal.UI.PocheSchema.Options;
 

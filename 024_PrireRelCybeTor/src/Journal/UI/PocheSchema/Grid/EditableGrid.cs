@@ -17,7 +17,7 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Grid
         private ToolTip toolTip1;
         private GridCell _cellWithMouseFocus = null;
         private TextBox _tb = null;
-        private Controls.DateTimePicker _dtp;
+        private PrireRel.Controls.DateTimePicker _dtp;
 
         public EditableGrid()
         {
@@ -121,7 +121,7 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Grid
 
         [DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
         [Browsable(false)]
-        public Controls.DateTimePicker dtp
+        public PrireRel.Controls.DateTimePicker dtp
         {
             get
             {
@@ -232,7 +232,7 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Grid
             DrawGrid(e.Graphics);
         }
 
-        public virtual void DrawGrid(Graphics e)
+        public virtual void DrawGrid(System.Drawing.Graphics e)
         {
             int visibleRowCount = 0;
             // Hidden rows take no vertical slot, so the index counts only visible rows.

@@ -202,7 +202,7 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Grid
             }
         }
 
-        public void Draw(Graphics g)
+        public void Draw(System.Drawing.Graphics g)
         {
             // A new font and brush are made on every paint and disposed at the end, so nothing is
             // kept between paints.

@@ -146,7 +146,7 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Grid
             this.Height = maxheight;
         }
 
-        public void Draw(Graphics g, int visibleRowIndex)
+        public void Draw(System.Drawing.Graphics g, int visibleRowIndex)
         {
             if (this.Visible == false)
                 return;

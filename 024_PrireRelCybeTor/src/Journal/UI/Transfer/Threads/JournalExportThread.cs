@@ -1,10 +1,7 @@
 using System;
 using System.Data.SqlClient;
 
-using PrireRel.Data.BL;
-using PrireRel.CybeTor.BusinessManagers;
 using PrireRel.CybeTor.Patient.BM;
-using PrireRel.CybeTor.Patient.UI.Transfer;
 
 using MessageBox = PrireRel.Windows.Forms.MessageBox;
 

@@ -2,12 +2,8 @@ using System;
 using System.Data.SqlClient;
 using System.Windows.Forms;
 
-using PrireRel.CybeTor.Journal.BM.Interfaces;
 using PrireRel.CybeTor.Journal.BM.Model;
-using PrireRel.CybeTor.Journal.BM.SKS;
-using PrireRel.CybeTor.Journal.DataModel;
 using PrireRel.CybeTor.Patient.BM;
-using PrireRel.CybeTor.Patient.UI.Transfer;
 
 using MessageBox = PrireRel.Windows.Forms.MessageBox;
 

@@ -137,7 +137,7 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Graphics.Drawing
 			Left = Top = Width = Height = 0;
 		}
 
-		public virtual void Draw(Graphics g)
+		public virtual void Draw(System.Drawing.Graphics g)
 		{
 			if (Visible)
 			{

@@ -152,7 +152,7 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Graphics.Drawing
 			}
 		}
 
-		public override void Draw(Graphics g)
+		public override void Draw(System.Drawing.Graphics g)
 		{
 			if (Visible)
 			{
@@ -164,7 +164,7 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Graphics.Drawing
 			}
 		}
 		
-		private void DrawBridgeMarks(Graphics g)
+		private void DrawBridgeMarks(System.Drawing.Graphics g)
 		{
 			Pen p;
 			if (IsActive)
@@ -205,7 +205,7 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Graphics.Drawing
 			p.Dispose();
 		}
 
-		private void DrawActiveBorder(Graphics g)
+		private void DrawActiveBorder(System.Drawing.Graphics g)
 		{
 			GraphicsPath path = GetGraphicsPath();
 			Pen p = Parent.Parent.DrawingHelper.CreatePen(DrawingTypes.BridgePlaceHolder);

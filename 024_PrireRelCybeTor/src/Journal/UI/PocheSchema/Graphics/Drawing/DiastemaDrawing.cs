@@ -154,7 +154,7 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Graphics.Drawing
         /// Draws object 
         /// </summary>
         /// <param name="g"></param>
-        public override void Draw(Graphics g)
+        public override void Draw(System.Drawing.Graphics g)
         {
             if (Visible)
             {
@@ -169,7 +169,7 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Graphics.Drawing
             }
         }
 
-        private void DrawMarked(Graphics g)
+        private void DrawMarked(System.Drawing.Graphics g)
         {
             Pen pen = Parent.Parent.DrawingHelper.CreatePen(DrawingTypes.Diastema);
             pen.Width = 2.0f;
@@ -187,7 +187,7 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Graphics.Drawing
         /// Draws an active borded if this it set to IsActive
         /// </summary>
         /// <param name="g"></param>
-        private void DrawActiveBorder(Graphics g)
+        private void DrawActiveBorder(System.Drawing.Graphics g)
         {
             // The active border follows the full closed polygon path, including the base that
             // DrawMarked leaves out.

@@ -171,7 +171,7 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Graphics.Drawing
         /// Draws object 
         /// </summary>
         /// <param name="g"></param>
-        public override void Draw(Graphics g)
+        public override void Draw(System.Drawing.Graphics g)
         {
             
             Rectangle r = GetClientRect();

@@ -157,7 +157,7 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Graphics.Drawing
         /// Draws object 
         /// </summary>
         /// <param name="g"></param>
-        public override void Draw(Graphics g)
+        public override void Draw(System.Drawing.Graphics g)
         {
             if (Visible)
             {
@@ -179,7 +179,7 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Graphics.Drawing
         /// Draws an active borded if this it set to IsActive
         /// </summary>
         /// <param name="g"></param>
-        private void DrawActiveBorder(Graphics g)
+        private void DrawActiveBorder(System.Drawing.Graphics g)
         {
             GraphicsPath gp = GetGraphicsPath();
             Pen activePen = Parent.Parent.DrawingHelper.CreatePen(DrawingTypes.PapilPlaceHolder);

@@ -198,7 +198,7 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Graphics.Drawing
             calculatePath();
         }
 
-        public override void Draw(Graphics g)
+        public override void Draw(System.Drawing.Graphics g)
         {
             try
             {

@@ -137,7 +137,7 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Graphics.Drawing
         /// Draws the lines.
         /// </summary>
         /// <param name="g"></param>
-        public override void Draw(Graphics g)
+        public override void Draw(System.Drawing.Graphics g)
         {
             try
             {

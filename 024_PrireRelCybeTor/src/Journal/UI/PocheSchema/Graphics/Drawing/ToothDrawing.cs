@@ -104,7 +104,7 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Graphics.Drawing
         /// Draws graphic
         /// </summary>
         /// <param name="g"></param>
-        public override void Draw(Graphics g)
+        public override void Draw(System.Drawing.Graphics g)
         {            
             Drawtooth(g);
             // The deleted and implant marks are drawn after the outline so that they appear on top
@@ -123,7 +123,7 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Graphics.Drawing
         /// Draws a rectangle around the tooth
         /// </summary>
         /// <param name="g"></param>
-        protected void DrawToothBounds(Graphics g)
+        protected void DrawToothBounds(System.Drawing.Graphics g)
         {
             Rectangle r = GetClientRect();
             r.Width -= 1;
@@ -137,7 +137,7 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Graphics.Drawing
         /// Draws an implant mark over the tooth
         /// </summary>
         /// <param name="g"></param>
-        private void DrawImplantMark(Graphics g)
+        private void DrawImplantMark(System.Drawing.Graphics g)
         {            
             RectangleF r = GetClientRect();
             // The implant box spans only the tooth outline horizontally, but the full drawing
@@ -154,7 +154,7 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Graphics.Drawing
         /// Draws an deleted mark over the tooth
         /// </summary>
         /// <param name="g"></param>
-        private void DrawDeletedMark(Graphics g)
+        private void DrawDeletedMark(System.Drawing.Graphics g)
         {
             RectangleF r = GetClientRect();
             Pen p = Parent.Parent.DrawingHelper.CreatePen(DrawingTypes.ToothDeleteMark);
@@ -167,7 +167,7 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Graphics.Drawing
         /// Draw the tooth using the polylines
         /// </summary>
         /// <param name="g"></param>
-        private void Drawtooth(Graphics g) 
+        private void Drawtooth(System.Drawing.Graphics g) 
         {   
             Pen p= Parent.Parent.DrawingHelper.CreatePen(DrawingTypes.Tooth);
             foreach (Polyline polyline in polylines.Values) 

@@ -150,7 +150,7 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Graphics.Layers
 		
 		#region IDrawable Members
 
-		public override void Draw(Graphics g)
+		public override void Draw(System.Drawing.Graphics g)
 		{
 			// Draw the 3 poche lines
 			foreach(PocheLineDrawing pocheLine in htPocheLines.Values)

@@ -72,7 +72,7 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Graphics.Layers
 		
 		#region IDrawable Members
 
-		public override void Draw(Graphics g)
+		public override void Draw(System.Drawing.Graphics g)
 		{
 			foreach(ToothDrawing tooth in teeth.Values)
 			{				

@@ -120,7 +120,7 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Graphics.Layers
 		
 		#region IDrawable Members
 
-		public override void Draw(Graphics g)
+		public override void Draw(System.Drawing.Graphics g)
 		{
 			if (IsActive && selectedToothName != null)
 			{

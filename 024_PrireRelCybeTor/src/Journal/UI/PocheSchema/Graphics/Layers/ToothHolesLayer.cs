@@ -141,7 +141,7 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Graphics.Layers
 		
 		#region IDrawable Members
 
-		public override void Draw(Graphics g)
+		public override void Draw(System.Drawing.Graphics g)
 		{
 			foreach (HoleDrawing hole in holes)
 			{
