@@ -66,9 +66,15 @@ namespace PrireRel.Controls {
         // Font changed event handler
         protected override void OnFontChanged(EventArgs e) {
             // Any font set in code or the designer is replaced with Verdana 8 regular, and the
-            // base handler is not called.
+            // base handler is not called. Where Verdana is missing the replacement differs from the
+            // font asked for and would change again without end, so the own change is skipped.
+            if (_replacingFont) return;
+            _replacingFont = true;
             this.Font = new Font("Verdana", 8F, FontStyle.Regular);
+            _replacingFont = false;
         }
+
+        private bool _replacingFont;
 
         [DefaultValue(typeof(Color), "WindowFrame"),
         Category("Appearance"),
