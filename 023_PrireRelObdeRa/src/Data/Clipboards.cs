@@ -2,6 +2,7 @@ namespace PrireRel.ObdeRa.Data
 {
     using PrireRel.ObdeRa.Activity.DL;
     using PrireRel.General;
+    using PrireRel.Calendar;
     using PrireRel.ObdeRa.Group.DL;
 
     /// <summary>

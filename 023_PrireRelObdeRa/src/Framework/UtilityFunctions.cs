@@ -29,7 +29,7 @@ namespace PrireRel.ObdeRa.Framework
         /// </summary>
         public static void setupDataManagerFactory()
         {
-            DataManagerFactory.keywordManager = new KeywordManager();
+            DataManagerFactory.keywordManager = new PrireRel.ObdeRa.Data.KeywordManager();
             DataManagerFactory.countryDataManager = new CountryManager();
             DataManagerFactory.childDataManager = new ChildDataManager();
             DataManagerFactory.activityDataManager = new PrireRel.ObdeRa.Activity.DL.ActivityDataManager();

@@ -1,7 +1,7 @@
 using PrireRel;
 using PrireRel.Data;
 using PrireRel.General;
-using RenmenoCare.Api.Client;
+using PrireRel.Calendar;
 
 namespace PrireRel.ObdeRa.Activity.DL
 {

@@ -7,7 +7,7 @@ namespace PrireRel.ObdeRa.Activity.DL
 	/// <summary>
 	/// Summary description for AvailabilityObject.
 	/// </summary>
-	public class AvailabilityObject : General.AvailabilityObject, ICalendarEntry
+	public class AvailabilityObject : PrireRel.Calendar.AvailabilityObject, ICalendarEntry
     {
         /// <summary>
         /// Adds nothing beyond the base class except the ICalendarEntry contract, so the calendar

@@ -152,7 +152,7 @@ namespace PrireRel.ObdeRa.Child.DL
 		/// Gets and sets the unique childid</br>
 		/// </summary>
 		/// <value> System.Int32</value>
-		[DatabaseFieldAttribute(Field="childId")]
+		[DatabaseFieldAttribute("childId")]
 		public int ChildId
 		{
 			get
@@ -173,7 +173,7 @@ namespace PrireRel.ObdeRa.Child.DL
 		/// Gets and sets the childs Cpr number</br>
 		/// </summary>
 		/// <value>System.String</value>
-		[DatabaseFieldAttribute(Field="cpr")]
+		[DatabaseFieldAttribute("cpr")]
 		public string Cpr 
 		{
 			get 
@@ -205,7 +205,7 @@ namespace PrireRel.ObdeRa.Child.DL
 		/// Gets and sets the childs firstname</br>
 		/// </summary>
 		/// <value>System.String</value>
-		[DatabaseFieldAttribute(Field="firstName")]
+		[DatabaseFieldAttribute("firstName")]
 		public string FirstName 
 		{
 			get 
@@ -224,7 +224,7 @@ namespace PrireRel.ObdeRa.Child.DL
 		/// Gets and sets the childs Lastname</br>
 		/// </summary>
 		/// <value>System.String</value>
-		[DatabaseFieldAttribute(Field="lastName")]
+		[DatabaseFieldAttribute("lastName")]
 		public string LastName 
 		{
 			get 
@@ -243,7 +243,7 @@ namespace PrireRel.ObdeRa.Child.DL
 		/// Gets and sets the childs temporary Cpr-Number</br>
 		/// </summary>
 		/// <value>System.String</value>
-		[DatabaseFieldAttribute(Field="tempCpr")]
+		[DatabaseFieldAttribute("tempCpr")]
 		public string tempCpr 
 		{
 			// This is stored separately from Cpr. Both birthDate and PersonCpr read only Cpr.
@@ -263,7 +263,7 @@ namespace PrireRel.ObdeRa.Child.DL
 		/// Gets and sets the childs called name</br>
 		/// </summary>
 		/// <value>System.String</value>
-		[DatabaseFieldAttribute(Field="calledName")]
+		[DatabaseFieldAttribute("calledName")]
 		public string calledName 
 		{
 			get 
@@ -282,7 +282,7 @@ namespace PrireRel.ObdeRa.Child.DL
 		/// Gets and sets if the local area is calculated</br>
 		/// </summary>
 		/// <value>System.Object</value>
-		[DatabaseFieldAttribute(Field=ITEM_IS_LOCAL_AREA_LOCKED)]
+		[DatabaseFieldAttribute(ITEM_IS_LOCAL_AREA_LOCKED)]
 		public int? IsLocalAreaLocked 
 		{
 			// The field name comes from the constant, so changing the constant's string also
@@ -302,7 +302,7 @@ namespace PrireRel.ObdeRa.Child.DL
 		/// Gets and sets the childs local area</br>
 		/// </summary>
 		/// <value>System.Object</value>
-		[DatabaseFieldAttribute(Field="localarea")]
+		[DatabaseFieldAttribute("localarea")]
 		public int? localArea 
 		{
 			get 
@@ -322,7 +322,7 @@ namespace PrireRel.ObdeRa.Child.DL
 		/// Gets and sets the childs primary address</br>
 		/// </summary>
 		/// <value>System.String</value>
-		[DatabaseFieldAttribute(Field="primaryAddress")]
+		[DatabaseFieldAttribute("primaryAddress")]
 		public string primaryAddress
 		{
 			get 
@@ -341,7 +341,7 @@ namespace PrireRel.ObdeRa.Child.DL
 		/// Gets and sets the childs primary zipcode</br>
 		/// </summary>
 		/// <value>System.Object</value>
-		[DatabaseFieldAttribute(Field="primaryZipCode")]
+		[DatabaseFieldAttribute("primaryZipCode")]
 		public int? primaryZipCode
 		{
 			get 
@@ -360,7 +360,7 @@ namespace PrireRel.ObdeRa.Child.DL
 		/// Gets and sets the child's institution id</br>
 		/// </summary>
 		/// <value>System.Int32</value>
-		[DatabaseFieldAttribute(Field="institution")]
+		[DatabaseFieldAttribute("institution")]
 		public int? institution
 		{
 			get 
@@ -379,7 +379,7 @@ namespace PrireRel.ObdeRa.Child.DL
 		/// Gets and sets the childs primary phone</br>
 		/// </summary>
 		/// <value>System.String</value>
-		[DatabaseFieldAttribute(Field="primaryPhone")]
+		[DatabaseFieldAttribute("primaryPhone")]
 		public string PrimaryPhone
 		{
 			get 
@@ -398,7 +398,7 @@ namespace PrireRel.ObdeRa.Child.DL
 		/// Gets and sets the childs primary email</br>
 		/// </summary>
 		/// <value>System.String</value>
-		[DatabaseFieldAttribute(Field="primaryEmail")]
+		[DatabaseFieldAttribute("primaryEmail")]
 		public string PrimaryEmail
 		{
 			get 
@@ -417,7 +417,7 @@ namespace PrireRel.ObdeRa.Child.DL
 		/// Gets and sets the childs secondary address</br>
 		/// </summary>
 		/// <value>System.String</value>
-		[DatabaseFieldAttribute(Field="secondaryAddress")]
+		[DatabaseFieldAttribute("secondaryAddress")]
 		public string SecondaryAddress
 		{
 			get 
@@ -436,7 +436,7 @@ namespace PrireRel.ObdeRa.Child.DL
 		/// Gets and sets the childs secondary zip code</br>
 		/// </summary>
 		/// <value>System.Int32</value>
-		[DatabaseFieldAttribute(Field="secondaryZipCode")]
+		[DatabaseFieldAttribute("secondaryZipCode")]
 		public int? SecondaryZipCode
 		{
 			get 
@@ -455,7 +455,7 @@ namespace PrireRel.ObdeRa.Child.DL
 		/// Gets and sets the childs secondary phone</br>
 		/// </summary>
 		/// <value>System.String</value>
-		[DatabaseFieldAttribute(Field="secondaryPhone")]
+		[DatabaseFieldAttribute("secondaryPhone")]
 		public string SecondaryPhone
 		{
 			get 
@@ -474,7 +474,7 @@ namespace PrireRel.ObdeRa.Child.DL
 		/// Gets and sets the childs secondary email</br>
 		/// </summary>
 		/// <value>System.String</value>
-		[DatabaseFieldAttribute(Field="secondaryEmail")]
+		[DatabaseFieldAttribute("secondaryEmail")]
 		public string SecondaryEmail
 		{
 			get 
@@ -493,7 +493,7 @@ namespace PrireRel.ObdeRa.Child.DL
 		/// Gets and sets the childs gender</br>
 		/// </summary>
 		/// <value>System.Int32</value>
-		[DatabaseFieldAttribute(Field="gender")]
+		[DatabaseFieldAttribute("gender")]
 		public int Gender
 		{
 			get 
@@ -514,7 +514,7 @@ namespace PrireRel.ObdeRa.Child.DL
 		/// Gets and sets the childs language</br>
 		/// </summary>
 		/// <value>System.String</value>
-		[DatabaseFieldAttribute(Field="primaryLanguage")]
+		[DatabaseFieldAttribute("primaryLanguage")]
 		public string PrimaryLanguage
 		{
 			get 
@@ -533,7 +533,7 @@ namespace PrireRel.ObdeRa.Child.DL
 		/// Gets and sets the id of the childs healthcare person</br>
 		/// </summary>
 		/// <value>System.Int32</value>
-		[DatabaseFieldAttribute(Field="healthcarePerson")]
+		[DatabaseFieldAttribute("healthcarePerson")]
 		public int? HealthcarePerson
 		{
 			get 
@@ -552,7 +552,7 @@ namespace PrireRel.ObdeRa.Child.DL
 		/// Gets and sets the id of the childs doctor</br>
 		/// </summary>
 		/// <value>System.Int32</value>
-		[DatabaseFieldAttribute(Field="doctor")]
+		[DatabaseFieldAttribute("doctor")]
 		public int? Doctor
 		{
 			get 
@@ -571,7 +571,7 @@ namespace PrireRel.ObdeRa.Child.DL
 		/// Gets and sets the id of the childs physiotherapist</br>
 		/// </summary>
 		/// <value>System.Int32</value>
-		[DatabaseFieldAttribute(Field="physiotherapist")]
+		[DatabaseFieldAttribute("physiotherapist")]
 		public int? Physiotherapist
 		{
 			get 
@@ -590,7 +590,7 @@ namespace PrireRel.ObdeRa.Child.DL
 		/// Gets and sets the archived flag</br>
 		/// </summary>
 		/// <value>System.Boolean</value>
-		[DatabaseFieldAttribute(Field="archived")]
+		[DatabaseFieldAttribute("archived")]
 		public bool Archived 
 		{
 			get 
@@ -611,7 +611,7 @@ namespace PrireRel.ObdeRa.Child.DL
 		/// Gets and sets the passive flag</br>
 		/// </summary>
 		/// <value>System.Boolean</value>
-		[DatabaseFieldAttribute(Field="passive")]
+		[DatabaseFieldAttribute("passive")]
 		public bool Passive 
 		{
 			get 
@@ -630,7 +630,7 @@ namespace PrireRel.ObdeRa.Child.DL
 		/// Gets and sets the category flag
 		/// </summary>
 		/// <value>System.Int32</value>
-		[DatabaseFieldAttribute(Field=ITEM_CATEGORY)]
+		[DatabaseFieldAttribute(ITEM_CATEGORY)]
 		public int? Status 
 		{
 			get 
@@ -650,7 +650,7 @@ namespace PrireRel.ObdeRa.Child.DL
 		/// Gets and sets the secondary category flag
 		/// </summary>
 		/// <value>System.Int32</value>
-		[DatabaseFieldAttribute(Field=ITEM_SECONDARY_CATEGORY)]
+		[DatabaseFieldAttribute(ITEM_SECONDARY_CATEGORY)]
 		public int? StatusSecondary 
 		{
 			get 
@@ -669,7 +669,7 @@ namespace PrireRel.ObdeRa.Child.DL
 		/// <summary>
 		/// Gets and sets the Address protection flag
 		/// </summary>
-		[DatabaseFieldAttribute(Field="addressProtection")]
+		[DatabaseFieldAttribute("addressProtection")]
 		public bool AddressProtection
 		{
 			get
@@ -688,7 +688,7 @@ namespace PrireRel.ObdeRa.Child.DL
 		/// <summary>
 		/// Gets or sets the family category of the given child
 		/// </summary>
-		[DatabaseFieldAttribute(Field=ITEM_FAMILY_CATEGORY)]
+		[DatabaseFieldAttribute(ITEM_FAMILY_CATEGORY)]
 		public int? FamilyCategory
 		{
 			get { return (int?)Items[ITEM_FAMILY_CATEGORY]; }
@@ -700,7 +700,7 @@ namespace PrireRel.ObdeRa.Child.DL
 		/// <summary>
 		/// Gets or sets the child's district
 		/// </summary>
-		[DatabaseFieldAttribute(Field="district")]
+		[DatabaseFieldAttribute("district")]
 		public int? District
 		{
 			get { return (int?)Items[ITEM_DISTRICT]; }
@@ -711,7 +711,7 @@ namespace PrireRel.ObdeRa.Child.DL
 		/// <summary>
 		/// Gets or sets if a given child have a secret phone number
 		/// </summary>
-		[DatabaseFieldAttribute(Field=ITEM_IS_PHONE_NUMBER_SECRET)]
+		[DatabaseFieldAttribute(ITEM_IS_PHONE_NUMBER_SECRET)]
 		public bool IsPhoneNumberSecret
 		{
 			get { return (bool)Items[ITEM_IS_PHONE_NUMBER_SECRET]; }
@@ -753,7 +753,7 @@ namespace PrireRel.ObdeRa.Child.DL
 		/// <summary>
 		/// Gets or sets the birthday of the given child
 		/// </summary>
-		[DatabaseFieldAttribute(Field = ITEM_BIRTH_DAY)]
+		[DatabaseFieldAttribute(ITEM_BIRTH_DAY)]
 		public DateTime BirthDay
 		{
 			// The cast is to a non-nullable DateTime, so a null item throws.
@@ -764,7 +764,7 @@ namespace PrireRel.ObdeRa.Child.DL
 		/// <summary>
 		/// Gets or sets if the given child has NemSMS
 		/// </summary>
-		[DatabaseFieldAttribute(Field = ITEM_HAS_NEMSMS)]
+		[DatabaseFieldAttribute(ITEM_HAS_NEMSMS)]
 		public bool HasNemSMS
 		{
 			get { return (bool)Items[ITEM_HAS_NEMSMS]; }
@@ -774,7 +774,7 @@ namespace PrireRel.ObdeRa.Child.DL
 		/// <summary>
 		/// Gets or sets if the given child has DigitalPost
 		/// </summary>
-		[DatabaseFieldAttribute(Field = ITEM_HAS_DIGITALPOST)]
+		[DatabaseFieldAttribute(ITEM_HAS_DIGITALPOST)]
 		public bool HasDigitalPost
 		{
 			get { return (bool)Items[ITEM_HAS_DIGITALPOST]; }
@@ -785,7 +785,7 @@ namespace PrireRel.ObdeRa.Child.DL
 		/// <summary>
 		/// Gets or sets the primary DKAL reciepient
 		/// </summary>
-		[DatabaseFieldAttribute(Field = ITEM_PRIMARY_DKAL_RECIPIENT)]
+		[DatabaseFieldAttribute(ITEM_PRIMARY_DKAL_RECIPIENT)]
 		public string PrimaryDKALRecipient
 		{
 			get { return (string)Items[ITEM_PRIMARY_DKAL_RECIPIENT]; }
@@ -795,7 +795,7 @@ namespace PrireRel.ObdeRa.Child.DL
 		/// <summary>
 		/// Gets or sets the secondary DKAL reciepient
 		/// </summary>
-		[DatabaseFieldAttribute(Field = ITEM_SECONDARY_DKAL_RECIPIENT)]
+		[DatabaseFieldAttribute(ITEM_SECONDARY_DKAL_RECIPIENT)]
 		public string SecondaryDKALRecipient
 		{
 			get { return (string)Items[ITEM_SECONDARY_DKAL_RECIPIENT]; }
@@ -805,7 +805,7 @@ namespace PrireRel.ObdeRa.Child.DL
 		/// <summary>
 		/// Gets or sets the notification reciepient
 		/// </summary>
-		[DatabaseFieldAttribute(Field = ITEM_NOTIFICATION_RECIPIENT)]
+		[DatabaseFieldAttribute(ITEM_NOTIFICATION_RECIPIENT)]
 		public string NotificationRecipient
 		{
 			get { return (string)Items[ITEM_NOTIFICATION_RECIPIENT]; }
@@ -816,7 +816,7 @@ namespace PrireRel.ObdeRa.Child.DL
 		/// <summary>
 		/// Gets or sets the last visit
 		/// </summary>
-		[DatabaseFieldAttribute(Field = ITEM_LAST_VISIT)]
+		[DatabaseFieldAttribute(ITEM_LAST_VISIT)]
 		public DateTime? LastVisit
 		{
 			get { return (DateTime?)Items[ITEM_LAST_VISIT]; }
@@ -948,7 +948,7 @@ namespace PrireRel.ObdeRa.Child.DL
 		/// <summary>
 		/// Gets or sets if a child has general consent from their parent(s)
 		/// </summary>
-		[DatabaseFieldAttribute(Field = ITEM_HAS_GENERAL_CONSENT)]
+		[DatabaseFieldAttribute(ITEM_HAS_GENERAL_CONSENT)]
 		public bool HasGeneralConsent
 		{
 			get
@@ -971,7 +971,7 @@ namespace PrireRel.ObdeRa.Child.DL
 		/// Gets and sets the id of the childs healthcare person/secondary contact</br>
 		/// </summary>
 		/// <value>System.Int32</value>
-		[DatabaseFieldAttribute(Field = ITEM_SECONDARY_HEALTHCARE_PERSON)]
+		[DatabaseFieldAttribute(ITEM_SECONDARY_HEALTHCARE_PERSON)]
 		public int? SecondaryHealthcarePerson
 		{
 			get { return (int?)Items[ITEM_SECONDARY_HEALTHCARE_PERSON]; }

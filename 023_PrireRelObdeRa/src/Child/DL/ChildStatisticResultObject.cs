@@ -74,7 +74,7 @@ namespace PrireRel.ObdeRa.Child.DL
         /// Gets and sets the name</br>
         /// </summary>
         /// <value>Name (string)</value>
-        [DatabaseFieldAttribute(Field = "name")]
+        [DatabaseFieldAttribute("name")]
         public string Name
         {
             get
@@ -92,7 +92,7 @@ namespace PrireRel.ObdeRa.Child.DL
         /// Gets and sets the data</br>
         /// </summary>
         /// <value>Data ( List string)</value>
-        [DatabaseFieldAttribute(Field = "data")]
+        [DatabaseFieldAttribute("data")]
         public List<string> Data
         {
             get

@@ -78,7 +78,7 @@ namespace PrireRel.ObdeRa.Child.DL
 		/// Gets and sets the filter interval start date on the childs birthdate</br>
 		/// </summary>
 		/// <value>birthDay Start (DateTime)</value>
-		[DatabaseFieldAttribute(Field="birthDayIntervalFrom")]
+		[DatabaseFieldAttribute("birthDayIntervalFrom")]
 		public DateTime? BirthDayIntervalFrom
 		{
 			get 
@@ -99,7 +99,7 @@ namespace PrireRel.ObdeRa.Child.DL
 		/// Gets and sets the filter interval end date on the childs birthdate</br>
 		/// </summary>
 		/// <value>birthDay End (DateTime)</value>
-		[DatabaseFieldAttribute(Field="birthDayIntervalTo")]
+		[DatabaseFieldAttribute("birthDayIntervalTo")]
 		public DateTime? BirthDayIntervalTo
 		{
 			get 
@@ -120,7 +120,7 @@ namespace PrireRel.ObdeRa.Child.DL
 		/// Gets and sets the filter interval start date on the childs activities</br>
 		/// </summary>
 		/// <value>Activities Start (DateTime)</value>
-		[DatabaseFieldAttribute(Field="activityIntervalFrom")]
+		[DatabaseFieldAttribute("activityIntervalFrom")]
 		public DateTime? ActivityIntervalFrom
 		{
 			get 
@@ -140,7 +140,7 @@ namespace PrireRel.ObdeRa.Child.DL
 		/// Gets and sets the filter interval end date on the childs activities</br>
 		/// </summary>
 		/// <value>Activities End (DateTime)</value>
-		[DatabaseFieldAttribute(Field="activityIntervalTo")]
+		[DatabaseFieldAttribute("activityIntervalTo")]
 		public DateTime? ActivityIntervalTo
 		{
 			get 
@@ -158,7 +158,7 @@ namespace PrireRel.ObdeRa.Child.DL
 		/// <summary>
 		/// Indicates whether an item is archived
 		/// </summary>
-        [DatabaseFieldAttribute(Field = "archived")]
+        [DatabaseFieldAttribute("archived")]
 		public bool? Archived 
 		{
 			get 

@@ -7,6 +7,7 @@ using System.Reflection;
 
 using Microsoft.Office.Interop;
 using Microsoft.Office.Interop.Outlook;
+using Outlook = Microsoft.Office.Interop.Outlook;
 
 using PrireRel.Data;
 using PrireRel.Data.Filters;
@@ -22,9 +23,6 @@ using PrireRel.ObdeRa.Activity.DL;
 
 namespace PrireRel.ObdeRa.Activity.DL.OutlookSync
 {
-    public delegate void OutlookBulkSyncEventHandler(object sender, OutlookBulkSyncEventArgs e);
-    public delegate void OutlookLiveSyncEventHandler(object sender, OutlookLiveSyncEventArgs e);
-
     public partial class OutlookSync
     {
         #region Private Variables

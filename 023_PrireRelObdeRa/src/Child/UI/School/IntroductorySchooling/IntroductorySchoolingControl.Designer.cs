@@ -134,67 +134,6 @@ namespace PrireRel.ObdeRa.Child.UI.School.IntroductorySchooling
             return obj;
         }
 
-        private Controls.CheckBox checkBoxIntroductorySchoolingTactileSensingNoComments;
-        private Controls.CheckBox checkBoxIntroductorySchoolingTactileSensingNotCompleted;
-        internal Controls.SimpleDateTimePicker simpleDateTimePickerIntroductorySchoolingVisitationdate;
-        private Controls.CheckBox checkBoxIntroductorySchoolingLanguageNotObserved;
-        private Controls.CheckBox checkBoxIntroductorySchoolingLanguageNoComments;
-        private Controls.CheckBox checkBoxIntroductorySchoolingLanguageReferral;
-        private Controls.CheckBox checkBoxIntroductorySchoolingTactileSensing1PointContact;
-        private Controls.CheckBox checkBoxIntroductorySchoolingTactileSensing2PointContact;
-        private Controls.CheckBox checkBoxIntroductorySchoolingTactileSensingShapeContact;
-        private Controls.CheckBox checkBoxIntroductorySchoolingTactileSensingReferral;
-        private Controls.CheckBox checkBoxIntroductorySchoolingLanguageVocabulary;
-        private Controls.CheckBox checkBoxIntroductorySchoolingLanguagePronunciation;
-        private Controls.CheckBox checkBoxIntroductorySchoolingLanguageAsksQuestions;
-        private Controls.CheckBox checkBoxTactileZeroGrade;
-        internal Controls.SimpleDateTimePicker simpleDateTimePickerIntroductorySchoolingMotorFunction2ExaminationDate;
-        private Controls.CheckBox checkBoxIntroductorySchoolingMotorFunction2ZeroGrade;
-        private Controls.CheckBox checkBoxIntroductorySchoolingMotorFunction2FirstGrade;
-        private Controls.CheckBox checkBoxIntroductorySchoolingMotorFunction2Individual;
-        private Controls.CheckBox checkBoxIntroductorySchoolingMotorFunction2Group;
-        private Controls.CheckBox checkBoxIntroductorySchoolingMotorFunction2HandGrip;
-        private Controls.CheckBox checkBoxIntroductorySchoolingMotorFunction2HandChosen;
-        private Controls.CheckBox checkBoxIntroductorySchoolingMotorFunction2CatchBall;
-        private Controls.CheckBox checkBoxIntroductorySchoolingMotorFunction2LeftHandThrowing;
-        private Controls.CheckBox checkBoxIntroductorySchoolingMotorFunction2LeftLegStanding;
-        private Controls.CheckBox checkBoxIntroductorySchoolingMotorFunction2RightLegStanding;
-        private Controls.CheckBox checkBoxIntroductorySchoolingMotorFunction2RightHandThrowing;
-        private Controls.CheckBox checkBoxIntroductorySchoolingMotorFunction2Walking;
-        private Controls.CheckBox checkBoxIntroductorySchoolingMotorFunction2Jumping;
-        private Controls.CheckBox checkBoxIntroductorySchoolingMotorFunction2Balance;
-        private Controls.CheckBox checkBoxIntroductorySchoolingMotorFunction2Running;
-        private Controls.CheckBox checkBoxIntroductorySchoolingMotorFunction2NoComments;
-        private Controls.CheckBox checkBoxIntroductorySchoolingMotorFunction2Referral;
-        internal Controls.SimpleDateTimePicker simpleDateTimePickerIntroductorySchoolingMotorFunction1ExaminationDate;
-        private Controls.CheckBox checkBoxIntroductorySchoolingMotorFunction1ZeroGrade;
-        private Controls.CheckBox checkBoxIntroductorySchoolingMotorFunction1FirstGrade;
-        private Controls.CheckBox checkBoxIntroductorySchoolingMotorFunction1Individual;
-        private Controls.CheckBox checkBoxIntroductorySchoolingMotorFunction1Group;
-        private Controls.TextBox textBoxIntroductorySchoolingMotorFunction1GroupCount;
-        private Controls.CheckBox checkBoxIntroductorySchoolingMotorFunction1HandGrip;
-        private Controls.CheckBox checkBoxIntroductorySchoolingMotorFunction1HandChosen;
-        private Controls.CheckBox checkBoxIntroductorySchoolingMotorFunction1CatchBall;
-        private Controls.CheckBox checkBoxIntroductorySchoolingMotorFunction1LeftHandThrowing;
-        private Controls.CheckBox checkBoxIntroductorySchoolingMotorFunction1LeftLegStanding;
-        private Controls.CheckBox checkBoxIntroductorySchoolingMotorFunction1RightLegStanding;
-        private Controls.CheckBox checkBoxIntroductorySchoolingMotorFunction1RightHandThrowing;
-        private Controls.CheckBox checkBoxIntroductorySchoolingMotorFunction1Walking;
-        private Controls.CheckBox checkBoxIntroductorySchoolingMotorFunction1Jumping;
-        private Controls.CheckBox checkBoxIntroductorySchoolingMotorFunction1Balance;
-        private Controls.CheckBox checkBoxIntroductorySchoolingMotorFunction1Running;
-        private Controls.CheckBox checkBoxIntroductorySchoolingMotorFunction1NotCompleted;
-        private Controls.CheckBox checkBoxIntroductorySchoolingMotorFunction1NoComments;
-        private Controls.CheckBox checkBoxIntroductorySchoolingMotorFunction1Referral;
-        private Controls.TextBox textBoxIntroductorySchoolingMotorFunction2GroupCount;
-        private Controls.CheckBox checkBoxTactileFirstGrade;
-        private Controls.TextBox textBoxIntroductorySchoolingMotorFunction2OtherGrade;
-        private Controls.CheckBox checkBoxIntroductorySchoolingMotorFunction2OtherGrade;
-        private Controls.TextBox textBoxIntroductorySchoolingMotorFunction1OtherGrade;
-        private Controls.CheckBox checkBoxIntroductorySchoolingMotorFunction1OtherGrade;
-        private Controls.CheckBox checkBoxTactileIndividual;
-        private Controls.TextBox textBoxTactileGroupCount;
-        private Controls.CheckBox checkBoxTactileGroup;
         #endregion
     }
 }

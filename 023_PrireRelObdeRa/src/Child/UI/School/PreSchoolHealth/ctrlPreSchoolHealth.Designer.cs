@@ -5,7 +5,6 @@ namespace PrireRel.ObdeRa.Child.UI.School.PreSchoolHealth
         /// <summary> 
         /// Required designer variable.
         /// </summary>
-        private System.ComponentModel.IContainer components;
 
         #region Component Designer generated code
         /// <summary> 
