@@ -51,6 +51,23 @@ namespace PrireRel.Controls
 		{
 			Bind(DL, PropertyNameToDisplay, null);
 		}
+		/// <summary>
+		/// Shows the given items (unbinding any data list), each by its displayMember property,
+		/// with SelectedValue read from its valueMember property.
+		/// </summary>
+		public void Populate(System.Collections.IEnumerable items, string displayMember, string valueMember)
+		{
+			Bind(null, null);
+			System.Collections.ArrayList list = new System.Collections.ArrayList();
+			foreach (object item in items)
+			{
+				list.Add(item);
+			}
+			DataSource = null;
+			DisplayMember = displayMember;
+			ValueMember = valueMember;
+			DataSource = list;
+		}
 		private void DataListChanged(object sender, DataListChangedEventArgs args)
 		{
 			if (_DataList == null)

@@ -27,6 +27,21 @@ namespace PrireRel.Controls
         private ColumnHeader _sortedColumnHeader;
         private bool _sortAscending = true;
         private ArrayList _checkedDataObjects = new ArrayList();
+        private Dictionary<ColumnHeader, Type> _columnTypes = new Dictionary<ColumnHeader, Type>();
+
+        public delegate void ColumnsChangedEventHandler();
+
+        /// <summary>
+        /// Raised when the columns are reordered or their saved layout is restored.
+        /// </summary>
+        public event ColumnsChangedEventHandler ColumnsChanged;
+
+        public delegate void StatusMessageOutputEventHandler(string s);
+
+        /// <summary>
+        /// Raised with each status message of the list (also given to StatusMessageHandler).
+        /// </summary>
+        public event StatusMessageOutputEventHandler StatusMessageOutput;
 
         public ListView()
         {
@@ -83,6 +98,11 @@ namespace PrireRel.Controls
         public string Title { get; set; }
 
         public bool FitToPage { get; set; }
+
+        /// <summary>
+        /// When true, the columns are sized to their content each time the rows are filled.
+        /// </summary>
+        public bool ForceAutoSizeColumns { get; set; }
 
         /// <summary>
         /// Name under which the column layout is saved; none is saved when it is empty.
@@ -288,10 +308,114 @@ namespace PrireRel.Controls
                 }
                 ApplySort();
                 ApplyCheckedDataObjects();
+                if (ForceAutoSizeColumns)
+                {
+                    AutoSizeColumns();
+                }
             }
             finally
             {
                 EndUpdate();
+            }
+            OnStatusMessage(Items.Count + " fundet");
+        }
+
+        /// <summary>
+        /// Adds one row for the object through the current format.
+        /// </summary>
+        public void Add(object obj)
+        {
+            Items.Add(_listViewFormat.GenerateCleverListViewItem(obj));
+            ApplySort();
+        }
+
+        /// <summary>
+        /// Removes the rows of the object.
+        /// </summary>
+        public void Remove(object obj)
+        {
+            foreach (ListViewItem item in Items.Cast<ListViewItem>().Where(i => Equals(i.Tag, obj)).ToList())
+            {
+                Items.Remove(item);
+            }
+        }
+
+        public void RemoveObjects(IEnumerable objects)
+        {
+            foreach (object obj in objects)
+            {
+                Remove(obj);
+            }
+        }
+
+        public bool HasObject(object obj)
+        {
+            return Items.Cast<ListViewItem>().Any(i => Equals(i.Tag, obj));
+        }
+
+        /// <summary>
+        /// Removes all rows.
+        /// </summary>
+        public void Remove()
+        {
+            Items.Clear();
+        }
+
+        /// <summary>
+        /// Fills the rows of the object anew through the current format, keeping their place,
+        /// selection and check.
+        /// </summary>
+        public void Rebuild(object obj)
+        {
+            BeginUpdate();
+            try
+            {
+                for (int i = 0; i < Items.Count; i++)
+                {
+                    ListViewItem old = Items[i];
+                    if (Equals(old.Tag, obj))
+                    {
+                        ListViewItem item = _listViewFormat.GenerateCleverListViewItem(obj);
+                        item.Selected = old.Selected;
+                        item.Checked = old.Checked;
+                        Items[i] = item;
+                    }
+                }
+            }
+            finally
+            {
+                EndUpdate();
+            }
+        }
+
+        public void RebuildObject(object obj)
+        {
+            Rebuild(obj);
+        }
+
+        /// <summary>
+        /// Fills every row anew through the current format.
+        /// </summary>
+        public void RebuildAll()
+        {
+            foreach (object obj in Objects)
+            {
+                Rebuild(obj);
+            }
+        }
+
+        /// <summary>
+        /// Gives a status message to StatusMessageHandler and to StatusMessageOutput.
+        /// </summary>
+        protected void OnStatusMessage(string message)
+        {
+            if (StatusMessageHandler != null)
+            {
+                StatusMessageHandler.Info(message);
+            }
+            if (StatusMessageOutput != null)
+            {
+                StatusMessageOutput(message);
             }
         }
 
@@ -347,6 +471,45 @@ namespace PrireRel.Controls
             }
         }
 
+        public void DeselectAllItems()
+        {
+            foreach (ListViewItem item in Items)
+            {
+                item.Selected = false;
+            }
+        }
+
+        public void CheckAllItems()
+        {
+            foreach (ListViewItem item in Items)
+            {
+                item.Checked = true;
+            }
+        }
+
+        public void UnCheckAllItems()
+        {
+            foreach (ListViewItem item in Items)
+            {
+                item.Checked = false;
+            }
+        }
+
+        /// <summary>
+        /// Selects the row at the index (and only that row), focuses it and scrolls it into view;
+        /// an index outside the rows selects nothing.
+        /// </summary>
+        public void SelectItem(int index)
+        {
+            DeselectAllItems();
+            if (index >= 0 && index < Items.Count)
+            {
+                Items[index].Selected = true;
+                Items[index].Focused = true;
+                Items[index].EnsureVisible();
+            }
+        }
+
         /// <summary>
         /// Selects the row of the object (and only that row) and scrolls it into view.
         /// </summary>
@@ -394,6 +557,11 @@ namespace PrireRel.Controls
 
         #region Columns
 
+        public ColumnHeader[] ColumnHeaders()
+        {
+            return Columns.Cast<ColumnHeader>().ToArray();
+        }
+
         /// <summary>
         /// The columns in the order they are shown.
         /// </summary>
@@ -408,6 +576,15 @@ namespace PrireRel.Controls
         public ListViewItem.ListViewSubItem GetVisibleSubItemAt(ListViewItem item, ColumnHeader column)
         {
             return item.SubItems[column.Index];
+        }
+
+        /// <summary>
+        /// Sorts the column on its text read as the type (e.g. DateTime, int) for rows without a
+        /// sort value.
+        /// </summary>
+        public void SetColumnType(ColumnHeader column, Type type)
+        {
+            _columnTypes[column] = type;
         }
 
         /// <summary>
@@ -442,6 +619,15 @@ namespace PrireRel.Controls
                     column.DisplayIndex = displayIndex++;
                 }
             }
+            OnColumnsChanged();
+        }
+
+        private void OnColumnsChanged()
+        {
+            if (ColumnsChanged != null)
+            {
+                ColumnsChanged();
+            }
         }
 
         private void SaveColumnConfig()
@@ -463,6 +649,7 @@ namespace PrireRel.Controls
         {
             base.OnColumnReordered(e);
             BeginInvoke(new MethodInvoker(SaveColumnConfig));
+            BeginInvoke(new MethodInvoker(OnColumnsChanged));
         }
 
         protected override void OnColumnClick(ColumnClickEventArgs e)
@@ -485,7 +672,9 @@ namespace PrireRel.Controls
                 ListViewItemSorter = null;
                 return;
             }
-            ListViewItemSorter = new ItemComparer(_sortedColumnHeader.Index, _sortAscending);
+            Type columnType;
+            _columnTypes.TryGetValue(_sortedColumnHeader, out columnType);
+            ListViewItemSorter = new ItemComparer(_sortedColumnHeader.Index, _sortAscending, columnType);
             Sort();
         }
 
@@ -497,11 +686,13 @@ namespace PrireRel.Controls
         {
             private readonly int _column;
             private readonly bool _ascending;
+            private readonly Type _type;
 
-            public ItemComparer(int column, bool ascending)
+            public ItemComparer(int column, bool ascending, Type type)
             {
                 _column = column;
                 _ascending = ascending;
+                _type = type;
             }
 
             public int Compare(object x, object y)
@@ -518,7 +709,56 @@ namespace PrireRel.Controls
                     object value = clever.SortValues[_column];
                     return value is IComparable ? value : (value == null ? null : value.ToString());
                 }
-                return _column < item.SubItems.Count ? item.SubItems[_column].Text : null;
+                string text = _column < item.SubItems.Count ? item.SubItems[_column].Text : null;
+                if (_type != null)
+                {
+                    // Text that does not read as the column type (or none) sorts before the rest.
+                    try
+                    {
+                        return String.IsNullOrEmpty(text) ? null : Convert.ChangeType(text, _type);
+                    }
+                    catch (FormatException)
+                    {
+                        return null;
+                    }
+                }
+                return text;
+            }
+        }
+
+        #endregion
+
+        #region Printing
+
+        public void Print(string userName, string title, bool preview, bool fitToPage)
+        {
+            Print(userName, title, null, preview, fitToPage);
+        }
+
+        /// <summary>
+        /// Prints the list under the title (else Title), with a line naming who printed it and
+        /// when, and the description when there is one; to a preview window when preview is set,
+        /// stretched to the page width when fitToPage (or FitToPage) is set.
+        /// </summary>
+        public void Print(string userName, string title, string description, bool preview, bool fitToPage)
+        {
+            using (PrireRel.Framework.ControlPrinter printer = new PrireRel.Framework.ControlPrinter(String.IsNullOrEmpty(title) ? Title : title))
+            {
+                printer.AllowWidthResize = fitToPage || FitToPage;
+                printer.AddText(String.IsNullOrEmpty(userName) ? DateTime.Now.ToString("dd-MM-yyyy HH:mm") : "Udskrevet af " + userName + " " + DateTime.Now.ToString("dd-MM-yyyy HH:mm"));
+                if (!String.IsNullOrEmpty(description))
+                {
+                    printer.AddText(description);
+                }
+                printer.AddControl(this);
+                if (preview)
+                {
+                    printer.PrintPreview();
+                }
+                else
+                {
+                    printer.Print();
+                }
             }
         }
 
