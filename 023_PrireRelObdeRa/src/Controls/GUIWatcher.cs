@@ -85,16 +85,16 @@ namespace PrireRel.ObdeRa.Controls
                 return;
             }
 
-            if (typeof(PrireRel.ObdeRa.YesNoDescription).IsAssignableFrom(control.GetType()))
+            if (typeof(PrireRel.ObdeRa.Controls.YesNoDescription).IsAssignableFrom(control.GetType()))
             {
-                ((PrireRel.ObdeRa.YesNoDescription)control).ValueChanged += new EventHandler(OnContentChanged);
+                ((PrireRel.ObdeRa.Controls.YesNoDescription)control).ValueChanged += new EventHandler(OnContentChanged);
                 ctrls.Add(control, value);
                 return;
             }
 
-            if (typeof(PrireRel.ObdeRa.SchemaQuestions).IsAssignableFrom(control.GetType()))
+            if (typeof(PrireRel.ObdeRa.Controls.SchemaQuestions).IsAssignableFrom(control.GetType()))
             {
-                ((PrireRel.ObdeRa.SchemaQuestions)control).ValueChanged += new EventHandler(OnContentChanged);
+                ((PrireRel.ObdeRa.Controls.SchemaQuestions)control).ValueChanged += new EventHandler(OnContentChanged);
                 ctrls.Add(control, value);
                 return;
             }
@@ -141,10 +141,10 @@ namespace PrireRel.ObdeRa.Controls
             if (extendee is PrireRel.ObdeRa.Child.UI.HealthChart.YesNoStrip)
                 return true;
 
-            if (extendee is PrireRel.ObdeRa.YesNoDescription)
+            if (extendee is PrireRel.ObdeRa.Controls.YesNoDescription)
                 return true;
 
-            if (extendee is PrireRel.ObdeRa.SchemaQuestions)
+            if (extendee is PrireRel.ObdeRa.Controls.SchemaQuestions)
                 return true;
 
             if (extendee is PrireRel.ObdeRa.Child.UI.ADBBSchema.ADBBSchemaQuestion)

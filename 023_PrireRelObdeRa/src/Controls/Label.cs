@@ -14,12 +14,15 @@ namespace PrireRel.ObdeRa.Controls
         }
 
         /// <summary>
-        /// Any font assigned from outside is replaced by Verdana 7 regular. Setting Font here
-        /// raises the event again, which assigns an equal font once more.
+        /// Any font assigned from outside is replaced by Verdana 7 regular. The font is set only
+        /// when it differs, since a runtime that raises the event for an equal font would
+        /// otherwise recurse without end.
         /// </summary>
         protected override void OnFontChanged(System.EventArgs e)
         {
-            Font = new System.Drawing.Font("Verdana", 7.0f, System.Drawing.FontStyle.Regular);
+            System.Drawing.Font font = new System.Drawing.Font("Verdana", 7.0f, System.Drawing.FontStyle.Regular);
+            if (!font.Equals(Font))
+                Font = font;
 
         }
     }

@@ -9,7 +9,7 @@ namespace PrireRel.ObdeRa.Controls
 	/// <summary>
 	/// Summary description for MainTabControl.
 	/// </summary>
-	public class MainTabControl : System.Windows.Forms.TabControl
+	public class MainTabControl : PrireRel.Controls.TabControl
 	{
 		private System.ComponentModel.Container components = null;
 		private System.Windows.Forms.MenuItem MenuItemUndock;

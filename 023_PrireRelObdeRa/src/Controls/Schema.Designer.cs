@@ -36,7 +36,7 @@ namespace PrireRel.ObdeRa.Controls
         {
             this.components = new System.ComponentModel.Container();
             this.flowLayoutPanel1 = new System.Windows.Forms.FlowLayoutPanel();
-            this.guiWatcher1 = new PrireRel.ObdeRa.GUIWatcher(this.components);
+            this.guiWatcher1 = new PrireRel.ObdeRa.Controls.GUIWatcher(this.components);
             this.schemaTitle1 = new PrireRel.ObdeRa.Controls.SchemaTitle();
             this.schemaQuestions1 = new PrireRel.ObdeRa.Controls.SchemaQuestions();
             this.schemaQuestions2 = new PrireRel.ObdeRa.Controls.SchemaQuestions();

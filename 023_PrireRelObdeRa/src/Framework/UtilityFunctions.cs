@@ -55,7 +55,7 @@ namespace PrireRel.ObdeRa.Framework
 
             // Statics shares the same journal manager instance, not a second one, so both
             // references stay in step only while this method is the sole writer.
-            Statics.TMCJournalEntryManager = DataManagerFactory.journalEntryManager;
+            PrireRel.Journal.Statics.TMCJournalEntryManager = DataManagerFactory.journalEntryManager;
 
             DataManagerFactory.journalInterventionResultManager = new JournalInterventionResultManager();
 
@@ -95,7 +95,7 @@ namespace PrireRel.ObdeRa.Framework
             // built after the activity and availability managers are assigned and those must keep
             // these exact types.
             Clipboards.activityClipboard = new ActivityClipboard((ActivityDataManager)DataManagerFactory.activityDataManager);
-            Clipboards.availabilityClipboard = new AvailabilityClipboard((AvailabilityDataManager)DataManagerFactory.availabilityDataManager);
+            Clipboards.availabilityClipboard = new PrireRel.Calendar.AvailabilityClipboard((AvailabilityDataManager)DataManagerFactory.availabilityDataManager);
         }
 
         public static void EnableBusyIndicators()

@@ -9,7 +9,6 @@ using PrireRel.Controls.Interfaces;
 using PrireRel.ObdeRa.Framework;
 using PrireRel.ObdeRa.Config;
 using PrireRel.ObdeRa.Config.UI;
-using Debug=PrireRel.ObdeRa.Utils.Debug;
 using PrireRel.ObdeRa.Controls;
 using CrystalDecisions.Shared;
 
@@ -768,7 +767,7 @@ namespace PrireRel.ObdeRa.Framework
 		{
 			// This must be called again whenever the user changes. The Administration menu starts
 			// disabled in InitializeComponent and only this call enables it.
-			this.menuItemAdmin.Enabled = Statics.TMCUser.IsAdmin;
+			this.menuItemAdmin.Enabled = PrireRel.Framework.Statics.TMCUser.IsAdmin;
 		}
         #endregion
 

@@ -23,7 +23,7 @@ namespace PrireRel.ObdeRa.Framework
 		/// <summary>
 		/// Cuts the path at the last backslash. Example: "C:\a\app.exe" gives "C:\a".
 		/// </summary>
-		static string appPath = Application.ExecutablePath.Substring( 0, Application.ExecutablePath.LastIndexOf( "\\" ) );
+		static string appPath = Application.ExecutablePath.Substring( 0, Application.ExecutablePath.LastIndexOf( System.IO.Path.DirectorySeparatorChar ) );
 
 		private PrireRel.Controls.SmoothProgressBar smoothProgressBar1;
 		private PrireRel.ObdeRa.Controls.Label labelStatus;
@@ -490,7 +490,7 @@ namespace PrireRel.ObdeRa.Framework
 				ModuleManager.ModuleAdded -= new ModuleManager.ModuleAddedDelegate( ModuleManager_ModuleAdded );
 
 				this.setProgress( "Henter bruger konfiguration", 70 );
-				Configuration.Statics.TMCListViewConfigProvider.load();
+				((PrireRel.ObdeRa.Config.UserConfiguration)Configuration.Statics.TMCListViewConfigProvider).load();
 
 				this.setProgress( "Starter brugergrænsefladen", 90 );
 				this.setProgress( "", 100 );

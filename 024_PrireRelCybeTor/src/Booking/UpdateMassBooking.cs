@@ -10,6 +10,7 @@ using PrireRel.CybeTor.Booking.DL;
 using PrireRel.CybeTor.Data;
 using PrireRel.CybeTor.Dentist.DL;
 using PrireRel.CybeTor.Framework;
+using Statics = PrireRel.CybeTor.Framework.Statics;
 
 namespace PrireRel.CybeTor.Booking
 {

@@ -27,7 +27,7 @@ namespace PrireRel.CybeTor.Config
 			{
                 // CommonApplicationData is per-machine, so every Windows user on the machine
                 // shares these files.
-                return Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) + @"\PrireRel\TM Tand";
+                return Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), "PrireRel", "TM Tand");
 			}
 		}
 
@@ -49,7 +49,7 @@ namespace PrireRel.CybeTor.Config
                 // bare.
                 if (fileName.IndexOf(@"\") == -1)
                 {
-                    fileName = ClientConfigFolderProper + @"\" + fileName;
+                    fileName = Path.Combine(ClientConfigFolderProper, fileName);
                 }
 				return fileName;
 			}
@@ -66,7 +66,7 @@ namespace PrireRel.CybeTor.Config
             {
                 // Path is built straight from the folder, not from the configfile app setting, so
                 // a renamed server file is not updated.
-                string configFile = ClientConfigFolderProper + "\\" + "LORVAFENServerConfig.xml";
+                string configFile = Path.Combine(ClientConfigFolderProper, "LORVAFENServerConfig.xml");
                 
                 XmlDocument xd = new XmlDocument();
                 xd.Load(configFile);
@@ -103,7 +103,7 @@ namespace PrireRel.CybeTor.Config
         public static void EnsureClientConfigPath(string path, string configFileName, string oldPath)
         {
             
-            string fullConfigFile = path + @"\" + configFileName;
+            string fullConfigFile = Path.Combine(path, configFileName);
             
             // Is config file present
             if (File.Exists(fullConfigFile))
@@ -115,7 +115,7 @@ namespace PrireRel.CybeTor.Config
                 log.Warn("Config file at client config path is missing : " + fullConfigFile);
                 log.Info("Now try to recover old config file by copying it to proper place.");
                 
-                if (File.Exists(oldPath + @"\" + configFileName))
+                if (File.Exists(Path.Combine(oldPath, configFileName)))
                 {
                     log.Info("Old config file found at : " + oldPath + @"\" + configFileName);
 
@@ -125,7 +125,7 @@ namespace PrireRel.CybeTor.Config
                         // File.Copy without overwrite throws if the target appears between the
                         // Exists check and here; nothing in this method catches it, so it reaches
                         // the caller.
-                        File.Copy(oldPath + @"\" + configFileName, fullConfigFile);
+                        File.Copy(Path.Combine(oldPath, configFileName), fullConfigFile);
                         log.InfoFormat("File copy ok, source : {0}, dest : {1}", oldPath + @"\" + configFileName, fullConfigFile);
                     }
                     else
@@ -138,7 +138,7 @@ namespace PrireRel.CybeTor.Config
                         log.Info("Created directory : " + path);
                         if (Directory.Exists(path))
                         {
-                            File.Copy(oldPath + @"\" + configFileName, fullConfigFile);
+                            File.Copy(Path.Combine(oldPath, configFileName), fullConfigFile);
                             log.InfoFormat("File copy ok, source : {0}, dest : {1}", oldPath + @"\" + configFileName, fullConfigFile);
                         }
                         else
@@ -640,7 +640,10 @@ namespace PrireRel.CybeTor.Config
 
 		#endregion
 
-
+		public void Save()
+		{
+			ConfigFactory.save();
+		}
 	}
 	#endregion
 

@@ -6,6 +6,7 @@ using System.Data;
 using System.Windows.Forms;
 using PrireRel.Framework;
 using log4net;
+using PropertySort = PrireRel.Framework.PropertySort;
 
 namespace PrireRel.CybeTor.Controls
 {

@@ -15,6 +15,7 @@ using PrireRel.Journal;
 using PrireRel.EntityRelation.DL;
 using PrireRel.Data;
 using PrireRel.Calendar;
+using JournalEntryManager = PrireRel.CybeTor.Journal.BM.Backend.JournalEntryManager;
 
 namespace PrireRel.CybeTor.Data
 {

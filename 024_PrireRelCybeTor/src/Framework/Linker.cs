@@ -8,6 +8,7 @@ using log4net;
 using PrireRel.CybeTor.Patient.BM;
 using PrireRel.CybeTor.Patient.DL;
 using PrireRel.Framework;
+using UserConfiguration = PrireRel.CybeTor.Config.UserConfiguration;
 
 namespace PrireRel.CybeTor.Framework
 {

@@ -30,6 +30,12 @@ namespace PrireRel.CybeTor.Framework
         public static Type FormFindClinicsType;
         public static Form FormFindClinics;
 
+        public static Type FormProgressType;
+        public static Type PatientPrintDataGeneratorType;
+        public static Type FormSelectDentistsType;
+        public static Type FormBookingWarningsType;
+        public static Type FormSelectChairsType;
+
         public static Linker UIPLinker;
 
         public static StatusMessageHandler TMCStatusMessageHandler;

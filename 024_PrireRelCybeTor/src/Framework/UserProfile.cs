@@ -2,6 +2,7 @@ using System;
 using System.Collections.Generic;
 
 using PrireRel.Framework;
+using UserConfiguration = PrireRel.CybeTor.Config.UserConfiguration;
 
 namespace PrireRel.CybeTor.Framework
 {

@@ -112,7 +112,7 @@ namespace PrireRel.CybeTor.Framework
         public static void PreCacheData(IFormSplash splash)
         {
             splash.SetStatusProgressTick("Henter nøgleord...");
-            DataManagerFactory.KeywordDataManager.GetDataList();
+            DataManagerFactory.KeywordDataManager.GetKeyword("GlobalSettings");
             splash.SetStatusProgressTick("Henter klinikker...");
             DataManagerFactory.ClinicDataManager.GetDataList();
             splash.SetStatusProgressTick("Henter behandlere...");

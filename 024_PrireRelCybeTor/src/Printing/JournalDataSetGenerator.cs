@@ -194,7 +194,7 @@ namespace PrireRel.CybeTor.Printing
 
             #endregion Global Værdier
 
-            foreach (var currentDiagnose in myContBusManager.Diagnoses)
+            foreach (DiagnoseItem currentDiagnose in myContBusManager.Diagnoses)
             {
                 // Every pass over diagnoses and interventions applies the same filter. This keeps
                 // status and journal rows limited to the parents that were actually printed.
@@ -213,7 +213,7 @@ namespace PrireRel.CybeTor.Printing
                 diagnose.Rows.Add(NewRow);
             }
             materialList = "";
-            foreach (var currentIntervention in myContBusManager.Interventions)
+            foreach (InterventionItem currentIntervention in myContBusManager.Interventions)
             {
                 // This filter must stay identical to the one in the status loop, otherwise status
                 // rows could appear for interventions missing from the intervention table.
@@ -231,7 +231,7 @@ namespace PrireRel.CybeTor.Printing
                 // previous one. Terms are joined with a comma and no space, e.g. "Komposit,Bond";
                 // with no materials the column gets "".
                 materialList = "";
-                foreach (var material in currentIntervention.Materials)
+                foreach (MaterialItem material in currentIntervention.Materials)
                 {
                     // The comma is added only before the second and later terms, so there is no
                     // leading or trailing separator.
@@ -243,14 +243,14 @@ namespace PrireRel.CybeTor.Printing
                 intervention.Rows.Add(NewRow);
             }
 
-            foreach (var currentIntervention in myContBusManager.Interventions)
+            foreach (InterventionItem currentIntervention in myContBusManager.Interventions)
             {
                 if (!loop.IsIncluded(currentIntervention))
                     continue;
 
                 // One row per entry in the status history, linked back to the intervention by its
                 // GepjId, so the report can group the history under each intervention.
-                foreach (var currentInterventionStatus in currentIntervention.statusHistory)
+                foreach (BaseStatusItem currentInterventionStatus in currentIntervention.statusHistory)
                 {
                     DataRow NewRow = interventionStatus.NewRow();
                     NewRow["interventionId"] = currentIntervention.GepjId;
@@ -281,14 +281,14 @@ namespace PrireRel.CybeTor.Printing
 
             }
 
-            foreach (var currentDiagnose in myContBusManager.Diagnoses)
+            foreach (DiagnoseItem currentDiagnose in myContBusManager.Diagnoses)
             {
                 if (!loop.IsIncluded(currentDiagnose))
                     continue;
 
                 // Diagnosis status rows are linked to their diagnosis through GepjId in the same
                 // way as intervention statuses.
-                foreach (var currentDiagnoseStatus in currentDiagnose.statusHistory)
+                foreach (BaseStatusItem currentDiagnoseStatus in currentDiagnose.statusHistory)
                 {
                     DataRow NewRow = diagnoseStatus.NewRow();
                     NewRow["diagnoseId"] = currentDiagnose.GepjId;
@@ -306,7 +306,7 @@ namespace PrireRel.CybeTor.Printing
                 }
             }
 
-            foreach (var currentDiagnose in myContBusManager.Diagnoses)
+            foreach (DiagnoseItem currentDiagnose in myContBusManager.Diagnoses)
             {
                 if (!loop.IsIncluded(currentDiagnose))
                     continue;
@@ -326,7 +326,7 @@ namespace PrireRel.CybeTor.Printing
                     // Otherwise there is one row per linked intervention, and each row repeats the
                     // diagnosis status note. A diagnosis with three interventions yields three
                     // rows with the same Note.
-                    foreach (var currentIntervention in currentDiagnose.Interventions)
+                    foreach (InterventionItem currentIntervention in currentDiagnose.Interventions)
                     {
                         DataRow NewRow = journalEntry.NewRow();
                         NewRow["DiagnoseId"] = currentDiagnose.GepjId;

@@ -50,7 +50,7 @@ namespace PrireRel.ObdeRa.ActivityNotificationTemplate.UI
                         string bookingStatus = "";
                         // SMS templates and consent request templates show no activity status, so
                         // the keyword lookup is skipped for them.
-                        if ((activityNotificationTemplate.BookingNotificationTemplateType == BookingNotificationTemplateTypes.SMS) || 
+                        if ((activityNotificationTemplate.MediaId == (int)MediaTypes.SMS) || 
                             (activityNotificationTemplate.ActivityNotificationTemplateType == ActivityNotificationTemplateTypes.ConsentRequest))
                         {
                             bookingStatus = "";
@@ -93,11 +93,11 @@ namespace PrireRel.ObdeRa.ActivityNotificationTemplate.UI
                     
                     case "skema":
                         string schema = "";
-                        // Only SMS and email templates show the FHI request schema; every other
+                        // Only SMS and digital-post templates show the health request schema; every other
                         // type leaves the column empty.
-                        if ((activityNotificationTemplate.BookingNotificationTemplateType == BookingNotificationTemplateTypes.SMS) || (activityNotificationTemplate.BookingNotificationTemplateType == BookingNotificationTemplateTypes.Email))
+                        if ((activityNotificationTemplate.MediaId == (int)MediaTypes.SMS) || (activityNotificationTemplate.MediaId == (int)MediaTypes.DigitalPost))
                         {
-                            schema = EnumHelper.GetEnumDescriptionText(RequestSchemas.FHI);
+                            schema = EnumHelper.GetEnumDescriptionText(RequestSchemas.HealthSchema);
                         }
                         else
                         {

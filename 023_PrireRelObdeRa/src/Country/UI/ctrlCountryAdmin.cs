@@ -214,7 +214,7 @@ namespace PrireRel.ObdeRa.Country.UI {
             }
         }
 
-        public GUIWatcher GUIWatcher {
+        public PrireRel.ObdeRa.Controls.GUIWatcher GUIWatcher {
             get {
                 return null;
             }

@@ -9,6 +9,7 @@ using PrireRel.Data.Filters;
 using PrireRel.Interfaces;
 using PrireRel.ObdeRa;
 using PrireRel.ObdeRa.Framework;
+using DataObject = PrireRel.Data.DataObject;
 
 namespace PrireRel.ObdeRa.History.UI
 {

@@ -230,7 +230,7 @@ namespace PrireRel.ObdeRa.OutlookSync.UI
         
         private Controls.TextBox textBoxSyncMonthsForward;
         
-        private GUIWatcher guiWatcher1;
+        private PrireRel.ObdeRa.Controls.GUIWatcher guiWatcher1;
 
         #region textBoxSyncMonthsBack
 
@@ -1119,7 +1119,7 @@ namespace PrireRel.ObdeRa.OutlookSync.UI
         /// <summary>
         /// Gets the GUIWatcher.
         /// </summary>
-        public GUIWatcher GUIWatcher {
+        public PrireRel.ObdeRa.Controls.GUIWatcher GUIWatcher {
 			// Controls registered with SetNotifyOnChange in InitializeComponent report their edits
 			// through this watcher.
 			get{ return guiWatcher1;}

@@ -31,5 +31,17 @@ namespace PrireRel.ObdeRa.Person.DL
 		{
 			return GetDataList(new SingleFieldFilter("isActive", true));
 		}
+
+		/// <summary>
+		/// Saves a clinic's changed person list: the server keeps one relation per clinic, so the
+		/// stored relation of the holder's clinic is removed and the holder created in its place.
+		/// </summary>
+		public void SaveDentistClinicRelations(DentistClinicRelationHolder holder)
+		{
+			DentistClinicRelationHolder stored;
+			if (FindDentistClinicRelationsAsDictionary().TryGetValue(holder.ClinicId, out stored))
+				RemoveDentistClinicRelation(stored);
+			CreateDentistClinicRelation(holder);
+		}
 	}
 }

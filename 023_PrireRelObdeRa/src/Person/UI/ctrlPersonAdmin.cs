@@ -39,7 +39,7 @@ namespace PrireRel.ObdeRa.Person.UI
 		private PrireRel.ObdeRa.Controls.TextBox textBoxName;
 		private PrireRel.ObdeRa.Controls.GUIWatcher guiWatcher1;
         private const string CONST_COLUMN_NAME="Navn";
-		private GenericListSelector GenericListSelector1;
+		private PrireRel.ObdeRa.Controls.GenericListSelector GenericListSelector1;
         private PrireRel.ObdeRa.Controls.TextBox textBoxPhone;
         private PrireRel.ObdeRa.Controls.Label label2;
         private PrireRel.ObdeRa.Controls.CheckBox checkBoxAllowNotifications;
@@ -629,7 +629,7 @@ namespace PrireRel.ObdeRa.Person.UI
             }
         }
 
-        public GUIWatcher GUIWatcher
+        public PrireRel.ObdeRa.Controls.GUIWatcher GUIWatcher
         {
             get
             {

@@ -22,6 +22,7 @@ using System.Reflection;
 using PrireRel.ObdeRa.Relation.DL;
 using PrireRel.ObdeRa.Activity.DL;
 using PrireRel.ObdeRa.Group.DL;
+using InstitutionObject = PrireRel.ObdeRa.Institution.DL.InstitutionObject;
 
 namespace PrireRel.ObdeRa.Print.MailMerge
 {

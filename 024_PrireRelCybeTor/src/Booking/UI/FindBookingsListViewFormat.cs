@@ -13,6 +13,7 @@ using PrireRel.CybeTor.Data;
 using System.Drawing;
 using System.Reflection;
 using log4net;
+using BookingObject = PrireRel.CybeTor.Booking.DL.BookingObject;
 
 namespace PrireRel.CybeTor.Booking.UI
 {

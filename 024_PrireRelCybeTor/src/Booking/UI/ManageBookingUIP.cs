@@ -572,7 +572,7 @@ namespace PrireRel.CybeTor.Booking.UI
         }
       }
 
-      FormSelectDentists formList = new FormSelectDentists(dentistList, selectedList);
+      dynamic formList = Activator.CreateInstance(Framework.Statics.FormSelectDentistsType, dentistList, selectedList);
       DialogResult result = formList.ShowDialog(this.ctrl.FindForm());
       if (result == DialogResult.OK)
       {
@@ -1161,7 +1161,7 @@ namespace PrireRel.CybeTor.Booking.UI
       if(!String.IsNullOrEmpty(booking.Warnings))
       {
         this.ctrl.TextBoxWarnings.Text = booking.Warnings;
-        FormBookingWarnings fw = new FormBookingWarnings(booking.Warnings);
+        dynamic fw = Activator.CreateInstance(Framework.Statics.FormBookingWarningsType, booking.Warnings);
         DialogResult fwDr = fw.ShowDialog(this.ctrl.FindForm());
         switch (fwDr)
         {
@@ -2270,7 +2270,7 @@ namespace PrireRel.CybeTor.Booking.UI
         }
       }
 
-      FormSelectChairs dialog = new FormSelectChairs(chairList, this._OtherChairs.GetRange(0, this._OtherChairs.Count));
+      dynamic dialog = Activator.CreateInstance(Framework.Statics.FormSelectChairsType, chairList, this._OtherChairs.GetRange(0, this._OtherChairs.Count));
       if (dialog.ShowDialog(this.ctrl.FindForm()) == DialogResult.OK)
       {
         this._OtherChairs = dialog._SelectedList;

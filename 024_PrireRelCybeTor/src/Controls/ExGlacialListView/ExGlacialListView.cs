@@ -546,7 +546,7 @@ namespace PrireRel.CybeTor.Controls.ExGlacialListView {
 
             if (!string.IsNullOrEmpty(configName)) {
                 columnOrder = PrireRel.Configuration.Statics.TMCSimpleConfigProvider.GetColumnOrder(configName);
-                sortColumn = PrireRel.Configuration.Statics.TMCSimpleConfigProvider.GetSortColumn(configName, ref ascending);
+                sortColumn = PrireRel.Configuration.Statics.TMCSimpleConfigProvider.GetSortColumn(configName, out ascending);
             }
 
             // Columns named in the stored order come first; any left are appended after them.

@@ -12,6 +12,7 @@ using PrireRel.Framework;
 using PrireRel.CybeTor.Framework;
 
 using PrireRel.CybeTor.Data;
+using Statics = PrireRel.Framework.Statics;
 
 //NCPILLS-205, 207: DKAL Messages (reply etc.)
 namespace PrireRel.CybeTor.DocumentStore.UI

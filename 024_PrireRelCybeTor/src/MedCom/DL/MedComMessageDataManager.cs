@@ -38,6 +38,21 @@ namespace PrireRel.CybeTor.MedCom.DL
         {
             return new FindCommand(XML_COMMAND_FIND);
         }
+
+        protected override CreateCommand GetCreateCommand()
+        {
+            return new CreateCommand(XML_COMMAND_CREATE);
+        }
+
+        protected override RemoveCommand GetRemoveCommand()
+        {
+            return new RemoveCommand(XML_COMMAND_REMOVE);
+        }
+
+        protected override UpdateCommand GetUpdateCommand()
+        {
+            return new UpdateCommand(XML_COMMAND_UPDATE);
+        }
         #endregion
 
     }

@@ -12,6 +12,7 @@ using PrireRel.CybeTor.Journal.BM.Filters.JournalKlassFilters;
 using PrireRel.CybeTor.Journal.BM.Filters.JournalStatusFilters;
 using PrireRel.CybeTor.Journal.BM.Model;
 using PrireRel.CybeTor.Patient.DL;
+using Statics = PrireRel.CybeTor.Framework.Statics;
 
 namespace PrireRel.CybeTor.Patient.UI
 {

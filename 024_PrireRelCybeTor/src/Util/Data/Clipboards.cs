@@ -1,4 +1,5 @@
 using PrireRel.General;
+using PrireRel.Calendar;
 
 namespace PrireRel.CybeTor.Util.Data
 {

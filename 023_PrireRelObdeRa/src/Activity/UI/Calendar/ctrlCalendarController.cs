@@ -23,6 +23,7 @@ using ComboBox = PrireRel.ObdeRa.Controls.ComboBox;
 using DateTimePicker = PrireRel.ObdeRa.Controls.DateTimePicker;
 using Label = PrireRel.ObdeRa.Controls.Label;
 using TabControl = PrireRel.ObdeRa.Controls.TabControl;
+using DataObject = PrireRel.Data.DataObject;
 
 #endregion
 
@@ -40,7 +41,7 @@ namespace PrireRel.ObdeRa.Activity.UI.Calendar
         internal ComboBox comboBoxHealthCarePerson;
         internal Label label1;
         internal Label labelLocalArea;
-        private Panel panelNavigation;
+        private System.Windows.Forms.Panel panelNavigation;
         internal ComboBox comboBoxLocalArea;
         private Container components = null;
         internal TabControl tabControlSpanSelector;

@@ -28,6 +28,7 @@ using PrireRel.ObdeRa.Institution.DL;
 using PrireRel.ObdeRa.LocalArea.DL;
 using PrireRel.ObdeRa.Parent.DL;
 using PrireRel.ObdeRa.Person.DL;
+using InstitutionObject = PrireRel.ObdeRa.Institution.DL.InstitutionObject;
 
 namespace PrireRel.ObdeRa.Activity.UI.ManageActivity
 {

@@ -6,10 +6,7 @@ using PrireRel.ObdeRa.Controls;
 using PrireRel.ObdeRa.Framework;
 using PrireRel.Data;
 using ActivityDL = PrireRel.ObdeRa.Activity.DL;
-using ActivityBM = PrireRel.ObdeRa.Activity.BM;
 using MetaView = PrireRel.ObdeRa.Administration;
-using CaseStatus = RenmenoCare.Api.Client.CaseStatus;
-using ParentChildView = PrireRel.ObdeRa.Child.BM.ParentChildView;
 namespace PrireRel.ObdeRa.Activity.UI.ManageActivity
 {
     /// <summary>

@@ -24,6 +24,7 @@ using PrireRel.ObdeRa.Print;
 using PrireRel.Framework;
 using PrireRel.ObdeRa.Parent.DL;
 using PrireRel.ObdeRa.Journal.UI;
+using DataObject = PrireRel.Data.DataObject;
 
 namespace PrireRel.ObdeRa.Activity.UI.ViewActivities
 {

@@ -26,7 +26,7 @@ namespace PrireRel.ObdeRa.Activity.UI.ViewActivities
 		internal Label labelActivityStatus;
 		internal ComboBox comboBoxActivityStatus;
 		internal Label labelLocalArea;
-		internal Panel panelNavigation;
+		internal System.Windows.Forms.Panel panelNavigation;
 		internal ComboBox comboBoxLocalArea;
 		private System.ComponentModel.Container components = null;
 		internal DateTimePicker dateTimePickerEndDate;

@@ -3,7 +3,6 @@ namespace PrireRel.ObdeRa.Activity.UI.ViewActivities
     using System;
     using System.Windows.Forms;
     using DL = PrireRel.ObdeRa.Activity.DL;
-    using BL = PrireRel.ObdeRa.Activity.BL;
     using UI = PrireRel.ObdeRa.Activity.UI;
     using PrireRel.Controls;
     using PrireRel.ObdeRa.Controls;
@@ -16,7 +15,7 @@ namespace PrireRel.ObdeRa.Activity.UI.ViewActivities
         internal PrireRel.ObdeRa.Controls.Button buttonCreateBooking;
         internal PrireRel.ObdeRa.Controls.Button buttonRemoveBooking;
         private PrireRel.ObdeRa.Controls.ListView cleverListView1;
-        internal Panel panelNavigation;
+        internal System.Windows.Forms.Panel panelNavigation;
         internal int panelDateSelectionOriginalHeight = 0;
 
         private System.ComponentModel.Container components = null;

@@ -20,7 +20,7 @@ namespace PrireRel.ObdeRa.Administration.UI.Generic
         /// </summary>
         UserControl editControl { get; }
         ArrayList ColumnNames { get; }
-        GUIWatcher GUIWatcher { get; }
+        PrireRel.ObdeRa.Controls.GUIWatcher GUIWatcher { get; }
     }
 
     public interface IGenericEditableWithFilters

@@ -18,8 +18,6 @@ using System.Security.Cryptography;
 
 
 
-using Index = PrireRel.ObdeRa.Framework.MedCom.Index;
-using Code = PrireRel.ObdeRa.Framework.MedCom.Code;
 
 
 using System.Net.Http;

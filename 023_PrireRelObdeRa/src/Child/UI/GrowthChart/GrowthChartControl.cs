@@ -52,7 +52,7 @@ namespace PrireRel.ObdeRa.Child.UI.GrowthChart
         MenuItem _miLegend;
         MenuItem _miTitle;
         MenuItem _miAxisTitle;
-        private Panel panelTopBar;
+        private System.Windows.Forms.Panel panelTopBar;
         private ObdeRa.Controls.Label label5;
         internal ObdeRa.Controls.TextBox textBoxGestationAge;
         private ObdeRa.Controls.Label label2;

@@ -26,7 +26,7 @@ namespace PrireRel.ObdeRa.Class.UI.CreateClass
         internal Label LabelCreateClassSchoolCode;
         internal ComboBox ComboBoxCreateClassHealthVisitor;
         internal Label labelCreateClassHealthVisitor;
-        internal Panel panelButtons;
+        internal System.Windows.Forms.Panel panelButtons;
         public Button buttonCreateClassSave;
         public Button buttonCreateClassCancel;
         internal TextBox TextBoxCreateClassClassLevel;
@@ -68,7 +68,7 @@ namespace PrireRel.ObdeRa.Class.UI.CreateClass
             LabelCreateClassSchoolCode = new Label();
             ComboBoxCreateClassHealthVisitor = new ComboBox();
             labelCreateClassHealthVisitor = new Label();
-            panelButtons = new Panel();
+            panelButtons = new System.Windows.Forms.Panel();
             buttonCreateClassSave = new Button();
             buttonCreateClassCancel = new Button();
 

@@ -3,7 +3,6 @@ using System.Drawing;
 using System.Collections;
 using System.ComponentModel;
 using System.Windows.Forms;
-using FMK=WinMan.FormManager;
 
 using PrireRel.Controls;
 using PrireRel.Data;

@@ -22,7 +22,7 @@ namespace PrireRel.ObdeRa.Institution.UI.EditInstitution {
         internal TabPage TabPageInstitutionInformation;
         internal PrireRel.ObdeRa.Controls.GroupBox GroupBoxInstitutionActivities;
         internal PrireRel.ObdeRa.Controls.GroupBox GroupBoxInstitutionChildrenAssociate;
-        private Panel PanelInstitutionAndHealthCare;
+        private System.Windows.Forms.Panel PanelInstitutionAndHealthCare;
         internal PrireRel.ObdeRa.Controls.GroupBox GroupBoxInstitutionInformationHealthcare;
             internal PrireRel.ObdeRa.Controls.ComboBox ComboBoxInstitutionHealthcareVisitor3;
             internal PrireRel.ObdeRa.Controls.ComboBox ComboBoxInstitutionHealthcareVisitor2;
@@ -41,8 +41,8 @@ namespace PrireRel.ObdeRa.Institution.UI.EditInstitution {
             internal PrireRel.ObdeRa.Controls.Label LabelInstitutionlName;
             internal PrireRel.ObdeRa.Controls.Label LabelInstitutionCode;
         internal TabPage TabPageInstitutionContinuation;
-        internal Panel panelActivities;
-        internal Panel panelRelations;
+        internal System.Windows.Forms.Panel panelActivities;
+        internal System.Windows.Forms.Panel panelRelations;
         internal System.Windows.Forms.Label LabelClass;
         internal GUIWatcher guiWatcher1;
         internal PrireRel.ObdeRa.Controls.CheckBox CheckBoxEditedSinceCreation;

@@ -10,7 +10,6 @@ namespace PrireRel.ObdeRa.Institution.UI.SearchInstitution
     using PrireRel.ObdeRa.Institution.DL;
     using Label = PrireRel.ObdeRa.Controls.Label;
     using ListView = PrireRel.ObdeRa.Controls.ListView;
-    using StringList = PrireRel.Common.StringList;
     using PrireRel.Controls;
 
     /// <summary>

@@ -9,6 +9,7 @@ using PrireRel.Controls;
 using PrireRel.Data;
 using PrireRel.ObdeRa.Controls;
 using PrireRel.ObdeRa.Framework;
+using CheckedListBox = System.Windows.Forms.CheckedListBox;
 
 namespace PrireRel.ObdeRa.Journal.UI.ContinuationView
 {

@@ -14,7 +14,7 @@ namespace PrireRel.ObdeRa.Parent.UI.BrilatoSchema
         /// and assigns them in the constructor.
         /// </summary>
         private Controls.Panel panelBottom;
-        private Panel panelMid;
+        private System.Windows.Forms.Panel panelMid;
         private Controls.Panel panel2;
         private Controls.Panel panel3;
         private Controls.GUIWatcher guiWatcher1;
@@ -76,7 +76,7 @@ namespace PrireRel.ObdeRa.Parent.UI.BrilatoSchema
         private Controls.TextBox textBoxQ1Score;
         private Controls.TextBox textBoxBrilatoChildAge;
         private Controls.Label labelBrilatoChildAge;
-        private Panel panelBrilatoDetail;
+        private System.Windows.Forms.Panel panelBrilatoDetail;
         private Controls.Label labelMumAgeUnit;
         private Controls.Label labelChildAgeUnit;
         internal PrireRel.Controls.GUIValidator guiValidator1;
@@ -195,18 +195,6 @@ namespace PrireRel.ObdeRa.Parent.UI.BrilatoSchema
         private Controls.Panel panel11;
         private Controls.Label labelBrilato2;
         private System.ComponentModel.IContainer components;
-
-        /// <summary>
-        /// There is no initializer here, so this list stays null until some code assigns it. Any
-        /// code that reads it must run after that assignment.
-        /// </summary>
-        private List<QuestionContainer> _questions;
-        /// <summary>
-        /// Each checkbox can be a key only once. Adding the same box twice with Add throws
-        /// ArgumentException. Reading a box that was never added through the indexer throws
-        /// KeyNotFoundException.
-        /// </summary>
-        private Dictionary<Controls.CheckBox, QuestionContainer> checkboxQuestionMap;
 
         public BrilatoSchemaControl()
         {

@@ -11,7 +11,6 @@ using PrireRel.ObdeRa.Parent.DL;
 using PrireRel.ObdeRa.Parent.UI.ParentSchemaWrapper;
 using System.Reflection;
 using log4net;
-using PrireRelConstants = PrireRel.Constants;
 
 namespace PrireRel.ObdeRa.Parent.UI.BrilatoSchema {
 	public class BrilatoSchemaWrapperUIP : ParentSchemaWrapperUIP {

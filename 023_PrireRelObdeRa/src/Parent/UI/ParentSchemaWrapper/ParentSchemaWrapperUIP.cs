@@ -8,7 +8,6 @@ using PrireRel.Journal;
 using System.ServiceModel;
 using PrireRel.ObdeRa.Journal.BM;
 using PrireRel.ObdeRa.Child.BM;
-using Resources = PrireRel.ObdeRa.Parent.UI.Resources.ParentSchemaWrapper;
 using System.Windows.Forms;
 using PrireRel.ObdeRa.Parent.DL;
 using System.Reflection;

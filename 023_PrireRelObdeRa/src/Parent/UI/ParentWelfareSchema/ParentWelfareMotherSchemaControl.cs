@@ -110,7 +110,6 @@ namespace PrireRel.ObdeRa.Parent.UI.ParentWelfareSchema
         private PrireRel.ObdeRa.Controls.TextBox textBoxMotherMentalConditionCommentsA1;
         private PrireRel.ObdeRa.Controls.Panel panelMentalCommentLeftA1;
         private PrireRel.ObdeRa.Controls.Label label21;
-        private System.ComponentModel.IContainer components;
         internal PrireRel.ObdeRa.Controls.Label label23;
         internal PrireRel.ObdeRa.Controls.Label label24;
         private PrireRel.ObdeRa.Controls.CheckBox checkBoxMothersHealthNoCommentsA1;

@@ -2,7 +2,6 @@ using System.Drawing.Printing;
 using System.Windows.Forms;
 using NullableTypes;
 using PrireRel.Data;
-using ReportClass = PrireRel.ObdeRa.Shared.ReportClass;
 
 namespace PrireRel.ObdeRa.Parent.UI.PregnancySchema
 {

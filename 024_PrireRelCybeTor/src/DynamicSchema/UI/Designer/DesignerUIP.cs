@@ -192,7 +192,7 @@ namespace PrireRel.CybeTor.DynamicSchema.UI.Designer
 
         private void OnM571return(FunctionCompleteEventArgs args)
         {
-            if (args.CompletionStatus != enumFunctionCompletionStatus.Success)
+            if (args.CompletionStatus != enumFunctionCompletionStatus.Successful)
             {
                 return;
             }
@@ -215,7 +215,7 @@ namespace PrireRel.CybeTor.DynamicSchema.UI.Designer
                 {
                     SchemaObject = sdo;
 
-                    SchemaDataDataManager dataManager = PrireRel.CybeTor.Data.DataManagerFactory.SchemaDataDataManager;
+                    SchemaDataManager dataManager = PrireRel.CybeTor.Data.DataManagerFactory.SchemaDataDataManager;
                     SchemaDataObject dataObject = (SchemaDataObject)dataManager.GetObjectByID(sdo.Id.ToString());
                     string sConfigData = dataObject.ConfigData;
 
@@ -253,7 +253,7 @@ namespace PrireRel.CybeTor.DynamicSchema.UI.Designer
 
         private PrireRel.General.SchemaDefinitionObject SaveSchema(string name, int stypeid)
         {
-            SchemaDefinitionDataManager dataManager = PrireRel.CybeTor.Data.DataManagerFactory.SchemaDefinitionDataManager;
+            PrireRel.General.SchemaDefinitionManager dataManager = PrireRel.CybeTor.Data.DataManagerFactory.SchemaDefinitionDataManager;
 
             // Lookup by name only; when several rows share the name, the first one is updated and
             // the rest are left alone.
@@ -322,7 +322,7 @@ namespace PrireRel.CybeTor.DynamicSchema.UI.Designer
             Form hostForm = this.WrapperWindow;
             if (hostForm != null)
             {
-                PrireRel.Framework.PrintTools.PrintForm(hostForm, Statics.StyleSheetFileName);
+                PrireRel.Framework.PrintTools.PrintForm(hostForm, PrireRel.CybeTor.Framework.Statics.StyleSheetFileName);
             }
         }
 
@@ -950,7 +950,7 @@ namespace PrireRel.CybeTor.DynamicSchema.UI.Designer
                 // instead of a partial list.
                 this.ctrl.questionsPanel1.ValidateAnswer();
 
-                List<Answer> alAnswers = ctrl.questionsPanel1.GetAnswers();
+                ArrayList alAnswers = ctrl.questionsPanel1.GetAnswers();
                 foreach (Answer ans in alAnswers)
                 {
                     ListViewItem li = new ListViewItem(ans.SKSCode);
@@ -1153,7 +1153,7 @@ namespace PrireRel.CybeTor.DynamicSchema.UI.Designer
         }
         private void OnM72ReturnWithSKS(FunctionCompleteEventArgs returnValues)
         {
-            if (returnValues.CompletionStatus == enumFunctionCompletionStatus.Success)
+            if (returnValues.CompletionStatus == enumFunctionCompletionStatus.Successful)
             {
                 // A missing or non-string code is stored as an empty string.
                 String sksCode = returnValues.ReturnValues["SKSCode"] as String;
@@ -1178,7 +1178,7 @@ namespace PrireRel.CybeTor.DynamicSchema.UI.Designer
 
         private void OnM571ReturnWithSchema(FunctionCompleteEventArgs returnValues)
         {
-            if (returnValues.CompletionStatus == enumFunctionCompletionStatus.Success)
+            if (returnValues.CompletionStatus == enumFunctionCompletionStatus.Successful)
             {
                 PrireRel.General.SchemaDefinitionObject schema = returnValues.ReturnValues["schemaDefinitionObject"] as PrireRel.General.SchemaDefinitionObject;
                 // A cancelled or empty pick leaves the property unchanged.
@@ -1200,7 +1200,7 @@ namespace PrireRel.CybeTor.DynamicSchema.UI.Designer
         }
         private void OnM4040AReturnWithIcons(FunctionCompleteEventArgs returnValues)
         {
-            if (returnValues.CompletionStatus == enumFunctionCompletionStatus.Success)
+            if (returnValues.CompletionStatus == enumFunctionCompletionStatus.Successful)
             {
                 string  iconCode = returnValues.ReturnValues["Icons"] as string;
                 // A missing icon value is stored as an empty string.

@@ -74,7 +74,7 @@ namespace PrireRel.CybeTor.DynamicSchema.UI.Import
 			DataList schemaTypeList = PrireRel.CybeTor.Data.DataManagerFactory.SchemaTypeDataManager.GetDataList();
 			ctrl.comboBoxSchemaType.Bind(schemaTypeList, "Name", "<none>");
 		
-			((ComboBox)(ctrl.comboBoxSchemaType)).SelectedIndexChanged +=
+			((System.Windows.Forms.ComboBox)(ctrl.comboBoxSchemaType)).SelectedIndexChanged +=
 				new EventHandler(comboBoxSchemaType_SelectedIndexChanged);
 						
 		}

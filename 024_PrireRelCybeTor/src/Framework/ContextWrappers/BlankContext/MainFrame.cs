@@ -487,7 +487,7 @@ namespace PrireRel.CybeTor.Framework.ContextWrappers.BlankContext
             this.headerLable.Size = new System.Drawing.Size(884, 16);
             this.headerLable.TabIndex = 0;
             this.headerLable.Text = "Ikke godkendt";
-            this.headerLable.UIPContext = PrireRel.CybeTor.enumUIPContext.Patient;
+            this.headerLable.UIPContext = PrireRel.CybeTor.Framework.enumUIPContext.Patient;
             // 
             // tsepjDateButton
             // 

@@ -62,7 +62,7 @@ namespace PrireRel.CybeTor.Invoice.UI.Invoice
 			ArrayList checkList = new ArrayList(idList.Split(new char[] {','}));
 			ArrayList locCheckList = new ArrayList(locList.Split(new char[] {','}));
 
-			if (type == DependencyType.series)
+			if (type == DependencyType.inclusive)
 			{
 				// An empty main item, as from an empty Items string, never triggers the rule.
 				if (ItemList[0] != "" && checkList.Contains(ItemList[0])) // if main item is in list

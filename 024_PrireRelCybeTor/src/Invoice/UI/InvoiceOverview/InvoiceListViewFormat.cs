@@ -72,7 +72,7 @@ namespace PrireRel.CybeTor.Invoice.UI.InvoiceOverview
 						string name = "-";
 						try
 						{
-							name = Framework.Formatter.MassageCPRString(invoice.PatientCpr) + " " + invoice.PatientName;
+							name = PrireRel.Framework.Formatter.MassageCPRString(invoice.PatientCpr) + " " + invoice.PatientName;
 						}
 						catch {}
 

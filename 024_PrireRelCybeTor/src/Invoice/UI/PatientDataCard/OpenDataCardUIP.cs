@@ -10,6 +10,7 @@ using static PrireRel.CybeTor.Framework.Delegates;
 using PrireRel.CybeTor.Invoice.DL;
 using PrireRel.CybeTor.Invoice.UI.InvoiceOverview;
 using PrireRel.CybeTor.Patient.DL;
+using Validators = PrireRel.CybeTor.Controls.Validators;
 
 
 namespace PrireRel.CybeTor.Invoice.UI.PatientDataCard {

@@ -20,6 +20,7 @@ using PrireRel.CybeTor.Invoice.DL;
 using PrireRel.CybeTor.Invoice.UI.InvoiceOverview;
 using PrireRel.CybeTor.Patient.DL;
 using ClinicObject = PrireRel.CybeTor.Clinic.DL.ClinicObject;
+using PropertySort = PrireRel.Framework.PropertySort;
 
 
 namespace PrireRel.CybeTor.Invoice.UI.PatientDataCard {
@@ -149,7 +150,7 @@ namespace PrireRel.CybeTor.Invoice.UI.PatientDataCard {
         /// change type.
         /// </summary>
         private void ipio_Changed(Object sender, DataObjectChangedEventArgs args) {
-            if (args.Type == DataObjectChangedTypes.Updated) {
+            if (args.Type == DataObjectChangedTypes.UPDATE) {
                 try {
                     // A null balance leaves the box's current text as it is.
                     if (ipio.CurrentGrantBalance != null) {

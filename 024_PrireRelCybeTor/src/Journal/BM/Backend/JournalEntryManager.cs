@@ -11,6 +11,7 @@ using static PrireRel.Framework.Statics;
 using PrireRel.General;
 using PrireRel.Journal;
 using PrireRel.Journal.Parser.Model;
+using Keyword = PrireRel.Journal.Parser.Model.Keyword;
 using PrireRel.CybeTor.Journal.BM.Backend.ServerObjects;
 using log4net;
 

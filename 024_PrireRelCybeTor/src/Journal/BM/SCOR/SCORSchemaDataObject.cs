@@ -570,7 +570,7 @@ namespace PrireRel.CybeTor.Journal.BM.SCOR
             // The returned value is never used; the call is kept only for its side effect on this
             // object's state, which the comment says completes initialization. Removing it because
             // the variable looks dead changes behaviour.
-            int nop_test = getIntValue("foo"); // This is needed to finish initialization of this OBJ!
+            int? nop_test = getIntValue("foo"); // This is needed to finish initialization of this OBJ!
             // The sub-result list is sorted in place, so callers sharing this list see the new
             // order too.
             List<JournalInterventionResultObject> SCORSchemaResults = JournalInterventionResult.SubResults;

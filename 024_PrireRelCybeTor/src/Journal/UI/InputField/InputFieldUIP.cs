@@ -34,7 +34,7 @@ namespace PrireRel.CybeTor.Journal.UI.InputField
         internal CommandBase _cmdShowPhrases;
         internal bool hideButtons = false;
 
-        private const string CONFIG_FILE = @"\Config\JournalParserConfig.xml";
+        private static readonly string CONFIG_FILE = Path.Combine("Config", "JournalParserConfig.xml");
 
         private BM.ContinuationBusinessManager cbm;
 
@@ -695,9 +695,8 @@ namespace PrireRel.CybeTor.Journal.UI.InputField
         internal ITextProcessor GetTextProcessor()
         {
             // The config path is resolved next to the executing assembly, not the working
-            // directory. CONFIG_FILE starts with a backslash, so plain concatenation yields a
-            // valid path.
-            string filename = Path.GetDirectoryName( Assembly.GetExecutingAssembly().Location ) + CONFIG_FILE;
+            // directory.
+            string filename = Path.Combine( Path.GetDirectoryName( Assembly.GetExecutingAssembly().Location ), CONFIG_FILE );
 
             if (!File.Exists( filename ))
             {

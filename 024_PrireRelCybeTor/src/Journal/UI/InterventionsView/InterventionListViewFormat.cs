@@ -1,5 +1,4 @@
 using System.Windows.Forms;
-using GlacialComponents.Controls.GlacialList.SubItemTypes;
 using PrireRel.Controls;
 
 using NullableTypes;

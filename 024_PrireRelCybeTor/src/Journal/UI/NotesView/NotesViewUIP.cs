@@ -497,7 +497,7 @@ namespace PrireRel.CybeTor.Journal.UI.NotesView {
         /// Sorts the selected rows' journal items by type and pushes all four lists, empty ones
         /// included. The same fields are kept, so a later rebuild highlights the same items again.
         /// </summary>
-        private void exGLVNotesList_SelectedIndexChanged(object source, GlacialComponents.Controls.GlacialListView.GLVItemSelectionEventArgs args) {
+        private void exGLVNotesList_SelectedIndexChanged(object source, GlacialComponents.Controls.GlacialListView.GLVItemSelectionEventArgs e) {
             _arlSelectedTasks = new ArrayList();
             _arlSelectedPhases = new ArrayList();
             _arlSelectedMaterials = new ArrayList();

@@ -170,7 +170,7 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema
 		{
 			Form f = this.WrapperWindow;
 			if(f!=null)
-				PrintTools.PrintForm(f,Statics.StyleSheetFileName);
+				PrintTools.PrintForm(f,PrireRel.CybeTor.Framework.Statics.StyleSheetFileName);
 		}
 		#endregion
 
@@ -204,7 +204,7 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema
 
 			// The data set date is used as the key to find its stored result in RIDM. It is cast
 			// directly, so a null Date throws.
-			DateTime ri = ((DateTime)ctrl.combinePocheDiagram1.PocheDataManager.ActiveDataSet.Date);
+			DateTime ri = ctrl.combinePocheDiagram1.PocheDataManager.ActiveDataSet.Date.Value;
 			
 			PrireRel.CybeTor.Journal.UI.PocheSchema.Data.PocheDataObject pdo = ctrl.combinePocheDiagram1.PocheDataManager.RIDM.Find(ri);
 			if(pdo !=null)
@@ -344,7 +344,7 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema
 				this.OnResultItemChange(ri);
 				
 				
-				DateTime dt = ((DateTime)ctrl.combinePocheDiagram1.PocheDataManager.ActiveDataSet.Date);
+				DateTime dt = ctrl.combinePocheDiagram1.PocheDataManager.ActiveDataSet.Date.Value;
 				// The date is returned in the same format that DynamicDataLoad parses. On any
 				// exception the method returns " " instead.
 				return dt.ToString("dd-MM-yyyy HH:mm:ss");

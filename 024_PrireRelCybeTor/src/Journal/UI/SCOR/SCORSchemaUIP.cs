@@ -86,7 +86,7 @@ namespace PrireRel.CybeTor.Journal.UI.SCOR
 
         public override Size MinimumSize
         {
-            get { return Statics.DefaultMinimumSize; }
+            get { return PrireRel.CybeTor.Framework.Statics.DefaultMinimumSize; }
         }
 
         public override void startFunction()

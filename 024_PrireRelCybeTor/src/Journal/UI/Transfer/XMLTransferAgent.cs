@@ -7,7 +7,6 @@ using System.Runtime.Serialization.Formatters.Binary;
 using System.Windows.Forms;
 
 using PrireRel.CybeTor.Journal.BM.Model;
-using MessageBox = PrireRel.Windows.Forms.MessageBox;
 
 namespace PrireRel.CybeTor.Journal.UI.Transfer
 {

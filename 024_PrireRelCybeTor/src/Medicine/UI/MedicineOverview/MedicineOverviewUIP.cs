@@ -7,6 +7,7 @@ using PrireRel.CybeTor.Drug.DL;
 using PrireRel.Interfaces;
 using PrireRel.Controls;
 using PrireRel.Framework;
+using Statics = PrireRel.CybeTor.Framework.Statics;
 
 namespace PrireRel.CybeTor.Medicine.UI.MedicineOverview
 {

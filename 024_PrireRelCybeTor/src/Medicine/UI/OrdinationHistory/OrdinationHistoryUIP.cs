@@ -389,7 +389,7 @@ namespace PrireRel.CybeTor.Medicine.UI.OrdinationHistory
 		private void M565_A_Response(FunctionCompleteEventArgs functionCompleteEventArgs)
 		{
 			// A cancelled dialog leaves every ordination unchanged.
-			if(functionCompleteEventArgs.CompletionStatus == enumCompletionStatus.DONE)
+			if(functionCompleteEventArgs.CompletionStatus == enumFunctionCompletionStatus.Successful)
 			{
                 // The stop date goes to every ordination still selected when the dialog completes.
                 DateTime stopDate = (DateTime)functionCompleteEventArgs.ReturnValues["Date"];

@@ -340,7 +340,7 @@ namespace PrireRel.CybeTor.Medicine.UI.PrescriptionHistory
     /// </summary>
     private void OnReusePrescription(object sender, EventArgs e)
     {
-      LaunchFunctionEventAgrs eventArgs = new LaunchFunctionEventAgrs("M160B1", false);
+      LaunchFunctionEventAgrs eventArgs = new LaunchFunctionEventAgrs("M160B1", false, null);
       eventArgs.FuncArgs["prescriptionObject"] = userCtrl.prescriptionHistoryCLV.SelectedItems[0].Tag;
 			// Use the PatientObject we already have. Fight the 15 minute rule for saving HRef IDs.
       eventArgs.FuncArgs["patientObject"] = this.currPatient;
@@ -352,7 +352,7 @@ namespace PrireRel.CybeTor.Medicine.UI.PrescriptionHistory
 
     private void OnShowPrescription(object sender, EventArgs e)
     {
-      LaunchFunctionEventAgrs eventArgs = new LaunchFunctionEventAgrs("M160B1", false);
+      LaunchFunctionEventAgrs eventArgs = new LaunchFunctionEventAgrs("M160B1", false, null);
       eventArgs.FuncArgs["prescriptionObject"] = userCtrl.prescriptionHistoryCLV.SelectedItems[0].Tag;
 			// Use the PatientObject we already have. Fight the 15 minute rule for saving HRef IDs.
       eventArgs.FuncArgs["patientObject"] = this.currPatient;

@@ -4,6 +4,7 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
     using System.Windows.Forms;
     using PrireRel.ObdeRa;
     using log4net;
+    using DevelopmentSchema = PrireRel.ObdeRa.Child.BM.DevelopmentSchema;
 
     public partial class ctrlDevChartPage1 : DevChartPageBase
     {

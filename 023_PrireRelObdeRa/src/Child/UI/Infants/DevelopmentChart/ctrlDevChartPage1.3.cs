@@ -4,6 +4,7 @@ using System.Windows.Forms;
 using PrireRel.ObdeRa.Framework;
 using PrireRel.ObdeRa.Child.BM;
 using PrireRel.ObdeRa.Controls;
+using DevelopmentSchema = PrireRel.ObdeRa.Child.BM.DevelopmentSchema;
 
 namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
 {
@@ -14,7 +15,6 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
 	{
 		#region "Controls & variables"
 
-		private static log4net.ILog log = log4net.LogManager.GetLogger(System.Reflection.MethodBase.GetCurrentMethod().DeclaringType);
 
 		/// <summary>
 		/// Read straight from the Edit button's Enabled state, with no separate backing field.

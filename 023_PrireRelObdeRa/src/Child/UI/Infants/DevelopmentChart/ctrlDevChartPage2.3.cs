@@ -1,5 +1,4 @@
 using System.Windows.Forms;
-using DataRow = PrireRel.ObdeRa.DTO.Business.Infants.DevChart.DataRow;
 
 namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
 {

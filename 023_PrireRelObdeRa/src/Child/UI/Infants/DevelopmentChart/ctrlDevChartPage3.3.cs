@@ -1,12 +1,8 @@
 using System;
 using System.Windows.Forms;
 using PrireRel.Data;
-using OurBaseBM = PrireRel.ObdeRa.Base.BM;
 using BOELBM = PrireRel.ObdeRa.Child.BM.BOEL;
 using ChildBM = PrireRel.ObdeRa.Child.BM;
-using PrireRelBM = PrireRel.ObdeRa.PrireRel.BM;
-using ObdeRaSM = PrireRel.ObdeRa.Child.SM;
-using PrireRelUI = PrireRel.ObdeRa.PrireRel.UI;
 
 namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
 {

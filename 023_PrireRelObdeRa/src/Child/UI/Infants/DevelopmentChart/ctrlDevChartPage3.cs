@@ -193,7 +193,6 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
         private System.ComponentModel.IContainer components;
         private bool _boolAllowBOELEditing;
 
-        public bool AllowBOELEditing { get; set; }
 
         public ctrlDevChartPage3()
         {
@@ -246,10 +245,6 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
             SchemaUIHelper.ModifySchemaTexts(this);
         }
 
-        /// <summary>
-        /// Subscribers receive only the sender and no event data.
-        /// </summary>
-        public delegate void BOELEditingEventHandler(object sender);
 
         public event BOELEditingEventHandler BOELEditingStarted;
 

@@ -10,7 +10,6 @@ using PrireRel.ObdeRa.Framework;
 using PrireRel.ObdeRa.Controls;
 using PrireRel.ObdeRa.Child.BM.LeavingSchoolSchema;
 
-using observe = PrireRel.ObdeRa.Data.Observations.Child;
 using PrireRel.ObdeRa.Data;
 
 namespace PrireRel.ObdeRa.Child.UI.School.LeavingSchool

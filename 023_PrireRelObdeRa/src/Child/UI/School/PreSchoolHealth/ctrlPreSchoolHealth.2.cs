@@ -4,6 +4,7 @@ using System.Windows.Forms;
 using PrireRel.ObdeRa.Child.BM;
 using PrireRel.ObdeRa.Controls;
 using NullableTypes;
+using PreSchoolHealthSchema = PrireRel.ObdeRa.Child.BM.PreSchoolHealthSchema;
 
 namespace PrireRel.ObdeRa.Child.UI.School.PreSchoolHealth
 {

@@ -123,7 +123,7 @@ namespace PrireRel.CybeTor.DynamicSchema.UI.DynamicQs.Controls
             this.item72 = new System.Windows.Forms.MenuItem();
             this.toolBarButtonInsertImage = new System.Windows.Forms.ToolBarButton();
             this.imageList = new System.Windows.Forms.ImageList(this.components);
-            this.richTextBox = new PrireRel.CybeTor.DynamicSchema.UI.DynamicQs.Controls.RichTextBoxEx();
+            this.richTextBox = new PrireRel.CybeTor.Controls.RichTextBoxEx();
             this.panelText = new PrireRel.Controls.Panel();
             this.menuItem4 = new System.Windows.Forms.MenuItem();
             this.openFileDialog1 = new System.Windows.Forms.OpenFileDialog();

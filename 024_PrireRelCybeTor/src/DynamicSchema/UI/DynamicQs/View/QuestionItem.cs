@@ -8,7 +8,7 @@ using PrireRel.Framework;
 using PrireRel.CybeTor.DynamicSchema.BM;
 using PrireRel.CybeTor.DynamicSchema.UI.DynamicQs.Backend;
 using PrireRel.CybeTor.DynamicSchema.UI.DynamicQs.Controls;
-using SizeChangeEventHandler = PrireRel.CybeTor.DynamicSchema.UI.DynamicQs.Controls.SizeChangeEventHandler;
+using SizeChangeEventHandler = PrireRel.CybeTor.Controls.SizeChangeEventHandler;
 using PrireRel.CybeTor.Controls;
 
 namespace PrireRel.CybeTor.DynamicSchema.UI.DynamicQs.View

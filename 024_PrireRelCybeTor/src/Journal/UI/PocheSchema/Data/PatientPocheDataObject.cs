@@ -339,7 +339,7 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Data
 
             foreach (MeasureObject m in _measureObjects)
             {
-                if (m.ObjectType == PocheObjectTypes.Poche && m.View == ViewType.Upper)
+                if (m.ObjectType == PocheObjectTypes.Poche && m.View == ViewType.UpperJaw_FrontView)
                 {
                     log.DebugFormat("Begin print dataset {0}", m.GetHashKey());
                     foreach (DictionaryEntry de in m.Measurements)

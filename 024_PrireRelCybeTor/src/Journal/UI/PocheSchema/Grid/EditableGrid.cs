@@ -127,7 +127,7 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Grid
             {
                 if (_dtp == null)
                 {
-                    _dtp = new Controls.DateTimePicker();
+                    _dtp = new PrireRel.Controls.DateTimePicker();
                     // The picker shows seconds while the cell text uses GRID_DATE_FORMAT, so the
                     // picker is finer than what the cell displays.
                     _dtp.CustomFormat = "dd-MM-yyyy HH:mm:ss";

@@ -3,7 +3,6 @@ using System.Data.SqlClient;
 
 using PrireRel.CybeTor.Patient.BM;
 
-using MessageBox = PrireRel.Windows.Forms.MessageBox;
 
 namespace PrireRel.CybeTor.Journal.UI.Transfer.Threads
 {

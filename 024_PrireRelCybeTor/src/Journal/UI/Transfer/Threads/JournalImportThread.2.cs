@@ -5,7 +5,6 @@ using System.Windows.Forms;
 using PrireRel.CybeTor.Journal.BM.Model;
 using PrireRel.CybeTor.Patient.BM;
 
-using MessageBox = PrireRel.Windows.Forms.MessageBox;
 
 namespace PrireRel.CybeTor.Journal.UI.Transfer.Threads
 {

@@ -55,7 +55,7 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Graphics.Layers
             // jaw being shown.
             int amt = 10;
             // displace up or down based on whether this is viewing the top or bottom jaws
-            if (Parent.CurrentView == ViewType.UpperJaw || Parent.CurrentView == ViewType.UpperJaw_RearView)
+            if (Parent.CurrentView == ViewType.UpperJaw_FrontView || Parent.CurrentView == ViewType.UpperJaw_RearView)
             {
                 // The upper jaw views draw the lines upward from the zero point, for example zero
                 // at 200 gives 200, 190, …, 130.

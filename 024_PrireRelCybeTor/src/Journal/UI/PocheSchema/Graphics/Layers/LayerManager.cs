@@ -25,7 +25,7 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Graphics.Layers
 		private bool _Enabled = true ;
 		private Control _container ;
 
-		private ViewType _currentView = ViewType.Invalid  ;
+		private ViewType _currentView;
 
 		private Hashtable _toothBounds ;
 		private bool _isInitialized = false ;
@@ -268,13 +268,13 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Graphics.Layers
 		}
 
 		/// <summary>
-		/// LayerType.NONE as the target sends the action to every layer.
+		/// LayerType.Unassigned as the target sends the action to every layer.
 		/// </summary>
 		public void InvokeAction( ActionEventArgs action )
 		{
 			foreach( BasicLayer l in layers )
 			{
-				if(action.Target == l.GetLayerType() || action.Target == LayerType.NONE)
+				if(action.Target == l.GetLayerType() || action.Target == LayerType.Unassigned)
 				{
 					l.NotifyAction( action );
 				}

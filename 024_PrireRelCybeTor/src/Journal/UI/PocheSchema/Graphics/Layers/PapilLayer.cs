@@ -42,7 +42,7 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Graphics.Layers
 		private void Init()
 		{
 			papils = new System.Collections.ArrayList();
-			ArrayList l = PocheUtils.GetBetweenTeethNames( this.Parent.CurrentView );
+			string[] l = PocheUtils.GetBetweenTeethNames( this.Parent.CurrentView );
 			foreach( string tooth in l )
 			{
 				PapilObject p = (PapilObject)this.Parent.PocheDataManager.ActiveDataSet.PapilObjects[tooth];

@@ -120,9 +120,9 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Graphics.Layers
 		{
 			base.NotifyAction(e);
 
-			// Unknown acts as a broadcast target, so both the targeted and broadcast implant
+			// Unassigned acts as a broadcast target, so both the targeted and broadcast implant
 			// actions are handled.
-			if (e.Target == this.GetLayerType() || e.Target == LayerType.Unknown)
+			if (e.Target == this.GetLayerType() || e.Target == LayerType.Unassigned)
 			{
 				if (e.ActionData.ContainsKey("implantTooth"))
 				{
