@@ -321,6 +321,44 @@ namespace PrireRel.Controls
         }
 
         /// <summary>
+        /// Fills the rows with the given objects through the current format.
+        /// </summary>
+        public void Populate(IEnumerable objects)
+        {
+            Populate(objects, ListViewFormat);
+        }
+
+        /// <summary>
+        /// With append the objects are added below the present rows through the current format;
+        /// without it the rows are replaced.
+        /// </summary>
+        public void Populate(IEnumerable objects, bool append)
+        {
+            if (!append)
+            {
+                Populate(objects, ListViewFormat);
+                return;
+            }
+            BeginUpdate();
+            try
+            {
+                if (objects != null && _listViewFormat != null)
+                {
+                    foreach (object obj in objects)
+                    {
+                        Items.Add(_listViewFormat.GenerateCleverListViewItem(obj));
+                    }
+                }
+                ApplySort();
+            }
+            finally
+            {
+                EndUpdate();
+            }
+            OnStatusMessage(Items.Count + " fundet");
+        }
+
+        /// <summary>
         /// Adds one row for the object through the current format.
         /// </summary>
         public void Add(object obj)
@@ -351,6 +389,15 @@ namespace PrireRel.Controls
         public bool HasObject(object obj)
         {
             return Items.Cast<ListViewItem>().Any(i => Equals(i.Tag, obj));
+        }
+
+        /// <summary>
+        /// Whether a row holds this very data object (by reference, not by key).
+        /// </summary>
+        public bool HasDataObject(ref DataObject obj)
+        {
+            DataObject wanted = obj;
+            return Items.Cast<ListViewItem>().Any(i => ReferenceEquals(i.Tag, wanted));
         }
 
         /// <summary>
@@ -520,6 +567,23 @@ namespace PrireRel.Controls
                 item.Selected = Equals(item.Tag, obj);
                 if (item.Selected)
                 {
+                    item.EnsureVisible();
+                }
+            }
+        }
+
+        /// <summary>
+        /// Selects the row of the object (and only that row); with ensureVisible it is also
+        /// focused and scrolled into view.
+        /// </summary>
+        public void SelectObject(object obj, bool ensureVisible)
+        {
+            foreach (ListViewItem item in Items)
+            {
+                item.Selected = Equals(item.Tag, obj);
+                if (item.Selected && ensureVisible)
+                {
+                    item.Focused = true;
                     item.EnsureVisible();
                 }
             }

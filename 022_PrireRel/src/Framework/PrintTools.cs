@@ -150,6 +150,11 @@ namespace PrireRel.Framework
         /// </summary>
         public class PrintDynamicSchema
         {
+            public static void PrintForm(Form form, string styleSheetFileName)
+            {
+                PrintTools.PrintForm(form, styleSheetFileName);
+            }
+
             public static StringBuilder PrintHtmlHeader(string styleSheetFileName)
             {
                 StringBuilder sb = new StringBuilder();

@@ -4,6 +4,11 @@ namespace PrireRel.Calendar.CalendarOptions
     {
         DayAll = 0,
         WeekAll = 1,
-        MonthAll = 2
+        MonthAll = 2,
+        Day = DayAll,
+        Week = WeekAll,
+        Month = MonthAll,
+        // A single day, shown on the day page.
+        OneDay = DayAll
     }
 }

@@ -4,6 +4,11 @@ namespace PrireRel.Calendar.CalendarOptions
     {
         AM = 0,
         PM = 1,
-        AllDay = 2
+        AllDay = 2,
+        // Hours widened from the work day to the earliest and latest entry shown.
+        Dynamic = 3,
+        None = AllDay,
+        Morning = AM,
+        Afternoon = PM
     }
 }
