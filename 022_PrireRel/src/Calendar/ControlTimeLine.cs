@@ -12,7 +12,7 @@ namespace PrireRel.Calendar
     public class ControlTimeLine : ControlWithDoubleBuffer
     {
         public Font TimeLineHourFont;
-        private dynamic Cal;
+        private ControlCalendar Cal;
         private System.ComponentModel.IContainer components = null;
         private int TopOffSet = 0;
 
@@ -41,7 +41,7 @@ namespace PrireRel.Calendar
         /// Only this constructor sets the calendar; the designer one leaves it null, so painting
         /// would fail there.
         /// </summary>
-        public ControlTimeLine(dynamic Calendar)
+        public ControlTimeLine(ControlCalendar Calendar)
         {
             this.Cal = Calendar;
             // Keeps 32 pixels off the bottom when the usable height is worked out.

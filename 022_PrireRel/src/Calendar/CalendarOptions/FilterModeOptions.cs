@@ -1,13 +1,19 @@
-namespace PrireRel.Calendar.CalendarOptions
+namespace PrireRel.Calendar
 {
     /// <summary>
-    /// Chooses which resource set the calendar loads entries for.
+    /// The calendar's option sets, named as CalendarOptions.X.
     /// </summary>
-    public enum FilterModeOptions
+    public static partial class CalendarOptions
     {
-        ClinicSingleDentist = 0,
-        Clinic = 1,
-        Chair = 2,
-        Dentist = 3
+        /// <summary>
+        /// Chooses which resource set the calendar loads entries for.
+        /// </summary>
+        public enum FilterModeOptions
+        {
+            ClinicSingleDentist = 0,
+            Clinic = 1,
+            Chair = 2,
+            Dentist = 3
+        }
     }
 }

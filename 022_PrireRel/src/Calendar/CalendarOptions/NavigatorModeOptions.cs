@@ -1,8 +1,14 @@
-namespace PrireRel.Calendar.CalendarOptions
+namespace PrireRel.Calendar
 {
-    public enum NavigatorModeOptions
+    /// <summary>
+    /// The calendar's option sets, named as CalendarOptions.X.
+    /// </summary>
+    public static partial class CalendarOptions
     {
-        Mouse,
-        Keyboard
+        public enum NavigatorModeOptions
+        {
+            Mouse,
+            Keyboard
+        }
     }
 }

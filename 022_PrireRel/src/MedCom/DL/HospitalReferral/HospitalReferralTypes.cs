@@ -97,6 +97,8 @@ namespace PrireRel.MedCom.DL.HospitalReferral {
         ambulant,
         doed,
         ambulant_roentgen,
+        [System.Xml.Serialization.XmlIgnoreAttribute()]
+        Item0 = inaktiv,
     }
 
     [System.SerializableAttribute()]
@@ -145,6 +147,8 @@ namespace PrireRel.MedCom.DL.HospitalReferral {
         kommunenummer,
         amt,
         sorkode,
+        [System.Xml.Serialization.XmlIgnoreAttribute()]
+        Item1 = ydernummer,
     }
 
     [System.SerializableAttribute()]
@@ -152,6 +156,10 @@ namespace PrireRel.MedCom.DL.HospitalReferral {
     public enum ItemChoiceType1 {
         AlternativeIdentifier,
         CivilRegistrationNumber,
+        [System.Xml.Serialization.XmlIgnoreAttribute()]
+        MedCPRId = CivilRegistrationNumber,
+        [System.Xml.Serialization.XmlIgnoreAttribute()]
+        MedCPRID = AlternativeIdentifier,
     }
 
     [System.SerializableAttribute()]
@@ -315,6 +323,14 @@ namespace PrireRel.MedCom.DL.HospitalReferral {
     [System.Xml.Serialization.XmlTypeAttribute(Namespace="http://rep.oio.dk/sundcom.dk/medcom.dk/xml/schemas/2005/08/07/")]
     public partial class Reference {
         public string RefDescription { get; set; }
+
+        /// <summary>
+        /// The referred thing: a supplementary-mail flag (SUP), a link (URL) or a binary object (BIN).
+        /// </summary>
+        [System.Xml.Serialization.XmlElementAttribute("SUP", typeof(bool))]
+        [System.Xml.Serialization.XmlElementAttribute("URL", typeof(string))]
+        [System.Xml.Serialization.XmlElementAttribute("BIN", typeof(ReferenceBIN))]
+        public object Item { get; set; }
     }
 
     [System.SerializableAttribute()]
@@ -427,6 +443,8 @@ namespace PrireRel.MedCom.DL.HospitalReferral {
         XLA211,
         XLA215,
         XI0001,
+        [System.Xml.Serialization.XmlIgnoreAttribute()]
+        Item0 = XDIS01,
     }
 
     [System.SerializableAttribute()]
@@ -471,6 +489,8 @@ namespace PrireRel.MedCom.DL.HospitalReferral {
         XLA2111001A,
         XLA2151001A,
         XI0001D,
+        [System.Xml.Serialization.XmlIgnoreAttribute()]
+        Item0 = XA0135Z,
     }
 
     [System.SerializableAttribute()]
@@ -483,4 +503,140 @@ namespace PrireRel.MedCom.DL.HospitalReferral {
     public partial class WarningOfDischargeSenderType {
     }
 
+    // The discharge letter (XDIS01) and its envelope, and the enum members the child-health
+    // client's letter code names: ItemN stands for the N-th value (counted from 0) and keeps that
+    // value's wire text.
+
+    [System.SerializableAttribute()]
+    [System.Xml.Serialization.XmlTypeAttribute(Namespace="http://rep.oio.dk/sundcom.dk/medcom.dk/xml/schemas/2005/08/07/")]
+    [System.Xml.Serialization.XmlRootAttribute(Namespace="http://rep.oio.dk/sundcom.dk/medcom.dk/xml/schemas/2005/08/07/", IsNullable=false)]
+    public partial class Emessage {
+        public EnvelopeType Envelope { get; set; }
+
+        [System.Xml.Serialization.XmlElementAttribute("DischargeLetter")]
+        public DischargeLetterType[] DischargeLetter { get; set; }
+    }
+
+    [System.SerializableAttribute()]
+    [System.Xml.Serialization.XmlTypeAttribute(Namespace="http://rep.oio.dk/sundcom.dk/medcom.dk/xml/schemas/2005/08/07/")]
+    public partial class EnvelopeType {
+        public DateTimeType Sent { get; set; }
+
+        public string Identifier { get; set; }
+
+        public AcknowledgementCodeType AcknowledgementCode { get; set; }
+    }
+
+    [System.SerializableAttribute()]
+    [System.Xml.Serialization.XmlTypeAttribute(Namespace="http://rep.oio.dk/sundcom.dk/medcom.dk/xml/schemas/2005/08/07/")]
+    public enum AcknowledgementCodeType {
+        minuspositivkvitt,
+        pluspositivkvitt,
+        [System.Xml.Serialization.XmlIgnoreAttribute()]
+        OptionalResponse = minuspositivkvitt,
+    }
+
+    [System.SerializableAttribute()]
+    [System.Xml.Serialization.XmlTypeAttribute(Namespace="http://rep.oio.dk/sundcom.dk/medcom.dk/xml/schemas/2005/08/07/")]
+    public partial class DischargeLetterType {
+        public DischargeLetterLetterType Letter { get; set; }
+
+        public SenderType Sender { get; set; }
+
+        public ReceiverType Receiver { get; set; }
+
+        public PatientType Patient { get; set; }
+
+        public DateTimeType Admission { get; set; }
+
+        public DateTimeType Discharge { get; set; }
+
+        [System.Xml.Serialization.XmlElementAttribute("ClinicalInformation")]
+        public ClinicalInformationType[] ClinicalInformation { get; set; }
+
+        [System.Xml.Serialization.XmlElementAttribute("Reference")]
+        public Reference[] Reference { get; set; }
+    }
+
+    [System.SerializableAttribute()]
+    [System.Xml.Serialization.XmlTypeAttribute(Namespace="http://rep.oio.dk/sundcom.dk/medcom.dk/xml/schemas/2005/08/07/")]
+    public partial class DischargeLetterLetterType {
+        public string Identifier { get; set; }
+
+        public VersionCodeType VersionCode { get; set; }
+
+        public string StatisticalCode { get; set; }
+
+        public DateTimeType Authorisation { get; set; }
+
+        public TypeCodeType TypeCode { get; set; }
+
+        public StatusCodeType StatusCode { get; set; }
+    }
+
+    [System.SerializableAttribute()]
+    [System.Xml.Serialization.XmlTypeAttribute(Namespace="http://rep.oio.dk/sundcom.dk/medcom.dk/xml/schemas/2005/08/07/")]
+    public enum StatusCodeType {
+        nytbrev,
+        rettetbrev,
+        [System.Xml.Serialization.XmlIgnoreAttribute()]
+        Item0 = nytbrev,
+    }
+
+    [System.SerializableAttribute()]
+    [System.Xml.Serialization.XmlTypeAttribute(Namespace="http://rep.oio.dk/sundcom.dk/medcom.dk/xml/schemas/2005/08/07/")]
+    public partial class ReferenceBIN {
+        public string ObjectIdentifier { get; set; }
+
+        public ObjectCodeType ObjectCode { get; set; }
+
+        public ObjectExtensionCodeType ObjectExtensionCode { get; set; }
+
+        public string OriginalObjectSize { get; set; }
+    }
+
+    [System.SerializableAttribute()]
+    [System.Xml.Serialization.XmlTypeAttribute(Namespace="http://rep.oio.dk/sundcom.dk/medcom.dk/xml/schemas/2005/08/07/")]
+    public enum ObjectCodeType {
+        tekstfil,
+        billede,
+        program,
+        vektor_grafik,
+        biosignaler,
+        multimedie,
+        proprietaert_indhold,
+        [System.Xml.Serialization.XmlIgnoreAttribute()]
+        Other = proprietaert_indhold,
+    }
+
+    [System.SerializableAttribute()]
+    [System.Xml.Serialization.XmlTypeAttribute(Namespace="http://rep.oio.dk/sundcom.dk/medcom.dk/xml/schemas/2005/08/07/")]
+    public enum ObjectExtensionCodeType {
+        pcx,
+        tiff,
+        jpeg,
+        gif,
+        bmp,
+        png,
+        mpg,
+        dcm,
+        scp,
+        txt,
+        rtf,
+        doc,
+        xls,
+        wpd,
+        exe,
+        pdf,
+        wav,
+        avi,
+        mid,
+        rmi,
+        com,
+        zip,
+        bin,
+        inh,
+        [System.Xml.Serialization.XmlIgnoreAttribute()]
+        PdfJournal = pdf,
+    }
 }

@@ -13,5 +13,8 @@ namespace PrireRel.General.MedCom.XML.ClinicalEmail
         minuspositivkvitt,
 
         pluspositivkvitt,
+
+        [XmlIgnoreAttribute()]
+        OptionalResponse = minuspositivkvitt,
     }
 }

@@ -108,6 +108,8 @@ namespace PrireRel.General.MedCom.XML.ClinicalEmail
         biosignaler,
         multimedie,
         proprietaert_indhold,
+        [System.Xml.Serialization.XmlIgnoreAttribute()]
+        Other = proprietaert_indhold,
     }
 
     /// <remarks/>
@@ -141,6 +143,8 @@ namespace PrireRel.General.MedCom.XML.ClinicalEmail
         zip,
         bin,
         inh,
+        [System.Xml.Serialization.XmlIgnoreAttribute()]
+        PdfJournal = pdf,
     }
 
     /// <remarks/>
@@ -229,6 +233,8 @@ namespace PrireRel.General.MedCom.XML.ClinicalEmail
     {
         nytbrev,
         rettetbrev,
+        [System.Xml.Serialization.XmlIgnoreAttribute()]
+        Item0 = nytbrev,
     }
 
     /// <remarks/>
@@ -284,6 +290,8 @@ namespace PrireRel.General.MedCom.XML.ClinicalEmail
         XLA211,
         XLA215,
         XI0001,
+        [System.Xml.Serialization.XmlIgnoreAttribute()]
+        Item5 = XDIS91,
     }
 
     /// <remarks/>
@@ -331,5 +339,7 @@ namespace PrireRel.General.MedCom.XML.ClinicalEmail
         XLA2111001A,
         XLA2151001A,
         XI0001D,
+        [System.Xml.Serialization.XmlIgnoreAttribute()]
+        Item7 = XD9134L,
     }
 }

@@ -13,5 +13,14 @@ namespace PrireRel.General.MedCom.XML.ClinicalEmail
         rutine,
 
         høj_prioritet,
+
+        [XmlIgnoreAttribute()]
+        Routine = rutine,
+
+        [XmlIgnoreAttribute()]
+        Normal = rutine,
+
+        [XmlIgnoreAttribute()]
+        High = høj_prioritet,
     }
 }

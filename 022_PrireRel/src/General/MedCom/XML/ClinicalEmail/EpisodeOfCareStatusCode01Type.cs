@@ -20,5 +20,8 @@ namespace PrireRel.General.MedCom.XML.ClinicalEmail
         doed,
 
         ambulant_roentgen,
+
+        [XmlIgnoreAttribute()]
+        Item0 = inaktiv,
     }
 }

@@ -22,5 +22,8 @@ namespace PrireRel.General.MedCom.XML.ClinicalEmail
         amt,
 
         sorkode,
+
+        [XmlIgnoreAttribute()]
+        Item1 = ydernummer,
     }
 }

@@ -13,5 +13,11 @@ namespace PrireRel.General.MedCom.XML.ClinicalEmail
         AlternativeIdentifier,
 
         CivilRegistrationNumber,
+
+        [XmlIgnoreAttribute()]
+        MedCPRId = CivilRegistrationNumber,
+
+        [XmlIgnoreAttribute()]
+        MedCPRID = AlternativeIdentifier,
     }
 }

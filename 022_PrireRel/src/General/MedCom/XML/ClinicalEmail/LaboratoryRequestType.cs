@@ -1,7 +1,6 @@
 namespace PrireRel.General.MedCom.XML.ClinicalEmail {
     using System.Xml.Serialization;
     using BookingConfirmationType = PrireRel.MedCom.DL.HospitalReferral.BookingConfirmationType;
-    using ClinicalEmailType = PrireRel.MedCom.DL.HospitalReferral.ClinicalEmailType;
     
     
     /// <remarks/>
