@@ -1,4 +1,3 @@
-Imports PrireRel.Journal.Controls.ParserInputProvider
 Imports PrireRel.Journal
 Imports PrireRel.Journal.Parser.Model
 

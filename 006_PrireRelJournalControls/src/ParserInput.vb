@@ -785,7 +785,8 @@ Public Class ParserInput
 
                     Try
 
-                        While Not t Is Nothing AndAlso Not t.Type = PrireRel.Journal.Parser.JournalParserTokenTypes.EOF
+                        t = lexer.nextToken()
+                        While Not t Is Nothing AndAlso Not t.Type = PrireRel.Journal.Parser.CariesJournalParserTokenTypes.EOF
 
                             text = t.getText
 
@@ -798,36 +799,36 @@ Public Class ParserInput
                             RichTextBoxInput.SelectionFont = KeywordManager.DEFAULT_FONT
 
                             Select Case t.Type
-                                Case JournalParserTokenTypes.Diagnosis
+                                Case CariesJournalParserTokenTypes.DIAGNOSIS
 
                                     RichTextBoxInput.SelectionColor = KeywordManager.DIAGNOSIS_COLOR
                                     RichTextBoxInput.SelectionFont = KeywordManager.DIAGNOSIS_FONT
                                     RichTextBoxInput.SelectedText = text
 
-                                Case JournalParserTokenTypes.Intervention
+                                Case CariesJournalParserTokenTypes.INTERVENTION
 
                                     RichTextBoxInput.SelectionColor = KeywordManager.INTERVENTION_COLOR
                                     RichTextBoxInput.SelectionFont = KeywordManager.INTERVENTION_FONT
                                     RichTextBoxInput.SelectedText = text
 
-                                Case JournalParserTokenTypes.Medication
+                                Case CariesJournalParserTokenTypes.MEDICATION
 
                                     RichTextBoxInput.SelectionColor = KeywordManager.MEDICATION_COLOR
                                     RichTextBoxInput.SelectionFont = KeywordManager.MEDICATION_FONT
                                     RichTextBoxInput.SelectedText = text
 
-                                Case JournalParserTokenTypes.MedicationUnit
+                                Case CariesJournalParserTokenTypes.UNIT
 
                                     RichTextBoxInput.SelectionColor = System.Drawing.Color.SaddleBrown
                                     RichTextBoxInput.SelectionFont = KeywordManager.MEDICATION_FONT
                                     RichTextBoxInput.SelectedText = text
 
-                                Case JournalParserTokenTypes.Note
+                                Case CariesJournalParserTokenTypes.NOTE
 
                                     RichTextBoxInput.SelectionColor = KeywordManager.NOTE_COLOR
                                     RichTextBoxInput.SelectionFont = KeywordManager.NOTE_FONT
 
-                                Case JournalParserTokenTypes.Number
+                                Case CariesJournalParserTokenTypes.NUM_INT
 
                                     RichTextBoxInput.SelectionColor = KeywordManager.NUMBER_COLOR
                                     RichTextBoxInput.SelectionFont = KeywordManager.NUMBER_FONT
@@ -839,6 +840,7 @@ Public Class ParserInput
 
                             End Select
                             idx = idx + text.Length
+                            t = lexer.nextToken()
 
                         End While
                     Catch ex As Exception
@@ -880,7 +882,7 @@ Public Class ParserInput
         ' A zero result means the format was not applied.
         If res = 0 Then
 
-            MsgBox(General.GetLastErrorMessageDescription())
+            MsgBox(WinAPI.General.GetLastErrorMessageDescription())
             ' use ERROR_SUCESS to verify it worked without errors.
         End If
 

@@ -9,7 +9,7 @@ Public Class TraumaSchema
     Inherits UserControl
     Implements IJournalSchema
 
-    Public Event CreateBooking(sender As Object, e As CreateBookingEventArgs) Implements IJournalSchema.CreateBooking
+    Public Event CreateBooking As CreateBookingEventHandler Implements IJournalSchema.CreateBooking
 
     Public Sub New()
         InitializeComponent()

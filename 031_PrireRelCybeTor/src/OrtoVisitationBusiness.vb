@@ -45,7 +45,7 @@ Public MustInherit Class GenericOneItemBusinessManager
     ''' Only courses with status Bestilt count as active. All other courses are dropped, and the
     ''' original order is kept.
     ''' </summary>
-    Public Function getActiveCourses() As JournalSchemaCourseObject() Implements IJournalBusinessManager.getActiveCourses
+    Public Function getActiveCourses() As JournalSchemaCourseObject()
         Dim Courses() = getCourses()
         Dim statedCourses As New ArrayList()
 
