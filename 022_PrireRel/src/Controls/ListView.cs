@@ -492,9 +492,9 @@ namespace PrireRel.Controls
 
         #region Selection
 
-        public IEnumerable<T> SelectedObjectsOfType<T>()
+        public T[] SelectedObjectsOfType<T>()
         {
-            return SelectedObjects.OfType<T>();
+            return SelectedObjects.OfType<T>().ToArray();
         }
 
         /// <summary>
@@ -505,9 +505,9 @@ namespace PrireRel.Controls
             return SelectedObjectsOfType<T>().FirstOrDefault();
         }
 
-        public IEnumerable<T> ObjectsOfType<T>()
+        public T[] ObjectsOfType<T>()
         {
-            return Objects.OfType<T>();
+            return Objects.OfType<T>().ToArray();
         }
 
         public void SelectAll()

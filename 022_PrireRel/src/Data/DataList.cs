@@ -52,6 +52,14 @@ namespace PrireRel.Data
         public DataFilterList Filters { get; set; }
 
         /// <summary>
+        /// The manager that fills this list.
+        /// </summary>
+        public DataManager DM
+        {
+            get { return manager; }
+        }
+
+        /// <summary>
         /// How many matching objects the server held back.
         /// </summary>
         public int RemainingRecords { get; set; }

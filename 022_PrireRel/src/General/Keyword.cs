@@ -65,10 +65,18 @@ namespace PrireRel.General
 		/// </summary>
 		public void Populate(ListControl control, string wildcard)
 		{
+			Populate(control, wildcard, "");
+		}
+
+		/// <summary>
+		/// As above, with the value of the wildcard item given.
+		/// </summary>
+		public void Populate(ListControl control, string wildcard, string wildcardValue)
+		{
 			List<KeywordItem> items = new List<KeywordItem>();
 			if (wildcard != null)
 			{
-				items.Add(new KeywordItem(wildcard, ""));
+				items.Add(new KeywordItem(wildcard, wildcardValue));
 			}
 			List<KeywordItem> sorted = new List<KeywordItem>(_items);
 			sorted.Sort(new KeywordItemComparer());

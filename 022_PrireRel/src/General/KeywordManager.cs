@@ -107,6 +107,11 @@ namespace PrireRel.General
 			return _keywords.TryGetValue(keywordId, out keyword) ? keyword : null;
 		}
 
+		public Keyword this[string keywordId]
+		{
+			get { return GetKeyword(keywordId); }
+		}
+
 		/// <summary>
 		/// The keyword as the server sent it, or null when it does not exist.
 		/// </summary>

@@ -53,6 +53,11 @@ namespace PrireRel.Data.Filters
                     values.Add(v);
             }
         }
+
+        public SingleFieldMultiValueFilter(string fieldName, params object[] vs)
+            : this(fieldName, (System.Collections.IEnumerable)vs)
+        {
+        }
         
         /// <summary>
         /// One value reduces to a plain single-field filter; more values send the first as the item

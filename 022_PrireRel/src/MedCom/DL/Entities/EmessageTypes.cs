@@ -31,11 +31,47 @@ namespace PrireRel.MedCom.DL.Entities {
     public partial class FormattedTextType {
         [System.Xml.Serialization.XmlTextAttribute()]
         public string[] Text { get; set; }
+
+        [System.Xml.Serialization.XmlElementAttribute("Bold", typeof(SimpleFormattedText))]
+        [System.Xml.Serialization.XmlElementAttribute("Italic", typeof(SimpleFormattedText))]
+        [System.Xml.Serialization.XmlElementAttribute("Underline", typeof(SimpleFormattedText))]
+        [System.Xml.Serialization.XmlElementAttribute("FixedFont", typeof(SimpleFormattedText))]
+        [System.Xml.Serialization.XmlElementAttribute("Center", typeof(SimpleFormattedText))]
+        [System.Xml.Serialization.XmlElementAttribute("Right", typeof(SimpleFormattedText))]
+        [System.Xml.Serialization.XmlChoiceIdentifierAttribute("ItemsElementName")]
+        public object[] Items { get; set; }
+
+        [System.Xml.Serialization.XmlElementAttribute("ItemsElementName")]
+        [System.Xml.Serialization.XmlIgnoreAttribute()]
+        public ItemsChoiceType[] ItemsElementName { get; set; }
+    }
+
+    [System.SerializableAttribute()]
+    [System.Xml.Serialization.XmlTypeAttribute(Namespace="http://rep.oio.dk/medcom.dk/xml/schemas/2011/02/17/", IncludeInSchema=false)]
+    public enum ItemsChoiceType {
+        Bold,
+        Italic,
+        Underline,
+        FixedFont,
+        Center,
+        Right,
+    }
+
+    [System.SerializableAttribute()]
+    [System.Xml.Serialization.XmlTypeAttribute(Namespace="http://rep.oio.dk/medcom.dk/xml/schemas/2011/02/17/")]
+    public partial class SimpleFormattedText {
+        [System.Xml.Serialization.XmlTextAttribute()]
+        public string[] Text { get; set; }
     }
 
     [System.SerializableAttribute()]
     [System.Xml.Serialization.XmlTypeAttribute(Namespace="http://rep.oio.dk/medcom.dk/xml/schemas/2011/02/17/")]
     public partial class FullQualifiedDiagnoseOrTreatmentType {
+        public DateTimeType DiagnoseDateTime { get; set; }
+
+        public string DiagnoseCode { get; set; }
+
+        public string DiagnoseText { get; set; }
     }
 
     [System.SerializableAttribute()]
@@ -52,6 +88,9 @@ namespace PrireRel.MedCom.DL.Entities {
     [System.SerializableAttribute()]
     [System.Xml.Serialization.XmlTypeAttribute(Namespace="http://rep.oio.dk/medcom.dk/xml/schemas/2011/02/17/")]
     public partial class InterpretationNeedsType {
+        [System.Xml.Serialization.XmlElementAttribute("InterpretationNeedsIndicator", typeof(bool))]
+        [System.Xml.Serialization.XmlElementAttribute("LanguageCode", typeof(string))]
+        public object[] Items { get; set; }
     }
 
     [System.SerializableAttribute()]
@@ -59,6 +98,10 @@ namespace PrireRel.MedCom.DL.Entities {
     public enum ItemChoiceType {
         AlternativeIdentifier,
         CivilRegistrationNumber,
+        [System.Xml.Serialization.XmlIgnoreAttribute()]
+        CprIdentifier = CivilRegistrationNumber,
+        [System.Xml.Serialization.XmlIgnoreAttribute()]
+        NonValidCprIdentifier = AlternativeIdentifier,
     }
 
     [System.SerializableAttribute()]
@@ -76,16 +119,30 @@ namespace PrireRel.MedCom.DL.Entities {
     [System.SerializableAttribute()]
     [System.Xml.Serialization.XmlTypeAttribute(Namespace="http://rep.oio.dk/medcom.dk/xml/schemas/2011/02/17/")]
     public partial class PractitionerType {
+        public string Identifier { get; set; }
+
+        public IdentifierCodeType IdentifierCode { get; set; }
+
+        public string OrganisationName { get; set; }
     }
 
     [System.SerializableAttribute()]
     [System.Xml.Serialization.XmlTypeAttribute(Namespace="http://rep.oio.dk/medcom.dk/xml/schemas/2011/02/17/")]
     public partial class PregnancyInvestigationType {
+        public DateTimeType ClinicalInfoDate { get; set; }
+
+        [System.Xml.Serialization.XmlElementAttribute("InvestigationAndTreatmentDiagnoses")]
+        public QualifiedDiagnoseOrTreatmentType[] InvestigationAndTreatmentDiagnoses { get; set; }
+
+        public FormattedTextType InvestigationAndTreatmentText { get; set; }
     }
 
     [System.SerializableAttribute()]
     [System.Xml.Serialization.XmlTypeAttribute(Namespace="http://rep.oio.dk/medcom.dk/xml/schemas/2011/02/17/")]
     public partial class QualifiedDiagnoseOrTreatmentType {
+        public string DiagnoseCode { get; set; }
+
+        public string DiagnoseText { get; set; }
     }
 
     [System.SerializableAttribute()]
@@ -129,11 +186,19 @@ namespace PrireRel.MedCom.DL.Entities {
     [System.SerializableAttribute()]
     [System.Xml.Serialization.XmlTypeAttribute(Namespace="http://rep.oio.dk/medcom.dk/xml/schemas/2011/02/17/")]
     public partial class TelephoneSubscriberType {
+        public string MobileSubscriberIdentifier { get; set; }
+
+        public string PrivateSubscriberIdentifier { get; set; }
+
+        public string WorkSubscriberIdentifier { get; set; }
     }
 
     [System.SerializableAttribute()]
     [System.Xml.Serialization.XmlTypeAttribute(Namespace="http://rep.oio.dk/medcom.dk/xml/schemas/2011/02/17/")]
     public partial class WeeksDaysDurationType {
+        public int Weeks { get; set; }
+
+        public int Days { get; set; }
     }
 
 }

@@ -54,6 +54,12 @@ namespace PrireRel.MedCom.DL.Entities {
         
         /// <remarks/>
         dreng,
+
+        [System.Xml.Serialization.XmlEnumAttribute("andet")]
+        Andet,
+
+        [System.Xml.Serialization.XmlIgnoreAttribute()]
+        Mand = mand,
     }
     
     /// <remarks/>
