@@ -146,7 +146,7 @@ namespace PrireRel.ObdeRa.ChildDetails.DL
 		}
 
 		[DatabaseField("childId")]
-		public int ChildId
+		public int childId
 		{
 			get { return (int)Items[ITEM_CHILD_ID]; }
 			set { Items[ITEM_CHILD_ID] = value; }

@@ -27,7 +27,7 @@ namespace PrireRel.ObdeRa.Config.UI
         /// Built from the folder that holds the running executable, so the default always sits
         /// beside the program rather than in the working directory.
         /// </summary>
-        private string _ConfigFolder = Application.ExecutablePath.Substring(0, Application.ExecutablePath.LastIndexOf("\\")) + "\\Config";
+        private string _ConfigFolder = Application.ExecutablePath.Substring(0, Application.ExecutablePath.LastIndexOf(System.IO.Path.DirectorySeparatorChar)) + "\\Config";
         private bool _floatingViewPorts = true;
         private int _dumpLogSize = 512;
 

@@ -61,7 +61,7 @@ namespace PrireRel.ObdeRa.Child.UI.CreateChild
 			}
 
 			childObject.localArea = Int32.Parse(_createChildCtrl.comboBoxLocalArea.SelectedValue.ToString());
-			DataObject result = DataManagerFactory.childDataManager.Create(childObject);
+			PrireRel.Data.DataObject result = DataManagerFactory.childDataManager.Create(childObject);
 
 			if (result != null)
 			{

@@ -16,14 +16,12 @@ using System.Collections;
 using System.Web;
 using Application = System.Windows.Forms.Application;
 using static System.ComponentModel.Design.ObjectSelectorEditor;
-using static PrireRel.ObdeRa.Observation.Controls.ObservationAdaptationControl;
 using Microsoft.VisualBasic.ApplicationServices;
 using PrireRel.ObdeRa.Child.UI.EditChild;
 using Microsoft.CSharp.RuntimeBinder;
 using System.Security.Cryptography.X509Certificates;
 using System.Security.Policy;
 using CrystalDecisions.Shared;
-using static PrireRel.ObdeRa.Child.UI.EditChild.ChildCareCtrl;
 
 namespace PrireRel.ObdeRa.Child.UI.EditChild
 {
