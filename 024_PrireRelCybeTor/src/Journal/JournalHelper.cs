@@ -22,6 +22,7 @@ using PrireRel.CybeTor.Dentist.DL;
 using PrireRel.CybeTor.Framework;
 using PrireRel.CybeTor.Journal.BM;
 using PrireRel.CybeTor.Journal.BM.Model;
+using PrireRel.CybeTor.NemSMS.BM;
 using PrireRel.CybeTor.Patient.DL;
 using DentistObject = PrireRel.General.DentistObject;
 

@@ -250,7 +250,7 @@ namespace PrireRel.CybeTor.Printing
 
                 // One row per entry in the status history, linked back to the intervention by its
                 // GepjId, so the report can group the history under each intervention.
-                foreach (BaseStatusItem currentInterventionStatus in currentIntervention.statusHistory)
+                foreach (InterventionStatusItem currentInterventionStatus in currentIntervention.statusHistory)
                 {
                     DataRow NewRow = interventionStatus.NewRow();
                     NewRow["interventionId"] = currentIntervention.GepjId;
@@ -288,7 +288,7 @@ namespace PrireRel.CybeTor.Printing
 
                 // Diagnosis status rows are linked to their diagnosis through GepjId in the same
                 // way as intervention statuses.
-                foreach (BaseStatusItem currentDiagnoseStatus in currentDiagnose.statusHistory)
+                foreach (DiagnoseStatusItem currentDiagnoseStatus in currentDiagnose.statusHistory)
                 {
                     DataRow NewRow = diagnoseStatus.NewRow();
                     NewRow["diagnoseId"] = currentDiagnose.GepjId;

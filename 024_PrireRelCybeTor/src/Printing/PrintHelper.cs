@@ -22,6 +22,7 @@ using PrireRel.CybeTor.Journal.BM;
 using PrireRel.CybeTor.Journal.BM.Model;
 using PrireRel.CybeTor.Invoice.DL;
 using PrireRel.Data.Filters;
+using ClinicObject = PrireRel.CybeTor.Clinic.DL.ClinicObject;
 
 namespace PrireRel.CybeTor.Printing
 {

@@ -180,7 +180,7 @@ namespace PrireRel.CybeTor.DocumentStore.UI
                 FileDropList.Add(tempFilePath);
             }
 
-            DataObject obj = new DataObject();
+            System.Windows.Forms.DataObject obj = new System.Windows.Forms.DataObject();
             obj.SetFileDropList(FileDropList);
             sourceControl.cleverListView1.DoDragDrop(obj, DragDropEffects.Copy);
         }

@@ -10,6 +10,7 @@ using PrireRel.Configuration;
 using PrireRel.Interfaces;
 using PrireRel.CybeTor.Data;
 using PrireRel.CybeTor.Framework;
+using Statics = PrireRel.Configuration.Statics;
 
 namespace PrireRel.CybeTor.Journal.UI.AddSchema
 {

@@ -49,8 +49,8 @@ namespace PrireRel.CybeTor.Journal.UI.DetailedTreatmentPlan
 		
 		private void InitializeComponent()
 		{
-            this.groupBoxPanelInputViewPort = new Controls.GroupBoxPanel();
-            this.groupBoxPanelListView = new Controls.GroupBoxPanel();
+            this.groupBoxPanelInputViewPort = new PrireRel.Controls.GroupBoxPanel();
+            this.groupBoxPanelListView = new PrireRel.Controls.GroupBoxPanel();
             this.columnHeaderPhase = new System.Windows.Forms.ColumnHeader();
             this.columnHeaderLocalisation = new System.Windows.Forms.ColumnHeader();
             this.columnHeaderStatus = new System.Windows.Forms.ColumnHeader();
@@ -62,8 +62,8 @@ namespace PrireRel.CybeTor.Journal.UI.DetailedTreatmentPlan
             this.columnHeaderMaterials = new System.Windows.Forms.ColumnHeader();
             this.columnHeaderApproved = new System.Windows.Forms.ColumnHeader();
             this.columnHeaderNote = new System.Windows.Forms.ColumnHeader();
-            this.label1 = new Controls.Label();
-            this.labelStepByStepPlanInterventionName = new Controls.Label();
+            this.label1 = new PrireRel.Controls.Label();
+            this.labelStepByStepPlanInterventionName = new PrireRel.Controls.Label();
             this.SuspendLayout();
             // 
             // groupBoxPanelInputViewPort

@@ -17,6 +17,7 @@ using static PrireRel.CybeTor.Framework.Delegates;
 using PrireRel.CybeTor.Journal.BM;
 using PrireRel.CybeTor.Journal.BM.Model;
 using PrireRel.CybeTor.Properties;
+using Statics = PrireRel.CybeTor.Framework.Statics;
 
 #endregion
 

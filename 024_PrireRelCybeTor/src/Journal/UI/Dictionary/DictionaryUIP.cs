@@ -334,7 +334,7 @@ namespace PrireRel.CybeTor.Journal.UI.Dictionary
 			this.ApplyFilter (this.ctrl.chkShowKlassMateriale, (sFilter.IndexOf ("material") > -1));
 			this.ApplyFilter (this.ctrl.chkShowKlassResults, (sFilter.IndexOf ("results") > -1));
 		}
-		private void ApplyFilter (PrireRel.Controls.CheckBox cb, bool bShow)
+		private void ApplyFilter (System.Windows.Forms.CheckBox cb, bool bShow)
 		{
 			cb.Checked = bShow;
 			cb.Enabled = bShow;

@@ -13,6 +13,8 @@ using static PrireRel.CybeTor.Framework.Delegates;
 using PrireRel.CybeTor.Data;
 using PrireRel.CybeTor.DocumentStore.UI;
 using PrireRel.CybeTor.Journal.UI;
+using Statics = PrireRel.CybeTor.Framework.Statics;
+using Clipboard = System.Windows.Forms.Clipboard;
 
 namespace PrireRel.CybeTor.Journal.UI.Epicrise
 {

@@ -402,7 +402,7 @@ namespace PrireRel.CybeTor.Journal.UI.GrowthChart
 
 		private void OnM4016_1ReturnAfterAddNew(FunctionCompleteEventArgs fcea)
 		{
-			if (fcea.CompletionStatus == CompletionStatusEnum.Completed)
+			if (fcea.CompletionStatus == enumFunctionCompletionStatus.Successful)
 			{
 				GrowthChartDataObject o = fcea.ReturnValues["growthChartDataObject"] as GrowthChartDataObject;
 				if(o != null)
@@ -437,7 +437,7 @@ namespace PrireRel.CybeTor.Journal.UI.GrowthChart
 
 		private void OnM4016_1ReturnAfterEdit(FunctionCompleteEventArgs fcea)
 		{
-			if (fcea.CompletionStatus == CompletionStatusEnum.Completed)
+			if (fcea.CompletionStatus == enumFunctionCompletionStatus.Successful)
 			{
 				GrowthChartDataObject o = fcea.ReturnValues["growthChartDataObject"] as GrowthChartDataObject;
 				if(o != null)

@@ -274,7 +274,7 @@ namespace PrireRel.CybeTor.Journal.UI.InputField
 			return retval;
 		}
 
-		private static LocationReference getLocationReference(DentalLocation dentalLoc)
+		internal static LocationReference getLocationReference(DentalLocation dentalLoc)
 		{
 			if (dentalLoc == null)
 				return new LocationReference(313);

@@ -12,6 +12,7 @@ using PrireRel.Data;
 using PrireRel.Interfaces;
 using PrireRel.Framework;
 using InterventionStatusItem = PrireRel.CybeTor.Journal.BM.Model.Status.InterventionStatusItem;
+using Statics = PrireRel.CybeTor.Framework.Statics;
 
 namespace PrireRel.CybeTor.Journal.UI.InterventionProperties
 {

@@ -690,7 +690,7 @@ namespace PrireRel.CybeTor.Journal.UI.InterventionsView
 
 		private void AfterAddMaterials(FunctionCompleteEventArgs returnValues)
 		{
-			if (returnValues.CompletionStatus == enumUIPCompletionStatus.Completed)
+			if (returnValues.CompletionStatus == enumFunctionCompletionStatus.Successful)
 			{
 				refreshListView(true);
 			}
@@ -758,7 +758,7 @@ namespace PrireRel.CybeTor.Journal.UI.InterventionsView
 
 		private void AfterChangeDate(FunctionCompleteEventArgs args)
 		{
-			if (args.CompletionStatus == enumUIPCompletionStatus.Completed && 
+			if (args.CompletionStatus == enumFunctionCompletionStatus.Successful && 
 				ctrl.listViewPhases.SelectedItems.Count > 0)
 			{
 				// Direct casts: the launched function must return a DateTime under "Date" and a
@@ -790,7 +790,7 @@ namespace PrireRel.CybeTor.Journal.UI.InterventionsView
 				blive liggende. Dette vil i så fald medføre at Diagnoser, der peger på Interventioner
 				der lukkes, ikke lukkes. Derfor mapper vi først alle berørte interventioners diagnoser. */
 			foreach (var ii in interventions) {
-				foreach (var dia in ii.Diagnoses) {
+				foreach (DiagnoseItem dia in ii.Diagnoses) {
 					if (dia.Status.SKScode == "TMTABA01") { resolvedOpenDiagnoses.Add(dia); }
 				}
 				// This is a substring test on the comma-joined list, not an exact match. Any code
@@ -811,7 +811,7 @@ namespace PrireRel.CybeTor.Journal.UI.InterventionsView
 
 			/* Hvis der var diagnoser i den 'åbne' DiagnoseCollection, så vil der også være brug for at finde
 				det diagnosemateriale der pågik på det tandafsnit der behandledes, og lukke disse diagnoser. */
-			foreach (var acDx in allDiagnoses) {
+			foreach (DiagnoseItem acDx in allDiagnoses) {
 				// Status is null-checked here but not on the direct diagnoses in the first loop.
 				// Diagnoses in the full collection may therefore lack a status, while those
 				// reached through an intervention are assumed to have one.
@@ -876,7 +876,7 @@ namespace PrireRel.CybeTor.Journal.UI.InterventionsView
 				return;
 			}
 			else {
-				foreach (var dia in ii.Diagnoses) {
+				foreach (DiagnoseItem dia in ii.Diagnoses) {
 					if (dia.Location.Equals(313)) {
 						log.Debug("CYBETOR MODE ONLY LOGIC : Not prompting for close of related items because one or more of the intervention's parent diagnose locations is located on the whole patient.");
 						cbm.Commit();

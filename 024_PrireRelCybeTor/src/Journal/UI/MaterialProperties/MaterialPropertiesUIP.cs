@@ -10,6 +10,7 @@ using PrireRel.CybeTor.Framework;
 using PrireRel.CybeTor.Journal.BM;
 using PrireRel.CybeTor.Journal.BM.Model;
 using System.Windows.Forms;
+using Statics = PrireRel.CybeTor.Framework.Statics;
 
 namespace PrireRel.CybeTor.Journal.UI.MaterialProperties
 {

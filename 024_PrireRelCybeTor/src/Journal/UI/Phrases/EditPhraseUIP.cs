@@ -1,5 +1,6 @@
 using System;
 using System.Windows.Forms;
+using PrireRel.Data;
 using PrireRel.Data.Filters;
 using PrireRel.CybeTor.Framework;
 using PrireRel.General;

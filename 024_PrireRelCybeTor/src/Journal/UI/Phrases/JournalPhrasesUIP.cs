@@ -521,7 +521,7 @@ namespace PrireRel.CybeTor.Journal.UI.Phrases  {
             // SelectedValue must parse as an int, otherwise this throws before the function
             // completes. The value becomes the category preselected next time the screen starts.
             LoggedUserProfile.UserConfig.DefaultPhraseCategory = int.Parse(ctrl.cmbCategories.SelectedValue.ToString());
-            OnFunctionCompletion(this, GenerateClosePhrasesUIPFunctionCompleteEventArgs(ctrl.ListViewPhrases.SelectedObjectsOfType<PhraseObject>()));
+            OnFunctionCompletion(this, GenerateClosePhrasesUIPFunctionCompleteEventArgs(ctrl.ListViewPhrases.SelectedObjectsOfType<PhraseObject>().ToArray()));
         }
 
         /// <summary>

@@ -8,6 +8,7 @@ using PrireRel.Controls;
 using PrireRel.Framework;
 using PrireRel.Interfaces;
 using PrireRel.Journal;
+using PrireRel.CybeTor.NemSMS.BM;
 using PrireRel.CybeTor.Data;
 using PrireRel.CybeTor.Framework;
 using PrireRel.CybeTor.Journal.BM;

@@ -227,7 +227,7 @@ namespace PrireRel.CybeTor.Journal.UI.SchemaView
                     bool schemaFound = false;
                     // Only results whose SKS code matches a loaded schema definition become rows.
                     // Other results are skipped.
-                    foreach (Data.DataObject dataItem in SchemaDefinitionsDL)
+                    foreach (PrireRel.Data.DataObject dataItem in SchemaDefinitionsDL)
                     {
                         if (result.SKSCode.Equals(((PrireRel.General.SchemaDefinitionObject)dataItem).SKSKode))
                         {

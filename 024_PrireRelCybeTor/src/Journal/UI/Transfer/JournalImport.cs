@@ -242,7 +242,7 @@ namespace PrireRel.CybeTor.Journal.UI.Transfer
 		{
 			object[] args = (object[])e.Argument;
 
-			Controls.ListView mListViewFiles = (Controls.ListView)args[0];
+			PrireRel.Controls.ListView mListViewFiles = (PrireRel.Controls.ListView)args[0];
 			String[] mFiles = (String[])args[1];
 
 			ArrayList al = new ArrayList();

@@ -56,7 +56,7 @@ namespace PrireRel.CybeTor.NemSMS.UI.Messages
                 Identification = "(invalid)";
             }
             // Only Digital Post uses the title as subject. Other types get an empty subject.
-            Subject = (nemSMS.MeddelelseTypeNavn == MeddelelseTypeNavnType.DigitalPost) ? nemSMS.MeddelelseTitelTekst : "";
+            Subject = (nemSMS.MeddelelseTypeNavn == MeddelelseTypeNavnType.meddelelse) ? nemSMS.MeddelelseTitelTekst : "";
             // The content bytes, decoded as UTF-8, take precedence over the service message text.
             if (nemSMS.MeddelelseIndholdData != null)
             {
@@ -105,9 +105,9 @@ namespace PrireRel.CybeTor.NemSMS.UI.Messages
         {
             switch (type)
             {
-                case MeddelelseTypeNavnType.DigitalPost:
+                case MeddelelseTypeNavnType.meddelelse:
                     return "Digital Post";
-                case MeddelelseTypeNavnType.NemSMS:
+                case MeddelelseTypeNavnType.serviceBesked:
                     return "NemSMS";
                 default:
                     return "?";

@@ -8,7 +8,7 @@ namespace PrireRel.CybeTor.Journal.BM.Filters.JournalKlassFilters
     public class KlassFilterNOT : BaseJournalItemFilter
     {
         /// <summary> Ctor </summary>
-        public KlassFilterNOT(string[] klasses)
+        public KlassFilterNOT(params string[] klasses)
         {
             _enabled = true;
             _klasses = klasses;

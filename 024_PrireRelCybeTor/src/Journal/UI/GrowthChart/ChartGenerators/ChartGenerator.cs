@@ -36,7 +36,7 @@ namespace PrireRel.CybeTor.Journal.UI.GrowthChart.ChartGenerators
 		public AbstractGrowthChartGenerator GetChartGenerator(ChartType chartType)
 		{
 			// This age is computed but not used when choosing a generator.
-			int age = PrireRel.Framework.AgeCalculator.CalcAge(patientCpr);
+			long age = PrireRel.Framework.AgeCalculator.CalcAge(patientCpr);
 			
 			switch(chartType)
 			{

@@ -1,0 +1,117 @@
+using System;
+using System.Collections.Generic;
+using System.IO;
+using System.Text;
+using PrireRel.Framework;
+using PrireRel.General;
+using PrireRel.NemSMS.BM;
+using PrireRel.NemSMS.DL;
+using PrireRel.NemSMS.DL.Entities;
+using PrireRel.CybeTor.Data;
+
+namespace PrireRel.CybeTor.NemSMS.BM
+{
+    /// <summary>
+    /// Sends service messages (SMS) and digital post through DKAL: each recipient gets one
+    /// outgoing sending, stored on the server, which passes it on. The sending systems come from
+    /// the DKAL keywords.
+    /// </summary>
+    public class NemSMSHelper
+    {
+        private NemSMSKeywordHelper keywords;
+
+        public NemSMSHelper()
+        {
+            keywords = new NemSMSKeywordHelper(DataManagerFactory.KeywordDataManager);
+        }
+
+        public List<DKALOutgoingMessageDataObject> CreateSmsMessage(string cpr, List<string> recipientCprs, string message, int userId)
+        {
+            List<DKALOutgoingMessageDataObject> messages = new List<DKALOutgoingMessageDataObject>();
+            foreach (string recipientCpr in recipientCprs)
+            {
+                AfsendelseType sending = NewSending(recipientCpr, MeddelelseTypeNavnType.serviceBesked);
+                sending.MeddelelseServicebeskedTekst = message;
+                messages.Add(CreateOutgoingMessage(cpr, keywords.SMSSendingSystemId, sending, userId));
+            }
+            return messages;
+        }
+
+        /// <summary>
+        /// Digital post with the file as its content, titled with the subject. When replies are
+        /// allowed the recipient may answer, otherwise not.
+        /// </summary>
+        public List<DKALOutgoingMessageDataObject> CreateDocumentMessage(string cpr, List<string> recipientCprs, string subject, string filePath, bool allowReply, int userId)
+        {
+            byte[] content = File.ReadAllBytes(filePath);
+            List<DKALOutgoingMessageDataObject> messages = new List<DKALOutgoingMessageDataObject>();
+            foreach (string recipientCpr in recipientCprs)
+            {
+                AfsendelseType sending = NewSending(recipientCpr, MeddelelseTypeNavnType.meddelelse);
+                sending.MeddelelseTitelTekst = subject;
+                sending.MeddelelseIndholdData = content;
+                sending.IndholdStoerrelseMaal = content.Length.ToString();
+                sending.FilformatNavn = Path.GetExtension(filePath).TrimStart('.');
+                sending.MeddelelseSvarTypeNavn = allowReply ? MeddelelseSvarTypeNavnType.standard : MeddelelseSvarTypeNavnType.ikkeMuligt;
+                messages.Add(CreateOutgoingMessage(cpr, keywords.MailSendingSystemId, sending, userId));
+            }
+            return messages;
+        }
+
+        /// <summary>
+        /// Writes the text to a file of that name in the temp folder and returns its path.
+        /// </summary>
+        public string SaveToTempFile(string text, string fileName)
+        {
+            string filePath = Path.Combine(Path.GetTempPath(), fileName);
+            File.WriteAllText(filePath, text, Encoding.UTF8);
+            return filePath;
+        }
+
+        /// <summary>
+        /// Stores the file among the patient's documents and links it to each sending. Returns the
+        /// error text, or null when all went well.
+        /// </summary>
+        public string AddToDocumentStoreAndAssociateWithSentMessages(int patientId, string filePath, string description, string documentType, List<DKALOutgoingMessageDataObject> messages)
+        {
+            Keyword settings = DataManagerFactory.KeywordDataManager.GlobalSettings;
+            WebDav dav = new WebDav(DataManagerFactory.DocumentStoreDataManager, settings.GetItemValue("WebDavURL"), settings.GetItemValue("WebDavProtectedURL"), settings.GetItemValue("Domain"), DataManagerFactory.ServerLogDataManager, settings.GetItemValue("disableWebDavProperties") != "");
+            UploadResult result = dav.UploadFileToWebDavServer(filePath, patientId.ToString(), description, documentType, false);
+            if (!result.Success)
+            {
+                return "Dokumentet kunne ikke gemmes i dokumentarkivet. Følgende fejl blev fundet: " + result.Msg;
+            }
+            foreach (DKALOutgoingMessageDataObject message in messages)
+            {
+                DKALSendingDocumentStoreRelationObject relation = new DKALSendingDocumentStoreRelationObject();
+                relation.SendingId = message.SendingId;
+                relation.DocumentId = result.Document.DocumentId;
+                DataManagerFactory.DKALSendingDocumentStoreRelationDataManager.Create(relation);
+            }
+            return null;
+        }
+
+        private static AfsendelseType NewSending(string recipientCpr, MeddelelseTypeNavnType type)
+        {
+            AfsendelseType sending = new AfsendelseType();
+            sending.MeddelelseIdentifikator = Guid.NewGuid().ToString();
+            sending.MeddelelseTypeNavn = type;
+            sending.AfsendelseDatoTid = DateTime.Now;
+            sending.AfsendelseModtager = new SlutbrugerIdentitetType();
+            sending.AfsendelseModtager.CPRnummerIdentifikator = recipientCpr;
+            return sending;
+        }
+
+        private static DKALOutgoingMessageDataObject CreateOutgoingMessage(string cpr, string senderId, AfsendelseType sending, int userId)
+        {
+            DKALOutgoingMessageDataObject message = new DKALOutgoingMessageDataObject();
+            message.Cpr = cpr;
+            message.SenderId = senderId;
+            message.MessageId = sending.MeddelelseIdentifikator;
+            message.Sending = NemSMSSerializer.Serialize(sending, Encoding.UTF8);
+            message.CreatedBy = userId;
+            message.CreatedDate = DateTime.Now;
+            return (DKALOutgoingMessageDataObject)DataManagerFactory.DKALOutgoingMessageDataManager.Create(message);
+        }
+    }
+}
