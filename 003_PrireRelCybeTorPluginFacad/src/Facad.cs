@@ -47,8 +47,8 @@ namespace PrireRel.CybeTor.Plugin.Facad
 					wlp.Create();
 				}
 
-				// Checked again because Create() may return without the folder existing; the
-				// folder is only opened once it exists.
+				// Checked again after a refresh, as Create() does not update the cached Exists value.
+				wlp.Refresh();
 				if (!wlp.Exists)
 				{
 					// Still not found

@@ -42,10 +42,9 @@ namespace PrireRel.CybeTor.Plugin.Tiops
 				}
 				
 				var sp = new DirectoryInfo(storagePath);
-				// Create is called on an instance whose Exists value was read before creation, so
-				// the second check below still sees the earlier result unless the instance is
-				// refreshed.
 				if (!sp.Exists) { log.Debug("Storage path not found, creating..."); sp.Create(); }
+				// Checked again after a refresh, as Create does not update the cached Exists value.
+				sp.Refresh();
 				if (!sp.Exists)
 				{
 					throw new System.IO.DirectoryNotFoundException("Storage path not found : " + storagePath + "!");

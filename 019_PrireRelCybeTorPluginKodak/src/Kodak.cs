@@ -44,8 +44,8 @@ namespace PrireRel.CybeTor.Plugin.Kodak
                     d.Create();
                 }
 
-                // Checked again because Create does not refresh the cached Exists value of this
-                // DirectoryInfo instance.
+                // Checked again after a refresh, as Create does not update the cached Exists value.
+                d.Refresh();
                 if (!d.Exists)
                 {
                     throw new DirectoryNotFoundException("Storage path not found : " + storagePath + "!");

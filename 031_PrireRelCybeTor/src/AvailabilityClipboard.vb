@@ -1,5 +1,6 @@
 Imports System.Globalization
 Imports PrireRel.General
+Imports PrireRel.Calendar
 Imports PrireRel.CybeTor.Modules.Treatment.Data.ListOfClinicalData
 Imports PrireRel.Data
 

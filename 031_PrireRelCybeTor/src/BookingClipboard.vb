@@ -77,7 +77,7 @@ Public Class BookingClipboard
     Private Function PreValidate() As Boolean
 
         'FORCE FEATURE- MOVE
-        If Me.Mode = Clipboard.Modes.Move Then
+        If Me.Mode = Clipboard.Modes.Cut Then
             For Each o As BookingObject In Objects
                 ' Status 400 and above is the range the "status" case marks as patient
                 ' notified. One Yes covers all the bookings, since the loop exits after the
@@ -101,7 +101,7 @@ Public Class BookingClipboard
         'You are not a LORVAFENAdmin, and are trying to move/copy more than 30 booking at a time!
         '...this is not a hack, but it will prevent users from making hugemistakes, such as moving/copying 500+ bookings.
         '...this warning will prevent users from causing the system to halt unexpectedly
-        If Me.Mode = Clipboard.Modes.Move AndAlso Not PrireRel.Framework.Statics.TMCUser.Roles.Contains("LORVAFENAdmin") AndAlso Me.ElementCount > 30 Then
+        If Me.Mode = Clipboard.Modes.Cut AndAlso Not PrireRel.Framework.Statics.TMCUser.Roles.Contains("LORVAFENAdmin") AndAlso Me.ElementCount > 30 Then
             If MessageBox.Show("Du flytter over 30 aftaler på een gang. Ønsker du at fortsætte?", "Advarsel", MessageBoxButtons.YesNo, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1) = DialogResult.No Then
                 Return False
             End If
@@ -590,7 +590,7 @@ Public Class BookingClipboard
 
 
                                 'Update this particular booking!
-                                If Mode = Clipboard.Modes.Move Then
+                                If Mode = Clipboard.Modes.Cut Then
 
                                     Main.LORVAFENStatusMessageHandler.SetStatusMessage("Flytter " & Me.GetSingleElementText & " " & CStr(CurrentCount) & " af " & CStr(TotalCount), False)
 
@@ -633,7 +633,7 @@ Public Class BookingClipboard
 
                         Else
 
-                            If Mode = Clipboard.Modes.Move Then
+                            If Mode = Clipboard.Modes.Cut Then
                                 If CType(BookingsByLengthGroup(DurationLength), ArrayList).Count = 1 Then
                                     MsgBox("Der opstod et problem med flytningen af aftalen med længden " & CStr(DurationLength) & ".", MsgBoxStyle.Information, "Indsæt speciel information")
                                 Else

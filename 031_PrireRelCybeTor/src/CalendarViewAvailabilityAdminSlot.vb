@@ -1,5 +1,6 @@
 Imports PrireRel.Data
 Imports PrireRel.General
+Imports PrireRel.Calendar
 Imports PrireRel.CybeTor.Calendar.DL
 Imports System.Drawing
 Imports PrireRel.CybeTor.Calendar

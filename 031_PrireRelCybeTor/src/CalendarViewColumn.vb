@@ -32,7 +32,7 @@ Public MustInherit Class CalendarViewColumn
 
     Public ParentSlot As CalendarViewDataSlot
 
-    Public MustOverride Function AllocSlot(ByVal DObj As Data.DataObject, ByVal CVC As CalendarViewColumn) As CalendarViewDataSlot
+    Public MustOverride Function AllocSlot(ByVal DObj As PrireRel.Data.DataObject, ByVal CVC As CalendarViewColumn) As CalendarViewDataSlot
 
     ''' <summary>
     ''' String.CompareTo compares using the current culture.
@@ -41,7 +41,7 @@ Public MustInherit Class CalendarViewColumn
         Return x.Title.CompareTo(y.Title)
     End Function
 
-    Public Overridable Function IncludeItem(ByVal DObj As Data.DataObject) As Boolean
+    Public Overridable Function IncludeItem(ByVal DObj As PrireRel.Data.DataObject) As Boolean
         Return True
     End Function
     Public Property DataChanged() As Boolean
@@ -603,7 +603,7 @@ Public MustInherit Class CalendarViewColumn
         DetermineVisibleSlots()
     End Function
 
-    Public Function UpdateDataObject(ByVal DataObj As Data.DataObject) As Boolean
+    Public Function UpdateDataObject(ByVal DataObj As PrireRel.Data.DataObject) As Boolean
         Dim DS As CalendarViewDataSlot
         For Each DS In _Slots
             ' Slots are matched by reference, not by content. An object that IncludeItem now
@@ -644,7 +644,7 @@ Public MustInherit Class CalendarViewColumn
             Return False
         End If
     End Function
-    Public Sub RemoveDataObject(ByRef DataObj As Data.DataObject)
+    Public Sub RemoveDataObject(ByRef DataObj As PrireRel.Data.DataObject)
         Dim DS As CalendarViewDataSlot
         ' Removing from _Slots inside this For Each would break the enumeration, so the method
         ' leaves right after the first match. Focus then moves to the slot before the removed one,

@@ -3,7 +3,7 @@
 ''' column's slots are selected.
 ''' </summary>
 Public Class CalendarViewColumnDetails
-    Inherits Controls.ListView
+    Inherits PrireRel.Controls.ListView
 
     Public CCV As ControlCalendarView
 
@@ -15,7 +15,7 @@ Public Class CalendarViewColumnDetails
     ''' Changes only the first item whose Tag is this exact object instance. Does nothing when no
     ''' item matches.
     ''' </summary>
-    Public Sub SetCheckedByDataObject(DataObj As Data.DataObject, Checked As Boolean)
+    Public Sub SetCheckedByDataObject(DataObj As PrireRel.Data.DataObject, Checked As Boolean)
         For Each LI As ListViewItem In Items
             If LI.Tag Is DataObj Then
                 LI.Checked = Checked

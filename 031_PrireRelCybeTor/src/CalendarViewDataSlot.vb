@@ -29,7 +29,7 @@ Public MustInherit Class CalendarViewDataSlot
     Protected _StartTime As DateTime
     Private _Rect As Rectangle
 
-    Private _DataObject As Data.DataObject
+    Private _DataObject As PrireRel.Data.DataObject
     Private HeaderHeight As Integer
     Private _Hover As Boolean = False
     Private _Show As Boolean = True
@@ -46,7 +46,7 @@ Public MustInherit Class CalendarViewDataSlot
     ''' <summary>
     ''' Without a column no size is computed, because RecalcSlotSize reads from the column.
     ''' </summary>
-    Public Sub New(ByRef D As Data.DataObject, ByRef Column As CalendarViewColumn)
+    Public Sub New(ByRef D As PrireRel.Data.DataObject, ByRef Column As CalendarViewColumn)
         _Column = Column
         _DataObject = D
         If Column IsNot Nothing Then
@@ -64,11 +64,11 @@ Public MustInherit Class CalendarViewDataSlot
         End Set
     End Property
 
-    Public Property Data As Data.DataObject
+    Public Property Data As PrireRel.Data.DataObject
         Get
             Return _DataObject
         End Get
-        Set(Value As Data.DataObject)
+        Set(Value As PrireRel.Data.DataObject)
             _DataObject = Value
             RecalcSlotInfo()
         End Set

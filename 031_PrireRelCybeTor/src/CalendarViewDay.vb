@@ -78,7 +78,7 @@ Public Class CalendarViewDay
 
     Public Function GetJokerColumn() As CalendarViewColumn
         For Each Column As CalendarViewColumn In Columns
-            If Column.Type = CalendarViewColumn.ColumnOptions.Joker Then
+            If Column.Type = CalendarViewColumn.Types.Joker Then
                 Return Column
             End If
         Next
@@ -209,8 +209,8 @@ Public Class CalendarViewDay
         End With
     End Sub
 
-    Public Overridable Sub UpdateDataObjects(ByVal Objects As Data.DataObject())
-        For Each Obj As Data.DataObject In Objects
+    Public Overridable Sub UpdateDataObjects(ByVal Objects As PrireRel.Data.DataObject())
+        For Each Obj As PrireRel.Data.DataObject In Objects
             For Each Column As CalendarViewColumn In Columns
                 Column.UpdateDataObject(Obj)
             Next
@@ -221,9 +221,9 @@ Public Class CalendarViewDay
         Next
     End Sub
 
-    Public Overridable Sub RemoveDataObjects(ByVal Objects As Data.DataObject())
+    Public Overridable Sub RemoveDataObjects(ByVal Objects As PrireRel.Data.DataObject())
         log.Debug(">>>CalendarViewDay : RemoveDataObjects function begin!")
-        For Each Obj As Data.DataObject In Objects
+        For Each Obj As PrireRel.Data.DataObject In Objects
             For Each Column As CalendarViewColumn In Columns
                 Column.RemoveDataObject(Obj)
             Next

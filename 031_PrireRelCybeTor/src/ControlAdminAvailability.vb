@@ -2,6 +2,7 @@ Imports System.Collections
 Imports PrireRel.CybeTor.Data
 Imports System.Windows.Forms
 Imports PrireRel.General
+Imports PrireRel.Calendar
 Imports PrireRel.Data
 
 
@@ -27,7 +28,7 @@ Public Class ControlAdminAvailability
 
     Private Const COLUMN_NUMBER_KEY As Integer = 1
     Public Overrides Sub EditSubItems()
-        Dim AvailabilityObject As PrireRel.General.AvailabilityObject = DataGrid(DataGrid.CurrentCell.RowNumber, Column_Tag)
+        Dim AvailabilityObject As PrireRel.Calendar.AvailabilityObject = DataGrid(DataGrid.CurrentCell.RowNumber, Column_Tag)
         Dim row As DataRow = SelectedRow()
         AvailabilityObject = row(Column_Tag)
 

@@ -22,7 +22,7 @@ Public Class ControlAdminClinicContract
             Dim ClinicNewList As PrireRel.Data.DataList
             Dim Criteria As PrireRel.Data.DataObject = New ClinicNewCriteria
             ClinicNewList = ClinicManager.GetDataList(New PrireRel.Data.GenericCriteriaFilter(Criteria))
-            Framework.Populator.Populate(ListBoxClinics, ClinicNewList, "Name", "ClinicId")
+            PrireRel.Framework.Populator.Populate(ListBoxClinics, ClinicNewList, "Name", "ClinicId")
             ListBoxClinics.Select()
             ' Going through -1 forces SelectedIndexChanged even if index 0 was already selected,
             ' so the first clinic is always loaded. The prompt stays off because initmode is still
@@ -31,7 +31,7 @@ Public Class ControlAdminClinicContract
             ListBoxClinics.SelectedIndex = 0
 
             ClinicNewList = Data.DataManagerFactory.ClinicDataManager.GetDataList()
-            Framework.Populator.Populate(ComboBoxYouthContract, ClinicNewList, "Description", "ContractId")
+            PrireRel.Framework.Populator.Populate(ComboBoxYouthContract, ClinicNewList, "Description", "ContractId")
 
             initmode = False
         End If

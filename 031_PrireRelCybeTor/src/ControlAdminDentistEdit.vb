@@ -26,7 +26,7 @@ Public Class ControlAdminDentistEdit
         If Me.DesignMode Then Exit Sub
 
         Dim allClinics As ArrayList = PrireRel.CybeTor.Data.DataManagerFactory.ClinicDataManager.GetDataList.ToArrayList
-        allClinics.Sort(New Framework.PropertySort("Name"))
+        allClinics.Sort(New PrireRel.Framework.PropertySort("Name"))
         PrireRel.Framework.Populator.Populate(Me.CheckedListBoxClinics, allClinics, "Name", "ClinicId")
 
         PrireRel.CybeTor.Data.DataManagerFactory.KeywordDataManager.Populate("dentistType", ComboBoxType, "")

@@ -66,7 +66,7 @@ Public Class ControlAdminHealthcare_New
 
     Private Sub setupContractList()
         If Not contracts Is Nothing Then
-            Framework.Populator.Populate(CListBoxContracts, contractlist, "Description", "ContractId")
+            PrireRel.Framework.Populator.Populate(CListBoxContracts, contractlist, "Description", "ContractId")
             If Not SelectedHC Is Nothing Then
                 setupChecks()
             End If
@@ -75,7 +75,7 @@ Public Class ControlAdminHealthcare_New
 
     Private Sub setupPriceLB()
         ' Newest start date first.
-        Framework.Populator.Populate(ListBoxPrices, SelectedHC.HealthcarePriceIntervals.OrderByDescending(Function(x) x.StartDate).ToList, "AdminRow", "AdminKey", False, String.Empty)
+        PrireRel.Framework.Populator.Populate(ListBoxPrices, SelectedHC.HealthcarePriceIntervals.OrderByDescending(Function(x) x.StartDate).ToList, "AdminRow", "AdminKey", False, String.Empty)
     End Sub
 
     Private SettingUpChecks As Boolean = False

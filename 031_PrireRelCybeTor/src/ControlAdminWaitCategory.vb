@@ -15,7 +15,7 @@ Partial Public Class ControlAdminWaitCategory
         Return DataManagerFactory.WaitingListCategoryDataManager
     End Function
 
-    Protected Overrides Function GetDataViewFormat() As Controls.ListViewFormat
+    Protected Overrides Function GetDataViewFormat() As PrireRel.Controls.ListViewFormat
         Return New WaitCategoryViewFormat()
     End Function
 
@@ -119,13 +119,13 @@ Partial Public Class ControlAdminWaitCategoryEdit
 End Class
 
 Public Class WaitCategoryViewFormat
-    Inherits Controls.ListViewFormat
+    Inherits PrireRel.Controls.ListViewFormat
 
     Public Sub New()
         MyBase.New()
     End Sub
 
-    Public Overrides Sub Populate(ByVal CLVI As Controls.CleverListViewItem)
+    Public Overrides Sub Populate(ByVal CLVI As PrireRel.Controls.CleverListViewItem)
         ' Each item's Tag must hold a WaitingListCategoryObject, or the cast throws.
         Dim wlco As WaitingListCategoryObject = CType(CLVI.Tag, WaitingListCategoryObject)
         Dim sar As New ArrayList()

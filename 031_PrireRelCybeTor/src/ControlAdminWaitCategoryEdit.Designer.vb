@@ -3,13 +3,13 @@ Partial Public Class ControlAdminWaitCategoryEdit
 
     Private components As System.ComponentModel.IContainer
 
-    Friend WithEvents textBoxMaxEntries As Controls.TextBox
-    Friend WithEvents label1 As Controls.Label
-    Friend WithEvents comboBoxDepartment As Controls.ComboBox
-    Friend WithEvents labelDepartment As Controls.Label
-    Friend WithEvents textBoxName As Controls.TextBox
-    Friend WithEvents labelCategory As Controls.Label
-    Friend WithEvents GuiValidator1 As Controls.GUIValidator
+    Friend WithEvents textBoxMaxEntries As PrireRel.Controls.TextBox
+    Friend WithEvents label1 As PrireRel.Controls.Label
+    Friend WithEvents comboBoxDepartment As PrireRel.Controls.ComboBox
+    Friend WithEvents labelDepartment As PrireRel.Controls.Label
+    Friend WithEvents textBoxName As PrireRel.Controls.TextBox
+    Friend WithEvents labelCategory As PrireRel.Controls.Label
+    Friend WithEvents GuiValidator1 As PrireRel.Controls.GUIValidator
 
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         If disposing Then
@@ -23,13 +23,13 @@ Partial Public Class ControlAdminWaitCategoryEdit
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         components = New System.ComponentModel.Container()
-        Me.textBoxMaxEntries = New Controls.TextBox()
-        Me.label1 = New Controls.Label()
-        Me.comboBoxDepartment = New Controls.ComboBox()
-        Me.labelDepartment = New Controls.Label()
-        Me.textBoxName = New Controls.TextBox()
-        Me.labelCategory = New Controls.Label()
-        Me.GuiValidator1 = New Controls.GUIValidator(components)
+        Me.textBoxMaxEntries = New PrireRel.Controls.TextBox()
+        Me.label1 = New PrireRel.Controls.Label()
+        Me.comboBoxDepartment = New PrireRel.Controls.ComboBox()
+        Me.labelDepartment = New PrireRel.Controls.Label()
+        Me.textBoxName = New PrireRel.Controls.TextBox()
+        Me.labelCategory = New PrireRel.Controls.Label()
+        Me.GuiValidator1 = New PrireRel.Controls.GUIValidator(components)
         Me.SuspendLayout()
         '
         'textBoxMaxEntries

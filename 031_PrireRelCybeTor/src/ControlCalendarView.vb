@@ -352,7 +352,7 @@ Partial Public MustInherit Class ControlCalendarView
         End Get
     End Property
 
-    Public ReadOnly Property SelectedDentist() As DentistObject
+    Public ReadOnly Property SelectedDentist() As PrireRel.CybeTor.Dentist.DL.DentistObject
         Get
             Return ParentControl.ComboBoxDentists.SelectedItem
         End Get
@@ -392,7 +392,7 @@ Partial Public MustInherit Class ControlCalendarView
         Next
     End Function
 
-    Public Function CreateColumn(ByVal DT As Date, ByVal DentistObj As DentistObject, ByVal ChairObj As ChairObject, ByVal Type As CalendarViewColumn.Types) As CalendarViewColumn
+    Public Function CreateColumn(ByVal DT As Date, ByVal DentistObj As PrireRel.CybeTor.Dentist.DL.DentistObject, ByVal ChairObj As ChairObject, ByVal Type As CalendarViewColumn.Types) As CalendarViewColumn
         Dim Column As CalendarViewColumn
         Column = AllocColumn(Me)
         ' A missing chair or dentist is only reported; the column is still built and returned.

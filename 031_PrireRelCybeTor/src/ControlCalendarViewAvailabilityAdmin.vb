@@ -157,7 +157,7 @@ Public Class ControlCalendarViewAvailabilityAdmin
     Public Overrides Sub EditItem(ByVal DataObj As PrireRel.Data.DataObject)
         If DataObj Is Nothing Then Return
         ' The object must be an AvailabilityObject, or the conversion fails.
-        Dim A As PrireRel.General.AvailabilityObject = DataObj
+        Dim A As PrireRel.Calendar.AvailabilityObject = DataObj
         Dim F As FormAvailabilityOpen = New FormAvailabilityOpen(A, Nothing, Nothing, Nothing)
         F.Show()
     End Sub
@@ -167,7 +167,7 @@ Public Class ControlCalendarViewAvailabilityAdmin
 
 
         For Each cvds As CalendarViewDataSlot In cdsList
-            Dim ao As PrireRel.General.AvailabilityObject = cvds.Data
+            Dim ao As PrireRel.Calendar.AvailabilityObject = cvds.Data
             Dim AllocationType = ao.AllocationType
         Next
 
@@ -216,7 +216,7 @@ Public Class ControlCalendarViewAvailabilityAdmin
             Dim DM As PrireRel.Data.DataManager = GetDataManager()
 
             For Each cvds As CalendarViewDataSlot In cdsList
-                Dim NewAvailability As PrireRel.General.AvailabilityObject = cvds.Data.Clone()
+                Dim NewAvailability As PrireRel.Calendar.AvailabilityObject = cvds.Data.Clone()
 
                 ' Neutralizing adds a one-day clone at the slot's date with the type changed
                 ' (1 to 2, 2 to 4), leaving the original period in place. Type 3 entries are
@@ -230,7 +230,7 @@ Public Class ControlCalendarViewAvailabilityAdmin
                         NewAvailability.AllocationType = 4
                     End If
 
-                    Dim ItemCreated As PrireRel.General.AvailabilityObject = DM.Create(NewAvailability)
+                    Dim ItemCreated As PrireRel.Calendar.AvailabilityObject = DM.Create(NewAvailability)
                     If Not ItemCreated Is Nothing Then
                         result.Add(ItemCreated)
                     End If

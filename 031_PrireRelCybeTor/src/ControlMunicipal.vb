@@ -126,7 +126,7 @@ Public Class ControlMunicipal
             ' 10" while the third of ten rows is built.
             MyBase.SetStatusMessage(MSG_WAIT_INSERTING & " " & CStr(DT.Rows.Count + 1) & " af " & CStr(list.Count))
             row = DT.NewRow
-            row.Item(Column_Edit()) = False
+            row.Item(Column_Edit) = False
             row.Item(1) = item.CountyId
             row.Item(2) = item.Name
             row.Item(3) = item.Type
@@ -138,7 +138,7 @@ Public Class ControlMunicipal
             row.Item(9) = item.Faxnumber
             row.Item(10) = item.Comments
 
-            row.Item(Column_IsOld()) = True
+            row.Item(Column_IsOld) = True
             ' Only the ten data columns are checked; any that is still DBNull is shown as empty
             ' text.
             For i As Integer = 1 To 10

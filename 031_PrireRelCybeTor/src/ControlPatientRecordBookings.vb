@@ -24,7 +24,7 @@ Public Class ControlPatientRecordBookings
     Private ReadOnly log As log4net.ILog = log4net.LogManager.GetLogger(System.Reflection.MethodBase.GetCurrentMethod().DeclaringType)
 
     Private CLV As New PrireRel.Controls.ListView
-    Private WithEvents JEM As Journal.JournalEntryManager = PrireRel.CybeTor.Data.DataManagerFactory.JournalEntryDataManager
+    Private WithEvents JEM As PrireRel.Journal.JournalEntryManager = PrireRel.CybeTor.Data.DataManagerFactory.JournalEntryDataManager
     Private PatientId As Integer
     Private WithEvents JournalEntries As PrireRel.Data.DataList
 
@@ -145,7 +145,7 @@ Public Class ControlPatientRecordBookings
         ErrorFilter.Enabled = False
 
         Dim fa = New PrireRel.CybeTor.Framework.FunctionArguments()
-        fa.Args.Add("patientObject", e.Result)
+        fa.Add("patientObject", e.Result)
 
         Dim filter As BM.IJournalItemFilter = New BM.JournalItemFilterAND()
         dsf = New Patient.UI.DiagnosisStatusFilter()
@@ -154,7 +154,7 @@ Public Class ControlPatientRecordBookings
         filter.Add(New BM.JournalItemFilterOR().AddRange(New BM.IJournalItemFilter() {JF1, JF3, JF2, JF4, ErrorFilter}))
         ' The launched function reads the filter under this key, so the constant must match on
         ' both sides.
-        fa.Args.Add(CONST_FILTER_CLASS_ARGS_KEY, filter)
+        fa.Add(CONST_FILTER_CLASS_ARGS_KEY, filter)
 
         Dim evt As PrireRel.CybeTor.Framework.LaunchFunctionEventAgrs
         evt = New LaunchFunctionEventAgrs("M51_A", False, Nothing, fa)
@@ -212,7 +212,7 @@ Public Class ControlPatientRecordBookings
             ErrorFilter.Enabled = False
 
             Dim fa = New PrireRel.CybeTor.Framework.FunctionArguments()
-            fa.Args.Add("patientObject", P)
+            fa.Add("patientObject", P)
 
             ' All of these must match: diagnosis status, hidden lines, and one of the status
             ' filters in the OR group.
@@ -224,7 +224,7 @@ Public Class ControlPatientRecordBookings
             ' Only this path adds ImportedJournalFilter; loadJournalThreadedDone builds the same
             ' filter without it.
             filter.Add(New BM.Filters.ImportedJournalFilter())
-            fa.Args.Add(CONST_FILTER_CLASS_ARGS_KEY, filter)
+            fa.Add(CONST_FILTER_CLASS_ARGS_KEY, filter)
 
             Dim evt As PrireRel.CybeTor.Framework.LaunchFunctionEventAgrs
             evt = New LaunchFunctionEventAgrs("M51_A", False, Nothing, fa)
@@ -237,10 +237,10 @@ Public Class ControlPatientRecordBookings
     End Sub
 
     Private Sub GetJournalEntriesOLD(ByVal P As PatientObject)
-        Dim EntryManager As Journal.JournalEntryManager = PrireRel.CybeTor.Data.DataManagerFactory.JournalEntryDataManager
+        Dim EntryManager As PrireRel.Journal.JournalEntryManager = PrireRel.CybeTor.Data.DataManagerFactory.JournalEntryDataManager
 
         Dim DFL As New DataFilterList()
-        Dim filterH3 As New Journal.JournalEntryFilter()
+        Dim filterH3 As New PrireRel.Journal.JournalEntryFilter()
         DFL.Add(filterH3)
 
         ' Each SingleFieldNotFilter drops one diagKlassId value. Symbols under the examination,
@@ -258,39 +258,39 @@ Public Class ControlPatientRecordBookings
         DFL.Add(New SingleFieldNotFilter("diagKlassId", "TMTAR05"))
         DFL.Add(New SingleFieldNotFilter("diagKlassId", "TMTAR06"))
 
-        Dim SymbolsExaminationExclude() As Journal.JournalSymbolObject
+        Dim SymbolsExaminationExclude() As PrireRel.Journal.JournalSymbolObject
         SymbolsExaminationExclude = EntryManager.GetSymbolList(Journal.JournalHelper.CONST_SKS_TYPE_DIAGNOSE)
         SymbolsExaminationExclude = EntryManager.GetSymbolSubSection(SymbolsExaminationExclude, Journal.JournalHelper.CONST_EXAMINATION_SKSCODE_PREFIX, False)
 
-        For Each Symbol As Journal.JournalSymbolObject In SymbolsExaminationExclude
+        For Each Symbol As PrireRel.Journal.JournalSymbolObject In SymbolsExaminationExclude
             DFL.Add(New SingleFieldNotFilter("diagKlassId", Symbol.ClassId))
         Next
 
         ' Exclude Cause Symbols D01..
-        Dim SymbolsCauseExclude() As Journal.JournalSymbolObject
+        Dim SymbolsCauseExclude() As PrireRel.Journal.JournalSymbolObject
         SymbolsCauseExclude = EntryManager.GetSymbolList(Journal.JournalHelper.CONST_SKS_TYPE_DIAGNOSE)
         SymbolsCauseExclude = EntryManager.GetSymbolSubSection(SymbolsCauseExclude, Journal.JournalHelper.CONST_ODONT_CAUSE_SKSCODE_PREFIX, False)
 
-        For Each Symbol As Journal.JournalSymbolObject In SymbolsCauseExclude
+        For Each Symbol As PrireRel.Journal.JournalSymbolObject In SymbolsCauseExclude
             DFL.Add(New SingleFieldNotFilter("diagKlassId", Symbol.ClassId))
         Next
 
         ' Exclude Journal Symbols C..
-        Dim SymbolsJouranlExclude() As Journal.JournalSymbolObject
+        Dim SymbolsJouranlExclude() As PrireRel.Journal.JournalSymbolObject
         SymbolsJouranlExclude = EntryManager.GetSymbolList(Journal.JournalHelper.CONST_SKS_TYPE_DIAGNOSE)
         SymbolsJouranlExclude = EntryManager.GetSymbolSubSection(SymbolsJouranlExclude, Journal.JournalHelper.CONST_CLINIC_JOURNAL_SKSCODE_PREFIX, False)
 
-        For Each Symbol As Journal.JournalSymbolObject In SymbolsJouranlExclude
+        For Each Symbol As PrireRel.Journal.JournalSymbolObject In SymbolsJouranlExclude
             DFL.Add(New SingleFieldNotFilter("diagKlassId", Symbol.ClassId))
         Next
         ' Fill the dataset
-        Dim Entries() As Journal.JournalEntryObject = EntryManager.GetData(CStr(PatientId), DFL)
+        Dim Entries() As PrireRel.Journal.JournalEntryObject = EntryManager.GetData(CStr(PatientId), DFL)
 
         ' Reset before the scan so the label reflects only this fetch; when Entries is Nothing it
         ' stays hidden.
         LabelCaveWarning.Visible = False
         If Entries IsNot Nothing Then
-            For Each E As Journal.JournalEntryObject In Entries
+            For Each E As PrireRel.Journal.JournalEntryObject In Entries
                 If E.DiagnosisClassId = "TMTAR07" Then
                     LabelCaveWarning.Visible = True
                 End If
@@ -298,9 +298,9 @@ Public Class ControlPatientRecordBookings
         End If
 
         ' The CAVE check above runs on the uncollated entries.
-        Dim DataCollated() As Journal.JournalEntryObject = Journal.JournalHelper.CollateEntries(Entries)
+        Dim DataCollated() As PrireRel.Journal.JournalEntryObject = Journal.JournalHelper.CollateEntries(Entries)
 
-        CLV.Populate(DataCollated, New Journal.Controls.JournalEntryViewFormat(EntryManager))
+        CLV.Populate(DataCollated, New PrireRel.Journal.Controls.JournalEntryViewFormat(EntryManager))
 
     End Sub
 

@@ -95,7 +95,7 @@ Public Class ControlPatientRecordEvents
 
                 Main.LORVAFENStatusMessageHandler.SetStatusMessage("Grundet arkivering, skiftes der nu status på fremtidige aftaler...")
 
-                Dim BL As DataList = CybeTor.Data.DataManagerFactory.BookingDataManager.GetDataList(New Data.Filters.SingleFieldFilter("patientId", P.PatientId))
+                Dim BL As DataList = CybeTor.Data.DataManagerFactory.BookingDataManager.GetDataList(New PrireRel.Data.Filters.SingleFieldFilter("patientId", P.PatientId))
                 For Each B As Booking.DL.BookingObject In BL.ToArrayList
                     ' Only bookings that start after the current time get the new status. Past
                     ' bookings keep theirs.
@@ -109,8 +109,8 @@ Public Class ControlPatientRecordEvents
 
                 Dim Filters As New DataFilterList
                 ' Uses the id stored by UpdateControl, not P.PatientId.
-                Filters.Add(New Data.Filters.SingleFieldFilter("entityId", PatientId))
-                Filters.Add(New Data.Filters.SingleFieldFilter("archived", False))
+                Filters.Add(New PrireRel.Data.Filters.SingleFieldFilter("entityId", PatientId))
+                Filters.Add(New PrireRel.Data.Filters.SingleFieldFilter("archived", False))
 
                 Dim PatientEventsDL As DataList = CybeTor.Data.DataManagerFactory.PatientEventDataManager.GetDataList(Filters)
                 If PatientEventsDL.Count > 0 Then
@@ -172,7 +172,7 @@ Public Class ControlPatientRecordEvents
 
     Private Sub ArchivePatientEvents(ByVal Archive As Boolean)
 
-        Dim JournalEntryManager As JournalEntryDataManager = Data.DataManagerFactory.JournalEntryDataManager
+        Dim JournalEntryManager As PrireRel.CybeTor.Journal.BM.Backend.JournalEntryManager = Data.DataManagerFactory.JournalEntryDataManager
         Dim DentistDataManager As DentistDataManager = Data.DataManagerFactory.DentistDataManager
         Dim ReportingDentist As Dentist.DL.DentistObject = DentistDataManager.GetObjectById(PrireRel.Framework.Statics.TMCUser.UserId.ToString())
         Dim OneFound As Boolean = False
@@ -264,7 +264,7 @@ Public Class ControlPatientRecordEvents
                 If MI.Checked Then
 
                     Dim Filters As New DataFilterList
-                    Filters.Add(New Data.Filters.SingleFieldFilter("entityId", PatientId))
+                    Filters.Add(New PrireRel.Data.Filters.SingleFieldFilter("entityId", PatientId))
                     ' The filter is picked from the first three letters of the menu text: "Alle"
                     ' gives "all", "Nye" gives "nye" and "Afviklede" gives "afv". Renaming a menu
                     ' item changes or drops its filter, and a text shorter than three characters
@@ -273,9 +273,9 @@ Public Class ControlPatientRecordEvents
                         Case "all"
                             ' Don't add anything
                         Case "nye"
-                            Filters.Add(New Data.Filters.SingleFieldFilter("archived", False))
+                            Filters.Add(New PrireRel.Data.Filters.SingleFieldFilter("archived", False))
                         Case "afv"
-                            Filters.Add(New Data.Filters.SingleFieldFilter("archived", True))
+                            Filters.Add(New PrireRel.Data.Filters.SingleFieldFilter("archived", True))
                         Case Else
 
                     End Select

@@ -912,7 +912,7 @@ Public Class ControlPatientRecordGeneralInfo
 
     Private Sub OnM1100Return(ReturnValues As FunctionCompleteEventArgs)
 
-        If ReturnValues.CompletionStatus = enumFunctionCompletionStatus.Completed Then
+        If ReturnValues.CompletionStatus = enumFunctionCompletionStatus.Successful Then
 
             ' A dirty result triggers a save at once. The hosting form must be a FormPatient, or
             ' the cast throws.

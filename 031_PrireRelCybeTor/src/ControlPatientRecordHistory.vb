@@ -59,7 +59,7 @@ Public Class ControlPatientRecordHistory
 			Dim Filters As New DataFilterList
             Filters.Add(New SingleFieldFilter("entityId", PatientId))
             Filters.Add(New SingleFieldMultiValueFilter("entityType", {1, 12}))
-            DL = DataManagerFactory.HistoryDataManager.GetDataList(Filters)
+            DL = PrireRel.CybeTor.Data.DataManagerFactory.HistoryDataManager.GetDataList(Filters)
             ListAddressHistory.Bind(DL, New HistoryViewFormat)
         End If
     End Sub
@@ -78,7 +78,7 @@ Public Class ControlPatientRecordHistory
             Dim DisplayList As New ArrayList
             Dim SortList As New ArrayList
 
-            Dim D As PrireRel.CybeTor.Dentist.DL.DentistObject = DataManagerFactory.DentistDataManager.GetDataList(New SingleFieldFilter("loginId", O.UserId)).First
+            Dim D As PrireRel.CybeTor.Dentist.DL.DentistObject = PrireRel.CybeTor.Data.DataManagerFactory.DentistDataManager.GetDataList(New SingleFieldFilter("loginId", O.UserId)).First
             Dim Initialer As String = ""
             ' Without a matching dentist the raw UserId is shown, or blank when there is none.
             If D Is Nothing Then

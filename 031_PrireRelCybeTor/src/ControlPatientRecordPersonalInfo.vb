@@ -101,7 +101,7 @@ Public Class ControlPatientRecordPersonalInfo
             ' The covers are built once, on the first call. BringToFront puts them over the docked
             ' group's text boxes so the address is hidden until clicked.
             If (LabelHidePrimaryAddress Is Nothing) Then
-                LabelHidePrimaryAddress = New Controls.Label
+                LabelHidePrimaryAddress = New PrireRel.Controls.Label
                 LabelHidePrimaryAddress.Dock = DockStyle.Fill
                 LabelHidePrimaryAddress.TextAlign = ContentAlignment.MiddleCenter
                 LabelHidePrimaryAddress.Text = "Adressen er beskyttet" & Environment.NewLine & _
@@ -110,7 +110,7 @@ Public Class ControlPatientRecordPersonalInfo
                 GroupBoxPatientPrimaryAddress.Controls.Add(LabelHidePrimaryAddress)
                 LabelHidePrimaryAddress.BringToFront()
 
-                LabelHideSecondaryAddress = New Controls.Label
+                LabelHideSecondaryAddress = New PrireRel.Controls.Label
                 LabelHideSecondaryAddress.Dock = LabelHidePrimaryAddress.Dock
                 LabelHideSecondaryAddress.TextAlign = LabelHidePrimaryAddress.TextAlign
                 LabelHideSecondaryAddress.Text = LabelHidePrimaryAddress.Text

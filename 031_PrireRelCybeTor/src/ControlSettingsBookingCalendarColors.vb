@@ -68,7 +68,7 @@ Public Class ControlSettingsBookingCalendarColors
     ''' </summary>
     Private Sub Button_COLORS_Click(sender As Object, e As EventArgs) Handles ButtonSlotSelected.Click, ButtonSlotFocused.Click, ButtonSlotDefault.Click, ButtonColumnToday.Click, ButtonColumnSelected.Click, ButtonColumnSelectedFrame.Click, ButtonColumnDefault.Click, ButtonAvailability.Click, ButtonSlotHeader.Click
         ' This cast relies on every sender in the Handles list being a Controls.Button.
-        Dim cButton As Controls.Button = sender
+        Dim cButton As PrireRel.Controls.Button = sender
         ColorDialog1.Color = cButton.BackColor
         ' Cancelling the dialog leaves the button's current colour unchanged.
         If ColorDialog1.ShowDialog = DialogResult.OK Then

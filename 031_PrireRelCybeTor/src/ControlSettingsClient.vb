@@ -24,7 +24,7 @@ Public Class ControlSettingsClient
     End Property
 
     Public Sub LoadItems() Implements ISettingsControl.LoadItems
-        If Framework.Statics.TMCUser IsNot Nothing AndAlso Framework.Statics.TMCUser.Authenticated Then
+        If PrireRel.Framework.Statics.TMCUser IsNot Nothing AndAlso PrireRel.Framework.Statics.TMCUser.Authenticated Then
             ControlClinicSelector1.ClinicId = Statics.LORVAFENConfiguration.DefaultClinicId
         Else
             ControlClinicSelector1.Enabled = False

@@ -6,7 +6,7 @@ Public Class ControlSettingsPatient
 
     Public Sub New()
         InitializeComponent()
-        If TMCUser IsNot Nothing AndAlso TMCUser.Authenticated Then
+        If PrireRel.Framework.Statics.TMCUser IsNot Nothing AndAlso PrireRel.Framework.Statics.TMCUser.Authenticated Then
             CType(DataManagerFactory.KeywordDataManager, PrireRel.General.KeywordManager).Populate("patientStatus", ComboBoxStatus, "")
         End If
     End Sub
@@ -28,7 +28,7 @@ Public Class ControlSettingsPatient
     Public Sub SaveItems() Implements CybeTor.ISettingsControl.SaveItems
         ' The status is only saved for an authenticated user. That is the same condition under
         ' which the constructor fills the status list.
-        If TMCUser.Authenticated Then
+        If PrireRel.Framework.Statics.TMCUser.Authenticated Then
             Statics.LORVAFENConfiguration.PatientSearchDefaultStatus = ComboBoxStatus.SelectedValue
         End If
         Try

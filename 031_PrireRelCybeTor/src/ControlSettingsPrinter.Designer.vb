@@ -14,17 +14,17 @@ Partial Class ControlSettingsPrinter
     'Påkrævet af Windows Form Designer
     Private components As System.ComponentModel.IContainer
 
-    Friend WithEvents GroupBoxPrinter As Controls.GroupBox
+    Friend WithEvents GroupBoxPrinter As PrireRel.Controls.GroupBox
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents PrintDialog1 As System.Windows.Forms.PrintDialog
     Friend WithEvents Label2 As System.Windows.Forms.Label
-    Friend WithEvents GroupBox1 As Controls.GroupBox
+    Friend WithEvents GroupBox1 As PrireRel.Controls.GroupBox
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents Label4 As System.Windows.Forms.Label
-    Friend WithEvents ComboBoxDefaultPrinter As Controls.ComboBox
-    Friend WithEvents ComboBoxDefaultPaperSource As Controls.ComboBox
-    Friend WithEvents ComboBoxCardPrinter As Controls.ComboBox
-    Friend WithEvents ComboBoxCardPaperSource As Controls.ComboBox
+    Friend WithEvents ComboBoxDefaultPrinter As PrireRel.Controls.ComboBox
+    Friend WithEvents ComboBoxDefaultPaperSource As PrireRel.Controls.ComboBox
+    Friend WithEvents ComboBoxCardPrinter As PrireRel.Controls.ComboBox
+    Friend WithEvents ComboBoxCardPaperSource As PrireRel.Controls.ComboBox
     Friend WithEvents PrintDocument1 As System.Drawing.Printing.PrintDocument
 
     'NOTE: The following procedure is required by the Windows Form Designer

@@ -40,7 +40,7 @@ Public Class Exporter
         Try
             Return XMLDoc
         Catch pException As Exception
-            Statics.LORVAFENMessageHandler.ShowMessageAndError(Statics.LORVAFENResourcePool.GetString("ERR_COLLECT_EXPORT"), pException)
+            Statics.LORVAFENMessageHandler.ShowMessageAndError(Statics.LORVAFENResourcePool.GetString("ERR_COLLECT_EXPORT"), pException, MsgBoxStyle.Critical)
         Finally
             XMLDoc = Nothing
         End Try

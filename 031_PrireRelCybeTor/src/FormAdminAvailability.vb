@@ -1,5 +1,5 @@
 Public Class FormAdminAvailability
-    Public Element As General.AvailabilityObject
+    Public Element As PrireRel.Calendar.AvailabilityObject
     Public Sub New()
         MyBase.New()
         InitializeComponent()
@@ -7,18 +7,18 @@ Public Class FormAdminAvailability
     ''' <summary>
     ''' Edits the passed object in place, only when OK is clicked.
     ''' </summary>
-    Public Sub New(ByVal E As General.AvailabilityObject)
+    Public Sub New(ByVal E As PrireRel.Calendar.AvailabilityObject)
         MyBase.New()
         InitializeComponent()
         Element = E
     End Sub
 
     Private Sub FormAdminAvailability_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Framework.Populator.Populate(Me.ComboBoxDentist, Data.DataManagerFactory.DentistDataManager.GetDataList.ToArrayList, "Name", "DentistId", True, "Name")
-        Framework.Populator.Populate(Me.ComboBoxChair, (Data.DataManagerFactory.ChairDataManager.GetDataList.ToArrayList), "Name", "ChairId", True, "Name")
+        PrireRel.Framework.Populator.Populate(Me.ComboBoxDentist, Data.DataManagerFactory.DentistDataManager.GetDataList.ToArrayList, "Name", "DentistId", True, "Name")
+        PrireRel.Framework.Populator.Populate(Me.ComboBoxChair, (Data.DataManagerFactory.ChairDataManager.GetDataList.ToArrayList), "Name", "ChairId", True, "Name")
         ' New entries default to chair 1, dentist 1, all days, type 1 and now for every time.
         If Element Is Nothing Then
-            Element = New General.AvailabilityObject()
+            Element = New PrireRel.Calendar.AvailabilityObject()
             Element.ChairId = 1
             Element.DentistId = 1
             Element.DayOfWeek = 0

@@ -1,6 +1,7 @@
 Imports log4net
 
 Imports PrireRel.General
+Imports PrireRel.Calendar
 Imports PrireRel.Framework
 Imports PrireRel.Controls
 Imports PrireRel.Data
@@ -48,7 +49,7 @@ Public Class FormAvailabilityOpen
 
             SetValuesOnForm()
 
-            Dim oDentist As PrireRel.CybeTor.Dentist.DL.DentistObject = DentistDataManager.GetDataList(New SingleFieldFilter("dentistId", _AO.DentistId))(_AO.DentistId)
+            Dim oDentist As PrireRel.CybeTor.Dentist.DL.DentistObject = PrireRel.CybeTor.Data.DataManagerFactory.DentistDataManager.GetDataList(New SingleFieldFilter("dentistId", _AO.DentistId))(_AO.DentistId)
 
             CheckedListBoxDentist.Visible = False
             CheckedListBoxStatus.Visible = False
@@ -96,7 +97,7 @@ Public Class FormAvailabilityOpen
             oStatusList.Add(New StatusListBoxItem("Tilgængelig til BVL aftaler", 5))
             oStatusList.Add(New StatusListBoxItem("Tilgængelig til BVL akut", 6))
 
-            Framework.Populator.Populate(CheckedListBoxStatus, oStatusList, "Name", "Value", False, "Value")
+            PrireRel.Framework.Populator.Populate(CheckedListBoxStatus, oStatusList, "Name", "Value", False, "Value")
         End If
 
         ' CInt throws if a default id is not numeric.
@@ -118,12 +119,12 @@ Public Class FormAvailabilityOpen
 
     Private Sub SetValuesOnForm()
         Dim oChair As ChairObject = ChairDataManager.GetObjectByID(_AO.ChairId.ToString())
-        Dim oDentist As PrireRel.CybeTor.Dentist.DL.DentistObject = DentistDataManager.GetObjectByID(_AO.DentistId.ToString())
+        Dim oDentist As PrireRel.CybeTor.Dentist.DL.DentistObject = PrireRel.CybeTor.Data.DataManagerFactory.DentistDataManager.GetObjectByID(_AO.DentistId.ToString())
 
         If oChair Is Nothing Then log.WarnFormat("Unable to resolve chair {0} from availability object {1}", _AO.ChairId, _AO.UniqueKey)
         If oDentist Is Nothing Then log.WarnFormat("Unable to resolve dentist {0} from availability object {1}", _AO.DentistId, _AO.UniqueKey)
 
-        If oChair IsNot Nothing Then ControlClinicSelectorClinic.Clinic = ClinicDataManager.GetObjectByID(oChair.ClinicId)
+        If oChair IsNot Nothing Then ControlClinicSelectorClinic.Clinic = PrireRel.CybeTor.Data.DataManagerFactory.ClinicDataManager.GetObjectByID(oChair.ClinicId)
 
         DateTimePickerStartTime.Value = _AO.StartTime
         DateTimePickerEndTime.Value = _AO.EndTime
@@ -412,7 +413,7 @@ Public Class FormAvailabilityOpen
             oDataList = ChairDataManager.GetDataList
         End If
 
-        Framework.Populator.Populate(ComboBoxChair, oDataList, "Name", "ChairId", True, "Name")
+        PrireRel.Framework.Populator.Populate(ComboBoxChair, oDataList, "Name", "ChairId", True, "Name")
 
         oDataList = Nothing
     End Sub
@@ -424,7 +425,7 @@ Public Class FormAvailabilityOpen
 
         ' Admins and availability editors get dentists filtered by the selected clinic, a
         ' non-admin dentist gets only themselves, and any other user gets an empty list.
-        If PermissionManager.IsAdmin(TMCUser) OrElse PermissionManager.IsAvailabilityEditor(TMCUser) Then
+        If PermissionManager.IsAdmin(PrireRel.Framework.Statics.TMCUser) OrElse PermissionManager.IsAvailabilityEditor(PrireRel.Framework.Statics.TMCUser) Then
             If ControlClinicSelectorClinic.Clinic IsNot Nothing Then
                 Dim oDentistClinicFilter = New PrireRel.General.Dentist.DentistClinicFilter(ControlClinicSelectorClinic.Clinic.ClinicId)
                 oDentistFilter.Add(oDentistClinicFilter)
@@ -436,13 +437,13 @@ Public Class FormAvailabilityOpen
                 oDentistFilter.Add(New SingleFieldFilter("isActive", True))
             End If
 
-            oDentistList = DentistDataManager.GetDataList(oDentistFilter).ToArrayList
+            oDentistList = PrireRel.CybeTor.Data.DataManagerFactory.DentistDataManager.GetDataList(oDentistFilter).ToArrayList
 
-        ElseIf PermissionManager.IsNonAdminDentist(TMCUser) Then
+        ElseIf PermissionManager.IsNonAdminDentist(PrireRel.Framework.Statics.TMCUser) Then
             Dim oDentist = New PrireRel.CybeTor.Dentist.DL.DentistObject
             ' The logged-in user's id is used as the DentistId.
-            oDentist.DentistId = TMCUser.UserId
-            oDentist.Name = TMCUser.Name
+            oDentist.DentistId = PrireRel.Framework.Statics.TMCUser.UserId
+            oDentist.Name = PrireRel.Framework.Statics.TMCUser.Name
             oDentistList = New ArrayList
             oDentistList.Add(oDentist)
 
@@ -450,9 +451,9 @@ Public Class FormAvailabilityOpen
 
         ' New mode fills the checked list and edit mode fills the combo box.
         If _NewObject Then
-            Framework.Populator.Populate(CheckedListBoxDentist, oDentistList, "Name", "DentistId")
+            PrireRel.Framework.Populator.Populate(CheckedListBoxDentist, oDentistList, "Name", "DentistId")
         Else
-            Framework.Populator.Populate(ComboBoxDentist, oDentistList, "Name", "DentistId")
+            PrireRel.Framework.Populator.Populate(ComboBoxDentist, oDentistList, "Name", "DentistId")
         End If
     End Sub
 

@@ -43,7 +43,7 @@ Public Class FormContractInoviceNote
     End Sub
 
     Private Sub OnM71Return(returnValues As Framework.FunctionCompleteEventArgs)
-        If returnValues.CompletionStatus = Framework.enumFunctionCompletionStatus.Succeeded Then
+        If returnValues.CompletionStatus = Framework.enumFunctionCompletionStatus.Successful Then
             Dim returnPhrase As String = CStr(returnValues.ReturnValues("phrase"))
             If Not String.IsNullOrEmpty(returnPhrase) Then
                 ' A phrase that would pass MaxLength is cut to the remaining room. With 250

@@ -239,13 +239,13 @@ Public Class FormFindClinics
 
         ' Counties are bound only once. Later calls keep the existing items.
         If ComboBoxCounty.Items.Count = 0 Then
-            ComboBoxCounty.Bind(CountyDataManager.GetDataList, "Name", "")
+            ComboBoxCounty.Bind(PrireRel.CybeTor.Data.DataManagerFactory.CountyDataManager.GetDataList, "Name", "")
         End If
     End Sub
 
     Sub LoadClinicTypes()
 
-        KeywordDataManager.Populate("clinicType", ComboBoxType, "")
+        PrireRel.CybeTor.Data.DataManagerFactory.KeywordDataManager.Populate("clinicType", ComboBoxType, "")
 
     End Sub
 

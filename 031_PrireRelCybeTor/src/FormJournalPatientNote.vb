@@ -168,7 +168,7 @@ Public Class FormJournalPatientNote
     Private Sub OnM71Return(returnValues As FunctionCompleteEventArgs)
         ' The phrase is inserted only on normal completion, so a cancelled phrase dialog leaves
         ' the text unchanged.
-        If returnValues.CompletionStatus = enumFunctionCompletionStatus.Normal Then
+        If returnValues.CompletionStatus = enumFunctionCompletionStatus.Successful Then
             Dim phrase As String = returnValues.ReturnValues("phrase")
             If Not String.IsNullOrEmpty(phrase) Then
                 ' The phrase goes in at the caret, before any selected text, and replaces nothing.

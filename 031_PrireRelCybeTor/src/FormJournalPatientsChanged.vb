@@ -43,7 +43,7 @@ Public Class FormJournalPatientsChanged
             For Each item As JournalPatientSearchObject In patientsChangedLst
                 patientIdList.Add(item.EntityId)
             Next
-            patientList = PatientHelper.FindPatientsByIds(patientIdList)
+            patientList = Patient.BM.PatientHelper.FindPatientsByIds(patientIdList)
             CLV.Populate(patientList, New CLVF)
             Dim selitm As ListViewItem
             ' Selecting and focusing the top row lets it be opened without clicking it first.

@@ -12,7 +12,7 @@ Public Class FormMailMerge
         Try
             ' A failed load leaves the list empty, and Merge then shows the select-template error
             ' instead.
-            CType(Data.DataManagerFactory.KeywordDataManager, KeywordManager).Populate("mergeFile", ComboTemplet)
+            CType(Data.DataManagerFactory.KeywordDataManager, PrireRel.General.KeywordManager).Populate("mergeFile", ComboTemplet)
         Catch
         End Try
 

@@ -25,14 +25,14 @@ Partial Class FormMainBase
 				log.Debug("FormMainBase is disposing...(" & Me.GetType().Name & ")")
 
 				LORVAFENStatusMessageHandler.RemoveListener(SBM)
-				LORVAFENFormContainer.Remove(Me)
+				PrireRel.CybeTor.Framework.Statics.LORVAFENFormContainer.Remove(Me)
 				RemoveHandler PrireRel.Framework.Statics.UserLoggedIn, AddressOf UserLoggedIn
 				RemoveHandler PrireRel.Framework.Statics.CurrentDeciderChanged, AddressOf DeciderChanged
 
 				Dim idx As Integer = 1
 				Dim f As Form
 				log.Debug("--------tmtformcontainer content------")
-				For Each f In LORVAFENFormContainer
+				For Each f In PrireRel.CybeTor.Framework.Statics.LORVAFENFormContainer
 					log.Debug(idx & ". " & f.GetType().FullName)
 					idx += 1
 				Next

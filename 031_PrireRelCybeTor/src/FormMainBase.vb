@@ -64,7 +64,7 @@ Public Class FormMainBase
 
 					' The window registers itself here, and Dispose removes it again.
 					' ValidateQuit and the reception switch rely on this list.
-					LORVAFENFormContainer.Add(Me)
+					PrireRel.CybeTor.Framework.Statics.LORVAFENFormContainer.Add(Me)
 
 					log.Debug("--------------------------------------")
 					log.Debug("FormMainBase is initializing...(" & Me.GetType().Name & ")")
@@ -72,7 +72,7 @@ Public Class FormMainBase
 					Dim idx As Integer = 1
 					Dim f As Form
 					log.Debug("--------tmtformcontainer content------")
-					For Each f In LORVAFENFormContainer
+					For Each f In PrireRel.CybeTor.Framework.Statics.LORVAFENFormContainer
 						log.Debug(idx & ". " & f.GetType().FullName)
 						idx += 1
 					Next
@@ -87,7 +87,7 @@ Public Class FormMainBase
 					If DataManagerFactory.KeywordDataManager IsNot Nothing Then
 						' The PRIDANIA items appear only when EnablePRIDANIA, trimmed and uppercased,
 						' equals "Y". Any other value hides and disables them.
-						If DirectCast(DataManagerFactory.KeywordDataManager, KeywordManager).GlobalSettings.GetItemValue("EnablePRIDANIA").Trim.ToUpper() = "Y" Then
+						If DirectCast(DataManagerFactory.KeywordDataManager, PrireRel.General.KeywordManager).GlobalSettings.GetItemValue("EnablePRIDANIA").Trim.ToUpper() = "Y" Then
 							menuItemBKTPD.Visible = True
 							menuItemBKTPD.Enabled = True
 							menuItemBKTFO.Visible = True
@@ -100,12 +100,12 @@ Public Class FormMainBase
 						End If
 					End If
 					'Handle keywords for server menu's
-					If String.IsNullOrEmpty(DirectCast(DataManagerFactory.KeywordDataManager, KeywordManager).GlobalSettings.GetItemValue("DDEservice")) Then
+					If String.IsNullOrEmpty(DirectCast(DataManagerFactory.KeywordDataManager, PrireRel.General.KeywordManager).GlobalSettings.GetItemValue("DDEservice")) Then
 						MenuItemDDEServer.Enabled = False
 						MenuItemDDEServer.Visible = False
 					End If
 
-					If String.IsNullOrEmpty(DirectCast(DataManagerFactory.KeywordDataManager, KeywordManager).GlobalSettings.GetItemValue("WebServerUrl")) Then
+					If String.IsNullOrEmpty(DirectCast(DataManagerFactory.KeywordDataManager, PrireRel.General.KeywordManager).GlobalSettings.GetItemValue("WebServerUrl")) Then
 						MenuItemWebServer.Enabled = False
 						MenuItemWebServer.Visible = False
 					End If
@@ -310,7 +310,7 @@ Public Class FormMainBase
 		' tracked and one of them is a FormFindPatients.
 		If Not Main.CloseAllFormsButFront Then
 			'#6653 Opgavedukser vil ikke lukke til close
-			If LORVAFENFormContainer.Count = 2 AndAlso PrireRel.Framework.Tools.ContainsType(LORVAFENFormContainer, GetType(FormFindPatients), False) Then
+			If PrireRel.CybeTor.Framework.Statics.LORVAFENFormContainer.Count = 2 AndAlso PrireRel.Framework.Tools.ContainsType(PrireRel.CybeTor.Framework.Statics.LORVAFENFormContainer, GetType(FormFindPatients), False) Then
 				Return True
 			End If
 			Return False
@@ -365,7 +365,7 @@ Public Class FormMainBase
 		If Main.IsRunning Then
 			' Only LORVAFENAdmin users get in. Without a Tag, holding Shift launches M1020 instead
 			' of FormAdmin. A Tag, when present, is used as the function id.
-			If TMCUser.Roles.Contains("LORVAFENAdmin") Then
+			If PrireRel.Framework.Statics.TMCUser.Roles.Contains("LORVAFENAdmin") Then
 				Dim adminForm As MenuItem = CType(sender, MenuItem)
 				If adminForm.Tag Is Nothing Then
 					If (Control.ModifierKeys And Keys.Shift) <> Keys.Shift Then
@@ -405,7 +405,7 @@ Public Class FormMainBase
 		If Main.IsRunning Then
 			' Only accountants, as PermissionManager defines them, may open the contract
 			' invoice overview.
-			If Not PermissionManager.IsAccountant(TMCUser) Then
+			If Not PermissionManager.IsAccountant(PrireRel.Framework.Statics.TMCUser) Then
 				MessageBox.Show("Kun regnskabsansvarlige og administratorer kan tilgå dette menupunkt.", "Fritvalgsindtastning")
 				Return
 			End If
@@ -447,7 +447,7 @@ Public Class FormMainBase
 
 	Private Sub MenuItemStatistics_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItemStatistics.Click
 		' Statistics requires the RenmenoCareReporter role.
-		If TMCUser.Roles.Contains("RenmenoCareReporter") Then
+		If PrireRel.Framework.Statics.TMCUser.Roles.Contains("RenmenoCareReporter") Then
 			Dim f As New FormStatisticsMain()
 			f.Show()
 		Else
@@ -461,7 +461,7 @@ Public Class FormMainBase
 
 	Private Sub MenuItemEdiPortal_Click(sender As System.Object, e As System.EventArgs) Handles MenuItemEdiPortal.Click
 		' The dentist record is looked up by the current user's id as a string.
-		Dim currentDentist As PrireRel.CybeTor.Dentist.DL.DentistObject = DirectCast(DirectCast(DataManagerFactory.DentistDataManager, PrireRel.Data.DataManager).GetObjectByID(TMCUser.UserId.ToString()), PrireRel.CybeTor.Dentist.DL.DentistObject)
+		Dim currentDentist As PrireRel.CybeTor.Dentist.DL.DentistObject = DirectCast(DirectCast(DataManagerFactory.DentistDataManager, PrireRel.Data.DataManager).GetObjectByID(PrireRel.Framework.Statics.TMCUser.UserId.ToString()), PrireRel.CybeTor.Dentist.DL.DentistObject)
 		Dim mainPageUrl As String = ediPortalIntegration.GetMainPageUrl(currentDentist)
 		If mainPageUrl IsNot String.Empty Then System.Diagnostics.Process.Start(New ProcessStartInfo(mainPageUrl))
 	End Sub
@@ -470,7 +470,7 @@ Public Class FormMainBase
 		Dim newVersion As Boolean
 		' "nyversion" is matched after trimming and ignoring case. Any other value takes the
 		' older path.
-		If DirectCast(CybeTor.Data.DataManagerFactory.KeywordDataManager, KeywordManager).GlobalSettings.GetItemValue("HenvisningsVersion").Trim.ToLower = "nyversion" Then
+		If DirectCast(CybeTor.Data.DataManagerFactory.KeywordDataManager, PrireRel.General.KeywordManager).GlobalSettings.GetItemValue("HenvisningsVersion").Trim.ToLower = "nyversion" Then
 			newVersion = True
 		Else
 			newVersion = False
@@ -484,7 +484,7 @@ Public Class FormMainBase
 			' patientEventType keyword cannot be converted to an integer, a warning is shown
 			' and no form opens.
 			If LORVAFENConfiguration.DefaultClinicId.HasValue Then
-				Dim keyword As Keyword = DirectCast(DataManagerFactory.KeywordDataManager, KeywordManager).GetKeyword("patientEventType")
+				Dim keyword As Keyword = DirectCast(DataManagerFactory.KeywordDataManager, PrireRel.General.KeywordManager).GetKeyword("patientEventType")
 				Dim persistentVal As Boolean = False
 				Dim patientEventType As Integer
 				Try
@@ -576,7 +576,7 @@ Public Class FormMainBase
 	End Sub
 
 	Private Sub MenuItem13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem13.Click
-		If TMCUser.Roles.Contains("LORVAFENAdmin") Then
+		If PrireRel.Framework.Statics.TMCUser.Roles.Contains("LORVAFENAdmin") Then
 			Dim args As New PrireRel.CybeTor.Framework.LaunchFunctionEventAgrs("M4040", Nothing)
 			Framework.Statics.UIPLinker.LaunchUIP(args)
 		Else
@@ -610,7 +610,7 @@ Public Class FormMainBase
 
 		Dim front As FormFront = TryCast(Me, FormFront)
 
-		Dim globalSettings As PrireRel.General.Keyword = DirectCast(DataManagerFactory.KeywordDataManager, KeywordManager).GetKeyword("GlobalSettings")
+		Dim globalSettings As PrireRel.General.Keyword = DirectCast(DataManagerFactory.KeywordDataManager, PrireRel.General.KeywordManager).GetKeyword("GlobalSettings")
 		Dim needToSetFrontCustomer As Boolean = False
 		' The reception switch is forced only when the GlobalSettings keyword exists and
 		' ReceptionWelcomeText is non-empty.
@@ -620,7 +620,7 @@ Public Class FormMainBase
 		' When this window is not the FormFront itself, the first FormFront in
 		' LORVAFENFormContainer is used instead.
 		If front Is Nothing Then
-			For Each f As Form In LORVAFENFormContainer
+			For Each f As Form In PrireRel.CybeTor.Framework.Statics.LORVAFENFormContainer
 				If TypeOf (f) Is FormFront Then
 					front = DirectCast(f, FormFront)
 					Exit For

@@ -4,6 +4,6 @@ Public Class FormTodaysWork
 
     Protected Overrides Sub OnLoad(ByVal e As System.EventArgs)
         ' The title names the current user as the last editor.
-        Me.Text = "Oversigt over aftaler " & Framework.Statics.TMCUser.UserName & " var den sidste til at rette"
+        Me.Text = "Oversigt over aftaler " & PrireRel.Framework.Statics.TMCUser.UserName & " var den sidste til at rette"
     End Sub
 End Class

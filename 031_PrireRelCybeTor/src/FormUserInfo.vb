@@ -18,20 +18,20 @@ Public Class FormUserInfo
 		Dim role As String
 		LabelRoles.Text = ""
 
-		If Not Framework.Statics.TMCUser Is Nothing Then
-			LabelTextUserId.Text = Framework.Statics.TMCUser.UserId.ToString()
-			LabelTextUserName.Text = Framework.Statics.TMCUser.Name
-			LabelTextUserLoginId.Text = Framework.Statics.TMCUser.UserName
+		If Not PrireRel.Framework.Statics.TMCUser Is Nothing Then
+			LabelTextUserId.Text = PrireRel.Framework.Statics.TMCUser.UserId.ToString()
+			LabelTextUserName.Text = PrireRel.Framework.Statics.TMCUser.Name
+			LabelTextUserLoginId.Text = PrireRel.Framework.Statics.TMCUser.UserName
 		Else
 			LabelTextUserId.Text = ""
 			LabelTextUserName.Text = ""
 			LabelTextUserLoginId.Text = ""
 		End If
 
-        If Not Framework.Statics.CurrentDecider Is Nothing Then
-            LabelTextDeciderLoginId.Text = Framework.Statics.CurrentDecider.UserName
-            LabelTextDeciderDentistId.Text = Framework.Statics.CurrentDecider.UserId.ToString()
-            LabelTextDeciderName.Text = Framework.Statics.CurrentDecider.Name
+        If Not PrireRel.Framework.Statics.CurrentDecider Is Nothing Then
+            LabelTextDeciderLoginId.Text = PrireRel.Framework.Statics.CurrentDecider.UserName
+            LabelTextDeciderDentistId.Text = PrireRel.Framework.Statics.CurrentDecider.UserId.ToString()
+            LabelTextDeciderName.Text = PrireRel.Framework.Statics.CurrentDecider.Name
         Else
             LabelTextDeciderLoginId.Text = ""
             LabelTextDeciderDentistId.Text = ""
@@ -39,13 +39,13 @@ Public Class FormUserInfo
         End If
 
         ' Without a user there are no roles to list, so LabelRoles stays empty.
-        If Framework.Statics.TMCUser Is Nothing Then
+        If PrireRel.Framework.Statics.TMCUser Is Nothing Then
             Return
         End If
 
         ' Matching is case-insensitive, and unknown role names are shown unchanged. For example,
         ' "LORVAFENAdmin", "tmtdentist" and "Other" display as "Administrator, Tandlæge, Other".
-        For Each role In Framework.Statics.TMCUser.Roles
+        For Each role In PrireRel.Framework.Statics.TMCUser.Roles
             Select Case role.ToLower
                 Case "LORVAFENAdmin".ToLower
                     ' Reassigning the loop variable only changes the displayed text, not the Roles
@@ -83,10 +83,10 @@ Public Class FormUserInfo
 
             ' Reads CurrentDecider rather than the dialog's selection, so the labels show what
             ' Main.SetDecider left there.
-            With Framework.Statics
-                LabelTextDeciderDentistId.Text = .CurrentDecider.UserId.ToString
-                LabelTextDeciderName.Text = .CurrentDecider.Name
-                LabelTextDeciderLoginId.Text = .CurrentDecider.UserName
+            With PrireRel.Framework.Statics.CurrentDecider
+                LabelTextDeciderDentistId.Text = .UserId.ToString
+                LabelTextDeciderName.Text = .Name
+                LabelTextDeciderLoginId.Text = .UserName
             End With
         End If
     End Sub

@@ -1,13 +1,13 @@
 Imports PrireRel.CybeTor.Modules.Healthcare.Data
 
 Public Class HealthcareEditViewFormat
-    Inherits Controls.ListViewFormat
+    Inherits PrireRel.Controls.ListViewFormat
 
     Public Sub New()
         MyBase.new()
     End Sub
 
-    Public Overloads Overrides Sub Populate(ByVal CLVI As Controls.CleverListViewItem)
+    Public Overloads Overrides Sub Populate(ByVal CLVI As PrireRel.Controls.CleverListViewItem)
         Dim O As HealthcareObject
         ' Tag must hold a HealthcareObject, and the values go in column order: id, then
         ' description.

@@ -6,7 +6,7 @@ Imports PrireRel.Journal.ArcheTypes
 ''' flags and DateTime.MinValue for the date.
 ''' </summary>
 Public Class JournalSchemaOrtoVisitationDataObject
-    Inherits Journal.JournalSchemaDataObject
+    Inherits PrireRel.Journal.JournalSchemaDataObject
     ''' <summary>
     ''' Result type code that GetResultType returns for this form.
     ''' </summary>

@@ -430,7 +430,7 @@ Public Class JournalUtils
                If SDODL.Count > 0 Then
                    SDO = SDODL.First
 
-                   Dim journalEntryManager As CybeTor.Journal.BM.Backend.IJournalEntryManager = Data.DataManagerFactory.JournalEntryDataManager
+                   Dim journalEntryManager As CybeTor.Journal.BM.Backend.JournalEntryManager = Data.DataManagerFactory.JournalEntryDataManager
 
                    'Test der tjekker om denne patient allerede har datafloen med denne SKS
                    patient = DirectCast(DataManagerFactory.PatientDataManager.GetObjectByID(PatientEntityId.ToString), Interfaces.IPatient)

@@ -4,7 +4,7 @@ Imports PrireRel.Controls
 
 Public Class ClinicAdminViewFormat : Inherits ListViewFormat
 
-    Public Overrides Sub Populate(ByVal CLVI As Controls.CleverListViewItem)
+    Public Overrides Sub Populate(ByVal CLVI As PrireRel.Controls.CleverListViewItem)
         ' Tag must hold a ClinicObject.
         Dim Clinic As Clinic.DL.ClinicObject = CType(CLVI.Tag, Clinic.DL.ClinicObject)
         Dim item As New ArrayList
@@ -27,7 +27,7 @@ End Class
 
 Public Class ExternalVendorViewFormat : Inherits ListViewFormat
 
-    Public Overrides Sub Populate(ByVal CLVI As Controls.CleverListViewItem)
+    Public Overrides Sub Populate(ByVal CLVI As PrireRel.Controls.CleverListViewItem)
         Dim clinic As ClinicObject = CType(CLVI.Tag, Clinic.DL.ClinicObject)
 
         Dim id As String = clinic.ExternalVendorId

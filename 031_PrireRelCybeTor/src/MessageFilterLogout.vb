@@ -43,14 +43,14 @@ Public Class MessageFilterLogout
         End If
 
 
-        If TMCUser Is Nothing Then
+        If PrireRel.Framework.Statics.TMCUser Is Nothing Then
             Return False
         End If
         ' While no user is authenticated, key presses aimed outside the login form are swallowed.
         ' The loop walks up through the parents and stops at a control with no parent or one that
         ' is its own parent.
         If m.Msg = WM_KEYDOWN Then
-            If Not TMCUser.Authenticated Then
+            If Not PrireRel.Framework.Statics.TMCUser.Authenticated Then
                 Dim LoginFormInstance = GetLoginForm()
                 If LoginFormInstance IsNot Nothing Then
                     Dim ctrl As Control = Control.FromHandle(m.HWnd)
@@ -66,7 +66,7 @@ Public Class MessageFilterLogout
             End If
         End If
 
-        If Not TMCUser.Authenticated Then
+        If Not PrireRel.Framework.Statics.TMCUser.Authenticated Then
             Return False
         End If
 
@@ -82,7 +82,7 @@ Public Class MessageFilterLogout
 
                 If CloseForms_Economy_And_Administration() Then
                     LORVAFENUserConfiguration.Save()
-                    TMCUser.Logout()
+                    PrireRel.Framework.Statics.TMCUser.Logout()
                     ' User settings are reloaded only after a successful new login.
                     If Login() Then
                         Framework.Statics.UIPLinker.DisplayLoginFunction()

@@ -6,7 +6,7 @@ Imports PrireRel.Framework
 ''' code, the intervention code and the data object type, and everything else is shared.
 ''' </summary>
 Public MustInherit Class GenericOneItemBusinessManager
-    Implements Journal.IJournalBusinessManager
+    Implements PrireRel.Journal.IJournalBusinessManager
 
     Protected _patientId As Integer
     Protected _JRM As JournalInterventionResultManager
@@ -61,7 +61,7 @@ Public MustInherit Class GenericOneItemBusinessManager
     Public Function getCourses() As JournalSchemaCourseObject() Implements IJournalBusinessManager.getCourses
         ' Courses are the patient's journal entries whose intervention class equals
         ' getInterventionCode, so each subclass sees only its own entries.
-        Dim allJEOs() As JournalEntryObject = _JEM.GetData(_patientId.ToString(), New Data.Filters.SingleFieldFilter("interventKlassId", getInterventionCode()))
+        Dim allJEOs() As JournalEntryObject = _JEM.GetData(_patientId.ToString(), New PrireRel.Data.Filters.SingleFieldFilter("interventKlassId", getInterventionCode()))
 
         Dim dataCourseList As New ArrayList()
 
@@ -133,9 +133,9 @@ Public MustInherit Class GenericOneItemBusinessManager
 
         ' Looks the entry up by both ids returned from Create. If nothing is found,
         ' InvalidOperationException is thrown rather than returning a half-made course.
-        Dim Filters = New Data.DataFilterList()
-        Filters.Add(New Data.Filters.SingleFieldFilter("diagGepjId", newJEO.DiagnosisGepjId))
-        Filters.Add(New Data.Filters.SingleFieldFilter("interventGepjId", newJEO.InterventionGepjId))
+        Dim Filters = New PrireRel.Data.DataFilterList()
+        Filters.Add(New PrireRel.Data.Filters.SingleFieldFilter("diagGepjId", newJEO.DiagnosisGepjId))
+        Filters.Add(New PrireRel.Data.Filters.SingleFieldFilter("interventGepjId", newJEO.InterventionGepjId))
         Dim newJEOs = _JEM.GetData(_patientId.ToString(), Filters)
 
         If newJEOs Is Nothing OrElse newJEOs.Length = 0 Then

@@ -1,5 +1,6 @@
 // Stand-in for the application server's dental journal: applies the changesets of
-// ApplyJournalChanges to one patientJournal per patient and answers GetPatientJournalBinary with it.
+// ApplyJournalChanges to one patientJournal per patient and answers GetPatientJournalBinary with it
+// and JournalGetAllPatientsChangedList from it.
 using System;
 using System.Collections.Generic;
 using System.Globalization;
@@ -14,6 +15,7 @@ namespace AppServer
         public const string ITEM_ENTITY_ID = "entityId";
         public const string TAG_OPERATION = "baseJournalOperation";
         public const string TAG_RESULT_ELEMENT = "journalInterventionResultElement";
+        public const string TAG_PATIENT_SEARCH = "searchByJournalContents";
 
         private static readonly string[] Lists = { "diagnoses", "interventions", "materials", "results" };
         private static readonly string[] Keys = { ITEM_ENTITY_ID };
@@ -34,6 +36,23 @@ namespace AppServer
             string entityId = criteria.FirstOrDefault(c => c.Name.LocalName == ITEM_ENTITY_ID)?.Value ?? "";
             return stores[TAG_JOURNAL].Records.FirstOrDefault(j => Matcher.SameValue(EntityStore.Value(j, ITEM_ENTITY_ID) ?? "", entityId))
                 ?? NewJournal(entityId);
+        }
+
+        /// <summary>
+        /// JournalGetAllPatientsChangedList: one searchByJournalContents (entityId) per stored journal
+        /// with a status documented or decided from diagStatusDokumenteret to interventStatusDokumenteret
+        /// (both included), the period the client sends in those two fields.
+        /// </summary>
+        public List<XElement> PatientsChanged(XElement body)
+        {
+            XElement entry = body.Element("journalEntry") ?? body;
+            Matcher.TryDate(V(entry, "diagStatusDokumenteret") ?? "", out DateTime start);
+            DateTime end = Matcher.TryDate(V(entry, "interventStatusDokumenteret") ?? "", out DateTime sent) ? sent : DateTime.MaxValue;
+            Func<XElement, bool> inPeriod = field => Matcher.TryDate(field.Value, out DateTime when) && when >= start && when <= end;
+            return stores[TAG_JOURNAL].Records
+                .Where(j => j.Descendants().Any(d => (d.Name.LocalName == "dokumenteret" || d.Name.LocalName == "besluttet") && inPeriod(d)))
+                .Select(j => new XElement(TAG_PATIENT_SEARCH, new XElement(ITEM_ENTITY_ID, V(j, ITEM_ENTITY_ID))))
+                .ToList();
         }
 
         private static XElement NewJournal(string entityId)

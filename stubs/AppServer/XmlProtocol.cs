@@ -122,6 +122,8 @@ namespace AppServer
                     return null;
                 case "patientJournal":
                     return new List<XElement> { journal.GetPatientJournal(Criteria(info, body)) };
+                case "patientsChanged":
+                    return journal.PatientsChanged(body);
                 default:
                     throw new InvalidOperationException("Unknown operation " + info.Op + " for " + info.Name);
             }

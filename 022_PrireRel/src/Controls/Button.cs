@@ -250,6 +250,7 @@ namespace PrireRel.Controls
 			GraphicsPath boundaryPath = new GraphicsPath();
 			this.FramePoints = getPoints(true);
 			boundaryPath.AddLines(getPoints(false));
+			boundaryPath.CloseFigure();
 			this.Region = new Region(boundaryPath);
 		}
 
@@ -324,6 +325,7 @@ namespace PrireRel.Controls
 			state = States.Pushed;
 			//Redraw ourselves.
 			this.Invalidate(this.Region);
+			base.OnMouseDown(mevent);
 		}
 
 		//The mouse was released.  Give some feedback.
@@ -339,6 +341,7 @@ namespace PrireRel.Controls
 				state = States.MouseOver;
 				this.Invalidate(this.Region);
 			}
+			base.OnMouseUp(mevent);
 		}
 
 		//Process a special key that should result in a mouse click on ourselves.

@@ -656,10 +656,12 @@ namespace PrireRel.Controls
             base.OnControlRemoved(e);
 
             // When the selected page is removed, select the page before it. If it was the first
-            // page, no new selection is made here.
+            // page, no new selection is made here. Under Mono the page has already left TabPages
+            // here while SelectedIndex still holds its old index, so SelectedTab is read only
+            // while that index is in range.
             if (typeof(TabPage).IsAssignableFrom(e.Control.GetType()))
             {
-                if (((TabPage)e.Control) == SelectedTab)
+                if (SelectedIndex < TabPages.Count && ((TabPage)e.Control) == SelectedTab)
                 {
                     TabPage TabToSelectRightAfterRemove = null;
                     if (TabPages.IndexOf(((TabPage)e.Control)) > 0)
@@ -736,8 +738,11 @@ namespace PrireRel.Controls
             {
                 base.WndProc(ref m);
 
-                // Get the device context of this textbox
-                IntPtr dc = PlatformInvokeUSER32.GetWindowDC(m.HWnd.ToInt32());
+                // Get the device context of this textbox. Where user32 lacks GetWindowDC (Mono)
+                // the frame is left as the base painted it.
+                IntPtr dc;
+                try { dc = PlatformInvokeUSER32.GetWindowDC(m.HWnd.ToInt32()); }
+                catch (EntryPointNotFoundException) { return; }
 
                 using (Graphics g = Graphics.FromHdc(dc))
                 {

@@ -43,6 +43,11 @@ namespace PrireRel.Controls
         /// </summary>
         public event StatusMessageOutputEventHandler StatusMessageOutput;
 
+        /// <summary>
+        /// Raised after rows are filled, added or removed.
+        /// </summary>
+        public event EventHandler ContentChanged;
+
         public ListView()
         {
             View = View.Details;
@@ -318,6 +323,7 @@ namespace PrireRel.Controls
                 EndUpdate();
             }
             OnStatusMessage(Items.Count + " fundet");
+            OnContentChanged();
         }
 
         /// <summary>
@@ -356,6 +362,7 @@ namespace PrireRel.Controls
                 EndUpdate();
             }
             OnStatusMessage(Items.Count + " fundet");
+            OnContentChanged();
         }
 
         /// <summary>
@@ -365,6 +372,7 @@ namespace PrireRel.Controls
         {
             Items.Add(_listViewFormat.GenerateCleverListViewItem(obj));
             ApplySort();
+            OnContentChanged();
         }
 
         /// <summary>
@@ -376,6 +384,7 @@ namespace PrireRel.Controls
             {
                 Items.Remove(item);
             }
+            OnContentChanged();
         }
 
         public void RemoveObjects(IEnumerable objects)
@@ -406,6 +415,7 @@ namespace PrireRel.Controls
         public void Remove()
         {
             Items.Clear();
+            OnContentChanged();
         }
 
         /// <summary>
@@ -441,6 +451,44 @@ namespace PrireRel.Controls
         }
 
         /// <summary>
+        /// Removes the rows of the data object with this object's type and key.
+        /// </summary>
+        public void RemoveDataObject(DataObject obj)
+        {
+            RemoveObjects(Items.Cast<ListViewItem>().Where(i => IsSameDataObject(i.Tag, obj)).Select(i => i.Tag).ToList());
+        }
+
+        /// <summary>
+        /// Rows of the data object with this object's type and key are built anew from it,
+        /// keeping their place, selection and check.
+        /// </summary>
+        public void UpdateDataObject(DataObject obj)
+        {
+            foreach (ListViewItem item in Items.Cast<ListViewItem>().Where(i => IsSameDataObject(i.Tag, obj)).ToList())
+            {
+                item.Tag = obj;
+            }
+            Rebuild(obj);
+        }
+
+        /// <summary>
+        /// Checks or unchecks the rows of this data object.
+        /// </summary>
+        public void CheckDataObject(DataObject obj, bool check)
+        {
+            foreach (ListViewItem item in Items.Cast<ListViewItem>().Where(i => IsSameDataObject(i.Tag, obj)))
+            {
+                item.Checked = check;
+            }
+        }
+
+        private static bool IsSameDataObject(object tag, DataObject obj)
+        {
+            DataObject other = tag as DataObject;
+            return other != null && obj != null && (ReferenceEquals(other, obj) || (other.GetType() == obj.GetType() && other.UniqueKey == obj.UniqueKey));
+        }
+
+        /// <summary>
         /// Fills every row anew through the current format.
         /// </summary>
         public void RebuildAll()
@@ -463,6 +511,14 @@ namespace PrireRel.Controls
             if (StatusMessageOutput != null)
             {
                 StatusMessageOutput(message);
+            }
+        }
+
+        protected void OnContentChanged()
+        {
+            if (ContentChanged != null)
+            {
+                ContentChanged(this, EventArgs.Empty);
             }
         }
 

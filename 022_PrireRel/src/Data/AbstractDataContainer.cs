@@ -13,11 +13,18 @@ namespace PrireRel.Data
 
         protected AbstractDataContainer(XmlDocument Doc)
         {
+            XML = Doc;
         }
 
         protected AbstractDataContainer(XmlNode Node)
         {
+            XML = Node;
         }
+
+        /// <summary>
+        /// The server XML this holder was read from; null when it was made without any.
+        /// </summary>
+        public XmlNode XML { get; private set; }
 
         protected abstract string GetRootElementName();
 

@@ -212,6 +212,25 @@ namespace PrireRel.General
       return list;
     }
 
+    /// <summary>
+    /// True when one of this dentist's clinic relations names the given clinic.
+    /// </summary>
+    public bool IsConnectedToClinic(ClinicObject clinicObject)
+    {
+      if (DentistClinicRelations == null)
+      {
+        return false;
+      }
+      foreach (DentistClinicRelationObject relation in DentistClinicRelations)
+      {
+        if (relation.ClinicId == clinicObject.ClinicId)
+        {
+          return true;
+        }
+      }
+      return false;
+    }
+
     public override string ToString()
     {
       return Name;

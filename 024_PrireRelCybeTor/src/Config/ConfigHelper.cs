@@ -412,7 +412,7 @@ namespace PrireRel.CybeTor.Config
 
 
         // Configuration
-        string configFolder = Application.ExecutablePath.Substring(0, Application.ExecutablePath.LastIndexOf("\\")) + "\\Config";
+        string configFolder = Application.ExecutablePath.Substring(0, Application.ExecutablePath.LastIndexOf(System.IO.Path.DirectorySeparatorChar)) + "\\Config";
         /// <summary>
         /// Null means no default clinic is chosen; the default client XML stores -1 for this
         /// setting.

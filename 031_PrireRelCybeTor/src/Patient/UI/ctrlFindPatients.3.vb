@@ -208,7 +208,7 @@ Partial Public Class ctrlFindPatients
             Dim Arguments As New FunctionArguments
             Arguments.Add("patientObject", patients.Item(0))
             Dim LF As New LaunchFunctionEventAgrs("M212", Arguments)
-            UIPLinker.LaunchUIP(LF)
+            PrireRel.CybeTor.Framework.Statics.UIPLinker.LaunchUIP(LF)
         Else
             'Book multiple patients for a single appointment
 
@@ -318,7 +318,7 @@ Partial Public Class ctrlFindPatients
 
     Private Sub ButtonJournalSearch_Click(sender As Object, e As EventArgs) Handles ButtonJournalSearch.Click
         Dim LFEA As New LaunchFunctionEventAgrs("M72", True, AddressOf JournalItemCallback)
-        UIPLinker.LaunchUIP(LFEA)
+        PrireRel.CybeTor.Framework.Statics.UIPLinker.LaunchUIP(LFEA)
 
     End Sub
 
@@ -327,7 +327,7 @@ Partial Public Class ctrlFindPatients
     ''' previous contents.
     ''' </summary>
     Private Sub JournalItemCallback(E As FunctionCompleteEventArgs)
-        If E.CompletionStatus = enumFunctionCompletionStatus.Executed Then
+        If E.CompletionStatus = enumFunctionCompletionStatus.Successful Then
             Dim RawCode As String = E.ReturnValues.Item("RawCode")
             Dim JSO As JournalSymbolObject = Data.DataManagerFactory.JournalEntryDataManager.GetSymbol(RawCode)
             If JSO IsNot Nothing Then
@@ -430,7 +430,7 @@ Partial Public Class ctrlFindPatients
             Dim Arguments As New FunctionArguments
             Arguments.Add("PatientObject", CLV.SelectedObjects(0))
             Dim LF As New LaunchFunctionEventAgrs("M4201", Arguments)
-            UIPLinker.LaunchUIP(LF)
+            PrireRel.CybeTor.Framework.Statics.UIPLinker.LaunchUIP(LF)
         End If
 
     End Sub

@@ -61,7 +61,7 @@ namespace PrireRel.CybeTor.WebSchema.HealthSchema.UI
         {
             this.FunctionID = "M7640B";
             this.FunctionName = "Helbredsskema";
-            this.setWrappingContext(enumUIPContext.NEW_RESULT_UNDER_EXISTING_INTERVENTION);
+            this.setWrappingContext(enumUIPContext.WebSchema);
         }
 
         public override void startFunction()
@@ -199,7 +199,7 @@ namespace PrireRel.CybeTor.WebSchema.HealthSchema.UI
                 {
                     FunctionCompleteEventArgs functionCompleteArgs = new FunctionCompleteEventArgs();
 
-                    functionCompleteArgs.CompletionStatus = enumFunctionCompletionStatus.OK;
+                    functionCompleteArgs.CompletionStatus = enumFunctionCompletionStatus.Successful;
                     functionCompleteArgs.ReturnValues["cbm"] = this.CBM;
                     functionCompleteArgs.ReturnValues["interventionItem"] = this.SchemaContainer;
                     // Expects SchemaContainer to hold at least one diagnosis.

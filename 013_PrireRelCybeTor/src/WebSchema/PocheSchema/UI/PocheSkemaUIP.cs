@@ -35,7 +35,7 @@ namespace PrireRel.CybeTor.WebSchema.PocheSchema.UI
             this.MenuItemApprove.Enabled = this.MenuItemCave.Enabled = false;
             HideJournalVersionInfo = true;
             HideApprovedInfoFooter = true;
-            this.setWrappingContext(enumUIPContext.NEW_RESULT_UNDER_EXISTING_INTERVENTION);
+            this.setWrappingContext(enumUIPContext.WebSchema);
         }
 
         public override void startFunction()
@@ -183,7 +183,7 @@ namespace PrireRel.CybeTor.WebSchema.PocheSchema.UI
                 {
                     FunctionCompleteEventArgs functionCompleteArgs = new FunctionCompleteEventArgs();
 
-                    functionCompleteArgs.CompletionStatus = enumFunctionCompletionStatus.OK;
+                    functionCompleteArgs.CompletionStatus = enumFunctionCompletionStatus.Successful;
                     functionCompleteArgs.ReturnValues["cbm"] = this.CBM;
                     functionCompleteArgs.ReturnValues["interventionItem"] = this.SchemaContainer;
                     // Expects SchemaContainer to hold at least one diagnosis.

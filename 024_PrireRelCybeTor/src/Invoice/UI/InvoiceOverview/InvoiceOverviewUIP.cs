@@ -15,6 +15,7 @@ using PrireRel.Data.Filters;
 using PrireRel.Controls;
 using PrireRel.CybeTor.Data;
 using PrireRel.Framework;
+using Statics = PrireRel.CybeTor.Framework.Statics;
 
 namespace PrireRel.CybeTor.Invoice.UI.InvoiceOverview
 {

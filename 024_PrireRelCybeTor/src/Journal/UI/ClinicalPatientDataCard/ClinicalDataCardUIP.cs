@@ -26,6 +26,8 @@ using PrireRel.CybeTor.Properties;
 using static PrireRel.Framework.Statics;
 
 using log4net;
+using ClinicObject = PrireRel.CybeTor.Clinic.DL.ClinicObject;
+using Statics = PrireRel.CybeTor.Framework.Statics;
 
 namespace PrireRel.CybeTor.Journal.UI.ClinicalPatientDataCard
 {
@@ -330,7 +332,7 @@ namespace PrireRel.CybeTor.Journal.UI.ClinicalPatientDataCard
 			// and can be loaded. Otherwise the static default code is used.
 			if (TMCGeneralConfig.DefaultClinicId.HasValue)
 			{
-				IDataContainer clinicContainer = DataManagerFactory.ClinicDataManager.GetObjectByID(TMCGeneralConfig.DefaultClinicId.ToString());
+				PrireRel.Data.DataObject clinicContainer = DataManagerFactory.ClinicDataManager.GetObjectByID(TMCGeneralConfig.DefaultClinicId.ToString());
 				ClinicObject clinic = (ClinicObject)clinicContainer;
 				if (clinic != null)
 				{

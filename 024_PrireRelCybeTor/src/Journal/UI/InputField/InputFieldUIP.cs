@@ -331,7 +331,7 @@ namespace PrireRel.CybeTor.Journal.UI.InputField
 
         private void OnM72Completion( FunctionCompleteEventArgs returnValues )
         {
-            if ( returnValues.CompletionStatus == FunctionCompletionStatus.Success )
+            if ( returnValues.CompletionStatus == enumFunctionCompletionStatus.Successful )
             {
                 string klasse = (string) returnValues.ReturnValues[ "KlassID" ];
 
@@ -367,7 +367,7 @@ namespace PrireRel.CybeTor.Journal.UI.InputField
 
         private void OnM71Return( FunctionCompleteEventArgs returnValues )
         {
-            if ( returnValues.CompletionStatus == FunctionCompletionStatus.Success )
+            if ( returnValues.CompletionStatus == enumFunctionCompletionStatus.Successful )
             {
                 string phrase = (string) returnValues.ReturnValues[ "phrase" ];
                 if ( phrase != null && phrase.Length > 0 )

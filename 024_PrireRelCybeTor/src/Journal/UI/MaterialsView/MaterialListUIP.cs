@@ -16,6 +16,7 @@ using PrireRel.CybeTor.Dentist.DL;
 using PrireRel.Framework;
 using static PrireRel.CybeTor.Framework.Delegates;
 using PrireRel.Interfaces;
+using Statics = PrireRel.CybeTor.Framework.Statics;
 
 
 namespace PrireRel.CybeTor.Journal.UI.MaterialsView
@@ -130,7 +131,7 @@ namespace PrireRel.CybeTor.Journal.UI.MaterialsView
             if (_patient == null)
                 throw new UnableToStartUIPException("PatientObject is required for M14");
 
-            cbm = BizTool.BusinessManagers.continuationBusinessManager(_patient);
+            cbm = BusinessManagers.continuationBusinessManager(_patient);
 
             System.Collections.ArrayList materialCollection = (System.Collections.ArrayList)args["materials"];
             // The field keeps the passed argument, which may be null, while the local may be
@@ -487,7 +488,7 @@ namespace PrireRel.CybeTor.Journal.UI.MaterialsView
         /// </summary>
         private void AfterChangeDate(FunctionCompleteEventArgs args)
         {
-            if (args.CompletionStatus != CompletionStatus.Success)
+            if (args.CompletionStatus != enumFunctionCompletionStatus.Successful)
                 return;
             if (ctrl.LV.SelectedItems.Count == 1)
             {

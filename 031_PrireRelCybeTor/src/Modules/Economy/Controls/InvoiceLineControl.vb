@@ -695,7 +695,7 @@ Public Class InvoiceLineControl
         Dim HealthcareGeneral As IBUTContract
         ' Patients older than 15 on the treatment date use the teen rules: 16 is teen, 15 is still
         ' minor. GetContract uses the same limit when choosing the contract.
-        If Framework.AgeCalculator.CalcAge(_Patient.PersonCpr, Me.InvoiceHeaderControl.TreatmentDate) > 15 Then
+        If PrireRel.Framework.AgeCalculator.CalcAge(_Patient.PersonCpr, Me.InvoiceHeaderControl.TreatmentDate) > 15 Then
             HealthcareGeneral = New BUTContractTeen
         Else
             HealthcareGeneral = New BUTContractMinor
@@ -1052,7 +1052,7 @@ Public Class InvoiceLineControl
         Dim cid As Integer
 
         If Not _Patient Is Nothing Then
-            patientage = Framework.AgeCalculator.CalcAge(_Patient.PersonCpr, Me.InvoiceHeaderControl.TreatmentDate)
+            patientage = PrireRel.Framework.AgeCalculator.CalcAge(_Patient.PersonCpr, Me.InvoiceHeaderControl.TreatmentDate)
 
             Dim clinic As PrireRel.CybeTor.Clinic.DL.ClinicObject = InvoiceHeaderControl.Clinic
             ' If either contract id is missing on the clinic from the header, both are taken from
