@@ -89,8 +89,17 @@ namespace PrireRel.Framework
                         ModuleAdded(module);
 
                     IDisposable disposable = module as IDisposable;
-                    if (disposable != null)
-                        disposable.Dispose();
+                    // A screen's Dispose may expect a started screen (its controls made); this
+                    // instance was never started, so such a failure only goes to the log.
+                    try
+                    {
+                        if (disposable != null)
+                            disposable.Dispose();
+                    }
+                    catch (Exception ex)
+                    {
+                        log.Debug("Module " + module.ID + " could not be disposed unstarted: " + ex.Message);
+                    }
                 }
             }
         }

@@ -23,6 +23,20 @@ namespace PrireRel.Framework
 		}
 
 		/// <summary>
+		/// True when the list holds an object of the given type; with includeSubclasses, an object
+		/// of a type derived from it counts too.
+		/// </summary>
+		public static bool ContainsType(System.Collections.IList list, Type type, bool includeSubclasses)
+		{
+			foreach (object item in list)
+			{
+				if (item != null && (item.GetType() == type || (includeSubclasses && type.IsInstanceOfType(item))))
+					return true;
+			}
+			return false;
+		}
+
+		/// <summary>
 		/// Loads the named assembly and returns its full name. Throws FileNotFoundException when
 		/// it is not installed.
 		/// </summary>

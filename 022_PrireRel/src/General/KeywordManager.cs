@@ -212,6 +212,15 @@ namespace PrireRel.General
 		/// </summary>
 		public void Populate(string keywordId, CheckedListBox list, bool sortByText, bool isChecked)
 		{
+			Populate(keywordId, list, sortByText, isChecked, 1, 0);
+		}
+
+		/// <summary>
+		/// As above, but leaves out the items whose number value lies from excludeFrom to
+		/// excludeTo (both included).
+		/// </summary>
+		public void Populate(string keywordId, CheckedListBox list, bool sortByText, bool isChecked, int excludeFrom, int excludeTo)
+		{
 			list.Items.Clear();
 			Keyword keyword = GetKeyword(keywordId);
 			if (keyword == null)
@@ -229,6 +238,11 @@ namespace PrireRel.General
 			}
 			foreach (KeywordItem item in items)
 			{
+				int number;
+				if (int.TryParse(item.Value, out number) && number >= excludeFrom && number <= excludeTo)
+				{
+					continue;
+				}
 				list.Items.Add(item, isChecked);
 			}
 		}

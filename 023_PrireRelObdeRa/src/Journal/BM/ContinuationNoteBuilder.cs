@@ -174,9 +174,10 @@ namespace PrireRel.ObdeRa.Journal.BM
         /// <summary>
         /// noTriggersText picks which answer carries the extra text. When false, only "Ja" gets ",
         /// &lt;text&gt;"; when true, only "Nej" does. A null answer gives an empty result, so only
-        /// "&lt;title&gt;:" is written.
+        /// "&lt;title&gt;:" is written. Each section ends its own line whatever addNewLine says:
+        /// its callers pass false, and nothing in the code tells what it should change.
         /// </summary>
-        public void AddSectionSimpleSameLine(string title, bool? yesNo, string text = null, bool noTriggersText = false) {
+        public void AddSectionSimpleSameLine(string title, bool? yesNo, string text = null, bool noTriggersText = false, bool addNewLine = true) {
             string result = "";
 
             if (yesNo.HasValue) {

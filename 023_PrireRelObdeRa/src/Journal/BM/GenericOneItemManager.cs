@@ -176,7 +176,7 @@ namespace PrireRel.ObdeRa.Journal.BM
 			// remove none-active courses! (only courses with intervention status are active)
 			for (int i = 0; i < allCourses.Length; i++)
 			{
-				if (allCourses[i].getStatus() == JournalSchemaCourseObject.CourseStatus.INTERVENTION)
+				if (allCourses[i].getStatus() == JournalSchemaCourseObject.CourseStatus.InProgress)
 				{
 					activeCourses.Add(allCourses[i]);
 				}
@@ -240,7 +240,7 @@ namespace PrireRel.ObdeRa.Journal.BM
 			JournalSchemaCourseObject course = this.FindCourse();
 			if (course == null)
 			{
-				course = this.newCourseObject(TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.INTERVENTION, title);
+				course = this.newCourseObject(TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.InProgress, title);
 			}
 			return course;
 		}

@@ -65,7 +65,7 @@ namespace PrireRel.ObdeRa.Journal.BM
 			JournalSchemaCourseObject course = this.FindCourse(childId);
 			if (course == null)
 			{
-				course = this.newCourseObject(TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.INTERVENTION, _notePrefix + Convert.ToString(childId));
+				course = this.newCourseObject(TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.InProgress, _notePrefix + Convert.ToString(childId));
 			}
 			return course;
 		}

@@ -70,11 +70,11 @@ namespace PrireRel.ObdeRa.Journal.BM
 				// Id 0 creates a course with no note, matching the null-note rule in FindCourse.
 				if (childId != 0)
 				{
-					course = this.newCourseObject(TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.INTERVENTION, _notePrefix + Convert.ToString(childId));
+					course = this.newCourseObject(TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.InProgress, _notePrefix + Convert.ToString(childId));
 				}
 				else
 				{
-					course = this.newCourseObject(TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.INTERVENTION, null);
+					course = this.newCourseObject(TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.InProgress, null);
 				}
 			}
 			return course;

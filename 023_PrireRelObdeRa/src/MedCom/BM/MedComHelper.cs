@@ -48,7 +48,7 @@ namespace PrireRel.ObdeRa.MedCom.BM
                 DataManagerFactory.MedComAddressDataManager.GetDataList(new SingleFieldFilter("eANIdentifier", ean));
             if (list.Count > 0)
             {
-                MedComAddressObject mcdo = (MedComAddressObject) list.First;
+                PrireRel.ObdeRa.MedCom.DL.MedComAddressObject mcdo = (PrireRel.ObdeRa.MedCom.DL.MedComAddressObject) list.First;
                 if (string.IsNullOrEmpty(mcdo.DepartmentName) && string.IsNullOrEmpty(mcdo.OrganizationName))
                 {
                     orgName = defaultString;
@@ -521,7 +521,7 @@ namespace PrireRel.ObdeRa.MedCom.BM
         {
             GrowthChartBusinessManager growthManager = new GrowthChartBusinessManager(child.ChildId, DataManagerFactory.journalInterventionResultManager, DataManagerFactory.journalEntryManager);
             JournalSchemaGrowthChartDataObject growthObj = new JournalSchemaGrowthChartDataObject();
-            growthObj.Course = growthManager.newCourseObject(Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.Healthcare, "Vækstinformation");
+            growthObj.Course = growthManager.newCourseObject(PrireRel.Framework.Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.InProgress, "Vækstinformation");
 
             growthObj.MeassurementDate = childElmt.TimeOfBirth.Date;
             growthObj.HeadCircumference = childInfo.ChildDimensions.HeadCircumference;
@@ -537,7 +537,7 @@ namespace PrireRel.ObdeRa.MedCom.BM
         {
             var birthInformationManager = new BirthInformationBusinessManager(child.ChildId, DataManagerFactory.journalInterventionResultManager, DataManagerFactory.journalEntryManager);
             var birthInformationObj = new JournalSchemaBirthInformationDataObject();
-            var course = birthInformationManager.newCourseObject(Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.Healthcare, "Fødselsinformation");
+            var course = birthInformationManager.newCourseObject(PrireRel.Framework.Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.InProgress, "Fødselsinformation");
             birthInformationObj.Course = course;
 
             var birth = notification.Birth;

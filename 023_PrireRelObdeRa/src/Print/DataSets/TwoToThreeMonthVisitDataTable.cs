@@ -70,7 +70,7 @@ namespace PrireRel.ObdeRa.Print.DataSets
         /// <summary>
         /// Populates the table with a new row based on the specified two-to-three month visit data object.
         /// </summary>
-        public void Populate(TwoToThreeMonthVisitSchema.JournalSchemaTwoToThreeMonthVisitDataObject tttObj)
+        public void Populate(PrireRel.ObdeRa.Child.BM.TwoToThreeMonthVisitSchema.JournalSchemaTwoToThreeMonthVisitDataObject tttObj)
         {
             // A null data object adds no row, so the report gets an empty table rather than an
             // exception.

@@ -58,7 +58,7 @@ namespace PrireRel.ObdeRa.Child.BM.LeavingSchoolSchema
         {
             // Any grade other than Grade8 is titled as ninth grade, including unexpected enum
             // values.
-            string title = "Udskoling " + (data.Grade == PrireRelWS.Enums.Grade.Grade8 ? "8. klasse" : "9. klasse");
+            string title = "Udskoling " + (data.Grade == LeavingSchoolSchemaDataObject.Grades.EighthGrade ? "8. klasse" : "9. klasse");
             var cnb = new Journal.BM.ContinuationNoteBuilder(title, data.ExaminationDate);           
 
             var checkboxes = new List<string>();

@@ -56,7 +56,7 @@ namespace PrireRel.ObdeRa.Child.UI.Diet
 				if (cs.Length == 0)
 				{
 					log.Debug("Allocating new course");
-					course = BM.newCourseObject(PrireRel.Framework.Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.Open, "Kostskema");
+					course = BM.newCourseObject(PrireRel.Framework.Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.InProgress, "Kostskema");
 				}
 				else
 				{

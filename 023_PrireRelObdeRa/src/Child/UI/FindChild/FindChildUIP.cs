@@ -11,6 +11,7 @@ using PrireRel.Data;
 using PrireRel.ObdeRa.Framework;
 using PrireRel.Framework;
 using PrireRel.ObdeRa.Journal.UI;
+using PrireRel.ObdeRa.Journal.BM;
 using PrireRel.ObdeRa.Config.UI;
 using PrireRel.Data.Filters;
 using PrireRel.ObdeRa.Child.UI.FindChild.Filters;
@@ -257,7 +258,7 @@ namespace PrireRel.ObdeRa.Child.UI.FindChild
         /// </summary>
         private void CleverListViewResult_SelectedIndexChanged(object sender, EventArgs e)
         {
-            ListView view = (ListView)sender;
+            System.Windows.Forms.ListView view = (System.Windows.Forms.ListView)sender;
             this.ctrl.menuItemOpen.Enabled = view.SelectedItems.Count > 0;
         }
 

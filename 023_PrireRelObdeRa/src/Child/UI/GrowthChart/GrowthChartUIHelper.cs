@@ -43,7 +43,7 @@ namespace PrireRel.ObdeRa.Child.UI.GrowthChart
             if (actCourses.Length == 0)
             {
                 log.Debug("newCourseObject begin");
-                bmGrowth.newCourseObject(TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.Start, "Vækst skema");
+                bmGrowth.newCourseObject(TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.InProgress, "Vækst skema");
                 // Re-read after creating the course so the new course is picked up; an empty
                 // result here yields an empty list rather than an error.
                 actCourses = bmGrowth.getActiveCourses();

@@ -107,7 +107,7 @@ namespace PrireRel.ObdeRa.Child.UI.GrowthChart
             if (courses.Length == 0)
             {
                 log.Debug("newCourseObject begin");
-                bm.newCourseObject(PrireRel.Framework.Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.Active,
+                bm.newCourseObject(PrireRel.Framework.Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.InProgress,
                     "Vækst skema");
                 courses = bm.getActiveCourses();
                 log.Debug("newCourseObject end");
@@ -361,7 +361,7 @@ namespace PrireRel.ObdeRa.Child.UI.GrowthChart
 
             // Still use the old label for 8-10 month visit
             if (courses.Length == 0)
-                courseBirth = bmBirth.newCourseObject(PrireRel.Framework.Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.Active,
+                courseBirth = bmBirth.newCourseObject(PrireRel.Framework.Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.InProgress,
                     "8-10 måneders besøg");
             else
                 courseBirth = courses[0];
@@ -511,7 +511,7 @@ namespace PrireRel.ObdeRa.Child.UI.GrowthChart
                 // done by making that course inactive.
                 objGrowth = (JournalSchemaGrowthChartDataObject) bm.newDataObject();
                 objGrowth.Course = bm.newCourseObject(PrireRel.Framework.Statics.TMCUser.UserId,
-                    JournalSchemaCourseObject.CourseStatus.Active, "Vækst skema");
+                    JournalSchemaCourseObject.CourseStatus.InProgress, "Vækst skema");
                 JournalSchemaCourseObject[] courses = new JournalSchemaCourseObject[1];
                 courses[0] = objGrowth.Course;
 
@@ -583,7 +583,7 @@ namespace PrireRel.ObdeRa.Child.UI.GrowthChart
                 // The record is not removed from storage. Its course is set inactive, so
                 // getActiveCourses no longer returns it. The journal always logs the removal, with
                 // no checkbox to skip it.
-                courseObject.SetStatus(PrireRel.Framework.Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.Inactive);
+                courseObject.SetStatus(PrireRel.Framework.Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.Terminated);
 
                 GetGrowthChartBusinessManager(wrapper.Person.EntityId).save(objGrowth);
                 AddJournalContinuationItems(objGrowth, enumEditAction.RemoveGrowthItem);

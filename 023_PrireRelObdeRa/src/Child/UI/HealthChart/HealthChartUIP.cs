@@ -140,7 +140,7 @@ namespace PrireRel.ObdeRa.Child.UI.HealthChart
                 courses = bm.getActiveCourses();
                 if (courses.Length == 0)
                 {
-                    course = bm.newCourseObject(Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.Abandoned, "Helbreds skema");
+                    course = bm.newCourseObject(Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.InProgress, "Helbreds skema");
                 }
                 else
                 {

@@ -303,7 +303,7 @@ namespace PrireRel.ObdeRa.Child.UI.NBOSchema
             JournalSchemaCourseObject CourseObj;
             if (course.Length == 0)
             {
-                CourseObj = bmBirth.newCourseObject(Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.Inactive, "Fødselsinformation");
+                CourseObj = bmBirth.newCourseObject(Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.InProgress, "Fødselsinformation");
             }
             else
             {
@@ -357,7 +357,7 @@ namespace PrireRel.ObdeRa.Child.UI.NBOSchema
                 }
             }
 
-            return BM.newCourseObject(Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.Inactive, "NBO Skema");
+            return BM.newCourseObject(Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.InProgress, "NBO Skema");
         }
 
         public override void NotifyEnvironmentChange(FunctionArguments args)

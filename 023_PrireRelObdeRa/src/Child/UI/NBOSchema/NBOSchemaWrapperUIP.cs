@@ -78,7 +78,7 @@ namespace PrireRel.ObdeRa.Child.UI.NBOSchema
             // stored until the form saves.
             NBOSchemaDataObject obj = (NBOSchemaDataObject)bm.newDataObject();
             obj.HasNotBeenSaved = true;
-            obj.Course = bm.newCourseObject(TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.Inactive, "NBO Skema");
+            obj.Course = bm.newCourseObject(TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.InProgress, "NBO Skema");
             return CreateSchemaListItem(null, bm, obj.Course);
         }
 

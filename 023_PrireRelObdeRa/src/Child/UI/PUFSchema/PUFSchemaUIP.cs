@@ -196,7 +196,7 @@ namespace PrireRel.ObdeRa.Child.UI.PUFSchema
                         return item;
             }
 
-            var course = BM.newCourseObject(PrireRel.Framework.Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.Started, "PUF Skema");
+            var course = BM.newCourseObject(PrireRel.Framework.Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.InProgress, "PUF Skema");
 
             return course;
         }

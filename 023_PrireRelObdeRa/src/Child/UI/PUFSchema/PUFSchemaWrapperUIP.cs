@@ -76,7 +76,7 @@ namespace PrireRel.ObdeRa.Child.UI.PUFSchema
 
             // Marks the form as new; the course made below is not saved at this point.
             unsavedSchema.HasNotBeenSaved = true;
-            unsavedSchema.Course = bm1.newCourseObject(PrireRel.Framework.Statics.TMCUser.UserId, PrireRel.Journal.JournalSchemaCourseObject.CourseStatus.Started, "PUF Skema");
+            unsavedSchema.Course = bm1.newCourseObject(PrireRel.Framework.Statics.TMCUser.UserId, PrireRel.Journal.JournalSchemaCourseObject.CourseStatus.InProgress, "PUF Skema");
 
             var ddi = CreateSchemaListItem(null, bm1, unsavedSchema.Course);
             return ddi;

@@ -174,7 +174,7 @@ namespace PrireRel.ObdeRa.Parent.UI.PregnancySchema
             }
 
             // Create new schema
-            course = pregnancyBM.newCourseObject(TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.StrongEvidence8, "Graviditetsskema");
+            course = pregnancyBM.newCourseObject(TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.InProgress, "Graviditetsskema");
             PregnancyJournalSchemaDataObject newObj = (PregnancyJournalSchemaDataObject)pregnancyBM.newDataObject();
             // Marks the form as new, so selecting it shows an empty panel and does not load stored
             // data.

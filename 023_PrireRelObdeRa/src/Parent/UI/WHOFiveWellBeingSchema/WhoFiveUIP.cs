@@ -127,7 +127,7 @@ namespace PrireRel.ObdeRa.Parent.UI.WHOFiveWellBeingSchema
                 }
             }
             return BM.newCourseObject(PrireRel.Framework.Statics.TMCUser.UserId,
-                JournalSchemaCourseObject.CourseStatus.onGoing,
+                JournalSchemaCourseObject.CourseStatus.InProgress,
                 "Trivselsskema");
         }
 

@@ -71,7 +71,7 @@ namespace PrireRel.ObdeRa.Parent.UI.WHOFiveWellBeingSchema
             jsdo.HasNotBeenSaved = true;
             // Each new questionnaire gets its own new ongoing course, unlike WHOFiveUIP, which
             // first tries to reuse an active course.
-            jsdo.Course = BM.newCourseObject(PrireRel.Framework.Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.onGoing, "Trivselsskema");
+            jsdo.Course = BM.newCourseObject(PrireRel.Framework.Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.InProgress, "Trivselsskema");
 
             // The extra true marks this item as a newly created one, unlike the items built in
             // GetSchemaListItems.

@@ -97,7 +97,7 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.EightMonthVisit
             JournalSchemaCourseObject[] courses = BM.getActiveCourses();
             // With no active course, a new month-visit course is created under the current user;
             // otherwise the first active course is reused.
-            if (courses.Length == 0) _theCourse = BM.newCourseObject(PrireRel.Framework.Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.MONTH_VISIT, "8-10 måneders besøg");
+            if (courses.Length == 0) _theCourse = BM.newCourseObject(PrireRel.Framework.Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.InProgress, "8-10 måneders besøg");
             else _theCourse = courses[0];
 
             JournalSchemaDataHeaderObject[] headers = BM.getHeaders(_theCourse);

@@ -77,7 +77,7 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.EightMonthVisit {
                 if (courses.Length == 0)
                 {
                     log.Debug("Allocating new course");
-					_course = _BM.newCourseObject(PrireRel.Framework.Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.Flyde_ned, "Kostskema");
+					_course = _BM.newCourseObject(PrireRel.Framework.Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.InProgress, "Kostskema");
                 }
                 else
                 {

@@ -90,7 +90,7 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.EstablishingVisit
             if (coursez.Length == 0)
             {
                 //create a new visitation schema journal
-                course = BM.newCourseObject(PrireRel.Framework.Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.committed, "Etableringsbesøg");
+                course = BM.newCourseObject(PrireRel.Framework.Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.InProgress, "Etableringsbesøg");
             }
             else
             {

@@ -68,7 +68,7 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.FourMonthVisit
             {
                 // With no active course, a new active one is created for the current user.
                 // Otherwise the first active course is used.
-                _course = _BM.newCourseObject(PrireRel.Framework.Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.Active, "4-6 måneders besøg");
+                _course = _BM.newCourseObject(PrireRel.Framework.Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.InProgress, "4-6 måneders besøg");
             }
             else
             {
@@ -316,7 +316,7 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.FourMonthVisit
             {
                 // With no active health chart course, a new active one is created for the current
                 // user.
-                healthChartJournalSchemaCourseObject = healthChartBusinessManager.newCourseObject(PrireRel.Framework.Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.Active, "Helbreds skema");
+                healthChartJournalSchemaCourseObject = healthChartBusinessManager.newCourseObject(PrireRel.Framework.Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.InProgress, "Helbreds skema");
             }
             else
             {

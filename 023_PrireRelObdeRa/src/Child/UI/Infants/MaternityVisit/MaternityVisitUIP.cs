@@ -101,7 +101,7 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.MaternityVisit
 				// Uses _BM rather than BM because the call to BM on the line above has already
 				// created it. With no active course, a new one is made, so a course always exists
 				// afterwards.
-				_theCourse = this._BM.newCourseObject(PrireRel.Framework.Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.Normal, "Barsel / Tidligt besøgs");
+				_theCourse = this._BM.newCourseObject(PrireRel.Framework.Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.InProgress, "Barsel / Tidligt besøgs");
 			}
 			else
 			{

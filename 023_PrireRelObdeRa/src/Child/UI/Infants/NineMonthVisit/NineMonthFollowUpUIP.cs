@@ -86,7 +86,7 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.NineMonthVisit
             // null after this branch.
             if (courses.Length == 0)
             {
-                _theCourse = _BM.newCourseObject(PrireRel.Framework.Statics.TMCUser.UserId, Enums.CourseStatus.inProgress, FunctionName);
+                _theCourse = _BM.newCourseObject(PrireRel.Framework.Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.InProgress, FunctionName);
             }
             else
             {

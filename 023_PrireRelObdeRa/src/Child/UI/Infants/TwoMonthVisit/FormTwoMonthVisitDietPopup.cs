@@ -427,7 +427,7 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.TwoMonthVisit
 				if (core.Length == 0)
 				{
 					log.Debug("Allocating new course");
-					_course = _BM.newCourseObject(PrireRel.Framework.Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.CourseStarted, "Kostskema");
+					_course = _BM.newCourseObject(PrireRel.Framework.Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.InProgress, "Kostskema");
 				}
 				else
 				{

@@ -139,7 +139,7 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.TwoMonthVisit
 
                 // Without an active course a new one is created with status Closed, so every visit
                 // is recorded under a course.
-                _course = _BM.newCourseObject(PrireRel.Framework.Statics.CALRERAUser.UserId, JournalSchemaCourseObject.CourseStatus.Closed, "2-3 måneders besøg");
+                _course = _BM.newCourseObject(PrireRel.Framework.Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.InProgress, "2-3 måneders besøg");
             }
             else
             {

@@ -96,7 +96,7 @@ namespace PrireRel.ObdeRa.Child.UI.School.BasicSchoolData
             // The course is shared by name with the school-entry form. If none is active, one is
             // created here.
             if (activeCourses.Length == 0)
-                course = BM.newCourseObject(PrireRel.Framework.Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.Active, "Indskoling");
+                course = BM.newCourseObject(PrireRel.Framework.Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.InProgress, "Indskoling");
             else
                 course = activeCourses[0];
 

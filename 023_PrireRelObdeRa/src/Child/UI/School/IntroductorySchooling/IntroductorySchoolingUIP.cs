@@ -87,7 +87,7 @@ namespace PrireRel.ObdeRa.Child.UI.School.IntroductorySchooling
             // With no active course, one is created here, so merely opening the form can create a
             // course.
             if (activeCourses.Length == 0)
-                course = BM.newCourseObject(PrireRel.Framework.Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.Active, "Indskoling");
+                course = BM.newCourseObject(PrireRel.Framework.Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.InProgress, "Indskoling");
             else
                 course = activeCourses[0];
 

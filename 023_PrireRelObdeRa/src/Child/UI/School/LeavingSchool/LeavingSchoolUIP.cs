@@ -106,7 +106,7 @@ namespace PrireRel.ObdeRa.Child.UI.School.LeavingSchool
             {
                 // With no active course a new one is created, each time this runs with none
                 // active. Later saves are attached to it.
-                _course = BM.newCourseObject(Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.Abandoned, "Udskolings Skema");
+                _course = BM.newCourseObject(Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.InProgress, "Udskolings Skema");
             }
             else
             {

@@ -83,7 +83,7 @@ namespace PrireRel.ObdeRa.Child.UI.School.PreSchoolHealth
             // used.
             JournalSchemaCourseObject[] activeCourses = BM.getActiveCourses();
             if (activeCourses.Length == 0)
-                course = BM.newCourseObject(PrireRel.Framework.Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.ku2, "Indskoling");
+                course = BM.newCourseObject(PrireRel.Framework.Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.InProgress, "Indskoling");
             else course = activeCourses[0];
 
             // The last header is the latest entry, and the first is the one the schema was created

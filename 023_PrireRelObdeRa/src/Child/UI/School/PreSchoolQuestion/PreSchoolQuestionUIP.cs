@@ -95,7 +95,7 @@ namespace PrireRel.ObdeRa.Child.UI.School.PreSchoolQuestion
             JournalSchemaCourseObject[] courses = BM.getActiveCourses();
             if (courses.Length == 0)
             {
-                course = BM.newCourseObject(PrireRel.Framework.Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.Running, "Indskoling");
+                course = BM.newCourseObject(PrireRel.Framework.Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.InProgress, "Indskoling");
             }
             else
             {
