@@ -52,7 +52,7 @@ namespace PrireRel.CybeTor.UnitTest
             Log.Info("22222222");
         }
 
-        [TestFixtureSetUp]
+        [OneTimeSetUp]
         public void Init()
         {
             Log.Info("111111111");
@@ -197,7 +197,7 @@ namespace PrireRel.CybeTor.UnitTest
         /// This runs once after all tests of the fixture. Only CONST_FIRSTNAME patients are
         /// removed. Clinics, zips, counties and the EnsurePatient patient remain in the database.
         /// </summary>
-        [TestFixtureTearDown]
+        [OneTimeTearDown]
         public void done()
         {
             Log.Debug("***doing the clean up in base unit test***");
@@ -531,7 +531,7 @@ namespace PrireRel.CybeTor.UnitTest
             }
             Data.DataList avTimes = DataManagerFactory.AvailabilityDataManager.GetEntriesByDentist(dentist.DentistId, DateTime.MinValue, DateTime.MaxValue);
             Log.Info("removing availableTime count : " + avTimes.Count);
-            foreach (General.AvailabilityObject time in avTimes.ToArray())
+            foreach (PrireRel.Calendar.AvailabilityObject time in avTimes.ToArray())
             {
                 DataManagerFactory.AvailabilityDataManager.Remove(time);
             }

@@ -65,10 +65,10 @@ namespace PrireRel.CybeTor.UnitTest
                                 profile.addUserRole(enumUserRoles.Accounting);
                                 break;
                             case "tmtadmin":
-                                profile.addUserRole(enumUserRoles.Administrator);
+                                profile.addUserRole(enumUserRoles.Admin);
                                 break;
                             case "tmtdentist":
-                                profile.addUserRole(enumUserRoles.Odontologist);
+                                profile.addUserRole(enumUserRoles.Dentist);
                                 break;
                             case "tmtstudent":
                                 profile.addUserRole(enumUserRoles.Student);

@@ -1,7 +1,6 @@
 using NUnit.Framework;
 
 using PrireRel;
-using PrireRel.Framework;
 using PrireRel.CybeTor.Controls;
 
 namespace PrireRel.CybeTor.UnitTest

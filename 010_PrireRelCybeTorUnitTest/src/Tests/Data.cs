@@ -83,7 +83,7 @@ namespace PrireRel.CybeTor.UnitTest.Tests
                     // also leaves out their subclasses.
                     if (
                         !typeof(PrireRel.Data.Drug.DrugDataManager).IsAssignableFrom(dataManager.GetType()) &&
-                        !typeof(PrireRel.General.ClientPluginAccessManager).IsAssignableFrom(dataManager.GetType()) &&
+                        !typeof(ClientPluginAccessManager).IsAssignableFrom(dataManager.GetType()) &&
                         !typeof(InvoiceDataManager).IsAssignableFrom(dataManager.GetType()) &&
                         !typeof(PrireRel.General.HistoryDataManager).IsAssignableFrom(dataManager.GetType()) &&
                         !typeof(MedComMessageHeaderDataManager).IsAssignableFrom(dataManager.GetType()) &&

@@ -475,7 +475,7 @@ namespace PrireRel.CybeTor.UnitTest.Tests
 		{
 			PatientObject[] patientList = DataManagerFactory.PatientDataManager.GetDataList(
 				new SingleFieldFilter(
-					"firstName", CONST_FIRSTNAME)).ToArray();
+					"firstName", CONST_FIRSTNAME)).ToArray<PatientObject>();
 
 			foreach (PatientObject patient in patientList)
 			{
@@ -488,7 +488,7 @@ namespace PrireRel.CybeTor.UnitTest.Tests
 		/// Runs once after all tests in the fixture, so the last test's relation does not stay in
 		/// the store.
 		/// </summary>
-		[TestFixtureTearDown]
+		[OneTimeTearDown]
 		public void CleanUp()
 		{
 			log.Debug("***doing the clean up***");

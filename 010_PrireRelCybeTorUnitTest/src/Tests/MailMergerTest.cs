@@ -312,7 +312,7 @@ namespace PrireRel.CybeTor.UnitTest.Tests
             this.familyMemberObjectMother.StreetAddress = "different than patient";
             // A parent whose address differs from the patient's is left out, which gives null or
             // an empty string.
-            Assert.IsNullOrEmpty(this.mailMerger.ResolveComputedRelationName(this.patient.XML.GetElementsByTagName("patient")[0], true, false));
+            Assert.That(this.mailMerger.ResolveComputedRelationName(this.patient.XML.GetElementsByTagName("patient")[0], true, false), Is.Null.Or.Empty);
         }
 
         [Test]
@@ -321,7 +321,7 @@ namespace PrireRel.CybeTor.UnitTest.Tests
             // A first name starting with "[Afdød]" marks the relative to be left out of the
             // computed name.
             this.familyMemberObjectMother.FirstName = "[Afdød]" + this.familyMemberObjectMother.FirstName;
-            Assert.IsNullOrEmpty(this.mailMerger.ResolveComputedRelationName(this.patient.XML.GetElementsByTagName("patient")[0], true, false));
+            Assert.That(this.mailMerger.ResolveComputedRelationName(this.patient.XML.GetElementsByTagName("patient")[0], true, false), Is.Null.Or.Empty);
         }
        
         [Test]
@@ -335,14 +335,14 @@ namespace PrireRel.CybeTor.UnitTest.Tests
         public void ResolveComputedFatherNameWrongAdressTest()
         {
             this.familyMemberObjectFather.StreetAddress = "different than patient";
-            Assert.IsNullOrEmpty(this.mailMerger.ResolveComputedRelationName(this.patient.XML.GetElementsByTagName("patient")[0], false, true));
+            Assert.That(this.mailMerger.ResolveComputedRelationName(this.patient.XML.GetElementsByTagName("patient")[0], false, true), Is.Null.Or.Empty);
         }
 
         [Test]
         public void ResolveComputedFatherNameDeathTest()
         {
             this.familyMemberObjectFather.FirstName = "[Afdød]" + this.familyMemberObjectFather.FirstName;
-            Assert.IsNullOrEmpty(this.mailMerger.ResolveComputedRelationName(this.patient.XML.GetElementsByTagName("patient")[0], false, true));
+            Assert.That(this.mailMerger.ResolveComputedRelationName(this.patient.XML.GetElementsByTagName("patient")[0], false, true), Is.Null.Or.Empty);
         }
 
         [Test]

@@ -9,6 +9,17 @@ namespace PrireRel.General
 	/// </summary>
 	public class PatientEventObject : DataObject
 	{
+		/// <summary>
+		/// The patientEventType keyword values of the events the dental client creates itself: a
+		/// referral, and a patient's arrival at and departure from a clinic.
+		/// </summary>
+		public enum EventType
+		{
+			henvisning = 1,
+			atArrival = 2,
+			atDeparture = 3
+		}
+
 		public const string XMLTAG_ENTITY			= "patientEvent";
 		public const string ITEM_EVENTID		= "eventId";
 		public const string ITEM_ENTITYID		= "entityId";

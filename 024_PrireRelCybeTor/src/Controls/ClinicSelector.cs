@@ -116,6 +116,16 @@ namespace PrireRel.CybeTor.Controls
 			}
 		}
 
+		/// <summary>
+		/// Lets the user choose a clinic in the clinic finder and returns it; null when the
+		/// finder is cancelled and no clinic was chosen before.
+		/// </summary>
+		public ClinicObject FetchClinic()
+		{
+			ShowClinicDialogue();
+			return Clinic;
+		}
+
 		private void ShowClinic()
 		{
 			textBoxClinic.Text = clinic == null ? LABEL_NO_CLINIC : clinic.Name;

@@ -102,6 +102,8 @@ namespace PrireRel.CybeTor.Data
 
 		public static DataManager BookingNotificationTemplateDataManager { get; set; }
 
+		public static PrireRel.CybeTor.WaitingListCategory.DL.WaitingListCategoryDataManager WaitingListCategoryDataManager { get; set; }
+
 		#endregion
 	}
 }

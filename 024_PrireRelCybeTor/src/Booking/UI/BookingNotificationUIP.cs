@@ -9,6 +9,7 @@ using PrireRel.CybeTor.Booking.DL;
 using PrireRel.CybeTor.Framework;
 using PrireRel.General;
 using PrireRel.CybeTor.Data;
+using BookingObject = PrireRel.CybeTor.Booking.DL.BookingObject;
 
 namespace PrireRel.CybeTor.Booking.UI
 {

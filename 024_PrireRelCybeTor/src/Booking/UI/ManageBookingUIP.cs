@@ -25,6 +25,9 @@ namespace PrireRel.CybeTor.Booking.UI
   using ClinicObject = PrireRel.CybeTor.Clinic.DL.ClinicObject;
   using DentistObject = PrireRel.CybeTor.Dentist.DL.DentistObject;
   using SiblingBooking = PrireRel.CybeTor.Booking.DL.SiblingBooking;
+  using Statics = PrireRel.CybeTor.Framework.Statics;
+  using DataObject = PrireRel.Data.DataObject;
+  using TimeSlotCriteria = SolteqCare.Api.Client.Model.TimeSlotCriteria;
 
   public class ManageBookingUIP : BlankContextUIPBase
   {
@@ -1397,7 +1400,7 @@ namespace PrireRel.CybeTor.Booking.UI
         DataFilterList filters = new DataFilterList();
         filters.Add(new SingleFieldFilter("bookingId", _BDO.BookingId));
         filters.Add(new SingleFieldFilter("bookingStatus", _BDO.Status));
-        filters.Add(new SingleFieldFilter("status", Convert.ToInt32(BookingNotificationObject.ENUM_NOTIFICATIONSTATUS.Started)));
+        filters.Add(new SingleFieldFilter("status", Convert.ToInt32(NotificationStatus.Sent)));
 
         DataList notifications = DataManagerFactory.BookingNotificationDataManager.GetDataList(filters);
         if (notifications.Count > 0)

@@ -224,9 +224,8 @@ namespace PrireRel.CybeTor.FamilyMember.DL
         [DatabaseFieldAttribute("addressProtection")]
         public bool AddressProtection
         {
-            // Throws if the item is unset, so all Protected* properties also need
-            // AddressProtection loaded.
-            get => (bool)Items[ITEM_ADDRESS_PROTECTION];
+            // A missing value counts as false, as for a relation created without it.
+            get => (bool)(Items[ITEM_ADDRESS_PROTECTION] ?? false);
             set => Items[ITEM_ADDRESS_PROTECTION] = value;
         }
     }

@@ -2,6 +2,7 @@ using System;
 using System.Collections.Generic;
 using System.IO;
 using System.Text;
+using PrireRel.Data.Filters;
 using PrireRel.Framework;
 using PrireRel.General;
 using PrireRel.NemSMS.BM;
@@ -23,6 +24,31 @@ namespace PrireRel.CybeTor.NemSMS.BM
         public NemSMSHelper()
         {
             keywords = new NemSMSKeywordHelper(DataManagerFactory.KeywordDataManager);
+        }
+
+        /// <summary>
+        /// The patient event type of incoming digital post (keyword patientEventType).
+        /// </summary>
+        public int EventTypeIdForDigitalPost
+        {
+            get { return keywords.EventTypeIdForDigitalPost; }
+        }
+
+        /// <summary>
+        /// True when every digital-post event among the given ones is linked to a document of the
+        /// document store; events of other types are not looked at.
+        /// </summary>
+        public bool AllDigitalPostEventsAreSavedToDocumentStore(IEnumerable<PatientEventObject> events)
+        {
+            foreach (PatientEventObject patientEvent in events)
+            {
+                if (patientEvent.Type != EventTypeIdForDigitalPost)
+                    continue;
+                SingleFieldFilter eventFilter = new SingleFieldFilter(PatientEventDocumentStoreRelationObject.ITEM_EVENT_ID, patientEvent.EventId.ToString());
+                if (DataManagerFactory.PatientEventDocumentStoreRelationManager.GetDataList(eventFilter).Count == 0)
+                    return false;
+            }
+            return true;
         }
 
         public List<DKALOutgoingMessageDataObject> CreateSmsMessage(string cpr, List<string> recipientCprs, string message, int userId)
