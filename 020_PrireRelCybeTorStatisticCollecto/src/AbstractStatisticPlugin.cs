@@ -287,7 +287,7 @@ namespace PrireRel.CybeTor.StatisticCollector
 
         private void readConfiguration()
         {
-            ConfigurationManager cm = new ConfigurationManager(Application.StartupPath, ConfigurationManager.ClientLanguage.DanishClient, "LORVAFEN - ");
+            ConfigurationManager cm = new ConfigurationManager(Application.StartupPath, ConfigurationManager.ClientLanguage.da, "LORVAFEN - ");
             XmlDocument doc = new XmlDocument();
 
             try
@@ -330,7 +330,7 @@ namespace PrireRel.CybeTor.StatisticCollector
         /// </summary>
         public void saveConfiguration()
         {
-            ConfigurationManager cm = new ConfigurationManager(Application.StartupPath, ConfigurationManager.ClientLanguage.DanishClient, "LORVAFEN - ");
+            ConfigurationManager cm = new ConfigurationManager(Application.StartupPath, ConfigurationManager.ClientLanguage.da, "LORVAFEN - ");
             XmlDocument doc = new XmlDocument();
 
             // Loads the existing file first so elements not set below are kept when it is saved

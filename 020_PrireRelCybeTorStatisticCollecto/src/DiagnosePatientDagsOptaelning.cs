@@ -8,6 +8,7 @@ using PrireRel.CybeTor.Patient.DL;
 using PrireRel.CybeTor.Journal.BM;
 using PrireRel.CybeTor.Data;
 using System.Collections;
+using KeywordManager = PrireRel.General.KeywordManager;
 
 using log4net;
 

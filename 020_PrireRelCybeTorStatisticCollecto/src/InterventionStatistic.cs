@@ -11,7 +11,6 @@ using PrireRel.CybeTor.Journal.BM.Model.Status;
 using PrireRel.Framework;
 using PrireRel.Data;
 using PrireRel.Configuration;
-using PrireRel.Clinic.BM;
 
 namespace PrireRel.CybeTor.StatisticCollector {
 	class InterventionStatistic : AbstractStatisticPlugin

@@ -46,8 +46,8 @@ public class PluginManager
 
       ConfigurationManager confMgr =
         new ConfigurationManager(AppDomain.CurrentDomain.BaseDirectory,
-                                 PrireRel.Configuration.
-                                 ConfigurationManager.ClientLanguage.da_DK,
+                                 PrireRel.CybeTor.
+                                 ConfigurationManager.ClientLanguage.da,
                                  "LORVAFEN - ", null);
       confMgr.LoadConfiguration();
       XmlDocument xdoc = new XmlDocument();
@@ -91,8 +91,8 @@ public class PluginManager
       Product.Name = Product.Names.LORVAFEN;
       ConfigurationManager confMgr =
         new ConfigurationManager(AppDomain.CurrentDomain.BaseDirectory,
-                                 PrireRel.Configuration.
-                                 ConfigurationManager.ClientLanguage.da_DK,
+                                 PrireRel.CybeTor.
+                                 ConfigurationManager.ClientLanguage.da,
                                  "LORVAFEN - ", null);
       confMgr.LoadConfiguration();
       XmlDocument xdoc = new XmlDocument();

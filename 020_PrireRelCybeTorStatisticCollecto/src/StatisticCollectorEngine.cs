@@ -10,6 +10,7 @@ using PrireRel.Journal;
 using PrireRel.CybeTor.Config;
 using PrireRel.CybeTor.Data;
 using PrireRel.CybeTor.Framework;
+using UserConfiguration = PrireRel.CybeTor.Config.UserConfiguration;
 
 namespace PrireRel.CybeTor.StatisticCollector
 {
@@ -94,7 +95,7 @@ public class StatisticCollectorEngine
         confManager = new ConfigurationManager(System.Windows.Forms.
                                                Application.StartupPath,
                                                ConfigurationManager.
-                                               ClientLanguage.da_DK, "LORVAFEN - ",
+                                               ClientLanguage.da, "LORVAFEN - ",
                                                null);
       }
       catch (Exception e)
