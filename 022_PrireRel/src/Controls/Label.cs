@@ -34,7 +34,10 @@ namespace PrireRel.Controls {
 
                 // The window DC covers the whole window. The Graphics is disposed before ReleaseDC
                 // so the DC is not released while still in use.
-                IntPtr hdc = GetWindowDC(this.Handle);
+                // Where user32 lacks GetWindowDC (Mono) the label is left as the base painted it.
+                IntPtr hdc;
+                try { hdc = GetWindowDC(this.Handle); }
+                catch (EntryPointNotFoundException) { return; }
                 Graphics g = Graphics.FromHdc(hdc);
                 // Line width in pixels on each of the four sides.
                 int region = 1;

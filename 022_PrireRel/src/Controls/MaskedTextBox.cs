@@ -79,6 +79,24 @@ namespace PrireRel.Controls
             return new Pen(Color.FromArgb(255, 255, 255));
         }
 
+		/// <summary>
+		/// The text converted to ValidatingType, or null when there is no such type or the text
+		/// does not convert (Mono's MaskedTextBox does not implement ValidateText).
+		/// </summary>
+		public new object ValidateText()
+		{
+			if (ValidatingType == null)
+				return null;
+			try
+			{
+				return TypeDescriptor.GetConverter(ValidatingType).ConvertFromString(null, Culture, Text);
+			}
+			catch (Exception)
+			{
+				return null;
+			}
+		}
+
 		protected override void WndProc(ref Message m)
 		{
             // Let the base paint the non-client area first, so the two frame lines drawn after it
@@ -89,7 +107,10 @@ namespace PrireRel.Controls
 
                 // A window device context covers the whole window, border included, so the
                 // rectangle at 0,0 reaches the outer edge.
-                IntPtr intPtr = PlatformInvokeUSER32.GetWindowDC(m.HWnd.ToInt32());
+                // Where user32 lacks GetWindowDC (Mono) the frame is left as the base painted it.
+                IntPtr intPtr;
+                try { intPtr = PlatformInvokeUSER32.GetWindowDC(m.HWnd.ToInt32()); }
+                catch (EntryPointNotFoundException) { return; }
                 using (Graphics graphics = Graphics.FromHdc(intPtr))
                 {
                     using (Pen penOuter = CreateFramePen())

@@ -187,7 +187,7 @@ namespace PrireRel.ObdeRa.Print
                 return;
             }
             log.Debug("Printing parent journal: " + parentObject.FirstName + " " + parentObject.LastName);
-            selectAndPrintReport(new DataSetParentJournal(parentObject), "ParentJournal", "", "");
+            selectAndPrintReport(new ParentJournalDataSet(parentObject), "ParentJournal", "", "");
         }
 
         internal void PrintChildStatistics(PrireRel.ObdeRa.Child.DL.ChildStatisticResultObject[] res, string reportFileName)

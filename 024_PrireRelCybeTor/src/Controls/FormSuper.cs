@@ -209,14 +209,18 @@ namespace PrireRel.CybeTor.Controls
 			// Use the interop method to change the icon of our form. In this 
 			//  case we do it to the owning form, since that is what really
 			//  owns the icon.
-			SendMessage(GetTopLevelOwner(this), FormSuper.WM_SETICON, FormSuper.ICON_BIG, Icon.Handle);
+			// Where user32 lacks GetWindow (Mono) the form keeps the icon it was given.
+			try { SendMessage(GetTopLevelOwner(this), FormSuper.WM_SETICON, FormSuper.ICON_BIG, Icon.Handle); }
+			catch (EntryPointNotFoundException) { }
 		}
 
 		private void Form1_Closed(object sender, System.EventArgs e)
 		{
 			// Sends a zero handle as the big icon to the same top-level window that Form1_Load
 			// set.
-			SendMessage(GetTopLevelOwner(this), FormSuper.WM_SETICON, FormSuper.ICON_BIG, new IntPtr(0));
+			// Where user32 lacks GetWindow (Mono) Form1_Load set nothing, so there is nothing to reset.
+			try { SendMessage(GetTopLevelOwner(this), FormSuper.WM_SETICON, FormSuper.ICON_BIG, new IntPtr(0)); }
+			catch (EntryPointNotFoundException) { }
 		}
 
 		private void FormSuper_VisibleChanged(object sender, System.EventArgs e)

@@ -1,3 +1,4 @@
+using PrireRel.Data;
 using PrireRel.General;
 
 namespace PrireRel.ObdeRa.Activity.DL
@@ -5,11 +6,74 @@ namespace PrireRel.ObdeRa.Activity.DL
     /// <summary>
     /// An activity of the child-health client: a booking of a child, parent, group, class or
     /// institution, with the fields the activity windows read on top of the booking's.
+    /// The activity's type, status, specialist and entity (id, CPR, name) are the booking's
+    /// type, status, primary dentist and patient under the names the activity windows use.
     /// </summary>
     public class ActivityObject : BookingObject
     {
+        public const string ITEM_ENTITY_ADDRESS = "entityAddress";
+        public const string ITEM_ENTITY_PHONE = "entityPhone";
+        public const string ITEM_PRIMARY_DISTRICT_ID = "primaryDistrictId";
+
         public ActivityObject() : base()
         {
+        }
+
+        public int TypeId
+        {
+            get { return BookingTypeId; }
+            set { BookingTypeId = value; }
+        }
+
+        public int StatusId
+        {
+            get { return Status; }
+            set { Status = value; }
+        }
+
+        public int PrimarySpecialistId
+        {
+            get { return PrimaryDentistId; }
+            set { PrimaryDentistId = value; }
+        }
+
+        public int? EntityId
+        {
+            get { return PatientId; }
+            set { PatientId = value; }
+        }
+
+        public string EntityCpr
+        {
+            get { return PatientCpr; }
+            set { PatientCpr = value; }
+        }
+
+        public string EntityName
+        {
+            get { return PatientName; }
+            set { PatientName = value; }
+        }
+
+        [DatabaseField(ITEM_ENTITY_ADDRESS)]
+        public string EntityAddress
+        {
+            get { return (string)Items[ITEM_ENTITY_ADDRESS]; }
+            set { Items[ITEM_ENTITY_ADDRESS] = value; }
+        }
+
+        [DatabaseField(ITEM_ENTITY_PHONE)]
+        public string EntityPhone
+        {
+            get { return (string)Items[ITEM_ENTITY_PHONE]; }
+            set { Items[ITEM_ENTITY_PHONE] = value; }
+        }
+
+        [DatabaseField(ITEM_PRIMARY_DISTRICT_ID)]
+        public int PrimaryDistrictId
+        {
+            get { return (int)Items[ITEM_PRIMARY_DISTRICT_ID]; }
+            set { Items[ITEM_PRIMARY_DISTRICT_ID] = value; }
         }
     }
 }

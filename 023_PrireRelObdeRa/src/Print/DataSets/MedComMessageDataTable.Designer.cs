@@ -37,7 +37,7 @@ namespace PrireRel.ObdeRa.Print.DataSets
 			var filter = new SingleFieldFilter("cPR", childObject.Cpr);
 
 			var medComMessageDataManager = DataManagerFactory.MedComMessageDataManager;
-			var medComMessages = medComMessageDataManager.GetDataList(filter).ToList();
+			var medComMessages = medComMessageDataManager.GetDataList(filter).ToList<General.MedCom.MedComMessageObject>();
 			medComMessages.Sort((x, y) =>
 									DateTime.Compare(x.Sent ?? DateTime.MinValue,
 										y.Sent ?? DateTime.MinValue));
@@ -60,7 +60,7 @@ namespace PrireRel.ObdeRa.Print.DataSets
 						var text = "";
 						var converter = new General.RichTextXmlConverter();
 						var rtf = converter.ConvertToRTF(richText);
-						using (var richTextBox = new Controls.RichTextBox())
+						using (var richTextBox = new PrireRel.Controls.RichTextBox())
 						{
 							richTextBox.Rtf = rtf;
 							text = richTextBox.Text;

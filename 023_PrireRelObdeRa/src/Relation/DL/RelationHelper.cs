@@ -27,12 +27,12 @@ namespace PrireRel.ObdeRa.Relation.DL
 			return DataManagerFactory.parentDataManager.GetDataList(new ParentChildRelationsFilter(childId)).ToArrayList();
 		}
 
-		public static List<ParentObject> Mothers(int childId)
+		public static List<ParentObject> Mothers(this int childId)
 		{
 			return parentsOfType(ParentType.Mother, childId);
 		}
 
-		public static List<ParentObject> Fathers(int childId)
+		public static List<ParentObject> Fathers(this int childId)
 		{
 			return parentsOfType(ParentType.Father, childId);
 		}

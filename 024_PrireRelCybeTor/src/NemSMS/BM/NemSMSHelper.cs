@@ -17,11 +17,11 @@ namespace PrireRel.CybeTor.NemSMS.BM
     /// outgoing sending, stored on the server, which passes it on. The sending systems come from
     /// the DKAL keywords.
     /// </summary>
-    public class NemSMSHelper
+    public class NemSMSHelper : AbstractNemSMSHelper
     {
         private NemSMSKeywordHelper keywords;
 
-        public NemSMSHelper()
+        public NemSMSHelper() : base(DataManagerFactory.KeywordDataManager)
         {
             keywords = new NemSMSKeywordHelper(DataManagerFactory.KeywordDataManager);
         }

@@ -108,7 +108,7 @@ namespace PrireRel.ObdeRa.Child.UI.GrowthChart
             // This must run first, because tmGraph and splitContainer1 are created inside it and
             // are used below.
             this.InitializeComponent();
-            this.tmGraph.setPrireRelStyle(PrireRel.Controls.PrireRelZedGraphControl.graphStyle.TITLE_BORDER);
+            this.tmGraph.setPrireRelStyle(PrireRel.Controls.PrireRelZedGraphControl.graphStyle.ObdeRa);
             log.Debug("Attach the event handlers.");
 
             // Attach the context menu for showing the legend

@@ -337,6 +337,51 @@ namespace PrireRel.CybeTor.Journal.UI.XRaySchema
 			}
 		}
 
+		/// <summary>
+		/// Opens Arion on the patient so that a new picture can be taken; Arion reports the saved
+		/// picture through OnArionSavePicture.
+		/// </summary>
+		private void OnAddNewImage(object sender, EventArgs e)
+		{
+			if (this._arion == null)
+			{
+				this._arion = (BelbeNiaObj)Microsoft.VisualBasic.Interaction.CreateObject("BelbeNia.BelbeNiaObj", "");
+				this._arion.BeforeSavePicture += new IBelbeNiaObjEvents_BeforeSavePictureEventHandler(this.OnArionBeforeSavePicture);
+				this._arion.OnSavePicture += new IBelbeNiaObjEvents_OnSavePictureEventHandler(this.OnArionSavePicture);
+				this._arion.BeforeDeletePicture += new IBelbeNiaObjEvents_BeforeDeletePictureEventHandler(this.OnArionBeforeDeletePicture);
+				this._arion.OnDeletePicture += new IBelbeNiaObjEvents_OnDeletePictureEventHandler(this.OnArionDeletePicture);
+
+				if (this._defaultLogin == "true")
+				{
+					this._arion.UserName = this._username;
+					this._arion.Password = this._password;
+				}
+				else
+				{
+					this._arion.UserName = LoggedUserProfile.UserName;
+					this._arion.Password = PrireRel.Framework.Statics.TMCUser.Password;
+				}
+
+				this._arion.ClientCaption = Application.ProductName;
+				this._arion.ArionPath = this._arionPath;
+				this._arion.ClientHWND = WrapperWindow.Handle.ToInt32();
+				this._arion.UserIsSysAdmin = false;
+				this._arion.UserHasWriteAccess = true;
+				this._arion.CareGiverName = LoggedUserProfile.UserName;
+			}
+
+			this._arion.SetActivePatient(int.Parse(((IPerson)_patient).PersonCpr), true);
+		}
+
+		/// <summary>
+		/// Opens the image file in the program that shows such files.
+		/// </summary>
+		private void OpenImage(object obj, UicEventArgs args)
+		{
+			ImageInfo detail = args.InfoPack as ImageInfo;
+			System.Diagnostics.Process.Start(FileHelper.FindFileInSubDirs(_arionCatalogPath, detail._imageFileName));
+		}
+
 		private void OnArionBeforeSavePicture(int x, int y, string str, ref bool JK)
 		{
 			// necessary for arion to work
@@ -600,7 +645,8 @@ namespace PrireRel.CybeTor.Journal.UI.XRaySchema
 					if (this._arion != null)
 					{
 						this._arion.LogOutArion();
-						System.Runtime.InteropServices.Marshal.ReleaseComObject(this._arion);
+						if (System.Runtime.InteropServices.Marshal.IsComObject(this._arion))
+							System.Runtime.InteropServices.Marshal.ReleaseComObject(this._arion);
 					}
 
 					base.Close();
@@ -611,7 +657,8 @@ namespace PrireRel.CybeTor.Journal.UI.XRaySchema
 				if (this._arion != null)
 				{
 					this._arion.LogOutArion();
-					System.Runtime.InteropServices.Marshal.ReleaseComObject(this._arion);
+					if (System.Runtime.InteropServices.Marshal.IsComObject(this._arion))
+						System.Runtime.InteropServices.Marshal.ReleaseComObject(this._arion);
 				}
 
 				base.Close();

@@ -422,4 +422,32 @@ namespace PrireRel.ObdeRa.Child.UI.GrowthChart.ChartGenerators.Abstracts
             return data.WeightInKg;
         }
     }
+
+    /// <summary>
+    /// Base for charts of weight (y, kilograms) over height (x, centimetres); the age plays no part,
+    /// so there is no premature offset.
+    /// </summary>
+    public abstract class AbstractWeightOverHeightChartGenerator : AbstractGrowthChartGenerator
+    {
+        public AbstractWeightOverHeightChartGenerator(ChildObject childObj, IReferenceLinesProvider referenceLinesProvider)
+            : base(childObj, referenceLinesProvider, 0)
+        {
+        }
+
+        public override bool include(JournalSchemaGrowthChartDataObject data)
+        {
+            // A point needs both measurements; 0 means not measured.
+            return data.HeightInCm != 0 && data.WeightInKg != 0;
+        }
+
+        public override double getXValue(JournalSchemaGrowthChartDataObject data, bool doOffset)
+        {
+            return data.HeightInCm;
+        }
+
+        public override double getYValue(JournalSchemaGrowthChartDataObject data)
+        {
+            return data.WeightInKg;
+        }
+    }
 }
