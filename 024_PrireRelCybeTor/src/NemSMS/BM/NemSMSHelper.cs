@@ -1,7 +1,9 @@
 using System;
 using System.Collections.Generic;
+using System.Diagnostics;
 using System.IO;
 using System.Text;
+using PrireRel.Data;
 using PrireRel.Data.Filters;
 using PrireRel.Framework;
 using PrireRel.General;
@@ -9,6 +11,7 @@ using PrireRel.NemSMS.BM;
 using PrireRel.NemSMS.DL;
 using PrireRel.NemSMS.DL.Entities;
 using PrireRel.CybeTor.Data;
+using PrireRel.CybeTor.Framework;
 
 namespace PrireRel.CybeTor.NemSMS.BM
 {
@@ -115,6 +118,100 @@ namespace PrireRel.CybeTor.NemSMS.BM
                 DataManagerFactory.DKALSendingDocumentStoreRelationDataManager.Create(relation);
             }
             return null;
+        }
+
+        /// <summary>
+        /// Opens the documents of the digital post that the event tells of. Documents already saved
+        /// for the event are fetched from the document store; otherwise the message's main document
+        /// and attachments are written to the temp folder and opened, and when the event is linked
+        /// to a patient they are saved among the patient's documents and linked to the event and
+        /// the message.
+        /// </summary>
+        public void OpenAndSaveDocumentsFromEvent(PatientEventObject patientEvent, bool saveToDocumentStore)
+        {
+            Keyword settings = DataManagerFactory.KeywordDataManager.GlobalSettings;
+            WebDav dav = new WebDav(DataManagerFactory.DocumentStoreDataManager, settings.GetItemValue("WebDavURL"), settings.GetItemValue("WebDavProtectedURL"), settings.GetItemValue("Domain"), DataManagerFactory.ServerLogDataManager, settings.GetItemValue("disableWebDavProperties") != "");
+            SingleFieldFilter eventFilter = new SingleFieldFilter(PatientEventDocumentStoreRelationObject.ITEM_EVENT_ID, patientEvent.EventId.ToString());
+            DataList relations = DataManagerFactory.PatientEventDocumentStoreRelationManager.GetDataList(eventFilter);
+            if (relations.Count > 0)
+            {
+                foreach (PatientEventDocumentStoreRelationObject relation in relations)
+                {
+                    DocumentStoreObject document = (DocumentStoreObject)DataManagerFactory.DocumentStoreDataManager.GetObjectByID(relation.DocumentId.ToString());
+                    if (document != null)
+                        dav.DownloadFileToLocalHost(document);
+                }
+                return;
+            }
+
+            DKALIncomingMessageDataObject message = GetIncomingMessage(patientEvent);
+            if (message == null)
+                throw new ApplicationException("Der er ingen digital post knyttet til hændelsen.");
+            MeddelelseType meddelelse = NemSMSSerializer.Deserialize<MeddelelseType>(message.Message, Encoding.UTF8);
+            List<string> filePaths = new List<string>();
+            if (meddelelse.MeddelelseIndholdData != null)
+                filePaths.Add(WriteTempFile(meddelelse.MeddelelseTitelTekst, meddelelse.FilformatNavn, meddelelse.MeddelelseIndholdData));
+            if (meddelelse.VedhaeftningSamling != null)
+            {
+                foreach (VedhaeftningType attachment in meddelelse.VedhaeftningSamling)
+                {
+                    if (attachment.VedhaeftningIndholdData != null)
+                        filePaths.Add(WriteTempFile(attachment.VedhaeftningNavn, attachment.FilformatNavn, attachment.VedhaeftningIndholdData));
+                }
+            }
+
+            foreach (string filePath in filePaths)
+            {
+                if (saveToDocumentStore)
+                {
+                    UploadResult result = dav.UploadFileToWebDavServer(filePath, patientEvent.EntityId.Value.ToString(), meddelelse.MeddelelseTitelTekst, "Digital post", false);
+                    if (!result.Success)
+                        throw new ApplicationException("Dokumentet kunne ikke gemmes i dokumentarkivet. Følgende fejl blev fundet: " + result.Msg);
+                    PatientEventDocumentStoreRelationObject eventRelation = new PatientEventDocumentStoreRelationObject();
+                    eventRelation.EventId = patientEvent.EventId;
+                    eventRelation.DocumentId = result.Document.DocumentId;
+                    DataManagerFactory.PatientEventDocumentStoreRelationManager.Create(eventRelation);
+                    DKALMessagePickupDocumentStoreRelationObject messageRelation = new DKALMessagePickupDocumentStoreRelationObject();
+                    messageRelation.DocumentId = result.Document.DocumentId;
+                    messageRelation.MessagePickupId = message.MessagePickupId;
+                    DataManagerFactory.DKALMessagePickupDocumentStoreRelationDataManager.Create(messageRelation);
+                }
+                Process.Start(filePath);
+            }
+        }
+
+        /// <summary>
+        /// Opens the NemSMS editor (M1110) with a reply to the digital post that the event tells
+        /// of, for the patient the event is linked to.
+        /// </summary>
+        public void LaunchEditorReplyToDigitalPostEvent(PatientEventObject patientEvent)
+        {
+            DKALIncomingMessageDataObject message = GetIncomingMessage(patientEvent);
+            if (message == null)
+                throw new ApplicationException("Der er ingen digital post knyttet til hændelsen.");
+            FunctionArguments args = new FunctionArguments();
+            args.Add("patientObject", DataManagerFactory.PatientDataManager.GetObjectByID(patientEvent.EntityId.Value.ToString()));
+            args.Add("replyToMessage", message);
+            PrireRel.CybeTor.Framework.Statics.UIPLinker.LaunchUIP(new LaunchFunctionEventAgrs("M1110", args));
+        }
+
+        private static DKALIncomingMessageDataObject GetIncomingMessage(PatientEventObject patientEvent)
+        {
+            SingleFieldFilter eventFilter = new SingleFieldFilter(DKALIncomingMessageDataObject.ITEM_NOTIFICATION_EVENT_ID, patientEvent.EventId.ToString());
+            DataList messages = DataManagerFactory.DKALIncomingMessageDataManager.GetDataList(eventFilter);
+            return messages.Count > 0 ? (DKALIncomingMessageDataObject)messages[0] : null;
+        }
+
+        private static string WriteTempFile(string name, string fileFormat, byte[] content)
+        {
+            string fileName = (string.IsNullOrEmpty(name) ? Guid.NewGuid().ToString() : name);
+            if (!string.IsNullOrEmpty(fileFormat) && !fileName.EndsWith("." + fileFormat, StringComparison.OrdinalIgnoreCase))
+                fileName += "." + fileFormat;
+            foreach (char invalid in Path.GetInvalidFileNameChars())
+                fileName = fileName.Replace(invalid, '_');
+            string filePath = Path.Combine(Path.GetTempPath(), fileName);
+            File.WriteAllBytes(filePath, content);
+            return filePath;
         }
 
         private static AfsendelseType NewSending(string recipientCpr, MeddelelseTypeNavnType type)
