@@ -502,7 +502,7 @@ Public Class ControlBookingCalendarView
                             ' per chair, each with one day's slots.
                             For Each NewColumn As CalendarViewBookingColumn In Me.ColumnsArrayList()
                                 Dim ColumnAvailabilityList As New ArrayList
-                                If NewColumn.Chair().ChairId = c.ChairId Then
+                                If NewColumn.Chair.ChairId = c.ChairId Then
                                     For Each ts As General.TimeSlotObject In AvailabilityList
                                         If ts.ChairId = c.ChairId Then
                                             Dim s As Date = ts.StartTime

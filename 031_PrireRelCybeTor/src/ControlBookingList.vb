@@ -461,7 +461,7 @@ Public Class ControlBookingList
 
             For Each bo In CL.SelectedDataObjects
                 If bo.PatientId.HasValue Then
-                    Framework.Statics.ShowPatient(bo.PatientId.Value, Framework.PatientFormTabs.PatientJournal)
+                    Framework.Statics.ShowPatient(bo.PatientId.Value, Framework.PatientFormTabs.Journal)
                 End If
 
             Next

@@ -723,8 +723,8 @@ Public Class ControlCalendar
         ' The Type.Name comparison ties the availability-editor exception to a subclass with
         ' exactly that name, so renaming the class removes the exception. Anyone failing all
         ' three tests sees only the dentist whose dentistId equals their user id.
-        If PermissionManager.IsAdmin(TMCUser) Or Not LimitDentistToUser() _
-        Or (PermissionManager.IsAvailabilityEditor(TMCUser) And Me.GetType.Name = "ControlCalendarAvailabilityAdmin") Then
+        If PermissionManager.IsAdmin(PrireRel.Framework.Statics.TMCUser) Or Not LimitDentistToUser() _
+        Or (PermissionManager.IsAvailabilityEditor(PrireRel.Framework.Statics.TMCUser) And Me.GetType.Name = "ControlCalendarAvailabilityAdmin") Then
             If ControlClinicSelector1.ClinicSelected Then
                 Dim DentistClinicFilter As New General.Dentist.DentistClinicFilter(CType(ControlClinicSelector1.Clinic, General.ClinicObject).ClinicId)
                 Me.DentistDL = Data.DataManagerFactory.DentistDataManager.GetDataList(DentistClinicFilter)

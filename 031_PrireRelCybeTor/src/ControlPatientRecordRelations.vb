@@ -174,7 +174,7 @@ Partial Public Class ControlPatientRecordRelations
                 If fm Is Nothing Then
                     'Not initialized family member, but only patient. Jump to patient
                     If Tools.IsStringCPR(FMO.RelationId) Then
-                        Dim pat = Patient.BM.PatientHelper.GetPatientByCPR(FMO.RelationId)
+                        Dim pat = PrireRel.CybeTor.Patient.BM.PatientHelper.GetPatientByCPR(FMO.RelationId)
                         If pat IsNot Nothing Then
                             Main.ShowPatient(pat)
                         End If

@@ -60,4 +60,16 @@ Partial Public Class ControlSettingsScanner
         End If
     End Sub
 
+    ''' <summary>
+    ''' The name of the attached WIA device with this id; empty when no attached device has it.
+    ''' </summary>
+    Private Function GetScannerNameFromId(ByVal deviceId As String) As String
+        For Each info As DeviceInfo In New DeviceManager().DeviceInfos
+            If info.DeviceID = deviceId Then
+                Return CStr(info.Properties("Name").Value)
+            End If
+        Next
+        Return ""
+    End Function
+
 End Class

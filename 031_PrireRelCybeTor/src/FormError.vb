@@ -44,6 +44,15 @@ Public Class FormError
 
     End Sub
 
+    ''' <summary>
+    ''' The error dialog that 022's ErrorHandler opens: the report of the wrapped error is what
+    ''' "Vis systemfejl" shows.
+    ''' </summary>
+    Public Sub New(ByVal Wrapper As PrireRel.Framework.ErrorWrapper)
+        Me.New()
+        Me.TextSystemError.Text = Wrapper.Text
+    End Sub
+
 #End Region
 
 #Region "Hendelser"

@@ -153,7 +153,7 @@ Public Class FormFindClinics
                 dataFilterList.AddRange(Me.dataFilterList)
             End If
 
-            Dim dataList As DataList = ClinicDataManager.GetDataList(dataFilterList)
+            Dim dataList As DataList = PrireRel.CybeTor.Data.DataManagerFactory.ClinicDataManager.GetDataList(dataFilterList)
 
             r = New ArrayList()
             For Each dataObject As Clinic.DL.ClinicObject In dataList

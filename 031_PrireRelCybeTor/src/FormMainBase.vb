@@ -195,7 +195,7 @@ Public Class FormMainBase
 	Private Sub BuildFormImage()
 		Try
 			Dim source As Graphics = Me.CreateGraphics()
-			Dim destSize As Size = Size
+			Dim destSize As System.Drawing.Size = Size
 			memImage = New Bitmap(destSize.Width, destSize.Height, source)
 			Dim dest As Graphics = Graphics.FromImage(memImage)
 			Dim sourceHandle As IntPtr = source.GetHdc

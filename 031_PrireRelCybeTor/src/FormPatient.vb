@@ -1522,11 +1522,11 @@ Public Class FormPatient
         ' The CAVE page cannot be chosen here. An unknown value, or a page not in TabMain, leaves
         ' the selection alone.
         Select Case tabName
-            Case PatientFormTabs.Record
+            Case PatientFormTabs.General
                 tp = TabPageRecord
             Case PatientFormTabs.Journal
                 tp = TabPageJournal
-            Case PatientFormTabs.Invoice
+            Case PatientFormTabs.Economy
                 tp = TabPageEconomy
         End Select
         If CType(TabMain, TabControl).SelectedTab Is tp Then
@@ -2025,5 +2025,28 @@ Public Class FormPatient
         End If
     End Sub
 #End Region
+
+    ''' <summary>
+    ''' Scans one page and stores it among the patient's documents, the way other documents reach the
+    ''' document store (WebDav upload under the patient's id).
+    ''' </summary>
+    Private Sub scanToDocument(ByVal sender As Object, ByVal e As EventArgs)
+        Dim fileName As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "Scanning_" & P.PatientId.ToString() & "_" & Now.ToString("yyyyMMddHHmmss") & ".jpg")
+        Try
+            Dim image As WIA.ImageFile = New WIA.CommonDialogClass().ShowAcquireImage(WIA.WiaDeviceType.ScannerDeviceType)
+            If image Is Nothing Then Exit Sub
+            image.SaveFile(fileName)
+        Catch ex As System.Runtime.InteropServices.COMException
+            log.Error("Scanning failed", ex)
+            MessageBox.Show("Ingen WIA kompatibel scanner er tilsluttet.")
+            Exit Sub
+        End Try
+        Dim settings As PrireRel.General.Keyword = DataManagerFactory.KeywordDataManager.GlobalSettings
+        Dim dav As New PrireRel.Framework.WebDav(DataManagerFactory.DocumentStoreDataManager, settings.GetItemValue("WebDavURL"), settings.GetItemValue("WebDavProtectedURL"), settings.GetItemValue("Domain"), DataManagerFactory.ServerLogDataManager, settings.GetItemValue("disableWebDavProperties") <> "")
+        Dim result As PrireRel.Framework.UploadResult = dav.UploadFileToWebDavServer(fileName, P.PatientId.ToString(), "Scannet dokument", "", False)
+        If Not result.Success Then
+            MessageBox.Show("Dokumentet kunne ikke gemmes i dokumentarkivet. Følgende fejl blev fundet: " & result.Msg)
+        End If
+    End Sub
 
 End Class

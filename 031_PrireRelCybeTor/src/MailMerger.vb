@@ -243,7 +243,7 @@ Public Class MailMerger
 
                 Dim FamilyMembers As IEnumerable(Of FamilyMemberObject) = DataManagerFactory.FamilyMemberDataManager.FindPatientFamilyMembers(Patient.PatientId)
                 LastRelationData = GetRelationValues(FamilyMembers)
-                Dim patientXml As String = Patient.XML
+                Dim patientXml As String = Patient.XML.OuterXml
                 LastOptionalPatientClinicData = ""
 
                 ' These three clinic blocks and the dentist blocks come from the per-instance

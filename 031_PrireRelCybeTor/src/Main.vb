@@ -153,6 +153,12 @@ Public Module Main
         PrireRel.Framework.Statics.TMCUser = New PrireRel.Framework.User
 
         Framework.Statics.FormPatientFactory = New FormPatientFactory()
+        PrireRel.Framework.Statics.FormErrorType = GetType(FormError)
+        Framework.Statics.FormSelectDentistsType = GetType(FormSelectDentists)
+        Framework.Statics.FormBookingWarningsType = GetType(FormBookingWarnings)
+        Framework.Statics.FormSelectChairsType = GetType(FormSelectChairs)
+        Framework.Statics.FormProgressType = GetType(FormProgress)
+        Framework.Statics.PatientPrintDataGeneratorType = GetType(PatientPrintDataGenerator)
 
         LORVAFENPatientPluginManager.LoadPlugins(System.IO.Path.Combine(Application.StartupPath, "PatientPlugins") + System.IO.Path.DirectorySeparatorChar)
 

@@ -42,7 +42,7 @@ Public MustInherit Class GenericOneItemBusinessManager
     End Function
 
     ''' <summary>
-    ''' Only courses with status Bestilt count as active. All other courses are dropped, and the
+    ''' Only courses with status InProgress count as active. All other courses are dropped, and the
     ''' original order is kept.
     ''' </summary>
     Public Function getActiveCourses() As JournalSchemaCourseObject()
@@ -50,7 +50,7 @@ Public MustInherit Class GenericOneItemBusinessManager
         Dim statedCourses As New ArrayList()
 
         For Each course As JournalSchemaCourseObject In Courses
-            If course.getStatus = JournalSchemaCourseObject.CourseStatus.Bestilt Then
+            If course.getStatus = JournalSchemaCourseObject.CourseStatus.InProgress Then
                 statedCourses.Add(course)
             End If
         Next

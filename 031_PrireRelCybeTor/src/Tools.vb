@@ -448,7 +448,12 @@ Public Class Tools
     GC.WaitForPendingFinalizers()
 
     Dim freedmem As Long = GC.GetTotalMemory(True) - mem
-    Return SetProcessWorkingSetSize(System.Diagnostics.Process.GetCurrentProcess.Handle, -1, -1)
+    ' Where kernel32 lacks the call (Mono) nothing is trimmed and 0 is returned.
+    Try
+      Return SetProcessWorkingSetSize(System.Diagnostics.Process.GetCurrentProcess.Handle, -1, -1)
+    Catch ex As EntryPointNotFoundException
+      Return 0
+    End Try
   End Function
 
   Public Shared Function GetValueByTagName(ByRef TagName As String, ByRef XMLDoc As XmlDocument) As String

@@ -124,7 +124,7 @@ Public Class BookingViewFormat
 
             ' Every column starts with the row colour; only the risk profile column replaces it
             ' with its own.
-            Dim colStyle As New SubItemStyle(ResolveSubItemColor(BDO))
+            Dim colStyle As New SubItemStyle(ResolveSubItemColor(BDO), Color.Empty)
 
 
             Select Case ColIndex
@@ -378,7 +378,7 @@ Public Class BookingViewFormat
                             Dim intRiskProfile As Integer = BDO.RiskProfile.Value
                             SubItems.Add(cachePatientRiskProfile.Item(intRiskProfile))
                             SubItemObjects.Add(intRiskProfile)
-                            colStyle = New SubItemStyle(dctRiskProfileColor.Item(intRiskProfile))
+                            colStyle = New SubItemStyle(dctRiskProfileColor.Item(intRiskProfile), Color.Empty)
                         Else
                             SubItems.Add("")
                             SubItemObjects.Add(0)
@@ -693,7 +693,7 @@ Public Class AvailabilityViewFormat
     End Sub
 
     Public Overrides Sub Populate(ByVal CLVI As CleverListViewItem)
-        Dim AO As PrireRel.General.AvailabilityObject = CType(CLVI.Tag, PrireRel.General.AvailabilityObject)
+        Dim AO As PrireRel.Calendar.AvailabilityObject = CType(CLVI.Tag, PrireRel.Calendar.AvailabilityObject)
 
         Dim SubItems As New ArrayList
         Dim SubItemObjects As New ArrayList

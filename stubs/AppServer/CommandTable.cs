@@ -20,6 +20,8 @@ namespace AppServer
         public bool NoReply;
         /// <summary>Lookup through a link store: its records that match give the keys of the answer.</summary>
         public string Via;
+        /// <summary>A create also stores, in this store, a record holding the created record's keys (if none is there).</summary>
+        public string Creates;
     }
 
     public class CommandTable
@@ -43,7 +45,8 @@ namespace AppServer
                     Entity = (string)c.Attribute("entity"),
                     Criteria = (string)c.Attribute("criteria"),
                     NoReply = (string)c.Attribute("reply") == "none",
-                    Via = (string)c.Attribute("via")
+                    Via = (string)c.Attribute("via"),
+                    Creates = (string)c.Attribute("creates")
                 };
                 string keys = (string)c.Attribute("keys");
                 if (!string.IsNullOrEmpty(keys))

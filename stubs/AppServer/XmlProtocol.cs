@@ -29,6 +29,7 @@ namespace AppServer
         private readonly Stores stores;
         private readonly CommandTable table;
         private readonly Journal journal;
+        private readonly Booking booking;
         private readonly Dictionary<string, string> sessions = new Dictionary<string, string>();
 
         public XmlProtocol(Stores stores, CommandTable table)
@@ -36,6 +37,7 @@ namespace AppServer
             this.stores = stores;
             this.table = table;
             journal = new Journal(stores);
+            booking = new Booking(stores);
         }
 
         /// <summary>
@@ -124,6 +126,10 @@ namespace AppServer
                     return new List<XElement> { journal.GetPatientJournal(Criteria(info, body)) };
                 case "patientsChanged":
                     return journal.PatientsChanged(body);
+                case "chairMatrix":
+                    return booking.Matrix(CriteriaObject(body));
+                case "availableTime":
+                    return booking.AvailableTime(CriteriaObject(body));
                 default:
                     throw new InvalidOperationException("Unknown operation " + info.Op + " for " + info.Name);
             }
@@ -164,6 +170,16 @@ namespace AppServer
                 XElement record = new XElement(o);
                 store.AssignKeys(info.Keys, record);
                 created.Add(store.Put(info.Keys, record));
+                if (info.Creates != null)
+                {
+                    EntityStore companions = stores[info.Creates];
+                    XElement companion = new XElement(info.Creates, info.Keys.Select(k => new XElement(k, EntityStore.Value(record, k))));
+                    if (companions.FindByKey(info.Keys, companion) == null)
+                    {
+                        companions.Put(info.Keys, companion);
+                        companions.Save();
+                    }
+                }
             }
             store.Save();
             return created;
@@ -265,6 +281,14 @@ namespace AppServer
                 criteria.Add(criterion);
             }
             return criteria;
+        }
+
+        /// <summary>
+        /// The sent criteria object (the first body element with fields), else the body itself.
+        /// </summary>
+        private static XElement CriteriaObject(XElement body)
+        {
+            return body.Elements().FirstOrDefault(e => e.HasElements && e.Name.LocalName != TAG_CACHE_HEADERS) ?? body;
         }
 
         /// <summary>

@@ -278,13 +278,16 @@ namespace PrireRel.Controls
 		}
 
 		/// <summary>
-		/// The height is always forced to 20. Setting Height here raises OnResize again once when
-		/// the requested height differs.
+		/// The height is forced to 20 unless the dock decides it. Setting Height here raises
+		/// OnResize again once when the requested height differs.
 		/// </summary>
 		protected override void OnResize(EventArgs e)
 		{
 			//We don't want the height to change.
-			this.Height = 20;
+			// Where the dock decides the height (Fill, Left, Right) Mono lays the parent out again
+			// after each change, so the height is left to the dock there, or it would never settle.
+			if (Dock != DockStyle.Fill && Dock != DockStyle.Left && Dock != DockStyle.Right)
+				this.Height = 20;
 
 			//Update our region because our size changed.
 			CreateRegion();

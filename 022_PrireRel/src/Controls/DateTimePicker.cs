@@ -218,7 +218,9 @@ namespace PrireRel.Controls
 			RECT rcWnd = new RECT();
 			// GetClientRect returns left and top as 0 and right and bottom as the size. These are
 			// converted to a Rectangle width and height below.
-			GetClientRect(this.Handle, ref rcWnd);
+			// Where user32 lacks GetClientRect (Mono) the frame is left as the base painted it.
+			try { GetClientRect(this.Handle, ref rcWnd); }
+			catch (EntryPointNotFoundException) { return; }
 			Rectangle rcClient = new Rectangle();
 			Rectangle rcItem = new Rectangle();
 			Rectangle rcDivider = new Rectangle();

@@ -80,12 +80,13 @@ namespace PrireRel.Controls
         }
 
 		/// <summary>
-		/// The text converted to ValidatingType, or null when there is no such type or the text
-		/// does not convert (Mono's MaskedTextBox does not implement ValidateText).
+		/// The text converted to ValidatingType, or null when there is no such type, the mask is
+		/// not filled in, or the text does not convert (Mono's MaskedTextBox does not implement
+		/// ValidateText).
 		/// </summary>
 		public new object ValidateText()
 		{
-			if (ValidatingType == null)
+			if (ValidatingType == null || !MaskCompleted)
 				return null;
 			try
 			{

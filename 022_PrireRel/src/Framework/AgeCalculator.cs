@@ -64,7 +64,7 @@ namespace PrireRel.Framework
                         }
                     } else if (xxxx >= 5000 && xxxx < 9000 && centuryInt > 57) {
                         century = 1800;
-                    } else if ((((xxxx > 0 && xxxx < 4000) || ((xxxx >= 4000 && xxxx < 5000) && centuryInt <= 36)) || (((xxxx >= 9000 && xxxx < 10000) && centuryInt > 36)))) {
+                    } else if ((((xxxx > 0 && xxxx < 4000) || ((xxxx >= 4000 && xxxx < 5000) && centuryInt > 36)) || (((xxxx >= 9000 && xxxx < 10000) && centuryInt > 36)))) {
                         century = 1900;
                     } else if ((((xxxx >= 4000 && xxxx < 10000) && centuryInt < 37))) {
                         century = 2000;

@@ -30,7 +30,8 @@ namespace PrireRel.General
 		}
 
 		/// <summary>
-		/// The value of the first item with the given text, or null when there is none.
+		/// The value of the first item with the given text, or "" when there is none (callers trim
+		/// and compare the result without a null check).
 		/// </summary>
 		public string GetItemValue(string text)
 		{
@@ -41,7 +42,7 @@ namespace PrireRel.General
 					return item.Value;
 				}
 			}
-			return null;
+			return "";
 		}
 
 		/// <summary>

@@ -10,7 +10,7 @@ Namespace Patient.UI
             MyBase.New()
             Me.FunctionID = "M41"
             Me.FunctionName = "Patientsøgning"
-            MyBase.setWrappingContext(Framework.enumUIPContext.FindPatient)
+            MyBase.setWrappingContext(Framework.enumUIPContext.Tool)
         End Sub
 
         Public Overrides Sub startFunction()
@@ -81,7 +81,7 @@ Namespace Patient.UI
             ' PatientsSelectedEvent or RequestCancel instead.
             If Not Me.IsCallbackRequired Then
                 Dim eArgs As Framework.FunctionCompleteEventArgs = New Framework.FunctionCompleteEventArgs
-                eArgs.CompletionStatus = Framework.enumFunctionCompletionStatus.Completed
+                eArgs.CompletionStatus = Framework.enumFunctionCompletionStatus.Successful
                 Me.OnFunctionCompletion(Me, eArgs)
             End If
         End Sub
@@ -90,7 +90,7 @@ Namespace Patient.UI
         ''' </summary>
         Private Sub _ctrl_RequestCancel() Handles _ctrl.RequestCancel
             Dim eArgs As Framework.FunctionCompleteEventArgs = New Framework.FunctionCompleteEventArgs
-            eArgs.CompletionStatus = Framework.enumFunctionCompletionStatus.Aborted
+            eArgs.CompletionStatus = Framework.enumFunctionCompletionStatus.Canceled
             Me.OnFunctionCompletion(Me, eArgs)
         End Sub
 
@@ -99,7 +99,7 @@ Namespace Patient.UI
             '
             If Me.IsCallbackRequired AndAlso AL.Count > 0 Then
                 Dim EArgs As Framework.FunctionCompleteEventArgs = New Framework.FunctionCompleteEventArgs
-                EArgs.CompletionStatus = Framework.enumFunctionCompletionStatus.Completed
+                EArgs.CompletionStatus = Framework.enumFunctionCompletionStatus.Successful
                 ' Callers get the whole list under "patientObjects" and the first entry under
                 ' "patientObject", e.g. three selected patients return all three plus the first.
                 EArgs.ReturnValues.Add("patientObjects", AL)
@@ -107,7 +107,7 @@ Namespace Patient.UI
                 MyBase.OnFunctionCompletion(Me, EArgs)
             Else
                 Dim eArgs As Framework.FunctionCompleteEventArgs = New Framework.FunctionCompleteEventArgs
-                eArgs.CompletionStatus = Framework.enumFunctionCompletionStatus.Completed
+                eArgs.CompletionStatus = Framework.enumFunctionCompletionStatus.Successful
                 Me.OnFunctionCompletion(Me, eArgs)
             End If
         End Sub
@@ -181,7 +181,7 @@ Namespace Patient.UI
         Sub formclosed(Sender As Object, E As EventArgs)
             ' The form/control is closing - fire 'finished'
             Dim eArgs As Framework.FunctionCompleteEventArgs = New Framework.FunctionCompleteEventArgs
-            eArgs.CompletionStatus = Framework.enumFunctionCompletionStatus.Aborted
+            eArgs.CompletionStatus = Framework.enumFunctionCompletionStatus.Canceled
             MyBase.OnFunctionCompletion(Me, eArgs)
         End Sub
     End Class
@@ -235,7 +235,7 @@ Namespace Patient.UI
         Sub formclosed(Sender As Object, E As EventArgs)
             ' The form/control is closing - fire 'finished'
             Dim eArgs As Framework.FunctionCompleteEventArgs = New Framework.FunctionCompleteEventArgs
-            eArgs.CompletionStatus = Framework.enumFunctionCompletionStatus.Aborted
+            eArgs.CompletionStatus = Framework.enumFunctionCompletionStatus.Canceled
             MyBase.OnFunctionCompletion(Me, eArgs)
         End Sub
     End Class
@@ -284,7 +284,7 @@ Namespace Patient.UI
 
         Sub formclosed(Sender As Object, E As EventArgs)
             Dim eArgs As Framework.FunctionCompleteEventArgs = New Framework.FunctionCompleteEventArgs
-            eArgs.CompletionStatus = Framework.enumFunctionCompletionStatus.Aborted
+            eArgs.CompletionStatus = Framework.enumFunctionCompletionStatus.Canceled
             MyBase.OnFunctionCompletion(Me, eArgs)
         End Sub
     End Class
@@ -320,7 +320,7 @@ Namespace Patient.UI
 
         Sub formclosed(Sender As Object, E As EventArgs)
             Dim eArgs As Framework.FunctionCompleteEventArgs = New Framework.FunctionCompleteEventArgs
-            eArgs.CompletionStatus = Framework.enumFunctionCompletionStatus.Aborted
+            eArgs.CompletionStatus = Framework.enumFunctionCompletionStatus.Canceled
             MyBase.OnFunctionCompletion(Me, eArgs)
         End Sub
     End Class
@@ -379,7 +379,7 @@ Namespace Patient.UI
         Sub formclosed(Sender As Object, E As EventArgs)
             ' The form/control is closing - fire 'finished'
             Dim eArgs As Framework.FunctionCompleteEventArgs = New Framework.FunctionCompleteEventArgs
-            eArgs.CompletionStatus = Framework.enumFunctionCompletionStatus.Aborted
+            eArgs.CompletionStatus = Framework.enumFunctionCompletionStatus.Canceled
             MyBase.OnFunctionCompletion(Me, eArgs)
         End Sub
     End Class
@@ -414,12 +414,12 @@ Namespace Patient.UI
             ' reported as Aborted.
             If _ctrl.DialogResult = DialogResult.OK Then
                 Dim eArgs As Framework.FunctionCompleteEventArgs = New Framework.FunctionCompleteEventArgs
-                eArgs.CompletionStatus = Framework.enumFunctionCompletionStatus.Completed
+                eArgs.CompletionStatus = Framework.enumFunctionCompletionStatus.Successful
                 Me.OnFunctionCompletion(Me, eArgs)
             Else
                 ' Abort is same as return nothing..
                 Dim eArgs As Framework.FunctionCompleteEventArgs = New Framework.FunctionCompleteEventArgs
-                eArgs.CompletionStatus = Framework.enumFunctionCompletionStatus.Aborted
+                eArgs.CompletionStatus = Framework.enumFunctionCompletionStatus.Canceled
                 Me.OnFunctionCompletion(Me, eArgs)
             End If
 

@@ -266,7 +266,8 @@ Namespace Patient.UI
                 log.Debug("server and cache done, hmmm, before populate")
 
                 If CheckBoxAddToList.Checked Then
-                    CLV.Populate(patient_list, New PatientSearchViewFormat(), True)
+                    CLV.ListViewFormat = New PatientSearchViewFormat()
+                    CLV.Populate(patient_list, True)
                 Else
                     CLV.Populate(patient_list, New PatientSearchViewFormat())
                 End If

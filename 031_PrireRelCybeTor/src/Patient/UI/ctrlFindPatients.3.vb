@@ -188,7 +188,7 @@ Partial Public Class ctrlFindPatients
         End If
 
         Me.Cursor = Cursors.WaitCursor
-        For Each patient In Patients
+        For Each patient As PatientObject In Patients
             ShowPatient(patient)
         Next
         Me.Cursor = Cursors.Default

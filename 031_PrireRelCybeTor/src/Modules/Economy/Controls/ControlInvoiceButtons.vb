@@ -24,7 +24,7 @@ Public Class ControlInvoiceButtons
         If Not IsRunning Then
             Exit Sub
         End If
-        If Not PermissionManager.IsAccountant(TMCUser) Then
+        If Not PermissionManager.IsAccountant(PrireRel.Framework.Statics.TMCUser) Then
             MessageBox.Show("Kun regnskabsansvarlige og administratorer kan oprette nye regninger i systemet", "Opret faktura", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         End If
@@ -38,7 +38,7 @@ Public Class ControlInvoiceButtons
             Exit Sub
         End If
 
-        If Not PermissionManager.IsAccountant(TMCUser) Then
+        If Not PermissionManager.IsAccountant(PrireRel.Framework.Statics.TMCUser) Then
             MessageBox.Show("Kun regnskabsansvarlige og administratorer kan oprette nye regninger i systemet", "Opret faktura", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         End If
@@ -70,7 +70,7 @@ Public Class ControlInvoiceButtons
         If Not IsRunning Then
             Exit Sub
         End If
-        If Not PermissionManager.IsAccountant(TMCUser) Then
+        If Not PermissionManager.IsAccountant(PrireRel.Framework.Statics.TMCUser) Then
             MessageBox.Show("Kun regnskabsansvarlige og administratorer kan slette regninger i systemet", "Slet faktura", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         End If
@@ -100,7 +100,7 @@ Public Class ControlInvoiceButtons
         If Not IsRunning Then
             Exit Sub
         End If
-        If Not PermissionManager.IsAccountant(TMCUser) Then
+        If Not PermissionManager.IsAccountant(PrireRel.Framework.Statics.TMCUser) Then
             MessageBox.Show("Kun regnskabsansvarlige og administratorer kan afsende regninger til økonomisystemet", "Afsend faktura", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         End If
@@ -127,7 +127,7 @@ Public Class ControlInvoiceButtons
         If Not IsRunning Then
             Exit Sub
         End If
-        If Not PermissionManager.IsAccountant(TMCUser) Then
+        If Not PermissionManager.IsAccountant(PrireRel.Framework.Statics.TMCUser) Then
             MessageBox.Show("Kun regnskabsansvarlige og administratorer kan oprette regninger i systemet", "Opret regning", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         End If

@@ -32,7 +32,7 @@ Namespace Modules.Economy.Controls
         End Sub
 
 
-        Private RefreshListViewThread As Threading.Thread
+        Private RefreshListViewThread As System.Threading.Thread
 
         Private _Patient As PatientObject
 
@@ -473,7 +473,7 @@ Namespace Modules.Economy.Controls
                 End If
 
 
-            Catch ex As Threading.ThreadAbortException
+            Catch ex As System.Threading.ThreadAbortException
             End Try
 
         End Sub
@@ -643,7 +643,7 @@ Namespace Modules.Economy.Controls
         Public Sub CreateInvoice(Optional ByVal isSpecial As Boolean = False)
 
             ' Checked before any mode-specific work, so it also guards the Overview form.
-            If Not PermissionManager.IsAccountant(TMCUser) Then
+            If Not PermissionManager.IsAccountant(PrireRel.Framework.Statics.TMCUser) Then
                 MessageBox.Show("Kun regnskabsansvarlige og administratorer kan oprette regninger i systemet", "Slet faktura", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Exit Sub
             End If
@@ -749,7 +749,7 @@ Namespace Modules.Economy.Controls
                         needsReload = False
                     End If
                     If needsReload Then
-                        _Patient = PatientHelper.GetPatient(ContractInvoice.PatientId)
+                        _Patient = PrireRel.CybeTor.Patient.BM.PatientHelper.GetPatient(ContractInvoice.PatientId)
                     End If
                 End If
 
@@ -886,7 +886,7 @@ Namespace Modules.Economy.Controls
                 Title &= " for " & Patient.PatientId
             End If
 
-            ListViewInvoices.Print(TMCUser.UserName, Title, Statics.LORVAFENConfiguration.PrinterPreviewLists, True)
+            ListViewInvoices.Print(PrireRel.Framework.Statics.TMCUser.UserName, Title, Statics.LORVAFENConfiguration.PrinterPreviewLists, True)
         End Sub
     End Class
 End Namespace

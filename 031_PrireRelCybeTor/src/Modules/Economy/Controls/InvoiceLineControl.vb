@@ -643,7 +643,7 @@ Public Class InvoiceLineControl
             Dim SpecialKW As Keyword
 
             ' Get the special keyword from the keywordmanager
-            SpecialKW = CType(DataManagerFactory.KeywordDataManager, KeywordManager).GetKeyword("healthcareSpecialType")
+            SpecialKW = CType(DataManagerFactory.KeywordDataManager, PrireRel.CybeTor.Data.KeywordManager).GetKeyword("healthcareSpecialType")
             If SpecialKW Is Nothing Then
                 MessageBox.Show("Mangler keyword: healthcareSpecialType")
             Else
@@ -904,7 +904,7 @@ Public Class InvoiceLineControl
     Friend Sub ProcessComputedValues()
         'Calculates the computed values of the fields of the data grid
 
-        Dim specialKeyword As Keyword = CType(CybeTor.Data.DataManagerFactory.KeywordDataManager, KeywordManager).GetKeyword("healthcareSpecialType")
+        Dim specialKeyword As Keyword = CType(CybeTor.Data.DataManagerFactory.KeywordDataManager, PrireRel.CybeTor.Data.KeywordManager).GetKeyword("healthcareSpecialType")
         Dim warnings As HashSet(Of String) = New HashSet(Of String)
         Dim total As Double = 0.0 'GrandTotal
         Dim currentValue As String
@@ -1020,7 +1020,7 @@ Public Class InvoiceLineControl
         Dim reStatus As String
         ' The keyword value for the transaction id is appended to the fiscal year as "year /
         ' value" when present.
-        Dim claimStatus As String = CType(CybeTor.Data.DataManagerFactory.KeywordDataManager, KeywordManager).GetKeyword("G19_NumRetriesForErrorCode").GetItemValue(Me.Invoice.TransactionId)
+        Dim claimStatus As String = CType(CybeTor.Data.DataManagerFactory.KeywordDataManager, PrireRel.CybeTor.Data.KeywordManager).GetKeyword("G19_NumRetriesForErrorCode").GetItemValue(Me.Invoice.TransactionId)
 
         If String.IsNullOrEmpty(claimStatus) Then
             reStatus = Me.Invoice.FiscalYear
@@ -1126,7 +1126,7 @@ Public Class InvoiceLineControl
         Dim invoiceId As Integer
         Dim invoiceInfo As String
         Dim ErrorMsg As String
-        Dim specialKeyword As Keyword = CType(CybeTor.Data.DataManagerFactory.KeywordDataManager, KeywordManager).GetKeyword("healthcareSpecialType")
+        Dim specialKeyword As Keyword = CType(CybeTor.Data.DataManagerFactory.KeywordDataManager, PrireRel.CybeTor.Data.KeywordManager).GetKeyword("healthcareSpecialType")
         Dim rowCount As Integer = CurrentRowCount()
 
         For Ctr As Integer = 0 To CurrentRowCount() - 1

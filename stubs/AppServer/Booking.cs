@@ -1,0 +1,172 @@
+// Stand-in for the application server's booking time search: the dentist/chair matrix
+// (GetDentistChairMatrix) and the free-time search (FindAvailableTime), both computed from the
+// stored availability and booking records.
+using System;
+using System.Collections.Generic;
+using System.Globalization;
+using System.Linq;
+using System.Xml.Linq;
+
+namespace AppServer
+{
+    public class Booking
+    {
+        public const string STORE_AVAILABILITY = "availability";
+        public const string STORE_BOOKING = "booking";
+        public const string TAG_TIME_SLOT = "timeSlot";
+        public const string DATE_TIME_FORMAT = "yyyy-MM-dd HH:mm:ss.fff";
+
+        /// <summary>Days searched ahead for free time.</summary>
+        public const int SEARCH_DAYS = 366;
+
+        private readonly Stores stores;
+
+        public Booking(Stores stores)
+        {
+            this.stores = stores;
+        }
+
+        /// <summary>
+        /// One timeSlot per stored availability and day from startTime over length minutes, for the
+        /// sent dentistId, chairId or chairIds (an availability's day of week 1-7 = Sunday-Saturday,
+        /// 0 any day; period 1 even, 2 odd ISO weeks, 0 or 3 every week).
+        /// </summary>
+        public List<XElement> Matrix(XElement criteria)
+        {
+            DateTime start = Date(criteria, "startTime") ?? DateTime.Today;
+            int minutes = Number(criteria, "length") ?? 24 * 60;
+            return Slots(criteria, start.Date, start.AddMinutes(minutes)).ToList();
+        }
+
+        /// <summary>
+        /// Up to count slots of length minutes, from startTime on, that lie inside an availability
+        /// of the sent chair/dentist and overlap no stored booking of that chair (or dentist): the
+        /// earliest start of each free gap.
+        /// </summary>
+        public List<XElement> AvailableTime(XElement criteria)
+        {
+            DateTime from = Date(criteria, "startTime") ?? DateTime.Now;
+            int length = Number(criteria, "length") ?? 0;
+            int count = Number(criteria, "count") ?? 1;
+            List<XElement> found = new List<XElement>();
+            if (length <= 0)
+            {
+                return found;
+            }
+            foreach (XElement slot in Slots(criteria, from.Date, from.Date.AddDays(SEARCH_DAYS)).OrderBy(s => Date(s, "startTime")))
+            {
+                DateTime slotStart = Date(slot, "startTime").Value;
+                DateTime slotEnd = slotStart.AddMinutes(Number(slot, "length").Value);
+                DateTime begin = slotStart < from ? from : slotStart;
+                int chairId = Number(slot, "chairId") ?? 0;
+                int dentistId = Number(slot, "dentistId") ?? 0;
+                foreach (Tuple<DateTime, DateTime> busy in Bookings(chairId, dentistId, slotStart, slotEnd))
+                {
+                    if (busy.Item1 >= begin.AddMinutes(length))
+                    {
+                        break;
+                    }
+                    if (busy.Item2 > begin)
+                    {
+                        begin = busy.Item2;
+                    }
+                }
+                if (begin.AddMinutes(length) <= slotEnd)
+                {
+                    found.Add(TimeSlot(begin, length, chairId, dentistId));
+                    if (found.Count >= count)
+                    {
+                        break;
+                    }
+                }
+            }
+            return found;
+        }
+
+        private IEnumerable<XElement> Slots(XElement criteria, DateTime from, DateTime to)
+        {
+            int? dentistId = Number(criteria, "dentistId");
+            int? chairId = Number(criteria, "chairId");
+            List<int> chairIds = ((string)criteria.Element("chairIds") ?? "").Split(',')
+                .Select(s => s.Trim()).Where(s => s.Length > 0).Select(s => int.Parse(s, CultureInfo.InvariantCulture)).ToList();
+            List<XElement> availabilities = stores[STORE_AVAILABILITY].Records
+                .Where(a => (!dentistId.HasValue || dentistId <= 0 || Number(a, "dentistId") == dentistId)
+                    && (!chairId.HasValue || chairId <= 0 || Number(a, "chairId") == chairId)
+                    && (chairIds.Count == 0 || chairIds.Contains(Number(a, "chairId") ?? 0)))
+                .ToList();
+            for (DateTime day = from.Date; day < to; day = day.AddDays(1))
+            {
+                foreach (XElement a in availabilities)
+                {
+                    if (!Covers(a, day))
+                    {
+                        continue;
+                    }
+                    DateTime begin = day + Date(a, "startTime").Value.TimeOfDay;
+                    DateTime end = day + Date(a, "endTime").Value.TimeOfDay;
+                    if (end > begin)
+                    {
+                        yield return TimeSlot(begin, (int)(end - begin).TotalMinutes, Number(a, "chairId") ?? 0, Number(a, "dentistId") ?? 0);
+                    }
+                }
+            }
+        }
+
+        private static bool Covers(XElement availability, DateTime day)
+        {
+            DateTime? validFrom = Date(availability, "validFrom");
+            DateTime? validTo = Date(availability, "validTo");
+            int dayOfWeek = Number(availability, "dayOfWeek") ?? 0;
+            int period = Number(availability, "period") ?? 0;
+            if (!Date(availability, "startTime").HasValue || !Date(availability, "endTime").HasValue
+                || (validFrom.HasValue && day < validFrom.Value.Date) || (validTo.HasValue && day > validTo.Value.Date)
+                || (dayOfWeek != 0 && (int)day.DayOfWeek + 1 != dayOfWeek))
+            {
+                return false;
+            }
+            if (period == 1 || period == 2)
+            {
+                int week = new GregorianCalendar().GetWeekOfYear(day, CalendarWeekRule.FirstFourDayWeek, DayOfWeek.Monday);
+                return week % 2 + 1 == period;
+            }
+            return true;
+        }
+
+        /// <summary>
+        /// Start and end of the stored bookings that use the chair (or, without one, the dentist)
+        /// and overlap the given time, earliest first.
+        /// </summary>
+        private IEnumerable<Tuple<DateTime, DateTime>> Bookings(int chairId, int dentistId, DateTime from, DateTime to)
+        {
+            return stores[STORE_BOOKING].Records
+                .Where(b => chairId > 0
+                    ? ((string)b.Element("chairIds") ?? "").Split(',').Any(c => c.Trim() == chairId.ToString(CultureInfo.InvariantCulture))
+                    : Number(b, "primaryDentistId") == dentistId)
+                .Select(b => Tuple.Create(Date(b, "startTime"), Date(b, "endTime")))
+                .Where(t => t.Item1.HasValue && t.Item2.HasValue && t.Item1.Value < to && t.Item2.Value > from)
+                .Select(t => Tuple.Create(t.Item1.Value, t.Item2.Value))
+                .OrderBy(t => t.Item1);
+        }
+
+        private static XElement TimeSlot(DateTime start, int length, int chairId, int dentistId)
+        {
+            return new XElement(TAG_TIME_SLOT,
+                new XElement("startTime", start.ToString(DATE_TIME_FORMAT, CultureInfo.InvariantCulture)),
+                new XElement("length", length),
+                new XElement("chairId", chairId),
+                new XElement("dentistId", dentistId));
+        }
+
+        private static DateTime? Date(XElement record, string field)
+        {
+            string value = EntityStore.Value(record, field);
+            return !string.IsNullOrEmpty(value) && Matcher.TryDate(value, out DateTime date) ? date : (DateTime?)null;
+        }
+
+        private static int? Number(XElement record, string field)
+        {
+            string value = EntityStore.Value(record, field);
+            return !string.IsNullOrEmpty(value) && Matcher.TryNumber(value, out decimal number) ? (int)number : (int?)null;
+        }
+    }
+}
