@@ -148,6 +148,56 @@ namespace AppServer
                 .OrderBy(t => t.Item1);
         }
 
+        /// <summary>
+        /// The care API's GetSiblingsBookings: the coming stored bookings of the patient's siblings
+        /// (other patients with a patientFamilyMember of the same first name, last name and street
+        /// address as one of the patient's), as the JSON list of SiblingBooking the client reads.
+        /// </summary>
+        public string SiblingsBookings(int patientId)
+        {
+            Func<XElement, string> person = f => string.Join("|", new[] { "firstName", "lastName", "streetAddress" }.Select(n => (EntityStore.Value(f, n) ?? "").Trim().ToLowerInvariant()));
+            List<XElement> members = stores["patientFamilyMember"].Records;
+            HashSet<string> parents = new HashSet<string>(members.Where(f => Number(f, "patientId") == patientId).Select(person));
+            HashSet<int> siblings = new HashSet<int>(members
+                .Where(f => Number(f, "patientId").HasValue && Number(f, "patientId") != patientId && parents.Contains(person(f)))
+                .Select(f => Number(f, "patientId").Value));
+            List<string> rows = new List<string>();
+            foreach (XElement b in stores[STORE_BOOKING].Records.Where(b => siblings.Contains(Number(b, "patientId") ?? 0) && Date(b, "startTime") >= DateTime.Today).OrderBy(b => Date(b, "startTime")))
+            {
+                XElement patient = stores["patient"].Records.FirstOrDefault(p => Number(p, "patientId") == Number(b, "patientId"));
+                rows.Add("{" + string.Join(",", new[]
+                {
+                    Json("BookingId", (Number(b, "bookingId") ?? 0).ToString(CultureInfo.InvariantCulture), false),
+                    Json("BookingStatus", EntityStore.Value(b, "status")),
+                    Json("BookingType", NameOf("bookingType", "bookingTypeId", Number(b, "bookingTypeId"), "description")),
+                    Json("Clinic", NameOf("clinic", "clinicId", Number(b, "clientClinicId"), "name")),
+                    Json("Dentist", NameOf("dentist", "dentistId", Number(b, "primaryDentistId"), "name")),
+                    Json("StartTime", Date(b, "startTime").Value.ToString("yyyy-MM-ddTHH:mm:ss", CultureInfo.InvariantCulture)),
+                    Json("EndTime", (Date(b, "endTime") ?? Date(b, "startTime")).Value.ToString("yyyy-MM-ddTHH:mm:ss", CultureInfo.InvariantCulture)),
+                    Json("RiskProfile", patient != null ? EntityStore.Value(patient, "riskProfile") : null),
+                    Json("SiblingCpr", patient != null ? EntityStore.Value(patient, "cpr") : null),
+                    Json("SiblingName", patient != null ? (EntityStore.Value(patient, "firstName") + " " + EntityStore.Value(patient, "lastName")).Trim() : null),
+                    Json("SiblingsBookingId", EntityStore.Value(b, "siblingsBookingId"))
+                }) + "}");
+            }
+            return "[" + string.Join(",", rows) + "]";
+        }
+
+        private string NameOf(string store, string keyField, int? key, string nameField)
+        {
+            XElement record = key.HasValue ? stores[store].Records.FirstOrDefault(r => Number(r, keyField) == key) : null;
+            return record != null ? EntityStore.Value(record, nameField) : null;
+        }
+
+        private static string Json(string name, string value, bool quoted = true)
+        {
+            if (value == null)
+            {
+                return "\"" + name + "\":null";
+            }
+            return "\"" + name + "\":" + (quoted ? "\"" + value.Replace("\\", "\\\\").Replace("\"", "\\\"") + "\"" : value);
+        }
+
         private static XElement TimeSlot(DateTime start, int length, int chairId, int dentistId)
         {
             return new XElement(TAG_TIME_SLOT,

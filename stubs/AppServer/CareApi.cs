@@ -1,19 +1,23 @@
 // Stand-in for the company's care API (the REST service behind the SolteqCare/RenmenoCare API client
-// stand-in in stubs/CareApiClient): stores the JSON it is sent, keyed by path.
+// stand-in in stubs/CareApiClient): stores the JSON it is sent, keyed by path; GetSiblingsBookings
+// is answered from the stored bookings.
 using System.Collections.Generic;
 using System.IO;
 using System.Linq;
 using System.Text;
+using System.Text.RegularExpressions;
 
 namespace AppServer
 {
     public class CareApi
     {
         private readonly string folder;
+        private readonly Booking booking;
 
-        public CareApi(string dataFolder)
+        public CareApi(string dataFolder, Booking booking)
         {
             folder = Path.Combine(dataFolder, "careapi");
+            this.booking = booking;
         }
 
         /// <summary>
@@ -22,6 +26,11 @@ namespace AppServer
         /// </summary>
         public string Handle(string method, string path, string body)
         {
+            if (path.EndsWith("/GetSiblingsBookings"))
+            {
+                Match patientId = Regex.Match(body ?? "", "\"patientId\"\\s*:\\s*(\\d+)");
+                return booking.SiblingsBookings(patientId.Success ? int.Parse(patientId.Groups[1].Value) : 0);
+            }
             string file = Path.Combine(folder, FileName(path));
             if (method == "DELETE")
             {
