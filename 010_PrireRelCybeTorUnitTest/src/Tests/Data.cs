@@ -72,7 +72,7 @@ namespace PrireRel.CybeTor.UnitTest.Tests
         {
             // Walks every data manager registered in Statics.TMCDataManagers, so a newly
             // registered manager is tested without a change here.
-            foreach (DataManagerBase dataManagerBase in Statics.TMCDataManagers.Values)
+            foreach (DataManagerBase dataManagerBase in PrireRel.Data.Statics.TMCDataManagers.Values)
             {
                 // Only managers that derive from DataManager are tested. Other DataManagerBase
                 // types are passed over silently.

@@ -12,6 +12,7 @@ using PrireRel.CybeTor.Data;
 using PrireRel.CybeTor.FamilyMember.DL;
 using PrireRel.CybeTor.Institution.DL;
 using PrireRel.CybeTor.Patient.DL;
+using InstitutionObject = PrireRel.General.InstitutionObject;
 
 namespace PrireRel.CybeTor.UnitTest.Tests
 {

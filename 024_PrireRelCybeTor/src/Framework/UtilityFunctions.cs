@@ -34,7 +34,7 @@ namespace PrireRel.CybeTor.Framework
         /// </summary>
         public static void InitUIPModules()
         {
-            PrireRel.Framework.ModuleManager.Load("PrireRel.CybeTor*.dll");
+            PrireRel.Framework.ModuleManager.Load(new string[] { "PrireRel.CybeTor*.dll", "PrireRel.CybeTor*.exe" });
         }
 
         public static void SetupDataManagerFactory()

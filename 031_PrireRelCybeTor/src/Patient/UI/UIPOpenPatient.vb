@@ -4,7 +4,7 @@ Namespace Patient.UI
     ''' the selectMode argument.
     ''' </summary>
     Public Class FindPatientsUIP
-        Inherits PrireRel.CybeTor.Framework.BlankContextUIPBase
+        Inherits PrireRel.CybeTor.Framework.ToolContextUIPBase
 
         Sub New()
             MyBase.New()

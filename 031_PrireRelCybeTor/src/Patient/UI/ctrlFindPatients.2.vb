@@ -292,9 +292,9 @@ Namespace Patient.UI
                     ' this will only work if the update() which sets items is performed synchronously
                     CLV.Focus()
                     CLV.Select()
-                    ' The item at client point (10, 10) is taken as the top row and gets focus and
-                    ' selection.
-                    Dim li As ListViewItem = CLV.GetItemAt(10, 10)
+                    ' The top row gets focus and selection. It is taken from the items, since the
+                    ' list is not yet laid out on screen when the search runs before the window shows.
+                    Dim li As ListViewItem = CLV.Items(0)
                     li.Focused = True
                     li.Selected = True
                 End If

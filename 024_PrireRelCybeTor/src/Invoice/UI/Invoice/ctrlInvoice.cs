@@ -95,7 +95,7 @@ namespace PrireRel.CybeTor.Invoice.UI.Invoice
         {
             components = new Container();
             guiWatcher = new PrireRel.Controls.GUIWatcher(components);
-            sheet1 = new Sheet();
+            sheet1 = new Sheet(components);
             Panel panelTop = new Panel();
             Panel panelBottom = new Panel();
             panelCent1 = Column("panelCent1");
@@ -162,9 +162,11 @@ namespace PrireRel.CybeTor.Invoice.UI.Invoice
             Caption(panelSettings, "Ældreplan", 4, 148);
             comboBoxElderPlan = Place(panelSettings, new PrireRel.Controls.ComboBox(), "comboBoxElderPlan", 156, 148, 140);
             comboBoxElderPlan.DropDownStyle = ComboBoxStyle.DropDownList;
+            comboBoxElderPlan.Items.AddRange(new object[] { "", "1", "2", "3" });
             Caption(panelSettings, "Danmark gruppe", 4, 172);
             comboBoxGrpNum = Place(panelSettings, new PrireRel.Controls.ComboBox(), "comboBoxGrpNum", 156, 172, 140);
             comboBoxGrpNum.DropDownStyle = ComboBoxStyle.DropDownList;
+            comboBoxGrpNum.Items.AddRange(new object[] { "", "0", "1", "2", "5" });
             Caption(panelSettings, "Lab. faktura nr.", 4, 196);
             textBoxInvNrTek = Place(panelSettings, new TextBox(), "textBoxInvNrTek", 156, 196, 140);
             Caption(panelSettings, "Statistik", 4, 220);
