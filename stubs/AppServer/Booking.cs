@@ -1,10 +1,12 @@
 // Stand-in for the application server's booking time search: the dentist/chair matrix
 // (GetDentistChairMatrix) and the free-time search (FindAvailableTime), both computed from the
-// stored availability and booking records.
+// stored availability and booking records, and the care API's booking calls (PostTandBooking,
+// PutTandBooking, GetSiblingsBookings), which store and read the same booking records.
 using System;
 using System.Collections.Generic;
 using System.Globalization;
 using System.Linq;
+using System.Web.Script.Serialization;
 using System.Xml.Linq;
 
 namespace AppServer
@@ -181,6 +183,90 @@ namespace AppServer
                 }) + "}");
             }
             return "[" + string.Join(",", rows) + "]";
+        }
+
+        /// <summary>
+        /// The care API's PostTandBooking ({"tandBooking":{...}}): stores the booking under the
+        /// next bookingId and answers a TandBookingPostResult.
+        /// </summary>
+        public string PostTandBooking(string json)
+        {
+            XElement record = BookingRecord(json, null);
+            // Fields the server keeps itself: no notification has failed yet, the creation time;
+            // the user fields stay empty (the care API call carries no user).
+            string now = DateTime.Now.ToString(DATE_TIME_FORMAT, CultureInfo.InvariantCulture);
+            record.Add(new XElement("notificationError", "0"), new XElement("documentedBy"), new XElement("lastModifiedByUserId"),
+                new XElement("createdDateTime", now), new XElement("lastModifiedDateTime", now));
+            EntityStore store = stores[STORE_BOOKING];
+            store.AssignKeys(BOOKING_KEYS, record);
+            record = store.Put(BOOKING_KEYS, record);
+            store.Save();
+            return "{\"Succeeded\":true,\"ErrorMessage\":null,\"Booking\":" + BookingJson(record) + ",\"NewSiblingBookings\":[]}";
+        }
+
+        /// <summary>
+        /// The care API's PutTandBooking: merges the sent fields into the stored booking with the
+        /// sent Id and answers a TandBookingPutResult; an unknown Id fails.
+        /// </summary>
+        public string PutTandBooking(string json)
+        {
+            EntityStore store = stores[STORE_BOOKING];
+            XElement sent = BookingRecord(json, null);
+            XElement stored = store.FindByKey(BOOKING_KEYS, sent);
+            if (stored == null)
+            {
+                return "{\"Succeeded\":false,\"ErrorMessage\":\"Booking " + EntityStore.Value(sent, "bookingId") + " not found\",\"UpdatedBooking\":null}";
+            }
+            sent.Add(new XElement("lastModifiedDateTime", DateTime.Now.ToString(DATE_TIME_FORMAT, CultureInfo.InvariantCulture)));
+            EntityStore.Merge(stored, sent);
+            store.Save();
+            return "{\"Succeeded\":true,\"ErrorMessage\":null,\"UpdatedBooking\":" + BookingJson(stored) + "}";
+        }
+
+        private static readonly string[] BOOKING_KEYS = { "bookingId" };
+
+        /// <summary>
+        /// A booking record (the fields of 022's BookingObject) made of the sent TandBooking.
+        /// </summary>
+        private static XElement BookingRecord(string json, XElement into)
+        {
+            Dictionary<string, object> sent = new JavaScriptSerializer().DeserializeObject(json) as Dictionary<string, object>;
+            Dictionary<string, object> b = sent != null && sent.ContainsKey("tandBooking") ? sent["tandBooking"] as Dictionary<string, object> : sent;
+            b = b ?? new Dictionary<string, object>();
+            Func<string, string> text = name => b.ContainsKey(name) && b[name] != null ? Convert.ToString(b[name], CultureInfo.InvariantCulture) : null;
+            Func<string, string> time = name => text(name) != null && DateTime.TryParse(text(name), CultureInfo.InvariantCulture, DateTimeStyles.None, out DateTime d) ? d.ToString(DATE_TIME_FORMAT, CultureInfo.InvariantCulture) : null;
+            Func<string, string> list = name => b.ContainsKey(name) && b[name] is object[] values ? string.Join(",", values.Select(v => Convert.ToString(v, CultureInfo.InvariantCulture))) : null;
+            Func<string, string> flag = name => text(name) == null ? null : (string.Equals(text(name), "True", StringComparison.OrdinalIgnoreCase) ? "1" : "0");
+            XElement record = into ?? new XElement(STORE_BOOKING);
+            string id = text("Id");
+            foreach (KeyValuePair<string, string> field in new Dictionary<string, string>
+            {
+                { "bookingId", id == "0" ? null : id },
+                { "startTime", time("StartTime") }, { "endTime", time("EndTime") }, { "meetingTime", time("MeetingTime") },
+                { "status", text("Status") }, { "bookingTypeId", text("BookingTypeId") }, { "notes", text("Notes") },
+                { "patientId", text("PatientId") }, { "bookingText", text("BookingText") },
+                { "primaryDentistId", text("PrimaryDentistId") }, { "emergency", flag("Emergency") },
+                { "chairIds", list("ChairIds") }, { "otherDentistIds", list("OtherDentistIds") },
+                { "notificationMedia", text("NotificationMedia") }, { "siblingsBookingId", text("SiblingsBookingId") },
+                { "patientResponse", text("PatientResponse") }
+            })
+            {
+                if (field.Value != null || field.Key == "bookingId")
+                {
+                    record.Add(new XElement(field.Key, field.Value));
+                }
+            }
+            return record;
+        }
+
+        private static string BookingJson(XElement record)
+        {
+            return "{" + string.Join(",", new[]
+            {
+                Json("Id", (Number(record, "bookingId") ?? 0).ToString(CultureInfo.InvariantCulture), false),
+                Json("PatientId", (Number(record, "patientId") ?? 0).ToString(CultureInfo.InvariantCulture), false),
+                Json("Warnings", EntityStore.Value(record, "warnings"))
+            }) + "}";
         }
 
         private string NameOf(string store, string keyField, int? key, string nameField)

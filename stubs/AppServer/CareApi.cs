@@ -1,6 +1,6 @@
 // Stand-in for the company's care API (the REST service behind the SolteqCare/RenmenoCare API client
-// stand-in in stubs/CareApiClient): stores the JSON it is sent, keyed by path; GetSiblingsBookings
-// is answered from the stored bookings.
+// stand-in in stubs/CareApiClient): stores the JSON it is sent, keyed by path; the booking calls
+// (GetSiblingsBookings, PostTandBooking, PutTandBooking) work on the stored bookings.
 using System.Collections.Generic;
 using System.IO;
 using System.Linq;
@@ -30,6 +30,14 @@ namespace AppServer
             {
                 Match patientId = Regex.Match(body ?? "", "\"patientId\"\\s*:\\s*(\\d+)");
                 return booking.SiblingsBookings(patientId.Success ? int.Parse(patientId.Groups[1].Value) : 0);
+            }
+            if (path.EndsWith("/PostTandBooking"))
+            {
+                return booking.PostTandBooking(body);
+            }
+            if (path.EndsWith("/PutTandBooking"))
+            {
+                return booking.PutTandBooking(body);
             }
             string file = Path.Combine(folder, FileName(path));
             if (method == "DELETE")

@@ -66,8 +66,12 @@ namespace AppServer
         /// to it. Answers one baseJournalOperation per create, set-status and approve operation:
         /// creates give gepjId = the temporary id and assocId = the new id; status operations give the
         /// item's (new) id and assocId = the status's kontekstId, with the documented/decided values.
+        /// A created diagnose, intervention or material gets the first status the client gives a new
+        /// item (createDiagnoseItem: TMTABA01, createInterventionItem/createMaterialItem: TMTABB03),
+        /// documented and decided now by userId, as the create operation carries no status fields;
+        /// a set-status operation for the item in the same changeset takes that status's place.
         /// </summary>
-        public List<XElement> ApplyChanges(XElement body)
+        public List<XElement> ApplyChanges(XElement body, string userId)
         {
             XElement changeSet = body.Element("journalChangeSet") ?? body;
             string entityId = V(changeSet, ITEM_ENTITY_ID) ?? "";
@@ -80,6 +84,7 @@ namespace AppServer
             Func<string, string> map = id => id != null && newIds.TryGetValue(id, out string mapped) ? mapped : id;
             List<XElement> pending = changeSet.Element("pendingResults")?.Elements(TAG_RESULT_ELEMENT).ToList() ?? new List<XElement>();
             List<XElement> answers = new List<XElement>();
+            Dictionary<string, XElement> firstStatuses = new Dictionary<string, XElement>();
 
             IEnumerable<XElement> operations = changeSet.Element("operations")?.Elements() ?? changeSet.Descendants(TAG_OPERATION);
             foreach (XElement op in operations.ToList())
@@ -95,7 +100,13 @@ namespace AppServer
                     case "createResult":
                         string newId = (nextItem++).ToString(CultureInfo.InvariantCulture);
                         newIds[gepjId ?? ""] = newId;
-                        journal.Element(ListOf(kind)).Add(NewItem(kind, newId, op, map(assocId), pending, map));
+                        XElement created = NewItem(kind, newId, op, map(assocId), pending, map);
+                        journal.Element(ListOf(kind)).Add(created);
+                        if (kind != "createResult")
+                        {
+                            firstStatuses[newId] = FirstStatus(kind, (nextStatus++).ToString(CultureInfo.InvariantCulture), userId);
+                            Status(created).Add(firstStatuses[newId]);
+                        }
                         answers.Add(Answer(op, gepjId, newId));
                         break;
                     case "addInterventionToDiagnose":
@@ -110,6 +121,11 @@ namespace AppServer
                     case "setResultStatus":
                         {
                             XElement item = FindItem(journal, ListOf(kind), map(gepjId));
+                            if (firstStatuses.TryGetValue(map(gepjId), out XElement first))
+                            {
+                                first.Remove();
+                                firstStatuses.Remove(map(gepjId));
+                            }
                             string contextId = (nextStatus++).ToString(CultureInfo.InvariantCulture);
                             XElement status = NewStatus(kind, contextId, op);
                             Status(item).Add(status);
@@ -220,6 +236,23 @@ namespace AppServer
                     V(op, "department") != null ? new XElement("afdeling", V(op, "department")) : null);
             }
             return status;
+        }
+
+        /// <summary>
+        /// The status a created item starts with (see ApplyChanges), decided at once as the client
+        /// approves it at creation.
+        /// </summary>
+        private static XElement FirstStatus(string kind, string contextId, string userId)
+        {
+            string now = Now();
+            return new XElement(kind == "createDiagnose" ? "journalStatusItem" : "journalInterventionStatusItem",
+                new XElement("kontekstId", contextId),
+                new XElement("sksCode", kind == "createDiagnose" ? "TMTABA01" : "TMTABB03"),
+                new XElement("prioritet", "0"),
+                new XElement("dokumenteret", now),
+                new XElement("dokumenteretAf", userId ?? "0"),
+                new XElement("besluttet", now),
+                new XElement("besluttetAf", userId ?? "0"));
         }
 
         private static XElement Answer(XElement op, string gepjId, string assocId)

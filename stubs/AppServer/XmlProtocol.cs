@@ -120,7 +120,7 @@ namespace AppServer
                 case "ignore":
                     return null;
                 case "journalChanges":
-                    reply.Add(journal.ApplyChanges(body));
+                    reply.Add(journal.ApplyChanges(body, DentistIdOf(userName)));
                     return null;
                 case "patientJournal":
                     return new List<XElement> { journal.GetPatientJournal(Criteria(info, body)) };
@@ -159,6 +159,15 @@ namespace AppServer
                 new XElement("initials", (dentist != null ? EntityStore.Value(dentist, "initials") : null) ?? ""),
                 new XElement("loginId", EntityStore.Value(user, "loginId")),
                 new XElement("roles", (user.Element("roles")?.Elements("role") ?? Enumerable.Empty<XElement>()).Select(r => new XElement("role", r.Value))));
+        }
+
+        /// <summary>
+        /// The dentistId of the stored user with this login (the client's TMCUser.UserId), else null.
+        /// </summary>
+        private string DentistIdOf(string userName)
+        {
+            XElement user = stores[STORE_USER].Records.FirstOrDefault(u => string.Equals(EntityStore.Value(u, "loginId"), userName, StringComparison.OrdinalIgnoreCase));
+            return user != null ? EntityStore.Value(user, "dentistId") : null;
         }
 
         private List<XElement> Create(CommandInfo info, XElement body)

@@ -13,8 +13,9 @@ namespace PrireRel.CybeTor.Journal.BM.Backend.ServerObjects
         }
 
         /// <summary>
-        /// These keys are static fields, not constants, so they cannot be used in attributes and
-        /// can be reassigned at run time.
+        /// These keys are static fields, not constants, so they can be reassigned at run time; the
+        /// DatabaseField attributes below name the same fields as text, so that the reply parser
+        /// converts their values to the property types.
         /// </summary>
         public static string ITEM_GEPJ_ID = "gepjId";
         public static string ITEM_SKSCODE = "sksCode";
@@ -24,6 +25,7 @@ namespace PrireRel.CybeTor.Journal.BM.Backend.ServerObjects
         /// <summary>
         /// Journal number
         /// </summary>
+        [DatabaseField("gepjId")]
         public virtual int GepjId
         {
             // A missing entry throws here, because null cannot be unboxed to int.
@@ -43,6 +45,7 @@ namespace PrireRel.CybeTor.Journal.BM.Backend.ServerObjects
         /// <summary>
         /// Localisation of the journal
         /// </summary>
+        [DatabaseField("location")]
         public virtual ArrayList Localisation
         {
             get { return (ArrayList)this.Items[ITEM_LOCALISATION]; }
