@@ -14,6 +14,8 @@ namespace PrireRel.ObdeRa.Activity.DL
         public const string ITEM_ENTITY_ADDRESS = "entityAddress";
         public const string ITEM_ENTITY_PHONE = "entityPhone";
         public const string ITEM_PRIMARY_DISTRICT_ID = "primaryDistrictId";
+        public const string ITEM_CHILD_FAMILY_CATEGORY = "childFamilyCategory";
+        public const string ITEM_ENTITY_ADDRESS_PROTECTION = "entityAddressProtection";
 
         public ActivityObject() : base()
         {
@@ -74,6 +76,20 @@ namespace PrireRel.ObdeRa.Activity.DL
         {
             get { return (int)Items[ITEM_PRIMARY_DISTRICT_ID]; }
             set { Items[ITEM_PRIMARY_DISTRICT_ID] = value; }
+        }
+
+        [DatabaseField(ITEM_CHILD_FAMILY_CATEGORY)]
+        public int? ChildFamilyCategory
+        {
+            get { return (int?)Items[ITEM_CHILD_FAMILY_CATEGORY]; }
+            set { Items[ITEM_CHILD_FAMILY_CATEGORY] = value; }
+        }
+
+        [DatabaseField(ITEM_ENTITY_ADDRESS_PROTECTION)]
+        public bool EntityAddressProtection
+        {
+            get { return (bool)Items[ITEM_ENTITY_ADDRESS_PROTECTION]; }
+            set { Items[ITEM_ENTITY_ADDRESS_PROTECTION] = value; }
         }
     }
 }

@@ -106,7 +106,7 @@ namespace PrireRel.ObdeRa.Activity.UI
         {
             // Notifications are scheduled before the view opens, and the "F9120" function receives
             // the scheduled list whether or not it is empty.
-            List<BookingNotificationObject> notifications = DataManagerFactory.BookingNotificationDataManager.ScheduleNotifications(activities);
+            List<PrireRel.General.BookingNotificationObject> notifications = DataManagerFactory.BookingNotificationDataManager.ScheduleNotifications(activities);
 
             FunctionArguments functionArguments = new FunctionArguments();
             functionArguments.Add("bookingNotificationObjects", notifications);

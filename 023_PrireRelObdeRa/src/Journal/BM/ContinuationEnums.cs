@@ -65,7 +65,8 @@ namespace PrireRel.ObdeRa.Journal.BM
     Group,
     Class,
     Institution,
-    Activity
+    Activity,
+    All
   }
 
   public static class EnumDescriptionExtensions

@@ -48,7 +48,7 @@ namespace PrireRel.ObdeRa.Parent.UI
 
             // The user id is turned into a string because the data manager looks records up by
             // string id.
-            var person = (PersonObject)pdm.GetObjectByID(Statics.TMCUser.UserId.ToString());
+            var person = (PersonObject)pdm.GetObjectByID(PrireRel.Framework.Statics.TMCUser.UserId.ToString());
             functionLaunchPageArgsArgs.FuncArgs["person"] = person;
 
 

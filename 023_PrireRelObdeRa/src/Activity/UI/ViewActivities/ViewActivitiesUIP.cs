@@ -24,6 +24,7 @@ using PrireRel.ObdeRa.Print;
 using PrireRel.Framework;
 using PrireRel.ObdeRa.Parent.DL;
 using PrireRel.ObdeRa.Journal.UI;
+using PrireRel.ObdeRa.Journal.BM;
 using DataObject = PrireRel.Data.DataObject;
 
 namespace PrireRel.ObdeRa.Activity.UI.ViewActivities
@@ -383,7 +384,7 @@ namespace PrireRel.ObdeRa.Activity.UI.ViewActivities
                     // logged and the filter is left out, so the search still runs.
                     if (_ctrlVA.comboBoxLocalArea.SelectedIndex != 0)
                     {
-                        filter.Add(new BookingClinicFilter(_ctrlVA.comboBoxLocalArea.SelectedValue.ToString(), DataManagerFactory.districtDataManager));
+                        filter.Add(new BookingClinicFilter(_ctrlVA.comboBoxLocalArea.SelectedValue.ToString(), (ICalendarResourceProvider)DataManagerFactory.districtDataManager));
                     }
                 }
                 catch(Exception ex)

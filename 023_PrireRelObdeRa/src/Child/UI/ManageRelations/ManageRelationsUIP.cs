@@ -166,7 +166,7 @@ namespace PrireRel.ObdeRa.Child.UI.ManageRelations
         #region Functions
         void AddParentReturnDelegate(Framework.FunctionCompleteEventArgs fcea)
         {
-            if (fcea.CompletionStatus == Framework.FunctionCompleteEventArgs.CompletionStatusType.Completed)
+            if (fcea.CompletionStatus == Framework.enumFunctionCompletionStatus.Successful)
             {
                 ParentObject parentobjectToAdd = (ParentObject)fcea.ReturnValues["parentObject"];
                 FormEditParentRelation frmEditParentRelation = new FormEditParentRelation();

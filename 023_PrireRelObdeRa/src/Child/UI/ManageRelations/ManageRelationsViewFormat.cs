@@ -14,6 +14,7 @@ using PrireRel.ObdeRa.Data;
 using PrireRel.ObdeRa.Institution.DL;
 using PrireRel.ObdeRa.Parent.DL;
 using PrireRel.ObdeRa.Relation.DL;
+using InstitutionObject = PrireRel.ObdeRa.Institution.DL.InstitutionObject;
 
 
 namespace PrireRel.ObdeRa.Child.UI.ManageRelations

@@ -761,7 +761,7 @@ namespace PrireRel.ObdeRa.Journal.UI.ContinuationView
         private void AddNotesToSelectedPersons(FunctionCompleteEventArgs returnValues)
         {
             // Skal kun gøre noget hvis Ok er klikket i lytherens ui
-            if (returnValues.CompletionStatus == UIPReturnStatus.OK)
+            if (returnValues.CompletionStatus == enumFunctionCompletionStatus.Successful)
             {
                 // get selected persons
                 IEnumerable<IPerson> persons = returnValues.ReturnValues["result"] as IEnumerable<IPerson>;

@@ -39,11 +39,11 @@ namespace PrireRel.ObdeRa.Journal.UI.ContinuationView
 		// internal variables
 		public ContinuationItem ci;
 		private bool ComboboxDisabled = false;
-		private ContinuationViewUIP.enumUsageMode usageMode;
+		private enumContinuationUsageMode usageMode;
 		private bool showOnlyConsent;
 		private System.ComponentModel.Container components;
 
-		public frmShowContinuation(ContinuationViewUIP.enumUsageMode usageMode, bool showOnlyConsent, string originalText = null,
+		public frmShowContinuation(enumContinuationUsageMode usageMode, bool showOnlyConsent, string originalText = null,
 					ContinuationItem originalContinuationItem = null, bool comboDisable = false)
 		{
 			ComboboxDisabled = comboDisable;
@@ -306,7 +306,7 @@ namespace PrireRel.ObdeRa.Journal.UI.ContinuationView
 			}
 		}
 
-		private void Init(ContinuationViewUIP.enumUsageMode usageMode, bool showOnlyConsent)
+		private void Init(enumContinuationUsageMode usageMode, bool showOnlyConsent)
 		{
 			List<ContinuationType> list = new List<ContinuationType>();
 			if (showOnlyConsent)
@@ -316,130 +316,130 @@ namespace PrireRel.ObdeRa.Journal.UI.ContinuationView
 			}
 			else
 			{
-				if (usageMode == ContinuationViewUIP.enumUsageMode.All ||
-					usageMode == ContinuationViewUIP.enumUsageMode.Child ||
-					usageMode == ContinuationViewUIP.enumUsageMode.Class ||
-					usageMode == ContinuationViewUIP.enumUsageMode.Group ||
-					usageMode == ContinuationViewUIP.enumUsageMode.Institution ||
-					usageMode == ContinuationViewUIP.enumUsageMode.Parent)
+				if (usageMode == enumContinuationUsageMode.All ||
+					usageMode == enumContinuationUsageMode.Child ||
+					usageMode == enumContinuationUsageMode.Class ||
+					usageMode == enumContinuationUsageMode.Group ||
+					usageMode == enumContinuationUsageMode.Institution ||
+					usageMode == enumContinuationUsageMode.Parent)
 				{
 					list.Add(new ContinuationType(enumContinuationType.AdministrativeNote, ContinuationItem.TypeToText(enumContinuationType.AdministrativeNote)));
 				}
 
-				if (usageMode == ContinuationViewUIP.enumUsageMode.All || usageMode == ContinuationViewUIP.enumUsageMode.Child)
+				if (usageMode == enumContinuationUsageMode.All || usageMode == enumContinuationUsageMode.Child)
 				{
 					list.Add(new ContinuationType(enumContinuationType.ChildsBook, ContinuationItem.TypeToText(enumContinuationType.ChildsBook)));
 				}
 
-				if (usageMode == ContinuationViewUIP.enumUsageMode.All || usageMode == ContinuationViewUIP.enumUsageMode.Child)
+				if (usageMode == enumContinuationUsageMode.All || usageMode == enumContinuationUsageMode.Child)
 				{
 					list.Add(new ContinuationType(enumContinuationType.Consultation, "Samtale/Undersøgelse"));
 				}
 
-				if (usageMode == ContinuationViewUIP.enumUsageMode.All || usageMode == ContinuationViewUIP.enumUsageMode.Child)
+				if (usageMode == enumContinuationUsageMode.All || usageMode == enumContinuationUsageMode.Child)
 				{
 					list.Add(new ContinuationType(enumContinuationType.PhysicalExamination, ContinuationItem.TypeToText(enumContinuationType.PhysicalExamination)));
 				}
 
-				if (usageMode == ContinuationViewUIP.enumUsageMode.All ||
-					usageMode == ContinuationViewUIP.enumUsageMode.Child ||
-					usageMode == ContinuationViewUIP.enumUsageMode.Class ||
-					usageMode == ContinuationViewUIP.enumUsageMode.Group ||
-					usageMode == ContinuationViewUIP.enumUsageMode.Institution ||
-					usageMode == ContinuationViewUIP.enumUsageMode.Parent)
+				if (usageMode == enumContinuationUsageMode.All ||
+					usageMode == enumContinuationUsageMode.Child ||
+					usageMode == enumContinuationUsageMode.Class ||
+					usageMode == enumContinuationUsageMode.Group ||
+					usageMode == enumContinuationUsageMode.Institution ||
+					usageMode == enumContinuationUsageMode.Parent)
 				{
 					list.Add(new ContinuationType(enumContinuationType.Guidance, ContinuationItem.TypeToText(enumContinuationType.Guidance)));
 				}
 
-				if (usageMode == ContinuationViewUIP.enumUsageMode.All ||
-					usageMode == ContinuationViewUIP.enumUsageMode.Child ||
-					usageMode == ContinuationViewUIP.enumUsageMode.Parent)
+				if (usageMode == enumContinuationUsageMode.All ||
+					usageMode == enumContinuationUsageMode.Child ||
+					usageMode == enumContinuationUsageMode.Parent)
 				{
 					list.Add(new ContinuationType(enumContinuationType.HomeVisit, ContinuationItem.TypeToText(enumContinuationType.HomeVisit)));
 				}
 
-				if (usageMode == ContinuationViewUIP.enumUsageMode.All ||
-					usageMode == ContinuationViewUIP.enumUsageMode.Child ||
-					usageMode == ContinuationViewUIP.enumUsageMode.Parent)
+				if (usageMode == enumContinuationUsageMode.All ||
+					usageMode == enumContinuationUsageMode.Child ||
+					usageMode == enumContinuationUsageMode.Parent)
 				{
 					list.Add(new ContinuationType(enumContinuationType.Konsultation, ContinuationItem.TypeToText(enumContinuationType.Konsultation)));
 				}
 
-				if (usageMode == ContinuationViewUIP.enumUsageMode.All ||
-					usageMode == ContinuationViewUIP.enumUsageMode.Child ||
-					usageMode == ContinuationViewUIP.enumUsageMode.Class ||
-					usageMode == ContinuationViewUIP.enumUsageMode.Group ||
-					usageMode == ContinuationViewUIP.enumUsageMode.Institution ||
-					usageMode == ContinuationViewUIP.enumUsageMode.Parent)
+				if (usageMode == enumContinuationUsageMode.All ||
+					usageMode == enumContinuationUsageMode.Child ||
+					usageMode == enumContinuationUsageMode.Class ||
+					usageMode == enumContinuationUsageMode.Group ||
+					usageMode == enumContinuationUsageMode.Institution ||
+					usageMode == enumContinuationUsageMode.Parent)
 				{
 					list.Add(new ContinuationType(enumContinuationType.Note, ContinuationItem.TypeToText(enumContinuationType.Note)));
 				}
 
-				if (usageMode == ContinuationViewUIP.enumUsageMode.All || usageMode == ContinuationViewUIP.enumUsageMode.Child)
+				if (usageMode == enumContinuationUsageMode.All || usageMode == enumContinuationUsageMode.Child)
 				{
 					list.Add(new ContinuationType(enumContinuationType.MedicalExamination, ContinuationItem.TypeToText(enumContinuationType.MedicalExamination)));
 				}
 
-				if (usageMode == ContinuationViewUIP.enumUsageMode.All || usageMode == ContinuationViewUIP.enumUsageMode.Child)
+				if (usageMode == enumContinuationUsageMode.All || usageMode == enumContinuationUsageMode.Child)
 				{
 					list.Add(new ContinuationType(enumContinuationType.PhoneContact, ContinuationItem.TypeToText(enumContinuationType.PhoneContact)));
 				}
 
-				if (usageMode == ContinuationViewUIP.enumUsageMode.All || usageMode == ContinuationViewUIP.enumUsageMode.Child)
+				if (usageMode == enumContinuationUsageMode.All || usageMode == enumContinuationUsageMode.Child)
 				{
 					list.Add(new ContinuationType(enumContinuationType.OpenHouse, ContinuationItem.TypeToText(enumContinuationType.OpenHouse)));
 				}
 
-				if (usageMode == ContinuationViewUIP.enumUsageMode.All || usageMode == ContinuationViewUIP.enumUsageMode.Child)
+				if (usageMode == enumContinuationUsageMode.All || usageMode == enumContinuationUsageMode.Child)
 				{
 					list.Add(new ContinuationType(enumContinuationType.MothersGroup, ContinuationItem.TypeToText(enumContinuationType.MothersGroup)));
 				}
 
-				if (usageMode == ContinuationViewUIP.enumUsageMode.All || (usageMode == ContinuationViewUIP.enumUsageMode.Child && ComboboxDisabled))
+				if (usageMode == enumContinuationUsageMode.All || (usageMode == enumContinuationUsageMode.Child && ComboboxDisabled))
 				{
 					list.Add(new ContinuationType(enumContinuationType.OccupationalNote, ContinuationItem.TypeToText(enumContinuationType.OccupationalNote)));
 				}
 
-				if (usageMode == ContinuationViewUIP.enumUsageMode.All || usageMode == ContinuationViewUIP.enumUsageMode.Child)
+				if (usageMode == enumContinuationUsageMode.All || usageMode == enumContinuationUsageMode.Child)
 				{
 					list.Add(new ContinuationType(enumContinuationType.DietitianNote, ContinuationItem.TypeToText(enumContinuationType.DietitianNote)));
 				}
 
-				if (usageMode == ContinuationViewUIP.enumUsageMode.All || usageMode == ContinuationViewUIP.enumUsageMode.Child)
+				if (usageMode == enumContinuationUsageMode.All || usageMode == enumContinuationUsageMode.Child)
 				{
 					list.Add(new ContinuationType(enumContinuationType.Besoegspakke, ContinuationItem.TypeToText(enumContinuationType.Besoegspakke)));
 				}
-				if (usageMode == ContinuationViewUIP.enumUsageMode.All || usageMode == ContinuationViewUIP.enumUsageMode.Child)
+				if (usageMode == enumContinuationUsageMode.All || usageMode == enumContinuationUsageMode.Child)
 				{
 					list.Add(new ContinuationType(enumContinuationType.NetworkMeeting, ContinuationItem.TypeToText(enumContinuationType.NetworkMeeting)));
 				}
 
-				if (usageMode == ContinuationViewUIP.enumUsageMode.All ||
-					usageMode == ContinuationViewUIP.enumUsageMode.Child ||
-					usageMode == ContinuationViewUIP.enumUsageMode.Parent)
+				if (usageMode == enumContinuationUsageMode.All ||
+					usageMode == enumContinuationUsageMode.Child ||
+					usageMode == enumContinuationUsageMode.Parent)
 				{
 					list.Add(new ContinuationType(enumContinuationType.MarteMeo, ContinuationItem.TypeToText(enumContinuationType.MarteMeo)));
 				}
 
 				switch (usageMode)
 				{
-					case ContinuationViewUIP.enumUsageMode.All:
-					case ContinuationViewUIP.enumUsageMode.Class:
-					case ContinuationViewUIP.enumUsageMode.Institution:
+					case enumContinuationUsageMode.All:
+					case enumContinuationUsageMode.Class:
+					case enumContinuationUsageMode.Institution:
 						list.Add(new ContinuationType(enumContinuationType.RoutineSupport, ContinuationItem.TypeToText(enumContinuationType.RoutineSupport)));
 						break;
 				}
 
-				if (usageMode == ContinuationViewUIP.enumUsageMode.Child || usageMode == ContinuationViewUIP.enumUsageMode.Parent)
+				if (usageMode == enumContinuationUsageMode.Child || usageMode == enumContinuationUsageMode.Parent)
 				{
 					list.Add(new ContinuationType(enumContinuationType.Summary, enumContinuationType.Summary.GetDescription()));
 				}
 
-				if (usageMode == ContinuationViewUIP.enumUsageMode.Child || usageMode == ContinuationViewUIP.enumUsageMode.Parent)
+				if (usageMode == enumContinuationUsageMode.Child || usageMode == enumContinuationUsageMode.Parent)
 				{
 					list.Add(new ContinuationType(enumContinuationType.Observation, enumContinuationType.Observation.GetDescription()));
 				}
-				if (usageMode == ContinuationViewUIP.enumUsageMode.Child || usageMode == ContinuationViewUIP.enumUsageMode.Parent)
+				if (usageMode == enumContinuationUsageMode.Child || usageMode == enumContinuationUsageMode.Parent)
 				{
 					list.Add(new ContinuationType(enumContinuationType.GeneralConsent));
 					list.Add(new ContinuationType(enumContinuationType.IndividualConsent));
@@ -537,7 +537,7 @@ namespace PrireRel.ObdeRa.Journal.UI.ContinuationView
 			{
 				item.Text = textBoxText.Text;
 				item.Date = DateTime.Now;
-				item.Creator = (PersonObject)DataManagerFactory.personDataManager.GetObjectByID(Statics.TMCUser.UserId.ToString());
+				item.Creator = (PersonObject)DataManagerFactory.personDataManager.GetObjectByID(PrireRel.Framework.Statics.TMCUser.UserId.ToString());
 				item.ContinuationType = (enumContinuationType)comboBoxType.SelectedValue;
 				item.ContinuationCategory = ContinuationViewHelper.ContinuationTypeToContinuationCategory(item.ContinuationType, checkBoxBVL.Checked);
 				item.RichText = "";
@@ -564,7 +564,7 @@ namespace PrireRel.ObdeRa.Journal.UI.ContinuationView
 		private void comboBoxType_SelectedIndexChanged(object sender, EventArgs e)
 		{
 			bool  sendEnabled = false;
-			if (this.usageMode == ContinuationViewUIP.enumUsageMode.Child
+			if (this.usageMode == enumContinuationUsageMode.Child
 				&& DataManagerFactory.keywordManager.EnableNemSMS
 				&& ((enumContinuationType)comboBoxType.SelectedValue) != enumContinuationType.GeneralConsent
 				&& ((enumContinuationType)comboBoxType.SelectedValue) != enumContinuationType.IndividualConsent

@@ -12,6 +12,7 @@ using PrireRel.ObdeRa.Framework;
 using static PrireRel.ObdeRa.Framework.Delegates;
 using static PrireRel.ObdeRa.Framework.Statics;
 using PrireRel.ObdeRa.Journal.UI;
+using PrireRel.ObdeRa.Journal.BM;
 using PrireRel.ObdeRa.Parent.DL;
 using PrireRel.ObdeRa.Parent.UI.FindParent.Filters;
 using PrireRel.ObdeRa.Person.DL;
@@ -209,7 +210,7 @@ namespace PrireRel.ObdeRa.Parent.UI.FindParent
 
         void CleverListViewResult_SelectedIndexChanged(object sender, EventArgs e)
         {
-            ListView clv = (ListView)sender;
+            PrireRel.Controls.ListView clv = (PrireRel.Controls.ListView)sender;
             ctrl.menuItemOpen.Enabled = clv.SelectedItems.Count > 0;
             ctrl.menuItemCreateActivities.Enabled = clv.SelectedItems.Count > 0;
         }
@@ -351,7 +352,7 @@ namespace PrireRel.ObdeRa.Parent.UI.FindParent
             // The ID filter above strips dashes the same way, so the validity check and the query
             // agree on the digits.
             string strippedCpr = ctrl.textBoxId.Text.Replace("-", "").Trim();
-            if (Validators.IsCPRValid(strippedCpr))
+            if (PrireRel.Framework.Validators.IsCPRValid(strippedCpr))
             {
                 anyIdWithMinLength = true;
             }
