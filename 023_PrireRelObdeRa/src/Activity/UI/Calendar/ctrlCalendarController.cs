@@ -24,6 +24,7 @@ using DateTimePicker = PrireRel.ObdeRa.Controls.DateTimePicker;
 using Label = PrireRel.ObdeRa.Controls.Label;
 using TabControl = PrireRel.ObdeRa.Controls.TabControl;
 using DataObject = PrireRel.Data.DataObject;
+using Statics = PrireRel.Framework.Statics;
 
 #endregion
 

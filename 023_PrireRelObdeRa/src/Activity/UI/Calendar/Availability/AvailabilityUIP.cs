@@ -10,6 +10,7 @@ namespace PrireRel.ObdeRa.Activity.UI.Calendar.Availability
     using PrireRel.Controls;
     using PrireRel.Framework;
     using PrireRel.ObdeRa.Activity.DL;
+    using AvailabilityObject = PrireRel.ObdeRa.Activity.DL.AvailabilityObject;
     using PrireRel.ObdeRa.Config.UI;
     using PrireRel.ObdeRa.Data;
     using PrireRel.ObdeRa.District.DL;
