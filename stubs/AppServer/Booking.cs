@@ -189,14 +189,15 @@ namespace AppServer
         /// The care API's PostTandBooking ({"tandBooking":{...}}): stores the booking under the
         /// next bookingId and answers a TandBookingPostResult.
         /// </summary>
-        public string PostTandBooking(string json)
+        public string PostTandBooking(string json, string userDentistId)
         {
             XElement record = BookingRecord(json, null);
-            // Fields the server keeps itself: no notification has failed yet, the creation time;
-            // the user fields stay empty (the care API call carries no user).
+            // Fields the server keeps itself: no notification has failed yet, who made the booking
+            // and when (the calling user's dentistId).
             string now = DateTime.Now.ToString(DATE_TIME_FORMAT, CultureInfo.InvariantCulture);
-            record.Add(new XElement("notificationError", "0"), new XElement("documentedBy"), new XElement("lastModifiedByUserId"),
+            record.Add(new XElement("notificationError", "0"), new XElement("documentedBy", userDentistId), new XElement("lastModifiedByUserId", userDentistId),
                 new XElement("createdDateTime", now), new XElement("lastModifiedDateTime", now));
+            AddPatient(record);
             EntityStore store = stores[STORE_BOOKING];
             store.AssignKeys(BOOKING_KEYS, record);
             record = store.Put(BOOKING_KEYS, record);
@@ -208,7 +209,7 @@ namespace AppServer
         /// The care API's PutTandBooking: merges the sent fields into the stored booking with the
         /// sent Id and answers a TandBookingPutResult; an unknown Id fails.
         /// </summary>
-        public string PutTandBooking(string json)
+        public string PutTandBooking(string json, string userDentistId)
         {
             EntityStore store = stores[STORE_BOOKING];
             XElement sent = BookingRecord(json, null);
@@ -217,10 +218,47 @@ namespace AppServer
             {
                 return "{\"Succeeded\":false,\"ErrorMessage\":\"Booking " + EntityStore.Value(sent, "bookingId") + " not found\",\"UpdatedBooking\":null}";
             }
-            sent.Add(new XElement("lastModifiedDateTime", DateTime.Now.ToString(DATE_TIME_FORMAT, CultureInfo.InvariantCulture)));
+            sent.Add(new XElement("lastModifiedDateTime", DateTime.Now.ToString(DATE_TIME_FORMAT, CultureInfo.InvariantCulture)),
+                new XElement("lastModifiedByUserId", userDentistId));
+            AddPatient(sent);
             EntityStore.Merge(stored, sent);
             store.Save();
             return "{\"Succeeded\":true,\"ErrorMessage\":null,\"UpdatedBooking\":" + BookingJson(stored) + "}";
+        }
+
+        /// <summary>
+        /// The patient's name and CPR, which the server's booking rows carry (patientName,
+        /// patientCpr), taken from the stored patient of the booking's patientId.
+        /// </summary>
+        private void AddPatient(XElement record)
+        {
+            XElement patient = stores["patient"].Records.FirstOrDefault(p => Number(p, "patientId") != null && Number(p, "patientId") == Number(record, "patientId"));
+            if (patient != null)
+            {
+                record.Add(new XElement("patientName", (EntityStore.Value(patient, "firstName") + " " + EntityStore.Value(patient, "lastName")).Trim()),
+                    new XElement("patientCpr", EntityStore.Value(patient, "cpr")));
+            }
+        }
+
+        /// <summary>
+        /// The care API's PostReservations ({"timeSlotCriteria":{...}}): the free times of
+        /// AvailableTime for the sent StartDate (not before now), Duration, Count, DentistId,
+        /// ChairId/ChairIds, as the JSON list of AvailableTime the client reads.
+        /// </summary>
+        public string PostReservations(string json)
+        {
+            Dictionary<string, object> sent = new JavaScriptSerializer().DeserializeObject(json) as Dictionary<string, object>;
+            Dictionary<string, object> c = (sent != null && sent.ContainsKey("timeSlotCriteria") ? sent["timeSlotCriteria"] as Dictionary<string, object> : sent) ?? new Dictionary<string, object>();
+            Func<string, string> text = name => c.ContainsKey(name) && c[name] != null ? Convert.ToString(c[name], CultureInfo.InvariantCulture) : null;
+            DateTime start = text("StartDate") != null && DateTime.TryParse(text("StartDate"), CultureInfo.InvariantCulture, DateTimeStyles.None, out DateTime d) ? d : DateTime.Now;
+            XElement criteria = new XElement("timeSlotCriteria",
+                new XElement("startTime", (start < DateTime.Now ? DateTime.Now : start).ToString(DATE_TIME_FORMAT, CultureInfo.InvariantCulture)),
+                new XElement("length", text("Duration")), new XElement("count", text("Count")),
+                new XElement("dentistId", text("DentistId")), new XElement("chairId", text("ChairId")),
+                new XElement("chairIds", c.ContainsKey("ChairIds") && c["ChairIds"] is object[] ids ? string.Join(",", ids) : ""));
+            return "[" + string.Join(",", AvailableTime(criteria).Select(s => "{\"TimeSlot\":{" + Json("StartTime", Date(s, "startTime").Value.ToString("yyyy-MM-ddTHH:mm:ss", CultureInfo.InvariantCulture))
+                + "," + Json("Length", EntityStore.Value(s, "length"), false) + "},\"Dentist\":{" + Json("DentistId", EntityStore.Value(s, "dentistId"), false) + "," + Json("Name", NameOf("dentist", "dentistId", Number(s, "dentistId"), "name"))
+                + "},\"Chair\":{" + Json("ChairId", EntityStore.Value(s, "chairId"), false) + "," + Json("Name", NameOf("chair", "chairId", Number(s, "chairId"), "name")) + "}}")) + "]";
         }
 
         private static readonly string[] BOOKING_KEYS = { "bookingId" };

@@ -1,6 +1,7 @@
 // Stand-in for the company's care API (the REST service behind the SolteqCare/RenmenoCare API client
 // stand-in in stubs/CareApiClient): stores the JSON it is sent, keyed by path; the booking calls
-// (GetSiblingsBookings, PostTandBooking, PutTandBooking) work on the stored bookings.
+// (GetSiblingsBookings, PostReservations, PostTandBooking, PutTandBooking) work on the stored
+// availability and bookings.
 using System.Collections.Generic;
 using System.IO;
 using System.Linq;
@@ -21,23 +22,28 @@ namespace AppServer
         }
 
         /// <summary>
+        /// userDentistId is the dentistId of the calling user (from its bearer token), or null.
         /// A request with a body stores it under the path and is answered with it; GET answers what
         /// is stored under the path, DELETE removes it; nothing stored gives JSON null.
         /// </summary>
-        public string Handle(string method, string path, string body)
+        public string Handle(string method, string path, string body, string userDentistId)
         {
             if (path.EndsWith("/GetSiblingsBookings"))
             {
                 Match patientId = Regex.Match(body ?? "", "\"patientId\"\\s*:\\s*(\\d+)");
                 return booking.SiblingsBookings(patientId.Success ? int.Parse(patientId.Groups[1].Value) : 0);
             }
+            if (path.EndsWith("/PostReservations"))
+            {
+                return booking.PostReservations(body);
+            }
             if (path.EndsWith("/PostTandBooking"))
             {
-                return booking.PostTandBooking(body);
+                return booking.PostTandBooking(body, userDentistId);
             }
             if (path.EndsWith("/PutTandBooking"))
             {
-                return booking.PutTandBooking(body);
+                return booking.PutTandBooking(body, userDentistId);
             }
             string file = Path.Combine(folder, FileName(path));
             if (method == "DELETE")

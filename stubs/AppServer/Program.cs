@@ -90,7 +90,7 @@ namespace AppServer
                     }
                     else
                     {
-                        reply = careApi.Handle(request.HttpMethod, request.Url.AbsolutePath, body);
+                        reply = careApi.Handle(request.HttpMethod, request.Url.AbsolutePath, body, xml.DentistIdOfBearer(request.Headers["Authorization"]));
                         line = request.HttpMethod + " " + request.Url.AbsolutePath + " care API -> " + reply.Length + " chars";
                     }
                 }

@@ -135,6 +135,21 @@ namespace AppServer
             }
         }
 
+        /// <summary>
+        /// The dentistId of the user whose login token an "Authorization: Bearer token" header
+        /// carries (the care API calls), else null.
+        /// </summary>
+        public string DentistIdOfBearer(string authorization)
+        {
+            string token = authorization != null && authorization.StartsWith("Bearer ", StringComparison.OrdinalIgnoreCase) ? authorization.Substring(7).Trim() : null;
+            if (token == null || !sessions.TryGetValue(token, out string loginId))
+            {
+                return null;
+            }
+            XElement user = stores[STORE_USER].Records.FirstOrDefault(u => string.Equals(EntityStore.Value(u, "loginId"), loginId, StringComparison.OrdinalIgnoreCase));
+            return user != null ? EntityStore.Value(user, "dentistId") : null;
+        }
+
         private void Login(string userName, string password, XElement reply)
         {
             if (string.IsNullOrEmpty(userName))

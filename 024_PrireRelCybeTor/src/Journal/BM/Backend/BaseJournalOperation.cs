@@ -209,7 +209,7 @@ namespace PrireRel.CybeTor.Journal.BM.Backend
         }
 
         [DataObject.DatabaseField("documented")]
-        protected DateTime Documented
+        public DateTime Documented
         {
             get
             {
@@ -223,7 +223,7 @@ namespace PrireRel.CybeTor.Journal.BM.Backend
         }
 
         [DataObject.DatabaseField("decidedBy")]
-        protected int? DecidedBy
+        public int? DecidedBy
         {
             get
             {
@@ -237,7 +237,7 @@ namespace PrireRel.CybeTor.Journal.BM.Backend
         }
 
         [DataObject.DatabaseField("documentedBy")]
-        protected int DocumentedBy
+        public int DocumentedBy
         {
             get
             {
