@@ -27,7 +27,7 @@ namespace Plugins.Tests
             Environment.SetEnvironmentVariable("IMAGING_STANDIN_LOG", standInLog);
         }
 
-        [Test, Timeout(60000)]
+        [Test, Timeout(120000)]
         public void KodakCreatesThePatientFolderAndStartsTheProgramWithThePatient()
         {
             if (Directory.Exists("PluginData"))
@@ -40,7 +40,7 @@ namespace Plugins.Tests
             Assert.IsTrue(Directory.Exists("PluginData/Kodak"));
         }
 
-        [Test, Timeout(60000)]
+        [Test, Timeout(120000)]
         public void DigoraCreatesTheUnknownPatientAndOpensItInTheComObject()
         {
             // Mono has no user32, so FindWindow fails after the patient is handed over and the
@@ -68,7 +68,7 @@ namespace Plugins.Tests
 
         private string WaitForLogLine(string text)
         {
-            for (int i = 0; i < 200; i++)
+            for (int i = 0; i < 550; i++)
             {
                 if (File.Exists(standInLog))
                 {

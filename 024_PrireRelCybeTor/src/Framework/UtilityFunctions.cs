@@ -87,6 +87,7 @@ namespace PrireRel.CybeTor.Framework
             DataManagerFactory.DrugDataManager = new DrugDataManager();
             DataManagerFactory.AvailabilityDataManager = new AvailabilityManager();
             DataManagerFactory.ChairDataManager = new ChairManager();
+            DataManagerFactory.WaitingListCategoryDataManager = new PrireRel.CybeTor.WaitingListCategory.DL.WaitingListCategoryDataManager();
             DataManagerFactory.SystemRequestDataManager = new SystemRequestManager();
             DataManagerFactory.OrdinationDataManager = new OrdinationDataManager();
             DataManagerFactory.PrescriptionDataManager = new PrescriptionDataManager();
