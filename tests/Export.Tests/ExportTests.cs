@@ -8,6 +8,11 @@ using PrireRel.CybeTor.PRIDANIA.Export.Client.Base;
 
 namespace PrireRel.CybeTor.PRIDANIA.Export.Client.Tests
 {
+    // The statistics collector's references bring PrireRel.CybeTor.ConfigurationManager and the
+    // PrireRel.Configuration namespace, which would be found before System.Configuration's types.
+    using Configuration = System.Configuration.Configuration;
+    using ConfigurationManager = System.Configuration.ConfigurationManager;
+
     /// <summary>
     /// Runs the export client's tasks against a PostgreSQL database (through the SqlClient
     /// stand-in) given by EXPORT_TEST_DB as a SQL Server style connection string, by default the

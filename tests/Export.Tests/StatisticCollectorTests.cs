@@ -1,0 +1,123 @@
+using System;
+using System.Collections.Generic;
+using System.Data.Common;
+using System.IO;
+using System.Windows.Forms;
+using Npgsql;
+using NUnit.Framework;
+using PrireRel.CybeTor.Data;
+using PrireRel.CybeTor.Journal.BM;
+using PrireRel.CybeTor.Journal.BM.Model;
+using PrireRel.CybeTor.Patient.DL;
+using PrireRel.CybeTor.StatisticCollector;
+
+namespace PrireRel.CybeTor.PRIDANIA.Export.Client.Tests
+{
+    /// <summary>
+    /// The statistics collector (020) logs in to the application-server stand-in as its engine does
+    /// (admin/admin, the server address of the dental client's settings, 127.0.0.1:8080 as shipped),
+    /// and its intervention statistic writes a journal stored there into PostgreSQL through the
+    /// SqlClient stand-in, in the database of EXPORT_TEST_DB (default: the local prirerel_test).
+    /// 020 reads its settings from the Config folder beside the running program
+    /// (Application.StartupPath), which under the test runner is the test host's folder: the test
+    /// puts the copies it was built with there for the time of the run.
+    /// </summary>
+    [TestFixture]
+    public class StatisticCollectorTests
+    {
+        private const string DefaultConnectionString = "Data Source=127.0.0.1,5432;Initial Catalog=prirerel_test;User ID=prirerel;Password=prirerel";
+
+        private string hostConfigFolder;
+        private bool hostConfigFolderMade;
+
+        [OneTimeSetUp]
+        public void PutSettingsBesideTheTestHost()
+        {
+            hostConfigFolder = Path.Combine(Application.StartupPath, "Config");
+            hostConfigFolderMade = !Directory.Exists(hostConfigFolder);
+            Directory.CreateDirectory(hostConfigFolder);
+            foreach (string file in Directory.GetFiles(Path.Combine(TestContext.CurrentContext.TestDirectory, "Config")))
+            {
+                File.Copy(file, Path.Combine(hostConfigFolder, Path.GetFileName(file)), true);
+            }
+        }
+
+        [OneTimeTearDown]
+        public void RemoveSettingsBesideTheTestHost()
+        {
+            if (hostConfigFolderMade)
+            {
+                Directory.Delete(hostConfigFolder, true);
+            }
+        }
+
+        [Test]
+        public void InterventionStatisticWritesARowPerToothOfAnInterventionDecidedThisMonth()
+        {
+            new StatisticCollectorEngine().SetupCybeTor("admin", "admin");
+            Assert.That(PrireRel.Framework.Statics.TMCUser.Authenticated, Is.True);
+
+            // A patient with a diagnosis on +6 and a filling on its surfaces 1 and 2, stored as the
+            // journal input stores it; the server decides new items at once.
+            string cpr = "010110" + ((Environment.TickCount & 0x7fffffff) % 10000).ToString("D4");
+            PatientObject patient = new PatientObject();
+            patient.Firstname = "Statistik";
+            patient.Lastname = "Test";
+            patient.Cpr = cpr;
+            patient.PatientStatus = 1;
+            patient.PreferredDentalClinicid = 1;
+            patient.ManualEditingAllowed = true;
+            patient = (PatientObject)DataManagerFactory.PatientDataManager.Create(patient);
+            ContinuationBusinessManager cbm = new ContinuationBusinessManager(patient);
+            cbm.Edit();
+            DiagnoseItem diagnose = cbm.createDiagnoseItem("DK004Q", new LocationReference(229));
+            InterventionItem filling = cbm.createInterventionItem();
+            filling.SKSCode = "BEAO00";
+            filling.Location = new LocationReference(new int[] { 230, 231 });
+            diagnose.Interventions.Add(filling);
+            cbm.Commit();
+
+            DbConnectionStringBuilder database = new DbConnectionStringBuilder();
+            database.ConnectionString = Environment.GetEnvironmentVariable("EXPORT_TEST_DB") ?? DefaultConnectionString;
+            AbstractStatisticPlugin statistic = new PluginManager().plugins.Find(plugin => plugin.name == "InterventionStatistic");
+            statistic.databaseServer = (string)database["Data Source"];
+            statistic.databaseName = (string)database["Initial Catalog"];
+            statistic.databaseUser = (string)database["User ID"];
+            statistic.databasePassword = (string)database["Password"];
+            statistic.log = log4net.LogManager.GetLogger(typeof(StatisticCollectorTests));
+            statistic.patientCache = new Dictionary<int, PatientObject>();
+            DateTime now = DateTime.Now;
+            statistic.before(now);
+            statistic.runMonth(now);
+            statistic.after(now);
+
+            string[] hostAndPort = statistic.databaseServer.Split(',');
+            NpgsqlConnectionStringBuilder postgres = new NpgsqlConnectionStringBuilder
+            {
+                Host = hostAndPort[0], Port = hostAndPort.Length > 1 ? int.Parse(hostAndPort[1]) : 5432,
+                Database = statistic.databaseName, Username = statistic.databaseUser, Password = statistic.databasePassword
+            };
+            using (NpgsqlConnection connection = new NpgsqlConnection(postgres.ConnectionString))
+            using (NpgsqlCommand rows = new NpgsqlCommand("SELECT begreb, aar, maaned, tand, flade1, flade2, flade3, behandlerid, status, stamklinikid, foedselsaar"
+                                                         + " FROM interventionStat WHERE cpr = @cpr", connection))
+            {
+                connection.Open();
+                rows.Parameters.AddWithValue("cpr", cpr);
+                using (NpgsqlDataReader row = rows.ExecuteReader())
+                {
+                    Assert.That(row.Read(), Is.True, "no row for the patient");
+                    Assert.That(row["begreb"], Is.EqualTo("BEAO00"));
+                    Assert.That(row["aar"], Is.EqualTo(now.Year));
+                    Assert.That(row["maaned"], Is.EqualTo(now.Month));
+                    Assert.That(((string)row["tand"]).Trim(), Is.EqualTo("+6"));
+                    Assert.That(new[] { row["flade1"], row["flade2"], row["flade3"] }, Is.EqualTo(new object[] { 1, 1, 0 }));
+                    Assert.That(row["behandlerid"], Is.EqualTo(PrireRel.Framework.Statics.TMCUser.UserId));
+                    Assert.That(row["status"], Is.EqualTo("TMTABB03"));
+                    Assert.That(row["stamklinikid"], Is.EqualTo(1));
+                    Assert.That(row["foedselsaar"], Is.EqualTo(2010));
+                    Assert.That(row.Read(), Is.False, "one row for the two surfaces of one tooth");
+                }
+            }
+        }
+    }
+}
