@@ -30,7 +30,7 @@ namespace PrireRel.CybeTor.StatisticCollector
 
              // The journal data manager is a static; it is replaced here with one built on null so
              // that the tests run without any backing store.
-             DataManagerFactory.JournalEntryDataManager = new JournalEntryManager(null);
+             DataManagerFactory.JournalEntryDataManager = new TestJournalManager(null);
 
              cbm = new ContinuationBusinessManager(new TestPatient());
              // The manager is put into edit mode because createInterventionItem is only called
@@ -170,6 +170,7 @@ namespace PrireRel.CybeTor.StatisticCollector
             List<JournalBaseItem> items = new List<JournalBaseItem>();
             InterventionItem intervention = cbm.createInterventionItem();
             intervention.Status.Documented.UserId = 44;
+            intervention.Location = new LocationReference(TestJournalManager.CONST_6);
             items.Add(intervention);
 
             List<StatResultItem> counters = Counters.DistinctToothCounter(items, true, false);

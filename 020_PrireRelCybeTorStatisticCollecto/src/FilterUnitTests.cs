@@ -43,7 +43,7 @@ namespace PrireRel.CybeTor.StatisticCollector
 			// The journal data manager is also static and is replaced before the business manager
 			// below is built. It is given no dentist manager, so nothing here relies on dentist
 			// data.
-			DataManagerFactory.JournalEntryDataManager = new JournalEntryManager((DentistManager)null);			
+			DataManagerFactory.JournalEntryDataManager = new TestJournalManager((DentistManager)null);			
 			LocationReference lr = new LocationReference(TestJournalManager.CONST_6_F1_SF1);
 			cbm = new ContinuationBusinessManager(new TestPatient());
 			// All items below are created after Edit() has been called on the business manager.

@@ -10,7 +10,7 @@ namespace PrireRel.CybeTor.StatisticCollector
 	/// Journal manager for tests that builds a fixed set of locations and symbols in memory instead
 	/// of loading them, so the statistic plugin can run against known tooth and surface data.
 	/// </summary>
-	internal class TestJournalManager : JournalEntryManager
+	internal class TestJournalManager : PrireRel.CybeTor.Journal.BM.Backend.JournalEntryManager
 	{
 		/// <summary>
 		/// Public anatomy ids of the fixed locations, so tests can refer to them; each must match
@@ -132,6 +132,24 @@ namespace PrireRel.CybeTor.StatisticCollector
 			location.LateralitySksCode = "TMTBBA01";
 			location.AnatomyId = 116;
 			Locations[location.AnatomyId.ToString()] = location;
+
+			// The tooth names the journal helpers look up, keyed as the server-backed manager
+			// keys them (focus, or focus.laterality), each to its lowest anatomy id.
+			ParserLocations = new Hashtable();
+			List<JournalLocationObject> named = new List<JournalLocationObject>();
+			foreach (JournalLocationObject known in Locations.Values)
+			{
+				named.Add(known);
+			}
+			named.Sort((a, b) => a.AnatomyId.CompareTo(b.AnatomyId));
+			foreach (JournalLocationObject known in named)
+			{
+				string key = string.IsNullOrEmpty(known.Laterality) ? known.Focus : known.Focus + "." + known.Laterality;
+				if (!ParserLocations.ContainsKey(key))
+				{
+					ParserLocations.Add(key, known.AnatomyId.ToString());
+				}
+			}
 		}
 
 		protected override Hashtable GetTissueCodes()
@@ -148,12 +166,12 @@ namespace PrireRel.CybeTor.StatisticCollector
 		protected override void GetSymbols()
 		{
 			Symbols = new Dictionary<string, JournalSymbolObject>();
-			Symbols.Add("DK004Q", new JournalSymbolObject());
-			Symbols.Add("DK005Q", new JournalSymbolObject());
-			Symbols.Add("DK006Q", new JournalSymbolObject());
-			Symbols.Add("DK007Q", new JournalSymbolObject());
-			Symbols.Add("BEAO00", new JournalSymbolObject());
-			Symbols.Add("BEAO05", new JournalSymbolObject());
+			Symbols.Add("DK004Q", new JournalSymbolObject { IsUsed = false });
+			Symbols.Add("DK005Q", new JournalSymbolObject { IsUsed = false });
+			Symbols.Add("DK006Q", new JournalSymbolObject { IsUsed = false });
+			Symbols.Add("DK007Q", new JournalSymbolObject { IsUsed = false });
+			Symbols.Add("BEAO00", new JournalSymbolObject { IsUsed = false });
+			Symbols.Add("BEAO05", new JournalSymbolObject { IsUsed = false });
 		}
 	}
 }
