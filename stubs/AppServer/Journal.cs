@@ -40,15 +40,16 @@ namespace AppServer
 
         /// <summary>
         /// JournalGetAllPatientsChangedList: one searchByJournalContents (entityId) per stored journal
-        /// with a status documented or decided from diagStatusDokumenteret to interventStatusDokumenteret
-        /// (both included), the period the client sends in those two fields.
+        /// with a status documented or decided from the day of diagStatusDokumenteret to the day of
+        /// interventStatusDokumenteret (both included), the period between two dates that the client
+        /// sends in those two fields (its first day carries the time of day of the run).
         /// </summary>
         public List<XElement> PatientsChanged(XElement body)
         {
             XElement entry = body.Element("journalEntry") ?? body;
             Matcher.TryDate(V(entry, "diagStatusDokumenteret") ?? "", out DateTime start);
             DateTime end = Matcher.TryDate(V(entry, "interventStatusDokumenteret") ?? "", out DateTime sent) ? sent : DateTime.MaxValue;
-            Func<XElement, bool> inPeriod = field => Matcher.TryDate(field.Value, out DateTime when) && when >= start && when <= end;
+            Func<XElement, bool> inPeriod = field => Matcher.TryDate(field.Value, out DateTime when) && when.Date >= start.Date && when.Date <= end.Date;
             return stores[TAG_JOURNAL].Records
                 .Where(j => j.Descendants().Any(d => (d.Name.LocalName == "dokumenteret" || d.Name.LocalName == "besluttet") && inPeriod(d)))
                 .Select(j => new XElement(TAG_PATIENT_SEARCH, new XElement(ITEM_ENTITY_ID, V(j, ITEM_ENTITY_ID))))
