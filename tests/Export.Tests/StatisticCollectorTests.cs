@@ -14,21 +14,24 @@ using PrireRel.CybeTor.StatisticCollector;
 namespace PrireRel.CybeTor.PRIDANIA.Export.Client.Tests
 {
     /// <summary>
-    /// The statistics collector (020) logs in to the application-server stand-in as its engine does
-    /// (admin/admin, the server address of the dental client's settings, 127.0.0.1:8080 as shipped),
-    /// and its intervention statistic writes a journal stored there into PostgreSQL through the
-    /// SqlClient stand-in, in the database of EXPORT_TEST_DB (default: the local prirerel_test).
-    /// 020 reads its settings from the Config folder beside the running program
-    /// (Application.StartupPath), which under the test runner is the test host's folder: the test
-    /// puts the copies it was built with there for the time of the run.
+    /// The statistics collector's (020) intervention statistic writes a journal stored in the
+    /// application-server stand-in (seed user admin/admin, at APPSERVER_URL, else as shipped
+    /// http://127.0.0.1:8080/CYBETOR/XMLController) into PostgreSQL through the SqlClient stand-in,
+    /// in the database of EXPORT_TEST_DB (default: the local prirerel_test). The client is set up as
+    /// the collector's engine sets it up, but with its server settings in a folder of its own
+    /// instead of the machine-wide one. The statistics read their settings from the Config folder
+    /// beside the running program (Application.StartupPath), which under the test runner is the
+    /// test host's folder: the test puts the copies it was built with there for the time of the run.
     /// </summary>
     [TestFixture]
     public class StatisticCollectorTests
     {
         private const string DefaultConnectionString = "Data Source=127.0.0.1,5432;Initial Catalog=prirerel_test;User ID=prirerel;Password=prirerel";
+        private const string ShippedServerUrl = "http://127.0.0.1:8080/CYBETOR/XMLController";
 
         private string hostConfigFolder;
         private bool hostConfigFolderMade;
+        private string clientFolder;
 
         [OneTimeSetUp]
         public void PutSettingsBesideTheTestHost()
@@ -49,17 +52,39 @@ namespace PrireRel.CybeTor.PRIDANIA.Export.Client.Tests
             {
                 Directory.Delete(hostConfigFolder, true);
             }
+            if (clientFolder != null)
+            {
+                Directory.Delete(clientFolder, true);
+            }
         }
 
         [Test]
         public void InterventionStatisticWritesARowPerToothOfAnInterventionDecidedThisMonth()
         {
-            new StatisticCollectorEngine().SetupCybeTor("admin", "admin");
-            Assert.That(PrireRel.Framework.Statics.TMCUser.Authenticated, Is.True);
+            // The plugins come first, as in the collector's window: loading them loads the client
+            // settings of the machine, which the settings below then replace.
+            AbstractStatisticPlugin statistic = new PluginManager().plugins.Find(plugin => plugin.name == "InterventionStatistic");
+            string configFolder = Path.Combine(TestContext.CurrentContext.TestDirectory, "Config");
+            clientFolder = Path.Combine(Path.GetTempPath(), "statistic-collector-tests-" + Guid.NewGuid().ToString("N"));
+            Directory.CreateDirectory(clientFolder);
+            File.WriteAllText(Path.Combine(clientFolder, "LORVAFENServerConfig.xml"),
+                              File.ReadAllText(Path.Combine(configFolder, "LORVAFENServerConfig.xml"))
+                                  .Replace(ShippedServerUrl, Environment.GetEnvironmentVariable("APPSERVER_URL") ?? ShippedServerUrl));
+            ConfigurationManager config = new ConfigurationManager(TestContext.CurrentContext.TestDirectory, ConfigurationManager.ClientLanguage.da, "LORVAFEN - ", clientFolder);
+            config.LoadConfiguration();
+            PrireRel.Configuration.Statics.TMCGeneralConfig = config;
+            PrireRel.Configuration.Statics.TMCJournalConfig = config;
+            PrireRel.Configuration.Statics.TMCPrinterConfig = config;
+            PrireRel.Configuration.Statics.TMCServerConfig = config;
+            PrireRel.Configuration.Statics.RenmenoCareApiConfig = config;
+            PrireRel.Framework.Statics.TMCUser = new PrireRel.Framework.User();
+            PrireRel.Framework.Statics.TMCUser.Login("admin", "admin");
+            PrireRel.CybeTor.Framework.UtilityFunctions.SetupDataManagerFactory(true);
 
             // A patient with a diagnosis on +6 and a filling on its surfaces 1 and 2, stored as the
             // journal input stores it; the server decides new items at once.
-            string cpr = "010110" + ((Environment.TickCount & 0x7fffffff) % 10000).ToString("D4");
+            // A number of its own for each run; its serial from 4000 on gives a birth year of 2010.
+            string cpr = "010110" + (4000 + (Environment.TickCount & 0x7fffffff) % 6000);
             PatientObject patient = new PatientObject();
             patient.Firstname = "Statistik";
             patient.Lastname = "Test";
@@ -79,7 +104,6 @@ namespace PrireRel.CybeTor.PRIDANIA.Export.Client.Tests
 
             DbConnectionStringBuilder database = new DbConnectionStringBuilder();
             database.ConnectionString = Environment.GetEnvironmentVariable("EXPORT_TEST_DB") ?? DefaultConnectionString;
-            AbstractStatisticPlugin statistic = new PluginManager().plugins.Find(plugin => plugin.name == "InterventionStatistic");
             statistic.databaseServer = (string)database["Data Source"];
             statistic.databaseName = (string)database["Initial Catalog"];
             statistic.databaseUser = (string)database["User ID"];
