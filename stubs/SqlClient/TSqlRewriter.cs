@@ -38,16 +38,17 @@ namespace System.Data.SqlClient
             List<string> quoted = new List<string>();
             string code = Mask(sql, quoted);
 
-            // OBJECT_ID(name, 'U'): the table's oid, or NULL when there is no such table.
+            // OBJECT_ID(name, 'U'): the table's oid, or NULL when there is no such table (an empty
+            // name, which to_regclass refuses, names none).
             code = RewriteCalls(code, "OBJECT_ID", arguments =>
             {
                 if (arguments.Count == 1)
                 {
-                    return "to_regclass(CAST(" + arguments[0] + " AS text))";
+                    return "to_regclass(NULLIF(CAST(" + arguments[0] + " AS text), ''))";
                 }
                 if (arguments.Count == 2 && Unmask(arguments[1], quoted).Trim().Equals("'U'", StringComparison.OrdinalIgnoreCase))
                 {
-                    return "(SELECT c.oid FROM pg_class c WHERE c.oid = to_regclass(CAST(" + arguments[0] + " AS text)) AND c.relkind IN ('r', 'p'))";
+                    return "(SELECT c.oid FROM pg_class c WHERE c.oid = to_regclass(NULLIF(CAST(" + arguments[0] + " AS text), '')) AND c.relkind IN ('r', 'p'))";
                 }
                 throw new NotSupportedException("OBJECT_ID with object type " + Unmask(arguments[1], quoted) + " is not rewritten for PostgreSQL.");
             });
