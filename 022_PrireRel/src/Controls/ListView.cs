@@ -716,20 +716,21 @@ namespace PrireRel.Controls
         }
 
         /// <summary>
-        /// Restores the saved column order and widths for ConfigName, once.
+        /// Restores the saved column order and widths for ConfigName, once; true when a saved
+        /// layout was found and applied.
         /// </summary>
-        public void LoadColumnConfig()
+        public bool LoadColumnConfig()
         {
             _columnConfigAutoLoaded = true;
             if (String.IsNullOrEmpty(ConfigName) || PrireRel.Configuration.Statics.TMCListViewConfigProvider == null)
             {
-                return;
+                return false;
             }
             ColumnHeader[] possible = Columns.Cast<ColumnHeader>().ToArray();
             ColumnHeader[] saved = PrireRel.Configuration.Statics.TMCListViewConfigProvider.GetColumns(ConfigName, possible);
             if (saved == null)
             {
-                return;
+                return false;
             }
             int displayIndex = 0;
             foreach (ColumnHeader column in saved)
@@ -740,6 +741,7 @@ namespace PrireRel.Controls
                 }
             }
             OnColumnsChanged();
+            return true;
         }
 
         private void OnColumnsChanged()

@@ -1,7 +1,14 @@
+using System;
 using System.Collections.Generic;
+using System.Diagnostics;
+using System.IO;
+using System.Text;
+using PrireRel.Data;
 using PrireRel.Data.Filters;
 using PrireRel.General;
 using PrireRel.NemSMS.BM;
+using PrireRel.NemSMS.DL;
+using PrireRel.NemSMS.DL.Entities;
 using PrireRel.ObdeRa.Data;
 
 namespace PrireRel.ObdeRa.Framework
@@ -43,6 +50,80 @@ namespace PrireRel.ObdeRa.Framework
 					return false;
 			}
 			return true;
+		}
+
+		/// <summary>
+		/// Opens the documents of the digital post that the event tells of. Documents already saved
+		/// for the event are fetched from the document store; otherwise the message's main document
+		/// and attachments are written to the temp folder and opened, and when the event is linked
+		/// to a child or parent they are saved among its documents and linked to the event and
+		/// the message.
+		/// </summary>
+		public void OpenAndSaveDocumentsFromEvent(PatientEventObject patientEvent, bool saveToDocumentStore)
+		{
+			Keyword settings = DataManagerFactory.keywordManager.GlobalSettings;
+			PrireRel.Framework.WebDav dav = new PrireRel.Framework.WebDav(DataManagerFactory.documentStoreDataManager, settings.GetItemValue("WebDavURL"), settings.GetItemValue("WebDavProtectedURL"), settings.GetItemValue("Domain"), DataManagerFactory.serverLogDataManager, settings.GetItemValue("disableWebDavProperties") != "");
+			SingleFieldFilter eventFilter = new SingleFieldFilter(PatientEventDocumentStoreRelationObject.ITEM_EVENT_ID, patientEvent.EventId.ToString());
+			DataList relations = DataManagerFactory.patientEventDocumentStoreRelationManager.GetDataList(eventFilter);
+			if (relations.Count > 0)
+			{
+				foreach (PatientEventDocumentStoreRelationObject relation in relations)
+				{
+					DocumentStoreObject document = (DocumentStoreObject)DataManagerFactory.documentStoreDataManager.GetObjectByID(relation.DocumentId.ToString());
+					if (document != null)
+						dav.DownloadFileToLocalHost(document);
+				}
+				return;
+			}
+
+			SingleFieldFilter messageFilter = new SingleFieldFilter(DKALIncomingMessageDataObject.ITEM_NOTIFICATION_EVENT_ID, patientEvent.EventId.ToString());
+			DataList messages = DataManagerFactory.DKALIncomingMessageDataManager.GetDataList(messageFilter);
+			if (messages.Count == 0)
+				throw new ApplicationException("Der er ingen digital post knyttet til hændelsen.");
+			DKALIncomingMessageDataObject message = (DKALIncomingMessageDataObject)messages[0];
+			MeddelelseType meddelelse = NemSMSSerializer.Deserialize<MeddelelseType>(message.Message, Encoding.UTF8);
+			List<string> filePaths = new List<string>();
+			if (meddelelse.MeddelelseIndholdData != null)
+				filePaths.Add(WriteTempFile(meddelelse.MeddelelseTitelTekst, meddelelse.FilformatNavn, meddelelse.MeddelelseIndholdData));
+			if (meddelelse.VedhaeftningSamling != null)
+			{
+				foreach (VedhaeftningType attachment in meddelelse.VedhaeftningSamling)
+				{
+					if (attachment.VedhaeftningIndholdData != null)
+						filePaths.Add(WriteTempFile(attachment.VedhaeftningNavn, attachment.FilformatNavn, attachment.VedhaeftningIndholdData));
+				}
+			}
+
+			foreach (string filePath in filePaths)
+			{
+				if (saveToDocumentStore)
+				{
+					PrireRel.Framework.UploadResult result = dav.UploadFileToWebDavServer(filePath, patientEvent.EntityId.Value.ToString(), meddelelse.MeddelelseTitelTekst, "Digital post", false);
+					if (!result.Success)
+						throw new ApplicationException("Dokumentet kunne ikke gemmes i dokumentarkivet. Følgende fejl blev fundet: " + result.Msg);
+					PatientEventDocumentStoreRelationObject eventRelation = new PatientEventDocumentStoreRelationObject();
+					eventRelation.EventId = patientEvent.EventId;
+					eventRelation.DocumentId = result.Document.DocumentId;
+					DataManagerFactory.patientEventDocumentStoreRelationManager.Create(eventRelation);
+					DKALMessagePickupDocumentStoreRelationObject messageRelation = new DKALMessagePickupDocumentStoreRelationObject();
+					messageRelation.DocumentId = result.Document.DocumentId;
+					messageRelation.MessagePickupId = message.MessagePickupId;
+					DataManagerFactory.DKALMessagePickupDocumentStoreRelationManager.Create(messageRelation);
+				}
+				Process.Start(filePath);
+			}
+		}
+
+		private static string WriteTempFile(string name, string fileFormat, byte[] content)
+		{
+			string fileName = (string.IsNullOrEmpty(name) ? Guid.NewGuid().ToString() : name);
+			if (!string.IsNullOrEmpty(fileFormat) && !fileName.EndsWith("." + fileFormat, StringComparison.OrdinalIgnoreCase))
+				fileName += "." + fileFormat;
+			foreach (char invalid in Path.GetInvalidFileNameChars())
+				fileName = fileName.Replace(invalid, '_');
+			string filePath = Path.Combine(Path.GetTempPath(), fileName);
+			File.WriteAllBytes(filePath, content);
+			return filePath;
 		}
 	}
 }

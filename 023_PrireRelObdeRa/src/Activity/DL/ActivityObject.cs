@@ -16,6 +16,7 @@ namespace PrireRel.ObdeRa.Activity.DL
         public const string ITEM_PRIMARY_DISTRICT_ID = "primaryDistrictId";
         public const string ITEM_CHILD_FAMILY_CATEGORY = "childFamilyCategory";
         public const string ITEM_ENTITY_ADDRESS_PROTECTION = "entityAddressProtection";
+        public const string ITEM_IS_OUTLOOK = "isOutlook";
 
         public ActivityObject() : base()
         {
@@ -40,6 +41,16 @@ namespace PrireRel.ObdeRa.Activity.DL
         }
 
         public int? EntityId
+        {
+            get { return PatientId; }
+            set { PatientId = value; }
+        }
+
+        /// <summary>
+        /// The entity (child or parent) the activity is booked for, under the name the activity
+        /// windows and the Outlook sync write.
+        /// </summary>
+        public int? ChildId
         {
             get { return PatientId; }
             set { PatientId = value; }
@@ -90,6 +101,17 @@ namespace PrireRel.ObdeRa.Activity.DL
         {
             get { return (bool)Items[ITEM_ENTITY_ADDRESS_PROTECTION]; }
             set { Items[ITEM_ENTITY_ADDRESS_PROTECTION] = value; }
+        }
+
+        /// <summary>
+        /// Marks an activity made from an Outlook appointment; activities made in the client
+        /// have no such item and read as false.
+        /// </summary>
+        [DatabaseField(ITEM_IS_OUTLOOK)]
+        public bool IsOutLook
+        {
+            get { return GetItemBoolean(ITEM_IS_OUTLOOK); }
+            set { Items[ITEM_IS_OUTLOOK] = value; }
         }
     }
 }

@@ -13,6 +13,7 @@ using PrireRel.ObdeRa;
 using PrireRel.ObdeRa.Data;
 using PrireRel.ObdeRa.Event.DL;
 using PrireRel.ObdeRa.Child.DL;
+using Statics = PrireRel.Framework.Statics;
 
 namespace PrireRel.ObdeRa.Event.BM
 {

@@ -14,6 +14,8 @@ using PrireRel.ObdeRa.Activity.DL.OutlookSync;
 using PrireRel.ObdeRa.Data;
 using PrireRel.ObdeRa.Controls;
 using PrireRel.ObdeRa.Config.UI;
+using Statics = PrireRel.Framework.Statics;
+using GUIWatcher = PrireRel.ObdeRa.Controls.GUIWatcher;
 
 
 namespace PrireRel.ObdeRa.OutlookSync.UI

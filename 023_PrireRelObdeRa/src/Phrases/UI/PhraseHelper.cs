@@ -6,6 +6,7 @@ using PrireRel.Data.Filters;
 using PrireRel.Framework;
 using PrireRel.General;
 using PrireRel.ObdeRa.Data;
+using Statics = PrireRel.Framework.Statics;
 
 namespace PrireRel.ObdeRa.Phrases.UI
 {

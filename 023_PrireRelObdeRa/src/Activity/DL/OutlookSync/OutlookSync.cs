@@ -1337,6 +1337,13 @@ namespace PrireRel.ObdeRa.Activity.DL.OutlookSync
 
         #region EventsCode
 
+        private void EnableOutlookEventHandlers()
+        {
+            oRestrictedItems.ItemAdd += new ItemsEvents_ItemAddEventHandler(oRestrictedItems_ItemAdd);
+            oRestrictedItems.ItemChange += new ItemsEvents_ItemChangeEventHandler(oRestrictedItems_ItemChange);
+            oRestrictedItems.ItemRemove += new ItemsEvents_ItemRemoveEventHandler(oRestrictedItems_ItemRemove);
+        }
+
         private void oRestrictedItems_ItemAdd(System.Object Item)
         {
 

@@ -81,7 +81,7 @@ namespace PrireRel.ObdeRa.Activity.DL.OutlookSync
             // because lastSync starts at the current time.
             while (!e.Cancel && !(worker?.CancellationPending ?? false))
             {
-                OutlookExecute execute = new OutlookExecute(DataManagerFactory.activityDataManager);
+                OutlookExecute execute = new OutlookExecute((ActivityDataManager)DataManagerFactory.activityDataManager);
 
                 if ((DateTime.Now - lastSync).TotalMinutes >= 60)
                 {

@@ -686,7 +686,7 @@ namespace PrireRel.ObdeRa.Activity.UI.CreateMultipleActivities
                 AO.Notes = ctrl.textBoxNote.Text;
 
                 #region indgå stole/distrikt
-                IList<int> chairIds = new List<int>();
+                List<int> chairIds = new List<int>();
                 // Only the single chosen chair is booked.
                 ChairObject chair = (ChairObject)ctrl.comboBoxDistrict.SelectedItem;
                 chairIds.Add(chair.ChairId);

@@ -15,6 +15,7 @@ using PrireRel.Interfaces;
 using PrireRel.ObdeRa.Child.DL;
 using PrireRel.ObdeRa.Parent.DL;
 using static PrireRel.ObdeRa.Framework.Delegates;
+using DataObject = PrireRel.Data.DataObject;
 
 namespace PrireRel.ObdeRa.Group.UI.SearchGroup
 {

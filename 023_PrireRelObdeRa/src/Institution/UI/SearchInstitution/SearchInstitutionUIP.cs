@@ -13,6 +13,7 @@ using PrireRel.ObdeRa.Person.DL;
 using PrireRel.Controls;
 using static PrireRel.ObdeRa.Framework.Delegates;
 using Keyword = PrireRel.General.Keyword;
+using InstitutionObject = PrireRel.ObdeRa.Institution.DL.InstitutionObject;
 
 namespace PrireRel.ObdeRa.Institution.UI.SearchInstitution
 {

@@ -10,6 +10,7 @@ namespace PrireRel.ObdeRa.Institution.UI.SearchInstitution
     using PrireRel.ObdeRa.Institution.DL;
     using Label = PrireRel.ObdeRa.Controls.Label;
     using ListView = PrireRel.ObdeRa.Controls.ListView;
+    using InstitutionObject = PrireRel.ObdeRa.Institution.DL.InstitutionObject;
     using PrireRel.Controls;
 
     /// <summary>

@@ -8,6 +8,8 @@ using PrireRel.Controls;
 using PrireRel.Data;
 using PrireRel.Data.Filters;
 using static PrireRel.Framework.Statics;
+using static PrireRel.ObdeRa.Framework.Statics;
+using Statics = PrireRel.Framework.Statics;
 using PrireRel.ObdeRa.Child.BM.Statistics;
 using PrireRel.ObdeRa.Child.DL;
 using PrireRel.ObdeRa.Config.UI;
@@ -74,7 +76,7 @@ namespace PrireRel.ObdeRa.Statistics.UI.LocalStatistics
             if (ctrl.comboBoxLocalArea.SelectedIndex == 0)
             {
                 //all
-                tmpDistricts = DataManagerFactory.districtDataManager.GetDataList(new SingleFieldFilter("isActive", true)).ToArray();
+                tmpDistricts = DataManagerFactory.districtDataManager.GetDataList(new SingleFieldFilter("isActive", true)).ToArray<DistrictObject>();
             }
             else
             {
@@ -97,7 +99,7 @@ namespace PrireRel.ObdeRa.Statistics.UI.LocalStatistics
 
             if (ctrl.comboBoxLocalArea.SelectedIndex == 0)
             {
-                tmpPersons = DataManagerFactory.personDataManager.GetDataList(new SingleFieldFilter("isActive", true)).ToList();
+                tmpPersons = DataManagerFactory.personDataManager.GetDataList(new SingleFieldFilter("isActive", true)).ToList<PersonObject>();
             }
             else
             {
@@ -436,8 +438,8 @@ namespace PrireRel.ObdeRa.Statistics.UI.LocalStatistics
             if (ctrl.comboBoxLocalArea.SelectedIndex == 0)
             {
                 // hent alla
-                tmpDistricts = DataManagerFactory.districtDataManager.GetDataList(new SingleFieldFilter("isActive",true)).ToList();
-                tmpPersons = DataManagerFactory.personDataManager.GetDataList(new SingleFieldFilter("isActive",true)).ToList();
+                tmpDistricts = DataManagerFactory.districtDataManager.GetDataList(new SingleFieldFilter("isActive",true)).ToList<DistrictObject>();
+                tmpPersons = DataManagerFactory.personDataManager.GetDataList(new SingleFieldFilter("isActive",true)).ToList<PersonObject>();
             }
             else
             {

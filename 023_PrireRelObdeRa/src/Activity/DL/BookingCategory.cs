@@ -1,0 +1,12 @@
+namespace PrireRel.ObdeRa.Activity.DL
+{
+    /// <summary>
+    /// Booking categories (an activity type's bookingCategory) that are held apart from the
+    /// three the type admin offers (ActivityTypeObject.BookingCategories). Booking several
+    /// activities at once offers no type of the Special category.
+    /// </summary>
+    public enum BookingCategory
+    {
+        Special = 3
+    }
+}
