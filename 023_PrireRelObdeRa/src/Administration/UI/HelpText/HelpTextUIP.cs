@@ -13,6 +13,7 @@ using PrireRel.Data.Filters;
 using PrireRel.ObdeRa.Controls;
 using PrireRel.ObdeRa.Data;
 using PrireRel.HelpText.DL;
+using DataObject = PrireRel.Data.DataObject;
 
 namespace PrireRel.ObdeRa.Administration.UI.HelpText
 {

@@ -6,6 +6,7 @@ using PrireRel.ObdeRa.Framework;
 using PrireRel.Framework;
 using PrireRel.ObdeRa.Data;
 using PrireRel.General;
+using Statics = PrireRel.Framework.Statics;
 
 namespace PrireRel.ObdeRa.Phrases.UI.EditPhrase
 {
