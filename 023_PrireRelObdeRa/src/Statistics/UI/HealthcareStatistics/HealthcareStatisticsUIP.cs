@@ -76,7 +76,7 @@ namespace PrireRel.ObdeRa.Statistics.UI.HealthcareStatistics
             // Index 0 is the "Alle" entry added by Populate. In that case all active districts are
             // listed; otherwise only the districts of the chosen local area are listed.
             if (ctrl.comboBoxLocalArea.SelectedIndex == 0)
-                districts = DataManagerFactory.districtDataManager.GetDataList(new SingleFieldFilter("isActive", true)).ToArray();
+                districts = DataManagerFactory.districtDataManager.GetDataList(new SingleFieldFilter("isActive", true)).ToArray<DistrictObject>();
             else
                 districts = ((LocalAreaObject)ctrl.comboBoxLocalArea.SelectedItem).ActiveDistricts(DataManagerFactory.districtDataManager);
 
@@ -93,7 +93,7 @@ namespace PrireRel.ObdeRa.Statistics.UI.HealthcareStatistics
 
             IEnumerable<PersonObject> persons = null;
             if (ctrl.comboBoxLocalArea.SelectedIndex == 0)
-                persons = DataManagerFactory.personDataManager.GetDataList(new SingleFieldFilter("isActive", true)).ToList();
+                persons = DataManagerFactory.personDataManager.GetDataList(new SingleFieldFilter("isActive", true)).ToList<PersonObject>();
             else
                 persons = ((LocalAreaObject)ctrl.comboBoxLocalArea.SelectedItem).ActivePersons(DataManagerFactory.personDataManager);
 
@@ -102,9 +102,9 @@ namespace PrireRel.ObdeRa.Statistics.UI.HealthcareStatistics
 
             // The logged-in user is preselected as the healthcare worker when present in the list.
             // Otherwise "Alle" is selected.
-            if (ctrl.comboBoxPerson.ContainsValue(Sessions.TMCUser.UserId.ToString()))
+            if (ctrl.comboBoxPerson.ContainsValue(PrireRel.Framework.Statics.TMCUser.UserId.ToString()))
             {
-                ctrl.comboBoxPerson.SelectedValue = Sessions.TMCUser.UserId.ToString();
+                ctrl.comboBoxPerson.SelectedValue = PrireRel.Framework.Statics.TMCUser.UserId.ToString();
             }
             else
             {
@@ -143,8 +143,8 @@ namespace PrireRel.ObdeRa.Statistics.UI.HealthcareStatistics
             IEnumerable<DistrictObject> districts;
             if (ctrl.comboBoxLocalArea.SelectedIndex == 0)
             {
-                districts = DataManagerFactory.districtDataManager.GetDataList(new SingleFieldFilter("isActive", true)).ToList();
-                persons = DataManagerFactory.personDataManager.GetDataList(new SingleFieldFilter("isActive", true)).ToList();
+                districts = DataManagerFactory.districtDataManager.GetDataList(new SingleFieldFilter("isActive", true)).ToList<DistrictObject>();
+                persons = DataManagerFactory.personDataManager.GetDataList(new SingleFieldFilter("isActive", true)).ToList<PersonObject>();
             }
             else
             {
