@@ -1,3 +1,4 @@
+using System.Collections.Generic;
 using PrireRel.Data;
 using PrireRel.General;
 
@@ -17,6 +18,7 @@ namespace PrireRel.ObdeRa.Activity.DL
         public const string ITEM_CHILD_FAMILY_CATEGORY = "childFamilyCategory";
         public const string ITEM_ENTITY_ADDRESS_PROTECTION = "entityAddressProtection";
         public const string ITEM_IS_OUTLOOK = "isOutlook";
+        public const string ITEM_NOTIFY_HEALTHCARE_PERSON = "notifyHealthcarePerson";
 
         public ActivityObject() : base()
         {
@@ -54,6 +56,24 @@ namespace PrireRel.ObdeRa.Activity.DL
         {
             get { return PatientId; }
             set { PatientId = value; }
+        }
+
+        /// <summary>
+        /// The activity's description, the booking's text.
+        /// </summary>
+        public string Text
+        {
+            get { return BookingText; }
+            set { BookingText = value; }
+        }
+
+        /// <summary>
+        /// The districts the activity takes place in, the booking's chairs.
+        /// </summary>
+        public List<int> DistrictIds
+        {
+            get { return ChairIds; }
+            set { ChairIds = value; }
         }
 
         public string EntityCpr
@@ -112,6 +132,17 @@ namespace PrireRel.ObdeRa.Activity.DL
         {
             get { return GetItemBoolean(ITEM_IS_OUTLOOK); }
             set { Items[ITEM_IS_OUTLOOK] = value; }
+        }
+
+        /// <summary>
+        /// Whether the health visitor is told of the activity; an activity saved without the item
+        /// reads as false.
+        /// </summary>
+        [DatabaseField(ITEM_NOTIFY_HEALTHCARE_PERSON)]
+        public bool NotifyHealthcarePerson
+        {
+            get { return GetItemBoolean(ITEM_NOTIFY_HEALTHCARE_PERSON); }
+            set { Items[ITEM_NOTIFY_HEALTHCARE_PERSON] = value; }
         }
     }
 }
