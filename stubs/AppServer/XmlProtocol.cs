@@ -61,6 +61,10 @@ namespace AppServer
                 }
                 summary = command + " " + info.Op + (info.Entity != null ? " " + info.Entity : "");
                 List<XElement> objects = Run(info, request, body, userName, password, reply);
+                if (objects != null && info.Entity == "class")
+                {
+                    objects = objects.Select(WithNumberOfChildren).ToList();
+                }
                 if (info.NoReply)
                 {
                     reply.RemoveNodes();
@@ -250,6 +254,19 @@ namespace AppServer
             }
             store.Save();
             return removed;
+        }
+
+        /// <summary>
+        /// A class as the server answers it: with numberOfChildren, the count of the stored
+        /// entityRelation records whose master is the class (masterType 3).
+        /// </summary>
+        private XElement WithNumberOfChildren(XElement record)
+        {
+            string classId = EntityStore.Value(record, "classId");
+            int count = stores["entityRelation"].Records.Count(r => EntityStore.Value(r, "masterType") == "3" && EntityStore.Value(r, "masterId") == classId);
+            XElement answered = new XElement(record);
+            answered.SetElementValue("numberOfChildren", count);
+            return answered;
         }
 
         private List<XElement> Find(CommandInfo info, XElement body, XElement reply)

@@ -532,11 +532,6 @@ namespace PrireRel.ObdeRa.Activity.UI.ManageActivity
             AddLabel(this.groupBoxFindTime, "Uger", 8, 68, 64);
             this.comboBoxWeekMask.DropDownStyle = ComboBoxStyle.DropDownList;
             Place(this.groupBoxFindTime, this.comboBoxWeekMask, "comboBoxWeekMask", 80, 68, 184, 20, 3);
-            this.checkBoxMonday.Checked = true;
-            this.checkBoxTuesday.Checked = true;
-            this.checkBoxWednesday.Checked = true;
-            this.checkBoxThursday.Checked = true;
-            this.checkBoxFriday.Checked = true;
             SetUpCheckBox(this.groupBoxFindTime, this.checkBoxMonday, "checkBoxMonday", "Ma", 8, 94, 36, 4);
             SetUpCheckBox(this.groupBoxFindTime, this.checkBoxTuesday, "checkBoxTuesday", "Ti", 44, 94, 36, 5);
             SetUpCheckBox(this.groupBoxFindTime, this.checkBoxWednesday, "checkBoxWednesday", "On", 80, 94, 36, 6);
@@ -544,6 +539,12 @@ namespace PrireRel.ObdeRa.Activity.UI.ManageActivity
             SetUpCheckBox(this.groupBoxFindTime, this.checkBoxFriday, "checkBoxFriday", "Fr", 152, 94, 36, 8);
             SetUpCheckBox(this.groupBoxFindTime, this.checkBoxSaturday, "checkBoxSaturday", "Lø", 188, 94, 36, 9);
             SetUpCheckBox(this.groupBoxFindTime, this.checkBoxSunday, "checkBoxSunday", "Sø", 224, 94, 36, 10);
+            // The working days are searched unless the user changes them.
+            this.checkBoxMonday.Checked = true;
+            this.checkBoxTuesday.Checked = true;
+            this.checkBoxWednesday.Checked = true;
+            this.checkBoxThursday.Checked = true;
+            this.checkBoxFriday.Checked = true;
             SetUpButton(this.groupBoxFindTime, this.buttonFindFirstTimeSlot, "buttonFindFirstTimeSlot", "Første ledige", 8, 140, 96, 11, null);
             this.comboBoxCount.DropDownStyle = ComboBoxStyle.DropDownList;
             this.comboBoxCount.Items.AddRange(new object[] { "5", "10", "20", "50" });
