@@ -440,7 +440,7 @@ namespace PrireRel.ObdeRa.Group.UI.SearchGroup
                 filters.Add(new HealthcarePersonFilter(((PrireRel.ObdeRa.Person.DL.PersonObject)ctrl.ComboBoxSearchGroupeHealthVisitor.SelectedItem).DentistId));
 
             // "Alle" is the first entry added to the type list and means no type filter.
-            if (((string)ctrl.ComboBoxSearchGroupType.SelectedValue) != "Alle")
+            if (ctrl.ComboBoxSearchGroupType.Text != "Alle")
                 filters.Add(new SingleFieldFilter("groupType", ctrl.ComboBoxSearchGroupType.SelectedValue));
 
             ctrl.listViewSearchGroupResult.Populate(DataManagerFactory.groupDataManager.GetDataList(filters));
