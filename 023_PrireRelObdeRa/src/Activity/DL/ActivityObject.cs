@@ -1,3 +1,4 @@
+using System.Collections.Generic;
 using PrireRel.Data;
 using PrireRel.General;
 
@@ -16,6 +17,8 @@ namespace PrireRel.ObdeRa.Activity.DL
         public const string ITEM_PRIMARY_DISTRICT_ID = "primaryDistrictId";
         public const string ITEM_CHILD_FAMILY_CATEGORY = "childFamilyCategory";
         public const string ITEM_ENTITY_ADDRESS_PROTECTION = "entityAddressProtection";
+        public const string ITEM_IS_OUTLOOK = "isOutlook";
+        public const string ITEM_NOTIFY_HEALTHCARE_PERSON = "notifyHealthcarePerson";
 
         public ActivityObject() : base()
         {
@@ -43,6 +46,34 @@ namespace PrireRel.ObdeRa.Activity.DL
         {
             get { return PatientId; }
             set { PatientId = value; }
+        }
+
+        /// <summary>
+        /// The entity (child or parent) the activity is booked for, under the name the activity
+        /// windows and the Outlook sync write.
+        /// </summary>
+        public int? ChildId
+        {
+            get { return PatientId; }
+            set { PatientId = value; }
+        }
+
+        /// <summary>
+        /// The activity's description, the booking's text.
+        /// </summary>
+        public string Text
+        {
+            get { return BookingText; }
+            set { BookingText = value; }
+        }
+
+        /// <summary>
+        /// The districts the activity takes place in, the booking's chairs.
+        /// </summary>
+        public List<int> DistrictIds
+        {
+            get { return ChairIds; }
+            set { ChairIds = value; }
         }
 
         public string EntityCpr
@@ -90,6 +121,28 @@ namespace PrireRel.ObdeRa.Activity.DL
         {
             get { return (bool)Items[ITEM_ENTITY_ADDRESS_PROTECTION]; }
             set { Items[ITEM_ENTITY_ADDRESS_PROTECTION] = value; }
+        }
+
+        /// <summary>
+        /// Marks an activity made from an Outlook appointment; activities made in the client
+        /// have no such item and read as false.
+        /// </summary>
+        [DatabaseField(ITEM_IS_OUTLOOK)]
+        public bool IsOutLook
+        {
+            get { return GetItemBoolean(ITEM_IS_OUTLOOK); }
+            set { Items[ITEM_IS_OUTLOOK] = value; }
+        }
+
+        /// <summary>
+        /// Whether the health visitor is told of the activity; an activity saved without the item
+        /// reads as false.
+        /// </summary>
+        [DatabaseField(ITEM_NOTIFY_HEALTHCARE_PERSON)]
+        public bool NotifyHealthcarePerson
+        {
+            get { return GetItemBoolean(ITEM_NOTIFY_HEALTHCARE_PERSON); }
+            set { Items[ITEM_NOTIFY_HEALTHCARE_PERSON] = value; }
         }
     }
 }

@@ -15,6 +15,7 @@ using PrireRel.Interfaces;
 using PrireRel.ObdeRa.Child.DL;
 using PrireRel.ObdeRa.Parent.DL;
 using static PrireRel.ObdeRa.Framework.Delegates;
+using DataObject = PrireRel.Data.DataObject;
 
 namespace PrireRel.ObdeRa.Group.UI.SearchGroup
 {
@@ -439,7 +440,7 @@ namespace PrireRel.ObdeRa.Group.UI.SearchGroup
                 filters.Add(new HealthcarePersonFilter(((PrireRel.ObdeRa.Person.DL.PersonObject)ctrl.ComboBoxSearchGroupeHealthVisitor.SelectedItem).DentistId));
 
             // "Alle" is the first entry added to the type list and means no type filter.
-            if (((string)ctrl.ComboBoxSearchGroupType.SelectedValue) != "Alle")
+            if (ctrl.ComboBoxSearchGroupType.Text != "Alle")
                 filters.Add(new SingleFieldFilter("groupType", ctrl.ComboBoxSearchGroupType.SelectedValue));
 
             ctrl.listViewSearchGroupResult.Populate(DataManagerFactory.groupDataManager.GetDataList(filters));
