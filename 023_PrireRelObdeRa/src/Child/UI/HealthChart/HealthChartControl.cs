@@ -28,7 +28,7 @@ namespace PrireRel.ObdeRa.Child.UI.HealthChart
             this.columnHeaderHospitalAge = new System.Windows.Forms.ColumnHeader();
             this.columnHeaderHospitalReason = new System.Windows.Forms.ColumnHeader();
             this.buttonRemoveHospitalisation = new PrireRel.ObdeRa.Controls.Button();
-            this.controlHolderHospitalisation = new PrireRel.ObdeRa.Child.UI.HealthChart.ControlHolder();
+            this.controlHolderHospitalisation = new global::ControlHolder();
             this.dateTimePickerHospitalisationDate = new PrireRel.ObdeRa.Controls.DateTimePicker();
             this.label14 = new PrireRel.ObdeRa.Controls.Label();
             this.textBoxHospitalisationDescription = new PrireRel.ObdeRa.Controls.TextBox();

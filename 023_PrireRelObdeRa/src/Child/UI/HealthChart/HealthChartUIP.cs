@@ -140,7 +140,7 @@ namespace PrireRel.ObdeRa.Child.UI.HealthChart
                 courses = bm.getActiveCourses();
                 if (courses.Length == 0)
                 {
-                    course = bm.newCourseObject(Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.InProgress, "Helbreds skema");
+                    course = bm.newCourseObject(PrireRel.Framework.Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.InProgress, "Helbreds skema");
                 }
                 else
                 {
@@ -286,7 +286,7 @@ namespace PrireRel.ObdeRa.Child.UI.HealthChart
             // object until the reload swaps it out.
             journalSchemaHealthChartDataObject = ctrl.fillDataObj(journalSchemaHealthChartDataObject);
             bm.save(journalSchemaHealthChartDataObject);
-            Statics.TMCStatusMessageHandler.Info("Helbredsskemaet blev gemt", true);
+            TMCStatusMessageHandler.Info("Helbredsskemaet blev gemt", true);
             log.Debug("save helthchart end");
             // The reload runs on a worker thread while Save returns right away. The buttons are
             // turned off here, and DataReady turns them off again.

@@ -480,7 +480,7 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.EstablishingVisit
 
         private void fillDataObj()
 		{
-            childDetailsObject.LivingWithBothParentsZero = CheckBoxYesNoLivingWithBothParents.NullableValue;
+            childDetailsObject.LivingWithBothParentsZero = CheckBoxYesNoLivingWithBothParents.NullableValue ?? PrireRel.ObdeRa.Framework.choices.undetermined;
             childDetailsObject.LivingWithMotherZero = CheckBoxYesNoLivesWithMother.NullableValue;
             childDetailsObject.LivingWithFatherZero = checkBoxYesNoLivesWithFather.NullableValue;
             childDetailsObject.LivingWithBothParentsPartTimeZero = CheckBoxYesNoLivesPartTime.NullableValue;

@@ -238,13 +238,13 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.FourMonthVisit
                 }
 
                 // Statuses
-                Statics.TMCStatusMessageHandler.Info("4-6 måneders besøgsskemaet blev gemt", true);
+                PrireRel.ObdeRa.Framework.Statics.TMCStatusMessageHandler.Info("4-6 måneders besøgsskemaet blev gemt", true);
                 // Tells listeners that the visit form was saved.
                 OnObjectPush(this, new ObjectPushEventArgs(1, new FunctionArguments()));
             }
             else
             {
-                Statics.TMCStatusMessageHandler.Info("4-6 måneders besøgsskemaet er IKKE gemt", true);
+                PrireRel.ObdeRa.Framework.Statics.TMCStatusMessageHandler.Info("4-6 måneders besøgsskemaet er IKKE gemt", true);
                 MessageBox.Show("Skemaet er ikke komplet udfyldt - og kan derfor ikke gemmes.");
                 return false;
             }

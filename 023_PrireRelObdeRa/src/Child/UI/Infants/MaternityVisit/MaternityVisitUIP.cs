@@ -186,12 +186,12 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.MaternityVisit
                     InitiateNewActivity();
                 }
                 
-                Statics.TMCStatusMessageHandler.Info("Barsel / tidligt besøgsskemaet blev gemt", true);
+                TMCStatusMessageHandler.Info("Barsel / tidligt besøgsskemaet blev gemt", true);
                 OnObjectPush(this, new ObjectPushEventArgs((int)UITask.ObjectStatus.DataSaved, new FunctionArguments()));
             }
             else
             {
-                Statics.TMCStatusMessageHandler.Info("Barsel / tidligt besøgsskemaet er IKKE gemt", true);
+                TMCStatusMessageHandler.Info("Barsel / tidligt besøgsskemaet er IKKE gemt", true);
                 MessageBox.Show("Skemaet er ikke komplet udfyldt - og kan derfor ikke gemmes.");
                 return false;
             }

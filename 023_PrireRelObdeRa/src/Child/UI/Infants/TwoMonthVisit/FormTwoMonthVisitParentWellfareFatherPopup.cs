@@ -70,6 +70,11 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.TwoMonthVisit
 
 		private int parentId;
 
+		/// <summary>
+		/// The visit the answers belong to; the popups of the other visits set their own.
+		/// </summary>
+		protected ParentWelfareFatherSchemaVisitationTypes visitationType = ParentWelfareFatherSchemaVisitationTypes.B1;
+
 
 
 
@@ -187,9 +192,9 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.TwoMonthVisit
 			parentId = parent.EntityId;
 			this.visitDate = visitDate;
 			ParentWelfareFatherJournalSchemaBusinessManager parentWelfareFatherJournalSchemaBusinessManager = new ParentWelfareFatherJournalSchemaBusinessManager(parent.EntityId, DataManagerFactory.journalInterventionResultManager, DataManagerFactory.journalEntryManager);
-			// Loading and saving both use visitation type B1. They must match, or a saved entry
+			// Loading and saving both use visitationType. They must match, or a saved entry
 			// will not be found again.
-			ParentWelfareFatherJournalSchemaDataObject parentWelfareFatherJournalSchemaDataObject = parentWelfareFatherJournalSchemaBusinessManager.FindObject(child.ChildId, ParentWelfareFatherSchemaVisitationTypes.B1);
+			ParentWelfareFatherJournalSchemaDataObject parentWelfareFatherJournalSchemaDataObject = parentWelfareFatherJournalSchemaBusinessManager.FindObject(child.ChildId, this.visitationType);
 			FillGUI(parentWelfareFatherJournalSchemaDataObject);
 			if (parentWelfareFatherJournalSchemaDataObject != null)
 			{
@@ -213,7 +218,7 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.TwoMonthVisit
 					ParentWelfareFatherJournalSchemaBusinessManager parentWelfareFatherJournalSchemaBusinessManager = new ParentWelfareFatherJournalSchemaBusinessManager(parentId, DataManagerFactory.journalInterventionResultManager, DataManagerFactory.journalEntryManager);
 					// The object is filled from the controls and then saved while the form is
 					// still closing.
-					ParentWelfareFatherJournalSchemaDataObject parentWelfareFatherJournalSchemaDataObject = parentWelfareFatherJournalSchemaBusinessManager.EnsureObject(childId, ParentWelfareFatherSchemaVisitationTypes.B1);
+					ParentWelfareFatherJournalSchemaDataObject parentWelfareFatherJournalSchemaDataObject = parentWelfareFatherJournalSchemaBusinessManager.EnsureObject(childId, this.visitationType);
 					FillObjectFromGUI(parentWelfareFatherJournalSchemaDataObject);
 					// The visit date comes from SetChildObject. If that was never called, the date
 					// keeps its default value.

@@ -23,6 +23,11 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.TwoMonthVisit
 		private DateTime visitDate;
 		private int childId;
 		private int parentId;
+
+		/// <summary>
+		/// The visit the answers belong to; the popups of the other visits set their own.
+		/// </summary>
+		protected ParentWelfareMotherSchemaVisitationTypes visitationType = ParentWelfareMotherSchemaVisitationTypes.B1;
 		private IContainer components;
 
 		protected PrireRel.ObdeRa.Controls.Label labelHeadline;
@@ -123,7 +128,7 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.TwoMonthVisit
 			ParentWelfareMotherJournalSchemaBusinessManager parentWelfareMotherJournalSchemaBusinessManager = new ParentWelfareMotherJournalSchemaBusinessManager(parent.EntityId, DataManagerFactory.journalInterventionResultManager, DataManagerFactory.journalEntryManager);
 			// FindObject only looks up an existing entry. A null result leaves the form at its
 			// designer defaults with Save enabled.
-			ParentWelfareMotherJournalSchemaDataObject schema = parentWelfareMotherJournalSchemaBusinessManager.FindObject(child.ChildId, ParentWelfareMotherSchemaVisitationTypes.B1);
+			ParentWelfareMotherJournalSchemaDataObject schema = parentWelfareMotherJournalSchemaBusinessManager.FindObject(child.ChildId, this.visitationType);
 			this.FillGUI(schema);
 			if (schema != null)
 			{
@@ -149,7 +154,7 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.TwoMonthVisit
 					ParentWelfareMotherJournalSchemaBusinessManager parentWelfareMotherJournalSchemaBusinessManager = new ParentWelfareMotherJournalSchemaBusinessManager(this.parentId, DataManagerFactory.journalInterventionResultManager, DataManagerFactory.journalEntryManager);
 					// EnsureObject is used here rather than FindObject, so the first save creates
 					// the entry.
-					ParentWelfareMotherJournalSchemaDataObject parentWelfareMotherJournalSchemaDataObject = parentWelfareMotherJournalSchemaBusinessManager.EnsureObject(this.childId, ParentWelfareMotherSchemaVisitationTypes.B1);
+					ParentWelfareMotherJournalSchemaDataObject parentWelfareMotherJournalSchemaDataObject = parentWelfareMotherJournalSchemaBusinessManager.EnsureObject(this.childId, this.visitationType);
 					this.FillObjectFromGUI(parentWelfareMotherJournalSchemaDataObject);
 					// Set after FillObjectFromGUI so the date given to SetChildObject is always
 					// the one stored.

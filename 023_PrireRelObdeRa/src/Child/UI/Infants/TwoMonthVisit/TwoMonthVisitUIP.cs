@@ -225,7 +225,7 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.TwoMonthVisit
                     // incomplete.
                     if (IsDietCompleted() == false)
                     {
-                        Statics.CALRERAStatusMessageHandler.Info("2-3 måneders besøgsskemaet er IKKE gemt", true);
+                        PrireRel.ObdeRa.Framework.Statics.TMCStatusMessageHandler.Info("2-3 måneders besøgsskemaet er IKKE gemt", true);
                         MessageBox.Show("Kostskemaet er ikke komplet udfyldt - og derfor kan 2-3 mdr. skemaet ikke gemmes.");
                         return false;
                     }
@@ -266,13 +266,13 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.TwoMonthVisit
                 {
                     InitiateNewActivity();
                 }
-                Statics.CALRERAStatusMessageHandler.Info("2-3 måneders besøgsskemaet blev gemt", true);
+                PrireRel.ObdeRa.Framework.Statics.TMCStatusMessageHandler.Info("2-3 måneders besøgsskemaet blev gemt", true);
                 OnObjectPush(this, new ObjectPushEventArgs(1, new FunctionArguments()));
                 
             }
             else
             {
-                Statics.CALRERAStatusMessageHandler.Info("2-3 måneders besøgsskemaet er IKKE gemt", true);
+                PrireRel.ObdeRa.Framework.Statics.TMCStatusMessageHandler.Info("2-3 måneders besøgsskemaet er IKKE gemt", true);
                 MessageBox.Show("Skemaet er ikke komplet udfyldt - og kan derfor ikke gemmes.");
                 return false;
             }

@@ -1,0 +1,18 @@
+using PrireRel.ObdeRa.Child.UI.Infants.TwoMonthVisit;
+using PrireRel.ObdeRa.Parent.BM.ParentWelfareMotherSchema;
+
+namespace PrireRel.ObdeRa.Child.UI.Infants.EightMonthVisit
+{
+	/// <summary>
+	/// The mother's wellbeing popup of the 2-3 month visit, storing its answers under this visit.
+	/// </summary>
+	public class FormEightMonthVisitParentWellfareMotherPopup : FormTwoMonthVisitParentWellfareMotherPopup
+	{
+		public FormEightMonthVisitParentWellfareMotherPopup()
+		{
+			this.visitationType = ParentWelfareMotherSchemaVisitationTypes.D1;
+			this.labelHeadline.Text = "Mors tilstand ved 8-10 mdr. besøget";
+			this.labelDescription.Text = "Ved 8-10 mdr. besøget skal følgende felter udfyldes.";
+		}
+	}
+}

@@ -1,0 +1,18 @@
+using PrireRel.ObdeRa.Child.UI.Infants.TwoMonthVisit;
+using PrireRel.ObdeRa.Parent.BM.ParentWelfareFatherSchema;
+
+namespace PrireRel.ObdeRa.Child.UI.Infants.FourMonthVisit
+{
+	/// <summary>
+	/// The father's wellbeing popup of the 2-3 month visit, storing its answers under this visit.
+	/// </summary>
+	public class FormFourMonthVisitParentWellfareFatherPopup : FormTwoMonthVisitParentWellfareFatherPopup
+	{
+		public FormFourMonthVisitParentWellfareFatherPopup()
+		{
+			this.visitationType = ParentWelfareFatherSchemaVisitationTypes.C1;
+			this.labelHeadline.Text = "Fars tilstand ved 4-6 mdr. besøget";
+			this.labelDescription.Text = "Ved 4-6 mdr. besøget skal følgende felter udfyldes.";
+		}
+	}
+}
