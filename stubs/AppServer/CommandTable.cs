@@ -22,6 +22,8 @@ namespace AppServer
         public string Via;
         /// <summary>A create also stores, in this store, a record holding the created record's keys (if none is there).</summary>
         public string Creates;
+        /// <summary>A create gives the record, where it lacks them, these pairs of fields: documented now, by the user.</summary>
+        public List<string[]> Documents = new List<string[]>();
     }
 
     public class CommandTable
@@ -48,6 +50,14 @@ namespace AppServer
                     Via = (string)c.Attribute("via"),
                     Creates = (string)c.Attribute("creates")
                 };
+                string documents = (string)c.Attribute("documents");
+                if (!string.IsNullOrEmpty(documents))
+                {
+                    foreach (string pair in documents.Split(';'))
+                    {
+                        info.Documents.Add(pair.Split(','));
+                    }
+                }
                 string keys = (string)c.Attribute("keys");
                 if (!string.IsNullOrEmpty(keys))
                 {

@@ -106,7 +106,7 @@ namespace AppServer
                     }
                     return null;
                 case "create":
-                    return Create(info, body);
+                    return Create(info, body, userName);
                 case "update":
                     return Update(info, body);
                 case "remove":
@@ -185,7 +185,7 @@ namespace AppServer
             return user != null ? EntityStore.Value(user, "dentistId") : null;
         }
 
-        private List<XElement> Create(CommandInfo info, XElement body)
+        private List<XElement> Create(CommandInfo info, XElement body, string userName)
         {
             EntityStore store = stores[info.Entity];
             List<XElement> created = new List<XElement>();
@@ -193,6 +193,17 @@ namespace AppServer
             {
                 XElement record = new XElement(o);
                 store.AssignKeys(info.Keys, record);
+                foreach (string[] pair in info.Documents)
+                {
+                    if (string.IsNullOrEmpty(EntityStore.Value(record, pair[0])))
+                    {
+                        EntityStore.SetField(record, pair[0], DateTime.Now.ToString("yyyy-MM-dd HH:mm:ss.fff", CultureInfo.InvariantCulture));
+                    }
+                    if (string.IsNullOrEmpty(EntityStore.Value(record, pair[1])))
+                    {
+                        EntityStore.SetField(record, pair[1], DentistIdOf(userName) ?? "0");
+                    }
+                }
                 created.Add(store.Put(info.Keys, record));
                 if (info.Creates != null)
                 {
