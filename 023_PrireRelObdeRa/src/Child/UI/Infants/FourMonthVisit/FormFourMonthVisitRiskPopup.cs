@@ -27,8 +27,8 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.FourMonthVisit
 		internal PrireRel.ObdeRa.Controls.TextBox textBoxAllergyMother;
 		internal PrireRel.ObdeRa.Controls.TextBox textBoxAllergyFather;
 		internal PrireRel.ObdeRa.Controls.TextBox textBoxAllergySiblings;
-		private PrireRel.ObdeRa.Controls.GroupBox groupBoxDisability;
-		private PrireRel.ObdeRa.Controls.GroupBox groupBoxAllergy;
+		private PrireRel.ObdeRa.Controls.Panel panelDisability;
+		private PrireRel.ObdeRa.Controls.Panel panelAllergy;
 		private PrireRel.ObdeRa.Controls.Label labelDescription;
 		public PrireRel.ObdeRa.Controls.Button buttonOk;
 		public PrireRel.ObdeRa.Controls.Button buttonCancel;
@@ -47,7 +47,7 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.FourMonthVisit
 			((Control)checkBoxYesNo.Tag).Enabled = checkBoxYesNo.NullableValue == PrireRel.ObdeRa.Framework.choices.yes;
 		}
 
-		private void AddRow(PrireRel.ObdeRa.Controls.GroupBox groupBox, int row, string text, CheckBoxYesNo checkBoxYesNo, PrireRel.ObdeRa.Controls.TextBox textBox)
+		private void AddRow(PrireRel.ObdeRa.Controls.Panel panel, int row, string text, CheckBoxYesNo checkBoxYesNo, PrireRel.ObdeRa.Controls.TextBox textBox)
 		{
 			int y = 22 + row * 26;
 			PrireRel.ObdeRa.Controls.Label label = new PrireRel.ObdeRa.Controls.Label();
@@ -64,9 +64,9 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.FourMonthVisit
 			textBox.Location = new Point(215, y);
 			textBox.Size = new Size(230, 20);
 			textBox.Enabled = false;
-			groupBox.Controls.Add(label);
-			groupBox.Controls.Add(checkBoxYesNo);
-			groupBox.Controls.Add(textBox);
+			panel.Controls.Add(label);
+			panel.Controls.Add(checkBoxYesNo);
+			panel.Controls.Add(textBox);
 		}
 
 		private void InitializeComponent()
@@ -87,13 +87,13 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.FourMonthVisit
 			this.textBoxAllergyMother = new PrireRel.ObdeRa.Controls.TextBox();
 			this.textBoxAllergyFather = new PrireRel.ObdeRa.Controls.TextBox();
 			this.textBoxAllergySiblings = new PrireRel.ObdeRa.Controls.TextBox();
-			this.groupBoxDisability = new PrireRel.ObdeRa.Controls.GroupBox();
-			this.groupBoxAllergy = new PrireRel.ObdeRa.Controls.GroupBox();
+			this.panelDisability = new PrireRel.ObdeRa.Controls.Panel();
+			this.panelAllergy = new PrireRel.ObdeRa.Controls.Panel();
 			this.labelDescription = new PrireRel.ObdeRa.Controls.Label();
 			this.buttonOk = new PrireRel.ObdeRa.Controls.Button();
 			this.buttonCancel = new PrireRel.ObdeRa.Controls.Button();
-			this.groupBoxDisability.SuspendLayout();
-			this.groupBoxAllergy.SuspendLayout();
+			this.panelDisability.SuspendLayout();
+			this.panelAllergy.SuspendLayout();
 			this.SuspendLayout();
 			// 
 			// labelDescription
@@ -103,27 +103,41 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.FourMonthVisit
 			this.labelDescription.Size = new Size(456, 16);
 			this.labelDescription.Text = "Ved 4-6 mdr. besøget skal følgende felter udfyldes. Ved ja, angiv hvilke.";
 			// 
-			// groupBoxDisability
+			// panelDisability
 			// 
-			this.groupBoxDisability.Location = new Point(12, 30);
-			this.groupBoxDisability.Name = "groupBoxDisability";
-			this.groupBoxDisability.Size = new Size(456, 128);
-			this.groupBoxDisability.Text = "Handicap og misdannelser";
-			this.AddRow(this.groupBoxDisability, 0, "Barn", this.checkBoxYesNoDisabilityChild, this.textBoxDisabilityChild);
-			this.AddRow(this.groupBoxDisability, 1, "Mor", this.CheckBoxYesNoDisabilityMother, this.textBoxDisabilityMother);
-			this.AddRow(this.groupBoxDisability, 2, "Far", this.CheckBoxYesNoDisabilityFather, this.textBoxDisabilityFather);
-			this.AddRow(this.groupBoxDisability, 3, "Søskende", this.CheckBoxYesNoDisabilitySiblings, this.textBoxDisabilitySiblings);
+			this.panelDisability.Location = new Point(12, 30);
+			this.panelDisability.Name = "panelDisability";
+			this.panelDisability.Size = new Size(456, 128);
+			this.panelDisability.BorderColor = Color.FromArgb(89, 216, 128);
+			this.panelDisability.BorderStyle = BorderStyle.FixedSingle;
+			PrireRel.ObdeRa.Controls.Label labelDisability = new PrireRel.ObdeRa.Controls.Label();
+			labelDisability.Font = new Font("Verdana", 7F, FontStyle.Bold);
+			labelDisability.Location = new Point(10, 4);
+			labelDisability.Size = new Size(300, 16);
+			labelDisability.Text = "Handicap og misdannelser";
+			this.panelDisability.Controls.Add(labelDisability);
+			this.AddRow(this.panelDisability, 0, "Barn", this.checkBoxYesNoDisabilityChild, this.textBoxDisabilityChild);
+			this.AddRow(this.panelDisability, 1, "Mor", this.CheckBoxYesNoDisabilityMother, this.textBoxDisabilityMother);
+			this.AddRow(this.panelDisability, 2, "Far", this.CheckBoxYesNoDisabilityFather, this.textBoxDisabilityFather);
+			this.AddRow(this.panelDisability, 3, "Søskende", this.CheckBoxYesNoDisabilitySiblings, this.textBoxDisabilitySiblings);
 			// 
-			// groupBoxAllergy
+			// panelAllergy
 			// 
-			this.groupBoxAllergy.Location = new Point(12, 166);
-			this.groupBoxAllergy.Name = "groupBoxAllergy";
-			this.groupBoxAllergy.Size = new Size(456, 128);
-			this.groupBoxAllergy.Text = "Allergi";
-			this.AddRow(this.groupBoxAllergy, 0, "Barn", this.checkBoxYesNoDontknowAllergyChild, this.textBoxAllergyChild);
-			this.AddRow(this.groupBoxAllergy, 1, "Mor", this.CheckBoxYesNoDontKnowAllergyMother, this.textBoxAllergyMother);
-			this.AddRow(this.groupBoxAllergy, 2, "Far", this.CheckBoxYesNoDontKnowAllergyFather, this.textBoxAllergyFather);
-			this.AddRow(this.groupBoxAllergy, 3, "Søskende", this.CheckBoxYesNoDontKnowAllergySiblings, this.textBoxAllergySiblings);
+			this.panelAllergy.Location = new Point(12, 166);
+			this.panelAllergy.Name = "panelAllergy";
+			this.panelAllergy.Size = new Size(456, 128);
+			this.panelAllergy.BorderColor = Color.FromArgb(89, 216, 128);
+			this.panelAllergy.BorderStyle = BorderStyle.FixedSingle;
+			PrireRel.ObdeRa.Controls.Label labelAllergy = new PrireRel.ObdeRa.Controls.Label();
+			labelAllergy.Font = new Font("Verdana", 7F, FontStyle.Bold);
+			labelAllergy.Location = new Point(10, 4);
+			labelAllergy.Size = new Size(300, 16);
+			labelAllergy.Text = "Allergi";
+			this.panelAllergy.Controls.Add(labelAllergy);
+			this.AddRow(this.panelAllergy, 0, "Barn", this.checkBoxYesNoDontknowAllergyChild, this.textBoxAllergyChild);
+			this.AddRow(this.panelAllergy, 1, "Mor", this.CheckBoxYesNoDontKnowAllergyMother, this.textBoxAllergyMother);
+			this.AddRow(this.panelAllergy, 2, "Far", this.CheckBoxYesNoDontKnowAllergyFather, this.textBoxAllergyFather);
+			this.AddRow(this.panelAllergy, 3, "Søskende", this.CheckBoxYesNoDontKnowAllergySiblings, this.textBoxAllergySiblings);
 			// 
 			// buttonOk
 			// 
@@ -152,8 +166,8 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.FourMonthVisit
 			this.CancelButton = this.buttonCancel;
 			this.ClientSize = new Size(480, 336);
 			this.Controls.Add(this.labelDescription);
-			this.Controls.Add(this.groupBoxDisability);
-			this.Controls.Add(this.groupBoxAllergy);
+			this.Controls.Add(this.panelDisability);
+			this.Controls.Add(this.panelAllergy);
 			this.Controls.Add(this.buttonOk);
 			this.Controls.Add(this.buttonCancel);
 			this.FormBorderStyle = FormBorderStyle.FixedDialog;
@@ -163,8 +177,8 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.FourMonthVisit
 			this.ShowInTaskbar = false;
 			this.StartPosition = FormStartPosition.CenterParent;
 			this.Text = "Risikofaktorer";
-			this.groupBoxDisability.ResumeLayout(false);
-			this.groupBoxAllergy.ResumeLayout(false);
+			this.panelDisability.ResumeLayout(false);
+			this.panelAllergy.ResumeLayout(false);
 			this.ResumeLayout(false);
 		}
 	}
