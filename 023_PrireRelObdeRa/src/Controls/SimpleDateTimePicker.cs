@@ -19,5 +19,14 @@ namespace PrireRel.ObdeRa.Controls
             this.BackColor = Color.White;
             this.BorderColor = Color.FromArgb(89, 216, 128);
         }
+
+        /// <summary>
+        /// True when the text holds a date; false while it is empty or no date.
+        /// </summary>
+        [Browsable(false)]
+        public bool IsValid
+        {
+            get { return this.DateTime != System.DateTime.MinValue; }
+        }
     }
 }

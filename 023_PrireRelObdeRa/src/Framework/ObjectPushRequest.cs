@@ -10,5 +10,10 @@ namespace PrireRel.ObdeRa.Framework
 		/// after saving).
 		/// </summary>
 		public const int RecievingFunctionProcessNeedsToLoadDataFromNewlyPushedArguments = 1;
+
+		/// <summary>
+		/// The sender has saved and is done: the receiver may close it and refresh what lists it.
+		/// </summary>
+		public const int Close = 2;
 	}
 }

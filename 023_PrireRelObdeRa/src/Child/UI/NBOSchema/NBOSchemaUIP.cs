@@ -182,13 +182,13 @@ namespace PrireRel.ObdeRa.Child.UI.NBOSchema
                 PrepareData();
                 ctrl.FillSaveInfo(obj);
 
-                Statics.TMCStatusMessageHandler.Info("NBO skemaet blev gemt", true);
+                PrireRel.ObdeRa.Framework.Statics.TMCStatusMessageHandler.Info("NBO skemaet blev gemt", true);
 
                 ctrl.ConfigureSchemaSaveOption(obj, false);
             } 
             else
             {
-                Statics.TMCStatusMessageHandler.Info("NBO skemaet er IKKE gemt", true);
+                PrireRel.ObdeRa.Framework.Statics.TMCStatusMessageHandler.Info("NBO skemaet er IKKE gemt", true);
                 MessageBox.Show("Skemaet er ikke korrekt udfyldt - og kan derfor ikke gemmes.");
 
                 return false;
@@ -303,7 +303,7 @@ namespace PrireRel.ObdeRa.Child.UI.NBOSchema
             JournalSchemaCourseObject CourseObj;
             if (course.Length == 0)
             {
-                CourseObj = bmBirth.newCourseObject(Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.InProgress, "Fødselsinformation");
+                CourseObj = bmBirth.newCourseObject(PrireRel.Framework.Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.InProgress, "Fødselsinformation");
             }
             else
             {
@@ -357,7 +357,7 @@ namespace PrireRel.ObdeRa.Child.UI.NBOSchema
                 }
             }
 
-            return BM.newCourseObject(Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.InProgress, "NBO Skema");
+            return BM.newCourseObject(PrireRel.Framework.Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.InProgress, "NBO Skema");
         }
 
         public override void NotifyEnvironmentChange(FunctionArguments args)

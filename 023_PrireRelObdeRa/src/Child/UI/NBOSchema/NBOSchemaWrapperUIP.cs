@@ -42,7 +42,7 @@ namespace PrireRel.ObdeRa.Child.UI.NBOSchema
                 DataManagerFactory.journalInterventionResultManager, DataManagerFactory.journalEntryManager);
 
             // One list item per found course; courses without headers are still listed.
-            JournalSchemaCourseObject[] courseHits = bm.FindCourses();
+            IEnumerable<JournalSchemaCourseObject> courseHits = bm.FindCourses();
             foreach (JournalSchemaCourseObject entry in courseHits)
             {
                 ChildSchemaWrapperListItem listItem = CreateSchemaListItem(null, bm, entry);
@@ -78,7 +78,7 @@ namespace PrireRel.ObdeRa.Child.UI.NBOSchema
             // stored until the form saves.
             NBOSchemaDataObject obj = (NBOSchemaDataObject)bm.newDataObject();
             obj.HasNotBeenSaved = true;
-            obj.Course = bm.newCourseObject(TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.InProgress, "NBO Skema");
+            obj.Course = bm.newCourseObject(PrireRel.Framework.Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.InProgress, "NBO Skema");
             return CreateSchemaListItem(null, bm, obj.Course);
         }
 

@@ -185,7 +185,7 @@ namespace PrireRel.ObdeRa.Child.UI.School.BasicSchoolData
                 prepareData();
 
                 ObdeRa.Framework.Statics.TMCStatusMessageHandler.Info("Skemaet blev gemt", true); 
-                this.OnObjectPush(this, new ObjectPushEventArgs((int)PushObject.Back, new FunctionArguments()));
+                this.OnObjectPush(this, new ObjectPushEventArgs(ObjectPushRequest.Close, new FunctionArguments()));
 
             }
             else

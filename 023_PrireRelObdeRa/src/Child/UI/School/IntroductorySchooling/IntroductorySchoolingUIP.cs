@@ -167,7 +167,7 @@ namespace PrireRel.ObdeRa.Child.UI.School.IntroductorySchooling
                     InitiateNewActivity();
 
                 Framework.Statics.TMCStatusMessageHandler.Info("Skemaet blev gemt", true);
-                this.OnObjectPush(this, new ObjectPushEventArgs((int)PushObject.Back, new FunctionArguments()));
+                this.OnObjectPush(this, new ObjectPushEventArgs(ObjectPushRequest.Close, new FunctionArguments()));
             }
             else
             {

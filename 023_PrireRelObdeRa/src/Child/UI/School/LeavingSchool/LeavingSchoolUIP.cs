@@ -106,7 +106,7 @@ namespace PrireRel.ObdeRa.Child.UI.School.LeavingSchool
             {
                 // With no active course a new one is created, each time this runs with none
                 // active. Later saves are attached to it.
-                _course = BM.newCourseObject(Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.InProgress, "Udskolings Skema");
+                _course = BM.newCourseObject(PrireRel.Framework.Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.InProgress, "Udskolings Skema");
             }
             else
             {
@@ -170,7 +170,7 @@ namespace PrireRel.ObdeRa.Child.UI.School.LeavingSchool
 
             DataFilterList filters = new DataFilterList();
             filters.Add(new SingleFieldFilter("slaveId", childId));
-            filters.Add(new SingleFieldFilter("masterType", (EntityType)TMCEntityType.Class));
+            filters.Add(new SingleFieldFilter("masterType", EntityType.Class));
 
             DataList<EntityRelationObject> relations = DataManagerFactory.entityRelationDataManager.GetDataList(filters);
             foreach (EntityRelationObject relation in relations)
@@ -178,7 +178,7 @@ namespace PrireRel.ObdeRa.Child.UI.School.LeavingSchool
                 ClassObject classObj = (ClassObject)DataManagerFactory.classDataManager.GetObjectByID(relation.MasterId.ToString());
                 log.DebugFormat("Child related to class with classId={0}", classObj.ClassId);
 
-                if (classObj.ClassLevel == (int)TMCClass.ClassLevels.UnionClass)
+                if (classObj.ClassLevel == PrireRel.ObdeRa.Class.UI.ClassUIHelper.UNIONCLASS_CLASS_LEVEL)
                 {
                     int result;
                     ChildDetailsObject details = (ChildDetailsObject)DataManagerFactory.ChildDetailsDataManager.GetObjectByID(childId.ToString());
@@ -228,7 +228,7 @@ namespace PrireRel.ObdeRa.Child.UI.School.LeavingSchool
                     ChildUIHelper.LaunchStandardActivity(this, child);
                 }
 
-                Statics.TMCStatusMessageHandler.Info("Skemaet blev gemt", true);
+                TMCStatusMessageHandler.Info("Skemaet blev gemt", true);
 
                 // Push-style communication
                 log.Debug("Content of the UIP was saved. Using the push system to tell our parent UIP about it.");
@@ -245,7 +245,7 @@ namespace PrireRel.ObdeRa.Child.UI.School.LeavingSchool
             }
             else
             {
-                Statics.TMCStatusMessageHandler.Info("Skemaet er IKKE gemt", true);
+                TMCStatusMessageHandler.Info("Skemaet er IKKE gemt", true);
                 System.Windows.Forms.MessageBox.Show("Skemaet er ikke komplet udfyldt - og kan derfor ikke gemmes.");
                 return false;
             }

@@ -151,7 +151,7 @@ namespace PrireRel.ObdeRa.Child.UI.School.PreSchoolHealth
                    this.InitiateNewActivity();
 
                 PrireRel.ObdeRa.Framework.Statics.TMCStatusMessageHandler.Info("Skemaet blev gemt", true);
-                this.OnObjectPush(this, new ObjectPushEventArgs(ObjectPushEventArgs.NavigationButtons._CLOSE, new FunctionArguments()));
+                this.OnObjectPush(this, new ObjectPushEventArgs(ObjectPushRequest.Close, new FunctionArguments()));
             }
             else
             {

@@ -175,12 +175,12 @@ namespace PrireRel.ObdeRa.Child.UI.School.PreSchoolQuestion
                     InitiateNewActivity();
                 }
 
-                Statics.TMCStatusMessageHandler.Info("Skemaet blev gemt", true);
-                OnObjectPush(this, new ObjectPushEventArgs((int)ObjPushCommandType.Close, new FunctionArguments()));
+                PrireRel.ObdeRa.Framework.Statics.TMCStatusMessageHandler.Info("Skemaet blev gemt", true);
+                OnObjectPush(this, new ObjectPushEventArgs(ObjectPushRequest.Close, new FunctionArguments()));
             }
             else
             {
-                Statics.TMCStatusMessageHandler.Info("Skemaet er IKKE gemt", true);
+                PrireRel.ObdeRa.Framework.Statics.TMCStatusMessageHandler.Info("Skemaet er IKKE gemt", true);
                 MessageBox.Show("Skemaet er ikke komplet udfyldt - og kan derfor ikke gemmes.");
                 return false;
             }
