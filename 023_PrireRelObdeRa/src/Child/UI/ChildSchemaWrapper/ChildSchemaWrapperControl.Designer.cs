@@ -64,7 +64,7 @@ namespace PrireRel.ObdeRa.Child.UI.ChildSchemaWrapper
             // 
             // panelCreate
             // 
-            this.panelCreate.BackColor = Color.Transparent;
+            this.panelCreate.BackColor = Color.FromArgb(248, 254, 245);
             this.panelCreate.Controls.Add(this.labelCpr);
             this.panelCreate.Controls.Add(this.comboBoxParentSelector);
             this.panelCreate.Controls.Add(this.buttonCreate);

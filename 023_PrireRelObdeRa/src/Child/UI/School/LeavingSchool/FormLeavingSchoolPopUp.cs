@@ -118,32 +118,32 @@ namespace PrireRel.ObdeRa.Child.UI.School.LeavingSchool
             // health chart rows
             // 
             SetRow(this.labelDisabilities, "labelDisabilities", "Sygdom/handicap", this.yesNoDescriptionDisabilities, "yesNoDescriptionDisabilities", 28, 1);
-            this.yesNoDescriptionDisabilities.Size = new Size(200, 28);
+            this.yesNoDescriptionDisabilities.Size = new Size(115, 44);
             this.yesNoDescriptionDisabilities.TextEnabled = choices.yes;
-            SetRow(this.labelAllergies, "labelAllergies", "Allergi", this.yesNoDescriptionAllergies, "yesNoDescriptionAllergies", 60, 2);
-            this.yesNoDescriptionAllergies.Size = new Size(200, 28);
+            SetRow(this.labelAllergies, "labelAllergies", "Allergi", this.yesNoDescriptionAllergies, "yesNoDescriptionAllergies", 76, 2);
+            this.yesNoDescriptionAllergies.Size = new Size(115, 44);
             this.yesNoDescriptionAllergies.TextEnabled = choices.yes;
             // 
             // child details rows
             // 
-            SetRow(this.labelLivesWithParents, "labelLivesWithParents", "Bor med begge forældre", this.checkBoxYesNoLivingWithBothParents, "checkBoxYesNoLivingWithBothParents", 100, 3);
-            SetRow(this.labelLivesWithMother, "labelLivesWithMother", "Bor hos mor", this.checkBoxYesNoLivesWithMother, "checkBoxYesNoLivesWithMother", 124, 4);
-            SetRow(this.labelLivesWithFather, "labelLivesWithFather", "Bor hos far", this.checkBoxYesNoLivesWithFather, "checkBoxYesNoLivesWithFather", 148, 5);
-            SetRow(this.labelLivesPartTime, "labelLivesPartTime", "Bor hos mor/far på skift", this.checkBoxYesNoLivesPartTime, "checkBoxYesNoLivesPartTime", 172, 6);
-            SetRow(this.labelLivesWithOthers, "labelLivesWithOthers", "Bor hos andre", this.checkBoxYesNoLivesWithOthers, "checkBoxYesNoLivesWithOthers", 196, 7);
+            SetRow(this.labelLivesWithParents, "labelLivesWithParents", "Bor med begge forældre", this.checkBoxYesNoLivingWithBothParents, "checkBoxYesNoLivingWithBothParents", 128, 3);
+            SetRow(this.labelLivesWithMother, "labelLivesWithMother", "Bor hos mor", this.checkBoxYesNoLivesWithMother, "checkBoxYesNoLivesWithMother", 152, 4);
+            SetRow(this.labelLivesWithFather, "labelLivesWithFather", "Bor hos far", this.checkBoxYesNoLivesWithFather, "checkBoxYesNoLivesWithFather", 176, 5);
+            SetRow(this.labelLivesPartTime, "labelLivesPartTime", "Bor hos mor/far på skift", this.checkBoxYesNoLivesPartTime, "checkBoxYesNoLivesPartTime", 200, 6);
+            SetRow(this.labelLivesWithOthers, "labelLivesWithOthers", "Bor hos andre", this.checkBoxYesNoLivesWithOthers, "checkBoxYesNoLivesWithOthers", 224, 7);
             this.checkBoxYesNoLivesWithOthers.ValueChanged += new EventHandler(this.checkBoxYesNoLivesWithOthers_ValueChanged);
             // 
             // textBoxLivesWithOthers
             // 
             this.textBoxLivesWithOthers.Font = new Font("Verdana", 7F);
-            this.textBoxLivesWithOthers.Location = new Point(307, 222);
+            this.textBoxLivesWithOthers.Location = new Point(307, 250);
             this.textBoxLivesWithOthers.MaxLength = 255;
             this.textBoxLivesWithOthers.Name = "textBoxLivesWithOthers";
             this.textBoxLivesWithOthers.Size = new Size(115, 22);
             this.textBoxLivesWithOthers.TabIndex = 8;
             this.textBoxLivesWithOthers.Enabled = false;
-            SetRow(this.labelChildrenOfDifferentMarriages, "labelChildrenOfDifferentMarriages", "Sammenbragt familie", this.checkBoxYesNoChildrenOfDifferentMarriages, "checkBoxYesNoChildrenOfDifferentMarriages", 250, 9);
-            SetRow(this.labelPassiveSmoking, "labelPassiveSmoking", "Udsat for passiv rygning i hjemmet", this.choicePassiveSmoking, "choicePassiveSmoking", 276, 10);
+            SetRow(this.labelChildrenOfDifferentMarriages, "labelChildrenOfDifferentMarriages", "Sammenbragt familie", this.checkBoxYesNoChildrenOfDifferentMarriages, "checkBoxYesNoChildrenOfDifferentMarriages", 278, 9);
+            SetRow(this.labelPassiveSmoking, "labelPassiveSmoking", "Udsat for passiv rygning i hjemmet", this.choicePassiveSmoking, "choicePassiveSmoking", 304, 10);
             this.choicePassiveSmoking.AutoSize = true;
             this.choicePassiveSmoking.BackColor = Color.White;
             this.choicePassiveSmoking.Choice1Label = "Ja                ";
@@ -192,7 +192,7 @@ namespace PrireRel.ObdeRa.Child.UI.School.LeavingSchool
             this.AcceptButton = this.buttonSave;
             this.CancelButton = this.buttonCancel;
             this.BackColor = Color.White;
-            this.ClientSize = new Size(433, 385);
+            this.ClientSize = new Size(433, 410);
             this.Controls.Add(this.textBoxLivesWithOthers);
             this.Controls.Add(this.panelButtons);
             this.Controls.Add(this.labelTitle);
