@@ -60,6 +60,7 @@ namespace PrireRel.ObdeRa.ChildDetails.DL
 		public const string ITEM_HEALTH_RISK_IN_HOUSING = "healthRiskInHousing";
 		public const string ITEM_HEALTH_RISK_IN_HOUSING_NOTE = "healthRiskInHousingNote";
 		public const string ITEM_HOME_COUNTY_CODE = "homeCountyCode";
+		public const string ITEM_SCHOOL_CODE = "schoolCode";
 		public const string ITEM_IN_DAY_CARE_START_MONTH = "inDayCareStartMonth";
 		public const string ITEM_IN_DAY_CARE_START_YEAR = "inDayCareStartYear";
 		public const string ITEM_IN_DAYCARE = "inDaycare";
@@ -557,6 +558,13 @@ namespace PrireRel.ObdeRa.ChildDetails.DL
 		{
 			get { return (int?)Items[ITEM_HOME_COUNTY_CODE]; }
 			set { Items[ITEM_HOME_COUNTY_CODE] = value; }
+		}
+
+		[DatabaseField("schoolCode")]
+		public int? SchoolCode
+		{
+			get { return (int?)Items[ITEM_SCHOOL_CODE]; }
+			set { Items[ITEM_SCHOOL_CODE] = value; }
 		}
 
 		[DatabaseField("inDayCareStartMonth")]

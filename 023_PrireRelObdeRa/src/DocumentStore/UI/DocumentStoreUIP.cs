@@ -16,6 +16,8 @@ using PrireRel.ObdeRa.Child.DL;
 using PrireRel.ObdeRa.Data;
 using PrireRel.ObdeRa.Framework;
 using TTMCare.ObdeRa.DocumentStore.UI;
+using DataObject = System.Windows.Forms.DataObject;
+using Statics = PrireRel.Framework.Statics;
 
 namespace PrireRel.ObdeRa.DocumentStore.UI
 {

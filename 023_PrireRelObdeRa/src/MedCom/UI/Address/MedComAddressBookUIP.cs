@@ -9,6 +9,8 @@ using PrireRel.ObdeRa.Data;
 using PrireRel.ObdeRa.Framework;
 using PrireRel.ObdeRa.MedCom.DL;
 using static PrireRel.ObdeRa.Framework.Delegates;
+using DataObject = PrireRel.Data.DataObject;
+using Statics = PrireRel.ObdeRa.Framework.Statics;
 
 namespace PrireRel.ObdeRa.MedCom.UI.Address
 {

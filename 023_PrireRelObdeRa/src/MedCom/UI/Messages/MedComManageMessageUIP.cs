@@ -21,6 +21,8 @@ using PrireRel.ObdeRa.MedCom.DL;
 using PrireRel.ObdeRa.Parent.DL;
 using PrireRel.ObdeRa.Person.DL;
 using Emessage = PrireRel.General.MedCom.XML.ClinicalEmail.Emessage;
+using MedComAddressObject = PrireRel.ObdeRa.MedCom.DL.MedComAddressObject;
+using Statics = PrireRel.Framework.Statics;
 
 namespace PrireRel.ObdeRa.MedCom.UI.Messages
 {

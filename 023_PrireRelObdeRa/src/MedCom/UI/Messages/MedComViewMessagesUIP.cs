@@ -8,7 +8,6 @@ using PrireRel.ObdeRa.Data;
 using PrireRel.Data;
 using PrireRel.Data.Filters;
 using PrireRel.ObdeRa.Framework;
-using BM = PrireRel.ObdeRa.MedCom.BM.MedComHelper;
 using TmcMessage = PrireRel.General.MedCom.MedComMessageObject;
 
 namespace PrireRel.ObdeRa.MedCom.UI.Messages
@@ -268,7 +267,7 @@ namespace PrireRel.ObdeRa.MedCom.UI.Messages
                 List<PrireRel.General.MedCom.MedComMessageObject> ret = new List<PrireRel.General.MedCom.MedComMessageObject>();
                 foreach (TmcMessage item in ctrl.listViewMessages.SelectedObjectsOfType<TmcMessage>())
                 {
-                    if (BM.MessageSupportReply(item))
+                    if (BM.MedComHelper.MessageSupportReply(item))
                     {
                         ret.Add(item);
                     }
@@ -317,7 +316,7 @@ namespace PrireRel.ObdeRa.MedCom.UI.Messages
                         {
                             Child.DL.ChildObject ChildObject = (Child.DL.ChildObject)rDataList.First;
                             // A history entry is added to the child before opening it.
-                            BM.AddCreatedFromBirthNotificationHistoryEntry(ChildObject);
+                            BM.MedComHelper.AddCreatedFromBirthNotificationHistoryEntry(ChildObject);
 
                             LaunchFunctionEventAgrs args = new LaunchFunctionEventAgrs("F1100");
                             args.FuncArgs["childObject"] = ChildObject;
@@ -684,7 +683,7 @@ namespace PrireRel.ObdeRa.MedCom.UI.Messages
 
         private void CreateJournalsFromBirthNotificationMessage(TmcMessage message)
         {
-            BM.CreateJournalsFromBirthNotificationMessage(this, message);
+            BM.MedComHelper.CreateJournalsFromBirthNotificationMessage(this, message);
         }
 
         private void buttonAutoopretJournal_Click(object sender, EventArgs e)

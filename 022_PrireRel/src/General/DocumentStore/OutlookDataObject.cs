@@ -5,7 +5,7 @@ using System.Text;
 using System.Windows.Forms;
 using ComTypes = System.Runtime.InteropServices.ComTypes;
 
-namespace PrireRel.CybeTor.DocumentStore.UI
+namespace PrireRel.General.DocumentStore
 {
     /// <summary>
     /// Reads files dragged from Outlook: "FileGroupDescriptor" gives the file names and
