@@ -1,5 +1,6 @@
 using System.Collections;
 using System.Collections.Generic;
+using System.Linq;
 
 namespace PrireRel.NemSMS.BM
 {
@@ -19,6 +20,14 @@ namespace PrireRel.NemSMS.BM
                 list.Add((T)item);
             }
             return list;
+        }
+
+        /// <summary>
+        /// True for a missing list and for a list without items.
+        /// </summary>
+        public static bool IsNullOrEmpty<T>(IEnumerable<T> items)
+        {
+            return items == null || !items.Any();
         }
     }
 }

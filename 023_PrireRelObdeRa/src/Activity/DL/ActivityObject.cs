@@ -17,6 +17,17 @@ namespace PrireRel.ObdeRa.Activity.DL
         public const string ITEM_CHILD_FAMILY_CATEGORY = "childFamilyCategory";
         public const string ITEM_ENTITY_ADDRESS_PROTECTION = "entityAddressProtection";
 
+        /// <summary>
+        /// Activity type ids of the consultations that merged letters announce, next to the other
+        /// fixed ids 600000000 (vaccination), 600000001 (home visit), 600000006-8 (referrals) and
+        /// 600000009 (group activity).
+        /// </summary>
+        public enum BookingType
+        {
+            CHILD_LIFE_INDICATOR_TYPE_NUMBER = 600000002,
+            CHILD_LIFE_INDICATOR_TYPE_NUMBER_CONSULTATION_BEHOV = 600000003
+        }
+
         public ActivityObject() : base()
         {
         }

@@ -17,6 +17,18 @@ namespace PrireRel.ObdeRa.Parent.DL
     /// </summary>
     public class ParentObject : DataObject, IPerson, IEntity
     {
+        /// <summary>
+        /// A parent's role towards a child as its relation stores it (relationType keyword): mother
+        /// and father as in ParentType, then guardian and court-ordered guardian.
+        /// </summary>
+        public enum ParentRole
+        {
+            MOTHER = ParentType.Mother,
+            FATHER = ParentType.Father,
+            GUARDIAN = 2,
+            COURT_ORDERD_GUARDIAN = 3
+        }
+
         public const string XMLTAG_ENTITY = "parent";
         public const string ITEM_PARENT_ID = "parentId";
         public const string ITEM_PARENT_FIRST_NAME = "firstName";

@@ -16,6 +16,7 @@ using PrireRel.ObdeRa.Institution.DL;
 using PrireRel.ObdeRa.Print;
 using PrireRel.ObdeRa.Relation.DL;
 using PrireRel.ObdeRa.Parent.DL;
+using InstitutionObject = PrireRel.ObdeRa.Institution.DL.InstitutionObject;
 
 namespace PrireRel.ObdeRa.Print.MailMerge
 {
@@ -205,7 +206,7 @@ namespace PrireRel.ObdeRa.Print.MailMerge
         private static IEnumerable<ParentObject> ResolveParents(FunctionArguments args)
         {
             var result = new List<ParentObject>();
-            foreach (var key in args.Keys)
+            foreach (string key in args.Keys)
             {
                 switch (key)
                 {

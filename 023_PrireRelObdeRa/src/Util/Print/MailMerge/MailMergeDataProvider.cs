@@ -22,6 +22,7 @@ namespace PrireRel.ObdeRa.Util.Print.MailMerge
     using PrireRel.ObdeRa.Person.DL;
     using PrireRel.ObdeRa.Print.MailMerge;
     using PrireRel.ObdeRa.Relation.DL;
+    using Statics = PrireRel.Framework.Statics;
 
     /// <summary>
     /// Collects the related entities, parents, staff and future bookings that merged letters need;
