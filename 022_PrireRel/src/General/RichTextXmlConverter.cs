@@ -67,7 +67,7 @@ namespace PrireRel.General
 			// current brace level.
 			styleGroups.Insert(groupDepth, new StyleGroup());
 			// Regular expression "looker" object.
-			string strRegEx = @"(?<backslash>\\\\)|(?<openGroup>{)|(?<special>\\'[a-f0-9]{2})|(?<token>\\[a-zA-Z-0-9]+)|(?<closegroup>})| ?(?<text>[^\\}]*)";
+			string strRegEx = @"(?<backslash>\\\\)|(?<openGroup>{)|(?<special>\\'[a-f0-9]{2})|(?<token>\\[a-zA-Z-0-9]+)|(?<closegroup>})| ?(?<text>[^\\{}]*)";
 			Match m = null; /// The current matching ///
 
 			// When parsing this item, we're going to continuously append tokens to the
