@@ -76,6 +76,7 @@ namespace PrireRel.ObdeRa.Tests
             address.Identifier = "1234";
             address.IdentifierCode = "Item1";
             address.UnitName = "Børneafdelingen";
+            address.Favorite = false;
             DataManagerFactory.MedComAddressDataManager.Create(address);
             return address.EANIdentifier;
         }
