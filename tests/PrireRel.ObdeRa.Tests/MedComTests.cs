@@ -52,6 +52,24 @@ namespace PrireRel.ObdeRa.Tests
         }
 
         [Test]
+        public void PriorityChosenInTheWindowIsTheOneSent()
+        {
+            string ean = CreateAddress();
+            MedComManageMessageControl ctrl = Compose(ean, "Prioritet");
+            ComboBox priority = (ComboBox)ctrl.Controls.Find("comboBoxPriority", true).Single();
+            priority.Items.Add("Rutine");
+            priority.Items.Add("Høj prioritet");
+            priority.SelectedIndex = 0;
+
+            new MedcomClinicalEmailSender(ctrl, Patient()).SendMessage();
+
+            MedComMessageObject sent = DataManagerFactory.MedComMessageDataManager
+                .GetDataList(new SingleFieldFilter(MedComMessageObject.ITEM_RECEIVER_EAN_IDENTIFIER, ean))
+                .ToList<MedComMessageObject>().Single();
+            StringAssert.Contains("<Priority>rutine</Priority>", DataManagerFactory.MedComMessageDataManager.GetMedComMessageBody(sent.MessageId));
+        }
+
+        [Test]
         public void ReceiverMissingFromTheAddressBookIsRefused()
         {
             string ean = "9" + Guid.NewGuid().ToString("N").Substring(0, 12);

@@ -109,7 +109,7 @@ namespace PrireRel.ObdeRa.MedCom.UI.Messages
             if( ctrl.comboBoxPriority.SelectedIndex != -1 )
             {
                 clinicalEmailType.AdditionalInformation.PrioritySpecified = true;
-                clinicalEmailType.AdditionalInformation.Priority = ctrl.comboBoxPriority.SelectedIndex == 0
+                clinicalEmailType.AdditionalInformation.Priority = ctrl.comboBoxPriority.SelectedIndex == 1
                         ? ClinicalEmailTypeAdditionalInformationPriority.High
                         : ClinicalEmailTypeAdditionalInformationPriority.Normal;
             }
