@@ -81,8 +81,9 @@ Public Class FormMainBase
 					' The fixed size overrides the designer's ClientSize.
 					Me.Width = 1024
 					Me.Height = 699
-					' The Modules menu is always removed at runtime.
-					MenuItemModules.Parent.MenuItems.Remove(MenuItemModules)
+					' The Modules menu is always removed at runtime. Removed by its place in the list:
+					' under Mono the designer's Index does not move an item, and Remove goes by Index.
+					MenuItemModules.Parent.MenuItems.RemoveAt(MenuItemModules.Parent.MenuItems.IndexOf(MenuItemModules))
 					' Handle keyword for PRIDANIA module in menu items.
 					If DataManagerFactory.KeywordDataManager IsNot Nothing Then
 						' The PRIDANIA items appear only when EnablePRIDANIA, trimmed and uppercased,
