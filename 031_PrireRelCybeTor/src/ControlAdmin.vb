@@ -273,8 +273,10 @@ Partial Public Class ControlAdmin
 
         ' Sorted by the first data column, which is named "0".
         Dim DV = New DataView(DT, "", "0", DataViewRowState.CurrentRows)
-        DataGrid.SetDataBinding(DV, "") 'sets the source of data for the datagrid.
+        ' The caption is hidden before binding: under Mono the grid starts editing the new-row
+        ' line on binding, and hiding the caption afterwards commits that edit to a row that is not there.
         DataGrid.CaptionVisible = False
+        DataGrid.SetDataBinding(DV, "") 'sets the source of data for the datagrid.
 
         ' Lets the grid show the new-row line at the bottom.
         CType(CType(CType(Me.DataGrid.BindingContext.Item(Me.DataGrid.DataSource, Me.DataGrid.DataMember), CurrencyManager).List, System.Data.DataView), System.Data.DataView).AllowNew = True
@@ -448,6 +450,9 @@ Partial Public Class ControlAdmin
     Private Sub MoveCursor(ByVal ColumnNumber As Integer)
         Dim d As DataGridCell
         d = DataGrid.CurrentCell
+        ' Under Mono the grid edits the new-row line's checkbox while the list is empty, and ending
+        ' that edit commits to a row that is not there; with no rows the edit is dropped instead.
+        If DT.Rows.Count = 0 Then DataGrid.EndEdit(DataGrid.TableStyles(0).GridColumnStyles(d.ColumnNumber), d.RowNumber, True)
         d.ColumnNumber = ColumnNumber
         DataGrid.CurrentCell = d
     End Sub
