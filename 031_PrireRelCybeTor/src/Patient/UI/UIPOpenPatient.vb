@@ -11,6 +11,8 @@ Namespace Patient.UI
             Me.FunctionID = "M41"
             Me.FunctionName = "Patientsøgning"
             MyBase.setWrappingContext(Framework.enumUIPContext.Tool)
+            ' The dialog's cancel button ends the search as cancelled, as the control's RequestCancel does.
+            AddHandler MenuItemCancel.Click, AddressOf _ctrl_RequestCancel
         End Sub
 
         Public Overrides Sub startFunction()
@@ -56,11 +58,12 @@ Namespace Patient.UI
                 _ctrl = New ctrlFindPatients(ctrlFindPatients.Modes.Normal)
             End If
             ' Name and CPR are prefilled only when the key exists and its value is not Nothing;
-            ' either may be given alone.
+            ' either may be given alone. The name is the patient's whole name, split into the first
+            ' and last name fields.
             If Args IsNot Nothing Then
                 If Args.Contains("patientName") Then
                     If Args("patientName") IsNot Nothing Then
-                        Me._ctrl.TextPatientName.Text = CStr(Args("patientName"))
+                        Me._ctrl.SetSearchFields(CStr(Args("patientName")))
                     End If
                 End If
                 If Args.Contains("patientCpr") Then

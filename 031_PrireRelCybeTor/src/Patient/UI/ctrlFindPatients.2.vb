@@ -488,7 +488,7 @@ Namespace Patient.UI
         End Sub
 
 
-        Private Sub ButtonOpenPatients_Click(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub ButtonOpenPatients_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ButtonOpenPatients.Click
             ' In ChooseMultiSearchMode the patients are opened here. In every other mode they are
             ' handed to the caller through PatientsSelectedEvent.
             Select Case Me.Mode

@@ -259,7 +259,7 @@ Partial Public Class ctrlFindPatients
     ''' patient before the host closes. SelectMultipleAndClose raises the event but leaves closing
     ''' to the host.
     ''' </summary>
-    Private Sub CLV_ItemActivate(sender As Object, e As EventArgs)
+    Private Sub CLV_ItemActivate(sender As Object, e As EventArgs) Handles CLV.ItemActivate
         Select Case Mode
             Case Modes.Normal
                 OpenPatient(CLV.SelectedDataObject)
