@@ -16,6 +16,7 @@ namespace AppServer
         public string[] Keys = new string[0];
         /// <summary>Renamed request fields, "resultIds=interventionsResultatID".</summary>
         public Dictionary<string, string> Params = new Dictionary<string, string>();
+        public Dictionary<string, string> Defaults = new Dictionary<string, string>();
         /// <summary>Answer with an empty body (the caller ignores the reply).</summary>
         public bool NoReply;
         /// <summary>Lookup through a link store: its records that match give the keys of the answer.</summary>
@@ -60,6 +61,15 @@ namespace AppServer
                     {
                         string[] parts = pair.Split('=');
                         info.Params[parts[0]] = parts[1];
+                    }
+                }
+                string defaults = (string)c.Attribute("defaults");
+                if (!string.IsNullOrEmpty(defaults))
+                {
+                    foreach (string pair in defaults.Split(';'))
+                    {
+                        string[] parts = pair.Split('=');
+                        info.Defaults[parts[0]] = parts[1];
                     }
                 }
                 commands[info.Name] = info;

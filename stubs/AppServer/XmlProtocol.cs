@@ -192,6 +192,10 @@ namespace AppServer
             foreach (XElement o in ObjectsIn(info.Entity, body))
             {
                 XElement record = new XElement(o);
+                foreach (KeyValuePair<string, string> field in info.Defaults.Where(d => record.Element(d.Key) == null))
+                {
+                    record.Add(new XElement(field.Key, field.Value));
+                }
                 store.AssignKeys(info.Keys, record);
                 created.Add(store.Put(info.Keys, record));
                 if (info.Creates != null)

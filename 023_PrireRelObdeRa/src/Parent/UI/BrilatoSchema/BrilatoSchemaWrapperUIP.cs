@@ -91,15 +91,15 @@ namespace PrireRel.ObdeRa.Parent.UI.BrilatoSchema {
 			switch (count) {
 				case 0:
 					Brilato1JournalSchemaBusinessManager brilato1SchemaManager = new Brilato1JournalSchemaBusinessManager(parentObject.Id, DataManagerFactory.journalInterventionResultManager, DataManagerFactory.journalEntryManager);
-					listItem = CreateSchemaListItem(childObject, brilato1SchemaManager);
+					listItem = CreateSchemaListItem(childObject, brilato1SchemaManager, null);
 					break;
 				case 1:
 					Brilato2JournalSchemaBusinessManager brilato2SchemaManager = new Brilato2JournalSchemaBusinessManager(parentObject.Id, DataManagerFactory.journalInterventionResultManager, DataManagerFactory.journalEntryManager);
-					listItem = CreateSchemaListItem(childObject, brilato2SchemaManager);
+					listItem = CreateSchemaListItem(childObject, brilato2SchemaManager, null);
 					break;
 				case 2:
                     Brilato3JournalSchemaBusinessManager brilato3SchemaManager = new Brilato3JournalSchemaBusinessManager(parentObject.Id, DataManagerFactory.journalInterventionResultManager, DataManagerFactory.journalEntryManager);
-					listItem = CreateSchemaListItem(childObject, brilato3SchemaManager);
+					listItem = CreateSchemaListItem(childObject, brilato3SchemaManager, null);
 					break;
 				default:
 					MessageBox.Show("Der kan ikke oprettes flere Brilato skemaer på dette Cpr nummer.");

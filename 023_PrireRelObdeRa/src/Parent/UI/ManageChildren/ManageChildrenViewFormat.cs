@@ -13,6 +13,7 @@ using PrireRel.ObdeRa.Class.DL;
 using PrireRel.ObdeRa.Controls;
 using PrireRel.ObdeRa.Data;
 using PrireRel.ObdeRa.Institution.DL;
+using InstitutionObject = PrireRel.ObdeRa.Institution.DL.InstitutionObject;
 using PrireRel.ObdeRa.Parent.DL;
 using PrireRel.ObdeRa.Relation.DL;
 

@@ -11,7 +11,6 @@ using PrireRel.ObdeRa.Child.BM;
 using System.Windows.Forms;
 using PrireRel.ObdeRa.Parent.DL;
 using System.Reflection;
-using static PrireRel.ObdeRa.Child.Utilities.ChildMemoryManager;
 using PrireRel.Framework;
 using static PrireRel.Framework.Statics;
 using PrireRel.Data;

@@ -114,7 +114,7 @@ namespace PrireRel.ObdeRa.Parent.UI.PregnancySchema
             DateTimePickerPersonalRelationPregnancyBirthPlaceDate.Value = (obj.AktuelGraviditetTermin);
             // A missing or blank planned birthplace selects item 0. That item is the no-choice
             // entry, which fillDataObj also treats as no choice.
-            if (obj.AktuelGraviditetPlanlagtFoedested.IsNullOrWhiteSpace())
+            if (string.IsNullOrWhiteSpace(obj.AktuelGraviditetPlanlagtFoedested))
             {
                 ComboBoxPersonalRelationPregnancyBirthPlaceExpected.SelectedIndex = 0;
             }

@@ -466,5 +466,20 @@ namespace PrireRel.ObdeRa.Parent.UI.PregnancySchema
                 }
             }
         }
+
+        /// <summary>
+        /// Shows who saved the form and when.
+        /// </summary>
+        internal void FillSaveInfo(PrireRel.ObdeRa.Parent.BM.PregnancySchema.PregnancyJournalSchemaDataObject obj)
+        {
+            PrireRel.General.DentistObject createdBy = (PrireRel.General.DentistObject)PrireRel.ObdeRa.Data.DataManagerFactory.personDataManager.GetObjectByID(obj.DocumentedBy);
+            labelCreator.Text = createdBy == null ? "?" : createdBy.Initials;
+            labelPersonalRelationPregnancyCreationDateValue.Text = obj.Documented.ToString("dd-MM-yyyy");
+        }
+
+        private void guiWatcher1_ContentChanged(object sender, EventArgs e)
+        {
+            buttonPersonalRelationPregnancySave.Enabled = true;
+        }
     }
 }

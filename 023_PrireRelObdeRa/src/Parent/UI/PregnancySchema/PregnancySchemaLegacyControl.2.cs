@@ -91,7 +91,7 @@ namespace PrireRel.ObdeRa.Parent.UI.PregnancySchema
             // An empty or whitespace birthplace selects index 0 rather than being assigned as
             // SelectedValue. fillDataObj treats index 0 as "nothing chosen", so the empty case
             // reads back without writing the field.
-            if (obj.AktuelGraviditetPlanlagtFoedested.IsNullOrWhiteSpace()){
+            if (string.IsNullOrWhiteSpace(obj.AktuelGraviditetPlanlagtFoedested)){
                 this.ComboBoxPersonalRelationPregnancyBirthPlaceExpected.SelectedIndex = 0;
             }
             else

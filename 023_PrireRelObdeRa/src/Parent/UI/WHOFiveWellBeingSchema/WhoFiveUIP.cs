@@ -154,7 +154,7 @@ namespace PrireRel.ObdeRa.Parent.UI.WHOFiveWellBeingSchema
             base.Save();
 
             // Both checks must pass: the control's own validation and the separate GUI validator.
-            if (_ctrl.IsValid() && _ctrl.guiValidator1.IsValid())
+            if (_ctrl.IsValid() && _ctrl.guiValidator1.IsValid(true))
             {
                 // Each save builds a new data object on the current course rather than overwriting
                 // the loaded one.
@@ -186,7 +186,7 @@ namespace PrireRel.ObdeRa.Parent.UI.WHOFiveWellBeingSchema
 
                 _ctrl.FillSaveInfo(obj);
 
-                Statics.TMCStatusMessageHandler.Info("Trivselsskemaet blev gemt");
+                Framework.Statics.TMCStatusMessageHandler.Info("Trivselsskemaet blev gemt");
                 _ctrl.ConfigureSchemaSaveOption(obj, false);
 
                 // The second push carries empty arguments, unlike the first one, which sends guid,
@@ -195,7 +195,7 @@ namespace PrireRel.ObdeRa.Parent.UI.WHOFiveWellBeingSchema
             }
             else
             {
-                Statics.TMCStatusMessageHandler.Info("Trivselsskemaet er IKKE gemt");
+                Framework.Statics.TMCStatusMessageHandler.Info("Trivselsskemaet er IKKE gemt");
                 MessageBox.Show("Skemaet er ikke korrekt udfyldt - og kan derfor ikke gemmes.");
                 return false;
             }
@@ -217,7 +217,7 @@ namespace PrireRel.ObdeRa.Parent.UI.WHOFiveWellBeingSchema
         {
             // The score is recalculated only from input the GUI validator accepts; otherwise the
             // shown score is left as it is.
-            if (_ctrl.guiValidator1.IsValid())
+            if (_ctrl.guiValidator1.IsValid(true))
                 _ctrl.RefreshWHOFiveScore(_ctrl.fillDataObj((WellBeingJournalSchemaDataObject)BM.newDataObject()));
         }
     }

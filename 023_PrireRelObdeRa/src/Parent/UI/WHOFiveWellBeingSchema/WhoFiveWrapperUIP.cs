@@ -35,7 +35,7 @@ namespace PrireRel.ObdeRa.Parent.UI.WHOFiveWellBeingSchema
             WellBeingSchemaBusinessManager BM = new WellBeingSchemaBusinessManager(parentObject.Id,
             DataManagerFactory.journalInterventionResultManager, DataManagerFactory.journalEntryManager);
 
-            JournalSchemaCourseObject[] courses = BM.FindCourses();
+            IEnumerable<JournalSchemaCourseObject> courses = BM.FindCourses();
             foreach (JournalSchemaCourseObject course in courses)
             {
                 // Every course returned by FindCourses becomes one list item, in the order they

@@ -6,6 +6,7 @@ using PrireRel.ObdeRa.Class.DL;
 using PrireRel.ObdeRa.Data;
 using PrireRel.ObdeRa.Group.DL;
 using PrireRel.ObdeRa.Institution.DL;
+using InstitutionObject = PrireRel.ObdeRa.Institution.DL.InstitutionObject;
 using PrireRel.ObdeRa.Person.DL;
 using PrireRel.ObdeRa.Relation.DL;
 
