@@ -73,7 +73,7 @@ namespace PrireRel.ObdeRa.Parent.UI.ParentSchemaWrapper
             // 
             // panelCreate
             // 
-            this.panelCreate.BackColor = Color.Transparent;
+            this.panelCreate.BackColor = Color.FromArgb(248, 254, 245);
             this.panelCreate.Controls.Add(this.labelCpr);
             this.panelCreate.Controls.Add(this.comboBoxChildSelector);
             this.panelCreate.Controls.Add(this.buttonCreate);
