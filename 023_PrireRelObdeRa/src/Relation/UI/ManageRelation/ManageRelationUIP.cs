@@ -204,10 +204,6 @@ namespace PrireRel.ObdeRa.Relation.UI.ManageRelation
 
         private void ctrl_Disassociate(object sender, EventArgs e)
         {
-            if (MessageBox.Show(ctrl, "Vil du fjerne de valgte tilknytninger?", "Fjern", MessageBoxButtons.YesNo, MessageBoxIcon.Question) != DialogResult.Yes)
-            {
-                return;
-            }
             foreach (EntityRelationObject relation in ctrl.CleverListViewClassPupilAssociate.SelectedObjectsOfType<EntityRelationObject>())
             {
                 DataManagerFactory.entityRelationDataManager.Remove(relation);
