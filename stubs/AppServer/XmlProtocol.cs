@@ -196,6 +196,10 @@ namespace AppServer
             foreach (XElement o in ObjectsIn(info.Entity, body))
             {
                 XElement record = new XElement(o);
+                foreach (KeyValuePair<string, string> field in info.Defaults.Where(d => record.Element(d.Key) == null))
+                {
+                    record.Add(new XElement(field.Key, field.Value));
+                }
                 store.AssignKeys(info.Keys, record);
                 foreach (string[] pair in info.Documents)
                 {
