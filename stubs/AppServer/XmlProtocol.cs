@@ -337,7 +337,8 @@ namespace AppServer
 
         /// <summary>
         /// A stored object as sent: without its stamp; an aclEntry's role "r1;r2" is given both as
-        /// role elements (read by GetACL's CommandACL) and as roles/role (read by FindACLEntries).
+        /// role elements (read by GetACL's CommandACL) and as roles/role (read by FindACLEntries);
+        /// a keyword's ";" lists of text, value and sortNo are given as items/item.
         /// </summary>
         private static XElement Outgoing(XElement record)
         {
@@ -349,6 +350,16 @@ namespace AppServer
                 o.Elements("roles").Remove();
                 o.Add(roles.Select(r => new XElement("role", r)));
                 o.Add(new XElement("roles", roles.Select(r => new XElement("role", r))));
+            }
+            if (o.Name.LocalName == "keyword" && o.Element("text") != null)
+            {
+                // Create/SaveKeyword send the items as parallel ";" lists; the client reads them back
+                // as keywordId followed by items/item.
+                string[] texts = o.Element("text").Value.Length > 0 ? o.Element("text").Value.Split(';') : new string[0];
+                string[] values = (o.Element("value")?.Value ?? "").Split(';');
+                string[] sortNos = (o.Element("sortNo")?.Value ?? "").Split(';');
+                o = new XElement(o.Name, new XElement(o.Element("keywordId")), new XElement("items", texts.Select((t, i) => new XElement("item",
+                    new XElement("text", t), new XElement("value", i < values.Length ? values[i] : ""), new XElement("sortNo", i < sortNos.Length ? sortNos[i] : "")))));
             }
             return o;
         }

@@ -147,7 +147,7 @@ namespace PrireRel.CybeTor.Admin.UI.Keywords
         private void hourCalculatorReturnDelegate(FunctionCompleteEventArgs fcea)
         {
             // Any other status, such as a cancel, leaves the value box unchanged.
-            if (fcea.CompletionStatus == enumFunctionCompletionStatus.Completed)
+            if (fcea.CompletionStatus == enumFunctionCompletionStatus.Successful)
             {
                 // Expects the minutes as a boxed int under "value".
                 int minutes = (int)fcea.ReturnValues["value"];
