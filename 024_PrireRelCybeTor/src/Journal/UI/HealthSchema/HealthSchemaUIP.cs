@@ -81,7 +81,7 @@ namespace PrireRel.CybeTor.Journal.UI.HealthSchema
 
         public override void startFunction()
         {
-            throw new UnableToStartUIPException("M10320 requires arguments");
+            throw new UnableToStartUIPException("M7640 requires arguments");
         }
 
         public override void startFunction(FunctionArguments args)

@@ -17,6 +17,7 @@ using PrireRel.CybeTor.Journal.UI.Orto.OrtoVisitation;
 using log4net;
 using PrireRel.Data;
 using PrireRel.CybeTor.Data;
+using PrireRel.CybeTor.Dentist.DL;
 using PrireRel.General;
 using DentistObject = PrireRel.General.DentistObject;
 using PrireRel.Framework;
@@ -234,7 +235,7 @@ namespace PrireRel.CybeTor.Journal.UI.Orto.OrtoVisitation
 		}
 
 		public override Size MinimumSize {
-			get { return Statics.DefaultMinimumSize; }
+			get { return PrireRel.CybeTor.Framework.Statics.DefaultMinimumSize; }
 		}
 
 		private void SetComboBoxStyle()
