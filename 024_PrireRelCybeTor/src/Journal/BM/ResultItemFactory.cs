@@ -32,6 +32,8 @@ namespace PrireRel.CybeTor.Journal.BM
 					return new OrtoVisitationSchemaDataObject();
 				case "TMTDBA":
 					return new TraumaSchemaDataObject();
+				case "TMTDBC":
+					return new TraumaSchemaControlDataObject();
 				case "TMTDIA":
 					return new LORVAFENTraumaSchemaDataObject();
 				case "TMTDIC":
