@@ -20,7 +20,7 @@ namespace PrireRel.CybeTor.Journal.UI.MultipleJournal
             this.Label1 = new PrireRel.Controls.Label();
             this.GroupBox1 = new PrireRel.Controls.GroupBox();
             this.ComboBoxPatient = new PrireRel.Controls.ComboBox();
-            this.patientMiniSearch1 = new PrireRel.CybeTor.Controls.PatientMiniSearch();
+            this.patientMiniSearch1 = new PrireRel.CybeTor.Patient.UI.PatientMiniSearchControl();
             this.GroupBox1.SuspendLayout();
             this.SuspendLayout();
             // 
@@ -112,6 +112,6 @@ namespace PrireRel.CybeTor.Journal.UI.MultipleJournal
         internal PrireRel.Controls.Label Label1;
         internal PrireRel.Controls.GroupBox GroupBox1;
         internal PrireRel.Controls.ComboBox ComboBoxPatient;
-        internal PrireRel.CybeTor.Controls.PatientMiniSearch patientMiniSearch1;
+        internal PrireRel.CybeTor.Patient.UI.PatientMiniSearchControl patientMiniSearch1;
     }
 }

@@ -14,7 +14,8 @@ using PrireRel.CybeTor.Controls;
 using PrireRel.CybeTor.Data;
 using PrireRel.CybeTor.Framework;
 using PrireRel.CybeTor.Patient.DL;
-using static PrireRel.CybeTor.Controls.PatientMiniSearch;
+using PrireRel.CybeTor.Patient.UI;
+using Statics = PrireRel.CybeTor.Framework.Statics;
 
 namespace PrireRel.CybeTor.Journal.UI.MultipleJournal
 {
@@ -57,7 +58,7 @@ namespace PrireRel.CybeTor.Journal.UI.MultipleJournal
                 ComboBoxPatient.ValueMember = "Value";
                 ComboBoxPatient.DataSource = patientList;
                 patientMiniSearch1.SelectMultiple = true;
-                patientMiniSearch1.PatientSelectionChanged += new PatientMiniSearch.PatientSelectionChangedHandler(patientMiniSearch1_PatientSelectionChanged);
+                patientMiniSearch1.PatientSelectionChanged += new PatientMiniSearchControl.PatientSelectionChangedHandler(patientMiniSearch1_PatientSelectionChanged);
                 ComboBoxPatient.SelectedIndexChanged += new EventHandler(ComboBoxPatient_SelectedIndexChanged);
 
                 ButtonGetFromClip.Click += new EventHandler(this.ButtonGetFromClip_Click);
@@ -159,7 +160,7 @@ namespace PrireRel.CybeTor.Journal.UI.MultipleJournal
       
         private void JournalSchemaCallBack(FunctionCompleteEventArgs e)
         {
-            if (e.CompletionStatus == enumFunctionCompletionStatus.Success)
+            if (e.CompletionStatus == enumFunctionCompletionStatus.Successful)
             {
                 log.Debug("Journalschema returned successfully.");
             }
@@ -190,9 +191,9 @@ namespace PrireRel.CybeTor.Journal.UI.MultipleJournal
                 // Detached while the CPR is written into the search box, so any selection that
                 // raises is not added back to the list. Removing a fresh delegate works because
                 // delegates compare by target and method.
-                patientMiniSearch1.PatientSelectionChanged -= new PatientMiniSearch.PatientSelectionChangedHandler(patientMiniSearch1_PatientSelectionChanged);
+                patientMiniSearch1.PatientSelectionChanged -= new PatientMiniSearchControl.PatientSelectionChangedHandler(patientMiniSearch1_PatientSelectionChanged);
                 patientMiniSearch1.TextBoxCpr.Text = PrireRel.Framework.Formatter.MassageCPRString((ComboBoxPatient.SelectedItem as PatientComboBoxWrapper).PatientObject.Cpr);
-                patientMiniSearch1.PatientSelectionChanged += new PatientMiniSearch.PatientSelectionChangedHandler(patientMiniSearch1_PatientSelectionChanged);
+                patientMiniSearch1.PatientSelectionChanged += new PatientMiniSearchControl.PatientSelectionChangedHandler(patientMiniSearch1_PatientSelectionChanged);
 
                 if (PatientSelectionChanged != null)
                 {
