@@ -76,7 +76,7 @@ namespace PrireRel.CybeTor.Journal.Transfer.UI
 		/// </summary>
 		private void FindPatientsCallback(FunctionCompleteEventArgs returnValues)
 		{
-			if (returnValues.CompletionStatus == EventHandling.FunctionCompleteStatus.Success)
+			if (returnValues.CompletionStatus == enumFunctionCompletionStatus.Successful)
 			{
 				if (returnValues.ReturnValues.Contains("patientObjects"))
 				{
