@@ -121,7 +121,7 @@ namespace PrireRel.CybeTor.Journal.UI.Transfer.Threads
         /// <summary>
         /// The GEPJ document of one journal: every element as JournalImportThread reads it back.
         /// </summary>
-        private static XmlDocument Write(JournalTransferDataObject jtdo)
+        internal static XmlDocument Write(JournalTransferDataObject jtdo)
         {
             XmlDocument doc = new XmlDocument();
             XmlElement root = doc.CreateElement(Constants.GEPJ_INTERFACE);
@@ -261,8 +261,9 @@ namespace PrireRel.CybeTor.Journal.UI.Transfer.Threads
                     Note = StringType.Generate(o.Note),
                     Type = IntType.Generate(o.Type)
                 });
+            // A simple type has no tag of its own, so the list is named after its field.
             if (jtdo.UsedSKSKodeList != null)
-                Add(doc, StringListType.Generate(jtdo.UsedSKSKodeList));
+                root.AppendChild(StringListType.Generate(jtdo.UsedSKSKodeList).Write(doc, "usedSKSKodeList"));
             return doc;
         }
 
