@@ -97,6 +97,7 @@ namespace PrireRel.CybeTor.Journal.UI.Orto.OrtoVisitation
             PrepareComboBox(ComboBoxTongueFunction, new ComboBoxConfig(OrtoVisitationSchemaDataObject.TongueFunctionRange, OrtoVisitationSchemaDataObject.RESULT_TONGUE_FUNCTION_NOTE, OrtoVisitationSchemaDataObject.OUTCOME_TONGUE_FUNCTION_NOTE));
             InitComboBox(ComboBoxProfile, OrtoVisitationSchemaDataObject.ProfileRange);
             InitComboBox(ComboBoxOrtoStatus, OrtoVisitationSchemaDataObject.OrtoStatusRange);
+            ComboBoxProfile.DropDownStyle = ComboBoxOrtoStatus.DropDownStyle = ComboBoxStyle.DropDownList;
 
             foreach (JournalSymbolObject risk in OrtoVisitationSchemaDataObject.RiskEvaluationRange)
             {
@@ -389,7 +390,8 @@ namespace PrireRel.CybeTor.Journal.UI.Orto.OrtoVisitation
             comboBox.Name = name;
             comboBox.Location = new Point(x, y);
             comboBox.Size = new Size(width, 21);
-            comboBox.DropDownStyle = ComboBoxStyle.DropDownList;
+            // Editable, so a note can be typed for a choice's note entry and is watched as typed.
+            comboBox.DropDownStyle = ComboBoxStyle.DropDown;
             parent.Controls.Add(comboBox);
             guiWatcher1.SetNotifyOnChange(comboBox, true);
             return comboBox;
