@@ -15,7 +15,8 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
 	/// <summary>
 	/// Shows the development chart: the three chart pages in one scrolling control with the Save
 	/// and Cancel buttons below. One visit column (A1 to D1) is edited at a time, and each save
-	/// stores a new data object for that visit.
+	/// stores a new data object for that visit. A BOEL test not stored yet can be filled in and
+	/// saved with the same Save button.
 	/// </summary>
 	public class DevelopmentChartUIP : ChildSchemaUIP
 	{
@@ -37,6 +38,10 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
 		private JournalSchemaCourseObject _theCourse;
 		private Dictionary<enumVisitationType, DateTime> _savedDates = new Dictionary<enumVisitationType, DateTime>();
 		private enumVisitationType? _editVisit;
+		private BOELBusinessManager _BOELBM;
+		private JournalSchemaCourseObject _BOELCourse;
+		private List<enumBOELType> _savedBOEL = new List<enumBOELType>();
+		private enumBOELType? _editBOEL;
 
 		public override void startFunction()
 		{
@@ -58,6 +63,7 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
 			{
 				this._BM = new DevelopmentSchemaBusinessManager(this._objChild.ChildId, PrireRel.ObdeRa.Data.DataManagerFactory.journalInterventionResultManager, PrireRel.ObdeRa.Data.DataManagerFactory.journalEntryManager);
 			}
+			this._BOELBM = new BOELBusinessManager(this._objChild.ChildId, PrireRel.ObdeRa.Data.DataManagerFactory.journalInterventionResultManager, PrireRel.ObdeRa.Data.DataManagerFactory.journalEntryManager);
 
 			_ctrl = new DevelopmentChartControl();
 			_page1 = new ctrlDevChartPage1();
@@ -74,10 +80,7 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
 			_page1.EditVisitation += new ctrlDevChartPage1.EditVisitationEventHandler(page1_EditVisitation);
 			_bottom.Save += new ctrlBottomNonScroller.VisitationEventHandler(bottom_Save);
 			_bottom.Cancel += new ctrlBottomNonScroller.VisitationEventHandler(bottom_Cancel);
-
-			// BOEL is not edited here; its button stays disabled, so its fields are locked too.
-			_page3.enableBOELTextBoxColumn(enumBOELType.BOEL_1, false);
-			_page3.enableBOELTextBoxColumn(enumBOELType.BOEL_2, false);
+			_page3.BOELEditingStarted += new ctrlDevChartPage3.BOELEditingEventHandler(page3_BOELEditingStarted);
 
 			loadData();
 		}
@@ -117,6 +120,31 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
 				allowVisitationEdit(visit, false);
 			}
 
+			// The BOEL tests have their own course; each saved test is shown in its column.
+			courses = _BOELBM.getActiveCourses();
+			if (courses.Length == 0)
+			{
+				_BOELCourse = _BOELBM.newCourseObject(PrireRel.Framework.Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.InProgress, "BOEL");
+			}
+			else
+			{
+				_BOELCourse = courses[0];
+			}
+			_savedBOEL.Clear();
+			foreach (JournalSchemaDataHeaderObject header in _BOELBM.getHeaders(_BOELCourse))
+			{
+				JournalSchemaBOELDataObject obj = (JournalSchemaBOELDataObject)_BOELBM.getDataObject(header);
+				if (obj != null)
+				{
+					_page3.fillGUI(obj, obj.BOELTypeAsEnum);
+					_savedBOEL.Add(obj.BOELTypeAsEnum);
+				}
+			}
+			_page3.enableBOELTextBoxColumn(enumBOELType.BOEL_1, false);
+			_page3.enableBOELTextBoxColumn(enumBOELType.BOEL_2, false);
+			_editBOEL = null;
+			_page3.AllowBOELEditing = _savedBOEL.Count < 2;
+
 			_editVisit = null;
 			_page1.EnableVisitEditing = true;
 			_page1.SelectedVisitCanBeEdited = false;
@@ -142,25 +170,37 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
 		public override bool Save()
 		{
 			base.Save();
-			if (!_editVisit.HasValue)
+			if (!_editVisit.HasValue && !_editBOEL.HasValue)
 			{
 				return false;
 			}
-			enumVisitationType visit = _editVisit.Value;
-			if (!_page1.IsValid(visit) || !_page2.IsValid(visit) || !_page3.IsValid(visit))
+			if ((_editVisit.HasValue && (!_page1.IsValid(_editVisit.Value) || !_page2.IsValid(_editVisit.Value) || !_page3.IsValid(_editVisit.Value)))
+				|| (_editBOEL.HasValue && !_page3.IsBOELValid(_editBOEL.Value)))
 			{
 				TMCStatusMessageHandler.Info("Udviklingsskemaet er IKKE gemt", true);
 				MessageBox.Show("Skemaet er ikke komplet udfyldt - og kan derfor ikke gemmes.");
 				return false;
 			}
 
-			JournalSchemaDevelopmentSchemaDataObject obj = (JournalSchemaDevelopmentSchemaDataObject)_BM.newDataObject(visit);
-			obj.Course = _theCourse;
-			obj.hasChanges = true;
-			_page1.fillDataObj(obj, visit);
-			_page2.fillDataObj(obj, visit);
-			_page3.fillDataObj(obj, visit);
-			_BM.save(obj);
+			if (_editVisit.HasValue)
+			{
+				enumVisitationType visit = _editVisit.Value;
+				JournalSchemaDevelopmentSchemaDataObject obj = (JournalSchemaDevelopmentSchemaDataObject)_BM.newDataObject(visit);
+				obj.Course = _theCourse;
+				obj.hasChanges = true;
+				_page1.fillDataObj(obj, visit);
+				_page2.fillDataObj(obj, visit);
+				_page3.fillDataObj(obj, visit);
+				_BM.save(obj);
+			}
+			if (_editBOEL.HasValue)
+			{
+				JournalSchemaBOELDataObject obj = (JournalSchemaBOELDataObject)_BOELBM.newDataObject();
+				obj.Course = _BOELCourse;
+				obj.hasChanges = true;
+				_page3.fillDataObj(obj, _editBOEL.Value);
+				_BOELBM.save(obj);
+			}
 
 			loadData();
 			TMCStatusMessageHandler.Info("Udviklingsskemaet blev gemt", true);
@@ -188,6 +228,18 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
 			_editVisit = visit;
 			allowVisitationEdit(visit, true);
 			_page1.EnableVisitEditing = false;
+			_bottom.EnableSaveCancel(true);
+			this.HasChanges = true;
+		}
+
+		/// <summary>
+		/// Opens the first BOEL test not saved yet for input.
+		/// </summary>
+		private void page3_BOELEditingStarted()
+		{
+			_editBOEL = _savedBOEL.Contains(enumBOELType.BOEL_1) ? enumBOELType.BOEL_2 : enumBOELType.BOEL_1;
+			_page3.enableBOELTextBoxColumn(_editBOEL.Value, true);
+			_page3.AllowBOELEditing = false;
 			_bottom.EnableSaveCancel(true);
 			this.HasChanges = true;
 		}
