@@ -1,5 +1,3 @@
-using System.Windows.Forms;
-
 namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
 {
     public partial class ctrlDevChartPage3 : DevChartPageBase
