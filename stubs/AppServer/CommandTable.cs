@@ -25,6 +25,8 @@ namespace AppServer
         public string Creates;
         /// <summary>A create gives the record, where it lacks them, these pairs of fields: documented now, by the user.</summary>
         public List<string[]> Documents = new List<string[]>();
+        /// <summary>A create or update sets each field to the first item of a list field, "primaryDistrictId=chairIds".</summary>
+        public Dictionary<string, string> Firsts = new Dictionary<string, string>();
     }
 
     public class CommandTable
@@ -80,6 +82,15 @@ namespace AppServer
                     {
                         string[] parts = pair.Split('=');
                         info.Defaults[parts[0]] = parts[1];
+                    }
+                }
+                string firsts = (string)c.Attribute("firsts");
+                if (!string.IsNullOrEmpty(firsts))
+                {
+                    foreach (string pair in firsts.Split(';'))
+                    {
+                        string[] parts = pair.Split('=');
+                        info.Firsts[parts[0]] = parts[1];
                     }
                 }
                 commands[info.Name] = info;

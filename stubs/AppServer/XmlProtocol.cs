@@ -200,6 +200,7 @@ namespace AppServer
                 {
                     record.Add(new XElement(field.Key, field.Value));
                 }
+                SetFirsts(info, record);
                 store.AssignKeys(info.Keys, record);
                 foreach (string[] pair in info.Documents)
                 {
@@ -241,17 +242,36 @@ namespace AppServer
                 if (stored == null)
                 {
                     XElement record = new XElement(o);
+                    SetFirsts(info, record);
                     store.AssignKeys(info.Keys, record);
                     updated.Add(store.Put(info.Keys, record));
                 }
                 else
                 {
                     EntityStore.Merge(stored, o);
+                    SetFirsts(info, stored);
                     updated.Add(stored);
                 }
             }
             store.Save();
             return updated;
+        }
+
+        /// <summary>
+        /// Sets each field of the command's firsts to the first item of its list field ("1,2" gives
+        /// 1), as the server answers a booking with its primary district, the first of its chairs; an
+        /// empty list leaves the field as it is.
+        /// </summary>
+        private static void SetFirsts(CommandInfo info, XElement record)
+        {
+            foreach (KeyValuePair<string, string> field in info.Firsts)
+            {
+                string first = (EntityStore.Value(record, field.Value) ?? "").Split(',')[0].Trim();
+                if (first.Length > 0)
+                {
+                    EntityStore.SetField(record, field.Key, first);
+                }
+            }
         }
 
         private List<XElement> Remove(CommandInfo info, XElement body)
