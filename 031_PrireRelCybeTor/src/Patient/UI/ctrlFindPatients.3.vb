@@ -78,7 +78,7 @@ Partial Public Class ctrlFindPatients
         End Try
     End Sub
 
-    Public Sub ButtonMerge_Click(sender As Object, e As EventArgs)
+    Public Sub ButtonMerge_Click(sender As Object, e As EventArgs) Handles ButtonMerge.Click
         Merge(CheckedOrSelectedPatients)
     End Sub
 
@@ -199,7 +199,7 @@ Partial Public Class ctrlFindPatients
     ''' One patient launches the booking function with the key "patientObject". Several open
     ''' FormMultiBooking non-modally with the selected clinic, so the search stays usable.
     ''' </summary>
-    Private Sub ButtonBook_Click(sender As Object, e As EventArgs)
+    Private Sub ButtonBook_Click(sender As Object, e As EventArgs) Handles ButtonBook.Click
         Dim patients As List(Of PatientObject) = CheckedOrSelectedPatients
         If patients.Count = 0 Then Exit Sub
 
