@@ -29,9 +29,23 @@ namespace AppServer
         public Dictionary<string, string> Firsts = new Dictionary<string, string>();
     }
 
+    /// <summary>
+    /// An entity a booking's patientId may name: its store tag, its key field and its number in
+    /// 022's EntityType.
+    /// </summary>
+    public class EntityInfo
+    {
+        public string Tag;
+        public string Key;
+        public string Type;
+    }
+
     public class CommandTable
     {
         private readonly Dictionary<string, CommandInfo> commands = new Dictionary<string, CommandInfo>(StringComparer.OrdinalIgnoreCase);
+
+        /// <summary>The entities whose keys come from one shared sequence (the table's entity elements).</summary>
+        public List<EntityInfo> Entities { get; } = new List<EntityInfo>();
 
         private static readonly (string Prefix, string Op)[] Verbs =
         {
@@ -41,7 +55,12 @@ namespace AppServer
 
         public CommandTable(string file)
         {
-            foreach (XElement c in XDocument.Load(file).Root.Elements("command"))
+            XElement root = XDocument.Load(file).Root;
+            foreach (XElement e in root.Elements("entity"))
+            {
+                Entities.Add(new EntityInfo { Tag = (string)e.Attribute("tag"), Key = (string)e.Attribute("key"), Type = (string)e.Attribute("entityType") });
+            }
+            foreach (XElement c in root.Elements("command"))
             {
                 CommandInfo info = new CommandInfo
                 {

@@ -86,9 +86,9 @@ namespace AppServer
 
         /// <summary>
         /// Gives every key field that is missing, empty or an int of 0 or less the next free number
-        /// (the highest number stored in that field plus one).
+        /// (the highest number stored in that field, or highest if that is higher, plus one).
         /// </summary>
-        public void AssignKeys(string[] keys, XElement record)
+        public void AssignKeys(string[] keys, XElement record, long highest = 0)
         {
             foreach (string key in keys)
             {
@@ -97,7 +97,7 @@ namespace AppServer
                 {
                     continue;
                 }
-                SetField(record, key, (MaxNumber(key) + 1).ToString(CultureInfo.InvariantCulture));
+                SetField(record, key, (Math.Max(MaxNumber(key), highest) + 1).ToString(CultureInfo.InvariantCulture));
             }
         }
 

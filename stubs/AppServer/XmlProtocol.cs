@@ -65,6 +65,10 @@ namespace AppServer
                 {
                     objects = objects.Select(WithNumberOfChildren).ToList();
                 }
+                if (objects != null && info.Entity == "booking")
+                {
+                    objects = objects.Select(WithEntityType).ToList();
+                }
                 if (info.NoReply)
                 {
                     reply.RemoveNodes();
@@ -201,7 +205,7 @@ namespace AppServer
                     record.Add(new XElement(field.Key, field.Value));
                 }
                 SetFirsts(info, record);
-                store.AssignKeys(info.Keys, record);
+                store.AssignKeys(info.Keys, record, SharedHighest(store));
                 foreach (string[] pair in info.Documents)
                 {
                     if (string.IsNullOrEmpty(EntityStore.Value(record, pair[0])))
@@ -243,7 +247,7 @@ namespace AppServer
                 {
                     XElement record = new XElement(o);
                     SetFirsts(info, record);
-                    store.AssignKeys(info.Keys, record);
+                    store.AssignKeys(info.Keys, record, SharedHighest(store));
                     updated.Add(store.Put(info.Keys, record));
                 }
                 else
@@ -301,6 +305,33 @@ namespace AppServer
             int count = stores["entityRelation"].Records.Count(r => EntityStore.Value(r, "masterType") == "3" && EntityStore.Value(r, "masterId") == classId);
             XElement answered = new XElement(record);
             answered.SetElementValue("numberOfChildren", count);
+            return answered;
+        }
+
+        /// <summary>
+        /// For a store of the table's shared entities (those a booking's patientId may name), the
+        /// highest key stored in any of them, so that a new one gets an id none of them holds; else 0.
+        /// </summary>
+        private long SharedHighest(EntityStore store)
+        {
+            return table.Entities.Any(e => e.Tag == store.Tag) ? table.Entities.Max(e => stores[e.Tag].MaxNumber(e.Key)) : 0;
+        }
+
+        /// <summary>
+        /// A booking as the server answers it: with the entityType (022 EntityType) of the shared
+        /// entity whose key is the booking's patientId, which the activity screens read.
+        /// </summary>
+        private XElement WithEntityType(XElement record)
+        {
+            string patientId = EntityStore.Value(record, "patientId");
+            EntityInfo entity = string.IsNullOrEmpty(patientId) ? null
+                : table.Entities.FirstOrDefault(e => stores[e.Tag].Records.Any(r => Matcher.SameValue(EntityStore.Value(r, e.Key) ?? "", patientId)));
+            if (entity == null)
+            {
+                return record;
+            }
+            XElement answered = new XElement(record);
+            answered.SetElementValue("entityType", entity.Type);
             return answered;
         }
 
