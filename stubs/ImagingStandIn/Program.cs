@@ -1,5 +1,6 @@
 // Stand-in for every outside imaging program that the patient plug-ins start by command line
 // (VixWin, Facad, CliniView, Tiops, Sidexis, Kodak, 3Shape OrthoAnalyzer, OnePix, OnyxCeph, Scanora...).
+// Also the audiometer program that the child-health client's sight/hearing screen starts.
 using System;
 using System.IO;
 
