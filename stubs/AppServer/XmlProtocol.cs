@@ -319,7 +319,9 @@ namespace AppServer
 
         /// <summary>
         /// A booking as the server answers it: with the entityType (022 EntityType) of the shared
-        /// entity whose key is the booking's patientId, which the activity screens read.
+        /// entity whose key is the booking's patientId, which the activity screens read, and, where
+        /// the booking carries none, that entity's name and CPR number (patientName, patientCpr),
+        /// which the activity list shows.
         /// </summary>
         private XElement WithEntityType(XElement record)
         {
@@ -332,6 +334,16 @@ namespace AppServer
             }
             XElement answered = new XElement(record);
             answered.SetElementValue("entityType", entity.Type);
+            XElement stored = stores[entity.Tag].Records.First(r => Matcher.SameValue(EntityStore.Value(r, entity.Key) ?? "", patientId));
+            if (string.IsNullOrEmpty(EntityStore.Value(record, "patientName")))
+            {
+                string name = (EntityStore.Value(stored, "firstName") + " " + EntityStore.Value(stored, "lastName")).Trim();
+                answered.SetElementValue("patientName", name.Length > 0 ? name : EntityStore.Value(stored, "name"));
+            }
+            if (string.IsNullOrEmpty(EntityStore.Value(record, "patientCpr")) && EntityStore.Value(stored, "cpr") != null)
+            {
+                answered.SetElementValue("patientCpr", EntityStore.Value(stored, "cpr"));
+            }
             return answered;
         }
 
