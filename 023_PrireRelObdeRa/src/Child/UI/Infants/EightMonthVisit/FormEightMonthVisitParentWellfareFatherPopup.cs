@@ -4,7 +4,7 @@ using PrireRel.ObdeRa.Parent.BM.ParentWelfareFatherSchema;
 namespace PrireRel.ObdeRa.Child.UI.Infants.EightMonthVisit
 {
 	/// <summary>
-	/// The father's wellbeing popup of the 2-3 month visit, storing its answers under this visit.
+	/// The 2-3 month visit's popup of the father's wellbeing, shown at the 8-10 month visit; its answers are stored under this visit.
 	/// </summary>
 	public class FormEightMonthVisitParentWellfareFatherPopup : FormTwoMonthVisitParentWellfareFatherPopup
 	{

@@ -4,7 +4,7 @@ using PrireRel.ObdeRa.Parent.BM.ParentWelfareMotherSchema;
 namespace PrireRel.ObdeRa.Child.UI.Infants.EightMonthVisit
 {
 	/// <summary>
-	/// The mother's wellbeing popup of the 2-3 month visit, storing its answers under this visit.
+	/// The 2-3 month visit's popup of the mother's wellbeing, shown at the 8-10 month visit; its answers are stored under this visit.
 	/// </summary>
 	public class FormEightMonthVisitParentWellfareMotherPopup : FormTwoMonthVisitParentWellfareMotherPopup
 	{
