@@ -480,7 +480,7 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.EstablishingVisit
 
         private void fillDataObj()
 		{
-            childDetailsObject.LivingWithBothParentsZero = CheckBoxYesNoLivingWithBothParents.NullableValue ?? PrireRel.ObdeRa.Framework.choices.undetermined;
+            childDetailsObject.LivingWithBothParentsZero = CheckBoxYesNoLivingWithBothParents.Value;
             childDetailsObject.LivingWithMotherZero = CheckBoxYesNoLivesWithMother.NullableValue;
             childDetailsObject.LivingWithFatherZero = checkBoxYesNoLivesWithFather.NullableValue;
             childDetailsObject.LivingWithBothParentsPartTimeZero = CheckBoxYesNoLivesPartTime.NullableValue;
