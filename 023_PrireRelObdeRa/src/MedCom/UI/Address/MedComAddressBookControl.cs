@@ -65,8 +65,6 @@ namespace PrireRel.ObdeRa.MedCom.UI.Address
 		public event EventHandler Import;
 		public event EventHandler Cancel;
 
-		private bool selectMode;
-
 		public MedComAddressBookControl()
 		{
 			InitializeComponent();
@@ -89,7 +87,6 @@ namespace PrireRel.ObdeRa.MedCom.UI.Address
 		/// </summary>
 		public void SetupButtons(bool selectMode, bool isAdmin)
 		{
-			this.selectMode = selectMode;
 			buttonSelect.Visible = selectMode;
 			buttonCancel.Visible = selectMode;
 			buttonImport.Visible = isAdmin;
@@ -179,17 +176,6 @@ namespace PrireRel.ObdeRa.MedCom.UI.Address
 		{
 			if (Cancel != null)
 				Cancel(this, EventArgs.Empty);
-		}
-
-		/// <summary>
-		/// A double click chooses the address when a caller waits for one, and opens it otherwise.
-		/// </summary>
-		private void listView_DoubleClick(object sender, EventArgs e)
-		{
-			if (selectMode)
-				buttonSelect_Click(sender, e);
-			else
-				buttonOpen_Click(sender, e);
 		}
 
 		/// <summary>
@@ -310,7 +296,6 @@ namespace PrireRel.ObdeRa.MedCom.UI.Address
 			this.tabPageFavorites.Controls.Add(this.listViewFavorites);
 			this.tabPageFavorites.Name = "tabPageFavorites";
 			this.tabPageFavorites.Text = "Favoritter";
-			this.listViewFavorites.DoubleClick += new EventHandler(this.listView_DoubleClick);
 			// 
 			// tabPageFilter
 			// 
@@ -321,7 +306,6 @@ namespace PrireRel.ObdeRa.MedCom.UI.Address
 			this.flowLayoutPanelLetters.Dock = DockStyle.Top;
 			this.flowLayoutPanelLetters.Name = "flowLayoutPanelLetters";
 			this.flowLayoutPanelLetters.Size = new System.Drawing.Size(860, 60);
-			this.listViewFilter.DoubleClick += new EventHandler(this.listView_DoubleClick);
 			// 
 			// tabPageSearch
 			// 
@@ -329,7 +313,6 @@ namespace PrireRel.ObdeRa.MedCom.UI.Address
 			this.tabPageSearch.Controls.Add(this.panelSearch);
 			this.tabPageSearch.Name = "tabPageSearch";
 			this.tabPageSearch.Text = "Søg";
-			this.listViewSearch.DoubleClick += new EventHandler(this.listView_DoubleClick);
 			// 
 			// panelSearch
 			// 
