@@ -23,7 +23,8 @@ namespace PrireRel.ObdeRa.Activity.DL
         /// <summary>
         /// Activity type ids of the consultations that merged letters announce, next to the other
         /// fixed ids 600000000 (vaccination), 600000001 (home visit), 600000006-8 (referrals) and
-        /// 600000009 (group activity).
+        /// 600000009 (group activity). The code gives no value for these two: they take the first
+        /// free ids after those.
         /// </summary>
         public enum BookingType
         {
