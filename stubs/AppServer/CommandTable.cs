@@ -85,34 +85,26 @@ namespace AppServer
                 {
                     info.Keys = keys.Split(',');
                 }
-                string parameters = (string)c.Attribute("params");
-                if (!string.IsNullOrEmpty(parameters))
-                {
-                    foreach (string pair in parameters.Split(';'))
-                    {
-                        string[] parts = pair.Split('=');
-                        info.Params[parts[0]] = parts[1];
-                    }
-                }
-                string defaults = (string)c.Attribute("defaults");
-                if (!string.IsNullOrEmpty(defaults))
-                {
-                    foreach (string pair in defaults.Split(';'))
-                    {
-                        string[] parts = pair.Split('=');
-                        info.Defaults[parts[0]] = parts[1];
-                    }
-                }
-                string firsts = (string)c.Attribute("firsts");
-                if (!string.IsNullOrEmpty(firsts))
-                {
-                    foreach (string pair in firsts.Split(';'))
-                    {
-                        string[] parts = pair.Split('=');
-                        info.Firsts[parts[0]] = parts[1];
-                    }
-                }
+                ReadPairs(c, "params", info.Params);
+                ReadPairs(c, "defaults", info.Defaults);
+                ReadPairs(c, "firsts", info.Firsts);
                 commands[info.Name] = info;
+            }
+        }
+
+        /// <summary>
+        /// Reads an attribute of "name=value" pairs joined by ";" into the dictionary.
+        /// </summary>
+        private static void ReadPairs(XElement command, string attribute, Dictionary<string, string> into)
+        {
+            string pairs = (string)command.Attribute(attribute);
+            if (!string.IsNullOrEmpty(pairs))
+            {
+                foreach (string pair in pairs.Split(';'))
+                {
+                    string[] parts = pair.Split('=');
+                    into[parts[0]] = parts[1];
+                }
             }
         }
 
