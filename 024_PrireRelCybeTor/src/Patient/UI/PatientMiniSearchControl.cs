@@ -89,8 +89,8 @@ namespace PrireRel.CybeTor.Patient.UI
         }
 
         /// <summary>
-        /// Opens the patient search (M41) with the typed name and CPR number; it searches at once
-        /// when the name has 3 characters or the CPR number 6.
+        /// Opens the patient search (M41) with the typed name and CPR number, asking it (doSearch)
+        /// to search at once when the name has 3 characters or the CPR number 6.
         /// </summary>
         private void FindPatient()
         {
