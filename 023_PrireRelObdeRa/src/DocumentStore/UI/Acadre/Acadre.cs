@@ -9,6 +9,7 @@ using System.ServiceModel.Channels;
 using System.ServiceModel.Dispatcher;
 using System.ServiceModel.Description;
 using System.Text.RegularExpressions;
+using System.Threading;
 
 using PrireRel.ObdeRa.Acadre.PWS.V4;
 using PrireRel.ObdeRa.Acadre.PWS.V6;
@@ -252,7 +253,7 @@ namespace PrireRel.ObdeRa.DocumentStore.UI.Acadre
 
             var restrictToCaseTypes = caseTypes.ToArray();
             var inClassesContainingSearchItem = new ClassificationCriterionType[0];
-            var caseContainers = client.GetCasesForIdentity(cpr, null, null, restrictToCaseTypes, inClassesContainingSearchItem, null, true);
+            var caseContainers = Call(() => client.GetCasesForIdentity(cpr, null, null, restrictToCaseTypes, inClassesContainingSearchItem, null, true));
             var mainDocService = CreateClient<MainDocumentService6Client>();
             PrepareAcadreClient(mainDocService);
             var docs = new List<DocumentResponseType1>();
@@ -275,7 +276,7 @@ namespace PrireRel.ObdeRa.DocumentStore.UI.Acadre
 
                 foreach (var docCon in caseCon.Documents)
                 {
-                    var doc = mainDocService.GetMainDocument(docCon.Document.DocumentIdentifier);
+                    var doc = Call(() => mainDocService.GetMainDocument(docCon.Document.DocumentIdentifier));
                     docs.Add(doc);
                 }
             }
@@ -297,8 +298,8 @@ namespace PrireRel.ObdeRa.DocumentStore.UI.Acadre
             var fileVersion = new FileVersionReferenceType();
             fileVersion.FileReference = fileId;
             fileVersion.Version = version;
-            string filename = docService.GetFileName(fileVersion);
-            byte[] filedata = docService.GetPhysicalDocument(fileVersion);
+            string filename = Call(() => docService.GetFileName(fileVersion));
+            byte[] filedata = Call(() => docService.GetPhysicalDocument(fileVersion));
 
             return new AcadreFile(filename, version, filedata);
         }
@@ -320,23 +321,42 @@ namespace PrireRel.ObdeRa.DocumentStore.UI.Acadre
             var client = CreateClient<ConfigurationService7Client>();
             PrepareAcadreClient(client);
             var empty = new EmptyRequestType();
-            var userList = client.GetUserList(empty);
+            var userList = Call(() => client.GetUserList(empty));
             foreach (var user in userList)
             {
                 var acadreUser = new AcadreUser(user);
                 users.Add(acadreUser.Id, acadreUser);
             }
-            var documentStatuses = client.GetDocumentStatusList(empty);
+            var documentStatuses = Call(() => client.GetDocumentStatusList(empty));
             foreach (var currentType in documentStatuses)
             {
                 AddDescription<DocumentStatusType>(currentType.Literal, currentType.Description);
             }
-            var documentCategories = client.GetDocumentCategoryList(empty);
+            var documentCategories = Call(() => client.GetDocumentCategoryList(empty));
             foreach (var currentCategory in documentCategories)
             {
                 AddDescription<DocumentCategoryType>(currentCategory.Literal, currentCategory.Description);
             }
             isInitialized = true;
+        }
+
+        /// <summary>
+        /// Makes one service call with no synchronization context on the calling thread: with the UI
+        /// thread's context in place, Mono's WCF client at times never sees the reply and the call
+        /// times out.
+        /// </summary>
+        private static T Call<T>(Func<T> call)
+        {
+            SynchronizationContext context = SynchronizationContext.Current;
+            SynchronizationContext.SetSynchronizationContext(null);
+            try
+            {
+                return call();
+            }
+            finally
+            {
+                SynchronizationContext.SetSynchronizationContext(context);
+            }
         }
 
         private Binding GetBinding()
@@ -393,6 +413,10 @@ namespace PrireRel.ObdeRa.DocumentStore.UI.Acadre
         public void PrepareAcadreClient<T>(ClientBase<T> client) where T : class
         {
             client.ChannelFactory.Credentials.Windows.ClientCredential = this.Credentials;
+            // Mono's HTTP transport takes the NTLM user from the user-name credentials and refuses an
+            // empty one; the default credentials stand for the logged-on user there.
+            client.ChannelFactory.Credentials.UserName.UserName = string.IsNullOrEmpty(this.Credentials.UserName) ? Environment.UserName : this.Credentials.UserName;
+            client.ChannelFactory.Credentials.UserName.Password = this.Credentials.Password;
             if (this.EnableSoapUserHeader)
             {
                 IEndpointBehavior inspector = new MessageInspectorAdder(new SimpleRequestHeaderInjector(new AcadreSoapUserHeader(SoapUsername)));
