@@ -160,7 +160,10 @@ namespace PrireRel.ObdeRa.DocumentStore.UI.Acadre
                     try
                     {
                         var file = acadre.GetDocumentFile(doc);
-                        Process.Start(PrireRel.Framework.FileHelper.SaveToTempFile(file.Filedata, file.Filename));
+                        string path = PrireRel.Framework.FileHelper.SaveToTempFile(file.Filedata, file.Filename);
+                        // Mono's shell execute starts no program for a document; xdg-open opens it there
+                        // with the program for its type, as the shell does on Windows.
+                        Process.Start(Environment.OSVersion.Platform == PlatformID.Unix ? new ProcessStartInfo("xdg-open", "\"" + path + "\"") : new ProcessStartInfo(path));
                         // Waits half a second between launches when several files are opened.
                         System.Threading.Thread.Sleep(500);
                     }
