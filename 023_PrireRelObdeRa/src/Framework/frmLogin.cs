@@ -309,7 +309,7 @@ namespace PrireRel.ObdeRa.Framework
 			// 
 			this.buttonLogin.Anchor = ( (System.Windows.Forms.AnchorStyles)( ( System.Windows.Forms.AnchorStyles.Bottom | System.Windows.Forms.AnchorStyles.Right ) ) );
 			this.buttonLogin.BackColor = System.Drawing.Color.FromArgb( ( (int)( ( (byte)( 230 ) ) ) ), ( (int)( ( (byte)( 248 ) ) ) ), ( (int)( ( (byte)( 227 ) ) ) ) );
-			this.buttonLogin.DialogResult = System.Windows.Forms.DialogResult.OK;
+			this.buttonLogin.DialogResult = System.Windows.Forms.DialogResult.None;
 			this.buttonLogin.ImeMode = System.Windows.Forms.ImeMode.NoControl;
 			this.buttonLogin.Location = new System.Drawing.Point( 227, 56 );
 			this.buttonLogin.Name = "buttonLogin";

@@ -1,0 +1,59 @@
+using System;
+using System.IO;
+using System.Windows.Forms;
+using NUnit.Framework;
+using PrireRel.Configuration;
+using PrireRel.ObdeRa.Config.UI;
+using PrireRel.ObdeRa.Framework;
+
+namespace PrireRel.ObdeRa.Tests
+{
+    /// <summary>
+    /// The child-health client's login, error, print, mail-merge and statistics jobs. Runs against
+    /// the application-server stand-in with its seed user admin/admin (APPSERVER_URL names another
+    /// address).
+    /// </summary>
+    [TestFixture, Apartment(System.Threading.ApartmentState.STA)]
+    public class ChildClientTests
+    {
+        private static readonly string Url = Environment.GetEnvironmentVariable("APPSERVER_URL") ?? "http://127.0.0.1:8080/PRIREREL/XMLController";
+
+        [Test]
+        public void WrongPasswordKeepsTheLoginDialogOpenWithItsMessage()
+        {
+            string file = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") + ".config");
+            File.WriteAllText(file, "<ClientConfiguration xmlns:xsi=\"http://www.w3.org/2001/XMLSchema-instance\"><Configurations>"
+                + "<anyType xsi:type=\"ServerConfig\"><ServerURL>" + Url + "</ServerURL></anyType></Configurations></ClientConfiguration>");
+            new ConfigFactory(file, TestContext.CurrentContext.TestDirectory);
+            Configuration.Statics.TMCServerConfig = (ServerConfig)ConfigFactory.configuration(ServerConfig.ConfigID);
+            Configuration.Statics.RenmenoCareApiConfig = new PasswordLogin();
+
+            string status = null;
+            using (frmLogin login = new frmLogin())
+            {
+                login.textBoxLogin.Text = "admin";
+                login.textBoxPassword.Text = "wrong";
+                Timer click = new Timer { Interval = 300 }, check = new Timer { Interval = 1500 };
+                click.Tick += (s, e) => { click.Stop(); login.AcceptButton.PerformClick(); };
+                check.Tick += (s, e) =>
+                {
+                    check.Stop();
+                    status = login.Controls[0].Controls.Find("labelStatus", false)[0].Text;
+                    login.DialogResult = DialogResult.Cancel;
+                };
+                click.Start();
+                check.Start();
+                login.ShowDialog();
+            }
+            // Read while the dialog is still open: the login's refusal, not the first prompt.
+            Assert.That(status, Is.Not.Null.And.Not.EqualTo("Indtast brugernavn og kodeord"));
+        }
+
+        private class PasswordLogin : IRenmenoCareApiConfig
+        {
+            public string BaseUrl { get; set; }
+            public bool AllowPasswordLogin => true;
+            public string IdentityServerUrl => null;
+        }
+    }
+}
