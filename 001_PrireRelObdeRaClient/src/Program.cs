@@ -39,6 +39,11 @@ namespace PrireRel.ObdeRa.Client
             log.Info("### CLIENT START ###");
             log.Info("Executable : " + appExeName);
             log.Info("Version : " + System.Windows.Forms.Application.ProductVersion);
+            // The error dialog is the dental client's FormError, which takes its caption from that
+            // client's string pool (Config/LORVAFENStrings.xml beside the program).
+            PrireRel.Framework.Statics.FormErrorType = typeof(PrireRel.CybeTor.FormError);
+            PrireRel.CybeTor.Statics.LORVAFENConfiguration = new PrireRel.CybeTor.ConfigurationManager(System.Windows.Forms.Application.StartupPath, PrireRel.CybeTor.ConfigurationManager.ClientLanguage.da, "", System.Windows.Forms.Application.StartupPath);
+            PrireRel.CybeTor.Statics.LORVAFENResourcePool = new PrireRel.CybeTor.ResourcePool();
 
             // The start time is taken again here, after error handling and logging have been set
             // up.
