@@ -3,6 +3,7 @@ using System.IO;
 using System.Windows.Forms;
 using NUnit.Framework;
 using PrireRel.Configuration;
+using PrireRel.ObdeRa.Child.UI.CreateChild;
 using PrireRel.ObdeRa.Config.UI;
 using PrireRel.ObdeRa.Framework;
 
@@ -18,8 +19,8 @@ namespace PrireRel.ObdeRa.Tests
     {
         private static readonly string Url = Environment.GetEnvironmentVariable("APPSERVER_URL") ?? "http://127.0.0.1:8080/PRIREREL/XMLController";
 
-        [Test]
-        public void WrongPasswordKeepsTheLoginDialogOpenWithItsMessage()
+        [OneTimeSetUp]
+        public void LoadTheClientConfiguration()
         {
             string file = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") + ".config");
             File.WriteAllText(file, "<ClientConfiguration xmlns:xsi=\"http://www.w3.org/2001/XMLSchema-instance\"><Configurations>"
@@ -27,7 +28,22 @@ namespace PrireRel.ObdeRa.Tests
             new ConfigFactory(file, TestContext.CurrentContext.TestDirectory);
             Configuration.Statics.TMCServerConfig = (ServerConfig)ConfigFactory.configuration(ServerConfig.ConfigID);
             Configuration.Statics.RenmenoCareApiConfig = new PasswordLogin();
+        }
 
+        private static void LogIn()
+        {
+            PrireRel.Framework.Statics.TMCUser.Login("admin", "admin");
+            UtilityFunctions.setupDataManagerFactory();
+        }
+
+        private static Control Find(Control parent, string name)
+        {
+            return parent.Controls.Find(name, true)[0];
+        }
+
+        [Test]
+        public void WrongPasswordKeepsTheLoginDialogOpenWithItsMessage()
+        {
             string status = null;
             using (frmLogin login = new frmLogin())
             {
@@ -38,7 +54,7 @@ namespace PrireRel.ObdeRa.Tests
                 check.Tick += (s, e) =>
                 {
                     check.Stop();
-                    status = login.Controls[0].Controls.Find("labelStatus", false)[0].Text;
+                    status = Find(login, "labelStatus").Text;
                     login.DialogResult = DialogResult.Cancel;
                 };
                 click.Start();
@@ -47,6 +63,36 @@ namespace PrireRel.ObdeRa.Tests
             }
             // Read while the dialog is still open: the login's refusal, not the first prompt.
             Assert.That(status, Is.Not.Null.And.Not.EqualTo("Indtast brugernavn og kodeord"));
+        }
+
+        [Test]
+        public void ANewChildWithoutACallerReportsCompletionSoItsTabCloses()
+        {
+            LogIn();
+            CompletionRecordingCreateChildUIP uip = new CompletionRecordingCreateChildUIP();
+            uip.startFunction();
+            using (Form host = new Form())
+            {
+                host.Controls.Add(uip.MainControl);
+                host.Show();
+                Find(host, "textBoxCpr").Text = "010120";
+                Find(host, "textBoxFirstName").Text = "Anna";
+                Find(host, "textBoxLastName").Text = "Oprettet" + Guid.NewGuid().ToString("N").Substring(0, 6);
+                Find(host, "buttonCreateChild").Enabled = true;
+                ((IButtonControl)Find(host, "buttonCreateChild")).PerformClick();
+            }
+            Assert.IsNotNull(uip.Completion);
+            Assert.AreEqual(enumFunctionCompletionStatus.Successful, uip.Completion.CompletionStatus);
+        }
+
+        private class CompletionRecordingCreateChildUIP : CreateChildUIP
+        {
+            public FunctionCompleteEventArgs Completion;
+
+            public override void OnFunctionCompletion(IUIProcess sender, FunctionCompleteEventArgs args)
+            {
+                Completion = args;
+            }
         }
 
         private class PasswordLogin : IRenmenoCareApiConfig

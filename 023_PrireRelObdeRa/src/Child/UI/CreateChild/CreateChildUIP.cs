@@ -66,14 +66,14 @@ namespace PrireRel.ObdeRa.Child.UI.CreateChild
 			if (result != null)
 			{
 				// The created child is handed back only when a caller has asked for a callback.
-				// The screen closes in both cases.
+				// Completion is reported in both cases, so the manager closes the screen's tab.
+				FunctionCompleteEventArgs args = new FunctionCompleteEventArgs();
+				args.CompletionStatus = enumFunctionCompletionStatus.Successful;
 				if (this.IsCallbackRequired)
 				{
-					FunctionCompleteEventArgs args = new FunctionCompleteEventArgs();
-					args.CompletionStatus = enumFunctionCompletionStatus.Successful;
 					args.ReturnValues["childObject"] = result;
-					this.OnFunctionCompletion(this, args);
 				}
+				this.OnFunctionCompletion(this, args);
 				this.Close();
 			}
 		}
