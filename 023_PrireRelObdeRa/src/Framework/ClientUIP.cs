@@ -5,9 +5,11 @@ using System.Windows.Forms;
 using log4net;
 using PrireRel.ObdeRa.Activity.UI;
 using PrireRel.ObdeRa.ActivityNotificationTemplate.UI;
+using PrireRel.ObdeRa.Child.UI.EditChild;
 using PrireRel.ObdeRa.Controls;
 using PrireRel.ObdeRa.Country.UI;
 using PrireRel.ObdeRa.District.UI;
+using PrireRel.ObdeRa.Parent.UI.EditParent;
 using PrireRel.ObdeRa.Person.UI;
 using PrireRel.ObdeRa.Phrases.UI;
 
@@ -85,6 +87,7 @@ namespace PrireRel.ObdeRa.Framework
 
             mainForm.menuItemSave.Click += delegate { saveCurrent(); };
             mainForm.menuItemPrint.Click += delegate { mainForm.print(); };
+            mainForm.menuItemPrintJournal.Click += delegate { printJournal(); };
             mainForm.menuItemCloseCurrentTab.Click += delegate { closeCurrentTab(); };
             mainForm.menuItemLogOut.Click += delegate { logOut(); };
             mainForm.menuItemExit.Click += delegate { mainForm.Close(); };
@@ -169,12 +172,32 @@ namespace PrireRel.ObdeRa.Framework
             return page == null ? null : page.Tag as IUIProcess;
         }
 
-        private void saveCurrent()
+        private IUIProcess frontUIP()
         {
             Form active = Form.ActiveForm;
-            IUIProcess uip = (active is frmViewBase) ? active.Tag as IUIProcess : currentTabUIP();
+            return (active is frmViewBase) ? active.Tag as IUIProcess : currentTabUIP();
+        }
+
+        private void saveCurrent()
+        {
+            IUIProcess uip = frontUIP();
             if (uip != null)
                 uipManager.requestSave(uip);
+        }
+
+        /// <summary>
+        /// Prints the journal of the child or parent record in front: a child's through its print
+        /// options (F740), a parent's at once.
+        /// </summary>
+        private void printJournal()
+        {
+            IUIProcess uip = frontUIP();
+            EditChildUIP child = uip as EditChildUIP;
+            if (child != null && child.CanPrintJournal)
+                child.PrintJournal();
+            EditParentUIP parent = uip as EditParentUIP;
+            if (parent != null)
+                parent.PrintJournal();
         }
 
         private void closeCurrentTab()
