@@ -40,7 +40,9 @@ namespace PrireRel.CybeTor.PRIDANIA.Export.Client.Tests
             // Changed two days ago, within the five days' retention.
             " (3, 5003, 300, 1, 3, 0, '" + DaysAgo(4) + "', '" + DaysAgo(3) + "', '" + DaysAgo(2) + "', 0, 0, 0, 200, 0),\n" +
             // Not sent yet.
-            " (4, 5004, 200, 1, 3, 0, '" + DaysAgo(10) + "', '" + DaysAgo(9) + "', '" + DaysAgo(8) + "', 0, 0, 0, 300, 0);\n" +
+            " (4, 5004, 200, 1, 3, 0, '" + DaysAgo(10) + "', '" + DaysAgo(9) + "', '" + DaysAgo(8) + "', 0, 0, 0, 300, 0),\n" +
+            // Paid too much: 150 is paid out to the patient.
+            " (5, 5005, 300, 1, 2, 0, '" + DaysAgo(10) + "', '" + DaysAgo(9) + "', '" + DaysAgo(8) + "', 0, 0, 0, -150, 0);\n" +
             "INSERT INTO PRIDANIAInvoiceItem (invoiceId, productId, amount, publicInsShare) VALUES\n" +
             " (1, 1, 1, 120.00), (1, 2, 2, 80.50), (1, 3, 1, 0), (2, 1, 1, 60), (3, 1, 1, 60), (4, 1, 1, 60);\n";
 
@@ -106,22 +108,23 @@ namespace PrireRel.CybeTor.PRIDANIA.Export.Client.Tests
             StringAssert.Contains("$412.50$", debitor);
             StringAssert.EndsWith("99$4$", debitor);
             FileAssert.Exists(Path.Combine(outputDirectory, "GE550010Q_" + exportId + ".txt"));
-            FileAssert.Exists(Path.Combine(outputDirectory, "G68_G69_" + exportId + ".txt"));
+            StringAssert.Contains("LORVAFENG68", File.ReadAllText(Path.Combine(outputDirectory, "G68_G69_" + exportId + ".txt")));
 
             DataTable invoices = DataManager.Execute("SELECT invoiceId, exportBatchId FROM PRIDANIAInvoice ORDER BY invoiceId", "PrireRel");
             Assert.That(invoices.Rows[0]["exportBatchId"], Is.EqualTo(3));
             Assert.That(invoices.Rows[1]["exportBatchId"], Is.EqualTo(2));
             Assert.That(invoices.Rows[2]["exportBatchId"], Is.EqualTo(0));
             Assert.That(invoices.Rows[3]["exportBatchId"], Is.EqualTo(0));
-            Assert.That(Count("PRIDANIA_MEDCOM_LOG"), Is.EqualTo(2));
-            Assert.That(Count("PRIDANIAInvoiceExport"), Is.EqualTo(1));
+            Assert.That(invoices.Rows[4]["exportBatchId"], Is.EqualTo(3));
+            Assert.That(Count("PRIDANIA_MEDCOM_LOG"), Is.EqualTo(3));
+            Assert.That(Count("PRIDANIAInvoiceExport"), Is.EqualTo(2));
             int exportItems = Count("PRIDANIAInvoiceExportItem");
 
             int writtenFiles = SimpleTaskWriterBase.WrittenFiles.Count;
             new TaskExecuter(taskConfig).ExecuteTasks();
 
             Assert.That(SimpleTaskWriterBase.WrittenFiles.Count, Is.EqualTo(writtenFiles));
-            Assert.That(Count("PRIDANIA_MEDCOM_LOG"), Is.EqualTo(2));
+            Assert.That(Count("PRIDANIA_MEDCOM_LOG"), Is.EqualTo(3));
             Assert.That(Count("PRIDANIAInvoiceExportItem"), Is.EqualTo(exportItems));
         }
 

@@ -46,7 +46,7 @@ namespace PrireRel.CybeTor.PRIDANIA.Export.Client.Economy.Prisme
             // A zero total produces no record, so callers must check the result before writing.
             if (totalAmount == 0) return false;
 
-            Fields.Add(new PrismeField("LORVAFEN", 0, 3));
+            Fields.Add(new PrismeField("LORVAFEN", 0, 8));
             Fields.Add(new PrismeField("G68", 0, 3));
             Fields.Add(new PrismeField(_transactionId.ToString("00000"), 0, 5));
             Fields.Add(new PrismeField("0151", 0, 4));
