@@ -27,6 +27,8 @@ namespace AppServer
         public List<string[]> Documents = new List<string[]>();
         /// <summary>A create or update sets each field to the first item of a list field, "primaryDistrictId=chairIds".</summary>
         public Dictionary<string, string> Firsts = new Dictionary<string, string>();
+        /// <summary>An attach or detach puts the request field's value into (takes it from) the list field, "clinicIds=clinicId".</summary>
+        public Dictionary<string, string> Lists = new Dictionary<string, string>();
     }
 
     /// <summary>
@@ -88,6 +90,7 @@ namespace AppServer
                 ReadPairs(c, "params", info.Params);
                 ReadPairs(c, "defaults", info.Defaults);
                 ReadPairs(c, "firsts", info.Firsts);
+                ReadPairs(c, "lists", info.Lists);
                 commands[info.Name] = info;
             }
         }

@@ -22,6 +22,7 @@ namespace AppServer
 
         public const string STORE_USER = "user";
         public const string STORE_DENTIST = "dentist";
+        public const string STORE_LOCAL_DRUGS = "localDrugCatalogue";
 
         public const int FAULT_GENERAL = 1;
         public const int FAULT_UNKNOWN_COMMAND = 2;
@@ -30,6 +31,7 @@ namespace AppServer
         private readonly CommandTable table;
         private readonly Journal journal;
         private readonly Booking booking;
+        private readonly Dentists dentists;
         private readonly Dictionary<string, string> sessions = new Dictionary<string, string>();
 
         public XmlProtocol(Stores stores, CommandTable table)
@@ -38,6 +40,7 @@ namespace AppServer
             this.table = table;
             journal = new Journal(stores);
             booking = new Booking(stores);
+            dentists = new Dentists(stores);
         }
 
         /// <summary>
@@ -64,6 +67,10 @@ namespace AppServer
                 if (objects != null && info.Entity == "class")
                 {
                     objects = objects.Select(WithNumberOfChildren).ToList();
+                }
+                if (objects != null && info.Entity == STORE_DENTIST)
+                {
+                    objects = objects.Select(dentists.WithClinicRelations).ToList();
                 }
                 if (objects != null && info.Entity == "booking")
                 {
@@ -127,6 +134,19 @@ namespace AppServer
                     return null;
                 case "ignore":
                     return null;
+                case "checkDentists":
+                    reply.Add(dentists.CheckBehandler(body));
+                    return null;
+                case "attach":
+                case "detach":
+                    return Attach(info, body, info.Op == "attach");
+                case "drugDescriptors":
+                    // The local catalogue (catalogue 1, DrugCatalogues.Local) holds the drugs that
+                    // AddLMSDrugToLocalCatalogue stored by their drugSKU.
+                    List<XElement> drugs = Find(info, body, reply);
+                    EntityStore local = stores[STORE_LOCAL_DRUGS];
+                    return body.Element("catalogue")?.Value != "1" ? drugs
+                        : drugs.Where(d => local.Records.Any(l => Matcher.SameValue(EntityStore.Value(l, "drugSKU") ?? "", EntityStore.Value(d, "drugSKU") ?? ""))).ToList();
                 case "journalChanges":
                     reply.Add(journal.ApplyChanges(body, DentistIdOf(userName)));
                     return null;
@@ -293,6 +313,35 @@ namespace AppServer
             }
             store.Save();
             return removed;
+        }
+
+        /// <summary>
+        /// AttachClinicId/DetachClinicId: adds the sent value to (or takes it from) each of the
+        /// command's comma-list fields (lists: "clinicIds=clinicId", list field = request field) of
+        /// every stored record whose keys equal the sent ones (the schema definitions of an SKS code).
+        /// </summary>
+        private List<XElement> Attach(CommandInfo info, XElement body, bool attach)
+        {
+            EntityStore store = stores[info.Entity];
+            XElement sent = ObjectsIn(info.Entity, body).First();
+            List<XElement> changed = store.Records.Where(r => EntityStore.SameKey(info.Keys, r, sent)).ToList();
+            foreach (XElement record in changed)
+            {
+                foreach (KeyValuePair<string, string> list in info.Lists)
+                {
+                    string value = EntityStore.Value(sent, list.Value) ?? "";
+                    List<string> values = (EntityStore.Value(record, list.Key) ?? "").Split(',').Select(v => v.Trim()).Where(v => v.Length > 0).ToList();
+                    values.RemoveAll(v => Matcher.SameValue(v, value));
+                    if (attach)
+                    {
+                        values.Add(value.Trim());
+                    }
+                    EntityStore.SetField(record, list.Key, string.Join(",", values));
+                }
+                record.SetAttributeValue(EntityStore.STAMP, EntityStore.NextStamp());
+            }
+            store.Save();
+            return changed;
         }
 
         /// <summary>
