@@ -29,6 +29,8 @@ namespace AppServer
         public Dictionary<string, string> Firsts = new Dictionary<string, string>();
         /// <summary>An attach or detach puts the request field's value into (takes it from) the list field, "clinicIds=clinicId".</summary>
         public Dictionary<string, string> Lists = new Dictionary<string, string>();
+        /// <summary>A create or update sets each field to the birth date of a CPR number field, "birthDay=cpr".</summary>
+        public Dictionary<string, string> CprDates = new Dictionary<string, string>();
     }
 
     /// <summary>
@@ -91,6 +93,7 @@ namespace AppServer
                 ReadPairs(c, "defaults", info.Defaults);
                 ReadPairs(c, "firsts", info.Firsts);
                 ReadPairs(c, "lists", info.Lists);
+                ReadPairs(c, "cprDates", info.CprDates);
                 commands[info.Name] = info;
             }
         }

@@ -225,6 +225,7 @@ namespace AppServer
                     record.Add(new XElement(field.Key, field.Value));
                 }
                 SetFirsts(info, record);
+                SetCprDates(info, record);
                 store.AssignKeys(info.Keys, record, SharedHighest(store));
                 foreach (string[] pair in info.Documents)
                 {
@@ -267,6 +268,7 @@ namespace AppServer
                 {
                     XElement record = new XElement(o);
                     SetFirsts(info, record);
+                    SetCprDates(info, record);
                     store.AssignKeys(info.Keys, record, SharedHighest(store));
                     updated.Add(store.Put(info.Keys, record));
                 }
@@ -274,6 +276,7 @@ namespace AppServer
                 {
                     EntityStore.Merge(stored, o);
                     SetFirsts(info, stored);
+                    SetCprDates(info, stored);
                     updated.Add(stored);
                 }
             }
@@ -294,6 +297,23 @@ namespace AppServer
                 if (first.Length > 0)
                 {
                     EntityStore.SetField(record, field.Key, first);
+                }
+            }
+        }
+
+        /// <summary>
+        /// Sets each field of the command's cprDates to the birth date that the CPR number field
+        /// gives, as the server answers a child with its birthDay; a CPR number it cannot read leaves
+        /// the field as it is.
+        /// </summary>
+        private static void SetCprDates(CommandInfo info, XElement record)
+        {
+            foreach (KeyValuePair<string, string> field in info.CprDates)
+            {
+                DateTime? birth = Cpr.BirthDate(EntityStore.Value(record, field.Value));
+                if (birth != null)
+                {
+                    EntityStore.SetField(record, field.Key, birth.Value.ToString("yyyy-MM-dd HH:mm:ss.fff", CultureInfo.InvariantCulture));
                 }
             }
         }

@@ -1,6 +1,7 @@
 // Stand-in for every outside imaging program that the patient plug-ins start by command line
 // (VixWin, Facad, CliniView, Tiops, Sidexis, Kodak, 3Shape OrthoAnalyzer, OnePix, OnyxCeph, Scanora...).
-// Also the audiometer program that the child-health client's sight/hearing screen starts.
+// Also the audiometer program that the child-health client's sight/hearing screen starts, and the
+// Word that its mail merge starts with the template and the merge switch.
 using System;
 using System.IO;
 

@@ -3,7 +3,9 @@ using System.IO;
 using System.Windows.Forms;
 using NUnit.Framework;
 using PrireRel.Configuration;
+using PrireRel.ObdeRa.Child.DL;
 using PrireRel.ObdeRa.Child.UI.CreateChild;
+using PrireRel.ObdeRa.Data;
 using PrireRel.ObdeRa.Config.UI;
 using PrireRel.ObdeRa.Framework;
 
@@ -83,6 +85,19 @@ namespace PrireRel.ObdeRa.Tests
             }
             Assert.IsNotNull(uip.Completion);
             Assert.AreEqual(enumFunctionCompletionStatus.Successful, uip.Completion.CompletionStatus);
+        }
+
+        [Test]
+        public void ANewChildIsAnsweredWithTheBirthDayOfItsTemporaryCprNumber()
+        {
+            LogIn();
+            ChildObject child = new ChildObject();
+            child.Cpr = new PrireRel.ObdeRa.TemporaryCprNumber.CprGenerator().Generate("150321", true);
+            child.FirstName = "Dorthe";
+            child.LastName = "Flettest";
+            child.localArea = 1;
+            ChildObject created = (ChildObject)DataManagerFactory.childDataManager.Create(child);
+            Assert.AreEqual(new DateTime(2021, 3, 15), created.BirthDay);
         }
 
         private class CompletionRecordingCreateChildUIP : CreateChildUIP
