@@ -6,6 +6,7 @@ using PrireRel.ObdeRa.Framework;
 using PrireRel.ObdeRa.Child.DL;
 using PrireRel.ObdeRa.Data;
 using System.ComponentModel;
+using PrireRel.ObdeRa.Child.BM.BasicSchoolDataSchema;
 using PrireRel.ObdeRa.Child.BM.IntroductorySchoolingSchema;
 using PrireRel.ObdeRa.Child.BM.PreSchoolHealthSchema;
 using PrireRel.ObdeRa.Child.BM.PreSchoolQuestionSchema;
@@ -123,6 +124,7 @@ namespace PrireRel.ObdeRa.Child.UI.School
             // Each entry carries its own business manager, handed to the launched form as
             // "businessManager".
             dSource.Add(new JournalSchemaListItem("Undersøgelse", "F11000", child.Cpr, new IntroductorySchoolingBusinessManager(child.ChildId, DataManagerFactory.journalInterventionResultManager, DataManagerFactory.journalEntryManager)));
+            dSource.Add(new JournalSchemaListItem("Basis skole data", "F11100", child.Cpr, new BasicSchoolDataBusinessManager(child.ChildId, DataManagerFactory.journalInterventionResultManager, DataManagerFactory.journalEntryManager)));
             dSource.Add(new JournalSchemaListItem("Sundhedssamtale", "F11200", child.Cpr, new PreSchoolHealthBusinessManager(child.ChildId, DataManagerFactory.journalInterventionResultManager, DataManagerFactory.journalEntryManager)));
             dSource.Add(new JournalSchemaListItem("Spørgeskema", "F11400", child.Cpr, new PreSchoolBusinessManager(child.ChildId, DataManagerFactory.journalInterventionResultManager, DataManagerFactory.journalEntryManager)));
             dSource.Add(new JournalSchemaListItem("Udskoling", "M11500", child.Cpr, new LeavingSchoolSchemaBusinessManager(child.ChildId, DataManagerFactory.journalInterventionResultManager, DataManagerFactory.journalEntryManager)));
