@@ -14,6 +14,7 @@ namespace AppServer
         private readonly HttpListener listener = new HttpListener();
         private readonly XmlProtocol xml;
         private readonly CareApi careApi;
+        private readonly WebDav webDav;
         private readonly object requestLock = new object();
 
         public static int Main(string[] args)
@@ -42,6 +43,7 @@ namespace AppServer
             stores.Seed(Path.Combine(programFolder, "seed.xml"));
             xml = new XmlProtocol(stores, new CommandTable(Path.Combine(programFolder, "commands.xml")));
             careApi = new CareApi(dataFolder, new Booking(stores));
+            webDav = new WebDav(dataFolder);
             listener.Prefixes.Add("http://127.0.0.1:" + port + "/");
             listener.Prefixes.Add("http://localhost:" + port + "/");
         }
@@ -63,8 +65,8 @@ namespace AppServer
         }
 
         /// <summary>
-        /// An XML body goes to the XML protocol, anything else (JSON, no body) to the care API.
-        /// Logs one line per request.
+        /// A path below /webdav/ goes to the WebDAV store; else an XML body goes to the XML protocol,
+        /// anything else (JSON, no body) to the care API. Logs one line per request.
         /// </summary>
         private void Answer(HttpListenerContext context)
         {
@@ -73,6 +75,15 @@ namespace AppServer
             string line;
             try
             {
+                if (WebDav.Handles(request.Url.AbsolutePath))
+                {
+                    lock (requestLock)
+                    {
+                        line = webDav.Answer(context);
+                    }
+                    Console.WriteLine(DateTime.Now.ToString("HH:mm:ss.fff") + " " + line);
+                    return;
+                }
                 string body;
                 using (StreamReader reader = new StreamReader(request.InputStream, Encoding.UTF8))
                 {
