@@ -31,6 +31,8 @@ namespace AppServer
         public Dictionary<string, string> Lists = new Dictionary<string, string>();
         /// <summary>A create or update sets each field to the birth date of a CPR number field, "birthDay=cpr".</summary>
         public Dictionary<string, string> CprDates = new Dictionary<string, string>();
+        /// <summary>An update stores a history record per changed field: the record's id field and the entity type, "childId,10".</summary>
+        public string[] History;
     }
 
     /// <summary>
@@ -94,6 +96,7 @@ namespace AppServer
                 ReadPairs(c, "firsts", info.Firsts);
                 ReadPairs(c, "lists", info.Lists);
                 ReadPairs(c, "cprDates", info.CprDates);
+                info.History = ((string)c.Attribute("history"))?.Split(',');
                 commands[info.Name] = info;
             }
         }

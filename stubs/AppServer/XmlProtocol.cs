@@ -123,7 +123,7 @@ namespace AppServer
                 case "create":
                     return Create(info, body, userName);
                 case "update":
-                    return Update(info, body);
+                    return Update(info, body, userName);
                 case "remove":
                     return Remove(info, body);
                 case "find":
@@ -257,7 +257,7 @@ namespace AppServer
         /// <summary>
         /// Merges each sent object into the stored one with the same key; one not stored yet is added.
         /// </summary>
-        private List<XElement> Update(CommandInfo info, XElement body)
+        private List<XElement> Update(CommandInfo info, XElement body, string userName)
         {
             EntityStore store = stores[info.Entity];
             List<XElement> updated = new List<XElement>();
@@ -274,9 +274,11 @@ namespace AppServer
                 }
                 else
                 {
+                    XElement before = new XElement(stored);
                     EntityStore.Merge(stored, o);
                     SetFirsts(info, stored);
                     SetCprDates(info, stored);
+                    WriteHistory(info, before, stored, userName);
                     updated.Add(stored);
                 }
             }
@@ -316,6 +318,38 @@ namespace AppServer
                     EntityStore.SetField(record, field.Key, birth.Value.ToString("yyyy-MM-dd HH:mm:ss.fff", CultureInfo.InvariantCulture));
                 }
             }
+        }
+
+        /// <summary>
+        /// Stores, for a command with history, one history record per plain field whose value the
+        /// update changed: the record's id (entityId), the entity type, the user's dentistId, the
+        /// field (propertyId and propertyLabel), its new value and the time now, as the server keeps
+        /// the change history that a child's record shows (F4500).
+        /// </summary>
+        private void WriteHistory(CommandInfo info, XElement before, XElement after, string userName)
+        {
+            if (info.History == null)
+            {
+                return;
+            }
+            EntityStore history = stores["history"];
+            string now = DateTime.Now.ToString("yyyy-MM-dd HH:mm:ss.fff", CultureInfo.InvariantCulture);
+            foreach (XElement field in after.Elements().Where(f => !f.HasElements))
+            {
+                string name = field.Name.LocalName;
+                if ((EntityStore.Value(before, name) ?? "") != field.Value)
+                {
+                    history.Put(new[] { "entityId", "propertyId", "changeDate" }, new XElement("history",
+                        new XElement("entityId", EntityStore.Value(after, info.History[0])),
+                        new XElement("entityType", info.History[1]),
+                        new XElement("userId", DentistIdOf(userName) ?? ""),
+                        new XElement("propertyId", name),
+                        new XElement("propertyLabel", name),
+                        new XElement("value", field.Value),
+                        new XElement("changeDate", now)));
+                }
+            }
+            history.Save();
         }
 
         private List<XElement> Remove(CommandInfo info, XElement body)

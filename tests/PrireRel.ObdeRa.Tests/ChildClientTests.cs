@@ -100,6 +100,24 @@ namespace PrireRel.ObdeRa.Tests
             Assert.AreEqual(new DateTime(2021, 3, 15), created.BirthDay);
         }
 
+        [Test]
+        public void AChangedFieldOfAChildIsListedInItsHistory()
+        {
+            LogIn();
+            ChildObject child = new ChildObject();
+            child.Cpr = new PrireRel.ObdeRa.TemporaryCprNumber.CprGenerator().Generate("150321", false);
+            child.FirstName = "Emil";
+            child.LastName = "Historik";
+            child.localArea = 1;
+            child = (ChildObject)DataManagerFactory.childDataManager.Create(child);
+            child.FirstName = "Emil Ændret";
+            DataManagerFactory.childDataManager.Update(child);
+
+            var history = DataManagerFactory.historyDataManager.GetDataList(new PrireRel.Data.Filters.SingleFieldFilter("entityId", child.UniqueKey))
+                .ToList<PrireRel.General.HistoryObject>();
+            Assert.IsTrue(history.Exists(h => h.PropertyId == "firstName" && h.Value == "Emil Ændret"));
+        }
+
         private class CompletionRecordingCreateChildUIP : CreateChildUIP
         {
             public FunctionCompleteEventArgs Completion;
