@@ -33,6 +33,8 @@ namespace AppServer
         public Dictionary<string, string> CprDates = new Dictionary<string, string>();
         /// <summary>An update stores a history record per changed field: the record's id field and the entity type, "childId,10".</summary>
         public string[] History;
+        /// <summary>A create gives each object of a list field the created record's keys and a number of its own where it lacks them, "status=document_HistoryId".</summary>
+        public Dictionary<string, string> NestedKeys = new Dictionary<string, string>();
     }
 
     /// <summary>
@@ -97,6 +99,7 @@ namespace AppServer
                 ReadPairs(c, "lists", info.Lists);
                 ReadPairs(c, "cprDates", info.CprDates);
                 info.History = ((string)c.Attribute("history"))?.Split(',');
+                ReadPairs(c, "nestedKeys", info.NestedKeys);
                 commands[info.Name] = info;
             }
         }

@@ -147,6 +147,9 @@ namespace AppServer
                     EntityStore local = stores[STORE_LOCAL_DRUGS];
                     return body.Element("catalogue")?.Value != "1" ? drugs
                         : drugs.Where(d => local.Records.Any(l => Matcher.SameValue(EntityStore.Value(l, "drugSKU") ?? "", EntityStore.Value(d, "drugSKU") ?? ""))).ToList();
+                case "documentHistory":
+                    reply.Add(DocumentHistory.Rows(stores, CriteriaObject(body)));
+                    return null;
                 case "journalChanges":
                     reply.Add(journal.ApplyChanges(body, DentistIdOf(userName)));
                     return null;
@@ -227,6 +230,22 @@ namespace AppServer
                 SetFirsts(info, record);
                 SetCprDates(info, record);
                 store.AssignKeys(info.Keys, record, SharedHighest(store));
+                foreach (KeyValuePair<string, string> list in info.NestedKeys)
+                {
+                    List<XElement> nested = record.Element(list.Key)?.Elements().ToList() ?? new List<XElement>();
+                    foreach (XElement item in nested)
+                    {
+                        foreach (string key in info.Keys.Where(k => string.IsNullOrEmpty(EntityStore.Value(item, k))))
+                        {
+                            EntityStore.SetField(item, key, EntityStore.Value(record, key));
+                        }
+                        if (string.IsNullOrEmpty(EntityStore.Value(item, list.Value)))
+                        {
+                            int highest = nested.Select(n => int.TryParse(EntityStore.Value(n, list.Value), out int id) ? id : 0).Max();
+                            EntityStore.SetField(item, list.Value, (highest + 1).ToString(CultureInfo.InvariantCulture));
+                        }
+                    }
+                }
                 foreach (string[] pair in info.Documents)
                 {
                     if (string.IsNullOrEmpty(EntityStore.Value(record, pair[0])))

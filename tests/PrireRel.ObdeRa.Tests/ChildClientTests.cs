@@ -1,5 +1,6 @@
 using System;
 using System.IO;
+using System.Linq;
 using System.Windows.Forms;
 using NUnit.Framework;
 using PrireRel.Configuration;
@@ -116,6 +117,19 @@ namespace PrireRel.ObdeRa.Tests
             var history = DataManagerFactory.historyDataManager.GetDataList(new PrireRel.Data.Filters.SingleFieldFilter("entityId", child.UniqueKey))
                 .ToList<PrireRel.General.HistoryObject>();
             Assert.IsTrue(history.Exists(h => h.PropertyId == "firstName" && h.Value == "Emil Ændret"));
+        }
+
+        [Test]
+        public void AnUploadedDocumentThatIsApprovedHasBothStatusesInItsHistory()
+        {
+            LogIn();
+            string webDav = Url.Substring(0, Url.IndexOf("/PRIREREL/")) + "/webdav/";
+            PrireRel.General.DocumentStoreObject document = new PrireRel.Framework.WebDav(DataManagerFactory.documentStoreDataManager, webDav + "documents", webDav + "protected", "", null, false)
+                .UploadStringToWebDavServer("Et brev", "brev.txt", "1", "Epikrise", "txt", false).Document;
+            DataManagerFactory.documentStoreDataManager.ApproveDocumentStatus(document.Status[0], 1);
+
+            var history = DataManagerFactory.documentStoreHistoryComputedManager.FindDocumentStoreHistoriesComputed(document.DocumentId).ToList();
+            CollectionAssert.AreEquivalent(new[] { 0, 1 }, history.Select(h => h.StatusId));
         }
 
         private class CompletionRecordingCreateChildUIP : CreateChildUIP

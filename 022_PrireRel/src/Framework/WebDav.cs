@@ -107,7 +107,13 @@ namespace PrireRel.Framework
         {
             try
             {
-                Process.Start(DownloadFileToTempDir(document));
+                string file = DownloadFileToTempDir(document);
+                // Mono tries to run the file itself rather than the program the machine has for
+                // it; there xdg-open finds that program.
+                if (Environment.OSVersion.Platform == PlatformID.Unix)
+                    Process.Start("xdg-open", "\"" + file + "\"");
+                else
+                    Process.Start(file);
                 return null;
             }
             catch (Exception e)
