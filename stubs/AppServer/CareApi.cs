@@ -1,7 +1,7 @@
 // Stand-in for the company's care API (the REST service behind the SolteqCare/RenmenoCare API client
 // stand-in in stubs/CareApiClient): stores the JSON it is sent, keyed by path; the booking calls
 // (GetSiblingsBookings, PostReservations, PostTandBooking, PutTandBooking) work on the stored
-// availability and bookings.
+// availability and bookings; GetReports lists no reports.
 using System.Collections.Generic;
 using System.IO;
 using System.Linq;
@@ -44,6 +44,12 @@ namespace AppServer
             if (path.EndsWith("/PutTandBooking"))
             {
                 return booking.PutTandBooking(body, userDentistId);
+            }
+            if (path.EndsWith("/GetReports"))
+            {
+                // The reports a reporter may run are the care API's statistic definitions, of which
+                // the stand-in holds none (as the dental client's statistics engine stand-in).
+                return "[]";
             }
             string file = Path.Combine(folder, FileName(path));
             if (method == "DELETE")

@@ -147,6 +147,9 @@ namespace AppServer
                     EntityStore local = stores[STORE_LOCAL_DRUGS];
                     return body.Element("catalogue")?.Value != "1" ? drugs
                         : drugs.Where(d => local.Records.Any(l => Matcher.SameValue(EntityStore.Value(l, "drugSKU") ?? "", EntityStore.Value(d, "drugSKU") ?? ""))).ToList();
+                case "statChildren":
+                    reply.Add(StatChildren.Find(stores, CriteriaObject(body)));
+                    return null;
                 case "documentHistory":
                     reply.Add(DocumentHistory.Rows(stores, CriteriaObject(body)));
                     return null;

@@ -132,6 +132,26 @@ namespace PrireRel.ObdeRa.Tests
             CollectionAssert.AreEquivalent(new[] { 0, 1 }, history.Select(h => h.StatusId));
         }
 
+        [Test]
+        public void TheLocalStatisticsFindTheChildrenBornInThePeriod()
+        {
+            LogIn();
+            ChildObject child = new ChildObject();
+            child.Cpr = new PrireRel.ObdeRa.TemporaryCprNumber.CprGenerator().Generate("170617", true);
+            child.FirstName = "Frida";
+            child.LastName = "Statistik";
+            child.localArea = 1;
+            child = (ChildObject)DataManagerFactory.childDataManager.Create(child);
+
+            StatChildCriteriaObject criteria = new StatChildCriteriaObject();
+            criteria.BirthDayIntervalFrom = new DateTime(2017, 6, 17);
+            criteria.BirthDayIntervalTo = new DateTime(2017, 6, 17, 23, 59, 59);
+            var found = ((ChildDataManager)DataManagerFactory.childDataManager).FindChildStatObjects(criteria).Select(c => c.childId).ToList();
+            CollectionAssert.Contains(found, child.ChildId);
+            criteria.BirthDayIntervalFrom = new DateTime(2017, 6, 18);
+            CollectionAssert.DoesNotContain(((ChildDataManager)DataManagerFactory.childDataManager).FindChildStatObjects(criteria).Select(c => c.childId).ToList(), child.ChildId);
+        }
+
         private class CompletionRecordingCreateChildUIP : CreateChildUIP
         {
             public FunctionCompleteEventArgs Completion;
