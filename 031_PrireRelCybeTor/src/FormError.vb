@@ -83,6 +83,9 @@ Public Class FormError
 
     Private Sub ButtonOK_Click(sender As System.Object, e As System.EventArgs) Handles ButtonOK.Click
         ' ButtonOK has DialogResult None, so this is what closes the dialog and ends ShowDialog.
+        ' Close first: Mono's modal loop enables the windows it disabled only when the dialog is
+        ' closed, not when it is disposed while shown.
+        Close()
         Dispose()
     End Sub
 #End Region
