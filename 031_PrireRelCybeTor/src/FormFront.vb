@@ -487,9 +487,14 @@ Public Class FormFront
         ' 1.5 s.
         Thread.Sleep(CInt(delay) * 300)
         ' The Enter keystroke goes to whichever window has focus when the delay runs out, not to
-        ' the message box as such.
-        keybd_event(VK_RETURN, 0, KEYEVENTF_KEYDOWN, 0)
-        keybd_event(VK_RETURN, 0, KEYEVENTF_KEYUP, 0)
+        ' the message box as such. Where user32 lacks keybd_event (Mono) SendKeys types it, on
+        ' the window's own thread.
+        Try
+            keybd_event(VK_RETURN, 0, KEYEVENTF_KEYDOWN, 0)
+            keybd_event(VK_RETURN, 0, KEYEVENTF_KEYUP, 0)
+        Catch ex As EntryPointNotFoundException
+            BeginInvoke(New MethodInvoker(Sub() SendKeys.Send("{ENTER}")))
+        End Try
     End Sub
 
     Public Sub New()
