@@ -117,6 +117,16 @@ Public Class FormAvailabilityOpen
 
     End Sub
 
+    ''' <summary>
+    ''' The form sizes itself (AutoSize) to its groups, docked at the top. Windows counts their
+    ''' width in that size; Mono counts none and would make the form a few pixels wide, so the
+    ''' width of the groups is kept here.
+    ''' </summary>
+    Protected Overrides Sub SetBoundsCore(ByVal x As Integer, ByVal y As Integer, ByVal width As Integer, ByVal height As Integer, ByVal specified As BoundsSpecified)
+        If GroupBoxPeriode IsNot Nothing Then width = Math.Max(width, SizeFromClientSize(GroupBoxPeriode.Size).Width)
+        MyBase.SetBoundsCore(x, y, width, height, specified)
+    End Sub
+
     Private Sub SetValuesOnForm()
         Dim oChair As ChairObject = ChairDataManager.GetObjectByID(_AO.ChairId.ToString())
         Dim oDentist As PrireRel.CybeTor.Dentist.DL.DentistObject = PrireRel.CybeTor.Data.DataManagerFactory.DentistDataManager.GetObjectByID(_AO.DentistId.ToString())
