@@ -128,7 +128,8 @@ Public Class ControlAdminClinicEdit
 
     Public Overrides Function GetDataObject() As PrireRel.Data.DataObject
 
-        For Each ctrl As Control In Me.Controls
+        ' Over a copy: under Mono GetError adds the provider's icon control to Me.Controls.
+        For Each ctrl As Control In New ArrayList(Me.Controls)
             If Len(ErrorProvider1.GetError(ctrl)) <> 0 Then
                 Return Nothing
             End If
