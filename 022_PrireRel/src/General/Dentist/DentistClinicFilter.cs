@@ -31,6 +31,11 @@ namespace PrireRel.General.Dentist
             // The cast throws for any data object that is not a DentistObject.
             DentistObject dentist = (DentistObject)DataObj;
             List<int> clinics = new List<int>();
+            // A dentist saved without clinics has no relation list at all: never included.
+            if (dentist.DentistClinicRelations == null)
+            {
+                return false;
+            }
 
             foreach (DentistClinicRelationObject dentistClinic in dentist.DentistClinicRelations)
             {
