@@ -95,11 +95,16 @@ namespace PmBridge
         /// <summary>
         /// The App Paths default value holds the full path of the executable, and the file name is
         /// swapped for the bridge DLL. For example, "C:\X\dimaxis.exe" becomes "C:\X\PmBridge.dll".
-        /// With no backslash, LastIndexOf gives -1 and the path is just "PmBridge.dll".
+        /// With no backslash, LastIndexOf gives -1 and the path is just "PmBridge.dll". Without
+        /// the key (the program is not installed) the path stays empty and LoadLibrary fails.
         /// </summary>
         public PmBridge()
         {
             RegistryKey open = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(RegKey_);
+            if (open == null)
+            {
+                return;
+            }
             LibraryPath_ = (string)open.GetValue("");
             int iLastSep = LibraryPath_.LastIndexOf('\\');
             LibraryPath_ = LibraryPath_.Substring(0, iLastSep + 1) + "PmBridge.dll";
