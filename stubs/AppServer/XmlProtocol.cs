@@ -76,6 +76,14 @@ namespace AppServer
                 {
                     objects = objects.Select(WithEntityType).ToList();
                 }
+                if (objects != null && info.Entity == "patient")
+                {
+                    objects = objects.Select(WithTowns).ToList();
+                }
+                if (objects != null && info.Entity == "patientEvent")
+                {
+                    objects = objects.Select(WithPatient).ToList();
+                }
                 if (info.NoReply)
                 {
                     reply.RemoveNodes();
@@ -354,6 +362,40 @@ namespace AppServer
             int count = stores["entityRelation"].Records.Count(r => EntityStore.Value(r, "masterType") == "3" && EntityStore.Value(r, "masterId") == classId);
             XElement answered = new XElement(record);
             answered.SetElementValue("numberOfChildren", count);
+            return answered;
+        }
+
+        /// <summary>
+        /// A patient as the server answers it: with the town of each of its addresses (city1, city2)
+        /// from the stored zip of its zip1, zip2, which the patient record shows; none for an unknown zip.
+        /// </summary>
+        private XElement WithTowns(XElement record)
+        {
+            XElement answered = new XElement(record);
+            foreach (string address in new[] { "1", "2" })
+            {
+                string zip = EntityStore.Value(record, "zip" + address);
+                XElement stored = string.IsNullOrEmpty(zip) ? null : stores["zip"].Records.FirstOrDefault(z => Matcher.SameValue(EntityStore.Value(z, "zipId") ?? "", zip));
+                answered.SetElementValue("city" + address, stored != null ? EntityStore.Value(stored, "city") : null);
+            }
+            return answered;
+        }
+
+        /// <summary>
+        /// A patient event as the server answers it: with the CPR number and name (patientCpr,
+        /// patientName) of the stored patient its entityId names, which the event lists show.
+        /// </summary>
+        private XElement WithPatient(XElement record)
+        {
+            string patientId = EntityStore.Value(record, "entityId");
+            XElement patient = string.IsNullOrEmpty(patientId) ? null : stores["patient"].Records.FirstOrDefault(p => Matcher.SameValue(EntityStore.Value(p, "patientId") ?? "", patientId));
+            if (patient == null)
+            {
+                return record;
+            }
+            XElement answered = new XElement(record);
+            answered.SetElementValue("patientCpr", EntityStore.Value(patient, "cpr"));
+            answered.SetElementValue("patientName", (EntityStore.Value(patient, "firstName") + " " + EntityStore.Value(patient, "lastName")).Trim());
             return answered;
         }
 
