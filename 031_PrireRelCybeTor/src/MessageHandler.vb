@@ -113,20 +113,23 @@ Public Class MessageHandler
         Dim hIcon As IntPtr
         ' Icon is compared against MsgBoxStyle values, so Critical (16) and Information (64) get
         ' their own icons and any other value, including Question or zero, falls back to the
-        ' exclamation icon.
-        If Icon = MsgBoxStyle.Critical Then
-            hIcon = TweakedLoadIcon(0, IDI_HAND)
-        ElseIf Icon = MsgBoxStyle.Information Then
-            hIcon = TweakedLoadIcon(0, IDI_ASTERISK)
-        Else
-            hIcon = TweakedLoadIcon(0, IDI_EXCLAMATION)
-        End If
+        ' exclamation icon. Where user32 lacks LoadIcon (Mono) the form keeps its own picture.
+        Try
+            If Icon = MsgBoxStyle.Critical Then
+                hIcon = TweakedLoadIcon(0, IDI_HAND)
+            ElseIf Icon = MsgBoxStyle.Information Then
+                hIcon = TweakedLoadIcon(0, IDI_ASTERISK)
+            Else
+                hIcon = TweakedLoadIcon(0, IDI_EXCLAMATION)
+            End If
 
-        Dim sysicon As System.Drawing.Icon = System.Drawing.Icon.FromHandle(hIcon)
+            Dim sysicon As System.Drawing.Icon = System.Drawing.Icon.FromHandle(hIcon)
 
-        ' ToBitmap draws the icon into a new bitmap, so the form does not depend on the icon
-        ' handle.
-        Err.PictureBox1.Image = sysicon.ToBitmap
+            ' ToBitmap draws the icon into a new bitmap, so the form does not depend on the icon
+            ' handle.
+            Err.PictureBox1.Image = sysicon.ToBitmap
+        Catch iconMissing As EntryPointNotFoundException
+        End Try
 
         Err.TextMessage.Text = sMsg
         ' Ex must not be Nothing, otherwise this throws before the error is logged or the window
