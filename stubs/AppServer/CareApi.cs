@@ -1,12 +1,13 @@
 // Stand-in for the company's care API (the REST service behind the SolteqCare/RenmenoCare API client
 // stand-in in stubs/CareApiClient): stores the JSON it is sent, keyed by path; the booking calls
 // (GetSiblingsBookings, PostReservations, PostTandBooking, PutTandBooking) work on the stored
-// availability and bookings.
+// availability and bookings, and GetReports lists the stored reports.
 using System.Collections.Generic;
 using System.IO;
 using System.Linq;
 using System.Text;
 using System.Text.RegularExpressions;
+using System.Web.Script.Serialization;
 
 namespace AppServer
 {
@@ -14,11 +15,13 @@ namespace AppServer
     {
         private readonly string folder;
         private readonly Booking booking;
+        private readonly Stores stores;
 
-        public CareApi(string dataFolder, Booking booking)
+        public CareApi(string dataFolder, Booking booking, Stores stores)
         {
             folder = Path.Combine(dataFolder, "careapi");
             this.booking = booking;
+            this.stores = stores;
         }
 
         /// <summary>
@@ -44,6 +47,12 @@ namespace AppServer
             if (path.EndsWith("/PutTandBooking"))
             {
                 return booking.PutTandBooking(body, userDentistId);
+            }
+            if (path.EndsWith("/GetReports"))
+            {
+                // The reports the statistics window may run: the stored availableReport records.
+                return new JavaScriptSerializer().Serialize(stores["availableReport"].Records
+                    .Select(r => new { Name = EntityStore.Value(r, "name"), Translation = EntityStore.Value(r, "translation") }));
             }
             string file = Path.Combine(folder, FileName(path));
             if (method == "DELETE")

@@ -41,7 +41,7 @@ namespace AppServer
             Stores stores = new Stores(dataFolder);
             stores.Seed(Path.Combine(programFolder, "seed.xml"));
             xml = new XmlProtocol(stores, new CommandTable(Path.Combine(programFolder, "commands.xml")));
-            careApi = new CareApi(dataFolder, new Booking(stores));
+            careApi = new CareApi(dataFolder, new Booking(stores), stores);
             listener.Prefixes.Add("http://127.0.0.1:" + port + "/");
             listener.Prefixes.Add("http://localhost:" + port + "/");
         }
