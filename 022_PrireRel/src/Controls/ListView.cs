@@ -121,9 +121,13 @@ namespace PrireRel.Controls
             get { return _columnConfigAutoLoaded; }
         }
 
+        /// <summary>
+        /// The column sorted on: the one last clicked or filled by, else the DefaultSortedColumnIndex
+        /// column (rows added straight to Items are sorted by it too).
+        /// </summary>
         public ColumnHeader SortedColumnHeader
         {
-            get { return _sortedColumnHeader; }
+            get { return _sortedColumnHeader ?? (DefaultSortedColumnIndex >= 0 && DefaultSortedColumnIndex < Columns.Count ? Columns[DefaultSortedColumnIndex] : null); }
         }
 
         public ListViewFormat ListViewFormat
