@@ -1,6 +1,7 @@
 using System.Collections;
 using System.Windows.Forms;
 using NUnit.Framework;
+using PrireRel.General;
 
 namespace PrireRel.Tests
 {
@@ -10,6 +11,18 @@ namespace PrireRel.Tests
     [TestFixture]
     public class JournalToolsTests
     {
+        [Test]
+        public void TheAllCategoryOfAPopulatedComboHasTheNumberMinusOne()
+        {
+            using (ComboBox combo = new ComboBox { BindingContext = new BindingContext() })
+            {
+                new PhraseCategoryManager().Populate(combo, new ArrayList(), "PhraseCategoryText", "Alle");
+                PhraseCategoryObject all = (PhraseCategoryObject)combo.Items[0];
+                Assert.AreEqual("Alle", all.PhraseCategoryText);
+                Assert.AreEqual(-1, all.PhraseCategoryId);
+            }
+        }
+
         /// <summary>
         /// A list that sorts by its own comparer reading SortedColumnHeader, as the phases view does,
         /// sorts rows added straight to Items on the DefaultSortedColumnIndex column.

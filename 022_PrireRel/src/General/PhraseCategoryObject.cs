@@ -50,7 +50,7 @@ namespace PrireRel.General
         public override string UniqueKey
         {
             get { return Items[ITEM_PHRASE_CATEGORY_ID].ToString(); }
-            set { Items[ITEM_PHRASE_CATEGORY_ID] = value; }
+            set { PhraseCategoryId = int.Parse(value); }
         }
 
         public override string EntityTag()
