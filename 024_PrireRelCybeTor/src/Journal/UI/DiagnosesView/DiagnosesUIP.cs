@@ -944,7 +944,7 @@ namespace PrireRel.CybeTor.Journal.UI.DiagnosesView
 			fa["diagnoses"] = selectedItems;
 			fa["interventions"] = selectedInterventions;
 
-			LaunchFunctionEventAgrs lea = new LaunchFunctionEventAgrs("M569", fa);
+			LaunchFunctionEventAgrs lea = new LaunchFunctionEventAgrs("M51_B", fa);
 			OnFunctionLaunchRequest(this, lea);
 		}
 
