@@ -263,7 +263,7 @@ namespace PrireRel.CybeTor.Journal.UI.InputField.Control
 			try {
 				entry = TextProcessor.Parse(InputText);
 				string infomessage = String.Format("Alt OK: \r\n{0}", entry.ToString());
-				Help.ShowPopup(RichTextBoxInput, infomessage, GetHelpPopupPosition());
+				ShowHelpPopup(infomessage);
 			} catch (JournalParserException ex) {
 				DisplayErrorMessage(ex);
 			}
@@ -291,7 +291,7 @@ namespace PrireRel.CybeTor.Journal.UI.InputField.Control
 			}
 			GoToLineAndColumn(RichTextBoxInput, ex.Line, RichTextBoxInput.SelectionStart);
 
-			Help.ShowPopup(RichTextBoxInput, diserr.Message, GetHelpPopupPosition());
+			ShowHelpPopup(diserr.Message);
 		}
 
 		/// <summary>
@@ -417,6 +417,16 @@ namespace PrireRel.CybeTor.Journal.UI.InputField.Control
 		private void ClearErrorDisplay()
 		{
 			ClearUnderlining();
+			ToolTipError.Hide(RichTextBoxInput);
+		}
+
+		/// <summary>
+		/// Shows the message in the error tip at the help popup's place until the next key; the
+		/// tip shows on every platform, where Help.ShowPopup shows nothing under Mono.
+		/// </summary>
+		private void ShowHelpPopup(string message)
+		{
+			ToolTipError.Show(message, RichTextBoxInput, RichTextBoxInput.PointToClient(GetHelpPopupPosition()));
 		}
 
 		#endregion
