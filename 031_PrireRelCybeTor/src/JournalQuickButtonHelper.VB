@@ -107,6 +107,9 @@ Public Class JournalQuickButtonHelper
         Dim aDates = From ri In cbm.Results
            Where ri.SKSCode = sks
            Select ri.Status.Documented.Date
+        ' A schema never made gives the minimum date, so its button alerts (as 024
+        ' PatientContextUIPBase.GetLatestSkemaDate does); Max of no dates would throw.
+        If Not aDates.Any() Then Return DateTime.MinValue
         Return aDates.Max
     End Function
 

@@ -292,8 +292,11 @@ namespace PrireRel.Controls
 			//Update our region because our size changed.
 			CreateRegion();
 
-			//Redraw ourselves.
-			this.Invalidate(this.Region);
+			//Redraw ourselves. Without a handle there is nothing to redraw; Mono's Invalidate would
+			//create the handle before the button has a parent, and a button hidden then (the quick
+			//schema buttons) never shows when it is made visible.
+			if (this.IsHandleCreated)
+				this.Invalidate(this.Region);
 		}
 
 		//The mouse is entering our control, change our appearance.
