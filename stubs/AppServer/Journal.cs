@@ -1,6 +1,8 @@
 // Stand-in for the application server's dental journal: applies the changesets of
-// ApplyJournalChanges to one patientJournal per patient and answers GetPatientJournalBinary with it
-// and JournalGetAllPatientsChangedList from it.
+// ApplyJournalChanges to one patientJournal per patient and answers GetPatientJournalBinary with it,
+// the changed-journal lists, the tooth status and the journal transfer (GEPJ export and import) from
+// it; also the code check, the invalidation of old-style journal entries and the schema data of the
+// schema designer.
 using System;
 using System.Collections.Generic;
 using System.Globalization;
@@ -16,6 +18,8 @@ namespace AppServer
         public const string TAG_OPERATION = "baseJournalOperation";
         public const string TAG_RESULT_ELEMENT = "journalInterventionResultElement";
         public const string TAG_PATIENT_SEARCH = "searchByJournalContents";
+        public const string TAG_TRANSFER = "journalTransfer";
+        public const string TAG_IMPORT_STATUS = "journalImportStatus";
 
         private static readonly string[] Lists = { "diagnoses", "interventions", "materials", "results" };
         private static readonly string[] Keys = { ITEM_ENTITY_ID };
@@ -39,21 +43,319 @@ namespace AppServer
         }
 
         /// <summary>
-        /// JournalGetAllPatientsChangedList: one searchByJournalContents (entityId) per stored journal
-        /// with a status documented or decided from the day of diagStatusDokumenteret to the day of
-        /// interventStatusDokumenteret (both included), the period between two dates that the client
-        /// sends in those two fields (its first day carries the time of day of the run).
+        /// JournalGetAllPatientsChangedList and JournalGetPatientsChangedList: one
+        /// searchByJournalContents (entityId) per stored journal with a status documented or decided
+        /// from the day of diagStatusDokumenteret to the day of interventStatusDokumenteret (both
+        /// included; the all-patients list sends that period, its first day carrying the time of day
+        /// of the run), else on the day of diagStatusDokumenteret alone. With diagStatusDokumenteretAf
+        /// (the user's own changed journals, "Dagens rettede journaler") only statuses documented by
+        /// that user count.
         /// </summary>
         public List<XElement> PatientsChanged(XElement body)
         {
             XElement entry = body.Element("journalEntry") ?? body;
             Matcher.TryDate(V(entry, "diagStatusDokumenteret") ?? "", out DateTime start);
-            DateTime end = Matcher.TryDate(V(entry, "interventStatusDokumenteret") ?? "", out DateTime sent) ? sent : DateTime.MaxValue;
-            Func<XElement, bool> inPeriod = field => Matcher.TryDate(field.Value, out DateTime when) && when.Date >= start.Date && when.Date <= end.Date;
+            DateTime end = Matcher.TryDate(V(entry, "interventStatusDokumenteret") ?? "", out DateTime sent) ? sent : start;
+            string user = V(entry, "diagStatusDokumenteretAf");
+            Func<XElement, string, bool> inPeriod = (status, field) => Matcher.TryDate(V(status, field) ?? "", out DateTime when) && when.Date >= start.Date && when.Date <= end.Date;
+            Func<XElement, bool> changed = status => user == null ? inPeriod(status, "dokumenteret") || inPeriod(status, "besluttet")
+                : inPeriod(status, "dokumenteret") && Matcher.SameValue(V(status, "dokumenteretAf") ?? "", user);
             return stores[TAG_JOURNAL].Records
-                .Where(j => j.Descendants().Any(d => (d.Name.LocalName == "dokumenteret" || d.Name.LocalName == "besluttet") && inPeriod(d)))
+                .Where(j => j.Descendants("status").Elements().Any(changed))
                 .Select(j => new XElement(TAG_PATIENT_SEARCH, new XElement(ITEM_ENTITY_ID, V(j, ITEM_ENTITY_ID))))
                 .ToList();
+        }
+
+        /// <summary>
+        /// JournalGetTandStatus: the tooth card of the patient's journal (022 JournalVisualStatusObject).
+        /// Each diagnose, intervention and material on a tooth (anatomy ids 1-312, numbered as 022
+        /// JournalHelper numbers them: 6 per tooth, milk teeth 1-120, permanent teeth above) that was
+        /// documented by the sent cutDate (the end of an earlier day; none: today) sets the tooth's bit
+        /// (its tooth card index) in tandstatus, in tandBlivende when permanent, and in tandtilstede
+        /// unless a code on it is marked tooth extracted (flag 4 of its journalVisualMetadata
+        /// tandStatus); and gives a journalVisualElement (its code and anatomy id). The masks are sent
+        /// as signed 32-bit numbers, as the client reads them into an Integer.
+        /// </summary>
+        public XElement ToothStatus(XElement body)
+        {
+            bool cut = Matcher.TryDate(V(body, "cutDate") ?? "", out DateTime cutDate);
+            XElement journal = FindJournal(V(body, "patientId") ?? "") ?? NewJournal("");
+            int teeth = 0, permanent = 0, extracted = 0;
+            List<XElement> elements = new List<XElement>();
+            foreach (XElement item in Lists.Take(3).SelectMany(l => journal.Element(l).Elements()))
+            {
+                if (!int.TryParse(V(item, "location"), out int anatomy) || anatomy < 1 || anatomy > 312
+                    || cut && Status(item).Elements().Any() && Status(item).Elements().Min(s => Matcher.TryDate(V(s, "dokumenteret") ?? "", out DateTime d) ? d : DateTime.MaxValue) > cutDate)
+                {
+                    continue;
+                }
+                int bit = 1 << (anatomy > 120 ? (6 * ((anatomy - 1) / 6) + 1 - 120) / 6 : anatomy < 61 ? 3 + (anatomy - 1) / 6 : 19 + (anatomy - 61) / 6);
+                teeth |= bit;
+                permanent |= anatomy > 120 ? bit : 0;
+                extracted |= stores["journalVisualMetadata"].Records.Any(m => V(m, "klassId") == V(item, "sksCode") && int.TryParse(V(m, "tandStatus"), out int flags) && (flags & 4) != 0) ? bit : 0;
+                elements.Add(new XElement("journalVisualElement", new XElement("klassId", V(item, "sksCode")), new XElement("anatomiId", anatomy)));
+            }
+            return new XElement("journalVisualStatus", new XElement("tandstatus", teeth), new XElement("tandtilstede", teeth & ~extracted),
+                new XElement("tandBlivende", permanent), new XElement("visualElements", elements));
+        }
+
+        /// <summary>
+        /// JournalExport: the journal of the patient whose CPR number the sent journalTransfer's
+        /// patientId holds, as the GEPJ lists of 024 JournalTransferDataObject: one forloeb (the
+        /// journal, patientId = the CPR number) symbolised by its top diagnoses; per diagnose a
+        /// diagnose and its tilstandSpec (code, location), per intervention an intervention and its
+        /// aktivitetSpec, per material an intervention with faktiskMedicin (amount, unit) that is part
+        /// (iDeling) of its interventions; the diagnose-intervention links (indikationstilknytning);
+        /// every status as diagnoseStatus/interventionsstatus with its note as diagnostikNotat/
+        /// interventionsnotat; the anatomi of each location (lokation store); the dentists who
+        /// documented or decided (dentist store), those without authorizationId listed apart, as
+        /// the export needs it; and the codes used.
+        /// </summary>
+        public XElement Export(XElement body)
+        {
+            XElement request = body.Element(TAG_TRANSFER) ?? body;
+            string cpr = V(request, "patientId") ?? "";
+            XElement patient = stores["patient"].Records.FirstOrDefault(p => Matcher.SameValue(V(p, "cpr") ?? "", cpr))
+                ?? throw new InvalidOperationException("No patient has the CPR number " + cpr);
+            string entityId = V(patient, "patientId");
+            XElement journal = FindJournal(entityId) ?? NewJournal(entityId);
+            Dictionary<string, XElement> lists = new[] { "forloebList", "forloebSymboliseringList", "diagnoseList", "tilstandSpecList", "diagnoseStatusList",
+                "diagnostikNotatList", "interventionList", "aktivitetSpecList", "indikationstilknytningList", "iDelingList", "interventionsstatusList",
+                "interventionsnotatList", "anatomiList", "dentistList", "dentistWithoutAuthorizationIdList" }.ToDictionary(l => l, l => new XElement(l));
+            HashSet<string> codes = new HashSet<string>(), locations = new HashSet<string>(), dentists = new HashSet<string>();
+            void add(string list, params object[] fields) => lists[list].Add(new XElement(list.Substring(0, list.Length - 4), fields));
+            XElement field(string name, string value) => value != null ? new XElement(name, value) : null;
+
+            add("forloebList", field("forloebId", entityId), field("patientId", cpr));
+            foreach (XElement item in Lists.Take(3).SelectMany(l => journal.Element(l).Elements()))
+            {
+                string id = ItemId(item), sks = V(item, "sksCode"), location = V(item, "location");
+                codes.Add(sks);
+                locations.Add(location);
+                bool diagnose = item.Name.LocalName == "journalDiagnoseItem";
+                if (diagnose)
+                {
+                    add("diagnoseList", field("diagnoseId", id), field("art", id), field("udgoererDelDiagnoseAf", V(item, "parentDiagnose")));
+                    add("tilstandSpecList", field("tilstandSpecId", id), field("benaevnelse", sks), field("lokalisation", location));
+                    if (V(item, "parentDiagnose") == null)
+                    {
+                        add("forloebSymboliseringList", field("forloebId", entityId), field("diagnoseId", id));
+                    }
+                }
+                else
+                {
+                    bool material = item.Name.LocalName == "journalMaterialItem";
+                    add("interventionList", field("interventionId", id), field("art", id), material ? field("faktiskMedicin", sks) : null,
+                        material ? field("faktiskDosisMaengdeVaerdi", V(item, "amount")) : null, material ? field("faktiskDosisMaengdeEnhed", V(item, "unitSksCode")) : null);
+                    add("aktivitetSpecList", field("aktivitetsSpecId", id), field("benaevnelse", sks), field("lokalisation", location));
+                    foreach (string diagnoseId in IdsOf(item, "diagnoseIds"))
+                    {
+                        add("indikationstilknytningList", field("diagnoseId", diagnoseId), field("interventionId", id));
+                    }
+                    foreach (string partOf in IdsOf(item, "interventionIds").Concat(new[] { V(item, "parentIntervention") }).Where(i => i != null))
+                    {
+                        add("iDelingList", field("interventionId", id), field("delAfInterventionId", partOf));
+                    }
+                }
+                foreach (XElement status in Status(item).Elements())
+                {
+                    string context = V(status, "kontekstId");
+                    codes.Add(V(status, "sksCode"));
+                    dentists.Add(V(status, "dokumenteretAf"));
+                    dentists.Add(V(status, "besluttetAf"));
+                    object[] common = { field("art", V(status, "sksCode")), field("dokumenteret", V(status, "dokumenteret")), field("dokumenteretAf", V(status, "dokumenteretAf")),
+                        field("besluttet", V(status, "besluttet")), field("besluttetAf", V(status, "besluttetAf")) };
+                    if (diagnose)
+                    {
+                        add("diagnoseStatusList", field("kontekstId", context), field("gepjId", id), field("prioritet", V(status, "prioritet")), common);
+                    }
+                    else
+                    {
+                        add("interventionsstatusList", field("kontekstID", context), field("gEpjID", id), field("numeriskPrioritet", V(status, "prioritet")), common,
+                            field("forventetStart", V(status, "forventetStart")), field("forventetVarighed", V(status, "forventetVarighed")), field("udfoerendeEnhed", V(status, "afdeling")));
+                    }
+                    if (V(status, "note") != null)
+                    {
+                        string list = diagnose ? "diagnostikNotat" : "interventionsnotat";
+                        add(list + "List", field(list + "Id", context), field("beskrivelse", V(status, "note")), field("kontekstId", context));
+                    }
+                }
+            }
+            foreach (string location in locations.Where(l => l != null))
+            {
+                XElement place = stores["lokation"].Records.FirstOrDefault(l => V(l, "anatomiId") == location);
+                add("anatomiList", field("anatomiId", location), field("fokus", place != null ? V(place, "fokusKlassId") : null), field("lateralitet", place != null ? V(place, "lateralitetKlassId") : null));
+            }
+            foreach (XElement dentist in stores[XmlProtocol.STORE_DENTIST].Records.Where(d => dentists.Contains(V(d, "dentistId"))))
+            {
+                XElement copy = new XElement("dentist", dentist.Elements().Where(e => !e.HasElements).Select(e => new XElement(e)));
+                (V(dentist, "authorizationId") != null ? lists["dentistList"] : lists["dentistWithoutAuthorizationIdList"]).Add(copy);
+            }
+            return new XElement(TAG_TRANSFER, field("patientId", cpr), lists.Values, new XElement("usedSKSKodeList", string.Join(",", codes.Where(c => c != null))));
+        }
+
+        /// <summary>
+        /// JournalImport: carries a journalTransfer (as Export writes it, read back from a GEPJ file by
+        /// the client) into the journal of the patient whose CPR number its patientId holds. Every
+        /// diagnose, intervention and material gets a new id and every status a new kontekstId, and the
+        /// links between them (parent diagnose, diagnoseIds, part of an intervention) follow; a
+        /// status's note comes from the notat of its kontekstId, and the dentists of the file are
+        /// mapped to the stored ones of the same authorizationId (the client creates those missing
+        /// before the import). The job is stored as a journalImportStatus (successful_import), which
+        /// JournalImportStatus answers; the reply is the job's journalImportCommandOutput.
+        /// </summary>
+        public XElement Import(XElement body)
+        {
+            XElement transfer = body.Element(TAG_TRANSFER) ?? body;
+            string cpr = V(transfer, "patientId") ?? "";
+            XElement patient = stores["patient"].Records.FirstOrDefault(p => Matcher.SameValue(V(p, "cpr") ?? "", cpr))
+                ?? throw new InvalidOperationException("No patient has the CPR number " + cpr);
+            string entityId = V(patient, "patientId");
+            EntityStore store = stores[TAG_JOURNAL];
+            XElement journal = FindJournal(entityId) ?? store.Put(Keys, NewJournal(entityId));
+            long nextItem = MaxOf(store, "gepjId", "interventionResultId") + 1;
+            long nextStatus = MaxOf(store, "kontekstId") + 1;
+            Func<string, IEnumerable<XElement>> list = name => transfer.Element(name)?.Elements() ?? Enumerable.Empty<XElement>();
+            Func<string, string, string, XElement> byId = (name, idField, id) => list(name).FirstOrDefault(e => V(e, idField) == id) ?? new XElement("none");
+            Dictionary<string, string> dentists = list("dentistList").ToDictionary(d => V(d, "dentistId") ?? "", d => stores[XmlProtocol.STORE_DENTIST].Records
+                .Where(s => V(d, "authorizationId") != null && Matcher.SameValue(V(s, "authorizationId") ?? "", V(d, "authorizationId"))).Select(s => V(s, "dentistId")).FirstOrDefault() ?? V(d, "dentistId"));
+            Func<string, string> dentist = id => id != null && dentists.TryGetValue(id, out string local) ? local : id;
+            Dictionary<string, XElement> items = new Dictionary<string, XElement>();
+
+            foreach (XElement d in list("diagnoseList"))
+            {
+                XElement spec = byId("tilstandSpecList", "tilstandSpecId", V(d, "art"));
+                items[V(d, "diagnoseId")] = new XElement("journalDiagnoseItem", new XElement("gepjId", nextItem++), new XElement("sksCode", V(spec, "benaevnelse")),
+                    new XElement("location", V(spec, "lokalisation")), new XElement("status"));
+                journal.Element("diagnoses").Add(items[V(d, "diagnoseId")]);
+            }
+            foreach (XElement d in list("diagnoseList").Where(d => V(d, "udgoererDelDiagnoseAf") != null && items.ContainsKey(V(d, "udgoererDelDiagnoseAf"))))
+            {
+                items[V(d, "diagnoseId")].Element("status").AddBeforeSelf(new XElement("parentDiagnose", ItemId(items[V(d, "udgoererDelDiagnoseAf")])));
+            }
+            Dictionary<string, XElement> interventions = new Dictionary<string, XElement>();
+            foreach (XElement i in list("interventionList"))
+            {
+                XElement spec = byId("aktivitetSpecList", "aktivitetsSpecId", V(i, "art"));
+                XElement item = V(i, "faktiskMedicin") != null
+                    ? new XElement("journalMaterialItem", new XElement("gepjId", nextItem++), new XElement("sksCode", V(i, "faktiskMedicin")), new XElement("location", V(spec, "lokalisation")),
+                        V(i, "faktiskDosisMaengdeVaerdi") != null ? new XElement("amount", V(i, "faktiskDosisMaengdeVaerdi")) : null,
+                        V(i, "faktiskDosisMaengdeEnhed") != null ? new XElement("unitSksCode", V(i, "faktiskDosisMaengdeEnhed")) : null, new XElement("interventionIds"), new XElement("status"))
+                    : new XElement("journalInterventionItem", new XElement("gepjId", nextItem++), new XElement("sksCode", V(spec, "benaevnelse")), new XElement("location", V(spec, "lokalisation")),
+                        new XElement("diagnoseIds"), new XElement("status"));
+                interventions[V(i, "interventionId")] = item;
+                journal.Element(item.Name.LocalName == "journalMaterialItem" ? "materials" : "interventions").Add(item);
+            }
+            foreach (XElement link in list("indikationstilknytningList").Where(l => items.ContainsKey(V(l, "diagnoseId") ?? "") && interventions.ContainsKey(V(l, "interventionId") ?? "")))
+            {
+                AddToList(interventions[V(link, "interventionId")], "diagnoseIds", ItemId(items[V(link, "diagnoseId")]));
+            }
+            foreach (XElement part in list("iDelingList").Where(l => interventions.ContainsKey(V(l, "interventionId") ?? "") && interventions.ContainsKey(V(l, "delAfInterventionId") ?? "")))
+            {
+                XElement item = interventions[V(part, "interventionId")];
+                string whole = ItemId(interventions[V(part, "delAfInterventionId")]);
+                if (item.Element("interventionIds") != null)
+                {
+                    AddToList(item, "interventionIds", whole);
+                }
+                else
+                {
+                    item.Element("diagnoseIds").AddBeforeSelf(new XElement("parentIntervention", whole));
+                }
+            }
+            foreach (XElement status in list("diagnoseStatusList").Where(s => items.ContainsKey(V(s, "gepjId") ?? "")))
+            {
+                Status(items[V(status, "gepjId")]).Add(ImportedStatus("journalStatusItem", nextStatus++, status, byId("diagnostikNotatList", "kontekstId", V(status, "kontekstId")), dentist,
+                    V(status, "prioritet")));
+            }
+            foreach (XElement status in list("interventionsstatusList").Where(s => interventions.ContainsKey(V(s, "gEpjID") ?? "")))
+            {
+                XElement imported = ImportedStatus("journalInterventionStatusItem", nextStatus++, status, byId("interventionsnotatList", "kontekstId", V(status, "kontekstID")), dentist,
+                    V(status, "numeriskPrioritet"));
+                imported.Add(V(status, "forventetStart") != null ? new XElement("forventetStart", V(status, "forventetStart")) : null,
+                    V(status, "forventetVarighed") != null ? new XElement("forventetVarighed", V(status, "forventetVarighed")) : null,
+                    V(status, "udfoerendeEnhed") != null ? new XElement("afdeling", V(status, "udfoerendeEnhed")) : null);
+                Status(interventions[V(status, "gEpjID")]).Add(imported);
+            }
+            journal.SetAttributeValue(EntityStore.STAMP, EntityStore.NextStamp());
+            store.Save();
+
+            EntityStore jobs = stores[TAG_IMPORT_STATUS];
+            XElement job = new XElement(TAG_IMPORT_STATUS, new XElement("jobId", jobs.MaxNumber("jobId") + 1), new XElement("patientId", cpr),
+                new XElement("countyName", list("county").Select(c => V(c, "name")).FirstOrDefault()), new XElement("status", "successful_import"));
+            jobs.Put(new[] { "jobId" }, job);
+            jobs.Save();
+            return new XElement("journalImportCommandOutput", new XElement("jobId", V(job, "jobId")));
+        }
+
+        private static XElement ImportedStatus(string tag, long contextId, XElement status, XElement notat, Func<string, string> dentist, string priority)
+        {
+            return new XElement(tag, new XElement("kontekstId", contextId), new XElement("sksCode", V(status, "art")),
+                V(notat, "beskrivelse") != null ? new XElement("note", V(notat, "beskrivelse")) : null,
+                new XElement("prioritet", priority ?? "0"),
+                new XElement("dokumenteret", V(status, "dokumenteret") ?? Now()), new XElement("dokumenteretAf", dentist(V(status, "dokumenteretAf")) ?? "0"),
+                V(status, "besluttet") != null ? new XElement("besluttet", V(status, "besluttet")) : null,
+                V(status, "besluttetAf") != null ? new XElement("besluttetAf", dentist(V(status, "besluttetAf"))) : null);
+        }
+
+        /// <summary>
+        /// JournalImportStatus: the stored import jobs of the patient (patientId, the CPR number).
+        /// </summary>
+        public List<XElement> ImportStatus(XElement body)
+        {
+            XElement request = body.Element(TAG_IMPORT_STATUS) ?? body;
+            return stores[TAG_IMPORT_STATUS].Records.Where(j => Matcher.SameValue(V(j, "patientId") ?? "", V(request, "patientId") ?? "")).ToList();
+        }
+
+        /// <summary>
+        /// CheckSKSList: the sent checkSKS with, in its sksList, only the codes that no stored code
+        /// holds (journalSymbol klassId, lokation fokusKlassId and lateralitetKlassId); empty when all
+        /// are known, as the journal import requires.
+        /// </summary>
+        public XElement CheckCodes(XElement body)
+        {
+            XElement check = body.Element("checkSKS") ?? body;
+            HashSet<string> known = new HashSet<string>(stores["journalSymbol"].Records.Select(s => V(s, "klassId"))
+                .Concat(stores["lokation"].Records.SelectMany(l => new[] { V(l, "fokusKlassId"), V(l, "lateralitetKlassId") })).Where(c => c != null), StringComparer.OrdinalIgnoreCase);
+            return new XElement("checkSKS", new XElement("sksList", string.Join(",", IdsOf(check, "sksList").Where(c => !known.Contains(c)))));
+        }
+
+        /// <summary>
+        /// JournalInvalidateGepjID: the sent journalEntry's patient's stored journalEntry records of
+        /// its diagnose (diagGepjId, with the interventions and materials entered on it), else of its
+        /// intervention (interventGepjId), leave the journal (a fault entry, no longer shown).
+        /// </summary>
+        public List<XElement> InvalidateEntries(XElement body)
+        {
+            XElement entry = body.Element("journalEntry") ?? body;
+            string field = Positive(V(entry, "diagGepjId")) ? "diagGepjId" : "interventGepjId";
+            EntityStore store = stores["journalEntry"];
+            List<XElement> removed = store.Records.Where(e => Matcher.SameValue(V(e, "patientId") ?? "", V(entry, "patientId") ?? "")
+                && Positive(V(entry, field)) && Matcher.SameValue(V(e, field) ?? "", V(entry, field))).ToList();
+            removed.ForEach(e => store.Records.Remove(e));
+            store.Save();
+            return removed;
+        }
+
+        /// <summary>
+        /// FindSchemaDatas: the configuration of the stored schema definitions that meet the criteria
+        /// (the id the designer (M4040) saved it under), as schemaData (id, configData).
+        /// </summary>
+        public List<XElement> SchemaData(List<XElement> criteria)
+        {
+            EntityStore definitions = stores["schemaDefinition"];
+            return definitions.Records.Where(d => Matcher.Matches(d, criteria, definitions))
+                .Select(d => new XElement("schemaData", new XAttribute(EntityStore.STAMP, EntityStore.StampOf(d)), new XElement("id", V(d, "id")), new XElement("configData", V(d, "configData") ?? ""))).ToList();
+        }
+
+        private XElement FindJournal(string entityId)
+        {
+            return stores[TAG_JOURNAL].Records.FirstOrDefault(j => Matcher.SameValue(EntityStore.Value(j, ITEM_ENTITY_ID) ?? "", entityId));
+        }
+
+        private static IEnumerable<string> IdsOf(XElement item, string field)
+        {
+            return (V(item, field) ?? "").Split(new[] { ',' }, StringSplitOptions.RemoveEmptyEntries).Select(i => i.Trim());
         }
 
         private static XElement NewJournal(string entityId)

@@ -154,6 +154,23 @@ namespace AppServer
                     return new List<XElement> { journal.GetPatientJournal(Criteria(info, body)) };
                 case "patientsChanged":
                     return journal.PatientsChanged(body);
+                case "toothStatus":
+                    return new List<XElement> { journal.ToothStatus(body) };
+                case "journalExport":
+                    reply.Add(journal.Export(body));
+                    return null;
+                case "journalImport":
+                    reply.Add(journal.Import(body));
+                    return null;
+                case "importStatus":
+                    return journal.ImportStatus(body);
+                case "checkCodes":
+                    reply.Add(journal.CheckCodes(body));
+                    return null;
+                case "invalidateEntries":
+                    return journal.InvalidateEntries(body);
+                case "schemaData":
+                    return journal.SchemaData(Criteria(info, body));
                 case "chairMatrix":
                     return booking.Matrix(CriteriaObject(body));
                 case "availableTime":
