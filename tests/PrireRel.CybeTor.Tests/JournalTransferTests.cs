@@ -1,0 +1,72 @@
+using System;
+using System.Collections;
+using NUnit.Framework;
+using PrireRel.CybeTor.Journal.DL.Transfer.DataObjects;
+using PrireRel.CybeTor.Journal.Transfer.DL;
+using PrireRel.CybeTor.Journal.Transfer.DL.DataObjects;
+using PrireRel.CybeTor.Patient.DL;
+using PrireRel.Framework;
+
+namespace PrireRel.CybeTor.Tests
+{
+    /// <summary>
+    /// The journal transfer (B0010) through the data layer against the application-server stand-in
+    /// (stubs/AppServer, started as for the other server tests; APPSERVER_URL names another address).
+    /// </summary>
+    [TestFixture]
+    public class JournalTransferTests
+    {
+        [SetUp]
+        public void LogIn()
+        {
+            Configuration.Statics.TMCServerConfig = new PrireRel.CybeTor.Config.ServerConfig
+            {
+                ServerURL = Environment.GetEnvironmentVariable("APPSERVER_URL") ?? "http://127.0.0.1:8080/CYBETOR/XMLController",
+                ServerTimeout = 10000
+            };
+            PrireRel.Framework.Statics.TMCUser = new User();
+            PrireRel.Framework.Statics.TMCUser.Login("admin", "admin");
+        }
+
+        private static string NewPatient()
+        {
+            PatientObject patient = new PatientObject();
+            patient.PatientId = 0;
+            patient.Cpr = new Random().Next(100000000, 999999999).ToString() + "0";
+            patient.Firstname = "Test";
+            new PatientDataManager().Create(patient);
+            return patient.Cpr;
+        }
+
+        /// <summary>
+        /// A diagnose imported into one patient's journal is exported with its code, tooth, status
+        /// and note, and that export imported into another patient's journal exports the same.
+        /// </summary>
+        [Test]
+        public void AnExportedJournalImportedIntoAnotherPatientHoldsItsEntries()
+        {
+            string from = NewPatient(), to = NewPatient();
+            TransferDataManager transfer = new TransferDataManager();
+            JournalTransferDataObject entry = new JournalTransferDataObject();
+            entry.PatientID = from;
+            entry.DiagnoseList = new ArrayList { new DiagnoseDataObject { DiagnoseID = 7, Art = 3 } };
+            entry.TilstandSpecList = new ArrayList { new TilstandSpecDataObject { TilstandSpecID = 3, Benaevnelse = "DK005Q", Lokalisation = 295 } };
+            entry.DiagnoseStatusList = new ArrayList { new DiagnoseStatusDataObject { KontekstID = 5, GEpjID = 7, Art = "TMTABA01", Dokumenteret = "2020-01-02 10:00:00.000", DokumenteretAf = "1" } };
+            entry.DiagnostikNotatList = new ArrayList { new DiagnostikNotatDataObject { DiagnostikNotatID = 5, KontekstID = 5, Beskrivelse = "kontrol" } };
+            transfer.Import(entry);
+
+            JournalTransferDataObject exported = transfer.Export(new JournalTransferDataObject { PatientID = from });
+            exported.PatientID = to;
+            transfer.Import(exported);
+
+            JournalTransferDataObject imported = transfer.Export(new JournalTransferDataObject { PatientID = to });
+            TilstandSpecDataObject spec = (TilstandSpecDataObject)imported.TilstandSpecList[0];
+            Assert.AreEqual("DK005Q", spec.Benaevnelse);
+            Assert.AreEqual(295, spec.Lokalisation);
+            DiagnoseStatusDataObject status = (DiagnoseStatusDataObject)imported.DiagnoseStatusList[0];
+            Assert.AreEqual(((DiagnoseDataObject)imported.DiagnoseList[0]).DiagnoseID, status.GEpjID);
+            Assert.AreEqual("2020-01-02 10:00:00.000", status.Dokumenteret);
+            Assert.AreEqual("kontrol", ((DiagnostikNotatDataObject)imported.DiagnostikNotatList[0]).Beskrivelse);
+        }
+    }
+}
