@@ -138,6 +138,8 @@ namespace AppServer
                     return booking.Matrix(CriteriaObject(body));
                 case "availableTime":
                     return booking.AvailableTime(CriteriaObject(body));
+                case "drugSearch":
+                    return Drugs.Search(stores, info, body);
                 default:
                     throw new InvalidOperationException("Unknown operation " + info.Op + " for " + info.Name);
             }
