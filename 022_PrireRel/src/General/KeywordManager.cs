@@ -134,7 +134,8 @@ namespace PrireRel.General
 		}
 
 		/// <summary>
-		/// True when the keyword has an item with the given text whose value is 1, true or ja.
+		/// True when the keyword has an item with the given text whose value is 1, true, ja or Y
+		/// (the "Y" that FormMainBase compares EnablePRIDANIA with).
 		/// </summary>
 		public bool IsPositive(string keywordId, string text)
 		{
@@ -149,7 +150,7 @@ namespace PrireRel.General
 				return false;
 			}
 			value = value.Trim().ToLower();
-			return value == "1" || value == "true" || value == "ja";
+			return value == "1" || value == "true" || value == "ja" || value == "y";
 		}
 
 		public string GetKeyWordItemValue(string keyword, string text)
