@@ -476,6 +476,13 @@ Partial Public Class ctrlFindPatients
     End Sub
 
     ''' <summary>
+    ''' A row selected or checked after the search enables the action buttons, as RecalcButtons says.
+    ''' </summary>
+    Private Sub CLV_SelectionChanged(sender As Object, e As EventArgs) Handles CLV.SelectedIndexChanged, CLV.ItemChecked
+        RecalcButtons()
+    End Sub
+
+    ''' <summary>
     ''' The single-argument constructor looks up the display term for the code. The value stays the
     ''' raw code, so the combo filters by code.
     ''' </summary>
