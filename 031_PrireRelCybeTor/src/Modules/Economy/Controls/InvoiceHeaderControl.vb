@@ -110,7 +110,8 @@ Namespace Modules.Economy.Controls
         End Property
 
         ''' <summary>
-        ''' Fills the head from the info: patient, clinic, invoice, special dates and emergency.
+        ''' Fills the head from the info: patient, clinic, invoice, special dates and emergency. Without a
+        ''' clinic in the info the invoice is the patient's private clinic's, which its callers require.
         ''' </summary>
         Public Property HeaderInfo() As InvoiceHeaderInfo
             Get
@@ -120,7 +121,11 @@ Namespace Modules.Economy.Controls
                 _HeaderInfo = Value
                 If Value Is Nothing Then Return
                 If Not Value.Patient Is Nothing Then Patient = Value.Patient
-                If Not Value.Clinic Is Nothing Then Clinic = Value.Clinic
+                If Not Value.Clinic Is Nothing Then
+                    Clinic = Value.Clinic
+                ElseIf Not Value.Patient Is Nothing AndAlso Value.Patient.PrivateClinicid.HasValue Then
+                    Clinic = PrireRel.CybeTor.Data.DataManagerFactory.ClinicDataManager.GetObjectByID(Value.Patient.PrivateClinicid.Value.ToString())
+                End If
                 If Not Value.Invoice Is Nothing Then Invoice = Value.Invoice
                 SpecialDates = Value.SpecialDates
                 Emergency = Value.EmergencyTreatment
@@ -139,7 +144,15 @@ Namespace Modules.Economy.Controls
                 If Value Is Nothing Then Return
                 _Filling = True
                 ExternalInvoiceId = Value.ExternalInvoiceId
-                BillingDate = Value.BillingDate
+                ' A new invoice has no billing date yet (DateTime.MinValue), which the picker cannot show:
+                ' its dates start today, as after Clear.
+                If Value.BillingDate = Date.MinValue Then
+                    TreatmentDate = Date.Today
+                    BillingDate = Date.Today
+                    PaymentDate = Date.Today
+                Else
+                    BillingDate = Value.BillingDate
+                End If
                 If Value.TreatmentDate.HasValue Then TreatmentDate = Value.TreatmentDate.Value
                 If Value.PaymentDate.HasValue Then PaymentDate = Value.PaymentDate.Value
                 PaymentId = Value.PaymentId
