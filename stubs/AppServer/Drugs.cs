@@ -20,7 +20,7 @@ namespace AppServer
         /// FindLMSDrugDescriptors: the drugs whose name or contents (aTCText) start with the sent
         /// searchString ("%" standing for any text, so "%" gives all, as the admin's local list asks),
         /// without regard to case, of the sent catalogue (022 DrugCatalogues): 1 (local) the stored
-        /// drugs whose drugSKU the local catalogue store (the command's via) holds; 2 and 3 (the
+        /// drugs whose drugSKU the local catalogue store holds (AddLMSDrugToLocalCatalogue); 2 and 3 (the
         /// search screen's "Magistrel ordination") the magistral drugs, their drugId as SKU and id,
         /// magistralName as name, magistralContents as contents and no price; any other (0, the full one) all
         /// stored drugs. Answered as descriptors under the command's entity tag.
@@ -40,7 +40,7 @@ namespace AppServer
             }
             else
             {
-                EntityStore local = stores[info.Via];
+                EntityStore local = stores[XmlProtocol.STORE_LOCAL_DRUGS];
                 drugs = stores["lMSDrug"].Records.Where(d => catalogue != "1"
                     || local.Records.Any(l => Matcher.SameValue(EntityStore.Value(l, "drugSKU") ?? "", EntityStore.Value(d, "drugSKU") ?? "")));
             }
