@@ -273,7 +273,7 @@ Partial Class FormMainBase
 		'MenuItemShow
 		'
 		Me.MenuItemShow.Index = 1
-		Me.MenuItemShow.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.menuItemAdministation, Me.MenuItem14, Me.MenuItemBooking, Me.MenuItemFindBookings, Me.MenuItem6, Me.MenuItem3, Me.MenuItemEdiPortal, Me.menuItemFindPatient, Me.MenuItem8, Me.MenuItemHenvisninger, Me.MenuItem9, Me.MenuItem10, Me.MenuItemScan, Me.MenuItemSettings, Me.MenuItemStatistics, Me.menuItemAvailability, Me.MenuItem4, Me.MenuItemDDEServer, Me.MenuItemWebServer, Me.MenuItem7, Me.MenuItem13})
+		Me.MenuItemShow.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.menuItemAdministation, Me.MenuItem14, Me.MenuItemBooking, Me.MenuItemFindBookings, Me.MenuItem6, Me.MenuItem3, Me.MenuItemEdiPortal, Me.menuItemFindPatient, Me.MenuItem8, Me.MenuItemHenvisninger, Me.MenuItem9, Me.MenuItem12, Me.MenuItem10, Me.MenuItemScan, Me.MenuItemSettings, Me.menuItemBKTPD, Me.menuItemBKTFO, Me.MenuItemStatistics, Me.menuItemAvailability, Me.MenuItem4, Me.MenuItemDDEServer, Me.MenuItemWebServer, Me.MenuItem7, Me.MenuItem13})
 		Me.MenuItemShow.Text = "&Vis"
 		Me.MenuItemShow.Name = "Show"
 		'

@@ -84,6 +84,10 @@ Public Class FormMainBase
 					' The Modules menu is always removed at runtime. Removed by its place in the list:
 					' under Mono the designer's Index does not move an item, and Remove goes by Index.
 					MenuItemModules.Parent.MenuItems.RemoveAt(MenuItemModules.Parent.MenuItems.IndexOf(MenuItemModules))
+					' Reception's designer Index (5) puts it last, after Hjælp, as Windows does; under Mono it
+					' is moved there, so that the view menu is the second (FormPatient.SetupMenu).
+					MenuItemFileSimple.Parent.MenuItems.RemoveAt(MenuItemFileSimple.Parent.MenuItems.IndexOf(MenuItemFileSimple))
+					MenuMain.MenuItems.Add(MenuItemFileSimple)
 					' Handle keyword for PRIDANIA module in menu items.
 					If DataManagerFactory.KeywordDataManager IsNot Nothing Then
 						' The PRIDANIA items appear only when EnablePRIDANIA, trimmed and uppercased,
