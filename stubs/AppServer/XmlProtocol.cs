@@ -149,12 +149,7 @@ namespace AppServer
                 case "detach":
                     return Attach(info, body, info.Op == "attach");
                 case "drugDescriptors":
-                    // The local catalogue (catalogue 1, DrugCatalogues.Local) holds the drugs that
-                    // AddLMSDrugToLocalCatalogue stored by their drugSKU.
-                    List<XElement> drugs = Find(info, body, reply);
-                    EntityStore local = stores[STORE_LOCAL_DRUGS];
-                    return body.Element("catalogue")?.Value != "1" ? drugs
-                        : drugs.Where(d => local.Records.Any(l => Matcher.SameValue(EntityStore.Value(l, "drugSKU") ?? "", EntityStore.Value(d, "drugSKU") ?? ""))).ToList();
+                    return Drugs.Search(stores, info, body);
                 case "journalChanges":
                     reply.Add(journal.ApplyChanges(body, DentistIdOf(userName)));
                     return null;
