@@ -131,7 +131,7 @@ namespace AppServer
                 case "create":
                     return Create(info, body, userName);
                 case "update":
-                    return Update(info, body);
+                    return Update(info, body, userName);
                 case "remove":
                     return Remove(info, body);
                 case "find":
@@ -150,6 +150,9 @@ namespace AppServer
                     return Attach(info, body, info.Op == "attach");
                 case "drugDescriptors":
                     return Drugs.Search(stores, info, body);
+                case "documentHistory":
+                    reply.Add(DocumentHistory.Rows(stores, CriteriaObject(body)));
+                    return null;
                 case "journalChanges":
                     reply.Add(journal.ApplyChanges(body, DentistIdOf(userName)));
                     return null;
@@ -245,7 +248,24 @@ namespace AppServer
                     record.Add(new XElement(field.Key, field.Value));
                 }
                 SetFirsts(info, record);
+                SetCprDates(info, record);
                 store.AssignKeys(info.Keys, record, SharedHighest(store));
+                foreach (KeyValuePair<string, string> list in info.NestedKeys)
+                {
+                    List<XElement> nested = record.Element(list.Key)?.Elements().ToList() ?? new List<XElement>();
+                    foreach (XElement item in nested)
+                    {
+                        foreach (string key in info.Keys.Where(k => string.IsNullOrEmpty(EntityStore.Value(item, k))))
+                        {
+                            EntityStore.SetField(item, key, EntityStore.Value(record, key));
+                        }
+                        if (string.IsNullOrEmpty(EntityStore.Value(item, list.Value)))
+                        {
+                            int highest = nested.Select(n => int.TryParse(EntityStore.Value(n, list.Value), out int id) ? id : 0).Max();
+                            EntityStore.SetField(item, list.Value, (highest + 1).ToString(CultureInfo.InvariantCulture));
+                        }
+                    }
+                }
                 foreach (string[] pair in info.Documents)
                 {
                     if (string.IsNullOrEmpty(EntityStore.Value(record, pair[0])))
@@ -276,7 +296,7 @@ namespace AppServer
         /// <summary>
         /// Merges each sent object into the stored one with the same key; one not stored yet is added.
         /// </summary>
-        private List<XElement> Update(CommandInfo info, XElement body)
+        private List<XElement> Update(CommandInfo info, XElement body, string userName)
         {
             EntityStore store = stores[info.Entity];
             List<XElement> updated = new List<XElement>();
@@ -287,13 +307,17 @@ namespace AppServer
                 {
                     XElement record = new XElement(o);
                     SetFirsts(info, record);
+                    SetCprDates(info, record);
                     store.AssignKeys(info.Keys, record, SharedHighest(store));
                     updated.Add(store.Put(info.Keys, record));
                 }
                 else
                 {
+                    XElement before = new XElement(stored);
                     EntityStore.Merge(stored, o);
                     SetFirsts(info, stored);
+                    SetCprDates(info, stored);
+                    WriteHistory(info, before, stored, userName);
                     updated.Add(stored);
                 }
             }
@@ -316,6 +340,55 @@ namespace AppServer
                     EntityStore.SetField(record, field.Key, first);
                 }
             }
+        }
+
+        /// <summary>
+        /// Sets each field of the command's cprDates to the birth date that the CPR number field
+        /// gives, as the server answers a child with its birthDay; a CPR number it cannot read leaves
+        /// the field as it is.
+        /// </summary>
+        private static void SetCprDates(CommandInfo info, XElement record)
+        {
+            foreach (KeyValuePair<string, string> field in info.CprDates)
+            {
+                DateTime? birth = Cpr.BirthDate(EntityStore.Value(record, field.Value));
+                if (birth != null)
+                {
+                    EntityStore.SetField(record, field.Key, birth.Value.ToString("yyyy-MM-dd HH:mm:ss.fff", CultureInfo.InvariantCulture));
+                }
+            }
+        }
+
+        /// <summary>
+        /// Stores, for a command with history, one history record per plain field whose value the
+        /// update changed: the record's id (entityId), the entity type, the user's dentistId, the
+        /// field (propertyId and propertyLabel), its new value and the time now, as the server keeps
+        /// the change history that a child's record shows (F4500).
+        /// </summary>
+        private void WriteHistory(CommandInfo info, XElement before, XElement after, string userName)
+        {
+            if (info.History == null)
+            {
+                return;
+            }
+            EntityStore history = stores["history"];
+            string now = DateTime.Now.ToString("yyyy-MM-dd HH:mm:ss.fff", CultureInfo.InvariantCulture);
+            foreach (XElement field in after.Elements().Where(f => !f.HasElements))
+            {
+                string name = field.Name.LocalName;
+                if ((EntityStore.Value(before, name) ?? "") != field.Value)
+                {
+                    history.Put(new[] { "entityId", "propertyId", "changeDate" }, new XElement("history",
+                        new XElement("entityId", EntityStore.Value(after, info.History[0])),
+                        new XElement("entityType", info.History[1]),
+                        new XElement("userId", DentistIdOf(userName) ?? ""),
+                        new XElement("propertyId", name),
+                        new XElement("propertyLabel", name),
+                        new XElement("value", field.Value),
+                        new XElement("changeDate", now)));
+                }
+            }
+            history.Save();
         }
 
         private List<XElement> Remove(CommandInfo info, XElement body)

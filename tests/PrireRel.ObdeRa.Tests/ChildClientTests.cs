@@ -1,0 +1,152 @@
+using System;
+using System.IO;
+using System.Linq;
+using System.Windows.Forms;
+using NUnit.Framework;
+using PrireRel.Configuration;
+using PrireRel.ObdeRa.Child.DL;
+using PrireRel.ObdeRa.Child.UI.CreateChild;
+using PrireRel.ObdeRa.Data;
+using PrireRel.ObdeRa.Config.UI;
+using PrireRel.ObdeRa.Framework;
+
+namespace PrireRel.ObdeRa.Tests
+{
+    /// <summary>
+    /// The child-health client's login, error, print, mail-merge and statistics jobs. Runs against
+    /// the application-server stand-in with its seed user admin/admin (APPSERVER_URL names another
+    /// address).
+    /// </summary>
+    [TestFixture, Apartment(System.Threading.ApartmentState.STA)]
+    public class ChildClientTests
+    {
+        private static readonly string Url = Environment.GetEnvironmentVariable("APPSERVER_URL") ?? "http://127.0.0.1:8080/PRIREREL/XMLController";
+
+        [OneTimeSetUp]
+        public void LoadTheClientConfiguration()
+        {
+            string file = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") + ".config");
+            File.WriteAllText(file, "<ClientConfiguration xmlns:xsi=\"http://www.w3.org/2001/XMLSchema-instance\"><Configurations>"
+                + "<anyType xsi:type=\"ServerConfig\"><ServerURL>" + Url + "</ServerURL></anyType></Configurations></ClientConfiguration>");
+            new ConfigFactory(file, TestContext.CurrentContext.TestDirectory);
+            Configuration.Statics.TMCServerConfig = (ServerConfig)ConfigFactory.configuration(ServerConfig.ConfigID);
+            Configuration.Statics.RenmenoCareApiConfig = new PasswordLogin();
+        }
+
+        private static void LogIn()
+        {
+            PrireRel.Framework.Statics.TMCUser.Login("admin", "admin");
+            UtilityFunctions.setupDataManagerFactory();
+        }
+
+        private static Control Find(Control parent, string name)
+        {
+            return parent.Controls.Find(name, true)[0];
+        }
+
+        [Test]
+        public void WrongPasswordKeepsTheLoginDialogOpenWithItsMessage()
+        {
+            string status = null;
+            using (frmLogin login = new frmLogin())
+            {
+                login.textBoxLogin.Text = "admin";
+                login.textBoxPassword.Text = "wrong";
+                Timer click = new Timer { Interval = 300 }, check = new Timer { Interval = 1500 };
+                click.Tick += (s, e) => { click.Stop(); login.AcceptButton.PerformClick(); };
+                check.Tick += (s, e) =>
+                {
+                    check.Stop();
+                    status = Find(login, "labelStatus").Text;
+                    login.DialogResult = DialogResult.Cancel;
+                };
+                click.Start();
+                check.Start();
+                login.ShowDialog();
+            }
+            // Read while the dialog is still open: the login's refusal, not the first prompt.
+            Assert.That(status, Is.Not.Null.And.Not.EqualTo("Indtast brugernavn og kodeord"));
+        }
+
+        [Test]
+        public void ANewChildWithoutACallerReportsCompletionSoItsTabCloses()
+        {
+            LogIn();
+            CompletionRecordingCreateChildUIP uip = new CompletionRecordingCreateChildUIP();
+            uip.startFunction();
+            using (Form host = new Form())
+            {
+                host.Controls.Add(uip.MainControl);
+                host.Show();
+                Find(host, "textBoxCpr").Text = "010120";
+                Find(host, "textBoxFirstName").Text = "Anna";
+                Find(host, "textBoxLastName").Text = "Oprettet" + Guid.NewGuid().ToString("N").Substring(0, 6);
+                Find(host, "buttonCreateChild").Enabled = true;
+                ((IButtonControl)Find(host, "buttonCreateChild")).PerformClick();
+            }
+            Assert.IsNotNull(uip.Completion);
+            Assert.AreEqual(enumFunctionCompletionStatus.Successful, uip.Completion.CompletionStatus);
+        }
+
+        [Test]
+        public void ANewChildIsAnsweredWithTheBirthDayOfItsTemporaryCprNumber()
+        {
+            LogIn();
+            ChildObject child = new ChildObject();
+            child.Cpr = new PrireRel.ObdeRa.TemporaryCprNumber.CprGenerator().Generate("150321", true);
+            child.FirstName = "Dorthe";
+            child.LastName = "Flettest";
+            child.localArea = 1;
+            ChildObject created = (ChildObject)DataManagerFactory.childDataManager.Create(child);
+            Assert.AreEqual(new DateTime(2021, 3, 15), created.BirthDay);
+        }
+
+        [Test]
+        public void AChangedFieldOfAChildIsListedInItsHistory()
+        {
+            LogIn();
+            ChildObject child = new ChildObject();
+            child.Cpr = new PrireRel.ObdeRa.TemporaryCprNumber.CprGenerator().Generate("150321", false);
+            child.FirstName = "Emil";
+            child.LastName = "Historik";
+            child.localArea = 1;
+            child = (ChildObject)DataManagerFactory.childDataManager.Create(child);
+            child.FirstName = "Emil Ændret";
+            DataManagerFactory.childDataManager.Update(child);
+
+            var history = DataManagerFactory.historyDataManager.GetDataList(new PrireRel.Data.Filters.SingleFieldFilter("entityId", child.UniqueKey))
+                .ToList<PrireRel.General.HistoryObject>();
+            Assert.IsTrue(history.Exists(h => h.PropertyId == "firstName" && h.Value == "Emil Ændret"));
+        }
+
+        [Test]
+        public void AnUploadedDocumentThatIsApprovedHasBothStatusesInItsHistory()
+        {
+            LogIn();
+            string webDav = Url.Substring(0, Url.IndexOf("/PRIREREL/")) + "/webdav/";
+            PrireRel.General.DocumentStoreObject document = new PrireRel.Framework.WebDav(DataManagerFactory.documentStoreDataManager, webDav + "documents", webDav + "protected", "", null, false)
+                .UploadStringToWebDavServer("Et brev", "brev.txt", "1", "Epikrise", "txt", false).Document;
+            DataManagerFactory.documentStoreDataManager.ApproveDocumentStatus(document.Status[0], 1);
+
+            var history = DataManagerFactory.documentStoreHistoryComputedManager.FindDocumentStoreHistoriesComputed(document.DocumentId).ToList();
+            CollectionAssert.AreEquivalent(new[] { 0, 1 }, history.Select(h => h.StatusId));
+        }
+
+        private class CompletionRecordingCreateChildUIP : CreateChildUIP
+        {
+            public FunctionCompleteEventArgs Completion;
+
+            public override void OnFunctionCompletion(IUIProcess sender, FunctionCompleteEventArgs args)
+            {
+                Completion = args;
+            }
+        }
+
+        private class PasswordLogin : IRenmenoCareApiConfig
+        {
+            public string BaseUrl { get; set; }
+            public bool AllowPasswordLogin => true;
+            public string IdentityServerUrl => null;
+        }
+    }
+}
