@@ -6,7 +6,6 @@ namespace PrireRel.ObdeRa.Framework
     public enum enumFunctionCompletionStatus
     {
         Successful = 0,
-        Canceled = 1,
-        Normal = 2
+        Canceled = 1
     }
 }

@@ -147,7 +147,7 @@ namespace PrireRel.ObdeRa.Parent.UI.ManageChildren {
         /// </summary>
         private void AddParentReturnDelegate(FunctionCompleteEventArgs fcea)
         {
-            if (fcea.CompletionStatus == enumFunctionCompletionStatus.Normal)
+            if (fcea.CompletionStatus == enumFunctionCompletionStatus.Successful)
             {
                 FormEditParentRelation f = new FormEditParentRelation();
                 f.StartPosition = FormStartPosition.CenterParent;

@@ -1,0 +1,94 @@
+using System;
+using System.Linq;
+using System.Reflection;
+using System.Text;
+using System.Windows.Forms;
+using NUnit.Framework;
+using PrireRel.Configuration;
+using PrireRel.ObdeRa.Child.DL;
+using PrireRel.ObdeRa.Data;
+using PrireRel.ObdeRa.Framework;
+using PrireRel.ObdeRa.Parent.DL;
+using PrireRel.ObdeRa.Parent.UI.ManageChildren;
+
+namespace PrireRel.ObdeRa.Tests
+{
+    /// <summary>
+    /// Parents, availability, MedCom and administration jobs of the child-health client, through the
+    /// application-server stand-in (see ChildTests); runs under Xvfb, as it creates the screens' controls.
+    /// </summary>
+    [TestFixture]
+    public class AdministrationTests
+    {
+        [SetUp]
+        public void LogIn()
+        {
+            Configuration.Statics.TMCServerConfig = new ServerConfig
+            {
+                ServerURL = Environment.GetEnvironmentVariable("APPSERVER_URL") ?? "http://127.0.0.1:8080/PRIREREL/XMLController",
+                ServerTimeout = 10000
+            };
+            PrireRel.Framework.Statics.TMCUser.Login("admin", "admin");
+            UtilityFunctions.setupDataManagerFactory();
+        }
+
+        [Test]
+        public void ChildPickedInTheChildSearchIsAttachedToTheParent()
+        {
+            ChildObject child = (ChildObject)DataManagerFactory.childDataManager.Create(new ChildObject
+            {
+                Cpr = "0101201235", FirstName = "Ida", LastName = "Berg", Archived = false, Passive = false, Gender = 0,
+                AddressProtection = false, IsPhoneNumberSecret = false, HasNemSMS = false, HasDigitalPost = false, localArea = 1
+            });
+            ParentObject parent = (ParentObject)DataManagerFactory.parentDataManager.Create(new ParentObject { Cpr = "0101801234", FirstName = "Eva", LastName = "Berg" });
+            ManageChildrenUIP uip = new ManageChildrenUIP();
+            uip.startFunction(new FunctionArguments { { "parentObject", parent } });
+            LaunchCapture launches = new LaunchCapture(uip);
+
+            Click(uip.MainControl, "buttonAdd");
+            FunctionCompleteEventArgs picked = new FunctionCompleteEventArgs { CompletionStatus = enumFunctionCompletionStatus.Successful };
+            picked.ReturnValues["childObject"] = child;
+            Timer ok = new Timer { Interval = 200 };
+            ok.Tick += (s, e) => { foreach (Form f in Application.OpenForms.OfType<FormEditParentRelation>().ToList()) { ok.Stop(); f.DialogResult = DialogResult.OK; } };
+            ok.Start();
+            launches.Launched.CallBackDelegate(picked);
+
+            ParentObject stored = (ParentObject)DataManagerFactory.parentDataManager.GetObjectByID(parent.Id.ToString());
+            Assert.AreEqual(new[] { child.ChildId }, stored.Children.Select(r => r.ChildId).ToArray());
+        }
+
+        private static void Click(Control screen, string button)
+        {
+            typeof(Control).GetMethod("OnClick", BindingFlags.NonPublic | BindingFlags.Instance)
+                .Invoke(screen.Controls.Find(button, true).Single(), new object[] { EventArgs.Empty });
+        }
+
+        /// <summary>Takes the launch requests of a screen (the event the main window listens to).</summary>
+        private class LaunchCapture
+        {
+            public LaunchFunctionEventAgrs Launched;
+
+            public LaunchCapture(BaseUIP uip)
+            {
+                EventInfo launch = typeof(BaseUIP).GetEvent("FunctionLaunchRequest", BindingFlags.NonPublic | BindingFlags.Instance);
+                launch.GetAddMethod(true).Invoke(uip, new object[] { Delegate.CreateDelegate(launch.EventHandlerType, this, GetType().GetMethod("Take")) });
+            }
+
+            public IUIProcess Take(IUIProcess sender, LaunchFunctionEventAgrs args)
+            {
+                Launched = args;
+                return null;
+            }
+        }
+
+        private class ServerConfig : IServerConfig
+        {
+            public int ServerTimeout { get; set; }
+            public string ServerURL { get; set; }
+            public int DataTimeout { get; set; }
+            public int BasicDataTimeout { get; set; }
+            public Encoding HTTPCoding { get; set; }
+            public Encoding XMLCoding { get; set; }
+        }
+    }
+}
