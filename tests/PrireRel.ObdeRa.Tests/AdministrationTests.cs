@@ -5,7 +5,9 @@ using System.Text;
 using System.Windows.Forms;
 using NUnit.Framework;
 using PrireRel.Configuration;
+using PrireRel.ObdeRa.Activity.UI.ManageAvailability;
 using PrireRel.ObdeRa.Child.DL;
+using PrireRel.ObdeRa.Config.UI;
 using PrireRel.ObdeRa.Data;
 using PrireRel.ObdeRa.Framework;
 using PrireRel.ObdeRa.Parent.DL;
@@ -30,6 +32,9 @@ namespace PrireRel.ObdeRa.Tests
             };
             PrireRel.Framework.Statics.TMCUser.Login("admin", "admin");
             UtilityFunctions.setupDataManagerFactory();
+            string config = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "AdministrationTests.config");
+            System.IO.File.WriteAllText(config, "<ClientConfiguration><Configurations/></ClientConfiguration>");
+            new ConfigFactory(config, TestContext.CurrentContext.TestDirectory);
         }
 
         [Test]
@@ -55,6 +60,18 @@ namespace PrireRel.ObdeRa.Tests
 
             ParentObject stored = (ParentObject)DataManagerFactory.parentDataManager.GetObjectByID(parent.Id.ToString());
             Assert.AreEqual(new[] { child.ChildId }, stored.Children.Select(r => r.ChildId).ToArray());
+        }
+
+        [Test]
+        public void AvailabilityOpenedFromTheMenuIsSavedForTheChosenProfessional()
+        {
+            int before = DataManagerFactory.availabilityDataManager.GetDataList().Count;
+            ManageAvailabilityUIP uip = new ManageAvailabilityUIP();
+            uip.startFunction();
+
+            Click(uip.MainControl, "buttonSave");
+
+            Assert.AreEqual(before + 1, DataManagerFactory.availabilityDataManager.GetDataList().Count);
         }
 
         private static void Click(Control screen, string button)

@@ -57,8 +57,8 @@ namespace PrireRel.ObdeRa.Activity.UI.ManageAvailability {
             DataManagerFactory.localAreaDataManager.GetDataList().Populate(_ctrlMA.comboBoxLocalArea, "Name");
             DataManagerFactory.districtDataManager.GetDataList().Populate(_ctrlMA.comboBoxDistrict, "Name");
 
-            // Without arguments the screen only fills area and district lists; update stays true
-            // and _availabilityObject stays null.
+            // Opened from the menu, startFunction() hands an empty argument list, so a new
+            // availability is made as when opened from the calendar.
             if (null != args) {
                 DataList persons = DataManagerFactory.personDataManager.GetDataList(
                     new SingleFieldFilter("isActive", true)
@@ -163,7 +163,7 @@ namespace PrireRel.ObdeRa.Activity.UI.ManageAvailability {
         }
 
         public override void startFunction() {
-            startFunction(null);
+            startFunction(new FunctionArguments());
         }
         #endregion //Overrides
 
