@@ -3,11 +3,16 @@ using System.Collections;
 using System.Collections.Generic;
 using System.Windows.Forms;
 using log4net;
+using PrireRel.ObdeRa.Activity.DL;
+using PrireRel.ObdeRa.Activity.DL.OutlookSync;
 using PrireRel.ObdeRa.Activity.UI;
 using PrireRel.ObdeRa.ActivityNotificationTemplate.UI;
 using PrireRel.ObdeRa.Controls;
+using PrireRel.ObdeRa.Child.UI.EditChild;
 using PrireRel.ObdeRa.Country.UI;
+using PrireRel.ObdeRa.Data;
 using PrireRel.ObdeRa.District.UI;
+using PrireRel.ObdeRa.Parent.UI.EditParent;
 using PrireRel.ObdeRa.Person.UI;
 using PrireRel.ObdeRa.Phrases.UI;
 
@@ -83,6 +88,11 @@ namespace PrireRel.ObdeRa.Framework
             mainForm.LaunchMessageTemplates += delegate { launchEditor("Beskedskabeloner", new ActivityNotificationTemplateAdminControl()); };
             mainForm.LaunchPhrases += delegate { launchEditor("Fraser", new PhrasesAdminControl()); };
 
+            mainForm.menuItemMenuSynchronize.Click += delegate
+            {
+                new OutlookExecute((ActivityDataManager)DataManagerFactory.activityDataManager).StartBulkSync();
+            };
+            mainForm.menuItemExportJournal.Click += delegate { exportCurrentJournal(); };
             mainForm.menuItemSave.Click += delegate { saveCurrent(); };
             mainForm.menuItemPrint.Click += delegate { mainForm.print(); };
             mainForm.menuItemCloseCurrentTab.Click += delegate { closeCurrentTab(); };
@@ -175,6 +185,26 @@ namespace PrireRel.ObdeRa.Framework
             IUIProcess uip = (active is frmViewBase) ? active.Tag as IUIProcess : currentTabUIP();
             if (uip != null)
                 uipManager.requestSave(uip);
+        }
+
+        /// <summary>
+        /// Exports the journal of the child or parent whose record is the current tab into a folder
+        /// the user picks.
+        /// </summary>
+        private void exportCurrentJournal()
+        {
+            IUIProcess uip = currentTabUIP();
+            if (!(uip is EditChildUIP) && !(uip is EditParentUIP))
+                return;
+            using (FolderBrowserDialog dialog = new FolderBrowserDialog())
+            {
+                if (dialog.ShowDialog(mainForm) != DialogResult.OK)
+                    return;
+                if (uip is EditChildUIP)
+                    ((EditChildUIP)uip).ExportJournal(dialog.SelectedPath);
+                else
+                    ((EditParentUIP)uip).ExportJournal(dialog.SelectedPath);
+            }
         }
 
         private void closeCurrentTab()
