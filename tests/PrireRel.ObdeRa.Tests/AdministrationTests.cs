@@ -5,9 +5,12 @@ using System.Text;
 using System.Windows.Forms;
 using NUnit.Framework;
 using PrireRel.Configuration;
+using PrireRel.Data.Filters;
+using PrireRel.General.MedCom;
 using PrireRel.ObdeRa.Activity.UI.ManageAvailability;
 using PrireRel.ObdeRa.Child.DL;
 using PrireRel.ObdeRa.Config.UI;
+using PrireRel.ObdeRa.MedCom.UI.Messages;
 using PrireRel.ObdeRa.Data;
 using PrireRel.ObdeRa.Framework;
 using PrireRel.ObdeRa.Parent.DL;
@@ -74,27 +77,67 @@ namespace PrireRel.ObdeRa.Tests
             Assert.AreEqual(before + 1, DataManagerFactory.availabilityDataManager.GetDataList().Count);
         }
 
+        [Test]
+        public void SupChosenInTheAttachmentPickerIsSentAsASupplementaryMailReference()
+        {
+            MedComAttachmentUIP picker = new MedComAttachmentUIP();
+            picker.startFunction();
+            LaunchCapture pickerLaunches = new LaunchCapture(picker);
+            Click(picker.MainControl, "buttonSup");
+            MedComManageAttachmentUIP attachment = new MedComManageAttachmentUIP();
+            attachment.startFunction(pickerLaunches.Launched.FuncArgs);
+            LaunchCapture completions = new LaunchCapture(attachment);
+            attachment.MainControl.Controls.Find("textBoxDescription", true).Single().Text = "Billeder eftersendes";
+            Click(attachment.MainControl, "buttonOK");
+
+            DataManagerFactory.MedComAddressDataManager = new PrireRel.ObdeRa.MedCom.DL.MedComAddressManager();
+            DataManagerFactory.MedComMessageDataManager = new MedComMessageManager();
+            PrireRel.ObdeRa.MedCom.DL.MedComAddressObject address = new PrireRel.ObdeRa.MedCom.DL.MedComAddressObject
+            {
+                EANIdentifier = "5" + Guid.NewGuid().ToString("N").Substring(0, 12), Identifier = "1234", IdentifierCode = "Item1", UnitName = "Børneafdelingen", Favorite = false
+            };
+            DataManagerFactory.MedComAddressDataManager.Create(address);
+            MedComManageMessageControl message = new MedComManageMessageControl();
+            message.Controls.Find("textBoxReciever", true).Single().Text = address.EANIdentifier;
+            ((ComboBox)message.Controls.Find("comboBoxReference", true).Single()).Items.Add(completions.Completed.ReturnValues["reference"]);
+            new MedcomClinicalEmailSender(message, new ParentObject { Cpr = "0101201234", FirstName = "Anna", LastName = "Hansen", Id = -1 }).SendMessage();
+
+            MedComMessageObject sent = DataManagerFactory.MedComMessageDataManager
+                .GetDataList(new SingleFieldFilter(MedComMessageObject.ITEM_RECEIVER_EAN_IDENTIFIER, address.EANIdentifier)).ToList<MedComMessageObject>().Single();
+            StringAssert.Contains("<SUP>true</SUP>", DataManagerFactory.MedComMessageDataManager.GetMedComMessageBody(sent.MessageId));
+        }
+
         private static void Click(Control screen, string button)
         {
             typeof(Control).GetMethod("OnClick", BindingFlags.NonPublic | BindingFlags.Instance)
                 .Invoke(screen.Controls.Find(button, true).Single(), new object[] { EventArgs.Empty });
         }
 
-        /// <summary>Takes the launch requests of a screen (the event the main window listens to).</summary>
+        /// <summary>Takes the launch requests and the completion of a screen (the events the main window listens to).</summary>
         private class LaunchCapture
         {
             public LaunchFunctionEventAgrs Launched;
+            public FunctionCompleteEventArgs Completed;
 
             public LaunchCapture(BaseUIP uip)
             {
-                EventInfo launch = typeof(BaseUIP).GetEvent("FunctionLaunchRequest", BindingFlags.NonPublic | BindingFlags.Instance);
-                launch.GetAddMethod(true).Invoke(uip, new object[] { Delegate.CreateDelegate(launch.EventHandlerType, this, GetType().GetMethod("Take")) });
+                foreach (string name in new[] { "FunctionLaunchRequest", "FunctionCompleted" })
+                {
+                    EventInfo e = typeof(BaseUIP).GetEvent(name, BindingFlags.NonPublic | BindingFlags.Instance);
+                    e.GetAddMethod(true).Invoke(uip, new object[] { Delegate.CreateDelegate(e.EventHandlerType, this, GetType().GetMethod("Take" + name)) });
+                }
             }
 
-            public IUIProcess Take(IUIProcess sender, LaunchFunctionEventAgrs args)
+            public IUIProcess TakeFunctionLaunchRequest(IUIProcess sender, LaunchFunctionEventAgrs args)
             {
                 Launched = args;
                 return null;
+            }
+
+            public bool TakeFunctionCompleted(IUIProcess sender, FunctionCompleteEventArgs args)
+            {
+                Completed = args;
+                return true;
             }
         }
 
