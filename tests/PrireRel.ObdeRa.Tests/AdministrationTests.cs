@@ -107,6 +107,14 @@ namespace PrireRel.ObdeRa.Tests
             StringAssert.Contains("<SUP>true</SUP>", DataManagerFactory.MedComMessageDataManager.GetMedComMessageBody(sent.MessageId));
         }
 
+        [Test]
+        public void GeneratorGroupOfTheEditorsRtfIsNoTextOfTheMessage()
+        {
+            string text = new PrireRel.General.RichTextXmlConverter().ParseRichText(
+                @"{\rtf1\ansi{\fonttbl{\f0\fnil\fcharset0 Verdana;}}{\*\generator Mono RichTextBox;}\pard\f0\fs14 Udskrevet\par}", false);
+            Assert.AreEqual("Udskrevet<Break />", text);
+        }
+
         private static void Click(Control screen, string button)
         {
             typeof(Control).GetMethod("OnClick", BindingFlags.NonPublic | BindingFlags.Instance)

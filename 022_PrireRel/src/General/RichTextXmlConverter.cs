@@ -73,6 +73,9 @@ namespace PrireRel.General
 			// When parsing this item, we're going to continuously append tokens to the
 			//    destination string.
 
+			// An ignorable destination, {\* ...} (e.g. the generator group the RichTextBox writes),
+			// holds no text of the message.
+			p = Regex.Replace(p, @"\{\\\*[^{}]*\}", "");
 			p = p.Replace("&", "&amp;");
 			// Escaping happens before parsing so literal text cannot form tags; '&' must go first
 			// or the other entities would be escaped twice.
