@@ -31,6 +31,7 @@ namespace AppServer
         private readonly CommandTable table;
         private readonly Journal journal;
         private readonly Booking booking;
+        private readonly MedComAddressImport addressImport;
         private readonly Dentists dentists;
         private readonly Dictionary<string, string> sessions = new Dictionary<string, string>();
 
@@ -40,6 +41,7 @@ namespace AppServer
             this.table = table;
             journal = new Journal(stores);
             booking = new Booking(stores);
+            addressImport = new MedComAddressImport(stores);
             dentists = new Dentists(stores);
         }
 
@@ -158,6 +160,9 @@ namespace AppServer
                     return booking.Matrix(CriteriaObject(body));
                 case "availableTime":
                     return booking.AvailableTime(CriteriaObject(body));
+                case "addressImport":
+                    reply.Add(addressImport.Import(body));
+                    return null;
                 default:
                     throw new InvalidOperationException("Unknown operation " + info.Op + " for " + info.Name);
             }

@@ -115,6 +115,22 @@ namespace PrireRel.ObdeRa.Tests
             Assert.AreEqual("Udskrevet<Break />", text);
         }
 
+        [Test]
+        public void ImportedAddressListIsStoredAndItsCountsReported()
+        {
+            string ean = "5" + Guid.NewGuid().ToString("N").Substring(0, 12);
+            PrireRel.ObdeRa.MedCom.DL.MedComAddressUploadManager upload = new PrireRel.ObdeRa.MedCom.DL.MedComAddressUploadManager();
+            PrireRel.ObdeRa.MedCom.DL.MedcomAddressImportStatusDataObject status = upload.CheckState(upload.Import(new PrireRel.ObdeRa.MedCom.DL.MedComAddressUploadDataObject
+            {
+                Data = "eANIdentifier;identifier;unitName\r\n" + ean + ";77;Sundhedsplejen\r\n;78;Uden EAN\r\n"
+            }));
+
+            Assert.AreEqual(new[] { 1, 1 }, new[] { status.Created, status.Skipped });
+            DataManagerFactory.MedComAddressDataManager = new PrireRel.ObdeRa.MedCom.DL.MedComAddressManager();
+            Assert.AreEqual("Sundhedsplejen", ((PrireRel.ObdeRa.MedCom.DL.MedComAddressObject)DataManagerFactory.MedComAddressDataManager
+                .GetDataList(new SingleFieldFilter("eANIdentifier", ean)).First).UnitName);
+        }
+
         private static void Click(Control screen, string button)
         {
             typeof(Control).GetMethod("OnClick", BindingFlags.NonPublic | BindingFlags.Instance)
