@@ -74,6 +74,10 @@ namespace AppServer
                 {
                     objects = objects.Select(dentists.WithClinicRelations).ToList();
                 }
+                if (objects != null && info.Entity == "child")
+                {
+                    objects = objects.Select(WithGeneralConsent).ToList();
+                }
                 if (objects != null && info.Entity == "booking")
                 {
                     objects = objects.Select(WithEntityType).ToList();
@@ -359,6 +363,21 @@ namespace AppServer
             int count = stores["entityRelation"].Records.Count(r => EntityStore.Value(r, "masterType") == "3" && EntityStore.Value(r, "masterId") == classId);
             XElement answered = new XElement(record);
             answered.SetElementValue("numberOfChildren", count);
+            return answered;
+        }
+
+        /// <summary>
+        /// A child as the server answers it: with hasGeneralConsent, 1 when a stored journalEntry of
+        /// the child holds a general consent (023 continuation type TMSR020) whose status is
+        /// confirmed (TMTABB07), else 0.
+        /// </summary>
+        private XElement WithGeneralConsent(XElement record)
+        {
+            string childId = EntityStore.Value(record, "childId");
+            bool consent = stores["journalEntry"].Records.Any(e => EntityStore.Value(e, "patientId") == childId
+                && EntityStore.Value(e, "interventKlassId") == "TMSR020" && EntityStore.Value(e, "interventStatusKlassId") == "TMTABB07");
+            XElement answered = new XElement(record);
+            answered.SetElementValue("hasGeneralConsent", consent ? 1 : 0);
             return answered;
         }
 
