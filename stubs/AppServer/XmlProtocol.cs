@@ -31,6 +31,7 @@ namespace AppServer
         private readonly CommandTable table;
         private readonly Journal journal;
         private readonly Booking booking;
+        private readonly MedComAddressImport addressImport;
         private readonly Dentists dentists;
         private readonly Dictionary<string, string> sessions = new Dictionary<string, string>();
 
@@ -40,6 +41,7 @@ namespace AppServer
             this.table = table;
             journal = new Journal(stores);
             booking = new Booking(stores);
+            addressImport = new MedComAddressImport(stores);
             dentists = new Dentists(stores);
         }
 
@@ -71,6 +73,10 @@ namespace AppServer
                 if (objects != null && info.Entity == STORE_DENTIST)
                 {
                     objects = objects.Select(dentists.WithClinicRelations).ToList();
+                }
+                if (objects != null && info.Entity == "child")
+                {
+                    objects = objects.Select(WithGeneralConsent).ToList();
                 }
                 if (objects != null && info.Entity == "booking")
                 {
@@ -181,6 +187,9 @@ namespace AppServer
                     return booking.Matrix(CriteriaObject(body));
                 case "availableTime":
                     return booking.AvailableTime(CriteriaObject(body));
+                case "addressImport":
+                    reply.Add(addressImport.Import(body));
+                    return null;
                 default:
                     throw new InvalidOperationException("Unknown operation " + info.Op + " for " + info.Name);
             }
@@ -481,6 +490,21 @@ namespace AppServer
             XElement answered = new XElement(record);
             answered.SetElementValue("patientCpr", EntityStore.Value(patient, "cpr"));
             answered.SetElementValue("patientName", (EntityStore.Value(patient, "firstName") + " " + EntityStore.Value(patient, "lastName")).Trim());
+            return answered;
+        }
+
+        /// <summary>
+        /// A child as the server answers it: with hasGeneralConsent, 1 when a stored journalEntry of
+        /// the child holds a general consent (023 continuation type TMSR020) whose status is
+        /// confirmed (TMTABB07), else 0.
+        /// </summary>
+        private XElement WithGeneralConsent(XElement record)
+        {
+            string childId = EntityStore.Value(record, "childId");
+            bool consent = stores["journalEntry"].Records.Any(e => EntityStore.Value(e, "patientId") == childId
+                && EntityStore.Value(e, "interventKlassId") == "TMSR020" && EntityStore.Value(e, "interventStatusKlassId") == "TMTABB07");
+            XElement answered = new XElement(record);
+            answered.SetElementValue("hasGeneralConsent", consent ? 1 : 0);
             return answered;
         }
 
