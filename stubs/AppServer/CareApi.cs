@@ -1,12 +1,13 @@
 // Stand-in for the company's care API (the REST service behind the SolteqCare/RenmenoCare API client
 // stand-in in stubs/CareApiClient): stores the JSON it is sent, keyed by path; the booking calls
 // (GetSiblingsBookings, PostReservations, PostTandBooking, PutTandBooking) work on the stored
-// availability and bookings; GetReports lists no reports.
+// availability and bookings, and GetReports lists the stored reports.
 using System.Collections.Generic;
 using System.IO;
 using System.Linq;
 using System.Text;
 using System.Text.RegularExpressions;
+using System.Web.Script.Serialization;
 
 namespace AppServer
 {
@@ -14,11 +15,13 @@ namespace AppServer
     {
         private readonly string folder;
         private readonly Booking booking;
+        private readonly Stores stores;
 
-        public CareApi(string dataFolder, Booking booking)
+        public CareApi(string dataFolder, Booking booking, Stores stores)
         {
             folder = Path.Combine(dataFolder, "careapi");
             this.booking = booking;
+            this.stores = stores;
         }
 
         /// <summary>
@@ -47,9 +50,9 @@ namespace AppServer
             }
             if (path.EndsWith("/GetReports"))
             {
-                // The reports a reporter may run are the care API's statistic definitions, of which
-                // the stand-in holds none (as the dental client's statistics engine stand-in).
-                return "[]";
+                // The reports the statistics window may run: the stored availableReport records.
+                return new JavaScriptSerializer().Serialize(stores["availableReport"].Records
+                    .Select(r => new { Name = EntityStore.Value(r, "name"), Translation = EntityStore.Value(r, "translation") }));
             }
             string file = Path.Combine(folder, FileName(path));
             if (method == "DELETE")

@@ -31,6 +31,7 @@ namespace AppServer
         private readonly CommandTable table;
         private readonly Journal journal;
         private readonly Booking booking;
+        private readonly MedComAddressImport addressImport;
         private readonly Dentists dentists;
         private readonly Dictionary<string, string> sessions = new Dictionary<string, string>();
 
@@ -40,6 +41,7 @@ namespace AppServer
             this.table = table;
             journal = new Journal(stores);
             booking = new Booking(stores);
+            addressImport = new MedComAddressImport(stores);
             dentists = new Dentists(stores);
         }
 
@@ -72,9 +74,21 @@ namespace AppServer
                 {
                     objects = objects.Select(dentists.WithClinicRelations).ToList();
                 }
+                if (objects != null && info.Entity == "child")
+                {
+                    objects = objects.Select(WithGeneralConsent).ToList();
+                }
                 if (objects != null && info.Entity == "booking")
                 {
                     objects = objects.Select(WithEntityType).ToList();
+                }
+                if (objects != null && info.Entity == "patient")
+                {
+                    objects = objects.Select(WithTowns).ToList();
+                }
+                if (objects != null && info.Entity == "patientEvent")
+                {
+                    objects = objects.Select(WithPatient).ToList();
                 }
                 if (info.NoReply)
                 {
@@ -141,12 +155,7 @@ namespace AppServer
                 case "detach":
                     return Attach(info, body, info.Op == "attach");
                 case "drugDescriptors":
-                    // The local catalogue (catalogue 1, DrugCatalogues.Local) holds the drugs that
-                    // AddLMSDrugToLocalCatalogue stored by their drugSKU.
-                    List<XElement> drugs = Find(info, body, reply);
-                    EntityStore local = stores[STORE_LOCAL_DRUGS];
-                    return body.Element("catalogue")?.Value != "1" ? drugs
-                        : drugs.Where(d => local.Records.Any(l => Matcher.SameValue(EntityStore.Value(l, "drugSKU") ?? "", EntityStore.Value(d, "drugSKU") ?? ""))).ToList();
+                    return Drugs.Search(stores, info, body);
                 case "statChildren":
                     reply.Add(StatChildren.Find(stores, CriteriaObject(body)));
                     return null;
@@ -160,10 +169,30 @@ namespace AppServer
                     return new List<XElement> { journal.GetPatientJournal(Criteria(info, body)) };
                 case "patientsChanged":
                     return journal.PatientsChanged(body);
+                case "toothStatus":
+                    return new List<XElement> { journal.ToothStatus(body) };
+                case "journalExport":
+                    reply.Add(journal.Export(body));
+                    return null;
+                case "journalImport":
+                    reply.Add(journal.Import(body));
+                    return null;
+                case "importStatus":
+                    return journal.ImportStatus(body);
+                case "checkCodes":
+                    reply.Add(journal.CheckCodes(body));
+                    return null;
+                case "invalidateEntries":
+                    return journal.InvalidateEntries(body);
+                case "schemaData":
+                    return journal.SchemaData(Criteria(info, body));
                 case "chairMatrix":
                     return booking.Matrix(CriteriaObject(body));
                 case "availableTime":
                     return booking.AvailableTime(CriteriaObject(body));
+                case "addressImport":
+                    reply.Add(addressImport.Import(body));
+                    return null;
                 default:
                     throw new InvalidOperationException("Unknown operation " + info.Op + " for " + info.Name);
             }
@@ -430,6 +459,55 @@ namespace AppServer
             int count = stores["entityRelation"].Records.Count(r => EntityStore.Value(r, "masterType") == "3" && EntityStore.Value(r, "masterId") == classId);
             XElement answered = new XElement(record);
             answered.SetElementValue("numberOfChildren", count);
+            return answered;
+        }
+
+        /// <summary>
+        /// A patient as the server answers it: with the town of each of its addresses (city1, city2)
+        /// from the stored zip of its zip1, zip2, which the patient record shows; none for an unknown zip.
+        /// </summary>
+        private XElement WithTowns(XElement record)
+        {
+            XElement answered = new XElement(record);
+            foreach (string address in new[] { "1", "2" })
+            {
+                string zip = EntityStore.Value(record, "zip" + address);
+                XElement stored = string.IsNullOrEmpty(zip) ? null : stores["zip"].Records.FirstOrDefault(z => Matcher.SameValue(EntityStore.Value(z, "zipId") ?? "", zip));
+                answered.SetElementValue("city" + address, stored != null ? EntityStore.Value(stored, "city") : null);
+            }
+            return answered;
+        }
+
+        /// <summary>
+        /// A patient event as the server answers it: with the CPR number and name (patientCpr,
+        /// patientName) of the stored patient its entityId names, which the event lists show.
+        /// </summary>
+        private XElement WithPatient(XElement record)
+        {
+            string patientId = EntityStore.Value(record, "entityId");
+            XElement patient = string.IsNullOrEmpty(patientId) ? null : stores["patient"].Records.FirstOrDefault(p => Matcher.SameValue(EntityStore.Value(p, "patientId") ?? "", patientId));
+            if (patient == null)
+            {
+                return record;
+            }
+            XElement answered = new XElement(record);
+            answered.SetElementValue("patientCpr", EntityStore.Value(patient, "cpr"));
+            answered.SetElementValue("patientName", (EntityStore.Value(patient, "firstName") + " " + EntityStore.Value(patient, "lastName")).Trim());
+            return answered;
+        }
+
+        /// <summary>
+        /// A child as the server answers it: with hasGeneralConsent, 1 when a stored journalEntry of
+        /// the child holds a general consent (023 continuation type TMSR020) whose status is
+        /// confirmed (TMTABB07), else 0.
+        /// </summary>
+        private XElement WithGeneralConsent(XElement record)
+        {
+            string childId = EntityStore.Value(record, "childId");
+            bool consent = stores["journalEntry"].Records.Any(e => EntityStore.Value(e, "patientId") == childId
+                && EntityStore.Value(e, "interventKlassId") == "TMSR020" && EntityStore.Value(e, "interventStatusKlassId") == "TMTABB07");
+            XElement answered = new XElement(record);
+            answered.SetElementValue("hasGeneralConsent", consent ? 1 : 0);
             return answered;
         }
 
