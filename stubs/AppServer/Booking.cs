@@ -286,7 +286,7 @@ namespace AppServer
                 { "primaryDentistId", text("PrimaryDentistId") }, { "emergency", flag("Emergency") },
                 { "chairIds", list("ChairIds") }, { "otherDentistIds", list("OtherDentistIds") },
                 { "notificationMedia", text("NotificationMedia") }, { "siblingsBookingId", text("SiblingsBookingId") },
-                { "patientResponse", text("PatientResponse") }
+                { "patientResponse", text("PatientResponse") }, { "requestHealthSchema", flag("RequestHealthSchema") }
             })
             {
                 if (field.Value != null || field.Key == "bookingId")

@@ -82,7 +82,7 @@ namespace AppServer
                 }
                 if (objects != null && info.Entity == "patientEvent")
                 {
-                    objects = objects.Select(WithPatient).ToList();
+                    objects = objects.Select(r => WithPatient(r, "entityId")).ToList();
                 }
                 if (info.NoReply)
                 {
@@ -382,24 +382,6 @@ namespace AppServer
         }
 
         /// <summary>
-        /// A patient event as the server answers it: with the CPR number and name (patientCpr,
-        /// patientName) of the stored patient its entityId names, which the event lists show.
-        /// </summary>
-        private XElement WithPatient(XElement record)
-        {
-            string patientId = EntityStore.Value(record, "entityId");
-            XElement patient = string.IsNullOrEmpty(patientId) ? null : stores["patient"].Records.FirstOrDefault(p => Matcher.SameValue(EntityStore.Value(p, "patientId") ?? "", patientId));
-            if (patient == null)
-            {
-                return record;
-            }
-            XElement answered = new XElement(record);
-            answered.SetElementValue("patientCpr", EntityStore.Value(patient, "cpr"));
-            answered.SetElementValue("patientName", (EntityStore.Value(patient, "firstName") + " " + EntityStore.Value(patient, "lastName")).Trim());
-            return answered;
-        }
-
-        /// <summary>
         /// For a store of the table's shared entities (those a booking's patientId may name), the
         /// highest key stored in any of them, so that a new one gets an id none of them holds; else 0.
         /// </summary>
@@ -421,7 +403,7 @@ namespace AppServer
                 : table.Entities.FirstOrDefault(e => stores[e.Tag].Records.Any(r => Matcher.SameValue(EntityStore.Value(r, e.Key) ?? "", patientId)));
             if (entity == null)
             {
-                return record;
+                return WithPatient(record, "patientId");
             }
             XElement answered = new XElement(record);
             answered.SetElementValue("entityType", entity.Type);
@@ -435,6 +417,28 @@ namespace AppServer
             {
                 answered.SetElementValue("patientCpr", EntityStore.Value(stored, "cpr"));
             }
+            return answered;
+        }
+
+        /// <summary>
+        /// A patient event (patient in entityId) or a dental booking made by CreateBooking (the
+        /// multiple and ranged bookings; patient in patientId) as the server answers it: with the
+        /// name and CPR number (patientName, patientCpr) of the stored patient, where it holds no
+        /// name, as the care API's PostTandBooking stores them; the event and booking lists and the
+        /// calendar show them.
+        /// </summary>
+        private XElement WithPatient(XElement record, string patientIdField)
+        {
+            string patientId = EntityStore.Value(record, patientIdField);
+            XElement patient = string.IsNullOrEmpty(patientId) || !string.IsNullOrEmpty(EntityStore.Value(record, "patientName")) ? null
+                : stores["patient"].Records.FirstOrDefault(p => Matcher.SameValue(EntityStore.Value(p, "patientId") ?? "", patientId));
+            if (patient == null)
+            {
+                return record;
+            }
+            XElement answered = new XElement(record);
+            answered.SetElementValue("patientName", (EntityStore.Value(patient, "firstName") + " " + EntityStore.Value(patient, "lastName")).Trim());
+            answered.SetElementValue("patientCpr", EntityStore.Value(patient, "cpr"));
             return answered;
         }
 
