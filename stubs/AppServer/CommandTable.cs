@@ -29,6 +29,12 @@ namespace AppServer
         public Dictionary<string, string> Firsts = new Dictionary<string, string>();
         /// <summary>An attach or detach puts the request field's value into (takes it from) the list field, "clinicIds=clinicId".</summary>
         public Dictionary<string, string> Lists = new Dictionary<string, string>();
+        /// <summary>A create or update sets each field to the birth date of a CPR number field, "birthDay=cpr".</summary>
+        public Dictionary<string, string> CprDates = new Dictionary<string, string>();
+        /// <summary>An update stores a history record per changed field: the record's id field and the entity type, "childId,10".</summary>
+        public string[] History;
+        /// <summary>A create gives each object of a list field the created record's keys and a number of its own where it lacks them, "status=document_HistoryId".</summary>
+        public Dictionary<string, string> NestedKeys = new Dictionary<string, string>();
     }
 
     /// <summary>
@@ -91,6 +97,9 @@ namespace AppServer
                 ReadPairs(c, "defaults", info.Defaults);
                 ReadPairs(c, "firsts", info.Firsts);
                 ReadPairs(c, "lists", info.Lists);
+                ReadPairs(c, "cprDates", info.CprDates);
+                info.History = ((string)c.Attribute("history"))?.Split(',');
+                ReadPairs(c, "nestedKeys", info.NestedKeys);
                 commands[info.Name] = info;
             }
         }

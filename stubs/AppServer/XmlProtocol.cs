@@ -31,6 +31,7 @@ namespace AppServer
         private readonly CommandTable table;
         private readonly Journal journal;
         private readonly Booking booking;
+        private readonly MedComAddressImport addressImport;
         private readonly Dentists dentists;
         private readonly Dictionary<string, string> sessions = new Dictionary<string, string>();
 
@@ -40,6 +41,7 @@ namespace AppServer
             this.table = table;
             journal = new Journal(stores);
             booking = new Booking(stores);
+            addressImport = new MedComAddressImport(stores);
             dentists = new Dentists(stores);
         }
 
@@ -71,6 +73,10 @@ namespace AppServer
                 if (objects != null && info.Entity == STORE_DENTIST)
                 {
                     objects = objects.Select(dentists.WithClinicRelations).ToList();
+                }
+                if (objects != null && info.Entity == "child")
+                {
+                    objects = objects.Select(WithGeneralConsent).ToList();
                 }
                 if (objects != null && info.Entity == "booking")
                 {
@@ -131,7 +137,7 @@ namespace AppServer
                 case "create":
                     return Create(info, body, userName);
                 case "update":
-                    return Update(info, body);
+                    return Update(info, body, userName);
                 case "remove":
                     return Remove(info, body);
                 case "find":
@@ -149,12 +155,10 @@ namespace AppServer
                 case "detach":
                     return Attach(info, body, info.Op == "attach");
                 case "drugDescriptors":
-                    // The local catalogue (catalogue 1, DrugCatalogues.Local) holds the drugs that
-                    // AddLMSDrugToLocalCatalogue stored by their drugSKU.
-                    List<XElement> drugs = Find(info, body, reply);
-                    EntityStore local = stores[STORE_LOCAL_DRUGS];
-                    return body.Element("catalogue")?.Value != "1" ? drugs
-                        : drugs.Where(d => local.Records.Any(l => Matcher.SameValue(EntityStore.Value(l, "drugSKU") ?? "", EntityStore.Value(d, "drugSKU") ?? ""))).ToList();
+                    return Drugs.Search(stores, info, body);
+                case "documentHistory":
+                    reply.Add(DocumentHistory.Rows(stores, CriteriaObject(body)));
+                    return null;
                 case "journalChanges":
                     reply.Add(journal.ApplyChanges(body, DentistIdOf(userName)));
                     return null;
@@ -162,10 +166,30 @@ namespace AppServer
                     return new List<XElement> { journal.GetPatientJournal(Criteria(info, body)) };
                 case "patientsChanged":
                     return journal.PatientsChanged(body);
+                case "toothStatus":
+                    return new List<XElement> { journal.ToothStatus(body) };
+                case "journalExport":
+                    reply.Add(journal.Export(body));
+                    return null;
+                case "journalImport":
+                    reply.Add(journal.Import(body));
+                    return null;
+                case "importStatus":
+                    return journal.ImportStatus(body);
+                case "checkCodes":
+                    reply.Add(journal.CheckCodes(body));
+                    return null;
+                case "invalidateEntries":
+                    return journal.InvalidateEntries(body);
+                case "schemaData":
+                    return journal.SchemaData(Criteria(info, body));
                 case "chairMatrix":
                     return booking.Matrix(CriteriaObject(body));
                 case "availableTime":
                     return booking.AvailableTime(CriteriaObject(body));
+                case "addressImport":
+                    reply.Add(addressImport.Import(body));
+                    return null;
                 default:
                     throw new InvalidOperationException("Unknown operation " + info.Op + " for " + info.Name);
             }
@@ -233,7 +257,24 @@ namespace AppServer
                     record.Add(new XElement(field.Key, field.Value));
                 }
                 SetFirsts(info, record);
+                SetCprDates(info, record);
                 store.AssignKeys(info.Keys, record, SharedHighest(store));
+                foreach (KeyValuePair<string, string> list in info.NestedKeys)
+                {
+                    List<XElement> nested = record.Element(list.Key)?.Elements().ToList() ?? new List<XElement>();
+                    foreach (XElement item in nested)
+                    {
+                        foreach (string key in info.Keys.Where(k => string.IsNullOrEmpty(EntityStore.Value(item, k))))
+                        {
+                            EntityStore.SetField(item, key, EntityStore.Value(record, key));
+                        }
+                        if (string.IsNullOrEmpty(EntityStore.Value(item, list.Value)))
+                        {
+                            int highest = nested.Select(n => int.TryParse(EntityStore.Value(n, list.Value), out int id) ? id : 0).Max();
+                            EntityStore.SetField(item, list.Value, (highest + 1).ToString(CultureInfo.InvariantCulture));
+                        }
+                    }
+                }
                 foreach (string[] pair in info.Documents)
                 {
                     if (string.IsNullOrEmpty(EntityStore.Value(record, pair[0])))
@@ -264,7 +305,7 @@ namespace AppServer
         /// <summary>
         /// Merges each sent object into the stored one with the same key; one not stored yet is added.
         /// </summary>
-        private List<XElement> Update(CommandInfo info, XElement body)
+        private List<XElement> Update(CommandInfo info, XElement body, string userName)
         {
             EntityStore store = stores[info.Entity];
             List<XElement> updated = new List<XElement>();
@@ -275,13 +316,17 @@ namespace AppServer
                 {
                     XElement record = new XElement(o);
                     SetFirsts(info, record);
+                    SetCprDates(info, record);
                     store.AssignKeys(info.Keys, record, SharedHighest(store));
                     updated.Add(store.Put(info.Keys, record));
                 }
                 else
                 {
+                    XElement before = new XElement(stored);
                     EntityStore.Merge(stored, o);
                     SetFirsts(info, stored);
+                    SetCprDates(info, stored);
+                    WriteHistory(info, before, stored, userName);
                     updated.Add(stored);
                 }
             }
@@ -304,6 +349,55 @@ namespace AppServer
                     EntityStore.SetField(record, field.Key, first);
                 }
             }
+        }
+
+        /// <summary>
+        /// Sets each field of the command's cprDates to the birth date that the CPR number field
+        /// gives, as the server answers a child with its birthDay; a CPR number it cannot read leaves
+        /// the field as it is.
+        /// </summary>
+        private static void SetCprDates(CommandInfo info, XElement record)
+        {
+            foreach (KeyValuePair<string, string> field in info.CprDates)
+            {
+                DateTime? birth = Cpr.BirthDate(EntityStore.Value(record, field.Value));
+                if (birth != null)
+                {
+                    EntityStore.SetField(record, field.Key, birth.Value.ToString("yyyy-MM-dd HH:mm:ss.fff", CultureInfo.InvariantCulture));
+                }
+            }
+        }
+
+        /// <summary>
+        /// Stores, for a command with history, one history record per plain field whose value the
+        /// update changed: the record's id (entityId), the entity type, the user's dentistId, the
+        /// field (propertyId and propertyLabel), its new value and the time now, as the server keeps
+        /// the change history that a child's record shows (F4500).
+        /// </summary>
+        private void WriteHistory(CommandInfo info, XElement before, XElement after, string userName)
+        {
+            if (info.History == null)
+            {
+                return;
+            }
+            EntityStore history = stores["history"];
+            string now = DateTime.Now.ToString("yyyy-MM-dd HH:mm:ss.fff", CultureInfo.InvariantCulture);
+            foreach (XElement field in after.Elements().Where(f => !f.HasElements))
+            {
+                string name = field.Name.LocalName;
+                if ((EntityStore.Value(before, name) ?? "") != field.Value)
+                {
+                    history.Put(new[] { "entityId", "propertyId", "changeDate" }, new XElement("history",
+                        new XElement("entityId", EntityStore.Value(after, info.History[0])),
+                        new XElement("entityType", info.History[1]),
+                        new XElement("userId", DentistIdOf(userName) ?? ""),
+                        new XElement("propertyId", name),
+                        new XElement("propertyLabel", name),
+                        new XElement("value", field.Value),
+                        new XElement("changeDate", now)));
+                }
+            }
+            history.Save();
         }
 
         private List<XElement> Remove(CommandInfo info, XElement body)
@@ -378,6 +472,21 @@ namespace AppServer
                 XElement stored = string.IsNullOrEmpty(zip) ? null : stores["zip"].Records.FirstOrDefault(z => Matcher.SameValue(EntityStore.Value(z, "zipId") ?? "", zip));
                 answered.SetElementValue("city" + address, stored != null ? EntityStore.Value(stored, "city") : null);
             }
+            return answered;
+        }
+
+        /// <summary>
+        /// A child as the server answers it: with hasGeneralConsent, 1 when a stored journalEntry of
+        /// the child holds a general consent (023 continuation type TMSR020) whose status is
+        /// confirmed (TMTABB07), else 0.
+        /// </summary>
+        private XElement WithGeneralConsent(XElement record)
+        {
+            string childId = EntityStore.Value(record, "childId");
+            bool consent = stores["journalEntry"].Records.Any(e => EntityStore.Value(e, "patientId") == childId
+                && EntityStore.Value(e, "interventKlassId") == "TMSR020" && EntityStore.Value(e, "interventStatusKlassId") == "TMTABB07");
+            XElement answered = new XElement(record);
+            answered.SetElementValue("hasGeneralConsent", consent ? 1 : 0);
             return answered;
         }
 

@@ -1,0 +1,178 @@
+using System;
+using System.Linq;
+using System.Reflection;
+using System.Text;
+using System.Windows.Forms;
+using NUnit.Framework;
+using PrireRel.Configuration;
+using PrireRel.Data.Filters;
+using PrireRel.General.MedCom;
+using PrireRel.ObdeRa.Activity.UI.ManageAvailability;
+using PrireRel.ObdeRa.Child.DL;
+using PrireRel.ObdeRa.Config.UI;
+using PrireRel.ObdeRa.MedCom.UI.Messages;
+using PrireRel.ObdeRa.Data;
+using PrireRel.ObdeRa.Framework;
+using PrireRel.ObdeRa.Parent.DL;
+using PrireRel.ObdeRa.Parent.UI.ManageChildren;
+
+namespace PrireRel.ObdeRa.Tests
+{
+    /// <summary>
+    /// Parents, availability, MedCom and administration jobs of the child-health client, through the
+    /// application-server stand-in (see ChildTests); runs under Xvfb, as it creates the screens' controls.
+    /// </summary>
+    [TestFixture]
+    public class AdministrationTests
+    {
+        [SetUp]
+        public void LogIn()
+        {
+            Configuration.Statics.TMCServerConfig = new ServerConfig
+            {
+                ServerURL = Environment.GetEnvironmentVariable("APPSERVER_URL") ?? "http://127.0.0.1:8080/PRIREREL/XMLController",
+                ServerTimeout = 10000
+            };
+            PrireRel.Framework.Statics.TMCUser.Login("admin", "admin");
+            UtilityFunctions.setupDataManagerFactory();
+            string config = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "AdministrationTests.config");
+            System.IO.File.WriteAllText(config, "<ClientConfiguration><Configurations/></ClientConfiguration>");
+            new ConfigFactory(config, TestContext.CurrentContext.TestDirectory);
+        }
+
+        [Test]
+        public void ChildPickedInTheChildSearchIsAttachedToTheParent()
+        {
+            ChildObject child = (ChildObject)DataManagerFactory.childDataManager.Create(new ChildObject
+            {
+                Cpr = "0101201235", FirstName = "Ida", LastName = "Berg", Archived = false, Passive = false, Gender = 0,
+                AddressProtection = false, IsPhoneNumberSecret = false, HasNemSMS = false, HasDigitalPost = false, localArea = 1
+            });
+            ParentObject parent = (ParentObject)DataManagerFactory.parentDataManager.Create(new ParentObject { Cpr = "0101801234", FirstName = "Eva", LastName = "Berg" });
+            ManageChildrenUIP uip = new ManageChildrenUIP();
+            uip.startFunction(new FunctionArguments { { "parentObject", parent } });
+            LaunchCapture launches = new LaunchCapture(uip);
+
+            Click(uip.MainControl, "buttonAdd");
+            FunctionCompleteEventArgs picked = new FunctionCompleteEventArgs { CompletionStatus = enumFunctionCompletionStatus.Successful };
+            picked.ReturnValues["childObject"] = child;
+            Timer ok = new Timer { Interval = 200 };
+            ok.Tick += (s, e) => { foreach (Form f in Application.OpenForms.OfType<FormEditParentRelation>().ToList()) { ok.Stop(); f.DialogResult = DialogResult.OK; } };
+            ok.Start();
+            launches.Launched.CallBackDelegate(picked);
+
+            ParentObject stored = (ParentObject)DataManagerFactory.parentDataManager.GetObjectByID(parent.Id.ToString());
+            Assert.AreEqual(new[] { child.ChildId }, stored.Children.Select(r => r.ChildId).ToArray());
+        }
+
+        [Test]
+        public void AvailabilityOpenedFromTheMenuIsSavedForTheChosenProfessional()
+        {
+            int before = DataManagerFactory.availabilityDataManager.GetDataList().Count;
+            ManageAvailabilityUIP uip = new ManageAvailabilityUIP();
+            uip.startFunction();
+
+            Click(uip.MainControl, "buttonSave");
+
+            Assert.AreEqual(before + 1, DataManagerFactory.availabilityDataManager.GetDataList().Count);
+        }
+
+        [Test]
+        public void SupChosenInTheAttachmentPickerIsSentAsASupplementaryMailReference()
+        {
+            MedComAttachmentUIP picker = new MedComAttachmentUIP();
+            picker.startFunction();
+            LaunchCapture pickerLaunches = new LaunchCapture(picker);
+            Click(picker.MainControl, "buttonSup");
+            MedComManageAttachmentUIP attachment = new MedComManageAttachmentUIP();
+            attachment.startFunction(pickerLaunches.Launched.FuncArgs);
+            LaunchCapture completions = new LaunchCapture(attachment);
+            attachment.MainControl.Controls.Find("textBoxDescription", true).Single().Text = "Billeder eftersendes";
+            Click(attachment.MainControl, "buttonOK");
+
+            DataManagerFactory.MedComAddressDataManager = new PrireRel.ObdeRa.MedCom.DL.MedComAddressManager();
+            DataManagerFactory.MedComMessageDataManager = new MedComMessageManager();
+            PrireRel.ObdeRa.MedCom.DL.MedComAddressObject address = new PrireRel.ObdeRa.MedCom.DL.MedComAddressObject
+            {
+                EANIdentifier = "5" + Guid.NewGuid().ToString("N").Substring(0, 12), Identifier = "1234", IdentifierCode = "Item1", UnitName = "Børneafdelingen", Favorite = false
+            };
+            DataManagerFactory.MedComAddressDataManager.Create(address);
+            MedComManageMessageControl message = new MedComManageMessageControl();
+            message.Controls.Find("textBoxReciever", true).Single().Text = address.EANIdentifier;
+            ((ComboBox)message.Controls.Find("comboBoxReference", true).Single()).Items.Add(completions.Completed.ReturnValues["reference"]);
+            new MedcomClinicalEmailSender(message, new ParentObject { Cpr = "0101201234", FirstName = "Anna", LastName = "Hansen", Id = -1 }).SendMessage();
+
+            MedComMessageObject sent = DataManagerFactory.MedComMessageDataManager
+                .GetDataList(new SingleFieldFilter(MedComMessageObject.ITEM_RECEIVER_EAN_IDENTIFIER, address.EANIdentifier)).ToList<MedComMessageObject>().Single();
+            StringAssert.Contains("<SUP>true</SUP>", DataManagerFactory.MedComMessageDataManager.GetMedComMessageBody(sent.MessageId));
+        }
+
+        [Test]
+        public void GeneratorGroupOfTheEditorsRtfIsNoTextOfTheMessage()
+        {
+            string text = new PrireRel.General.RichTextXmlConverter().ParseRichText(
+                @"{\rtf1\ansi{\fonttbl{\f0\fnil\fcharset0 Verdana;}}{\*\generator Mono RichTextBox;}\pard\f0\fs14 Udskrevet\par}", false);
+            Assert.AreEqual("Udskrevet<Break />", text);
+        }
+
+        [Test]
+        public void ImportedAddressListIsStoredAndItsCountsReported()
+        {
+            string ean = "5" + Guid.NewGuid().ToString("N").Substring(0, 12);
+            PrireRel.ObdeRa.MedCom.DL.MedComAddressUploadManager upload = new PrireRel.ObdeRa.MedCom.DL.MedComAddressUploadManager();
+            PrireRel.ObdeRa.MedCom.DL.MedcomAddressImportStatusDataObject status = upload.CheckState(upload.Import(new PrireRel.ObdeRa.MedCom.DL.MedComAddressUploadDataObject
+            {
+                Data = "eANIdentifier;identifier;unitName\r\n" + ean + ";77;Sundhedsplejen\r\n;78;Uden EAN\r\n"
+            }));
+
+            Assert.AreEqual(new[] { 1, 1 }, new[] { status.Created, status.Skipped });
+            DataManagerFactory.MedComAddressDataManager = new PrireRel.ObdeRa.MedCom.DL.MedComAddressManager();
+            Assert.AreEqual("Sundhedsplejen", ((PrireRel.ObdeRa.MedCom.DL.MedComAddressObject)DataManagerFactory.MedComAddressDataManager
+                .GetDataList(new SingleFieldFilter("eANIdentifier", ean)).First).UnitName);
+        }
+
+        private static void Click(Control screen, string button)
+        {
+            typeof(Control).GetMethod("OnClick", BindingFlags.NonPublic | BindingFlags.Instance)
+                .Invoke(screen.Controls.Find(button, true).Single(), new object[] { EventArgs.Empty });
+        }
+
+        /// <summary>Takes the launch requests and the completion of a screen (the events the main window listens to).</summary>
+        private class LaunchCapture
+        {
+            public LaunchFunctionEventAgrs Launched;
+            public FunctionCompleteEventArgs Completed;
+
+            public LaunchCapture(BaseUIP uip)
+            {
+                foreach (string name in new[] { "FunctionLaunchRequest", "FunctionCompleted" })
+                {
+                    EventInfo e = typeof(BaseUIP).GetEvent(name, BindingFlags.NonPublic | BindingFlags.Instance);
+                    e.GetAddMethod(true).Invoke(uip, new object[] { Delegate.CreateDelegate(e.EventHandlerType, this, GetType().GetMethod("Take" + name)) });
+                }
+            }
+
+            public IUIProcess TakeFunctionLaunchRequest(IUIProcess sender, LaunchFunctionEventAgrs args)
+            {
+                Launched = args;
+                return null;
+            }
+
+            public bool TakeFunctionCompleted(IUIProcess sender, FunctionCompleteEventArgs args)
+            {
+                Completed = args;
+                return true;
+            }
+        }
+
+        private class ServerConfig : IServerConfig
+        {
+            public int ServerTimeout { get; set; }
+            public string ServerURL { get; set; }
+            public int DataTimeout { get; set; }
+            public int BasicDataTimeout { get; set; }
+            public Encoding HTTPCoding { get; set; }
+            public Encoding XMLCoding { get; set; }
+        }
+    }
+}
