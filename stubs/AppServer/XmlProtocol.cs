@@ -22,6 +22,7 @@ namespace AppServer
 
         public const string STORE_USER = "user";
         public const string STORE_DENTIST = "dentist";
+        public const string STORE_LOCAL_DRUGS = "localDrugCatalogue";
 
         public const int FAULT_GENERAL = 1;
         public const int FAULT_UNKNOWN_COMMAND = 2;
@@ -30,6 +31,8 @@ namespace AppServer
         private readonly CommandTable table;
         private readonly Journal journal;
         private readonly Booking booking;
+        private readonly MedComAddressImport addressImport;
+        private readonly Dentists dentists;
         private readonly Dictionary<string, string> sessions = new Dictionary<string, string>();
 
         public XmlProtocol(Stores stores, CommandTable table)
@@ -38,6 +41,8 @@ namespace AppServer
             this.table = table;
             journal = new Journal(stores);
             booking = new Booking(stores);
+            addressImport = new MedComAddressImport(stores);
+            dentists = new Dentists(stores);
         }
 
         /// <summary>
@@ -65,9 +70,25 @@ namespace AppServer
                 {
                     objects = objects.Select(WithNumberOfChildren).ToList();
                 }
+                if (objects != null && info.Entity == STORE_DENTIST)
+                {
+                    objects = objects.Select(dentists.WithClinicRelations).ToList();
+                }
+                if (objects != null && info.Entity == "child")
+                {
+                    objects = objects.Select(WithGeneralConsent).ToList();
+                }
                 if (objects != null && info.Entity == "booking")
                 {
                     objects = objects.Select(WithEntityType).ToList();
+                }
+                if (objects != null && info.Entity == "patient")
+                {
+                    objects = objects.Select(WithTowns).ToList();
+                }
+                if (objects != null && info.Entity == "patientEvent")
+                {
+                    objects = objects.Select(r => WithPatient(r, "entityId")).ToList();
                 }
                 if (info.NoReply)
                 {
@@ -116,7 +137,7 @@ namespace AppServer
                 case "create":
                     return Create(info, body, userName);
                 case "update":
-                    return Update(info, body);
+                    return Update(info, body, userName);
                 case "remove":
                     return Remove(info, body);
                 case "find":
@@ -127,6 +148,20 @@ namespace AppServer
                     return null;
                 case "ignore":
                     return null;
+                case "checkDentists":
+                    reply.Add(dentists.CheckBehandler(body));
+                    return null;
+                case "attach":
+                case "detach":
+                    return Attach(info, body, info.Op == "attach");
+                case "drugDescriptors":
+                    return Drugs.Search(stores, info, body);
+                case "statChildren":
+                    reply.Add(StatChildren.Find(stores, CriteriaObject(body)));
+                    return null;
+                case "documentHistory":
+                    reply.Add(DocumentHistory.Rows(stores, CriteriaObject(body)));
+                    return null;
                 case "journalChanges":
                     reply.Add(journal.ApplyChanges(body, DentistIdOf(userName)));
                     return null;
@@ -134,10 +169,30 @@ namespace AppServer
                     return new List<XElement> { journal.GetPatientJournal(Criteria(info, body)) };
                 case "patientsChanged":
                     return journal.PatientsChanged(body);
+                case "toothStatus":
+                    return new List<XElement> { journal.ToothStatus(body) };
+                case "journalExport":
+                    reply.Add(journal.Export(body));
+                    return null;
+                case "journalImport":
+                    reply.Add(journal.Import(body));
+                    return null;
+                case "importStatus":
+                    return journal.ImportStatus(body);
+                case "checkCodes":
+                    reply.Add(journal.CheckCodes(body));
+                    return null;
+                case "invalidateEntries":
+                    return journal.InvalidateEntries(body);
+                case "schemaData":
+                    return journal.SchemaData(Criteria(info, body));
                 case "chairMatrix":
                     return booking.Matrix(CriteriaObject(body));
                 case "availableTime":
                     return booking.AvailableTime(CriteriaObject(body));
+                case "addressImport":
+                    reply.Add(addressImport.Import(body));
+                    return null;
                 default:
                     throw new InvalidOperationException("Unknown operation " + info.Op + " for " + info.Name);
             }
@@ -205,7 +260,24 @@ namespace AppServer
                     record.Add(new XElement(field.Key, field.Value));
                 }
                 SetFirsts(info, record);
+                SetCprDates(info, record);
                 store.AssignKeys(info.Keys, record, SharedHighest(store));
+                foreach (KeyValuePair<string, string> list in info.NestedKeys)
+                {
+                    List<XElement> nested = record.Element(list.Key)?.Elements().ToList() ?? new List<XElement>();
+                    foreach (XElement item in nested)
+                    {
+                        foreach (string key in info.Keys.Where(k => string.IsNullOrEmpty(EntityStore.Value(item, k))))
+                        {
+                            EntityStore.SetField(item, key, EntityStore.Value(record, key));
+                        }
+                        if (string.IsNullOrEmpty(EntityStore.Value(item, list.Value)))
+                        {
+                            int highest = nested.Select(n => int.TryParse(EntityStore.Value(n, list.Value), out int id) ? id : 0).Max();
+                            EntityStore.SetField(item, list.Value, (highest + 1).ToString(CultureInfo.InvariantCulture));
+                        }
+                    }
+                }
                 foreach (string[] pair in info.Documents)
                 {
                     if (string.IsNullOrEmpty(EntityStore.Value(record, pair[0])))
@@ -236,7 +308,7 @@ namespace AppServer
         /// <summary>
         /// Merges each sent object into the stored one with the same key; one not stored yet is added.
         /// </summary>
-        private List<XElement> Update(CommandInfo info, XElement body)
+        private List<XElement> Update(CommandInfo info, XElement body, string userName)
         {
             EntityStore store = stores[info.Entity];
             List<XElement> updated = new List<XElement>();
@@ -247,13 +319,17 @@ namespace AppServer
                 {
                     XElement record = new XElement(o);
                     SetFirsts(info, record);
+                    SetCprDates(info, record);
                     store.AssignKeys(info.Keys, record, SharedHighest(store));
                     updated.Add(store.Put(info.Keys, record));
                 }
                 else
                 {
+                    XElement before = new XElement(stored);
                     EntityStore.Merge(stored, o);
                     SetFirsts(info, stored);
+                    SetCprDates(info, stored);
+                    WriteHistory(info, before, stored, userName);
                     updated.Add(stored);
                 }
             }
@@ -278,6 +354,55 @@ namespace AppServer
             }
         }
 
+        /// <summary>
+        /// Sets each field of the command's cprDates to the birth date that the CPR number field
+        /// gives, as the server answers a child with its birthDay; a CPR number it cannot read leaves
+        /// the field as it is.
+        /// </summary>
+        private static void SetCprDates(CommandInfo info, XElement record)
+        {
+            foreach (KeyValuePair<string, string> field in info.CprDates)
+            {
+                DateTime? birth = Cpr.BirthDate(EntityStore.Value(record, field.Value));
+                if (birth != null)
+                {
+                    EntityStore.SetField(record, field.Key, birth.Value.ToString("yyyy-MM-dd HH:mm:ss.fff", CultureInfo.InvariantCulture));
+                }
+            }
+        }
+
+        /// <summary>
+        /// Stores, for a command with history, one history record per plain field whose value the
+        /// update changed: the record's id (entityId), the entity type, the user's dentistId, the
+        /// field (propertyId and propertyLabel), its new value and the time now, as the server keeps
+        /// the change history that a child's record shows (F4500).
+        /// </summary>
+        private void WriteHistory(CommandInfo info, XElement before, XElement after, string userName)
+        {
+            if (info.History == null)
+            {
+                return;
+            }
+            EntityStore history = stores["history"];
+            string now = DateTime.Now.ToString("yyyy-MM-dd HH:mm:ss.fff", CultureInfo.InvariantCulture);
+            foreach (XElement field in after.Elements().Where(f => !f.HasElements))
+            {
+                string name = field.Name.LocalName;
+                if ((EntityStore.Value(before, name) ?? "") != field.Value)
+                {
+                    history.Put(new[] { "entityId", "propertyId", "changeDate" }, new XElement("history",
+                        new XElement("entityId", EntityStore.Value(after, info.History[0])),
+                        new XElement("entityType", info.History[1]),
+                        new XElement("userId", DentistIdOf(userName) ?? ""),
+                        new XElement("propertyId", name),
+                        new XElement("propertyLabel", name),
+                        new XElement("value", field.Value),
+                        new XElement("changeDate", now)));
+                }
+            }
+            history.Save();
+        }
+
         private List<XElement> Remove(CommandInfo info, XElement body)
         {
             EntityStore store = stores[info.Entity];
@@ -296,6 +421,35 @@ namespace AppServer
         }
 
         /// <summary>
+        /// AttachClinicId/DetachClinicId: adds the sent value to (or takes it from) each of the
+        /// command's comma-list fields (lists: "clinicIds=clinicId", list field = request field) of
+        /// every stored record whose keys equal the sent ones (the schema definitions of an SKS code).
+        /// </summary>
+        private List<XElement> Attach(CommandInfo info, XElement body, bool attach)
+        {
+            EntityStore store = stores[info.Entity];
+            XElement sent = ObjectsIn(info.Entity, body).First();
+            List<XElement> changed = store.Records.Where(r => EntityStore.SameKey(info.Keys, r, sent)).ToList();
+            foreach (XElement record in changed)
+            {
+                foreach (KeyValuePair<string, string> list in info.Lists)
+                {
+                    string value = EntityStore.Value(sent, list.Value) ?? "";
+                    List<string> values = (EntityStore.Value(record, list.Key) ?? "").Split(',').Select(v => v.Trim()).Where(v => v.Length > 0).ToList();
+                    values.RemoveAll(v => Matcher.SameValue(v, value));
+                    if (attach)
+                    {
+                        values.Add(value.Trim());
+                    }
+                    EntityStore.SetField(record, list.Key, string.Join(",", values));
+                }
+                record.SetAttributeValue(EntityStore.STAMP, EntityStore.NextStamp());
+            }
+            store.Save();
+            return changed;
+        }
+
+        /// <summary>
         /// A class as the server answers it: with numberOfChildren, the count of the stored
         /// entityRelation records whose master is the class (masterType 3).
         /// </summary>
@@ -305,6 +459,37 @@ namespace AppServer
             int count = stores["entityRelation"].Records.Count(r => EntityStore.Value(r, "masterType") == "3" && EntityStore.Value(r, "masterId") == classId);
             XElement answered = new XElement(record);
             answered.SetElementValue("numberOfChildren", count);
+            return answered;
+        }
+
+        /// <summary>
+        /// A patient as the server answers it: with the town of each of its addresses (city1, city2)
+        /// from the stored zip of its zip1, zip2, which the patient record shows; none for an unknown zip.
+        /// </summary>
+        private XElement WithTowns(XElement record)
+        {
+            XElement answered = new XElement(record);
+            foreach (string address in new[] { "1", "2" })
+            {
+                string zip = EntityStore.Value(record, "zip" + address);
+                XElement stored = string.IsNullOrEmpty(zip) ? null : stores["zip"].Records.FirstOrDefault(z => Matcher.SameValue(EntityStore.Value(z, "zipId") ?? "", zip));
+                answered.SetElementValue("city" + address, stored != null ? EntityStore.Value(stored, "city") : null);
+            }
+            return answered;
+        }
+
+        /// <summary>
+        /// A child as the server answers it: with hasGeneralConsent, 1 when a stored journalEntry of
+        /// the child holds a general consent (023 continuation type TMSR020) whose status is
+        /// confirmed (TMTABB07), else 0.
+        /// </summary>
+        private XElement WithGeneralConsent(XElement record)
+        {
+            string childId = EntityStore.Value(record, "childId");
+            bool consent = stores["journalEntry"].Records.Any(e => EntityStore.Value(e, "patientId") == childId
+                && EntityStore.Value(e, "interventKlassId") == "TMSR020" && EntityStore.Value(e, "interventStatusKlassId") == "TMTABB07");
+            XElement answered = new XElement(record);
+            answered.SetElementValue("hasGeneralConsent", consent ? 1 : 0);
             return answered;
         }
 
@@ -330,7 +515,7 @@ namespace AppServer
                 : table.Entities.FirstOrDefault(e => stores[e.Tag].Records.Any(r => Matcher.SameValue(EntityStore.Value(r, e.Key) ?? "", patientId)));
             if (entity == null)
             {
-                return record;
+                return WithPatient(record, "patientId");
             }
             XElement answered = new XElement(record);
             answered.SetElementValue("entityType", entity.Type);
@@ -344,6 +529,28 @@ namespace AppServer
             {
                 answered.SetElementValue("patientCpr", EntityStore.Value(stored, "cpr"));
             }
+            return answered;
+        }
+
+        /// <summary>
+        /// A patient event (patient in entityId) or a dental booking made by CreateBooking (the
+        /// multiple and ranged bookings; patient in patientId) as the server answers it: with the
+        /// name and CPR number (patientName, patientCpr) of the stored patient, where it holds no
+        /// name, as the care API's PostTandBooking stores them; the event and booking lists and the
+        /// calendar show them.
+        /// </summary>
+        private XElement WithPatient(XElement record, string patientIdField)
+        {
+            string patientId = EntityStore.Value(record, patientIdField);
+            XElement patient = string.IsNullOrEmpty(patientId) || !string.IsNullOrEmpty(EntityStore.Value(record, "patientName")) ? null
+                : stores["patient"].Records.FirstOrDefault(p => Matcher.SameValue(EntityStore.Value(p, "patientId") ?? "", patientId));
+            if (patient == null)
+            {
+                return record;
+            }
+            XElement answered = new XElement(record);
+            answered.SetElementValue("patientName", (EntityStore.Value(patient, "firstName") + " " + EntityStore.Value(patient, "lastName")).Trim());
+            answered.SetElementValue("patientCpr", EntityStore.Value(patient, "cpr"));
             return answered;
         }
 

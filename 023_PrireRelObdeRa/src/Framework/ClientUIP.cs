@@ -3,11 +3,16 @@ using System.Collections;
 using System.Collections.Generic;
 using System.Windows.Forms;
 using log4net;
+using PrireRel.ObdeRa.Activity.DL;
+using PrireRel.ObdeRa.Activity.DL.OutlookSync;
 using PrireRel.ObdeRa.Activity.UI;
 using PrireRel.ObdeRa.ActivityNotificationTemplate.UI;
+using PrireRel.ObdeRa.Child.UI.EditChild;
 using PrireRel.ObdeRa.Controls;
 using PrireRel.ObdeRa.Country.UI;
+using PrireRel.ObdeRa.Data;
 using PrireRel.ObdeRa.District.UI;
+using PrireRel.ObdeRa.Parent.UI.EditParent;
 using PrireRel.ObdeRa.Person.UI;
 using PrireRel.ObdeRa.Phrases.UI;
 
@@ -83,8 +88,14 @@ namespace PrireRel.ObdeRa.Framework
             mainForm.LaunchMessageTemplates += delegate { launchEditor("Beskedskabeloner", new ActivityNotificationTemplateAdminControl()); };
             mainForm.LaunchPhrases += delegate { launchEditor("Fraser", new PhrasesAdminControl()); };
 
+            mainForm.menuItemMenuSynchronize.Click += delegate
+            {
+                new OutlookExecute((ActivityDataManager)DataManagerFactory.activityDataManager).StartBulkSync();
+            };
+            mainForm.menuItemExportJournal.Click += delegate { exportCurrentJournal(); };
             mainForm.menuItemSave.Click += delegate { saveCurrent(); };
             mainForm.menuItemPrint.Click += delegate { mainForm.print(); };
+            mainForm.menuItemPrintJournal.Click += delegate { printJournal(); };
             mainForm.menuItemCloseCurrentTab.Click += delegate { closeCurrentTab(); };
             mainForm.menuItemLogOut.Click += delegate { logOut(); };
             mainForm.menuItemExit.Click += delegate { mainForm.Close(); };
@@ -169,12 +180,52 @@ namespace PrireRel.ObdeRa.Framework
             return page == null ? null : page.Tag as IUIProcess;
         }
 
-        private void saveCurrent()
+        private IUIProcess frontUIP()
         {
             Form active = Form.ActiveForm;
-            IUIProcess uip = (active is frmViewBase) ? active.Tag as IUIProcess : currentTabUIP();
+            return (active is frmViewBase) ? active.Tag as IUIProcess : currentTabUIP();
+        }
+
+        private void saveCurrent()
+        {
+            IUIProcess uip = frontUIP();
             if (uip != null)
                 uipManager.requestSave(uip);
+        }
+
+        /// <summary>
+        /// Prints the journal of the child or parent record in front: a child's through its print
+        /// options (F740), a parent's at once.
+        /// </summary>
+        private void printJournal()
+        {
+            IUIProcess uip = frontUIP();
+            EditChildUIP child = uip as EditChildUIP;
+            if (child != null && child.CanPrintJournal)
+                child.PrintJournal();
+            EditParentUIP parent = uip as EditParentUIP;
+            if (parent != null)
+                parent.PrintJournal();
+        }
+
+        /// <summary>
+        /// Exports the journal of the child or parent whose record is the current tab into a folder
+        /// the user picks.
+        /// </summary>
+        private void exportCurrentJournal()
+        {
+            IUIProcess uip = currentTabUIP();
+            if (!(uip is EditChildUIP) && !(uip is EditParentUIP))
+                return;
+            using (FolderBrowserDialog dialog = new FolderBrowserDialog())
+            {
+                if (dialog.ShowDialog(mainForm) != DialogResult.OK)
+                    return;
+                if (uip is EditChildUIP)
+                    ((EditChildUIP)uip).ExportJournal(dialog.SelectedPath);
+                else
+                    ((EditParentUIP)uip).ExportJournal(dialog.SelectedPath);
+            }
         }
 
         private void closeCurrentTab()
