@@ -274,9 +274,13 @@ namespace PrireRel.Controls {
 
         protected override void OnResize (EventArgs e) {
 
-            // The region is rebuilt before invalidating, so the repaint uses the new shape.
+            // The region is rebuilt before invalidating, so the repaint uses the new shape. With no
+            // handle yet there is nothing to repaint (as on Windows): Mono's Invalidate(Region)
+            // would create the handle before the parent's and leave a stale window of each child,
+            // which then gets the child's painting (typed text did not show).
             this.CreateRegion();
-            this.Invalidate(this.Region);
+            if (this.IsHandleCreated)
+                this.Invalidate(this.Region);
             base.OnResize(e);
 
         }
