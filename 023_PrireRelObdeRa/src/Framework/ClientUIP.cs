@@ -314,6 +314,19 @@ namespace PrireRel.ObdeRa.Framework
             IUIProcess uip = form.Tag as IUIProcess;
             if (uip == null || shuttingDown || formsClosedByManager.Contains(form))
                 return;
+            // Mono raises this closing as soon as a button sets a modal form's DialogResult to OK,
+            // before the button's Click handler (Windows after it), and cancelling here lost what
+            // that handler completes (the phrase picker's Vælg). So the close is judged once the
+            // handler has run: a function it left open is cancelled, as a close does.
+            if (form.Modal && form.DialogResult == DialogResult.OK)
+            {
+                mainForm.BeginInvoke(new MethodInvoker(delegate
+                {
+                    if (uipManager.FindUIP(uip.TaskID) != null)
+                        completeCanceled(uip);
+                }));
+                return;
+            }
             formsClosedByManager.Add(form);
             e.Cancel = !completeCanceled(uip);
             formsClosedByManager.Remove(form);
