@@ -383,6 +383,17 @@ namespace PrireRel.Controls
             this.Multiline = false;
         }
 
+        /// <summary>
+        /// Mono resizes the pages to the scaled control, which moves their anchored controls, and
+        /// then scales those controls once more; with the pages' layout held the scale is applied once.
+        /// </summary>
+        protected override void ScaleCore(float dx, float dy)
+        {
+            foreach (TabPage page in TabPages) page.SuspendLayout();
+            base.ScaleCore(dx, dy);
+            foreach (TabPage page in TabPages) page.ResumeLayout();
+        }
+
         public event TabRemovedEventHandler TabRemoved;
 
         public delegate void TabRemovedEventHandler(TabPage Page);
