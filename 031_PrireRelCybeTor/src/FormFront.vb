@@ -346,6 +346,9 @@ Public Class FormFront
         End If
         ' Disable action from menu items if not in forced client mode
         If Not Me.Menu Is Nothing Then
+            ' The reception menu, last in the bar, is shown before the others are hidden: Mono's bar
+            ' draws nothing more once it has been left without a visible menu.
+            If UseProhibitedClientMode Then MenuItemFileSimple.Visible = True
             For Each c As MenuItem In Me.Menu.GetMainMenu().MenuItems
 
                 ' Items named "Hidden" keep their visibility. "FileSimple" shows only in client
