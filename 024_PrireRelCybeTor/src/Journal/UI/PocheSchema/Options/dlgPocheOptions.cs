@@ -170,6 +170,8 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Options
                     }
                 }
             }
+            // The options start from the defaults, which DisplaySettings then narrows.
+            InitOptions();
         }
   
         #region IPocheOptions Members
