@@ -110,19 +110,18 @@ Public Class MessageHandler
         ' Create a new instance
         Dim Err As New FormError
 
-        Dim hIcon As IntPtr
+        Dim sysicon As System.Drawing.Icon
         ' Icon is compared against MsgBoxStyle values, so Critical (16) and Information (64) get
         ' their own icons and any other value, including Question or zero, falls back to the
-        ' exclamation icon.
+        ' exclamation icon. The system's icons (IDI_HAND, IDI_ASTERISK, IDI_EXCLAMATION) are taken
+        ' from SystemIcons, as Mono has no user32 to load them from.
         If Icon = MsgBoxStyle.Critical Then
-            hIcon = TweakedLoadIcon(0, IDI_HAND)
+            sysicon = System.Drawing.SystemIcons.Hand
         ElseIf Icon = MsgBoxStyle.Information Then
-            hIcon = TweakedLoadIcon(0, IDI_ASTERISK)
+            sysicon = System.Drawing.SystemIcons.Asterisk
         Else
-            hIcon = TweakedLoadIcon(0, IDI_EXCLAMATION)
+            sysicon = System.Drawing.SystemIcons.Exclamation
         End If
-
-        Dim sysicon As System.Drawing.Icon = System.Drawing.Icon.FromHandle(hIcon)
 
         ' ToBitmap draws the icon into a new bitmap, so the form does not depend on the icon
         ' handle.

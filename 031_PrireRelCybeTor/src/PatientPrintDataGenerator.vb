@@ -193,7 +193,7 @@ Public Class PatientPrintDataGenerator
         Dim d As DentistObject
         Dim dl As DataList = DataManagerFactory.DentistDataManager.GetDataList(New SingleFieldFilter("dentistId", ID))
         If dl.Count > 0 Then
-            d = dl(CInt(ID))
+            d = dl(ID)
             AddElement(doc, dent, "dentistId", d.DentistId)
             AddPrintElement(doc, dent, "initials", d.Initials)
             AddElement(doc, dent, "isActive", d.IsActive)
@@ -213,7 +213,7 @@ Public Class PatientPrintDataGenerator
         Dim c As ClinicObject
         Dim cl As DataList = DataManagerFactory.ClinicDataManager.GetDataList(New SingleFieldFilter("clinicId", ID))
         If cl.Count > 0 Then
-            c = cl(CInt(ID))
+            c = cl(ID)
             AddElement(Doc, clinic, "clinicId", c.ClinicId)
             AddPrintElement(Doc, clinic, "city", c.City)
             AddPrintElement(Doc, clinic, "comments", c.Comments)

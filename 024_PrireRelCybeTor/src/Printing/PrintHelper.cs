@@ -99,7 +99,7 @@ namespace PrireRel.CybeTor.Printing
 
             if (printForm.datacardCheckbox.Checked)
             {
-                var path = Path.Combine(TMCGeneralConfig.ConfigFolder + @"\", "PatientDataRecord.xslt");
+                var path = Path.Combine(TMCGeneralConfig.ConfigFolder, "PatientDataRecord.xslt");
                 stDataForPrint.Append("<h3 class='journalTitle'>Stamkort</h3><br>");
                 stDataForPrint.Append(PrintTools.TransformXmlToHtml(datacardXml.InnerXml, path));
                 stDataForPrint.Append("<div class='pageBreak'></div>");
