@@ -142,6 +142,8 @@ namespace AppServer
                     return Attach(info, body, info.Op == "attach");
                 case "drugDescriptors":
                     return Drugs.Search(stores, info, body);
+                case "documentHistory":
+                    return DocumentHistory.Find(stores, info, body);
                 case "journalChanges":
                     reply.Add(journal.ApplyChanges(body, DentistIdOf(userName)));
                     return null;
