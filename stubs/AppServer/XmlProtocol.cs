@@ -144,6 +144,10 @@ namespace AppServer
                     return Drugs.Search(stores, info, body);
                 case "documentHistory":
                     return DocumentHistory.Find(stores, info, body);
+                case "dkalSend":
+                    List<XElement> sendings = Create(info, body, userName);
+                    Dkal.Deliver(stores, sendings);
+                    return sendings;
                 case "journalChanges":
                     reply.Add(journal.ApplyChanges(body, DentistIdOf(userName)));
                     return null;

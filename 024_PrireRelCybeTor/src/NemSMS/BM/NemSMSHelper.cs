@@ -221,8 +221,29 @@ namespace PrireRel.CybeTor.NemSMS.BM
             sending.MeddelelseTypeNavn = type;
             sending.AfsendelseDatoTid = DateTime.Now;
             sending.AfsendelseModtager = new SlutbrugerIdentitetType();
-            sending.AfsendelseModtager.CPRnummerIdentifikator = recipientCpr;
+            // A company (digital post to a clinic, M1110) is named by its 8-digit CVR number.
+            if (recipientCpr.Length == 8)
+                sending.AfsendelseModtager.CVRnummerIdentifikator = recipientCpr;
+            else
+                sending.AfsendelseModtager.CPRnummerIdentifikator = recipientCpr;
             return sending;
+        }
+
+        /// <summary>
+        /// The sending as XML declared UTF-8, as the message list reads it back
+        /// (NemSMSSerializer.Deserialize with UTF-8); written through a string, NemSMSSerializer
+        /// declares UTF-16.
+        /// </summary>
+        private static string SerializeUtf8(AfsendelseType sending)
+        {
+            using (MemoryStream stream = new MemoryStream())
+            {
+                using (StreamWriter writer = new StreamWriter(stream, new UTF8Encoding(false)))
+                {
+                    new System.Xml.Serialization.XmlSerializer(typeof(AfsendelseType)).Serialize(writer, sending);
+                }
+                return Encoding.UTF8.GetString(stream.ToArray());
+            }
         }
 
         private static DKALOutgoingMessageDataObject CreateOutgoingMessage(string cpr, string senderId, AfsendelseType sending, int userId)
@@ -231,7 +252,7 @@ namespace PrireRel.CybeTor.NemSMS.BM
             message.Cpr = cpr;
             message.SenderId = senderId;
             message.MessageId = sending.MeddelelseIdentifikator;
-            message.Sending = NemSMSSerializer.Serialize(sending, Encoding.UTF8);
+            message.Sending = SerializeUtf8(sending);
             message.CreatedBy = userId;
             message.CreatedDate = DateTime.Now;
             return (DKALOutgoingMessageDataObject)DataManagerFactory.DKALOutgoingMessageDataManager.Create(message);

@@ -58,6 +58,13 @@ namespace PrireRel.CybeTor.NemSMS.UI.Messages
             MainControl = ctrl;
 
             ctrl.DockPadding.Top = 32;
+            // Windows lays the anchored list out inside that padding, below the tab's title; Mono
+            // leaves it at the top, under the title, so it is moved there.
+            if (ctrl.listViewMessages.Top < ctrl.DockPadding.Top)
+            {
+                ctrl.listViewMessages.Top = ctrl.DockPadding.Top;
+                ctrl.listViewMessages.Height -= ctrl.DockPadding.Top;
+            }
 
             ctrl.FilterChanged += this.Ctrl_FilterChanged;
             ctrl.Create += this.Ctrl_Create;
