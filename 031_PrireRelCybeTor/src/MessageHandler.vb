@@ -110,22 +110,26 @@ Public Class MessageHandler
         ' Create a new instance
         Dim Err As New FormError
 
-        Dim sysicon As System.Drawing.Icon
+        Dim hIcon As IntPtr
         ' Icon is compared against MsgBoxStyle values, so Critical (16) and Information (64) get
         ' their own icons and any other value, including Question or zero, falls back to the
-        ' exclamation icon. The system's icons (IDI_HAND, IDI_ASTERISK, IDI_EXCLAMATION) are taken
-        ' from SystemIcons, as Mono has no user32 to load them from.
-        If Icon = MsgBoxStyle.Critical Then
-            sysicon = System.Drawing.SystemIcons.Hand
-        ElseIf Icon = MsgBoxStyle.Information Then
-            sysicon = System.Drawing.SystemIcons.Asterisk
-        Else
-            sysicon = System.Drawing.SystemIcons.Exclamation
-        End If
+        ' exclamation icon. Where user32 lacks LoadIcon (Mono) the form keeps its own picture.
+        Try
+            If Icon = MsgBoxStyle.Critical Then
+                hIcon = TweakedLoadIcon(0, IDI_HAND)
+            ElseIf Icon = MsgBoxStyle.Information Then
+                hIcon = TweakedLoadIcon(0, IDI_ASTERISK)
+            Else
+                hIcon = TweakedLoadIcon(0, IDI_EXCLAMATION)
+            End If
 
-        ' ToBitmap draws the icon into a new bitmap, so the form does not depend on the icon
-        ' handle.
-        Err.PictureBox1.Image = sysicon.ToBitmap
+            Dim sysicon As System.Drawing.Icon = System.Drawing.Icon.FromHandle(hIcon)
+
+            ' ToBitmap draws the icon into a new bitmap, so the form does not depend on the icon
+            ' handle.
+            Err.PictureBox1.Image = sysicon.ToBitmap
+        Catch iconMissing As EntryPointNotFoundException
+        End Try
 
         Err.TextMessage.Text = sMsg
         ' Ex must not be Nothing, otherwise this throws before the error is logged or the window

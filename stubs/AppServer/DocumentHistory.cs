@@ -1,5 +1,6 @@
-// Stand-in for the application server's computed history of a document of the document store
-// (022 DocumentStoreHistoryComputedManager.FindDocumentStoreHistoriesComputed).
+// Stand-in for the application server's computed history of a stored document (the document store's
+// FindDocumentStoreHistoriesComputed, shown by the child-health client's M110): one row per status
+// that the document has had, from its stored status list.
 using System.Collections.Generic;
 using System.Linq;
 using System.Xml.Linq;
@@ -8,37 +9,45 @@ namespace AppServer
 {
     public static class DocumentHistory
     {
-        /// <summary>The status texts of 024 DocumentStoreViewFormat.ResolveStatusText.</summary>
+        /// <summary>The texts of the document statuses (documentStoreStatusId 0-3) that the client lists.</summary>
         private static readonly string[] StatusTexts = { "Nyt", "Godkendt", "Slettet", "Fejl" };
 
         /// <summary>
-        /// One documentStoreHistoryComputed per status entry (documentStoreStatus) of the stored
-        /// documentStore with the sent documentId: when (documented), by whom (documentedBy and the
-        /// dentist's initials) and the status (statusId, statusDescription).
+        /// The rows of the stored document with the criteria's documentId, newest status first: when
+        /// the status was given (decided, else documented), by whom (decidedBy, else documentedBy, with
+        /// that dentist's initials), the status and its text.
         /// </summary>
-        public static List<XElement> Find(Stores stores, CommandInfo info, XElement body)
+        public static List<XElement> Rows(Stores stores, XElement criteria)
         {
-            string documentId = body.Descendants("documentId").FirstOrDefault()?.Value ?? "";
-            XElement document = stores["documentStore"].Records.FirstOrDefault(d => Matcher.SameValue(EntityStore.Value(d, "documentId") ?? "", documentId));
+            string documentId = EntityStore.Value(criteria, "documentId");
+            XElement document = stores["documentStore"].Records.FirstOrDefault(d => EntityStore.Value(d, "documentId") == documentId);
+            List<XElement> rows = new List<XElement>();
             if (document == null)
             {
-                return new List<XElement>();
+                return rows;
             }
-            return document.Descendants("documentStoreStatus").Select(s =>
+            foreach (XElement status in document.Element("status")?.Elements() ?? Enumerable.Empty<XElement>())
             {
-                string by = EntityStore.Value(s, "documentedBy") ?? "";
-                XElement dentist = stores["dentist"].Records.FirstOrDefault(d => Matcher.SameValue(EntityStore.Value(d, "dentistId") ?? "", by));
-                int.TryParse(EntityStore.Value(s, "documentStoreStatusId"), out int statusId);
-                return new XElement(info.Entity, document.Attributes(),
+                string by = Given(status, "decidedBy", "documentedBy");
+                XElement dentist = stores["dentist"].Records.FirstOrDefault(d => EntityStore.Value(d, "dentistId") == by);
+                int.TryParse(EntityStore.Value(status, "documentStoreStatusId"), out int statusId);
+                rows.Add(new XElement("documentStoreHistoryComputed",
                     new XElement("documentId", documentId),
-                    new XElement("documented", EntityStore.Value(s, "documented")),
                     new XElement("documentedBy", by),
-                    new XElement("documentedByInitials", dentist != null ? EntityStore.Value(dentist, "initials") : ""),
+                    new XElement("documented", Given(status, "decided", "documented")),
                     new XElement("statusId", statusId),
                     new XElement("statusDescription", statusId >= 0 && statusId < StatusTexts.Length ? StatusTexts[statusId] : ""),
+                    new XElement("documentedByInitials", dentist != null ? EntityStore.Value(dentist, "initials") : ""),
                     new XElement("recipient", ""),
-                    new XElement("sender", ""));
-            }).ToList();
+                    new XElement("sender", "")));
+            }
+            return rows;
+        }
+
+        private static string Given(XElement status, string field, string otherwise)
+        {
+            string value = EntityStore.Value(status, field);
+            return string.IsNullOrEmpty(value) ? EntityStore.Value(status, otherwise) ?? "" : value;
         }
     }
 }
