@@ -32,9 +32,9 @@ namespace PrireRel.CybeTor.MedCom.DL
         public const string ITEM_MEDCOM_MESSAGE_SENDER_EAN_ID = "medComMessageSenderEANId";
         public const string ITEM_MEDCOM_MESSAGE_SENDER_ID = "medComMessageSenderId";
         public const string ITEM_MEDCOM_MESSAGE_SENDER_ORGANISATION_NAME = "medComMessageSenderOrganisationName";
-		public const string ITEM_MEDCOM_MESSAGE_RECEIVER_EAN_ID = "medComMessageSenderEANId";
-		public const string ITEM_MEDCOM_MESSAGE_RECEIVER_ID = "medComMessageSenderId";
-		public const string ITEM_MEDCOM_MESSAGE_RECEIVER_ORGANISATION_NAME = "medComMessageSenderOrganisationName";
+		public const string ITEM_MEDCOM_MESSAGE_RECEIVER_EAN_ID = "medComMessageReceiverEANId";
+		public const string ITEM_MEDCOM_MESSAGE_RECEIVER_ID = "medComMessageReceiverId";
+		public const string ITEM_MEDCOM_MESSAGE_RECEIVER_ORGANISATION_NAME = "medComMessageReceiverOrganisationName";
 		#endregion
 
 		public MedComMessageHeaderObject() : base()
@@ -204,7 +204,7 @@ namespace PrireRel.CybeTor.MedCom.DL
             }
         }
 
-		[DatabaseField("medComMessageSenderEANId")]
+		[DatabaseField("medComMessageReceiverEANId")]
 		public string MedComMessageReceiverEANId
 		{
 			get
@@ -216,7 +216,7 @@ namespace PrireRel.CybeTor.MedCom.DL
 				Items[ITEM_MEDCOM_MESSAGE_RECEIVER_EAN_ID] = value;
 			}
 		}
-		[DatabaseField("medComMessageSenderId")]
+		[DatabaseField("medComMessageReceiverId")]
 		public string MedComMessageReceiverId
 		{
 			get
@@ -228,7 +228,7 @@ namespace PrireRel.CybeTor.MedCom.DL
 				Items[ITEM_MEDCOM_MESSAGE_RECEIVER_ID] = value;
 			}
 		}
-		[DatabaseField("medComMessageSenderOrganisationName")]
+		[DatabaseField("medComMessageReceiverOrganisationName")]
 		public string MedComMessageReceiverOrganisationName
 		{
 			get
