@@ -2,13 +2,15 @@ using NUnit.Framework;
 using PrireRel.Data;
 using PrireRel.CybeTor.MedCom.BM;
 using PrireRel.CybeTor.MedCom.DL;
+using PrireRel.CybeTor.NemSMS.UI;
 using PrireRel.CybeTor.Patient.DL;
 
 namespace PrireRel.CybeTor.Tests
 {
     /// <summary>
     /// The dental client's MedCom letters (M160F): a message header keeps its receiver apart from
-    /// its sender, and a letter without a receiver is refused.
+    /// its sender, and a letter without a receiver is refused. Digital post by mail merge (M1120):
+    /// each patient's letter takes the patient's values for its merge fields.
     /// </summary>
     [TestFixture]
     public class DentalClinicWorkTests
@@ -32,6 +34,15 @@ namespace PrireRel.CybeTor.Tests
 
             Assert.AreEqual("Vælg en modtager.", MedComLetter.Refusal(null, patient, "Henvisning"));
             Assert.IsNull(MedComLetter.Refusal(new MedComContactObject { MedComContactEANId = "5790000100019" }, patient, "Henvisning"));
+        }
+
+        [Test]
+        public void MergedLetterTakesThePatientsValues()
+        {
+            var data = MailMergeDigitalPostUIP.Records("patientId;cpr;firstName\r\n1;010180-1233;\"Anna\"\r\n");
+
+            Assert.AreEqual(2, data.Count);
+            Assert.AreEqual("Kære Anna", MailMergeDigitalPostUIP.Merge("Kære [firstName]", data[0], data[1]));
         }
     }
 }
