@@ -166,6 +166,8 @@ namespace AppServer
                     List<XElement> sendings = Create(info, body, userName);
                     Dkal.Deliver(stores, sendings);
                     return sendings;
+                case "scheduleNotifications":
+                    return Notifications.Schedule(stores, body, DentistIdOf(userName));
                 case "journalChanges":
                     reply.Add(journal.ApplyChanges(body, DentistIdOf(userName)));
                     return null;
