@@ -162,6 +162,12 @@ namespace AppServer
                 case "documentHistory":
                     reply.Add(DocumentHistory.Rows(stores, CriteriaObject(body)));
                     return null;
+                case "dkalSend":
+                    List<XElement> sendings = Create(info, body, userName);
+                    Dkal.Deliver(stores, sendings);
+                    return sendings;
+                case "scheduleNotifications":
+                    return Notifications.Schedule(stores, body, DentistIdOf(userName));
                 case "journalChanges":
                     reply.Add(journal.ApplyChanges(body, DentistIdOf(userName)));
                     return null;
