@@ -31,6 +31,8 @@ Public Class FormFront
 
     Dim forceShutDown As Boolean = False
 
+    Private hiddenMenuItems As New List(Of MenuItem)
+
     Public Declare Auto Function GetUserName Lib "advapi32.dll" (ByRef lpBuffer As String, ByRef i As Integer) As Boolean
 
     Private Declare Ansi Sub keybd_event Lib "user32" (ByVal bVk As Byte, ByVal bScan As Byte, ByVal dwFlags As Byte, ByVal dwExtraInfo As Byte)
@@ -358,10 +360,17 @@ Public Class FormFront
                         ' Skjul exit menu if in client mode
                         c.Visible = UseProhibitedClientMode
                     Else
+                        ' Under Mono an item's Visible sets every item under it too: the items hidden in
+                        ' a menu are kept while reception hides it, and hidden again when it shows.
+                        If UseProhibitedClientMode AndAlso c.Visible Then hiddenMenuItems.AddRange(c.MenuItems.Cast(Of MenuItem)().Where(Function(i) Not i.Visible))
                         c.Visible = Not UseProhibitedClientMode
                     End If
                 End If
             Next
+            If Not UseProhibitedClientMode Then
+                hiddenMenuItems.ForEach(Sub(i) i.Visible = False)
+                hiddenMenuItems.Clear()
+            End If
         End If
     End Sub
 
