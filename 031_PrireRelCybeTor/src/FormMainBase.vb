@@ -81,6 +81,10 @@ Public Class FormMainBase
 					' The fixed size overrides the designer's ClientSize.
 					Me.Width = 1024
 					Me.Height = 699
+				End If
+			End If
+			' The menus are set up in a client started in reception mode too, as it returns to them
+			' (FormFront.ChangeModus).
 					' The Modules menu is always removed at runtime. Removed by its place in the list:
 					' under Mono the designer's Index does not move an item, and Remove goes by Index.
 					MenuItemModules.Parent.MenuItems.RemoveAt(MenuItemModules.Parent.MenuItems.IndexOf(MenuItemModules))
@@ -115,9 +119,6 @@ Public Class FormMainBase
 						MenuItemWebServer.Visible = False
 					End If
 
-				End If
-
-			End If
 		End If
 
 	End Sub
