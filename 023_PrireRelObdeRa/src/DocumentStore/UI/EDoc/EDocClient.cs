@@ -3,6 +3,7 @@ using System.Collections.Generic;
 using System.Net;
 
 using PrireRel.ObdeRa.DocumentStore.UI.EDoc.Types.GetDocumentList;
+using PrireRel.ObdeRa.DocumentStore.UI.EDoc.Types.SearchCaseFile;
 using System.Xml.Serialization;
 using System.IO;
 using System.Xml;
