@@ -78,6 +78,10 @@ namespace AppServer
                 {
                     objects = objects.Select(WithGeneralConsent).ToList();
                 }
+                if (objects != null && (info.Entity == "child" || info.Entity == "parent"))
+                {
+                    objects = objects.Select(r => Dkal.WithSubscriptions(stores, r)).ToList();
+                }
                 if (objects != null && info.Entity == "booking")
                 {
                     objects = objects.Select(WithEntityType).ToList();
@@ -166,6 +170,10 @@ namespace AppServer
                     List<XElement> sendings = Create(info, body, userName);
                     Dkal.Deliver(stores, sendings);
                     return sendings;
+                case "dkalDocument":
+                    List<XElement> links = Create(info, body, userName);
+                    Dkal.MarkSent(stores, links, DentistIdOf(userName));
+                    return links;
                 case "scheduleNotifications":
                     return Notifications.Schedule(stores, body, DentistIdOf(userName));
                 case "journalChanges":

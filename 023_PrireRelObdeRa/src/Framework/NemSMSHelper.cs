@@ -15,8 +15,9 @@ namespace PrireRel.ObdeRa.Framework
 {
 	/// <summary>
 	/// Digital post (NemSMS/DKAL) as the child and parent records and the event list see it: the
-	/// event type that incoming digital post is logged under, and whether such events have had
-	/// their documents saved to the document store.
+	/// event type that incoming digital post is logged under, whether such events have had
+	/// their documents saved to the document store, and the sendings of service messages and digital
+	/// post letters (M1110, M1120), which the server hands on to DKAL.
 	/// </summary>
 	public class NemSMSHelper
 	{
@@ -112,6 +113,77 @@ namespace PrireRel.ObdeRa.Framework
 				}
 				Process.Start(filePath);
 			}
+		}
+
+		/// <summary>
+		/// A service message (NemSMS) with the text to each recipient, filed under the CPR number
+		/// of the child or parent it is about.
+		/// </summary>
+		public List<DKALOutgoingMessageDataObject> CreateSmsMessage(string cpr, List<string> recipientCprs, string text, int userId)
+		{
+			List<DKALOutgoingMessageDataObject> messages = new List<DKALOutgoingMessageDataObject>();
+			foreach (string recipientCpr in recipientCprs)
+			{
+				AfsendelseType sending = NewSending(recipientCpr, MeddelelseTypeNavnType.serviceBesked);
+				sending.MeddelelseServicebeskedTekst = text;
+				messages.Add(CreateOutgoingMessage(cpr, keywords.SMSSendingSystemId, sending, userId));
+			}
+			return messages;
+		}
+
+		/// <summary>
+		/// A digital post letter to each recipient with the file as its content, titled with the
+		/// subject; a reply continues the thread of the message answered.
+		/// </summary>
+		public List<DKALOutgoingMessageDataObject> CreateDocumentMessage(string cpr, List<string> recipientCprs, string subject, string filePath, string threadId, int userId)
+		{
+			byte[] content = File.ReadAllBytes(filePath);
+			List<DKALOutgoingMessageDataObject> messages = new List<DKALOutgoingMessageDataObject>();
+			foreach (string recipientCpr in recipientCprs)
+			{
+				AfsendelseType sending = NewSending(recipientCpr, MeddelelseTypeNavnType.meddelelse);
+				sending.MeddelelseTitelTekst = subject;
+				sending.MeddelelseIndholdData = content;
+				sending.IndholdStoerrelseMaal = content.Length.ToString();
+				sending.FilformatNavn = Path.GetExtension(filePath).TrimStart('.');
+				sending.MeddelelseTraadIdentifikator = threadId;
+				messages.Add(CreateOutgoingMessage(cpr, keywords.MailSendingSystemId, sending, userId));
+			}
+			return messages;
+		}
+
+		private static AfsendelseType NewSending(string recipientCpr, MeddelelseTypeNavnType type)
+		{
+			AfsendelseType sending = new AfsendelseType();
+			sending.MeddelelseIdentifikator = Guid.NewGuid().ToString();
+			sending.MeddelelseTypeNavn = type;
+			sending.AfsendelseDatoTid = DateTime.Now;
+			sending.AfsendelseModtager = new SlutbrugerIdentitetType();
+			sending.AfsendelseModtager.CPRnummerIdentifikator = recipientCpr;
+			return sending;
+		}
+
+		/// <summary>
+		/// Stored as XML declared UTF-8, as the messages tab (F4600) reads it back; written through
+		/// a string, NemSMSSerializer would declare UTF-16.
+		/// </summary>
+		private static DKALOutgoingMessageDataObject CreateOutgoingMessage(string cpr, string senderId, AfsendelseType sending, int userId)
+		{
+			DKALOutgoingMessageDataObject message = new DKALOutgoingMessageDataObject();
+			message.Cpr = cpr;
+			message.SenderId = senderId;
+			message.MessageId = sending.MeddelelseIdentifikator;
+			using (MemoryStream stream = new MemoryStream())
+			{
+				using (StreamWriter writer = new StreamWriter(stream, new UTF8Encoding(false)))
+				{
+					new System.Xml.Serialization.XmlSerializer(typeof(AfsendelseType)).Serialize(writer, sending);
+				}
+				message.Sending = Encoding.UTF8.GetString(stream.ToArray());
+			}
+			message.CreatedBy = userId;
+			message.CreatedDate = DateTime.Now;
+			return (DKALOutgoingMessageDataObject)DataManagerFactory.DKALOutgoingMessageDataManager.Create(message);
 		}
 
 		private static string WriteTempFile(string name, string fileFormat, byte[] content)

@@ -1,0 +1,60 @@
+using System;
+using System.Collections.Generic;
+using System.IO;
+using System.Linq;
+using System.Windows.Forms;
+using NUnit.Framework;
+using PrireRel.Configuration;
+using PrireRel.ObdeRa.Child.DL;
+using PrireRel.ObdeRa.Config.UI;
+using PrireRel.ObdeRa.Framework;
+using PrireRel.ObdeRa.NemSMS.UI.Messages;
+
+namespace PrireRel.ObdeRa.Tests
+{
+    /// <summary>
+    /// The child's messages (F4600, M1110): a service message sent about a child is listed in the
+    /// child's messages tab with its text. Runs against the application-server stand-in with its
+    /// seed user admin/admin (APPSERVER_URL names another address).
+    /// </summary>
+    [TestFixture, Apartment(System.Threading.ApartmentState.STA)]
+    public class MessagingTests
+    {
+        private static readonly string Url = Environment.GetEnvironmentVariable("APPSERVER_URL") ?? "http://127.0.0.1:8080/PRIREREL/XMLController";
+
+        [OneTimeSetUp]
+        public void LogIn()
+        {
+            string file = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") + ".config");
+            File.WriteAllText(file, "<ClientConfiguration xmlns:xsi=\"http://www.w3.org/2001/XMLSchema-instance\"><Configurations>"
+                + "<anyType xsi:type=\"ServerConfig\"><ServerURL>" + Url + "</ServerURL></anyType></Configurations></ClientConfiguration>");
+            new ConfigFactory(file, TestContext.CurrentContext.TestDirectory);
+            Configuration.Statics.TMCServerConfig = (ServerConfig)ConfigFactory.configuration(ServerConfig.ConfigID);
+            Configuration.Statics.RenmenoCareApiConfig = new PasswordLogin();
+            PrireRel.Framework.Statics.TMCUser.Login("admin", "admin");
+            UtilityFunctions.setupDataManagerFactory();
+        }
+
+        [Test]
+        public void SentMessageIsListedInTheChildsMessagesTab()
+        {
+            ChildObject child = new ChildObject();
+            child.Cpr = new PrireRel.ObdeRa.TemporaryCprNumber.CprGenerator().Generate("150321", true);
+            new NemSMSHelper().CreateSmsMessage(child.Cpr, new List<string> { child.Cpr }, "Husk besøget", PrireRel.Framework.Statics.TMCUser.UserId);
+
+            MessagesUIP messages = new MessagesUIP();
+            messages.startFunction(new FunctionArguments { { "entityObject", child } });
+
+            ListView list = (ListView)messages.MainControl.Controls.Find("listViewMessages", true)[0];
+            ListViewItem row = list.Items.Cast<ListViewItem>().Single();
+            Assert.That(row.SubItems.Cast<ListViewItem.ListViewSubItem>().Select(s => s.Text), Has.Member("Husk besøget"));
+        }
+
+        private class PasswordLogin : IRenmenoCareApiConfig
+        {
+            public string BaseUrl { get; set; }
+            public bool AllowPasswordLogin => true;
+            public string IdentityServerUrl => null;
+        }
+    }
+}
