@@ -115,6 +115,9 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema
 			// set events fire.
 			ctrl.combinePocheDiagram1.InitDiagrams();
 
+			// Opened for a saved result (e.g. from the Skemaer list), the chart shows that result.
+			if (CurrentResultItem != null)
+				InitializeUI(CurrentResultItem);
 		}
 
 

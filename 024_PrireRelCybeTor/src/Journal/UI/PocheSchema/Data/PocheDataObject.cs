@@ -446,8 +446,27 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Data
 		{
 			serializedText = base64Decode(serializedText);
 			System.IO.MemoryStream ms = new System.IO.MemoryStream(Encoding.UTF8.GetBytes(serializedText), false);
-			return Formatter.Deserialize(ms);
+			System.Runtime.Serialization.IFormatter formatter = Formatter;
+			System.Runtime.Serialization.SurrogateSelector selector = new System.Runtime.Serialization.SurrogateSelector();
+			selector.AddSurrogate(typeof(DateTime), formatter.Context, new DateTimeSurrogate());
+			formatter.SurrogateSelector = selector;
+			return formatter.Deserialize(ms);
 		}
+
+        /// <summary>
+        /// A date in the stored text is read as its text says; Mono's SOAP reader then completes it
+        /// once more as an ISerializable without data, which throws. Here it is kept as read.
+        /// </summary>
+        private class DateTimeSurrogate : System.Runtime.Serialization.ISerializationSurrogate
+        {
+            public void GetObjectData(object obj, System.Runtime.Serialization.SerializationInfo info, System.Runtime.Serialization.StreamingContext context)
+            {
+            }
+            public object SetObjectData(object obj, System.Runtime.Serialization.SerializationInfo info, System.Runtime.Serialization.StreamingContext context, System.Runtime.Serialization.ISurrogateSelector selector)
+            {
+                return obj;
+            }
+        }
 
         /// <summary>
         /// Any failure, including a type refused by the binder, is logged and reported as false.
