@@ -1,8 +1,8 @@
 // Stand-in for the application server's dental journal: applies the changesets of
 // ApplyJournalChanges to one patientJournal per patient and answers GetPatientJournalBinary with it,
 // the changed-journal lists, the tooth status and the journal transfer (GEPJ export and import) from
-// it; also the code check, the invalidation of old-style journal entries and the schema data of the
-// schema designer.
+// it; also the code check, the invalidation of old-style journal entries, the schema data of the
+// schema designer and the codes of new schemas.
 using System;
 using System.Collections.Generic;
 using System.Globalization;
@@ -346,6 +346,30 @@ namespace AppServer
             EntityStore definitions = stores["schemaDefinition"];
             return definitions.Records.Where(d => Matcher.Matches(d, criteria, definitions))
                 .Select(d => new XElement("schemaData", new XAttribute(EntityStore.STAMP, EntityStore.StampOf(d)), new XElement("id", V(d, "id")), new XElement("configData", V(d, "configData") ?? ""))).ToList();
+        }
+
+        /// <summary>
+        /// CreateSchemaDefinition: a created schema definition sent without sKSKode (a new schema of
+        /// the designer M4040, an import that drops the codes) gets a new code, TMSD and the next
+        /// number (TMSD is one of the prefixes of the codes 024 DQGenerator.ExportXML drops as given
+        /// here; number chosen), and a journal symbol of it (type TMTAA24, the schemas' result codes;
+        /// its term the schema's name), under which its results are filed.
+        /// </summary>
+        public void GiveSchemaCodes(List<XElement> created)
+        {
+            EntityStore definitions = stores["schemaDefinition"];
+            EntityStore symbols = stores["journalSymbol"];
+            foreach (XElement schema in created.Where(d => string.IsNullOrEmpty(V(d, "sKSKode"))))
+            {
+                int next = definitions.Records.Select(d => V(d, "sKSKode")).Concat(symbols.Records.Select(j => V(j, "klassId")))
+                    .Select(c => c != null && c.StartsWith("TMSD") && int.TryParse(c.Substring(4), out int n) ? n : 0).DefaultIfEmpty(0).Max() + 1;
+                string code = "TMSD" + next.ToString("000", CultureInfo.InvariantCulture);
+                EntityStore.SetField(schema, "sKSKode", code);
+                symbols.Put(new string[0], new XElement("journalSymbol", new XElement("type", "TMTAA24"), new XElement("klassId", code),
+                    new XElement("begreb", V(schema, "name") ?? code), new XElement("shortname"), new XElement("synonym"), new XElement("isUsed", "1"), new XElement("isStandardSKSCode", "0")));
+            }
+            definitions.Save();
+            symbols.Save();
         }
 
         private XElement FindJournal(string entityId)

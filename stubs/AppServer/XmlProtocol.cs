@@ -166,6 +166,10 @@ namespace AppServer
                     List<XElement> sendings = Create(info, body, userName);
                     Dkal.Deliver(stores, sendings);
                     return sendings;
+                case "createSchema":
+                    List<XElement> schemas = Create(info, body, userName);
+                    journal.GiveSchemaCodes(schemas);
+                    return schemas;
                 case "scheduleNotifications":
                     return Notifications.Schedule(stores, body, DentistIdOf(userName));
                 case "journalChanges":
