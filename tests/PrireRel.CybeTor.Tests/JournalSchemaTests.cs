@@ -1,10 +1,20 @@
+using System;
+using System.IO;
 using NUnit.Framework;
+using PrireRel.CybeTor.Framework;
+using PrireRel.CybeTor.Journal.BM;
+using PrireRel.CybeTor.Journal.BM.Model;
+using PrireRel.CybeTor.Journal.UI.InputField.TextProcessors;
 using PrireRel.CybeTor.Journal.UI.PocheSchema.Data;
+using PrireRel.CybeTor.Patient.DL;
+using PrireRel.Framework;
 
 namespace PrireRel.CybeTor.Tests
 {
     /// <summary>
-    /// The journal's schemas as they are stored and read back.
+    /// The journal's schemas as they are stored and read back, and a material typed for an
+    /// intervention ("Tilføj/Slet materiale", M12); the latter against the application-server
+    /// stand-in, started as for the other server tests.
     /// </summary>
     [TestFixture]
     public class JournalSchemaTests
@@ -17,6 +27,31 @@ namespace PrireRel.CybeTor.Tests
             PatientPocheDataObject back = (PatientPocheDataObject)DataSerializer.Deserialize(DataSerializer.Serialize(chart));
 
             Assert.AreEqual(chart.Date.Value, back.Date.Value);
+        }
+
+        [Test]
+        public void AMaterialTypedForAnInterventionOnAToothIsAddedToIt()
+        {
+            Configuration.Statics.TMCServerConfig = new PrireRel.CybeTor.Config.ServerConfig
+            {
+                ServerURL = Environment.GetEnvironmentVariable("APPSERVER_URL") ?? "http://127.0.0.1:8080/CYBETOR/XMLController",
+                ServerTimeout = 10000
+            };
+            PrireRel.Framework.Statics.TMCUser = new User();
+            PrireRel.Framework.Statics.TMCUser.Login("admin", "admin");
+            UtilityFunctions.SetupDataManagerFactory(true);
+            PatientObject patient = new PatientObject { PatientId = 0, Cpr = new Random().Next(100000000, 999999999) + "0", Firstname = "Test" };
+            patient = (PatientObject)new PatientDataManager().Create(patient);
+            ContinuationBusinessManager cbm = BusinessManagers.continuationBusinessManager(patient);
+            cbm.Edit();
+            InterventionItem filling = cbm.createInterventionItem();
+            filling.SKSCode = "BEAO00";
+            filling.Location = new LocationReference(295);
+
+            new InterventionTextProcessor(Path.Combine(TestContext.CurrentContext.TestDirectory, "Config", "JournalParserConfig.xml"), filling).Parse(cbm, "2 ml xyl", false);
+
+            Assert.AreEqual(1, filling.Materials.Count);
+            cbm.Cancel();
         }
     }
 }

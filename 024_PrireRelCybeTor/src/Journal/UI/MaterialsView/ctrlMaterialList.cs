@@ -68,6 +68,9 @@ namespace PrireRel.CybeTor.Journal.UI.MaterialsView
             LV.HideSelection = false;
             LV.ContextMenu = contextMenuMaterialList;
             LV.Name = "LV";
+            // The columns MaterialListViewFormat fills, by their header texts.
+            foreach (string header in new string[] { "Materiale", "Sted", "Status", "Årsag/Diagnose", "Forventet start", "Behandlinger", "Rettet", "Varighed", "Godk.", "Beh.", "Aktuel note", "Nt.", "Dosis", "Enhed", "Navn", "Stillingsbetegnelse" })
+                LV.Columns.Add(header, 90);
 
             Controls.Add(LV);
             Name = "ctrlMaterialList";

@@ -26,20 +26,26 @@ namespace PrireRel.CybeTor.Journal.UI.InputField.TextProcessors
 
 		protected override string GetParsableText(string inputText)
 		{
+			// The intervention's location follows its term, as DiagnosisTextProcessor gives it, so
+			// the parsed intervention is this one (InputFieldHelper.IsEqual compares the location).
+			string location = _intervention.Location.Text.ToLower();
+			location = (location.Equals("n/a") || location.Equals("patient")) ? "" : location;
+			string term = string.Format("{0} {1}", _intervention.Term, location);
+
 			// Text wrapped in single quotes is treated as a note and only gets the term prefix.
 			if (IsNote(inputText))
 			{
-                return string.Format("{0} {1}", _intervention.Term, inputText);
+                return string.Format("{0} {1}", term, inputText);
 			}
 
-			// Each line becomes "<term> med <line>". For example, two lines "a" and "b" under term
-			// "X" give "X med a\nX med b".
+			// Each line becomes "<term> <location> med <line>". For example, two lines "a" and "b"
+			// under term "X" on 6+ give "X 6+ med a\nX 6+ med b".
 			string [] input = inputText.Split('\n');
 			string returnTxt = "";
 			for(int i=0; i<input.Length; i++)
 			{
                 string str = input[i];
-                string txt = string.Format("{0} med {1}", _intervention.Term, str);
+                string txt = string.Format("{0} med {1}", term, str);
 				returnTxt += txt + ((i < input.Length-1) ? "\n" : "");
 			}
 
