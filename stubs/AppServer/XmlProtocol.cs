@@ -170,6 +170,10 @@ namespace AppServer
                     List<XElement> sendings = Create(info, body, userName);
                     Dkal.Deliver(stores, sendings);
                     return sendings;
+                case "createSchema":
+                    List<XElement> schemas = Create(info, body, userName);
+                    journal.GiveSchemaCodes(schemas);
+                    return schemas;
                 case "dkalDocument":
                     List<XElement> links = Create(info, body, userName);
                     Dkal.MarkSent(stores, links, DentistIdOf(userName));
