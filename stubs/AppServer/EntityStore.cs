@@ -5,6 +5,7 @@ using System.Collections.Generic;
 using System.Globalization;
 using System.IO;
 using System.Linq;
+using System.Xml;
 using System.Xml.Linq;
 
 namespace AppServer
@@ -219,7 +220,8 @@ namespace AppServer
 
         /// <summary>
         /// Fills every store named in the seed file that has no file yet with the seed objects of its
-        /// tag (so a restart keeps the data, and an emptied data folder starts from the seed again).
+        /// tag (so a restart keeps the data, and an emptied data folder starts from the seed again). The seed's
+        /// comments are not stored: a comment among a keyword's items would reach the clients as an item.
         /// </summary>
         public void Seed(string seedFile)
         {
@@ -227,7 +229,7 @@ namespace AppServer
             {
                 return;
             }
-            foreach (IGrouping<string, XElement> group in XDocument.Load(seedFile).Root.Elements().GroupBy(e => e.Name.LocalName))
+            foreach (IGrouping<string, XElement> group in XDocument.Load(XmlReader.Create(seedFile, new XmlReaderSettings { IgnoreComments = true })).Root.Elements().GroupBy(e => e.Name.LocalName))
             {
                 EntityStore store = this[group.Key];
                 if (store.Exists)
