@@ -125,6 +125,32 @@ Public Class InvoiceDataGrid
         End If
         Return MyBase.ProcessKeyPreview(m)
     End Function
+
+    ''' <summary>
+    ''' Mono hands Enter from the cell editor to the grid here rather than to ProcessKeyPreview, as
+    ''' Windows does; it goes on to ProcessKeyPreview, so the code typed in the first column is
+    ''' looked up on both.
+    ''' </summary>
+    Protected Overrides Function ProcessDialogKey(ByVal keyData As Keys) As Boolean
+        If keyData = Keys.Enter Then
+            Dim m As Message = Message.Create(Me.Handle, 256, New IntPtr(13), IntPtr.Zero)
+            If Me.ProcessKeyPreview(m) Then Return True
+        End If
+        Return MyBase.ProcessDialogKey(keyData)
+    End Function
+
+    ''' <summary>
+    ''' Entered on the new-row placeholder with no new row begun, a row is added first, as the picker
+    ''' above does: Mono begins the new row only when the current cell moves onto it (Windows on the
+    ''' first key typed), so the first code typed would otherwise have no row to go into.
+    ''' </summary>
+    Protected Overrides Sub OnEnter(ByVal e As EventArgs)
+        If Me.CurrentRowIndex = Me.BindingContext(Me.DataSource, Me.DataMember).Count Then
+            Dim dt As DataTable = CType(Me.DataSource, DataSet).Tables("InvoiceLineDataTable")
+            dt.Rows.Add(dt.NewRow())
+        End If
+        MyBase.OnEnter(e)
+    End Sub
     ''' <summary>
     ''' Commits the pending cell edit by stepping one column sideways and back. With 4 columns,
     ''' column 3 steps left to 2 and column 0 steps right to 1, so the step stays inside the grid.

@@ -1392,6 +1392,9 @@ Public Class InvoiceLineControl
     Private Sub InvoiceLineControl_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         If Not DesignMode Then
 
+            ' Binding again ends an edit begun before Load (an invoice set first) with the grid's own
+            ' columns, whose editor Mono would keep shown over the cells once these columns are added.
+            DataGridInvoiceLines.SetDataBinding(DS, DATAGRID_DATA_TABLE)
             AddSchemaDataTableStyle()
 
             If Not _Disable Then
