@@ -14,7 +14,7 @@ namespace PrireRel.Framework
     /// <summary>
     /// Prints forms, journals, XSLT print-outs, dynamic schemas and PDF files. Everything but the PDF
     /// is written as an HTML page with the style sheet inlined, and the file is handed to the print
-    /// queue (lp where there is one, the shell's print verb on Windows).
+    /// queue (lp where there is one, the page laid out as text by lynx; the shell's print verb on Windows).
     /// </summary>
     public class PrintTools
     {
@@ -115,6 +115,19 @@ namespace PrireRel.Framework
             if (Environment.OSVersion.Platform == PlatformID.Unix || Environment.OSVersion.Platform == PlatformID.MacOSX)
             {
                 string args = "";
+                if (file.EndsWith(".html"))
+                {
+                    // lp prints a page's markup as text: the page is laid out as text first (lynx), as
+                    // the print verb lays it out on Windows.
+                    ProcessStartInfo layout = new ProcessStartInfo("lynx", "-dump -nolist -display_charset=utf-8 \"" + file + "\"");
+                    layout.UseShellExecute = false;
+                    layout.RedirectStandardOutput = true;
+                    using (Process lynx = Process.Start(layout))
+                    {
+                        file = Path.ChangeExtension(file, ".txt");
+                        File.WriteAllText(file, lynx.StandardOutput.ReadToEnd(), Encoding.UTF8);
+                    }
+                }
                 if (!string.IsNullOrEmpty(printer))
                 {
                     args += "-d \"" + printer + "\" ";
