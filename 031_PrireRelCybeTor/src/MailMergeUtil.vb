@@ -108,7 +108,8 @@ Public Class MailMergeUtil
                     Dim MergeData As String = mm.GetAllMergeData(PatientIds, BookingObjects, ";", vbCrLf, True)
                     Dim OMM As New MailMergeNG.MailMergeOOXML(TemplateFileName)
                     For Each MergeTarget As String In OMM.MergeCSVData(MergeData)
-                        Process.Start(MergeTarget)
+                        ' Mono's shell execute starts no program for a document; xdg-open opens it there.
+                        Process.Start(If(Environment.OSVersion.Platform = PlatformID.Unix, New ProcessStartInfo("xdg-open", """" & MergeTarget & """"), New ProcessStartInfo(MergeTarget)))
                     Next
                 Else
                     mm.MergePatients(PatientIds, BookingObjects, TemplateFileName, MergeFileName)
