@@ -31,6 +31,8 @@ Public Class FormFront
 
     Dim forceShutDown As Boolean = False
 
+    Private hiddenMenuItems As New List(Of MenuItem)
+
     Public Declare Auto Function GetUserName Lib "advapi32.dll" (ByRef lpBuffer As String, ByRef i As Integer) As Boolean
 
     Private Declare Ansi Sub keybd_event Lib "user32" (ByVal bVk As Byte, ByVal bScan As Byte, ByVal dwFlags As Byte, ByVal dwExtraInfo As Byte)
@@ -346,6 +348,9 @@ Public Class FormFront
         End If
         ' Disable action from menu items if not in forced client mode
         If Not Me.Menu Is Nothing Then
+            ' The reception menu, last in the bar, is shown before the others are hidden: Mono's bar
+            ' draws nothing more once it has been left without a visible menu.
+            If UseProhibitedClientMode Then MenuItemFileSimple.Visible = True
             For Each c As MenuItem In Me.Menu.GetMainMenu().MenuItems
 
                 ' Items named "Hidden" keep their visibility. "FileSimple" shows only in client
@@ -355,10 +360,17 @@ Public Class FormFront
                         ' Skjul exit menu if in client mode
                         c.Visible = UseProhibitedClientMode
                     Else
+                        ' Under Mono an item's Visible sets every item under it too: the items hidden in
+                        ' a menu are kept while reception hides it, and hidden again when it shows.
+                        If UseProhibitedClientMode AndAlso c.Visible Then hiddenMenuItems.AddRange(c.MenuItems.Cast(Of MenuItem)().Where(Function(i) Not i.Visible))
                         c.Visible = Not UseProhibitedClientMode
                     End If
                 End If
             Next
+            If Not UseProhibitedClientMode Then
+                hiddenMenuItems.ForEach(Sub(i) i.Visible = False)
+                hiddenMenuItems.Clear()
+            End If
         End If
     End Sub
 
