@@ -32,7 +32,7 @@ namespace PrireRel.ObdeRa.Tests
             UtilityFunctions.setupDataManagerFactory();
             PrireRel.Framework.ErrorHandler.Initialize();
             PrireRel.Framework.ModuleManager.Load("PrireRel.ObdeRa*.dll");
-            string cpr = "010180" + new Random().Next(1000, 4000);
+            string cpr = "020280" + new Random().Next(1000, 4000);
 
             ClientUIP client = new ClientUIP();
             try
