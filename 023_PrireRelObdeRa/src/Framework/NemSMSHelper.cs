@@ -19,11 +19,11 @@ namespace PrireRel.ObdeRa.Framework
 	/// their documents saved to the document store, and the sendings of service messages and digital
 	/// post letters (M1110, M1120), which the server hands on to DKAL.
 	/// </summary>
-	public class NemSMSHelper
+	public class NemSMSHelper : AbstractNemSMSHelper
 	{
 		private NemSMSKeywordHelper keywords;
 
-		public NemSMSHelper()
+		public NemSMSHelper() : base(DataManagerFactory.keywordManager)
 		{
 			keywords = new NemSMSKeywordHelper(DataManagerFactory.keywordManager);
 		}
@@ -126,7 +126,7 @@ namespace PrireRel.ObdeRa.Framework
 			{
 				AfsendelseType sending = NewSending(recipientCpr, MeddelelseTypeNavnType.serviceBesked);
 				sending.MeddelelseServicebeskedTekst = text;
-				messages.Add(CreateOutgoingMessage(cpr, keywords.SMSSendingSystemId, sending, userId));
+				messages.Add(CreateOutgoingMessage(DataManagerFactory.DKALOutgoingMessageDataManager, cpr, keywords.SMSSendingSystemId, sending, userId));
 			}
 			return messages;
 		}
@@ -147,55 +147,9 @@ namespace PrireRel.ObdeRa.Framework
 				sending.IndholdStoerrelseMaal = content.Length.ToString();
 				sending.FilformatNavn = Path.GetExtension(filePath).TrimStart('.');
 				sending.MeddelelseTraadIdentifikator = threadId;
-				messages.Add(CreateOutgoingMessage(cpr, keywords.MailSendingSystemId, sending, userId));
+				messages.Add(CreateOutgoingMessage(DataManagerFactory.DKALOutgoingMessageDataManager, cpr, keywords.MailSendingSystemId, sending, userId));
 			}
 			return messages;
-		}
-
-		private static AfsendelseType NewSending(string recipientCpr, MeddelelseTypeNavnType type)
-		{
-			AfsendelseType sending = new AfsendelseType();
-			sending.MeddelelseIdentifikator = Guid.NewGuid().ToString();
-			sending.MeddelelseTypeNavn = type;
-			sending.AfsendelseDatoTid = DateTime.Now;
-			sending.AfsendelseModtager = new SlutbrugerIdentitetType();
-			sending.AfsendelseModtager.CPRnummerIdentifikator = recipientCpr;
-			return sending;
-		}
-
-		/// <summary>
-		/// Stored as XML declared UTF-8, as the messages tab (F4600) reads it back; written through
-		/// a string, NemSMSSerializer would declare UTF-16.
-		/// </summary>
-		private static DKALOutgoingMessageDataObject CreateOutgoingMessage(string cpr, string senderId, AfsendelseType sending, int userId)
-		{
-			DKALOutgoingMessageDataObject message = new DKALOutgoingMessageDataObject();
-			message.Cpr = cpr;
-			message.SenderId = senderId;
-			message.MessageId = sending.MeddelelseIdentifikator;
-			using (MemoryStream stream = new MemoryStream())
-			{
-				using (StreamWriter writer = new StreamWriter(stream, new UTF8Encoding(false)))
-				{
-					new System.Xml.Serialization.XmlSerializer(typeof(AfsendelseType)).Serialize(writer, sending);
-				}
-				message.Sending = Encoding.UTF8.GetString(stream.ToArray());
-			}
-			message.CreatedBy = userId;
-			message.CreatedDate = DateTime.Now;
-			return (DKALOutgoingMessageDataObject)DataManagerFactory.DKALOutgoingMessageDataManager.Create(message);
-		}
-
-		private static string WriteTempFile(string name, string fileFormat, byte[] content)
-		{
-			string fileName = (string.IsNullOrEmpty(name) ? Guid.NewGuid().ToString() : name);
-			if (!string.IsNullOrEmpty(fileFormat) && !fileName.EndsWith("." + fileFormat, StringComparison.OrdinalIgnoreCase))
-				fileName += "." + fileFormat;
-			foreach (char invalid in Path.GetInvalidFileNameChars())
-				fileName = fileName.Replace(invalid, '_');
-			string filePath = Path.Combine(Path.GetTempPath(), fileName);
-			File.WriteAllBytes(filePath, content);
-			return filePath;
 		}
 	}
 }

@@ -61,7 +61,7 @@ namespace PrireRel.CybeTor.NemSMS.BM
             {
                 AfsendelseType sending = NewSending(recipientCpr, MeddelelseTypeNavnType.serviceBesked);
                 sending.MeddelelseServicebeskedTekst = message;
-                messages.Add(CreateOutgoingMessage(cpr, keywords.SMSSendingSystemId, sending, userId));
+                messages.Add(CreateOutgoingMessage(DataManagerFactory.DKALOutgoingMessageDataManager, cpr, keywords.SMSSendingSystemId, sending, userId));
             }
             return messages;
         }
@@ -82,7 +82,7 @@ namespace PrireRel.CybeTor.NemSMS.BM
                 sending.IndholdStoerrelseMaal = content.Length.ToString();
                 sending.FilformatNavn = Path.GetExtension(filePath).TrimStart('.');
                 sending.MeddelelseSvarTypeNavn = allowReply ? MeddelelseSvarTypeNavnType.standard : MeddelelseSvarTypeNavnType.ikkeMuligt;
-                messages.Add(CreateOutgoingMessage(cpr, keywords.MailSendingSystemId, sending, userId));
+                messages.Add(CreateOutgoingMessage(DataManagerFactory.DKALOutgoingMessageDataManager, cpr, keywords.MailSendingSystemId, sending, userId));
             }
             return messages;
         }
@@ -200,62 +200,6 @@ namespace PrireRel.CybeTor.NemSMS.BM
             SingleFieldFilter eventFilter = new SingleFieldFilter(DKALIncomingMessageDataObject.ITEM_NOTIFICATION_EVENT_ID, patientEvent.EventId.ToString());
             DataList messages = DataManagerFactory.DKALIncomingMessageDataManager.GetDataList(eventFilter);
             return messages.Count > 0 ? (DKALIncomingMessageDataObject)messages[0] : null;
-        }
-
-        private static string WriteTempFile(string name, string fileFormat, byte[] content)
-        {
-            string fileName = (string.IsNullOrEmpty(name) ? Guid.NewGuid().ToString() : name);
-            if (!string.IsNullOrEmpty(fileFormat) && !fileName.EndsWith("." + fileFormat, StringComparison.OrdinalIgnoreCase))
-                fileName += "." + fileFormat;
-            foreach (char invalid in Path.GetInvalidFileNameChars())
-                fileName = fileName.Replace(invalid, '_');
-            string filePath = Path.Combine(Path.GetTempPath(), fileName);
-            File.WriteAllBytes(filePath, content);
-            return filePath;
-        }
-
-        private static AfsendelseType NewSending(string recipientCpr, MeddelelseTypeNavnType type)
-        {
-            AfsendelseType sending = new AfsendelseType();
-            sending.MeddelelseIdentifikator = Guid.NewGuid().ToString();
-            sending.MeddelelseTypeNavn = type;
-            sending.AfsendelseDatoTid = DateTime.Now;
-            sending.AfsendelseModtager = new SlutbrugerIdentitetType();
-            // A company (digital post to a clinic, M1110) is named by its 8-digit CVR number.
-            if (recipientCpr.Length == 8)
-                sending.AfsendelseModtager.CVRnummerIdentifikator = recipientCpr;
-            else
-                sending.AfsendelseModtager.CPRnummerIdentifikator = recipientCpr;
-            return sending;
-        }
-
-        /// <summary>
-        /// The sending as XML declared UTF-8, as the message list reads it back
-        /// (NemSMSSerializer.Deserialize with UTF-8); written through a string, NemSMSSerializer
-        /// declares UTF-16.
-        /// </summary>
-        private static string SerializeUtf8(AfsendelseType sending)
-        {
-            using (MemoryStream stream = new MemoryStream())
-            {
-                using (StreamWriter writer = new StreamWriter(stream, new UTF8Encoding(false)))
-                {
-                    new System.Xml.Serialization.XmlSerializer(typeof(AfsendelseType)).Serialize(writer, sending);
-                }
-                return Encoding.UTF8.GetString(stream.ToArray());
-            }
-        }
-
-        private static DKALOutgoingMessageDataObject CreateOutgoingMessage(string cpr, string senderId, AfsendelseType sending, int userId)
-        {
-            DKALOutgoingMessageDataObject message = new DKALOutgoingMessageDataObject();
-            message.Cpr = cpr;
-            message.SenderId = senderId;
-            message.MessageId = sending.MeddelelseIdentifikator;
-            message.Sending = SerializeUtf8(sending);
-            message.CreatedBy = userId;
-            message.CreatedDate = DateTime.Now;
-            return (DKALOutgoingMessageDataObject)DataManagerFactory.DKALOutgoingMessageDataManager.Create(message);
         }
     }
 }
