@@ -662,15 +662,33 @@ namespace PrireRel.Controls
             base.OnKeyDown(ke);
         }
 
+        // The page in front, kept for OnControlRemoved: under Mono a removed page has already left
+        // TabPages there, so it can no longer be told whether it was the selected one.
+        private TabPage frontPage;
+
+        protected override void OnSelectedIndexChanged(EventArgs e)
+        {
+            frontPage = SelectedTab;
+            base.OnSelectedIndexChanged(e);
+        }
+
         protected override void OnControlRemoved(ControlEventArgs e)
         {
             base.OnControlRemoved(e);
 
             // When the selected page is removed, select the page before it. If it was the first
             // page, no new selection is made here. Under Mono the page has already left TabPages
-            // here while SelectedIndex still holds its old index, so SelectedTab is read only
-            // while that index is in range.
-            if (typeof(TabPage).IsAssignableFrom(e.Control.GetType()))
+            // here while SelectedIndex still holds its old index (and the next page's tab shows
+            // selected with its page hidden), so the page before is the one at that index less one.
+            if (e.Control is TabPage && e.Control == frontPage && !TabPages.Contains((TabPage)e.Control))
+            {
+                if (SelectedIndex > 0 && SelectedIndex <= TabPages.Count)
+                {
+                    SelectedIndex = SelectedIndex - 1;
+                    Focus();
+                }
+            }
+            else if (typeof(TabPage).IsAssignableFrom(e.Control.GetType()))
             {
                 if (SelectedIndex < TabPages.Count && ((TabPage)e.Control) == SelectedTab)
                 {

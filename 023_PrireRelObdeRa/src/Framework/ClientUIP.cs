@@ -294,15 +294,7 @@ namespace PrireRel.ObdeRa.Framework
             {
                 TabPage page = uip.ViewPort as TabPage;
                 if (page != null && mainForm.tabControlMain.TabPages.Contains(page))
-                {
-                    // The tab control brings the page before a removed front page forward (Windows);
-                    // Mono removes the page first, so that rule finds nothing and the next page's tab
-                    // stays selected with its page hidden (blank). So it is done here before removing.
-                    int index = mainForm.tabControlMain.TabPages.IndexOf(page);
-                    if (page == mainForm.tabControlMain.SelectedTab && index > 0)
-                        mainForm.tabControlMain.SelectedIndex = index - 1;
                     mainForm.tabControlMain.TabPages.Remove(page);
-                }
             }
         }
 
