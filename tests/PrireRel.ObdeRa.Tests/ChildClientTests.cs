@@ -20,23 +20,10 @@ namespace PrireRel.ObdeRa.Tests
     [TestFixture, Apartment(System.Threading.ApartmentState.STA)]
     public class ChildClientTests
     {
-        private static readonly string Url = Environment.GetEnvironmentVariable("APPSERVER_URL") ?? "http://127.0.0.1:8080/PRIREREL/XMLController";
-
         [OneTimeSetUp]
         public void LoadTheClientConfiguration()
         {
-            string file = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") + ".config");
-            File.WriteAllText(file, "<ClientConfiguration xmlns:xsi=\"http://www.w3.org/2001/XMLSchema-instance\"><Configurations>"
-                + "<anyType xsi:type=\"ServerConfig\"><ServerURL>" + Url + "</ServerURL></anyType></Configurations></ClientConfiguration>");
-            new ConfigFactory(file, TestContext.CurrentContext.TestDirectory);
-            Configuration.Statics.TMCServerConfig = (ServerConfig)ConfigFactory.configuration(ServerConfig.ConfigID);
-            Configuration.Statics.RenmenoCareApiConfig = new PasswordLogin();
-        }
-
-        private static void LogIn()
-        {
-            PrireRel.Framework.Statics.TMCUser.Login("admin", "admin");
-            UtilityFunctions.setupDataManagerFactory();
+            ClientLogin.LoadConfiguration();
         }
 
         private static Control Find(Control parent, string name)
@@ -71,7 +58,7 @@ namespace PrireRel.ObdeRa.Tests
         [Test]
         public void ANewChildWithoutACallerReportsCompletionSoItsTabCloses()
         {
-            LogIn();
+            ClientLogin.LogIn();
             CompletionRecordingCreateChildUIP uip = new CompletionRecordingCreateChildUIP();
             uip.startFunction();
             using (Form host = new Form())
@@ -91,7 +78,7 @@ namespace PrireRel.ObdeRa.Tests
         [Test]
         public void ANewChildIsAnsweredWithTheBirthDayOfItsTemporaryCprNumber()
         {
-            LogIn();
+            ClientLogin.LogIn();
             ChildObject child = new ChildObject();
             child.Cpr = new PrireRel.ObdeRa.TemporaryCprNumber.CprGenerator().Generate("150321", true);
             child.FirstName = "Dorthe";
@@ -104,7 +91,7 @@ namespace PrireRel.ObdeRa.Tests
         [Test]
         public void AChangedFieldOfAChildIsListedInItsHistory()
         {
-            LogIn();
+            ClientLogin.LogIn();
             ChildObject child = new ChildObject();
             child.Cpr = new PrireRel.ObdeRa.TemporaryCprNumber.CprGenerator().Generate("150321", false);
             child.FirstName = "Emil";
@@ -122,8 +109,8 @@ namespace PrireRel.ObdeRa.Tests
         [Test]
         public void AnUploadedDocumentThatIsApprovedHasBothStatusesInItsHistory()
         {
-            LogIn();
-            string webDav = Url.Substring(0, Url.IndexOf("/PRIREREL/")) + "/webdav/";
+            ClientLogin.LogIn();
+            string webDav = ClientLogin.Url.Substring(0, ClientLogin.Url.IndexOf("/PRIREREL/")) + "/webdav/";
             PrireRel.General.DocumentStoreObject document = new PrireRel.Framework.WebDav(DataManagerFactory.documentStoreDataManager, webDav + "documents", webDav + "protected", "", null, false)
                 .UploadStringToWebDavServer("Et brev", "brev.txt", "1", "Epikrise", "txt", false).Document;
             DataManagerFactory.documentStoreDataManager.ApproveDocumentStatus(document.Status[0], 1);
@@ -135,7 +122,7 @@ namespace PrireRel.ObdeRa.Tests
         [Test]
         public void TheLocalStatisticsFindTheChildrenBornInThePeriod()
         {
-            LogIn();
+            ClientLogin.LogIn();
             ChildObject child = new ChildObject();
             child.Cpr = new PrireRel.ObdeRa.TemporaryCprNumber.CprGenerator().Generate("170617", true);
             child.FirstName = "Frida";
@@ -160,13 +147,6 @@ namespace PrireRel.ObdeRa.Tests
             {
                 Completion = args;
             }
-        }
-
-        private class PasswordLogin : IRenmenoCareApiConfig
-        {
-            public string BaseUrl { get; set; }
-            public bool AllowPasswordLogin => true;
-            public string IdentityServerUrl => null;
         }
     }
 }

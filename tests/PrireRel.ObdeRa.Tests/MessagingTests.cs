@@ -22,19 +22,11 @@ namespace PrireRel.ObdeRa.Tests
     [TestFixture, Apartment(System.Threading.ApartmentState.STA)]
     public class MessagingTests
     {
-        private static readonly string Url = Environment.GetEnvironmentVariable("APPSERVER_URL") ?? "http://127.0.0.1:8080/PRIREREL/XMLController";
-
         [OneTimeSetUp]
         public void LogIn()
         {
-            string file = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") + ".config");
-            File.WriteAllText(file, "<ClientConfiguration xmlns:xsi=\"http://www.w3.org/2001/XMLSchema-instance\"><Configurations>"
-                + "<anyType xsi:type=\"ServerConfig\"><ServerURL>" + Url + "</ServerURL></anyType></Configurations></ClientConfiguration>");
-            new ConfigFactory(file, TestContext.CurrentContext.TestDirectory);
-            Configuration.Statics.TMCServerConfig = (ServerConfig)ConfigFactory.configuration(ServerConfig.ConfigID);
-            Configuration.Statics.RenmenoCareApiConfig = new PasswordLogin();
-            PrireRel.Framework.Statics.TMCUser.Login("admin", "admin");
-            UtilityFunctions.setupDataManagerFactory();
+            ClientLogin.LoadConfiguration();
+            ClientLogin.LogIn();
         }
 
         [Test]
@@ -58,13 +50,6 @@ namespace PrireRel.ObdeRa.Tests
             string letter = MailMergeDigitalPostUIP.Merge("Kære [mor_fornavn]. [barn_fornavn] er inviteret.", "barn_cpr;barn_fornavn;mor_fornavn", "0101201234;Anna;Mette");
 
             Assert.That(letter, Is.EqualTo("Kære Mette. Anna er inviteret."));
-        }
-
-        private class PasswordLogin : IRenmenoCareApiConfig
-        {
-            public string BaseUrl { get; set; }
-            public bool AllowPasswordLogin => true;
-            public string IdentityServerUrl => null;
         }
     }
 }

@@ -27,14 +27,8 @@ namespace PrireRel.ObdeRa.Tests
         [Test]
         public void PhraseChosenWithVaelgReachesTheCaller()
         {
-            string config = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") + ".config");
-            File.WriteAllText(config, "<ClientConfiguration xmlns:xsi=\"http://www.w3.org/2001/XMLSchema-instance\"><Configurations>"
-                + "<anyType xsi:type=\"ServerConfig\"><ServerURL>" + (Environment.GetEnvironmentVariable("APPSERVER_URL") ?? "http://127.0.0.1:8080/PRIREREL/XMLController")
-                + "</ServerURL></anyType></Configurations></ClientConfiguration>");
-            new ConfigFactory(config, TestContext.CurrentContext.TestDirectory);
-            Configuration.Statics.TMCServerConfig = (ServerConfig)ConfigFactory.configuration(ServerConfig.ConfigID);
-            PrireRel.Framework.Statics.TMCUser.Login("admin", "admin");
-            UtilityFunctions.setupDataManagerFactory();
+            ClientLogin.LoadConfiguration();
+            ClientLogin.LogIn();
             PrireRel.Framework.ErrorHandler.Initialize();
             PrireRel.Framework.ModuleManager.Load("PrireRel.ObdeRa*.dll");
             string text = "Frase " + Guid.NewGuid().ToString("N").Substring(0, 8);

@@ -1,0 +1,42 @@
+using System;
+using System.IO;
+using NUnit.Framework;
+using PrireRel.Configuration;
+using PrireRel.ObdeRa.Config.UI;
+using PrireRel.ObdeRa.Framework;
+
+namespace PrireRel.ObdeRa.Tests
+{
+    /// <summary>
+    /// The start that the tests driving the child-health client's windows share: a client
+    /// configuration naming the application-server stand-in (APPSERVER_URL names another address),
+    /// and a log-in as its seed user admin/admin with the data managers the client sets up.
+    /// </summary>
+    internal static class ClientLogin
+    {
+        public static readonly string Url = Environment.GetEnvironmentVariable("APPSERVER_URL") ?? "http://127.0.0.1:8080/PRIREREL/XMLController";
+
+        public static void LoadConfiguration()
+        {
+            string file = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") + ".config");
+            File.WriteAllText(file, "<ClientConfiguration xmlns:xsi=\"http://www.w3.org/2001/XMLSchema-instance\"><Configurations>"
+                + "<anyType xsi:type=\"ServerConfig\"><ServerURL>" + Url + "</ServerURL></anyType></Configurations></ClientConfiguration>");
+            new ConfigFactory(file, TestContext.CurrentContext.TestDirectory);
+            Configuration.Statics.TMCServerConfig = (ServerConfig)ConfigFactory.configuration(ServerConfig.ConfigID);
+            Configuration.Statics.RenmenoCareApiConfig = new PasswordLogin();
+        }
+
+        public static void LogIn()
+        {
+            PrireRel.Framework.Statics.TMCUser.Login("admin", "admin");
+            UtilityFunctions.setupDataManagerFactory();
+        }
+
+        private class PasswordLogin : IRenmenoCareApiConfig
+        {
+            public string BaseUrl { get; set; }
+            public bool AllowPasswordLogin => true;
+            public string IdentityServerUrl => null;
+        }
+    }
+}
