@@ -72,9 +72,14 @@ namespace Plugins.Tests
             {
                 if (File.Exists(standInLog))
                 {
-                    string line = File.ReadAllLines(standInLog).FirstOrDefault(l => l.Contains(text));
-                    if (line != null)
-                        return line;
+                    // Shared with the plug-in's thread, which may be appending: a plain read would
+                    // refuse its write (a sharing violation, which the plug-in shows in a message box).
+                    using (StreamReader reader = new StreamReader(new FileStream(standInLog, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)))
+                    {
+                        string line = reader.ReadToEnd().Split('\n').FirstOrDefault(l => l.Contains(text));
+                        if (line != null)
+                            return line.TrimEnd('\r');
+                    }
                 }
                 Thread.Sleep(100);
             }
