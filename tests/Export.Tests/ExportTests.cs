@@ -2,6 +2,7 @@ using System;
 using System.Configuration;
 using System.Data;
 using System.IO;
+using System.Linq;
 using System.Xml;
 using NUnit.Framework;
 using PrireRel.CybeTor.PRIDANIA.Export.Client.Base;
@@ -29,7 +30,9 @@ namespace PrireRel.CybeTor.PRIDANIA.Export.Client.Tests
             "INSERT INTO Patient (patientId, cpr, firstName, lastName, streetAddress, zip, city, email, dentistId, RiskProfile) VALUES\n" +
             " (1, '0101701018', 'Anna', 'Jensen', 'Vestergade 2', '1000', 'Eksempelby', 'anna@patient.example', 1, 'A'),\n" +
             " (2, '1503821008', 'Bo', 'Nielsen', 'Østergade 3', '1000', 'Eksempelby', NULL, 1, NULL),\n" +
-            " (3, '2309951002', 'Carl', 'Olsen', 'Nørregade 4', '1000', 'Eksempelby', NULL, 1, NULL);\n" +
+            " (3, '2309951002', 'Carl', 'Olsen', 'Nørregade 4', '1000', 'Eksempelby', NULL, 1, NULL),\n" +
+            // An invalid CPR number (its last digit one too high).
+            " (4, '0101701019', 'Dorte', 'Berg', 'Søndergade 5', '1000', 'Eksempelby', NULL, 1, NULL);\n" +
             "INSERT INTO PRIDANIAProduct (productId, productCode, agreementType) VALUES (1, '1101', 'SYG'), (2, '1202', 'SYG'), (3, '5010', 'SYG');\n" +
             "INSERT INTO PRIDANIAInvoice (invoiceId, invoiceNumber, invoiceStatus, clinicId, patientId, elderCarePlan, treatmentStart, treatmentEnd, lastUpdatedDate," +
             " bkGrantWithTCard, bkGrantWithoutTCard, grantFromTCard, total, exportBatchId) VALUES\n" +
@@ -42,9 +45,13 @@ namespace PrireRel.CybeTor.PRIDANIA.Export.Client.Tests
             // Not sent yet.
             " (4, 5004, 200, 1, 3, 0, '" + DaysAgo(10) + "', '" + DaysAgo(9) + "', '" + DaysAgo(8) + "', 0, 0, 0, 300, 0),\n" +
             // Paid too much: 150 is paid out to the patient.
-            " (5, 5005, 300, 1, 2, 0, '" + DaysAgo(10) + "', '" + DaysAgo(9) + "', '" + DaysAgo(8) + "', 0, 0, 0, -150, 0);\n" +
+            " (5, 5005, 300, 1, 2, 0, '" + DaysAgo(10) + "', '" + DaysAgo(9) + "', '" + DaysAgo(8) + "', 0, 0, 0, -150, 0),\n" +
+            // A second payout: the payouts' G68 items make both headers before their G69 items are filed.
+            " (6, 5006, 300, 1, 1, 0, '" + DaysAgo(10) + "', '" + DaysAgo(9) + "', '" + DaysAgo(8) + "', 0, 0, 0, -75, 0),\n" +
+            // Its patient's CPR number is invalid.
+            " (7, 5007, 300, 1, 4, 0, '" + DaysAgo(10) + "', '" + DaysAgo(9) + "', '" + DaysAgo(8) + "', 0, 0, 0, 100, 0);\n" +
             "INSERT INTO PRIDANIAInvoiceItem (invoiceId, productId, amount, publicInsShare) VALUES\n" +
-            " (1, 1, 1, 120.00), (1, 2, 2, 80.50), (1, 3, 1, 0), (2, 1, 1, 60), (3, 1, 1, 60), (4, 1, 1, 60);\n";
+            " (1, 1, 1, 120.00), (1, 2, 2, 80.50), (1, 3, 1, 0), (2, 1, 1, 60), (3, 1, 1, 60), (4, 1, 1, 60), (7, 1, 1, 60);\n";
 
         private string outputDirectory;
 
@@ -92,17 +99,42 @@ namespace PrireRel.CybeTor.PRIDANIA.Export.Client.Tests
         public void TasksWriteLetterAndPrismeFilesMarkInvoicesAndExportNothingTwice()
         {
             string taskConfig = TaskConfigWithoutShutdown();
+            // The tasks run where it is now between 15:00 and 16:00, whose hours a 12-hour clock
+            // writes as 03 (Mono's local time follows TZ).
+            string zone = Environment.GetEnvironmentVariable("TZ");
+            int offset = (15 - DateTime.UtcNow.Hour + 36) % 24 - 12;
+            Environment.SetEnvironmentVariable("TZ", "Etc/GMT" + (offset > 0 ? "-" : "+") + Math.Abs(offset));
+            TimeZoneInfo.ClearCachedData();
+            DateTime start, end;
+            try
+            {
+                start = DateTime.Now;
+                new TaskExecuter(taskConfig).ExecuteTasks();
+                end = DateTime.Now;
+            }
+            finally
+            {
+                Environment.SetEnvironmentVariable("TZ", zone);
+                TimeZoneInfo.ClearCachedData();
+            }
 
-            new TaskExecuter(taskConfig).ExecuteTasks();
-
-            string exportId = (DateTime.Now - DBHelper.BATCHSTARTDATE).Days.ToString();
+            string exportId = (start - DBHelper.BATCHSTARTDATE).Days.ToString();
             string letter = File.ReadAllText(Path.Combine(outputDirectory, "MedComTask_" + exportId + ".txt"));
             StringAssert.StartsWith("UNB+UNOC:3+", letter);
+            Assert.That(letter, Does.Contain(":14+" + start.ToString("yyMMdd:HH")).Or.Contain(":14+" + end.ToString("yyMMdd:HH")));
+            Assert.That(letter, Does.Contain("DTM+137:" + start.ToString("yyyyMMddHH")).Or.Contain("DTM+137:" + end.ToString("yyyyMMddHH")));
             StringAssert.Contains("PNA+PAT+0101701018:CPR:IM'", letter);
+            StringAssert.Contains("FTX+ACF+++A", letter);
             StringAssert.Contains("PNA+PAT+1503821008:CPR:IM'", letter);
             StringAssert.DoesNotContain("2309951002", letter);
+            StringAssert.DoesNotContain("0101701019", letter);
             StringAssert.Contains("LIN+++1202:YNR'", letter);
-            StringAssert.DoesNotContain("5010", letter);
+            StringAssert.DoesNotContain("LIN+++5010", letter);
+            // UNT counts the segments from UNH to UNT, one a line.
+            string[] segments = letter.Split(new[] { Environment.NewLine }, StringSplitOptions.RemoveEmptyEntries);
+            int unh = Array.FindIndex(segments, segment => segment.StartsWith("UNH+"));
+            int unt = Array.FindIndex(segments, segment => segment.StartsWith("UNT+"));
+            StringAssert.StartsWith("UNT+" + (unt - unh + 1) + "+", segments[unt]);
             string debitor = File.ReadAllText(Path.Combine(outputDirectory, "Debitor_" + exportId + ".txt"));
             StringAssert.Contains("01$0101701018$Anna Jensen$Vestergade 2$1000$Eksempelby$", debitor);
             StringAssert.Contains("$412.50$", debitor);
@@ -116,15 +148,22 @@ namespace PrireRel.CybeTor.PRIDANIA.Export.Client.Tests
             Assert.That(invoices.Rows[2]["exportBatchId"], Is.EqualTo(0));
             Assert.That(invoices.Rows[3]["exportBatchId"], Is.EqualTo(0));
             Assert.That(invoices.Rows[4]["exportBatchId"], Is.EqualTo(3));
-            Assert.That(Count("PRIDANIA_MEDCOM_LOG"), Is.EqualTo(3));
-            Assert.That(Count("PRIDANIAInvoiceExport"), Is.EqualTo(2));
+            Assert.That(invoices.Rows[5]["exportBatchId"], Is.EqualTo(3));
+            Assert.That(invoices.Rows[6]["exportBatchId"], Is.EqualTo(0));
+            Assert.That(Count("PRIDANIA_MEDCOM_LOG"), Is.EqualTo(4));
+            Assert.That(Count("PRIDANIAInvoiceExport"), Is.EqualTo(3));
+            DataTable items = DataManager.Execute("SELECT PRIDANIAInvoiceExport.invoiceId, beskrivelse FROM PRIDANIAInvoiceExportItem INNER JOIN PRIDANIAInvoiceExport "
+                                                  + "ON PRIDANIAInvoiceExportItem.PRIDANIAInvoiceExportId = PRIDANIAInvoiceExport.PRIDANIAInvoiceExportId "
+                                                  + "ORDER BY PRIDANIAInvoiceExport.invoiceId, beskrivelse", "ElbeTo");
+            Assert.That(items.Rows.Cast<DataRow>().Select(item => item["invoiceId"] + " " + item["beskrivelse"]).ToArray(),
+                        Is.EqualTo(new[] { "1 Debitor", "1 G69", "1 G69", "1 G69", "1 G69", "5 G68", "5 G69", "6 G68", "6 G69" }));
             int exportItems = Count("PRIDANIAInvoiceExportItem");
 
             int writtenFiles = SimpleTaskWriterBase.WrittenFiles.Count;
             new TaskExecuter(taskConfig).ExecuteTasks();
 
             Assert.That(SimpleTaskWriterBase.WrittenFiles.Count, Is.EqualTo(writtenFiles));
-            Assert.That(Count("PRIDANIA_MEDCOM_LOG"), Is.EqualTo(3));
+            Assert.That(Count("PRIDANIA_MEDCOM_LOG"), Is.EqualTo(4));
             Assert.That(Count("PRIDANIAInvoiceExportItem"), Is.EqualTo(exportItems));
         }
 

@@ -187,10 +187,10 @@ namespace PrireRel.CybeTor.PRIDANIA.Export.Client.Base
                                                 DataManager.ActiveConnection("ElbeTo"));
             exportInsertComand.ExecuteNonQuery();
             
-            // IDENT_CURRENT returns the last identity of the table from any session. When the
-            // header already existed, this is not necessarily that invoice's header id.
-            var idresult = new SqlCommand("SELECT CAST(IDENT_CURRENT('PRIDANIAInvoiceExport') AS int)",
+            // The invoice's own header, whether made above or before.
+            var idresult = new SqlCommand("SELECT PRIDANIAInvoiceExportId FROM PRIDANIAInvoiceExport WHERE invoiceId = @invoiceId",
             DataManager.ActiveConnection("ElbeTo"));
+            idresult.Parameters.AddWithValue("@invoiceId", invoiceId);
             int invoiceExportId = (int)idresult.ExecuteScalar();
             
             var itemInsertCommand = new SqlCommand("INSERT INTO PRIDANIAInvoiceExportItem (PRIDANIAInvoiceExportId, beskrivelse) " +

@@ -63,13 +63,14 @@ namespace PrireRel.CybeTor.PRIDANIA.Export.Client.Tasks.MedCom
             var vv = 0;
             var vvv = 0;
             var vvvv = 0;
+            List<int> letterInvoices = new List<int>();
             
             foreach( DataRow invoiceRow in sentInvoices.Rows )
             {
                 int invoiceNr = (int)invoiceRow["invoiceId"];
                 int patientId = (int)invoiceRow["patientId"];
-                // An invoice whose patient has an invalid CPR is skipped, but it is still marked
-                // as exported further down because that loop covers every selected row.
+                // An invoice whose patient has an invalid CPR is skipped and left unmarked, so it
+                // is sent once the CPR is corrected.
                 string CPR = DBHelper.GetCPRFromPatientId( patientId );
 
                 if( !PrismeTaskHelper.IsValidCPR( CPR ) )
@@ -77,6 +78,7 @@ namespace PrireRel.CybeTor.PRIDANIA.Export.Client.Tasks.MedCom
                     log.Warn( "Skipping row: invalid CPR " + CPR + " invoice nr." + invoiceNr );
                     continue;
                 }
+                letterInvoices.Add( invoiceNr );
 
                 DateTime invoiceStart = (DateTime)invoiceRow["treatmentStart"];
                 DateTime invoiceEnd = (DateTime)invoiceRow["treatmentEnd"];
@@ -150,13 +152,20 @@ namespace PrireRel.CybeTor.PRIDANIA.Export.Client.Tasks.MedCom
             log.DebugFormat( "Total invoice lines processed : {0}", vv );
             log.DebugFormat( "Invoice lines used : {0}", vvv );
             log.DebugFormat( "Invoice lines skipped due to productCode(Ydelsesnr)>=5000 : {0}", vvvv );
+
+            // With every invoice skipped there is no letter to write, as when none was found.
+            if( letterInvoices.Count == 0 )
+            {
+                log.Info( "Stopping task" );
+                return false;
+            }
             
                 EDIStart editStart = new EDIStart();
                 editStart.UNOC = "UNOC";
                 editStart.AfsLok = ConfigurationManager.AppSettings["SenderEAN"];
                 editStart.ModtLok = ConfigurationManager.AppSettings["ReceiverEAN"];
                 editStart.KuvSendtDato = DateTime.Now.ToString( "yyMMdd" );
-                editStart.KuvSendtKl = DateTime.Now.ToString( "hhmm" );
+                editStart.KuvSendtKl = DateTime.Now.ToString( "HHmm" );
                 editStart.KuvertNr = invoiceNumberForEDIKuvertNr;
                 editStart.KUVKVIT = "0";
                 editStart.BrevNr = invoiceNumberForEDIBrevNr;
@@ -164,7 +173,7 @@ namespace PrireRel.CybeTor.PRIDANIA.Export.Client.Tasks.MedCom
                 editStart.VERSION = "U0331U";
                 editStart.BrvStat = "RUC03";
                 editStart.REGN0002 = "REGN0003";
-                editStart.BrevDannetTid = DateTime.Now.ToString( "yyyyMMddhhmm" );
+                editStart.BrevDannetTid = DateTime.Now.ToString( "yyyyMMddHHmm" );
                 // Uses the year of today combined with the week number, so a week that belongs to
                 // the previous ISO year is paired with the wrong year.
                 editStart.Afregnuge = DateTime.Now.ToString( "yyyy" ) + weeknos[weeknos.Length - 2].ToString( "00" );
@@ -192,10 +201,9 @@ namespace PrireRel.CybeTor.PRIDANIA.Export.Client.Tasks.MedCom
                 mcw.Write( oRUC03.ToString() );
 
                 DateTime exportedDate = DateTime.Now;
-                foreach( DataRow row in sentInvoices.Rows )
+                foreach( int invoiceId in letterInvoices )
                 {
-                    // Every selected row is marked, including those skipped for an invalid CPR.
-                    DBHelper.UpdateMedComExportId( int.Parse( row["invoiceId"].ToString() ), exportedDate, mcw.OutputFile, editSlut.KuvertNr );
+                    DBHelper.UpdateMedComExportId( invoiceId, exportedDate, mcw.OutputFile, editSlut.KuvertNr );
                 }
 
                 return true;

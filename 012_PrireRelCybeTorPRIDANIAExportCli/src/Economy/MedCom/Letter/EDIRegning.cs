@@ -32,11 +32,12 @@ namespace PrireRel.CybeTor.PRIDANIA.Export.Client.Economy.MedCom.Letter
         }
 
         /// <summary>
-        /// Six fixed segments plus four for each item. For example, 3 items gives 18.
+        /// The segments ToString writes, one a line: six fixed ones, the patient's FTX line when it
+        /// has statistics, and four for each item. For example, 3 items gives 18, or 19 with FTX.
         /// </summary>
         public int SegmentCount()
         {
-            return 6 + (base.Count * 4);
+            return ToString().Split(new[] { Environment.NewLine }, StringSplitOptions.RemoveEmptyEntries).Length;
         }
 
         public override string ToString()
