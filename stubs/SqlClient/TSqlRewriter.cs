@@ -52,11 +52,6 @@ namespace System.Data.SqlClient
                 }
                 throw new NotSupportedException("OBJECT_ID with object type " + Unmask(arguments[1], quoted) + " is not rewritten for PostgreSQL.");
             });
-            // IDENT_CURRENT(table): the last value given out by the table's identity, from any
-            // session; the seed while none has been given out.
-            code = RewriteCalls(code, "IDENT_CURRENT", arguments =>
-                "(SELECT COALESCE(pg_sequence_last_value(d.objid), s.seqstart) FROM pg_depend d JOIN pg_sequence s ON s.seqrelid = d.objid"
-                + " WHERE d.classid = 'pg_class'::regclass AND d.refobjid = to_regclass(CAST(" + arguments[0] + " AS text)) LIMIT 1)");
             // DATEPART(part, date) is an int.
             code = RewriteCalls(code, "DATEPART", arguments =>
             {
