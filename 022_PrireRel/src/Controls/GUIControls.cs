@@ -680,12 +680,19 @@ namespace PrireRel.Controls
             // page, no new selection is made here. Under Mono the page has already left TabPages
             // here while SelectedIndex still holds its old index (and the next page's tab shows
             // selected with its page hidden), so the page before is the one at that index less one.
+            // Mono itself selects the page before a removed last page, and leaves the page that is
+            // now first hidden after a removed first page, so that page is shown here.
             if (e.Control is TabPage && e.Control == frontPage && !TabPages.Contains((TabPage)e.Control))
             {
-                if (SelectedIndex > 0 && SelectedIndex <= TabPages.Count)
+                if (SelectedIndex > 0 && SelectedIndex < TabPages.Count)
                 {
                     SelectedIndex = SelectedIndex - 1;
                     Focus();
+                }
+                else if (SelectedIndex == 0 && TabPages.Count > 0)
+                {
+                    SelectedTab.Show();
+                    OnSelectedIndexChanged(EventArgs.Empty);
                 }
             }
             else if (typeof(TabPage).IsAssignableFrom(e.Control.GetType()))
