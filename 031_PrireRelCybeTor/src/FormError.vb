@@ -45,11 +45,12 @@ Public Class FormError
     End Sub
 
     ''' <summary>
-    ''' The error dialog that 022's ErrorHandler opens: the report of the wrapped error is what
-    ''' "Vis systemfejl" shows.
+    ''' The error dialog that 022's ErrorHandler opens: it shows the wrapped error's message, and
+    ''' its report is what "Vis systemfejl" shows.
     ''' </summary>
     Public Sub New(ByVal Wrapper As PrireRel.Framework.ErrorWrapper)
         Me.New()
+        Me.TextMessage.Text = Wrapper.Message
         Me.TextSystemError.Text = Wrapper.Text
     End Sub
 

@@ -8,7 +8,7 @@ namespace PrireRel.Framework
     /// <summary>
     /// An unhandled exception together with what the error report needs: the last screens the
     /// user went through, the latest log lines, when the client started, the machine and a
-    /// screenshot. Text is the report as plain text.
+    /// screenshot. Message is the error's own message, Text the report as plain text.
     /// </summary>
     public class ErrorWrapper
     {
@@ -25,6 +25,11 @@ namespace PrireRel.Framework
             _logLines = logLines;
             _clientStartTime = clientStartTime;
             _screenshot = screenshot;
+        }
+
+        public string Message
+        {
+            get { return _exception.Message; }
         }
 
         public string Text
