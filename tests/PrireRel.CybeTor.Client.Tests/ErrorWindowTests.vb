@@ -29,6 +29,13 @@ Public Class ErrorWindowTests
         Assert.That(Member(Of RichTextBox)("TextMessage").Text, [Is].EqualTo("No UIP has the function id M80."))
     End Sub
 
+    <Test>
+    Public Sub TypingTheShortcutOfOKClosesIt()
+        ' The window's keys reach its OK button as a typed "o" does: as the mnemonic of "&OK".
+        GetType(ContainerControl).GetMethod("ProcessDialogChar", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(errorWindow, New Object() {"o"c})
+        Assert.That(errorWindow.IsDisposed, [Is].True)
+    End Sub
+
     ''' <summary>The window's controls are Friend members of the client.</summary>
     Private Function Member(Of T As Control)(name As String) As T
         Return DirectCast(GetType(FormError).GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(errorWindow), T)

@@ -412,8 +412,11 @@ namespace PrireRel.Controls
 
 				//Restore ourself to the mouse over condition because the mouse is still over the button but 
 				//  we don't know for sure in this case because our mnemonic was pressed.
+				//  The click may have closed and disposed the window (the error window's OK); then there is
+				//  nothing to redraw, and Mono's Invalidate would make a handle for the disposed button.
 				state = States.Normal;
-				this.Invalidate(this.Region);
+				if (this.IsHandleCreated)
+					this.Invalidate(this.Region);
 				return true;
 			} else {
 				return base.ProcessMnemonic(charCode);
