@@ -149,9 +149,9 @@ namespace PrireRel.Controls
 			using (SolidBrush wallpaper = new SolidBrush(Color.White))
 			{
 				// The client area is wiped to white and the current Value is written at its
-				// top-left corner before the frame is drawn over it.
+				// top-left corner, in the picker's format (its Text), before the frame is drawn over it.
 				gfx.FillRectangle(wallpaper, this.ClientRectangle);
-				gfx.DrawString(this.Value.ToString(), base.CalendarFont, new SolidBrush(Color.Black), (float) this.ClientRectangle.X, (float) this.ClientRectangle.Y);
+				gfx.DrawString(this.Text, base.CalendarFont, new SolidBrush(Color.Black), (float) this.ClientRectangle.X, (float) this.ClientRectangle.Y);
 			}
 
 			// Both flags are constant true, so the pressed style is what gets drawn.
