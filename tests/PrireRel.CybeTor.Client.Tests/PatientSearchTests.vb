@@ -23,4 +23,17 @@ Public Class PatientSearchTests
         Assert.AreEqual("1503154028", ctrl.Controls.Find("TextPatientCPR", True)(0).Text)
     End Sub
 
+    <Test>
+    Public Sub AnActivationOfTheEmptyListOpensNoPatient()
+        Dim uip As BaseUIP = CType(Activator.CreateInstance(GetType(ctrlFindPatients).Assembly.GetType("PrireRel.CybeTor.Patient.UI.FindPatientsUIP")), BaseUIP)
+        uip.startFunction(New FunctionArguments())
+        Dim list As PrireRel.Controls.ListView = CType(uip.MainControl.Controls.Find("CLV", True)(0), PrireRel.Controls.ListView)
+        Dim openForms As Integer = Application.OpenForms.Count
+
+        ' Mono activates the list on a double-click where there is no row, as in the empty list.
+        GetType(ListView).GetMethod("OnItemActivate", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(list, New Object() {EventArgs.Empty})
+
+        Assert.That(Application.OpenForms.Count, [Is].EqualTo(openForms))
+    End Sub
+
 End Class

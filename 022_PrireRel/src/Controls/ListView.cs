@@ -661,6 +661,16 @@ namespace PrireRel.Controls
             base.OnDoubleClick(e);
         }
 
+        /// <summary>
+        /// Mono raises ItemActivate also on a double-click where there is no row, as in an empty
+        /// list; with no row selected there is nothing to activate, and Windows raises none.
+        /// </summary>
+        protected override void OnItemActivate(EventArgs e)
+        {
+            if (SelectedItems.Count > 0)
+                base.OnItemActivate(e);
+        }
+
         protected override void OnKeyPress(KeyPressEventArgs e)
         {
             base.OnKeyPress(e);
