@@ -452,11 +452,13 @@ Public Class InvoiceLineControl
         ' A Nothing invoice leaves the grid untouched. With clearGrid False the rows are appended
         ' after the existing ones.
         If Not invoice Is Nothing Then
+            ' The current row is moved only on a grid with a window: Mono refuses a current cell before
+            ' (an invoice set before the form is shown), where the grid has no row to leave yet.
             If clearGrid Then
                 'Clear the grid
-                DataGridInvoiceLines.CurrentRowIndex = 0
+                If DataGridInvoiceLines.IsHandleCreated Then DataGridInvoiceLines.CurrentRowIndex = 0
                 DT.Rows.Clear()
-            Else
+            ElseIf DataGridInvoiceLines.IsHandleCreated Then
                 DataGridInvoiceLines.CurrentRowIndex = DT.Rows.Count - 1
             End If
             ' Save the Invoice
