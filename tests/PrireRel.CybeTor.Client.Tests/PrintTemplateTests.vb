@@ -24,6 +24,13 @@ Public Class PrintTemplateTests
         Assert.That(page, Does.Contain("<td>1101</td><td>2</td><td>Undersøgelse</td>"))
     End Sub
 
+    <Test>
+    Public Sub TheDataCardShowsThePhoneTheRecordStores()
+        Dim page As String = Transform("<PatientDataset><patient><privatePhoneNumber>86111111</privatePhoneNumber></patient></PatientDataset>", "PatientDataRecord.xslt")
+
+        Assert.That(page, Does.Contain("<td>Telefon</td><td>86111111</td>"))
+    End Sub
+
     ''' <summary>The page of the template in Config/, without the indentation written between tags.</summary>
     Private Function Transform(data As String, template As String) As String
         Dim page As String = PrireRel.Framework.PrintTools.TransformXmlToHtml(data, Path.Combine(TestContext.CurrentContext.TestDirectory, "Config", template))

@@ -10,7 +10,7 @@
         <tr><td>CPR nr.</td><td><xsl:value-of select="cpr" /></td></tr>
         <tr><td>Adresse</td><td><xsl:value-of select="coName1" /><xsl:text> </xsl:text><xsl:value-of select="streetAddress1" /></td></tr>
         <tr><td>Post nr. og by</td><td><xsl:value-of select="zip1" /><xsl:text> </xsl:text><xsl:value-of select="city1" /></td></tr>
-        <tr><td>Telefon</td><td><xsl:value-of select="normalPhoneNumber" /></td></tr>
+        <tr><td>Telefon</td><td><xsl:value-of select="privatePhoneNumber" /></td></tr>
         <tr><td>Mobil</td><td><xsl:value-of select="mobilePhoneNumber" /></td></tr>
         <tr><td>E-mail</td><td><xsl:value-of select="email" /></td></tr>
         <tr><td>Status</td><td><xsl:value-of select="patientStatus" /></td></tr>
