@@ -163,6 +163,14 @@ namespace AppServer
                 case "statChildren":
                     reply.Add(StatChildren.Find(stores, CriteriaObject(body)));
                     return null;
+                case "childStatistics":
+                    int procedure = HealthcareStatistics.Number(EntityStore.Value(CriteriaObject(body), "storedProcedure"));
+                    if (procedure == 0)
+                    {
+                        return Find(info, body, reply);
+                    }
+                    reply.Add(HealthcareStatistics.Answer(stores, CriteriaObject(body), procedure));
+                    return null;
                 case "documentHistory":
                     reply.Add(DocumentHistory.Rows(stores, CriteriaObject(body)));
                     return null;
