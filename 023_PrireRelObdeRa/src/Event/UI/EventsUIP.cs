@@ -270,7 +270,7 @@ namespace PrireRel.ObdeRa.Event.UI
 					break;
 			}
 
-			dfl.Add(new SingleFieldDateRangeFilter("timestamp", ctrl.simpleDateTimePickerFrom.Value, ctrl.simpleDateTimePickerTo.Value));
+			dfl.Add(new SingleFieldDateRangeFilter(PatientEventObject.ITEM_TIMESTAMP, ctrl.simpleDateTimePickerFrom.Value, ctrl.simpleDateTimePickerTo.Value));
 
 			ctrl.cleverListViewEvents.Populate(DataManagerFactory.eventDataManager.GetDataList(dfl));
 

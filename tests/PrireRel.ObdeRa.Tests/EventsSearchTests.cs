@@ -1,0 +1,50 @@
+using System;
+using System.Linq;
+using System.Threading;
+using System.Windows.Forms;
+using NUnit.Framework;
+using PrireRel.ObdeRa.Child.DL;
+using PrireRel.ObdeRa.Data;
+using PrireRel.ObdeRa.Event.DL;
+using PrireRel.ObdeRa.Event.UI;
+
+namespace PrireRel.ObdeRa.Tests
+{
+    /// <summary>
+    /// Menu > Hændelser: the events search (F4101 without a child). Runs under Xvfb against the
+    /// application-server stand-in (APPSERVER_URL names another address).
+    /// </summary>
+    [TestFixture, Apartment(ApartmentState.STA)]
+    public class EventsSearchTests
+    {
+        [Test]
+        public void AStoredEventOfTheChosenPeriodIsListed()
+        {
+            ClientLogin.LoadConfiguration();
+            ClientLogin.LogIn();
+            ChildObject child = new ChildObject();
+            child.Cpr = new PrireRel.ObdeRa.TemporaryCprNumber.CprGenerator().Generate("030319", true);
+            child.FirstName = "Hanne";
+            child.LastName = "Hændelse";
+            child.localArea = 1;
+            child = (ChildObject)DataManagerFactory.childDataManager.Create(child);
+            EventObject stored = (EventObject)DataManagerFactory.eventDataManager.Create(new EventObject
+            {
+                EntityId = child.ChildId, Type = 1, Text = "Brev fra sygehus", TimeStamp = DateTime.Now, ClinicId = 1, Archived = false,
+                CurrentStateText = "Modtaget", CurrentStateDate = DateTime.Now, CurrentStateUserName = "admin"
+            });
+
+            EventsUIP uip = new EventsUIP();
+            uip.startFunction();
+            using (Form host = new Form())
+            {
+                host.Controls.Add(uip.MainControl);
+                host.Show();
+                ((IButtonControl)host.Controls.Find("buttonSearch", true)[0]).PerformClick();
+
+                ListView list = (ListView)host.Controls.Find("cleverListViewEvents", true)[0];
+                CollectionAssert.Contains(list.Items.Cast<ListViewItem>().Select(i => ((EventObject)i.Tag).EventId), stored.EventId);
+            }
+        }
+    }
+}
