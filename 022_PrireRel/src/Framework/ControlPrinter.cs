@@ -240,11 +240,11 @@ namespace PrireRel.Framework
             ps.DefaultPageSettings.Margins.Right = Margin;
             ps.DefaultPageSettings.Landscape = landscape;
 
-            int maxheight = Convert.ToInt32(Math.Floor(ps.DefaultPageSettings.PrintableArea.Height));
+            int maxheight = Convert.ToInt32(Math.Floor(PrintableArea(ps.DefaultPageSettings).Height));
             maxheight -= ps.DefaultPageSettings.Margins.Bottom;
             maxheight -= ps.DefaultPageSettings.Margins.Top;
 
-            int maxwidth = Convert.ToInt32(Math.Floor(ps.DefaultPageSettings.PrintableArea.Width));
+            int maxwidth = Convert.ToInt32(Math.Floor(PrintableArea(ps.DefaultPageSettings).Width));
             maxwidth -= ps.DefaultPageSettings.Margins.Left;
             maxwidth -= ps.DefaultPageSettings.Margins.Right;
 
@@ -287,11 +287,11 @@ namespace PrireRel.Framework
             ps.DefaultPageSettings.Margins.Right = Margin;
             ps.DefaultPageSettings.Landscape = landscape;
 
-            int maxheight = Convert.ToInt32(Math.Floor(ps.DefaultPageSettings.PrintableArea.Height));
+            int maxheight = Convert.ToInt32(Math.Floor(PrintableArea(ps.DefaultPageSettings).Height));
             maxheight -= ps.DefaultPageSettings.Margins.Bottom;
             maxheight -= ps.DefaultPageSettings.Margins.Top;
 
-            int maxwidth = Convert.ToInt32(Math.Floor(ps.DefaultPageSettings.PrintableArea.Width));
+            int maxwidth = Convert.ToInt32(Math.Floor(PrintableArea(ps.DefaultPageSettings).Width));
             maxwidth -= ps.DefaultPageSettings.Margins.Left;
             maxwidth -= ps.DefaultPageSettings.Margins.Right;
 
@@ -314,6 +314,15 @@ namespace PrireRel.Framework
                 maxheight -= 43;
             }
             return maxheight;
+        }
+
+        /// <summary>
+        /// The part of the page the printer prints, in portrait terms. Mono gives no printable
+        /// area (an empty rectangle), so there the whole paper stands for it.
+        /// </summary>
+        private static RectangleF PrintableArea(PageSettings page)
+        {
+            return page.PrintableArea.IsEmpty ? new RectangleF(0, 0, page.PaperSize.Width, page.PaperSize.Height) : page.PrintableArea;
         }
         #endregion
         #endregion
