@@ -163,6 +163,9 @@ namespace AppServer
                 case "statChildren":
                     reply.Add(StatChildren.Find(stores, CriteriaObject(body)));
                     return null;
+                case "childStatistics":
+                    reply.Add(StatChildren.Statistics(stores, CriteriaObject(body)));
+                    return null;
                 case "documentHistory":
                     reply.Add(DocumentHistory.Rows(stores, CriteriaObject(body)));
                     return null;

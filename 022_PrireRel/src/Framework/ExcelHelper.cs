@@ -97,8 +97,9 @@ namespace PrireRel.Framework
 
 				try
 				{
-					// Opens the file in whatever application the shell associates with .xls.
-					System.Diagnostics.Process.Start(filename);
+					// Opens the file in whatever application the shell associates with .xls; Mono's
+					// shell execute starts no program for a document, so xdg-open opens it there.
+					System.Diagnostics.Process.Start(Environment.OSVersion.Platform == PlatformID.Unix ? new System.Diagnostics.ProcessStartInfo("xdg-open", "\"" + filename + "\"") : new System.Diagnostics.ProcessStartInfo(filename));
 
 				}
 				catch (Exception e)
