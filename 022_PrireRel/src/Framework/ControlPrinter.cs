@@ -598,6 +598,9 @@ namespace PrireRel.Framework
             {
                 log.Debug("Done printing... putting controls back where they belong!");
 
+                // The parent form is shown first, as Mono lays out a list view's column header only
+                // when the list goes back onto a visible form.
+                RestoreParentForm();
                 // Elements revert last to first so controls are added back to their parents in
                 // reverse of the order they were taken.
                 for (int i = this.elements.Count - 1; i >= 0; i--)
@@ -605,7 +608,6 @@ namespace PrireRel.Framework
                     Element e = this.elements[i];
                     e.Revert();
                 }
-                RestoreParentForm();
             }
         }
 
@@ -1333,6 +1335,7 @@ namespace PrireRel.Framework
             public Control control;
             public Size WantedSize;
             public Control origParent;
+            public int origIndex;
             public DockStyle origDock;
             public AnchorStyles origAnchor;
             public int origWidth;
@@ -1364,6 +1367,7 @@ namespace PrireRel.Framework
             {
                 this.control = c;
                 this.origParent = c.Parent;
+                this.origIndex = c.Parent != null ? c.Parent.Controls.GetChildIndex(c) : 0;
                 this.origDock = c.Dock;
                 this.origAnchor = c.Anchor;
 
@@ -1383,10 +1387,12 @@ namespace PrireRel.Framework
                 control.Left = origLeft;
 
                 // A control with no parent at add time, such as a label from AddText, is not put
-                // back anywhere.
+                // back anywhere. The control goes back to its place among its siblings, which decides
+                // the order in which docked controls take their room.
                 if (origParent != null)
                 {
                     origParent.Controls.Add(control);
+                    origParent.Controls.SetChildIndex(control, origIndex);
                 }
             }
         }
