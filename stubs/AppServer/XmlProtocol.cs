@@ -167,7 +167,8 @@ namespace AppServer
                     int procedure = HealthcareStatistics.Number(EntityStore.Value(CriteriaObject(body), "storedProcedure"));
                     if (procedure == 0)
                     {
-                        return Find(info, body, reply);
+                        reply.Add(StatChildren.Statistics(stores, CriteriaObject(body)));
+                        return null;
                     }
                     reply.Add(HealthcareStatistics.Answer(stores, CriteriaObject(body), procedure));
                     return null;

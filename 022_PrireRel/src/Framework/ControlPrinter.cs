@@ -240,11 +240,11 @@ namespace PrireRel.Framework
             ps.DefaultPageSettings.Margins.Right = Margin;
             ps.DefaultPageSettings.Landscape = landscape;
 
-            int maxheight = Convert.ToInt32(Math.Floor(ps.DefaultPageSettings.PrintableArea.Height));
+            int maxheight = Convert.ToInt32(Math.Floor(PrintableArea(ps.DefaultPageSettings).Height));
             maxheight -= ps.DefaultPageSettings.Margins.Bottom;
             maxheight -= ps.DefaultPageSettings.Margins.Top;
 
-            int maxwidth = Convert.ToInt32(Math.Floor(ps.DefaultPageSettings.PrintableArea.Width));
+            int maxwidth = Convert.ToInt32(Math.Floor(PrintableArea(ps.DefaultPageSettings).Width));
             maxwidth -= ps.DefaultPageSettings.Margins.Left;
             maxwidth -= ps.DefaultPageSettings.Margins.Right;
 
@@ -287,11 +287,11 @@ namespace PrireRel.Framework
             ps.DefaultPageSettings.Margins.Right = Margin;
             ps.DefaultPageSettings.Landscape = landscape;
 
-            int maxheight = Convert.ToInt32(Math.Floor(ps.DefaultPageSettings.PrintableArea.Height));
+            int maxheight = Convert.ToInt32(Math.Floor(PrintableArea(ps.DefaultPageSettings).Height));
             maxheight -= ps.DefaultPageSettings.Margins.Bottom;
             maxheight -= ps.DefaultPageSettings.Margins.Top;
 
-            int maxwidth = Convert.ToInt32(Math.Floor(ps.DefaultPageSettings.PrintableArea.Width));
+            int maxwidth = Convert.ToInt32(Math.Floor(PrintableArea(ps.DefaultPageSettings).Width));
             maxwidth -= ps.DefaultPageSettings.Margins.Left;
             maxwidth -= ps.DefaultPageSettings.Margins.Right;
 
@@ -314,6 +314,15 @@ namespace PrireRel.Framework
                 maxheight -= 43;
             }
             return maxheight;
+        }
+
+        /// <summary>
+        /// The part of the page the printer prints, in portrait terms. Mono gives no printable
+        /// area (an empty rectangle), so there the whole paper stands for it.
+        /// </summary>
+        private static RectangleF PrintableArea(PageSettings page)
+        {
+            return page.PrintableArea.IsEmpty ? new RectangleF(0, 0, page.PaperSize.Width, page.PaperSize.Height) : page.PrintableArea;
         }
         #endregion
         #endregion
@@ -589,6 +598,9 @@ namespace PrireRel.Framework
             {
                 log.Debug("Done printing... putting controls back where they belong!");
 
+                // The parent form is shown first, as Mono lays out a list view's column header only
+                // when the list goes back onto a visible form.
+                RestoreParentForm();
                 // Elements revert last to first so controls are added back to their parents in
                 // reverse of the order they were taken.
                 for (int i = this.elements.Count - 1; i >= 0; i--)
@@ -596,7 +608,6 @@ namespace PrireRel.Framework
                     Element e = this.elements[i];
                     e.Revert();
                 }
-                RestoreParentForm();
             }
         }
 
@@ -1324,6 +1335,7 @@ namespace PrireRel.Framework
             public Control control;
             public Size WantedSize;
             public Control origParent;
+            public int origIndex;
             public DockStyle origDock;
             public AnchorStyles origAnchor;
             public int origWidth;
@@ -1355,6 +1367,7 @@ namespace PrireRel.Framework
             {
                 this.control = c;
                 this.origParent = c.Parent;
+                this.origIndex = c.Parent != null ? c.Parent.Controls.GetChildIndex(c) : 0;
                 this.origDock = c.Dock;
                 this.origAnchor = c.Anchor;
 
@@ -1374,10 +1387,12 @@ namespace PrireRel.Framework
                 control.Left = origLeft;
 
                 // A control with no parent at add time, such as a label from AddText, is not put
-                // back anywhere.
+                // back anywhere. The control goes back to its place among its siblings, which decides
+                // the order in which docked controls take their room.
                 if (origParent != null)
                 {
                     origParent.Controls.Add(control);
+                    origParent.Controls.SetChildIndex(control, origIndex);
                 }
             }
         }
