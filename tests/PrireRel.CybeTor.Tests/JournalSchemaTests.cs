@@ -4,6 +4,7 @@ using NUnit.Framework;
 using PrireRel.CybeTor.Framework;
 using PrireRel.CybeTor.Journal.BM;
 using PrireRel.CybeTor.Journal.BM.Model;
+using PrireRel.CybeTor.Journal.BM.Trauma;
 using PrireRel.CybeTor.Journal.UI.InputField.TextProcessors;
 using PrireRel.CybeTor.Journal.UI.PocheSchema.Data;
 using PrireRel.CybeTor.Patient.DL;
@@ -52,6 +53,48 @@ namespace PrireRel.CybeTor.Tests
 
             Assert.AreEqual(1, filling.Materials.Count);
             cbm.Cancel();
+        }
+
+        [Test]
+        public void ATraumaSchemaRefusedForAnEmptyRegistrationIsSavedOnceFilledIn()
+        {
+            Configuration.Statics.TMCServerConfig = new PrireRel.CybeTor.Config.ServerConfig
+            {
+                ServerURL = Environment.GetEnvironmentVariable("APPSERVER_URL") ?? "http://127.0.0.1:8080/CYBETOR/XMLController",
+                ServerTimeout = 10000
+            };
+            PrireRel.Framework.Statics.TMCUser = new User();
+            PrireRel.Framework.Statics.TMCUser.Login("admin", "admin");
+            UtilityFunctions.SetupDataManagerFactory(true);
+            PatientObject patient = new PatientObject { PatientId = 0, Cpr = new Random().Next(100000000, 999999999) + "0", Firstname = "Traume" };
+            patient = (PatientObject)new PatientDataManager().Create(patient);
+            ContinuationBusinessManager cbm = BusinessManagers.continuationBusinessManager(patient);
+            cbm.Edit();
+            DiagnoseItem trauma = cbm.createDiagnoseItem("DK004Q", new LocationReference(229));
+            InterventionItem schema = cbm.createInterventionItem();
+            schema.SKSCode = "BEAO00";
+            schema.Location = new LocationReference(229);
+            trauma.Interventions.Add(schema);
+            cbm.Commit();
+
+            // Gem in M4010 with the registration left empty: the header is added, the record refused.
+            cbm.Edit();
+            LORVAFENTraumaSchemaDataObject refused = (LORVAFENTraumaSchemaDataObject)cbm.createResultItem("TMTDIA");
+            refused.addTraumaSKSCodes();
+            schema.Results.Add(refused);
+            refused.Status.SKScode = "TMTAB01";
+            Assert.Throws<NullReferenceException>(((LORVAFENTraumaSchemaRecordDataObject)cbm.createResultItem("TMTDIC")).addTraumaRecordSKSCodes);
+            cbm.Cancel();
+
+            cbm.Edit();
+            LORVAFENTraumaSchemaDataObject saved = (LORVAFENTraumaSchemaDataObject)cbm.createResultItem("TMTDIA");
+            saved.TraumaAnamnesis = "Faldt på cykel";
+            saved.addTraumaSKSCodes();
+            schema.Results.Add(saved);
+            saved.Status.SKScode = "TMTAB01";
+            cbm.Commit();
+
+            Assert.Greater(saved.GepjId, 0);
         }
     }
 }

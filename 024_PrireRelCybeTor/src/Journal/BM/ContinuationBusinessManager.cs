@@ -921,6 +921,7 @@ namespace PrireRel.CybeTor.Journal.BM {
                     } else if (j is InterventionItem) {
                         this.RemoveAllTracesOfIntervention(j as InterventionItem);
                     } else if (j is ResultItem) {
+                        this.resultsWithoutImported.Remove(j);
                         foreach (InterventionItem ii in this.Interventions) {
                             if (ii.Results.Find(j.GepjId) != null) {
                                 ii.Results.Remove(j);
