@@ -1,10 +1,13 @@
 using System;
 using System.IO;
+using System.Linq;
+using System.Windows.Forms;
 using NUnit.Framework;
 using PrireRel.CybeTor.Framework;
 using PrireRel.CybeTor.Journal.BM;
 using PrireRel.CybeTor.Journal.BM.Model;
 using PrireRel.CybeTor.Journal.BM.Trauma;
+using PrireRel.CybeTor.Journal.UI.Orto.OrtoSchema;
 using PrireRel.CybeTor.Journal.UI.InputField.TextProcessors;
 using PrireRel.CybeTor.Journal.UI.PocheSchema.Data;
 using PrireRel.CybeTor.Patient.DL;
@@ -95,6 +98,34 @@ namespace PrireRel.CybeTor.Tests
             cbm.Commit();
 
             Assert.Greater(saved.GepjId, 0);
+        }
+
+        [Test]
+        public void AChangedOrtoSchemaClosesWithoutSavingOnNo()
+        {
+            Configuration.Statics.TMCServerConfig = new PrireRel.CybeTor.Config.ServerConfig
+            {
+                ServerURL = Environment.GetEnvironmentVariable("APPSERVER_URL") ?? "http://127.0.0.1:8080/CYBETOR/XMLController",
+                ServerTimeout = 10000
+            };
+            PrireRel.Framework.Statics.TMCUser = new User();
+            PrireRel.Framework.Statics.TMCUser.Login("admin", "admin");
+            UtilityFunctions.SetupDataManagerFactory(true);
+            PatientObject patient = new PatientObject { PatientId = 0, Cpr = new Random().Next(100000000, 999999999) + "0", Firstname = "Orto" };
+            patient = (PatientObject)new PatientDataManager().Create(patient);
+            OrtoSchemaUIP uip = new OrtoSchemaUIP();
+            uip.startFunction(new FunctionArguments { { "patientObject", patient }, { "interventionItem", BusinessManagers.continuationBusinessManager(patient).createInterventionItem() } });
+            bool closed = false;
+            uip.FunctionCompleted += delegate { closed = true; };
+            uip.MainControl.Controls.Find("TextBoxDiastema", true)[0].Text = "2";
+            // "Skal ændringerne gemmes?" is answered No from its own message loop.
+            Timer no = new Timer { Interval = 100 };
+            no.Tick += delegate { foreach (Form box in Application.OpenForms.Cast<Form>().ToList()) { no.Stop(); box.DialogResult = DialogResult.No; } };
+            no.Start();
+
+            uip.MenuItemClose.PerformClick();
+
+            Assert.IsTrue(closed);
         }
     }
 }

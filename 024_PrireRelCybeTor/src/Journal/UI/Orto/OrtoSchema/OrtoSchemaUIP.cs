@@ -122,6 +122,8 @@ namespace PrireRel.CybeTor.Journal.UI.Orto.OrtoSchema
             {
                 if (MessageBox.Show("Skal ændringerne gemmes?", "", MessageBoxButtons.YesNo) == DialogResult.Yes)
                     SaveOrtoSchema(sender, e);
+                else
+                    IsDirty = false;
             }
 
             if (QueryClose())
