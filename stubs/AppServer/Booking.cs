@@ -42,8 +42,8 @@ namespace AppServer
 
         /// <summary>
         /// Up to count slots of length minutes, from startTime on, that lie inside an availability
-        /// of the sent chair/dentist and overlap no stored booking of that chair (or dentist): the
-        /// earliest start of each free gap.
+        /// of the sent chair/dentist and overlap no stored booking of that chair (or dentist): each
+        /// free gap holds as many back-to-back slots as fit in it.
         /// </summary>
         public List<XElement> AvailableTime(XElement criteria)
         {
@@ -64,25 +64,29 @@ namespace AppServer
                 int dentistId = Number(slot, "dentistId") ?? 0;
                 foreach (Tuple<DateTime, DateTime> busy in Bookings(chairId, dentistId, slotStart, slotEnd))
                 {
-                    if (busy.Item1 >= begin.AddMinutes(length))
-                    {
-                        break;
-                    }
+                    Fill(found, count, ref begin, busy.Item1, length, chairId, dentistId);
                     if (busy.Item2 > begin)
                     {
                         begin = busy.Item2;
                     }
                 }
-                if (begin.AddMinutes(length) <= slotEnd)
+                Fill(found, count, ref begin, slotEnd, length, chairId, dentistId);
+                if (found.Count >= count)
                 {
-                    found.Add(TimeSlot(begin, length, chairId, dentistId));
-                    if (found.Count >= count)
-                    {
-                        break;
-                    }
+                    break;
                 }
             }
             return found;
+        }
+
+        /// <summary>Adds back-to-back slots of length minutes from begin on that end by end, up to count in all.</summary>
+        private static void Fill(List<XElement> found, int count, ref DateTime begin, DateTime end, int length, int chairId, int dentistId)
+        {
+            while (found.Count < count && begin.AddMinutes(length) <= end)
+            {
+                found.Add(TimeSlot(begin, length, chairId, dentistId));
+                begin = begin.AddMinutes(length);
+            }
         }
 
         private IEnumerable<XElement> Slots(XElement criteria, DateTime from, DateTime to)
