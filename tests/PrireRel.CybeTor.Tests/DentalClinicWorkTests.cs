@@ -1,16 +1,23 @@
+using System;
+using System.Linq;
 using NUnit.Framework;
 using PrireRel.Data;
+using PrireRel.CybeTor.Framework;
+using PrireRel.CybeTor.History.UI;
 using PrireRel.CybeTor.MedCom.BM;
 using PrireRel.CybeTor.MedCom.DL;
 using PrireRel.CybeTor.NemSMS.UI;
 using PrireRel.CybeTor.Patient.DL;
+using PrireRel.Framework;
+using PrireRel.General;
 
 namespace PrireRel.CybeTor.Tests
 {
     /// <summary>
     /// The dental client's MedCom letters (M160F): a message header keeps its receiver apart from
     /// its sender, and a letter without a receiver is refused. Digital post by mail merge (M1120):
-    /// each patient's letter takes the patient's values for its merge fields.
+    /// each patient's letter takes the patient's values for its merge fields. A patient's saved change
+    /// is listed in its history (Historik, M650), against the application-server stand-in.
     /// </summary>
     [TestFixture]
     public class DentalClinicWorkTests
@@ -43,6 +50,28 @@ namespace PrireRel.CybeTor.Tests
 
             Assert.AreEqual(2, data.Count);
             Assert.AreEqual("Kære Anna", MailMergeDigitalPostUIP.Merge("Kære [firstName]", data[0], data[1]));
+        }
+
+        [Test]
+        public void AChangeToAPatientIsListedInItsHistory()
+        {
+            Configuration.Statics.TMCServerConfig = new PrireRel.CybeTor.Config.ServerConfig
+            {
+                ServerURL = Environment.GetEnvironmentVariable("APPSERVER_URL") ?? "http://127.0.0.1:8080/CYBETOR/XMLController",
+                ServerTimeout = 10000
+            };
+            PrireRel.Framework.Statics.TMCUser = new User();
+            PrireRel.Framework.Statics.TMCUser.Login("admin", "admin");
+            UtilityFunctions.SetupDataManagerFactory(true);
+            PatientDataManager patients = new PatientDataManager();
+            PatientObject patient = (PatientObject)patients.Create(new PatientObject { PatientId = 0, Cpr = new Random().Next(100000000, 999999999) + "0", Firstname = "Historik" });
+
+            patient.Lastname = "Hansen";
+            patients.Update(patient);
+
+            HistoryUIP history = new HistoryUIP();
+            history.startFunction(new FunctionArguments { { "patientObject", patient } });
+            Assert.IsTrue(history.GetDataList().ToList<HistoryObject>().Any(change => change.PropertyLabel == PatientObject.ITEM_LAST_NAME && change.Value == "Hansen"));
         }
     }
 }
