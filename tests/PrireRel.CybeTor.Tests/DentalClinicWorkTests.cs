@@ -1,9 +1,11 @@
 using System;
 using System.Linq;
+using System.Windows.Forms;
 using NUnit.Framework;
 using PrireRel.Data;
 using PrireRel.CybeTor.Framework;
 using PrireRel.CybeTor.History.UI;
+using PrireRel.CybeTor.Journal;
 using PrireRel.CybeTor.MedCom.BM;
 using PrireRel.CybeTor.MedCom.DL;
 using PrireRel.CybeTor.NemSMS.UI;
@@ -17,7 +19,8 @@ namespace PrireRel.CybeTor.Tests
     /// The dental client's MedCom letters (M160F): a message header keeps its receiver apart from
     /// its sender, and a letter without a receiver is refused. Digital post by mail merge (M1120):
     /// each patient's letter takes the patient's values for its merge fields. A patient's saved change
-    /// is listed in its history (Historik, M650), against the application-server stand-in.
+    /// is listed in its history (Historik, M650), and the web health schema's request (M7640B) is sent;
+    /// these two against the application-server stand-in.
     /// </summary>
     [TestFixture]
     public class DentalClinicWorkTests
@@ -72,6 +75,33 @@ namespace PrireRel.CybeTor.Tests
             HistoryUIP history = new HistoryUIP();
             history.startFunction(new FunctionArguments { { "patientObject", patient } });
             Assert.IsTrue(history.GetDataList().ToList<HistoryObject>().Any(change => change.PropertyLabel == PatientObject.ITEM_LAST_NAME && change.Value == "Hansen"));
+        }
+
+        [Test]
+        public void AManualHealthSchemaRequestIsSent()
+        {
+            Configuration.Statics.TMCServerConfig = new PrireRel.CybeTor.Config.ServerConfig
+            {
+                ServerURL = Environment.GetEnvironmentVariable("APPSERVER_URL") ?? "http://127.0.0.1:8080/CYBETOR/XMLController",
+                ServerTimeout = 10000
+            };
+            PrireRel.Framework.Statics.TMCUser = new User();
+            PrireRel.Framework.Statics.TMCUser.Login("admin", "admin");
+            UtilityFunctions.SetupDataManagerFactory(true);
+            PatientObject patient = (PatientObject)new PatientDataManager().Create(new PatientObject { PatientId = 0, Cpr = new Random().Next(100000000, 999999999) + "0", Firstname = "Anmodning", AllowHealthSchemaRequest = true });
+            HistoryUIP uip = new HistoryUIP();
+            uip.startFunction(new FunctionArguments { { "patientObject", patient } });
+            uip.setLoggedUserProfile(new UserProfile(PrireRel.Framework.Statics.TMCUser.UserId, "admin", "M7640B", DateTime.Now));
+            // The answer is a message box, read and closed from its own message loop: captioned
+            // "Helbredsskema" when sent, "Anmodning om Helbredsskema" when refused.
+            string shownCaption = null;
+            Timer ok = new Timer { Interval = 100 };
+            ok.Tick += delegate { foreach (Form box in Application.OpenForms.Cast<Form>().ToList()) { ok.Stop(); shownCaption = box.Text; box.DialogResult = DialogResult.OK; } };
+            ok.Start();
+
+            JournalHelper.SendSchemaRequestToPatient(uip, patient.PatientId);
+
+            Assert.AreEqual("Helbredsskema", shownCaption);
         }
     }
 }
