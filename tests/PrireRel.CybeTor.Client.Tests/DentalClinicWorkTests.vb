@@ -1,9 +1,11 @@
+Imports PrireRel.CybeTor.Modules.Admin.Controls.Clinic
 Imports PrireRel.CybeTor.Modules.Economy.Controls
 Imports PrireRel.CybeTor.Modules.Economy.Data
 Imports PrireRel.CybeTor.Patient.UI
 
 ''' <summary>
-''' Rules of the dental client's patient search and free-choice invoices.
+''' Rules of the dental client's patient search, free-choice invoices and clinic editor (the last
+''' against the application-server stand-in).
 ''' </summary>
 <TestFixture>
 Public Class DentalClinicWorkTests
@@ -27,6 +29,23 @@ Public Class DentalClinicWorkTests
         Dim header As New InvoiceHeaderControl()
         header.Invoice = New ContractInvoiceObject()
         Assert.AreEqual(Date.Today, header.BillingDate.Date)
+    End Sub
+
+    <Test>
+    Public Sub AClinicWithAnEmptyZipCodeIsNotSaved()
+        ' The client set up against the stand-in server as Main does it, and its data managers.
+        Call New LoginTests().SetUpClient()
+        PrireRel.Framework.Statics.TMCUser.Login("admin", "admin")
+        PrireRel.CybeTor.Framework.UtilityFunctions.SetupDataManagerFactory(True)
+        PrireRel.CybeTor.Data.DataManagerFactory.ContractDatamanager = New ContractManager()
+
+        Using clinic As New ControlAdminClinicEdit()
+            clinic.SetDataObject(Nothing)
+            clinic.Controls.Find("TextBoxId", True)(0).Text = "5"
+            clinic.Controls.Find("TextBoxZip", True)(0).Text = ""
+
+            Assert.IsNull(clinic.GetDataObject())
+        End Using
     End Sub
 
 End Class

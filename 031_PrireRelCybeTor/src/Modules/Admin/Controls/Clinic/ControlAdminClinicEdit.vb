@@ -128,8 +128,9 @@ Public Class ControlAdminClinicEdit
 
     Public Overrides Function GetDataObject() As PrireRel.Data.DataObject
 
-        ' Over a copy: under Mono GetError adds the provider's icon control to Me.Controls.
-        For Each ctrl As Control In New ArrayList(Me.Controls)
+        ' The ID and zip boxes, which the provider marks, sit in Panel1. Over a copy: under Mono
+        ' GetError adds the provider's icon control to the box's parent.
+        For Each ctrl As Control In New ArrayList(Panel1.Controls)
             If Len(ErrorProvider1.GetError(ctrl)) <> 0 Then
                 Return Nothing
             End If
