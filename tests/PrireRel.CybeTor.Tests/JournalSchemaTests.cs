@@ -7,6 +7,7 @@ using PrireRel.CybeTor.Framework;
 using PrireRel.CybeTor.Journal.BM;
 using PrireRel.CybeTor.Journal.BM.Model;
 using PrireRel.CybeTor.Journal.BM.Trauma;
+using PrireRel.CybeTor.Journal.UI.Dictionary;
 using PrireRel.CybeTor.Journal.UI.Orto.OrtoSchema;
 using PrireRel.CybeTor.Journal.UI.InputField.TextProcessors;
 using PrireRel.CybeTor.Journal.UI.PocheSchema.Data;
@@ -16,9 +17,10 @@ using PrireRel.Framework;
 namespace PrireRel.CybeTor.Tests
 {
     /// <summary>
-    /// The journal's schemas as they are stored and read back, and a material typed for an
-    /// intervention ("Tilføj/Slet materiale", M12); the latter against the application-server
-    /// stand-in, started as for the other server tests.
+    /// The journal's schemas as they are stored and read back, saved after a refusal and closed
+    /// unsaved, a material typed for an intervention ("Tilføj/Slet materiale", M12) and the term
+    /// list (Begreber, M72); all but the first against the application-server stand-in, started as
+    /// for the other server tests.
     /// </summary>
     [TestFixture]
     public class JournalSchemaTests
@@ -56,6 +58,26 @@ namespace PrireRel.CybeTor.Tests
 
             Assert.AreEqual(1, filling.Materials.Count);
             cbm.Cancel();
+        }
+
+        [Test]
+        public void TheTermListShowsTheMaterialsWhenTheyAreTicked()
+        {
+            Configuration.Statics.TMCServerConfig = new PrireRel.CybeTor.Config.ServerConfig
+            {
+                ServerURL = Environment.GetEnvironmentVariable("APPSERVER_URL") ?? "http://127.0.0.1:8080/CYBETOR/XMLController",
+                ServerTimeout = 10000
+            };
+            PrireRel.Framework.Statics.TMCUser = new User();
+            PrireRel.Framework.Statics.TMCUser.Login("admin", "admin");
+            UtilityFunctions.SetupDataManagerFactory(true);
+
+            DictionaryUIP m72 = new DictionaryUIP();
+            m72.startFunction(new FunctionArguments());
+
+            ctrlDictionary terms = (ctrlDictionary)m72.MainControl;
+            Assert.IsTrue(terms.chkShowKlassMateriale.Checked);
+            Assert.IsTrue(terms.lvEntries.Items.Cast<ListViewItem>().Any(term => term.Text == "Xylocain"));
         }
 
         [Test]
