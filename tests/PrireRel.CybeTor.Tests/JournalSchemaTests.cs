@@ -1,9 +1,14 @@
 using System;
 using System.IO;
+using System.Linq;
+using System.Windows.Forms;
 using NUnit.Framework;
 using PrireRel.CybeTor.Framework;
 using PrireRel.CybeTor.Journal.BM;
 using PrireRel.CybeTor.Journal.BM.Model;
+using PrireRel.CybeTor.Journal.BM.Trauma;
+using PrireRel.CybeTor.Journal.UI.Dictionary;
+using PrireRel.CybeTor.Journal.UI.Orto.OrtoSchema;
 using PrireRel.CybeTor.Journal.UI.InputField.TextProcessors;
 using PrireRel.CybeTor.Journal.UI.PocheSchema.Data;
 using PrireRel.CybeTor.Patient.DL;
@@ -12,9 +17,10 @@ using PrireRel.Framework;
 namespace PrireRel.CybeTor.Tests
 {
     /// <summary>
-    /// The journal's schemas as they are stored and read back, and a material typed for an
-    /// intervention ("Tilføj/Slet materiale", M12); the latter against the application-server
-    /// stand-in, started as for the other server tests.
+    /// The journal's schemas as they are stored and read back, saved after a refusal and closed
+    /// unsaved, a material typed for an intervention ("Tilføj/Slet materiale", M12) and the term
+    /// list (Begreber, M72); all but the first against the application-server stand-in, started as
+    /// for the other server tests.
     /// </summary>
     [TestFixture]
     public class JournalSchemaTests
@@ -52,6 +58,96 @@ namespace PrireRel.CybeTor.Tests
 
             Assert.AreEqual(1, filling.Materials.Count);
             cbm.Cancel();
+        }
+
+        [Test]
+        public void TheTermListShowsTheMaterialsWhenTheyAreTicked()
+        {
+            Configuration.Statics.TMCServerConfig = new PrireRel.CybeTor.Config.ServerConfig
+            {
+                ServerURL = Environment.GetEnvironmentVariable("APPSERVER_URL") ?? "http://127.0.0.1:8080/CYBETOR/XMLController",
+                ServerTimeout = 10000
+            };
+            PrireRel.Framework.Statics.TMCUser = new User();
+            PrireRel.Framework.Statics.TMCUser.Login("admin", "admin");
+            UtilityFunctions.SetupDataManagerFactory(true);
+
+            DictionaryUIP m72 = new DictionaryUIP();
+            m72.startFunction(new FunctionArguments());
+
+            ctrlDictionary terms = (ctrlDictionary)m72.MainControl;
+            Assert.IsTrue(terms.chkShowKlassMateriale.Checked);
+            Assert.IsTrue(terms.lvEntries.Items.Cast<ListViewItem>().Any(term => term.Text == "Xylocain"));
+        }
+
+        [Test]
+        public void ATraumaSchemaRefusedForAnEmptyRegistrationIsSavedOnceFilledIn()
+        {
+            Configuration.Statics.TMCServerConfig = new PrireRel.CybeTor.Config.ServerConfig
+            {
+                ServerURL = Environment.GetEnvironmentVariable("APPSERVER_URL") ?? "http://127.0.0.1:8080/CYBETOR/XMLController",
+                ServerTimeout = 10000
+            };
+            PrireRel.Framework.Statics.TMCUser = new User();
+            PrireRel.Framework.Statics.TMCUser.Login("admin", "admin");
+            UtilityFunctions.SetupDataManagerFactory(true);
+            PatientObject patient = new PatientObject { PatientId = 0, Cpr = new Random().Next(100000000, 999999999) + "0", Firstname = "Traume" };
+            patient = (PatientObject)new PatientDataManager().Create(patient);
+            ContinuationBusinessManager cbm = BusinessManagers.continuationBusinessManager(patient);
+            cbm.Edit();
+            DiagnoseItem trauma = cbm.createDiagnoseItem("DK004Q", new LocationReference(229));
+            InterventionItem schema = cbm.createInterventionItem();
+            schema.SKSCode = "BEAO00";
+            schema.Location = new LocationReference(229);
+            trauma.Interventions.Add(schema);
+            cbm.Commit();
+
+            // Gem in M4010 with the registration left empty: the header is added, the record refused.
+            cbm.Edit();
+            LORVAFENTraumaSchemaDataObject refused = (LORVAFENTraumaSchemaDataObject)cbm.createResultItem("TMTDIA");
+            refused.addTraumaSKSCodes();
+            schema.Results.Add(refused);
+            refused.Status.SKScode = "TMTAB01";
+            Assert.Throws<NullReferenceException>(((LORVAFENTraumaSchemaRecordDataObject)cbm.createResultItem("TMTDIC")).addTraumaRecordSKSCodes);
+            cbm.Cancel();
+
+            cbm.Edit();
+            LORVAFENTraumaSchemaDataObject saved = (LORVAFENTraumaSchemaDataObject)cbm.createResultItem("TMTDIA");
+            saved.TraumaAnamnesis = "Faldt på cykel";
+            saved.addTraumaSKSCodes();
+            schema.Results.Add(saved);
+            saved.Status.SKScode = "TMTAB01";
+            cbm.Commit();
+
+            Assert.Greater(saved.GepjId, 0);
+        }
+
+        [Test]
+        public void AChangedOrtoSchemaClosesWithoutSavingOnNo()
+        {
+            Configuration.Statics.TMCServerConfig = new PrireRel.CybeTor.Config.ServerConfig
+            {
+                ServerURL = Environment.GetEnvironmentVariable("APPSERVER_URL") ?? "http://127.0.0.1:8080/CYBETOR/XMLController",
+                ServerTimeout = 10000
+            };
+            PrireRel.Framework.Statics.TMCUser = new User();
+            PrireRel.Framework.Statics.TMCUser.Login("admin", "admin");
+            UtilityFunctions.SetupDataManagerFactory(true);
+            PatientObject patient = new PatientObject { PatientId = 0, Cpr = new Random().Next(100000000, 999999999) + "0", Firstname = "Orto" };
+            patient = (PatientObject)new PatientDataManager().Create(patient);
+            OrtoSchemaUIP uip = new OrtoSchemaUIP();
+            uip.startFunction(new FunctionArguments { { "patientObject", patient }, { "interventionItem", BusinessManagers.continuationBusinessManager(patient).createInterventionItem() } });
+            bool closed = false;
+            uip.FunctionCompleted += delegate { closed = true; };
+            uip.MainControl.Controls.Find("TextBoxDiastema", true)[0].Text = "2";
+            // "Skal ændringerne gemmes?" is answered No from its own message loop.
+            Timer no = new Timer { Interval = 100 };
+            no.Tick += delegate { foreach (Form box in Application.OpenForms.Cast<Form>().ToList()) { no.Stop(); box.DialogResult = DialogResult.No; } };
+            no.Start();
+
+            uip.MenuItemClose.PerformClick();
+
+            Assert.IsTrue(closed);
         }
     }
 }
