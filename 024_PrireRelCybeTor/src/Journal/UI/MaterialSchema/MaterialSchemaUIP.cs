@@ -367,6 +367,8 @@ namespace PrireRel.CybeTor.Journal.UI.MaterialSchema
             {
                 if (MessageBox.Show("Skal ændringerne gemmes?", "", MessageBoxButtons.YesNo) == DialogResult.Yes)
                     SaveMaterialSchema(sender, e);
+                else
+                    IsDirty = false;
             }
             
             if (this.QueryClose())
