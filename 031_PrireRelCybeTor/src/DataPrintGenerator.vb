@@ -196,12 +196,9 @@ Public MustInherit Class DataPrintGenerator
     Public Sub AddDblElement(ByVal doc As XmlDocument, ByVal parentNode As XmlNode, ByVal name As String, ByVal value As Object)
         Dim node As System.Xml.XmlNode = doc.CreateElement(name)
         If value IsNot Nothing Then
-            ' The number becomes text in the current culture. The replaces then assume a comma
-            ' decimal separator, so "12,5" becomes "12.5" as xs:decimal expects.
-            Dim val As String = CDbl(value)
-            val = val.Replace(".", "") 'fjern tusindtals-skilletegn
-            val = val.Replace(",", ".") 'konverter decimal-skilletegn
-            node.InnerText = val
+            ' The number becomes text with a point as decimal separator and no thousands separator,
+            ' as xs:decimal expects, in any culture (12,5 becomes "12.5").
+            node.InnerText = CDbl(value).ToString(System.Globalization.CultureInfo.InvariantCulture)
         Else
             node.InnerText = "0"
         End If

@@ -12,7 +12,7 @@ Public Class PrintTemplateTests
     Public Sub AnInvoicePrintsWithItsLines()
         Dim invoice As New ContractInvoiceObject With {.ExternalInvoiceId = "1001"}
         invoice.ContractInvoiceLines = New List(Of ContractInvoiceLineObject) From {
-            New ContractInvoiceLineObject With {.HealthcareId = 1101, .Amount = 2, .Description = "Undersøgelse", .UnitPrice = 250}}
+            New ContractInvoiceLineObject With {.HealthcareId = 1101, .Amount = 2, .Description = "Undersøgelse", .UnitPrice = 262.5}}
         Dim data As Xml.XmlDocument
         Using progress As New FormProgress()
             data = New ContractInvoicePrintDataGenerator().PrepareDataForPrint(New ArrayList From {invoice}, progress)
@@ -21,7 +21,7 @@ Public Class PrintTemplateTests
         Dim page As String = Transform(data.InnerXml, "InvoiceDataRecord.xslt")
 
         Assert.That(page, Does.Contain("<h2>Faktura 1001</h2>"))
-        Assert.That(page, Does.Contain("<td>1101</td><td>2</td><td>Undersøgelse</td>"))
+        Assert.That(page, Does.Contain("<td>1101</td><td>2</td><td>Undersøgelse</td><td>262.5</td>"))
     End Sub
 
     <Test>
