@@ -4,8 +4,8 @@ Imports PrireRel.CybeTor.Modules.Economy.Data
 
 ''' <summary>
 ''' The free-choice invoice window (FormContractInvoiceLines), given its invoice before it is shown,
-''' as the patient's Fritvalg tab gives it (Opret, Vis and the emergency invoice), with the client's
-''' configuration in a folder of its own. Its lines read the keywords and healthcare codes of the
+''' as the patient's Fritvalg tab gives it (Opret, Vis and the emergency invoice), with the client set
+''' up as LoginTests sets it up. Its lines read the keywords and healthcare codes of the
 ''' application-server stand-in (seed user admin/admin) at APPSERVER_URL, else
 ''' http://127.0.0.1:8080/CYBETOR/XMLController.
 ''' </summary>
@@ -14,13 +14,8 @@ Public Class InvoiceWindowTests
 
     <Test>
     Public Sub AnInvoiceSetBeforeTheWindowIsShownIsShownWithItsLines()
-        Dim clientFolder As String = Path.Combine(Path.GetTempPath(), "cybetor-invoice-tests-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(clientFolder)
-        Statics.LORVAFENConfiguration = New ConfigurationManager(TestContext.CurrentContext.TestDirectory, ConfigurationManager.ClientLanguage.da, "LORVAFEN - ", clientFolder)
-        Statics.LORVAFENConfiguration.LoadConfiguration()
-        PrireRel.Configuration.Statics.TMCServerConfig = New PrireRel.CybeTor.Config.ServerConfig With {
-            .ServerURL = If(Environment.GetEnvironmentVariable("APPSERVER_URL"), "http://127.0.0.1:8080/CYBETOR/XMLController"), .ServerTimeout = 10000}
-        PrireRel.Framework.Statics.TMCUser = New PrireRel.Framework.User
+        ' The client set up against the stand-in server as Main does it.
+        Call New LoginTests().SetUpClient()
         PrireRel.Framework.Statics.TMCUser.Login("admin", "admin")
         PrireRel.CybeTor.Data.DataManagerFactory.KeywordDataManager = New PrireRel.CybeTor.Data.KeywordManager
         PrireRel.CybeTor.Data.DataManagerFactory.HealthcareDataManager = New HealthcareManager

@@ -58,14 +58,7 @@ namespace PrireRel.CybeTor.Tests
         [Test]
         public void AChangeToAPatientIsListedInItsHistory()
         {
-            Configuration.Statics.TMCServerConfig = new PrireRel.CybeTor.Config.ServerConfig
-            {
-                ServerURL = Environment.GetEnvironmentVariable("APPSERVER_URL") ?? "http://127.0.0.1:8080/CYBETOR/XMLController",
-                ServerTimeout = 10000
-            };
-            PrireRel.Framework.Statics.TMCUser = new User();
-            PrireRel.Framework.Statics.TMCUser.Login("admin", "admin");
-            UtilityFunctions.SetupDataManagerFactory(true);
+            ServerLogin.LogIn();
             PatientDataManager patients = new PatientDataManager();
             PatientObject patient = (PatientObject)patients.Create(new PatientObject { PatientId = 0, Cpr = new Random().Next(100000000, 999999999) + "0", Firstname = "Historik" });
 
@@ -80,14 +73,7 @@ namespace PrireRel.CybeTor.Tests
         [Test]
         public void AManualHealthSchemaRequestIsSent()
         {
-            Configuration.Statics.TMCServerConfig = new PrireRel.CybeTor.Config.ServerConfig
-            {
-                ServerURL = Environment.GetEnvironmentVariable("APPSERVER_URL") ?? "http://127.0.0.1:8080/CYBETOR/XMLController",
-                ServerTimeout = 10000
-            };
-            PrireRel.Framework.Statics.TMCUser = new User();
-            PrireRel.Framework.Statics.TMCUser.Login("admin", "admin");
-            UtilityFunctions.SetupDataManagerFactory(true);
+            ServerLogin.LogIn();
             PatientObject patient = (PatientObject)new PatientDataManager().Create(new PatientObject { PatientId = 0, Cpr = new Random().Next(100000000, 999999999) + "0", Firstname = "Anmodning", AllowHealthSchemaRequest = true });
             HistoryUIP uip = new HistoryUIP();
             uip.startFunction(new FunctionArguments { { "patientObject", patient } });

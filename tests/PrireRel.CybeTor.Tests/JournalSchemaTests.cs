@@ -38,14 +38,7 @@ namespace PrireRel.CybeTor.Tests
         [Test]
         public void AMaterialTypedForAnInterventionOnAToothIsAddedToIt()
         {
-            Configuration.Statics.TMCServerConfig = new PrireRel.CybeTor.Config.ServerConfig
-            {
-                ServerURL = Environment.GetEnvironmentVariable("APPSERVER_URL") ?? "http://127.0.0.1:8080/CYBETOR/XMLController",
-                ServerTimeout = 10000
-            };
-            PrireRel.Framework.Statics.TMCUser = new User();
-            PrireRel.Framework.Statics.TMCUser.Login("admin", "admin");
-            UtilityFunctions.SetupDataManagerFactory(true);
+            ServerLogin.LogIn();
             PatientObject patient = new PatientObject { PatientId = 0, Cpr = new Random().Next(100000000, 999999999) + "0", Firstname = "Test" };
             patient = (PatientObject)new PatientDataManager().Create(patient);
             ContinuationBusinessManager cbm = BusinessManagers.continuationBusinessManager(patient);
@@ -63,14 +56,7 @@ namespace PrireRel.CybeTor.Tests
         [Test]
         public void TheTermListShowsTheMaterialsWhenTheyAreTicked()
         {
-            Configuration.Statics.TMCServerConfig = new PrireRel.CybeTor.Config.ServerConfig
-            {
-                ServerURL = Environment.GetEnvironmentVariable("APPSERVER_URL") ?? "http://127.0.0.1:8080/CYBETOR/XMLController",
-                ServerTimeout = 10000
-            };
-            PrireRel.Framework.Statics.TMCUser = new User();
-            PrireRel.Framework.Statics.TMCUser.Login("admin", "admin");
-            UtilityFunctions.SetupDataManagerFactory(true);
+            ServerLogin.LogIn();
 
             DictionaryUIP m72 = new DictionaryUIP();
             m72.startFunction(new FunctionArguments());
@@ -83,14 +69,7 @@ namespace PrireRel.CybeTor.Tests
         [Test]
         public void ATraumaSchemaRefusedForAnEmptyRegistrationIsSavedOnceFilledIn()
         {
-            Configuration.Statics.TMCServerConfig = new PrireRel.CybeTor.Config.ServerConfig
-            {
-                ServerURL = Environment.GetEnvironmentVariable("APPSERVER_URL") ?? "http://127.0.0.1:8080/CYBETOR/XMLController",
-                ServerTimeout = 10000
-            };
-            PrireRel.Framework.Statics.TMCUser = new User();
-            PrireRel.Framework.Statics.TMCUser.Login("admin", "admin");
-            UtilityFunctions.SetupDataManagerFactory(true);
+            ServerLogin.LogIn();
             PatientObject patient = new PatientObject { PatientId = 0, Cpr = new Random().Next(100000000, 999999999) + "0", Firstname = "Traume" };
             patient = (PatientObject)new PatientDataManager().Create(patient);
             ContinuationBusinessManager cbm = BusinessManagers.continuationBusinessManager(patient);
@@ -125,14 +104,7 @@ namespace PrireRel.CybeTor.Tests
         [Test]
         public void AChangedOrtoSchemaClosesWithoutSavingOnNo()
         {
-            Configuration.Statics.TMCServerConfig = new PrireRel.CybeTor.Config.ServerConfig
-            {
-                ServerURL = Environment.GetEnvironmentVariable("APPSERVER_URL") ?? "http://127.0.0.1:8080/CYBETOR/XMLController",
-                ServerTimeout = 10000
-            };
-            PrireRel.Framework.Statics.TMCUser = new User();
-            PrireRel.Framework.Statics.TMCUser.Login("admin", "admin");
-            UtilityFunctions.SetupDataManagerFactory(true);
+            ServerLogin.LogIn();
             PatientObject patient = new PatientObject { PatientId = 0, Cpr = new Random().Next(100000000, 999999999) + "0", Firstname = "Orto" };
             patient = (PatientObject)new PatientDataManager().Create(patient);
             OrtoSchemaUIP uip = new OrtoSchemaUIP();

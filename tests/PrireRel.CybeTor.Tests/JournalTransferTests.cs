@@ -19,13 +19,7 @@ namespace PrireRel.CybeTor.Tests
         [SetUp]
         public void LogIn()
         {
-            Configuration.Statics.TMCServerConfig = new PrireRel.CybeTor.Config.ServerConfig
-            {
-                ServerURL = Environment.GetEnvironmentVariable("APPSERVER_URL") ?? "http://127.0.0.1:8080/CYBETOR/XMLController",
-                ServerTimeout = 10000
-            };
-            PrireRel.Framework.Statics.TMCUser = new User();
-            PrireRel.Framework.Statics.TMCUser.Login("admin", "admin");
+            ServerLogin.LogIn();
         }
 
         private static string NewPatient()

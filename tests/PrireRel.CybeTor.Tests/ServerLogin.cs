@@ -1,0 +1,26 @@
+using System;
+using PrireRel.CybeTor.Framework;
+using PrireRel.Framework;
+
+namespace PrireRel.CybeTor.Tests
+{
+    /// <summary>
+    /// The start that the server tests share: the seed user admin/admin logged in at the
+    /// application-server stand-in (APPSERVER_URL names another address), with the data managers
+    /// the dental client sets up.
+    /// </summary>
+    internal static class ServerLogin
+    {
+        public static void LogIn()
+        {
+            Configuration.Statics.TMCServerConfig = new PrireRel.CybeTor.Config.ServerConfig
+            {
+                ServerURL = Environment.GetEnvironmentVariable("APPSERVER_URL") ?? "http://127.0.0.1:8080/CYBETOR/XMLController",
+                ServerTimeout = 10000
+            };
+            PrireRel.Framework.Statics.TMCUser = new User();
+            PrireRel.Framework.Statics.TMCUser.Login("admin", "admin");
+            UtilityFunctions.SetupDataManagerFactory(true);
+        }
+    }
+}
