@@ -92,7 +92,7 @@ namespace AppServer
                 }
                 if (objects != null && info.Entity == "patientEvent")
                 {
-                    objects = objects.Select(r => WithPatient(r, "entityId")).ToList();
+                    objects = objects.Select(r => WithPerson(WithPatient(r, "entityId"))).ToList();
                 }
                 if (info.NoReply)
                 {
@@ -267,12 +267,12 @@ namespace AppServer
         }
 
         /// <summary>
-        /// The dentistId of the stored user with this login (the client's TMCUser.UserId), else null.
+        /// The field (dentistId: the client's TMCUser.UserId) of the stored user with this login, else null.
         /// </summary>
-        private string DentistIdOf(string userName)
+        private string DentistIdOf(string userName, string field = "dentistId")
         {
             XElement user = stores[STORE_USER].Records.FirstOrDefault(u => string.Equals(EntityStore.Value(u, "loginId"), userName, StringComparison.OrdinalIgnoreCase));
-            return user != null ? EntityStore.Value(user, "dentistId") : null;
+            return user != null ? EntityStore.Value(user, field) : null;
         }
 
         private List<XElement> Create(CommandInfo info, XElement body, string userName)
@@ -400,7 +400,7 @@ namespace AppServer
 
         /// <summary>
         /// Stores, for a command with history, one history record per plain field whose value the
-        /// update changed: the record's id (entityId), the entity type, the user's dentistId, the
+        /// update changed: the record's id (entityId), the entity type, the user's loginId, the
         /// field (propertyId and propertyLabel), its new value and the time now, as the server keeps
         /// the change history that a child's record shows (F4500).
         /// </summary>
@@ -420,7 +420,7 @@ namespace AppServer
                     history.Put(new[] { "entityId", "propertyId", "changeDate" }, new XElement("history",
                         new XElement("entityId", EntityStore.Value(after, info.History[0])),
                         new XElement("entityType", info.History[1]),
-                        new XElement("userId", DentistIdOf(userName) ?? ""),
+                        new XElement("userId", DentistIdOf(userName, "loginId") ?? ""),
                         new XElement("propertyId", name),
                         new XElement("propertyLabel", name),
                         new XElement("value", field.Value),
@@ -578,6 +578,35 @@ namespace AppServer
             XElement answered = new XElement(record);
             answered.SetElementValue("patientName", (EntityStore.Value(patient, "firstName") + " " + EntityStore.Value(patient, "lastName")).Trim());
             answered.SetElementValue("patientCpr", EntityStore.Value(patient, "cpr"));
+            return answered;
+        }
+
+        /// <summary>
+        /// A patient event as the child-health client's event list reads it (023 EventObject): with
+        /// the name of the local area (clinic) its clinicId names (clinicName) and, where its
+        /// entityId names a stored child, the child's CPR number and name (personCpr, personName)
+        /// and the school of the class an entityRelation (master type 3) relates it to (schoolName).
+        /// </summary>
+        private XElement WithPerson(XElement record)
+        {
+            XElement answered = new XElement(record);
+            string clinicId = EntityStore.Value(record, "clinicId") ?? "", childId = EntityStore.Value(record, "entityId") ?? "";
+            XElement clinic = stores["clinic"].Records.FirstOrDefault(c => Matcher.SameValue(EntityStore.Value(c, "clinicId") ?? "", clinicId));
+            XElement child = stores["child"].Records.FirstOrDefault(c => Matcher.SameValue(EntityStore.Value(c, "childId") ?? "", childId));
+            if (clinic != null)
+            {
+                answered.SetElementValue("clinicName", EntityStore.Value(clinic, "name"));
+            }
+            if (child == null)
+            {
+                return answered;
+            }
+            answered.SetElementValue("personCpr", EntityStore.Value(child, "cpr"));
+            answered.SetElementValue("personName", (EntityStore.Value(child, "firstName") + " " + EntityStore.Value(child, "lastName")).Trim());
+            XElement relation = stores["entityRelation"].Records.FirstOrDefault(r => EntityStore.Value(r, "masterType") == "3"
+                && EntityStore.Value(r, "slaveType") == "1" && Matcher.SameValue(EntityStore.Value(r, "slaveId") ?? "", childId));
+            XElement klass = relation == null ? null : stores["class"].Records.FirstOrDefault(c => Matcher.SameValue(EntityStore.Value(c, "classId") ?? "", EntityStore.Value(relation, "masterId") ?? ""));
+            answered.SetElementValue("schoolName", klass != null ? EntityStore.Value(klass, "school") : null);
             return answered;
         }
 

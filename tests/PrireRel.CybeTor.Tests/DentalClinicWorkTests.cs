@@ -19,8 +19,8 @@ namespace PrireRel.CybeTor.Tests
     /// The dental client's MedCom letters (M160F): a message header keeps its receiver apart from
     /// its sender, and a letter without a receiver is refused. Digital post by mail merge (M1120):
     /// each patient's letter takes the patient's values for its merge fields. A patient's saved change
-    /// is listed in its history (Historik, M650), and the web health schema's request (M7640B) is sent;
-    /// these two against the application-server stand-in.
+    /// is listed in its history (Historik, M650) with the login of who saved it, and the web health
+    /// schema's request (M7640B) is sent; these two against the application-server stand-in.
     /// </summary>
     [TestFixture]
     public class DentalClinicWorkTests
@@ -67,7 +67,7 @@ namespace PrireRel.CybeTor.Tests
 
             HistoryUIP history = new HistoryUIP();
             history.startFunction(new FunctionArguments { { "patientObject", patient } });
-            Assert.IsTrue(history.GetDataList().ToList<HistoryObject>().Any(change => change.PropertyLabel == PatientObject.ITEM_LAST_NAME && change.Value == "Hansen"));
+            Assert.IsTrue(history.GetDataList().ToList<HistoryObject>().Any(change => change.PropertyLabel == PatientObject.ITEM_LAST_NAME && change.Value == "Hansen" && change.UserId == "admin"));
         }
 
         [Test]

@@ -11,14 +11,15 @@ using PrireRel.ObdeRa.Event.UI;
 namespace PrireRel.ObdeRa.Tests
 {
     /// <summary>
-    /// Menu > Hændelser: the events search (F4101 without a child). Runs under Xvfb against the
-    /// application-server stand-in (APPSERVER_URL names another address).
+    /// Menu > Hændelser: the events search (F4101 without a child) lists a child's event with the
+    /// child's CPR number, address and local area. Runs under Xvfb against the application-server
+    /// stand-in (APPSERVER_URL names another address).
     /// </summary>
     [TestFixture, Apartment(ApartmentState.STA)]
     public class EventsSearchTests
     {
         [Test]
-        public void AStoredEventOfTheChosenPeriodIsListed()
+        public void AStoredEventOfTheChosenPeriodIsListedWithItsChild()
         {
             ClientLogin.LoadConfiguration();
             ClientLogin.LogIn();
@@ -27,6 +28,7 @@ namespace PrireRel.ObdeRa.Tests
             child.FirstName = "Hanne";
             child.LastName = "Hændelse";
             child.localArea = 1;
+            child.primaryAddress = "Hændelsesvej 1";
             child = (ChildObject)DataManagerFactory.childDataManager.Create(child);
             EventObject stored = (EventObject)DataManagerFactory.eventDataManager.Create(new EventObject
             {
@@ -43,7 +45,9 @@ namespace PrireRel.ObdeRa.Tests
                 ((IButtonControl)host.Controls.Find("buttonSearch", true)[0]).PerformClick();
 
                 ListView list = (ListView)host.Controls.Find("cleverListViewEvents", true)[0];
-                CollectionAssert.Contains(list.Items.Cast<ListViewItem>().Select(i => ((EventObject)i.Tag).EventId), stored.EventId);
+                ListViewItem row = list.Items.Cast<ListViewItem>().Single(i => ((EventObject)i.Tag).EventId == stored.EventId);
+                CollectionAssert.IsSubsetOf(new[] { child.Cpr.Insert(6, "-"), "Hændelsesvej 1", "Klinik 1" },
+                    row.SubItems.Cast<ListViewItem.ListViewSubItem>().Select(c => c.Text).ToList());
             }
         }
     }
