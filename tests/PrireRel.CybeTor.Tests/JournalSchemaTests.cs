@@ -9,18 +9,21 @@ using PrireRel.CybeTor.Journal.BM.Model;
 using PrireRel.CybeTor.Journal.BM.Trauma;
 using PrireRel.CybeTor.Journal.UI.Dictionary;
 using PrireRel.CybeTor.Journal.UI.Orto.OrtoSchema;
+using PrireRel.CybeTor.Journal.UI.InputField;
 using PrireRel.CybeTor.Journal.UI.InputField.TextProcessors;
 using PrireRel.CybeTor.Journal.UI.PocheSchema.Data;
 using PrireRel.CybeTor.Patient.DL;
 using PrireRel.Framework;
+using PrireRel.Journal.Parser.Exceptions;
+using PrireRel.Journal.Parser.Model;
 
 namespace PrireRel.CybeTor.Tests
 {
     /// <summary>
     /// The journal's schemas as they are stored and read back, saved after a refusal and closed
-    /// unsaved, a material typed for an intervention ("Tilføj/Slet materiale", M12) and the term
-    /// list (Begreber, M72); all but the first against the application-server stand-in, started as
-    /// for the other server tests.
+    /// unsaved, a material typed for an intervention ("Tilføj/Slet materiale", M12), the term
+    /// list (Begreber, M72) and a journal line's tooth; all but the first against the
+    /// application-server stand-in, started as for the other server tests.
     /// </summary>
     [TestFixture]
     public class JournalSchemaTests
@@ -51,6 +54,18 @@ namespace PrireRel.CybeTor.Tests
 
             Assert.AreEqual(1, filling.Materials.Count);
             cbm.Cancel();
+        }
+
+        [Test]
+        public void AJournalLineIsTakenOnAnyToothOfTheToothCard()
+        {
+            ServerLogin.LogIn();
+            GenericTextProcessor input = new GenericTextProcessor(Path.Combine(TestContext.CurrentContext.TestDirectory, "Config", "JournalParserConfig.xml"));
+
+            JournalEntry entry = input.Parse("car +7\r\ncar 05-");
+
+            Assert.AreEqual(new[] { 223, 55 }, entry.LineList.Cast<JournalLine>().Select(line => line.Diagnosis.Location.AnatomyId));
+            Assert.Throws<JournalParserException>(() => input.Parse("car +9"));
         }
 
         [Test]
