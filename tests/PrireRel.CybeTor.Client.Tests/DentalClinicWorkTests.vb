@@ -1,11 +1,13 @@
+Imports PrireRel.CybeTor.Booking.UI
+Imports PrireRel.CybeTor.Framework
 Imports PrireRel.CybeTor.Modules.Admin.Controls.Clinic
 Imports PrireRel.CybeTor.Modules.Economy.Controls
 Imports PrireRel.CybeTor.Modules.Economy.Data
 Imports PrireRel.CybeTor.Patient.UI
 
 ''' <summary>
-''' Rules of the dental client's patient search, free-choice invoices and clinic editor (the last
-''' against the application-server stand-in).
+''' Rules of the dental client's patient search, free-choice invoices, clinic editor and booking
+''' window (the last two against the application-server stand-in).
 ''' </summary>
 <TestFixture>
 Public Class DentalClinicWorkTests
@@ -46,6 +48,20 @@ Public Class DentalClinicWorkTests
 
             Assert.IsNull(clinic.GetDataObject())
         End Using
+    End Sub
+
+    <Test>
+    Public Sub ANewBookingTakesTheDurationOfASeededType()
+        Call New LoginTests().SetUpClient()
+        PrireRel.Framework.Statics.TMCUser.Login("admin", "admin")
+        PrireRel.CybeTor.Framework.UtilityFunctions.SetupDataManagerFactory(True)
+        Dim m212 As New ManageBookingUIP()
+        m212.startFunction(New FunctionArguments())
+
+        ' Konsultation, one of the child-health activity types the server seeds.
+        CType(m212.MainControl.Controls.Find("ComboBoxBookingType", True)(0), ComboBox).SelectedValue = "600000002"
+
+        Assert.AreEqual("60", m212.MainControl.Controls.Find("TextBoxDuration", True)(0).Text)
     End Sub
 
 End Class
