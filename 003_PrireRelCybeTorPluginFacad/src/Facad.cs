@@ -55,9 +55,6 @@ namespace PrireRel.CybeTor.Plugin.Facad
 					throw new DirectoryNotFoundException("Worklist path not found : " + workListPath + "!");
 				}
 
-				// Ensure that the executable path is double quoted
-				exe = "\"" + exe + "\"";
-
 				// Build the args string
 				StringBuilder sb = new StringBuilder();
 				sb.Append("-id \"");

@@ -126,7 +126,7 @@ namespace PrireRel.CybeTor.Plugin.OnyxCeph3
                         installPath += @"\";
                     }
 
-                    string execPath = "\"" + installPath + "OnyxCeph.exe\"";
+                    string execPath = installPath + "OnyxCeph.exe";
 
                     //Execute program
                     log.Debug("Starting OnyxCeph3 at: " + execPath + " using the following arguments: " + arguments.ToString());

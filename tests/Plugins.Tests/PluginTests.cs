@@ -5,6 +5,7 @@ using System.Threading;
 using System.Windows.Forms;
 using NUnit.Framework;
 using PrireRel.CybeTor.Plugin.Digora;
+using PrireRel.CybeTor.Plugin.Facad;
 using PrireRel.CybeTor.Plugin.Kodak;
 
 namespace Plugins.Tests
@@ -38,6 +39,14 @@ namespace Plugins.Tests
             string line = WaitForLogLine("ImagingStandIn.exe");
             StringAssert.Contains("args[\"-PPluginData/Kodak\\0101901235\" \"-NHansen_0101901235\" \"-FIda Marie\"]", line);
             Assert.IsTrue(Directory.Exists("PluginData/Kodak"));
+        }
+
+        [Test, Timeout(120000)]
+        public void FacadStartsTheProgramWithThePatient()
+        {
+            new Facad().Execute("0101901235", "Ida Marie", "Hansen");
+
+            StringAssert.Contains("args[\"-id\" \"0101901235\" \"-fn\" \"Ida Marie\" \"-ln\" \"Hansen\" \"-wl\" \"PluginData/Facad\"]", WaitForLogLine("ImagingStandIn.exe"));
         }
 
         [Test, Timeout(120000)]
