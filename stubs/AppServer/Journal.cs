@@ -107,9 +107,12 @@ namespace AppServer
         /// aktivitetSpec, per material an intervention with faktiskMedicin (amount, unit) that is part
         /// (iDeling) of its interventions; the diagnose-intervention links (indikationstilknytning);
         /// every status as diagnoseStatus/interventionsstatus with its note as diagnostikNotat/
-        /// interventionsnotat; the anatomi of each location (lokation store); the dentists who
-        /// documented or decided (dentist store), those without authorizationId listed apart, as
-        /// the export needs it; and the codes used.
+        /// interventionsnotat; per result (schema) its stored tree flattened into interventionsresultat
+        /// (parts by udgoerDelResultatAf, new ids) with their rInfoElements (parent by
+        /// resultatInfoId) and its statuses as resultatStatus; the patient's SCOR registrations; the
+        /// anatomi of each location (lokation store); the dentists who documented or decided
+        /// (dentist store), those without authorizationId listed apart, as the export needs it; and
+        /// the codes used.
         /// </summary>
         public XElement Export(XElement body)
         {
@@ -121,19 +124,46 @@ namespace AppServer
             XElement journal = FindJournal(entityId) ?? NewJournal(entityId);
             Dictionary<string, XElement> lists = new[] { "forloebList", "forloebSymboliseringList", "diagnoseList", "tilstandSpecList", "diagnoseStatusList",
                 "diagnostikNotatList", "interventionList", "aktivitetSpecList", "indikationstilknytningList", "iDelingList", "interventionsstatusList",
-                "interventionsnotatList", "anatomiList", "dentistList", "dentistWithoutAuthorizationIdList" }.ToDictionary(l => l, l => new XElement(l));
+                "interventionsnotatList", "interventionsresultatList", "resultatStatusList", "rInfoElementList", "sCORRegistrationList", "anatomiList", "dentistList",
+                "dentistWithoutAuthorizationIdList" }.ToDictionary(l => l, l => new XElement(l));
             HashSet<string> codes = new HashSet<string>(), locations = new HashSet<string>(), dentists = new HashSet<string>();
             void add(string list, params object[] fields) => lists[list].Add(new XElement(list.Substring(0, list.Length - 4), fields));
             XElement field(string name, string value) => value != null ? new XElement(name, value) : null;
+            long next = MaxOf(stores[TAG_JOURNAL], "gepjId", "interventionResultId");
+            void infos(XElement holder, string resultId, string parentId)
+            {
+                foreach (XElement info in holder.Element("rinfoElements")?.Elements() ?? Enumerable.Empty<XElement>())
+                {
+                    string infoId = (++next).ToString(CultureInfo.InvariantCulture);
+                    add("rInfoElementList", field("gEpjInfoId", infoId), field("resultatInfoId", parentId), field("interventionsresultatId", resultId), field("mening", V(info, "mening")),
+                        field("vaerdi", V(info, "vaerdi")), field("nullType", V(info, "nullType")), field("erContainer", V(info, "erContainer")));
+                    infos(info, resultId, infoId);
+                }
+            }
+            void result(XElement tree, string id, string top, string parentId, string interventionId)
+            {
+                add("interventionsresultatList", field("interventionsresultatId", id), field("resType", V(tree, "resType")), field("midlertidig", V(tree, "midlertidig")),
+                    field("interventionId", interventionId), field("udgoerDelResultatAf", parentId), field("topLevelResultatId", top));
+                infos(tree, id, null);
+                foreach (XElement sub in tree.Element("subResults")?.Elements() ?? Enumerable.Empty<XElement>())
+                {
+                    result(sub, (++next).ToString(CultureInfo.InvariantCulture), top, id, null);
+                }
+            }
 
             add("forloebList", field("forloebId", entityId), field("patientId", cpr));
-            foreach (XElement item in Lists.Take(3).SelectMany(l => journal.Element(l).Elements()))
+            foreach (XElement item in Lists.SelectMany(l => journal.Element(l).Elements()))
             {
                 string id = ItemId(item), sks = V(item, "sksCode"), location = V(item, "location");
                 codes.Add(sks);
                 locations.Add(location);
-                bool diagnose = item.Name.LocalName == "journalDiagnoseItem";
-                if (diagnose)
+                bool diagnose = item.Name.LocalName == "journalDiagnoseItem", isResult = item.Name.LocalName == "journalResultItem";
+                if (isResult)
+                {
+                    result(stores[TAG_RESULT_ELEMENT].Records.FirstOrDefault(r => V(r, "interventionsResultatID") == id) ?? new XElement(TAG_RESULT_ELEMENT, new XElement("resType", sks)),
+                        id, id, null, V(item, "interventionId"));
+                }
+                else if (diagnose)
                 {
                     add("diagnoseList", field("diagnoseId", id), field("art", id), field("udgoererDelDiagnoseAf", V(item, "parentDiagnose")));
                     add("tilstandSpecList", field("tilstandSpecId", id), field("benaevnelse", sks), field("lokalisation", location));
@@ -169,6 +199,10 @@ namespace AppServer
                     {
                         add("diagnoseStatusList", field("kontekstId", context), field("gepjId", id), field("prioritet", V(status, "prioritet")), common);
                     }
+                    else if (isResult)
+                    {
+                        add("resultatStatusList", field("kontekstID", context), field("gEpjID", id), common);
+                    }
                     else
                     {
                         add("interventionsstatusList", field("kontekstID", context), field("gEpjID", id), field("numeriskPrioritet", V(status, "prioritet")), common,
@@ -186,6 +220,13 @@ namespace AppServer
                 XElement place = stores["lokation"].Records.FirstOrDefault(l => V(l, "anatomiId") == location);
                 add("anatomiList", field("anatomiId", location), field("fokus", place != null ? V(place, "fokusKlassId") : null), field("lateralitet", place != null ? V(place, "lateralitetKlassId") : null));
             }
+            foreach (XElement registration in stores["journalSCORRegistration"].Records.Where(r => V(r, "patientId") == entityId))
+            {
+                dentists.Add(V(registration, "documentedBy"));
+                dentists.Add(V(registration, "decidedBy"));
+                add("sCORRegistrationList", field("regId", (++next).ToString(CultureInfo.InvariantCulture)), field("patientId", entityId), field("regDato", V(registration, "regDate")),
+                    field("scorText", V(registration, "text")), field("dokumenteretAf", V(registration, "documentedBy")), field("besluttetAf", V(registration, "decidedBy")));
+            }
             foreach (XElement dentist in stores[XmlProtocol.STORE_DENTIST].Records.Where(d => dentists.Contains(V(d, "dentistId"))))
             {
                 XElement copy = new XElement("dentist", dentist.Elements().Where(e => !e.HasElements).Select(e => new XElement(e)));
@@ -201,8 +242,10 @@ namespace AppServer
         /// links between them (parent diagnose, diagnoseIds, part of an intervention) follow; a
         /// status's note comes from the notat of its kontekstId, and the dentists of the file are
         /// mapped to the stored ones of the same authorizationId (the client creates those missing
-        /// before the import). The job is stored as a journalImportStatus (successful_import), which
-        /// JournalImportStatus answers; the reply is the job's journalImportCommandOutput.
+        /// before the import). Each top result becomes a result of the journal with its tree rebuilt
+        /// for GetFullResultTree, and the SCOR registrations are stored for the patient. The job is
+        /// stored as a journalImportStatus (successful_import), which JournalImportStatus answers;
+        /// the reply is the job's journalImportCommandOutput.
         /// </summary>
         public XElement Import(XElement body)
         {
@@ -277,6 +320,35 @@ namespace AppServer
                     V(status, "udfoerendeEnhed") != null ? new XElement("afdeling", V(status, "udfoerendeEnhed")) : null);
                 Status(interventions[V(status, "gEpjID")]).Add(imported);
             }
+            XElement field(string name, string value) => value != null ? new XElement(name, value) : null;
+            IEnumerable<XElement> infos(string resultId, string parentId) => list("rInfoElementList").Where(i => V(i, "interventionsresultatId") == resultId && V(i, "resultatInfoId") == parentId)
+                .Select(i => new XElement("journalRInfoElement", field("mening", V(i, "mening")), new XElement("rinfoElements", infos(resultId, V(i, "gEpjInfoId"))),
+                    field("erContainer", V(i, "erContainer")), field("nullType", V(i, "nullType")), field("vaerdi", V(i, "vaerdi"))));
+            XElement tree(XElement r) => new XElement(TAG_RESULT_ELEMENT, field("resType", V(r, "resType")), field("midlertidig", V(r, "midlertidig")),
+                new XElement("subResults", list("interventionsresultatList").Where(s => V(s, "udgoerDelResultatAf") == V(r, "interventionsresultatId")).Select(tree)),
+                new XElement("rinfoElements", infos(V(r, "interventionsresultatId"), null)));
+            Dictionary<string, XElement> results = new Dictionary<string, XElement>();
+            foreach (XElement r in list("interventionsresultatList").Where(r => V(r, "udgoerDelResultatAf") == null))
+            {
+                string interventionId = interventions.TryGetValue(V(r, "interventionId") ?? "", out XElement intervention) ? ItemId(intervention) : "0";
+                XElement stored = tree(r);
+                stored.Add(new XElement("interventionsResultatID", nextItem), new XElement("interventionId", interventionId));
+                stores[TAG_RESULT_ELEMENT].Put(new[] { "interventionsResultatID" }, stored);
+                results[V(r, "interventionsresultatId") ?? ""] = new XElement("journalResultItem", new XElement("interventionResultId", nextItem++), new XElement("interventionId", interventionId),
+                    new XElement("sksCode", V(r, "resType")), new XElement("status"));
+                journal.Element("results").Add(results[V(r, "interventionsresultatId") ?? ""]);
+            }
+            foreach (XElement status in list("resultatStatusList").Where(s => results.ContainsKey(V(s, "gEpjID") ?? "")))
+            {
+                Status(results[V(status, "gEpjID")]).Add(ImportedStatus("journalStatusItem", nextStatus++, status, byId("interventionsnotatList", "kontekstId", V(status, "kontekstID")), dentist, null));
+            }
+            foreach (XElement registration in list("sCORRegistrationList"))
+            {
+                stores["journalSCORRegistration"].Put(new string[0], new XElement("journalSCORRegistration", new XElement("patientId", entityId), field("text", V(registration, "scorText")),
+                    field("documentedBy", dentist(V(registration, "dokumenteretAf"))), field("decidedBy", dentist(V(registration, "besluttetAf"))), field("regDate", V(registration, "regDato"))));
+            }
+            stores[TAG_RESULT_ELEMENT].Save();
+            stores["journalSCORRegistration"].Save();
             journal.SetAttributeValue(EntityStore.STAMP, EntityStore.NextStamp());
             store.Save();
 

@@ -62,5 +62,40 @@ namespace PrireRel.CybeTor.Tests
             Assert.AreEqual("2020-01-02 10:00:00.000", status.Dokumenteret);
             Assert.AreEqual("kontrol", ((DiagnostikNotatDataObject)imported.DiagnostikNotatList[0]).Beskrivelse);
         }
+
+        /// <summary>
+        /// A schema (a result of an intervention, its part holding a value, and its status) and a
+        /// SCOR registration go with the exported journal into another patient's journal.
+        /// </summary>
+        [Test]
+        public void AnExportedJournalImportedIntoAnotherPatientHoldsItsSchemas()
+        {
+            string from = NewPatient(), to = NewPatient();
+            TransferDataManager transfer = new TransferDataManager();
+            JournalTransferDataObject entry = new JournalTransferDataObject { PatientID = from };
+            entry.InterventionList = new ArrayList { new InterventionDataObject { InterventionID = 8, Art = 8 } };
+            entry.AktivitetSpecList = new ArrayList { new AktivitetSpecDataObject { AktivitetsSpecID = 8, Benaevnelse = "BEAO00", Lokalisation = 295 } };
+            entry.InterventionsresultatList = new ArrayList { new InterventionsresultatDataObject { InterventionsresultatID = 9, InterventionID = 8, ResType = "TMTDC" },
+                new InterventionsresultatDataObject { InterventionsresultatID = 10, ResType = "TMTZZ001", UdgoerDelResultatAf = 9, TopLevelResultatID = 9 } };
+            entry.RInfoElementList = new ArrayList { new RInfoElementDataObject { GEpjInfoID = 11, InterventionsresultatID = 10, Mening = "TMTDCA050", Vaerdi = "12", ErContainer = 0 } };
+            entry.ResultatStatusList = new ArrayList { new ResultatStatusDataObject { KontekstID = 12, GEpjID = 9, Art = "TMTAB01", DokumenteretAf = "1" } };
+            entry.SCORRegistration = new ArrayList { new SCORRegistrationDataObject { RegID = 1, SCORText = "TAF+16'" } };
+            transfer.Import(entry);
+
+            JournalTransferDataObject exported = transfer.Export(new JournalTransferDataObject { PatientID = from });
+            exported.PatientID = to;
+            transfer.Import(exported);
+
+            JournalTransferDataObject imported = transfer.Export(new JournalTransferDataObject { PatientID = to });
+            InterventionsresultatDataObject schema = (InterventionsresultatDataObject)imported.InterventionsresultatList[0], part = (InterventionsresultatDataObject)imported.InterventionsresultatList[1];
+            Assert.AreEqual(((InterventionDataObject)imported.InterventionList[0]).InterventionID, schema.InterventionID);
+            Assert.AreEqual("TMTDC", schema.ResType);
+            Assert.AreEqual(schema.InterventionsresultatID, part.UdgoerDelResultatAf);
+            RInfoElementDataObject value = (RInfoElementDataObject)imported.RInfoElementList[0];
+            Assert.AreEqual(part.InterventionsresultatID, value.InterventionsresultatID);
+            Assert.AreEqual("12", value.Vaerdi);
+            Assert.AreEqual(schema.InterventionsresultatID, ((ResultatStatusDataObject)imported.ResultatStatusList[0]).GEpjID);
+            Assert.AreEqual("TAF+16'", ((SCORRegistrationDataObject)imported.SCORRegistration[0]).SCORText);
+        }
     }
 }
