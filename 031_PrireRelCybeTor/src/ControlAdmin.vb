@@ -165,8 +165,10 @@ Partial Public Class ControlAdmin
 
                     textColumn = ColumnsTypeNumber
                 Case Column_IsOld 'hidden column
-                    'Style for the isOld column
-                    textColumn = New DataGridBoolColumn
+                    'Style for the isOld column. An unsaved row reads DBNull here, as on Windows;
+                    ' Mono's bool column gives Nothing for it unless NullValue says so, and
+                    ' writes False into the cell when Tab passes it unless it is read-only.
+                    textColumn = New DataGridBoolColumn With {.NullValue = DBNull.Value, .ReadOnly = True}
                     ' Width 0 hides isOld but keeps its style in the list, so style positions stay
                     ' equal to DT column indexes.
                     textColumn.Width = 0
@@ -372,6 +374,9 @@ Partial Public Class ControlAdmin
         DT.Rows.Clear()
         Main.LORVAFENStatusMessageHandler.ShowNetwork(True)
         GetData()
+        ' Under Mono, emptying the list moves the current cell to column 0 without ending the edit
+        ' MoveCursor began in column 1, whose box then stays over row 0 and drops what is typed in it.
+        DataGrid.EndEdit(DataGrid.TableStyles(0).GridColumnStyles(1), 0, True)
         Main.LORVAFENStatusMessageHandler.ShowNetwork(False)
         ButtonGet.Enabled = True
     End Sub

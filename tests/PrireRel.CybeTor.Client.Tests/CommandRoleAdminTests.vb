@@ -1,0 +1,47 @@
+Imports PrireRel.CybeTor
+
+''' <summary>
+''' Administration's "Kommando/rolle relationer" tab (ControlCommandACL on ControlAdmin's grid) against
+''' the application-server stand-in (seed user admin/admin) at APPSERVER_URL, else
+''' http://127.0.0.1:8080/CYBETOR/XMLController, with the client set up as LoginTests sets it up.
+''' </summary>
+<TestFixture>
+Public Class CommandRoleAdminTests
+
+    <Test>
+    Public Sub ARowTypedOnTheNewRowLineIsCreatedAndListedAgain()
+        Call New LoginTests().SetUpClient()
+        PrireRel.Framework.Statics.TMCUser.Login("admin", "admin")
+        PrireRel.CybeTor.Framework.UtilityFunctions.SetupDataManagerFactory(True)
+        Dim command As String = "T" & Guid.NewGuid().ToString("N").Substring(0, 8)
+
+        Using form As New Form
+            Dim grid As DataGrid = ShowTab(form)
+            ' No edit box is left showing over a cell the cursor is not in.
+            Assert.That(grid.Controls.OfType(Of TextBox)().Where(Function(b) b.Visible), [Is].Empty)
+            ' Typed as a user types it on the new-row line, Tab ending in the hidden isOld column.
+            Dim row As Integer = grid.BindingContext(grid.DataSource, grid.DataMember).Count
+            grid.CurrentCell = New DataGridCell(row, 1)
+            CType(grid.TableStyles(0).GridColumnStyles(1), DataGridTextBoxColumn).TextBox.Text = command
+            grid.CurrentCell = New DataGridCell(row, 2)
+            CType(grid.TableStyles(0).GridColumnStyles(2), DataGridTextBoxColumn).TextBox.Text = "admin"
+            grid.CurrentCell = New DataGridCell(row, 3)
+            CType(form.Controls.Find("ButtonSave", True)(0), PrireRel.Controls.Button).PerformClick()
+
+            Assert.That(Main.LORVAFENStatusMessageHandler.GetHistory().Cast(Of String)().Last(), [Does].EndWith("1 kommando/rolle relationer gemt (1 oprettet, 0 modificeret)."))
+        End Using
+        Using form As New Form
+            Dim grid As DataGrid = ShowTab(form)
+            Dim count As Integer = grid.BindingContext(grid.DataSource, grid.DataMember).Count
+            Assert.That(Enumerable.Range(0, count).Where(Function(i) grid(i, 1).ToString() = command).Select(Function(i) grid(i, 2)), [Is].EqualTo({"admin"}))
+        End Using
+    End Sub
+
+    ''' <summary>The tab's control, shown as the Administration window shows it; its grid.</summary>
+    Private Shared Function ShowTab(form As Form) As DataGrid
+        form.Controls.Add(New ControlCommandACL With {.Dock = DockStyle.Fill})
+        form.Show()
+        Return CType(form.Controls.Find("DataGrid", True)(0), DataGrid)
+    End Function
+
+End Class
