@@ -49,7 +49,7 @@ Public Class FormAvailabilityOpen
 
             SetValuesOnForm()
 
-            Dim oDentist As PrireRel.CybeTor.Dentist.DL.DentistObject = PrireRel.CybeTor.Data.DataManagerFactory.DentistDataManager.GetDataList(New SingleFieldFilter("dentistId", _AO.DentistId))(_AO.DentistId)
+            Dim oDentist As PrireRel.CybeTor.Dentist.DL.DentistObject = PrireRel.CybeTor.Data.DataManagerFactory.DentistDataManager.GetDataList(New SingleFieldFilter("dentistId", _AO.DentistId))(CStr(_AO.DentistId))
 
             CheckedListBoxDentist.Visible = False
             CheckedListBoxStatus.Visible = False
