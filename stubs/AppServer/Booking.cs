@@ -140,11 +140,13 @@ namespace AppServer
 
         /// <summary>
         /// Start and end of the stored bookings that use the chair (or, without one, the dentist)
-        /// and overlap the given time, earliest first.
+        /// and overlap the given time, earliest first; a cancelled booking (status 700 by the
+        /// patient, 800 by the clinic) leaves its time free.
         /// </summary>
         private IEnumerable<Tuple<DateTime, DateTime>> Bookings(int chairId, int dentistId, DateTime from, DateTime to)
         {
             return stores[STORE_BOOKING].Records
+                .Where(b => Number(b, "status") != 700 && Number(b, "status") != 800)
                 .Where(b => chairId > 0
                     ? ((string)b.Element("chairIds") ?? "").Split(',').Any(c => c.Trim() == chairId.ToString(CultureInfo.InvariantCulture))
                     : Number(b, "primaryDentistId") == dentistId)

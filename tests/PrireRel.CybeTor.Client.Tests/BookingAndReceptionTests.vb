@@ -41,4 +41,23 @@ Public Class BookingAndReceptionTests
         Assert.AreEqual(11, CType(New AvailabilityManager().GetObjectByID(saved.UniqueKey), AvailabilityObject).EndTime.Hour)
     End Sub
 
+    <Test>
+    Public Sub ACancelledBookingLeavesItsTimeFree()
+        Call New LoginTests().SetUpClient()
+        PrireRel.Framework.Statics.TMCUser.Login("admin", "admin")
+        PrireRel.CybeTor.Framework.UtilityFunctions.SetupDataManagerFactory(True)
+        Dim chair As PrireRel.General.ChairObject = DataManagerFactory.ChairDataManager.Create(New PrireRel.General.ChairObject With {.ClinicId = 1, .Name = "Stol " & Guid.NewGuid().ToString("N"), .IsActive = True})
+        Dim day As Date = Date.Today.AddDays(7)
+        DataManagerFactory.AvailabilityDataManager.Create(New AvailabilityObject With {.DentistId = 1, .ChairId = chair.ChairId, .StartTime = day.AddHours(10.5), .EndTime = day.AddHours(11), .ValidFrom = day, .ValidTo = day})
+
+        ' Booked as the multi-booking window does, then cancelled as the day list's F8 does.
+        Dim cancelled As Booking.DL.BookingObject = DataManagerFactory.BookingDataManager.Create(New Booking.DL.BookingObject With {
+            .ChairIds = New List(Of Integer) From {chair.ChairId}, .PrimaryDentistId = 1, .StartTime = day.AddHours(10.5), .EndTime = day.AddHours(11), .Status = 300})
+        cancelled.SetItem("status", Booking.DL.BookingObject.STATUS_PATIENT_CANCELLED)
+        DataManagerFactory.BookingDataManager.Update(cancelled)
+
+        Dim found() As PrireRel.General.TimeSlotObject = DataManagerFactory.BookingDataManager.FindAvailableTime(New PrireRel.General.TimeSlotCriteria With {.ChairId = chair.ChairId, .DentistId = 1, .Count = 1, .Length = 30, .StartTime = day})
+        Assert.AreEqual(day.AddHours(10.5), found(0).StartTime)
+    End Sub
+
 End Class
