@@ -36,6 +36,40 @@ Public Class ErrorWindowTests
         Assert.That(errorWindow.IsDisposed, [Is].True)
     End Sub
 
+    <Test>
+    Public Sub EnterInTheEmptyPatientListShowsItsErrorAndTheWindowsGoOn()
+        errorWindow.Dispose()
+        PrireRel.Framework.ErrorHandler.Initialize()
+        PrireRel.Framework.Statics.FormErrorType = GetType(FormError)
+        Dim uip As BaseUIP = CType(Activator.CreateInstance(GetType(Patient.UI.ctrlFindPatients).Assembly.GetType("PrireRel.CybeTor.Patient.UI.FindPatientsUIP")), BaseUIP)
+        uip.startFunction(New FunctionArguments())
+        Dim message As String = Nothing, sent As Boolean = False
+        Using search As New Form(), tick As New System.Windows.Forms.Timer With {.Interval = 500}
+            search.Controls.Add(uip.MainControl)
+            AddHandler tick.Tick, Sub()
+                                      Dim shown As FormError = Application.OpenForms.OfType(Of FormError)().FirstOrDefault()
+                                      If Not sent Then
+                                          Dim list As Control = uip.MainControl.Controls.Find("CLV", True)(0)
+                                          list.Focus()
+                                          ' Enter is queued as a typed key (SendKeys needs a window manager under Xvfb).
+                                          Dim post As MethodInfo = GetType(Form).Assembly.GetType("System.Windows.Forms.XplatUI").GetMethod("PostMessage", BindingFlags.Static Or BindingFlags.NonPublic, Nothing, New Type() {GetType(IntPtr), GetType(Form).Assembly.GetType("System.Windows.Forms.Msg"), GetType(IntPtr), GetType(IntPtr)}, Nothing)
+                                          post.Invoke(Nothing, New Object() {list.Handle, &H100, New IntPtr(Keys.Enter), IntPtr.Zero})
+                                          sent = True
+                                      ElseIf shown IsNot Nothing Then
+                                          errorWindow = shown
+                                          message = Member(Of RichTextBox)("TextMessage").Text
+                                          shown.Close()
+                                      Else
+                                          ' The search window's loop went on after the error window.
+                                          search.Close()
+                                      End If
+                                  End Sub
+            tick.Start()
+            search.ShowDialog()
+        End Using
+        Assert.That(message, [Is].EqualTo("Object reference not set to an instance of an object"))
+    End Sub
+
     ''' <summary>The window's controls are Friend members of the client.</summary>
     Private Function Member(Of T As Control)(name As String) As T
         Return DirectCast(GetType(FormError).GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(errorWindow), T)

@@ -76,6 +76,22 @@ namespace PrireRel.ObdeRa.Tests
         }
 
         [Test]
+        public void ASavedChildWhoseNBOTabShowsNoSchemaIsSavedWithoutError()
+        {
+            ClientLogin.LogIn();
+            ChildObject child = new ChildObject();
+            child.Cpr = new PrireRel.ObdeRa.TemporaryCprNumber.CprGenerator().Generate("011224", true);
+            child.FirstName = "Nora";
+            child.LastName = "Nboløs";
+            child.localArea = 1;
+            child = (ChildObject)DataManagerFactory.childDataManager.Create(child);
+            PrireRel.ObdeRa.Child.UI.NBOSchema.NBOSchemaWrapperUIP nbo = new PrireRel.ObdeRa.Child.UI.NBOSchema.NBOSchemaWrapperUIP();
+            nbo.startFunction(new FunctionArguments { { "childObject", child } });
+            // As the child's record tells its opened NBO tab of each save.
+            Assert.DoesNotThrow(() => nbo.NotifyEnvironmentChange(new FunctionArguments { { "ChildDetailsDataSaved", true } }));
+        }
+
+        [Test]
         public void ANewChildIsAnsweredWithTheBirthDayOfItsTemporaryCprNumber()
         {
             ClientLogin.LogIn();

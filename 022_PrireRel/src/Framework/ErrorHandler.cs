@@ -163,7 +163,45 @@ namespace PrireRel.Framework
 			// Application.ThreadException rather than ending the process; this setting only takes
 			// effect if it is made before the first window is created.
 			Application.SetUnhandledExceptionMode(UnhandledExceptionMode.CatchException);
+			// Windows also routes errors raised while a key is pre-processed (ProcessCmdKey,
+			// ProcessDialogKey) there; Mono's message loop pre-processes keys outside its catch, so
+			// there KeyFilter does it. It is added at the first idle, after the filters a client adds
+			// at its start, as the pre-processing follows them.
+			if (Type.GetType("Mono.Runtime") != null)
+				Application.Idle += AddKeyFilter;
 			initialized = true;
+		}
+
+		private static void AddKeyFilter(object sender, EventArgs e)
+		{
+			Application.Idle -= AddKeyFilter;
+			Application.AddMessageFilter(new KeyFilter());
+		}
+
+		private class KeyFilter : IMessageFilter
+		{
+			// Set while a menu strip has the keyboard: Mono's loop then hands it the keys itself.
+			private static readonly FieldInfo menuKeys = typeof(Application).GetField("keyboard_capture", BindingFlags.Static | BindingFlags.NonPublic);
+
+			public bool PreFilterMessage(ref Message m)
+			{
+				// WM_KEYDOWN to WM_SYSCHAR, the messages the loop pre-processes.
+				if (m.Msg < 0x100 || m.Msg > 0x106 || menuKeys.GetValue(null) != null)
+					return false;
+				try
+				{
+					if (Control.FromHandle(m.HWnd)?.PreProcessControlMessage(ref m) == PreProcessControlState.MessageProcessed)
+						return true;
+				}
+				catch (Exception ex)
+				{
+					Application.OnThreadException(ex);
+					return true;
+				}
+				// Pre-processed here, so the loop only dispatches it (WM_NULL pre-processes to nothing).
+				m.Msg = 0;
+				return false;
+			}
 		}
 
 		static public void InitializeKeywords(IKeywordManager keywordManager)

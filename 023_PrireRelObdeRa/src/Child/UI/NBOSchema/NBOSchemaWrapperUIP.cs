@@ -112,8 +112,8 @@ namespace PrireRel.ObdeRa.Child.UI.NBOSchema
         public override void NotifyEnvironmentChange(FunctionArguments args)
         {
             base.NotifyEnvironmentChange(args);
-            // Passes the change to the form currently selected in the list so its fields reload.
-            if (args.Contains("BirthInformationSaved") || args.Contains("ChildDetailsDataSaved"))
+            // Passes the change to the form currently selected in the list, if any, so its fields reload.
+            if ((args.Contains("BirthInformationSaved") || args.Contains("ChildDetailsDataSaved")) && lastJSSelected != null)
             {
                 // Notify child birth information of change.
                 GetChildProcess(lastJSSelected.UIPGuid).NotifyEnvironmentChange(args);
