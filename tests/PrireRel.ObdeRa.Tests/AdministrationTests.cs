@@ -9,12 +9,16 @@ using PrireRel.Data.Filters;
 using PrireRel.General.MedCom;
 using PrireRel.ObdeRa.Activity.UI.ManageAvailability;
 using PrireRel.ObdeRa.Child.DL;
+using PrireRel.ObdeRa.Child.UI.FindChild;
+using PrireRel.ObdeRa.Class.DL;
 using PrireRel.ObdeRa.Config.UI;
 using PrireRel.ObdeRa.MedCom.UI.Messages;
 using PrireRel.ObdeRa.Data;
 using PrireRel.ObdeRa.Framework;
 using PrireRel.ObdeRa.Parent.DL;
 using PrireRel.ObdeRa.Parent.UI.ManageChildren;
+using PrireRel.ObdeRa.Relation.DL;
+using PrireRel.ObdeRa.Relation.UI.ManageRelation;
 
 namespace PrireRel.ObdeRa.Tests
 {
@@ -63,6 +67,39 @@ namespace PrireRel.ObdeRa.Tests
 
             ParentObject stored = (ParentObject)DataManagerFactory.parentDataManager.GetObjectByID(parent.Id.ToString());
             Assert.AreEqual(new[] { child.ChildId }, stored.Children.Select(r => r.ChildId).ToArray());
+        }
+
+        [Test]
+        public void ChildDoubleClickedInTheClassTilknytDialogIsAttached()
+        {
+            ClassObject schoolClass = (ClassObject)DataManagerFactory.classDataManager.Create(new ClassObject { SchoolCode = "101", School = "Byskolen", ClassLevel = 3, ClassIdentifier = "3A" });
+            ChildObject child = (ChildObject)DataManagerFactory.childDataManager.Create(new ChildObject
+            {
+                Cpr = "0303151230", FirstName = "Bo", LastName = "Jensen", Archived = false, Passive = false, Gender = 1,
+                AddressProtection = false, IsPhoneNumberSecret = false, HasNemSMS = false, HasDigitalPost = false, localArea = 1
+            });
+            ManageRelationUIP relations = new ManageRelationUIP();
+            relations.startFunction(new FunctionArguments { { "entityObject", schoolClass }, { "displayMode", "master" } });
+            LaunchCapture launches = new LaunchCapture(relations);
+            Click(relations.MainControl, "buttonAssociate");
+            FindChildUIP search = new FindChildUIP { IsCallbackRequired = true };
+            search.startFunction(launches.Launched.FuncArgs);
+            LaunchCapture chosen = new LaunchCapture(search) { Closes = true };
+            using (Form dialog = new Form { Controls = { search.MainControl } })
+            {
+                dialog.Show();
+                PrireRel.Controls.ListView list = (PrireRel.Controls.ListView)search.MainControl.Controls.Find("CleverListViewResult", true).Single();
+                list.Populate(new[] { child });
+                list.SelectItem(0);
+                // Mono activates the row in the double-click's mouse-up and then reads the list on.
+                typeof(ListView).GetMethod("OnItemActivate", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(list, new object[] { EventArgs.Empty });
+                list.PointToClient(System.Drawing.Point.Empty);
+                Application.DoEvents();
+            }
+            launches.Launched.CallBackDelegate(chosen.Completed);
+
+            Assert.AreEqual(new[] { child.ChildId }, DataManagerFactory.entityRelationDataManager
+                .GetDataList(new SingleFieldFilter(EntityRelationObject.ITEM_MASTER_ID, schoolClass.ClassId)).ToList<EntityRelationObject>().Select(r => r.SlaveId).ToArray());
         }
 
         [Test]
@@ -142,6 +179,7 @@ namespace PrireRel.ObdeRa.Tests
         {
             public LaunchFunctionEventAgrs Launched;
             public FunctionCompleteEventArgs Completed;
+            public bool Closes; // as the main window closes a completed dialog
 
             public LaunchCapture(BaseUIP uip)
             {
@@ -161,6 +199,7 @@ namespace PrireRel.ObdeRa.Tests
             public bool TakeFunctionCompleted(IUIProcess sender, FunctionCompleteEventArgs args)
             {
                 Completed = args;
+                if (Closes) sender.Close();
                 return true;
             }
         }

@@ -664,11 +664,29 @@ namespace PrireRel.Controls
         /// <summary>
         /// Mono raises ItemActivate also on a double-click where there is no row, as in an empty
         /// list; with no row selected there is nothing to activate, and Windows raises none.
+        /// Mono raises it in a double-click's mouse-up and goes on with that mouse-up on the list,
+        /// which failed where a handler had closed the list's window (a search dialog's choice):
+        /// the handlers run once the input is handled.
         /// </summary>
         protected override void OnItemActivate(EventArgs e)
         {
             if (SelectedItems.Count > 0)
-                base.OnItemActivate(e);
+                BeginInvoke(new MethodInvoker(() => { if (!IsDisposed) base.OnItemActivate(e); }));
+        }
+
+        /// <summary>
+        /// So, too, Mono opens the context menu in the right button's mouse-up (a menu choice may
+        /// close the list's window): the menu opens once the input is handled.
+        /// </summary>
+        protected override void WndProc(ref Message m)
+        {
+            if (m.Msg != 0x7B) // WM_CONTEXTMENU
+                base.WndProc(ref m);
+            else
+            {
+                Message menu = m;
+                BeginInvoke(new MethodInvoker(() => { if (!IsDisposed) base.WndProc(ref menu); }));
+            }
         }
 
         protected override void OnKeyPress(KeyPressEventArgs e)
