@@ -12,6 +12,7 @@ using PrireRel.CybeTor.Journal.UI.Orto.OrtoSchema;
 using PrireRel.CybeTor.Journal.UI.InputField;
 using PrireRel.CybeTor.Journal.UI.InputField.TextProcessors;
 using PrireRel.CybeTor.Journal.UI.PocheSchema.Data;
+using PrireRel.CybeTor.Journal.UI.SCOR;
 using PrireRel.CybeTor.Patient.DL;
 using PrireRel.Framework;
 using PrireRel.Journal.Parser.Exceptions;
@@ -21,7 +22,7 @@ namespace PrireRel.CybeTor.Tests
 {
     /// <summary>
     /// The journal's schemas as they are stored and read back, saved after a refusal and closed
-    /// unsaved, a material typed for an intervention ("Tilføj/Slet materiale", M12), the term
+    /// unsaved, a SCOR report registered (M4009), a material typed for an intervention ("Tilføj/Slet materiale", M12), the term
     /// list (Begreber, M72) and a journal line's tooth; all but the first against the
     /// application-server stand-in, started as for the other server tests.
     /// </summary>
@@ -114,6 +115,32 @@ namespace PrireRel.CybeTor.Tests
             cbm.Commit();
 
             Assert.Greater(saved.GepjId, 0);
+        }
+
+        [Test]
+        public void ARegisteredScorReportNamesThePatientsSchool()
+        {
+            ServerLogin.LogIn();
+            PatientObject patient = new PatientObject { PatientId = 0, Cpr = new Random().Next(100000000, 999999999) + "0", Firstname = "Scor", SchoolCode = 751123 };
+            patient = (PatientObject)new PatientDataManager().Create(patient);
+            ContinuationBusinessManager cbm = BusinessManagers.continuationBusinessManager(patient);
+            cbm.Edit();
+            InterventionItem schema = cbm.createInterventionItem();
+            schema.SKSCode = "BEAO00";
+            schema.Location = new LocationReference(313);
+            cbm.createDiagnoseItem("DZ012", new LocationReference(313)).Interventions.Add(schema);
+            cbm.Commit();
+            SCORSchemaUIP m4009 = new SCORSchemaUIP();
+            m4009.setLoggedUserProfile(new UserProfile(1, "admin", "M40", DateTime.Now) { UserConfig = new PrireRel.CybeTor.Config.UserConfiguration() });
+            m4009.startFunction(new FunctionArguments { { "patientObject", patient }, { "interventionItem", schema } });
+            SCORSchemaControl scor = (SCORSchemaControl)m4009.MainControl;
+            new Form { Controls = { scor } }.Show();
+            scor.CheckBoxRotation.Checked = true;
+
+            scor.buttonRegister.PerformClick();
+
+            Assert.AreEqual(DateTime.Today.ToString("dd-MM-yyyy"), scor.LabelSCOR.Text);
+            StringAssert.Contains("NAD+SKO+123'", PrireRel.CybeTor.Data.DataManagerFactory.JournalEntryDataManager.FindSCORRegistrations(patient.PatientId).Last().Text);
         }
 
         [Test]
