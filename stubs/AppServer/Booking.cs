@@ -198,10 +198,10 @@ namespace AppServer
         public string PostTandBooking(string json, string userDentistId)
         {
             XElement record = BookingRecord(json, null);
-            // Fields the server keeps itself: no notification has failed yet, who made the booking
-            // and when (the calling user's dentistId).
+            // Fields the server keeps itself: no notification has failed yet, no address protection
+            // (as CreateBooking gives), who made the booking and when (the calling user's dentistId).
             string now = DateTime.Now.ToString(DATE_TIME_FORMAT, CultureInfo.InvariantCulture);
-            record.Add(new XElement("notificationError", "0"), new XElement("documentedBy", userDentistId), new XElement("lastModifiedByUserId", userDentistId),
+            record.Add(new XElement("notificationError", "0"), new XElement("entityAddressProtection", "0"), new XElement("documentedBy", userDentistId), new XElement("lastModifiedByUserId", userDentistId),
                 new XElement("createdDateTime", now), new XElement("lastModifiedDateTime", now));
             AddPatient(record);
             EntityStore store = stores[STORE_BOOKING];
@@ -270,7 +270,8 @@ namespace AppServer
         private static readonly string[] BOOKING_KEYS = { "bookingId" };
 
         /// <summary>
-        /// A booking record (the fields of 022's BookingObject) made of the sent TandBooking.
+        /// A booking record (the fields of 022's BookingObject) made of the sent TandBooking, with
+        /// the first of its chairs as its primary district, as CreateBooking and SaveBooking store it.
         /// </summary>
         private static XElement BookingRecord(string json, XElement into)
         {
@@ -290,7 +291,7 @@ namespace AppServer
                 { "status", text("Status") }, { "bookingTypeId", text("BookingTypeId") }, { "notes", text("Notes") },
                 { "patientId", text("PatientId") }, { "bookingText", text("BookingText") },
                 { "primaryDentistId", text("PrimaryDentistId") }, { "emergency", flag("Emergency") },
-                { "chairIds", list("ChairIds") }, { "otherDentistIds", list("OtherDentistIds") },
+                { "chairIds", list("ChairIds") }, { "primaryDistrictId", list("ChairIds")?.Split(',')[0] }, { "otherDentistIds", list("OtherDentistIds") },
                 { "notificationMedia", text("NotificationMedia") }, { "siblingsBookingId", text("SiblingsBookingId") },
                 { "patientResponse", text("PatientResponse") }, { "requestHealthSchema", flag("RequestHealthSchema") }
             })

@@ -1,9 +1,11 @@
 Imports PrireRel.Calendar
+Imports PrireRel.CybeTor.Booking.UI
 Imports PrireRel.CybeTor.Data
+Imports PrireRel.CybeTor.Framework
 Imports PrireRel.CybeTor.Patient.DL
 
 ''' <summary>
-''' Rules of the multi-booking window, the booking calendar, the availability editor (against the
+''' Rules of the multi-booking window, the booking window, the booking calendar, the availability editor (against the
 ''' application-server stand-in) and the reception mode.
 ''' </summary>
 <TestFixture>
@@ -58,6 +60,48 @@ Public Class BookingAndReceptionTests
 
         Dim found() As PrireRel.General.TimeSlotObject = DataManagerFactory.BookingDataManager.FindAvailableTime(New PrireRel.General.TimeSlotCriteria With {.ChairId = chair.ChairId, .DentistId = 1, .Count = 1, .Length = 30, .StartTime = day})
         Assert.AreEqual(day.AddHours(10.5), found(0).StartTime)
+    End Sub
+
+    <Test>
+    Public Sub ABookingSavedInTheBookingWindowHasItsChairAsDistrict()
+        Call New LoginTests().SetUpClient()
+        PrireRel.Framework.Statics.TMCUser.Login("admin", "admin")
+        PrireRel.CybeTor.Framework.UtilityFunctions.SetupDataManagerFactory(True)
+        Dim m212 As New ManageBookingUIP()
+        m212.startFunction(New FunctionArguments())
+        CType(m212.MainControl.Controls.Find("ComboBoxBookingType", True)(0), ComboBox).SelectedValue = "600000002"
+        CType(m212.MainControl.Controls.Find("ComboBoxChair", True)(0), ComboBox).SelectedValue = "1"
+
+        ' The question whether to book without a CPR number is closed (not answered No) from its own loop.
+        Dim closer As New Timer With {.Interval = 100}
+        AddHandler closer.Tick, Sub() Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Text = "Advarsel").ToList().ForEach(Sub(f) f.Close())
+        closer.Start()
+        Assert.IsTrue(m212.SaveBooking(False))
+        closer.Stop()
+
+        ' The district that the child-health client's activity list reads.
+        Assert.AreEqual("1", m212._BDO.GetItem("primaryDistrictId"))
+    End Sub
+
+    <Test>
+    Public Sub CancelClosesTheBookingWindowsListOfFreeTimes()
+        Call New LoginTests().SetUpClient()
+        PrireRel.Framework.Statics.TMCUser.Login("admin", "admin")
+        PrireRel.CybeTor.Framework.UtilityFunctions.SetupDataManagerFactory(True)
+        Dim day As Date = Date.Today.AddDays(1)
+        DataManagerFactory.AvailabilityDataManager.Create(New AvailabilityObject With {.DentistId = 1, .ChairId = 1, .StartTime = day.AddHours(8), .EndTime = day.AddHours(9), .ValidFrom = day, .ValidTo = day})
+
+        Dim m212 As New ManageBookingUIP()
+        m212.startFunction(New FunctionArguments())
+        Using window As New Form()
+            window.Controls.Add(m212.MainControl)
+            window.Show()
+            ' Flere ledige lists the free times in a window of their own, not shown with ShowDialog.
+            CType(m212.MainControl.Controls.Find("ButtonFindMoreTimeSlots", True)(0), PrireRel.Controls.Button).PerformClick()
+            Dim times As Form = Application.OpenForms.OfType(Of PrireRel.CybeTor.Controls.FormGenericListDialog)().Single()
+            CType(times.Controls.Find("buttonCancel", True)(0), PrireRel.Controls.Button).PerformClick()
+            Assert.IsTrue(times.IsDisposed)
+        End Using
     End Sub
 
 End Class

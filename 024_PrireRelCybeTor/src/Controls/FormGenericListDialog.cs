@@ -23,6 +23,9 @@ namespace PrireRel.CybeTor.Controls
 			// Activating an item, for example by double-click or Enter, closes the dialog with OK,
 			// the same as the OK button.
 			this.listViewMain.ItemActivate+= new EventHandler(ListViewMain_ItemActivate);
+			// Cancel (and Esc) closes the dialog itself, as OK does: its DialogResult closes only a
+			// modal form, and the booking window shows its time list without ShowDialog.
+			this.buttonCancel.Click += delegate { this.Close(); };
 		}
 
 		private void ListViewMain_ItemActivate(object sender, EventArgs e)
