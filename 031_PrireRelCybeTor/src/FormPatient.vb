@@ -1062,6 +1062,10 @@ Public Class FormPatient
 
         If (Not (P Is Nothing)) Then
             Dim A As New JournalUtils.LaunchQuickSchema(P.EntityId, CStr(PMI.Tag))
+            ' A new schema is launched modally, so it is closed by now. Closed unsaved, its diagnose
+            ' and phase were invalidated (OnModID), which the journal tab's lists are not told of,
+            ' so they are rebuilt as F5 rebuilds them.
+            If (_CancelledFilter IsNot Nothing) Then _CancelledFilter.Invalidate()
         End If
     End Sub
 
@@ -1071,6 +1075,7 @@ Public Class FormPatient
 
         If (Not (P Is Nothing)) Then
             Dim A As New JournalUtils.LaunchQuickSchema(P.EntityId, CStr(PMI.Tag))
+            If (_CancelledFilter IsNot Nothing) Then _CancelledFilter.Invalidate()
         End If
     End Sub
 

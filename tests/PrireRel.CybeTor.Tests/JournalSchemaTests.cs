@@ -22,7 +22,7 @@ namespace PrireRel.CybeTor.Tests
 {
     /// <summary>
     /// The journal's schemas as they are stored and read back, saved after a refusal and closed
-    /// unsaved, a SCOR report registered (M4009), a material typed for an intervention ("Tilføj/Slet materiale", M12), the term
+    /// unsaved, a phase invalidated, a SCOR report registered (M4009), a material typed for an intervention ("Tilføj/Slet materiale", M12), the term
     /// list (Begreber, M72) and a journal line's tooth; all but the first against the
     /// application-server stand-in, started as for the other server tests.
     /// </summary>
@@ -141,6 +141,28 @@ namespace PrireRel.CybeTor.Tests
 
             Assert.AreEqual(DateTime.Today.ToString("dd-MM-yyyy"), scor.LabelSCOR.Text);
             StringAssert.Contains("NAD+SKO+123'", PrireRel.CybeTor.Data.DataManagerFactory.JournalEntryDataManager.FindSCORRegistrations(patient.PatientId).Last().Text);
+        }
+
+        [Test]
+        public void AnInvalidatedPhaseIsGoneWhenItsCommitIsAnnounced()
+        {
+            ServerLogin.LogIn();
+            PatientObject patient = new PatientObject { PatientId = 0, Cpr = new Random().Next(100000000, 999999999) + "0", Firstname = "Anamnese" };
+            patient = (PatientObject)new PatientDataManager().Create(patient);
+            ContinuationBusinessManager cbm = BusinessManagers.continuationBusinessManager(patient);
+            cbm.Edit();
+            InterventionItem phase = cbm.createInterventionItem();
+            phase.SKSCode = "BEAO00";
+            phase.Location = new LocationReference(313);
+            cbm.createDiagnoseItem("DZ012", new LocationReference(313)).Interventions.Add(phase);
+            cbm.Commit();
+            // As a quick schema closed unsaved invalidates its phase; the record's lists rebuild on CommitDone.
+            bool listed = true;
+            cbm.CommitDone += delegate { listed = cbm.Interventions.Contains(phase); };
+
+            cbm.Invalidate(phase);
+
+            Assert.IsFalse(listed);
         }
 
         [Test]

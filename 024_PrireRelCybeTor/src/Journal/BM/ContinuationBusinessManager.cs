@@ -1285,14 +1285,16 @@ namespace PrireRel.CybeTor.Journal.BM {
                 throw new NotSupportedException("BusinessManager must *not* be in edit mode for this operation");
 
             // Runs a full Edit, Commit cycle of its own; the in-edit check above makes sure no
-            // pending changes get mixed in. Errors are logged and swallowed, so the caller gets no
-            // failure signal and the item stays in memory.
+            // pending changes get mixed in. CommitDone is raised once the item is gone, so lists
+            // rebuilt on it leave the item out. Errors are logged and swallowed, so the caller
+            // gets no failure signal and the item stays in memory.
             try {
                 this.Edit();
                 changeset.Add(new InvalidateOperation(diagnose));
-                this.Commit();
+                this.Commit(true);
 
                 this.RemoveAllTracesOfDiagnose(diagnose);
+                if (CommitDone != null) CommitDone(this, null);
             } catch (Exception eat) {
                 log.Fatal("Error during Invalidate of diagnose:" + diagnose, eat);
             }
@@ -1304,9 +1306,10 @@ namespace PrireRel.CybeTor.Journal.BM {
             try {
                 this.Edit();
                 changeset.Add(new InvalidateOperation(intervention));
-                this.Commit();
+                this.Commit(true);
 
                 this.RemoveAllTracesOfIntervention(intervention);
+                if (CommitDone != null) CommitDone(this, null);
             } catch (Exception eat) {
                 log.Fatal("Error during Invalidate of intervention :" + intervention, eat);
             }
@@ -1318,9 +1321,10 @@ namespace PrireRel.CybeTor.Journal.BM {
             try {
                 this.Edit();
                 changeset.Add(new InvalidateOperation(material));
-                this.Commit();
+                this.Commit(true);
 
                 this.RemoveAllTracesOfMaterial(material);
+                if (CommitDone != null) CommitDone(this, null);
             } catch (Exception eat) {
                 log.Fatal("Error during Invalidate of material: " + material, eat);
             }
