@@ -542,7 +542,7 @@ namespace AppServer
                 : table.Entities.FirstOrDefault(e => stores[e.Tag].Records.Any(r => Matcher.SameValue(EntityStore.Value(r, e.Key) ?? "", patientId)));
             if (entity == null)
             {
-                return WithPatient(record, "patientId");
+                return WithContact(WithPatient(record, "patientId"), "patient", "patientId");
             }
             XElement answered = new XElement(record);
             answered.SetElementValue("entityType", entity.Type);
@@ -555,6 +555,45 @@ namespace AppServer
             if (string.IsNullOrEmpty(EntityStore.Value(record, "patientCpr")) && EntityStore.Value(stored, "cpr") != null)
             {
                 answered.SetElementValue("patientCpr", EntityStore.Value(stored, "cpr"));
+            }
+            return WithContact(answered, entity.Tag, entity.Key);
+        }
+
+        /// <summary>
+        /// Per store a booking's patientId may name: its address, its address protection and its
+        /// phones in order of choice (as IPerson's PersonAddress and PersonPrimaryPhone read them).
+        /// </summary>
+        private static readonly Dictionary<string, string[]> Contacts = new Dictionary<string, string[]>
+        {
+            { "child", new[] { "primaryAddress", "addressProtection", "primaryPhone" } },
+            { "parent", new[] { "address", "addressProtection", "mobilePhone" } },
+            { "institution", new[] { "contactAddress", null, "contactPhone" } },
+            { "patient", new[] { "streetAddress1", "addressProtection", "mobilePhoneNumber", "normalPhoneNumber" } },
+        };
+
+        /// <summary>
+        /// A booking with the address, address protection and phone (entityAddress,
+        /// entityAddressProtection, entityPhone) of the entity its patientId names in the store
+        /// tag (key field key), as they are stored now; the activity list shows them. Its change
+        /// stamp is the later of the booking's and the entity's, so the client's cache takes a
+        /// changed address.
+        /// </summary>
+        private XElement WithContact(XElement record, string tag, string key)
+        {
+            string patientId = EntityStore.Value(record, "patientId") ?? "";
+            XElement stored = Contacts.ContainsKey(tag) ? stores[tag].Records.FirstOrDefault(r => Matcher.SameValue(EntityStore.Value(r, key) ?? "", patientId)) : null;
+            if (stored == null)
+            {
+                return record;
+            }
+            string[] fields = Contacts[tag];
+            XElement answered = new XElement(record);
+            answered.SetAttributeValue(EntityStore.STAMP, Math.Max(EntityStore.StampOf(record), EntityStore.StampOf(stored)));
+            answered.SetElementValue("entityAddress", EntityStore.Value(stored, fields[0]));
+            answered.SetElementValue("entityPhone", fields.Skip(2).Select(f => EntityStore.Value(stored, f)).FirstOrDefault(v => !string.IsNullOrEmpty(v)));
+            if (fields[1] != null)
+            {
+                answered.SetElementValue("entityAddressProtection", Matcher.SameValue(EntityStore.Value(stored, fields[1]) ?? "", "1") ? "1" : "0");
             }
             return answered;
         }

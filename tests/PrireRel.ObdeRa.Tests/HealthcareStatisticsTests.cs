@@ -1,5 +1,7 @@
 using System;
+using System.Linq;
 using NUnit.Framework;
+using PrireRel.Data.Filters;
 using PrireRel.General;
 using PrireRel.ObdeRa.Activity.DL;
 using PrireRel.ObdeRa.Child.BM.ChildStatistic;
@@ -38,6 +40,8 @@ namespace PrireRel.ObdeRa.Tests
             child.HasNemSMS = false;
             child.HasDigitalPost = false;
             child.localArea = 1;
+            child.primaryAddress = "Skolevej 7";
+            child.PrimaryPhone = "22334455";
             child = (ChildObject)DataManagerFactory.childDataManager.Create(child);
             int before = HealthcareStatistics(born).Homevisit0;
 
@@ -50,6 +54,17 @@ namespace PrireRel.ObdeRa.Tests
             visit.EndTime = visit.StartTime.AddHours(1);
             visit.PrimarySpecialistId = PrireRel.Framework.Statics.TMCUser.UserId;
             DataManagerFactory.activityDataManager.Create(visit);
+
+            // The activity list (Adresse, Tlf.) shows the child's address and phone as they are
+            // now, also after the list has cached the activity.
+            SingleFieldFilter ofChild = new SingleFieldFilter(BookingObject.ITEM_PATIENT_ID, child.ChildId);
+            DataManagerFactory.activityDataManager.GetDataList(ofChild);
+            child.primaryAddress = "Havnegade 12";
+            DataManagerFactory.childDataManager.Update(child);
+            DataManagerFactory.activityDataManager.ClearCriteriaCache(); // the data timeout has passed
+            ActivityObject listed = DataManagerFactory.activityDataManager.GetDataList(ofChild).ToList<ActivityObject>().Single();
+            Assert.AreEqual("Havnegade 12", listed.EntityAddress);
+            Assert.AreEqual("22334455", listed.EntityPhone);
 
             ChildStatisticResult after = HealthcareStatistics(born);
             Assert.AreEqual(before + 1, after.Homevisit0);
