@@ -37,7 +37,6 @@ Public Class ControlPatientRecordHistory
 	Public Sub UpdateControl(ByVal P As PatientObject) Implements PrireRel.CybeTor.Patient.UI.IPatientControl.UpdateControl
 		If IsRunning Then
 			Enabled = True
-			' Kept for the entityId filter built in DataObjectSynced.
 			PatientId = P.PatientId
 
 		End If
@@ -51,13 +50,13 @@ Public Class ControlPatientRecordHistory
 	Public Event ContentChangedEvent(sender As Object, e As EventArgs) Implements Patient.UI.IPatientControl.ContentChangedEvent
 	Public Event RequestGlobalRefresh(sender As Object, e As EventArgs) Implements Patient.UI.IPatientControl.RequestGlobalRefresh
 	Public Sub DataObjectSynced(ByRef P As PatientObject) Implements Patient.UI.IPatientControl.DataObjectSynced
-		' The filter list is built only on the first sync; later syncs only refresh it, so it
-		' keeps the PatientId held at that time.
+		' The filter list is built only on the first sync, with the synced patient's id (a new
+		' patient's first sync is after it is created); later syncs only refresh it.
 		If DL Is Nothing = False Then
 			DL.Refresh()
 		Else
 			Dim Filters As New DataFilterList
-            Filters.Add(New SingleFieldFilter("entityId", PatientId))
+            Filters.Add(New SingleFieldFilter("entityId", P.PatientId))
             Filters.Add(New SingleFieldMultiValueFilter("entityType", {1, 12}))
             DL = PrireRel.CybeTor.Data.DataManagerFactory.HistoryDataManager.GetDataList(Filters)
             ListAddressHistory.Bind(DL, New HistoryViewFormat)

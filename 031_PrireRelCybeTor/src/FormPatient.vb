@@ -982,10 +982,11 @@ Public Class FormPatient
 #Region " Quick toothcard buttons "
 
     '=========================================================================================
-    ' Catch any created SCOR registration and refresh the quick-buttons if it is for us.
+    ' Catch any created SCOR registration and refresh the quick-buttons if it is for us. A new
+    ' patient has no id yet (reading it throws), so no registration is for it.
     '=========================================================================================
     Private Sub SCORRegCreated(ByVal jsro As PrireRel.Journal.JournalSCORRegistrationObject)
-        If (jsro.Patientid = PatientId) Then
+        If Not PatientIsNew AndAlso (jsro.Patientid = PatientId) Then
             RefreshQuickButtons()
         End If
     End Sub

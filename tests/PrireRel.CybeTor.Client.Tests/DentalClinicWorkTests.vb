@@ -3,11 +3,13 @@ Imports PrireRel.CybeTor.Framework
 Imports PrireRel.CybeTor.Modules.Admin.Controls.Clinic
 Imports PrireRel.CybeTor.Modules.Economy.Controls
 Imports PrireRel.CybeTor.Modules.Economy.Data
+Imports PrireRel.CybeTor.Data
+Imports PrireRel.CybeTor.Patient.DL
 Imports PrireRel.CybeTor.Patient.UI
 
 ''' <summary>
-''' Rules of the dental client's patient search, free-choice invoices, clinic editor and booking
-''' window (the last two against the application-server stand-in).
+''' Rules of the dental client's patient search and patient window, free-choice invoices, clinic
+''' editor and booking window (those that log in against the application-server stand-in).
 ''' </summary>
 <TestFixture>
 Public Class DentalClinicWorkTests
@@ -24,6 +26,56 @@ Public Class DentalClinicWorkTests
         Assert.IsTrue(merge.Enabled)
         list.Items(0).Checked = False
         Assert.IsFalse(merge.Enabled)
+    End Sub
+
+    <Test>
+    Public Sub ADoubleClickOpeningAFoundPatientLeavesItsCheckBox()
+        SetUpServer()
+        Dim search As New ctrlFindPatients()
+        search.SetModeAndDefaultValues(ctrlFindPatients.Modes.Normal)
+        Dim list As ListView = CType(search.Controls.Find("CLV", True)(0), ListView)
+        Using window As New Form()
+            window.Controls.Add(search)
+            window.Show()
+            list.Items.Add(New ListViewItem("010180-1233")).Selected = True
+
+            ' The list ticks a double-clicked row itself (Windows and Mono) before raising DoubleClick.
+            list.Items(0).Checked = True
+            GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(list, New Object() {EventArgs.Empty})
+
+            Assert.IsFalse(list.Items(0).Checked)
+        End Using
+    End Sub
+
+    <Test>
+    Public Sub TheHistoryOfAPatientCreatedInItsWindowListsItsChanges()
+        SetUpServer()
+        Dim patient As PatientObject = DataManagerFactory.PatientDataManager.Create(New PatientObject With {.Cpr = "0202154236", .FirstName = "Ida", .LastName = "Holm"})
+        patient.PrivatePhoneNumber = "11223344"
+        patient = DataManagerFactory.PatientDataManager.Update(patient)
+
+        ' The patient window syncs its tabs once a new patient is created, without UpdateControl.
+        Using history As New ControlPatientRecordHistory()
+            history.DataObjectSynced(patient)
+            Assert.IsNotEmpty(CType(history.Controls.Find("ListAddressHistory", True)(0), ListView).Items)
+        End Using
+    End Sub
+
+    <Test>
+    Public Sub ASCORReportWhileANewPatientIsOpenRaisesNoError()
+        SetUpServer()
+        Main.LORVAFENPatientPluginManager = New PatientPluginManager()
+        Main.IsRunning = True
+        Using newPatient As New FormPatient()
+            Main.IsRunning = False
+            Assert.DoesNotThrow(Sub() CType(DataManagerFactory.JournalEntryDataManager, PrireRel.Journal.JournalEntryManager).CreateSCORRegistration(New PrireRel.Journal.JournalSCORRegistrationObject With {.Patientid = 1}))
+        End Using
+    End Sub
+
+    Private Shared Sub SetUpServer()
+        Call New LoginTests().SetUpClient()
+        PrireRel.Framework.Statics.TMCUser.Login("admin", "admin")
+        PrireRel.CybeTor.Framework.UtilityFunctions.SetupDataManagerFactory(True)
     End Sub
 
     <Test>

@@ -82,7 +82,8 @@ namespace PrireRel.Controls
         public bool UseColoredList { get; set; }
 
         /// <summary>
-        /// When true, a double click on a row toggles its check box.
+        /// When true, a double click on a row toggles its check box, as the list itself does on
+        /// Windows and Mono; when false, that toggle is undone.
         /// </summary>
         public bool CheckChangeOnDoubleClick { get; set; }
 
@@ -651,7 +652,7 @@ namespace PrireRel.Controls
 
         protected override void OnDoubleClick(EventArgs e)
         {
-            if (CheckChangeOnDoubleClick && CheckBoxes)
+            if (!CheckChangeOnDoubleClick && CheckBoxes)
             {
                 foreach (ListViewItem item in SelectedItems)
                 {
