@@ -23,9 +23,7 @@ Public Class BookingAndReceptionTests
 
     <Test>
     Public Sub ASavedAvailabilityReopensAndSavesNewHours()
-        Call New LoginTests().SetUpClient()
-        PrireRel.Framework.Statics.TMCUser.Login("admin", "admin")
-        PrireRel.CybeTor.Framework.UtilityFunctions.SetupDataManagerFactory(True)
+        LoginTests.LogInAsAdmin()
         Dim saved As AvailabilityObject = DataManagerFactory.AvailabilityDataManager.Create(New AvailabilityObject With {
             .DentistId = 1, .ChairId = 1, .StartTime = #1/1/1970 8:00#, .EndTime = #1/1/1970 12:00#,
             .ValidFrom = Date.Today, .ValidTo = Date.Today, .DayOfWeek = 0, .AllocationType = 1, .Period = 3})
@@ -45,9 +43,7 @@ Public Class BookingAndReceptionTests
 
     <Test>
     Public Sub ACancelledBookingLeavesItsTimeFree()
-        Call New LoginTests().SetUpClient()
-        PrireRel.Framework.Statics.TMCUser.Login("admin", "admin")
-        PrireRel.CybeTor.Framework.UtilityFunctions.SetupDataManagerFactory(True)
+        LoginTests.LogInAsAdmin()
         Dim chair As PrireRel.General.ChairObject = DataManagerFactory.ChairDataManager.Create(New PrireRel.General.ChairObject With {.ClinicId = 1, .Name = "Stol " & Guid.NewGuid().ToString("N"), .IsActive = True})
         Dim day As Date = Date.Today.AddDays(7)
         DataManagerFactory.AvailabilityDataManager.Create(New AvailabilityObject With {.DentistId = 1, .ChairId = chair.ChairId, .StartTime = day.AddHours(10.5), .EndTime = day.AddHours(11), .ValidFrom = day, .ValidTo = day})
@@ -64,9 +60,7 @@ Public Class BookingAndReceptionTests
 
     <Test>
     Public Sub ABookingSavedInTheBookingWindowHasItsChairAsDistrict()
-        Call New LoginTests().SetUpClient()
-        PrireRel.Framework.Statics.TMCUser.Login("admin", "admin")
-        PrireRel.CybeTor.Framework.UtilityFunctions.SetupDataManagerFactory(True)
+        LoginTests.LogInAsAdmin()
         Dim m212 As New ManageBookingUIP()
         m212.startFunction(New FunctionArguments())
         CType(m212.MainControl.Controls.Find("ComboBoxBookingType", True)(0), ComboBox).SelectedValue = "600000002"
@@ -85,9 +79,7 @@ Public Class BookingAndReceptionTests
 
     <Test>
     Public Sub CancelClosesTheBookingWindowsListOfFreeTimes()
-        Call New LoginTests().SetUpClient()
-        PrireRel.Framework.Statics.TMCUser.Login("admin", "admin")
-        PrireRel.CybeTor.Framework.UtilityFunctions.SetupDataManagerFactory(True)
+        LoginTests.LogInAsAdmin()
         Dim day As Date = Date.Today.AddDays(1)
         DataManagerFactory.AvailabilityDataManager.Create(New AvailabilityObject With {.DentistId = 1, .ChairId = 1, .StartTime = day.AddHours(8), .EndTime = day.AddHours(9), .ValidFrom = day, .ValidTo = day})
 

@@ -10,9 +10,7 @@ Public Class CommandRoleAdminTests
 
     <Test>
     Public Sub ARowTypedOnTheNewRowLineIsCreatedAndListedAgain()
-        Call New LoginTests().SetUpClient()
-        PrireRel.Framework.Statics.TMCUser.Login("admin", "admin")
-        PrireRel.CybeTor.Framework.UtilityFunctions.SetupDataManagerFactory(True)
+        LoginTests.LogInAsAdmin()
         Dim command As String = "T" & Guid.NewGuid().ToString("N").Substring(0, 8)
 
         Using form As New Form

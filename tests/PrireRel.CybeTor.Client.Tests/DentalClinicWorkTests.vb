@@ -30,7 +30,7 @@ Public Class DentalClinicWorkTests
 
     <Test>
     Public Sub ADoubleClickOpeningAFoundPatientLeavesItsCheckBox()
-        SetUpServer()
+        LoginTests.LogInAsAdmin()
         Dim search As New ctrlFindPatients()
         search.SetModeAndDefaultValues(ctrlFindPatients.Modes.Normal)
         Dim list As ListView = CType(search.Controls.Find("CLV", True)(0), ListView)
@@ -49,7 +49,7 @@ Public Class DentalClinicWorkTests
 
     <Test>
     Public Sub TheHistoryOfAPatientCreatedInItsWindowListsItsChanges()
-        SetUpServer()
+        LoginTests.LogInAsAdmin()
         Dim patient As PatientObject = DataManagerFactory.PatientDataManager.Create(New PatientObject With {.Cpr = "0202154236", .FirstName = "Ida", .LastName = "Holm"})
         patient.PrivatePhoneNumber = "11223344"
         patient = DataManagerFactory.PatientDataManager.Update(patient)
@@ -63,19 +63,13 @@ Public Class DentalClinicWorkTests
 
     <Test>
     Public Sub ASCORReportWhileANewPatientIsOpenRaisesNoError()
-        SetUpServer()
+        LoginTests.LogInAsAdmin()
         Main.LORVAFENPatientPluginManager = New PatientPluginManager()
         Main.IsRunning = True
         Using newPatient As New FormPatient()
             Main.IsRunning = False
             Assert.DoesNotThrow(Sub() CType(DataManagerFactory.JournalEntryDataManager, PrireRel.Journal.JournalEntryManager).CreateSCORRegistration(New PrireRel.Journal.JournalSCORRegistrationObject With {.Patientid = 1}))
         End Using
-    End Sub
-
-    Private Shared Sub SetUpServer()
-        Call New LoginTests().SetUpClient()
-        PrireRel.Framework.Statics.TMCUser.Login("admin", "admin")
-        PrireRel.CybeTor.Framework.UtilityFunctions.SetupDataManagerFactory(True)
     End Sub
 
     <Test>
@@ -88,9 +82,7 @@ Public Class DentalClinicWorkTests
     <Test>
     Public Sub AClinicWithAnEmptyZipCodeIsNotSaved()
         ' The client set up against the stand-in server as Main does it, and its data managers.
-        Call New LoginTests().SetUpClient()
-        PrireRel.Framework.Statics.TMCUser.Login("admin", "admin")
-        PrireRel.CybeTor.Framework.UtilityFunctions.SetupDataManagerFactory(True)
+        LoginTests.LogInAsAdmin()
         PrireRel.CybeTor.Data.DataManagerFactory.ContractDatamanager = New ContractManager()
 
         Using clinic As New ControlAdminClinicEdit()
@@ -104,9 +96,7 @@ Public Class DentalClinicWorkTests
 
     <Test>
     Public Sub ANewBookingTakesTheDurationOfASeededType()
-        Call New LoginTests().SetUpClient()
-        PrireRel.Framework.Statics.TMCUser.Login("admin", "admin")
-        PrireRel.CybeTor.Framework.UtilityFunctions.SetupDataManagerFactory(True)
+        LoginTests.LogInAsAdmin()
         Dim m212 As New ManageBookingUIP()
         m212.startFunction(New FunctionArguments())
 

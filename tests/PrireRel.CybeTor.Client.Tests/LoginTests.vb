@@ -13,6 +13,13 @@ Public Class LoginTests
 
     Private Shared ReadOnly ServerUrl As String = If(Environment.GetEnvironmentVariable("APPSERVER_URL"), "http://127.0.0.1:8080/CYBETOR/XMLController")
 
+    ''' <summary>The client set up as SetUpClient does, the seed user logged in, and its data managers.</summary>
+    Public Shared Sub LogInAsAdmin()
+        Call New LoginTests().SetUpClient()
+        PrireRel.Framework.Statics.TMCUser.Login("admin", "admin")
+        PrireRel.CybeTor.Framework.UtilityFunctions.SetupDataManagerFactory(True)
+    End Sub
+
     <OneTimeSetUp>
     Public Sub SetUpClient()
         Dim programFolder As String = TestContext.CurrentContext.TestDirectory

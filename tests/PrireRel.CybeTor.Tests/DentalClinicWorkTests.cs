@@ -73,8 +73,7 @@ namespace PrireRel.CybeTor.Tests
         [Test]
         public void AManualHealthSchemaRequestIsSent()
         {
-            ServerLogin.LogIn();
-            PatientObject patient = (PatientObject)new PatientDataManager().Create(new PatientObject { PatientId = 0, Cpr = new Random().Next(100000000, 999999999) + "0", Firstname = "Anmodning", AllowHealthSchemaRequest = true });
+            PatientObject patient = ServerLogin.LogInWithNewPatient(new PatientObject { PatientId = 0, Firstname = "Anmodning", AllowHealthSchemaRequest = true });
             HistoryUIP uip = new HistoryUIP();
             uip.startFunction(new FunctionArguments { { "patientObject", patient } });
             uip.setLoggedUserProfile(new UserProfile(PrireRel.Framework.Statics.TMCUser.UserId, "admin", "M7640B", DateTime.Now));

@@ -42,9 +42,7 @@ namespace PrireRel.CybeTor.Tests
         [Test]
         public void AMaterialTypedForAnInterventionOnAToothIsAddedToIt()
         {
-            ServerLogin.LogIn();
-            PatientObject patient = new PatientObject { PatientId = 0, Cpr = new Random().Next(100000000, 999999999) + "0", Firstname = "Test" };
-            patient = (PatientObject)new PatientDataManager().Create(patient);
+            PatientObject patient = ServerLogin.LogInWithNewPatient(new PatientObject { PatientId = 0, Firstname = "Test" });
             ContinuationBusinessManager cbm = BusinessManagers.continuationBusinessManager(patient);
             cbm.Edit();
             InterventionItem filling = cbm.createInterventionItem();
@@ -85,9 +83,7 @@ namespace PrireRel.CybeTor.Tests
         [Test]
         public void ATraumaSchemaRefusedForAnEmptyRegistrationIsSavedOnceFilledIn()
         {
-            ServerLogin.LogIn();
-            PatientObject patient = new PatientObject { PatientId = 0, Cpr = new Random().Next(100000000, 999999999) + "0", Firstname = "Traume" };
-            patient = (PatientObject)new PatientDataManager().Create(patient);
+            PatientObject patient = ServerLogin.LogInWithNewPatient(new PatientObject { PatientId = 0, Firstname = "Traume" });
             ContinuationBusinessManager cbm = BusinessManagers.continuationBusinessManager(patient);
             cbm.Edit();
             DiagnoseItem trauma = cbm.createDiagnoseItem("DK004Q", new LocationReference(229));
@@ -120,9 +116,7 @@ namespace PrireRel.CybeTor.Tests
         [Test]
         public void ARegisteredScorReportNamesThePatientsSchool()
         {
-            ServerLogin.LogIn();
-            PatientObject patient = new PatientObject { PatientId = 0, Cpr = new Random().Next(100000000, 999999999) + "0", Firstname = "Scor", SchoolCode = 751123 };
-            patient = (PatientObject)new PatientDataManager().Create(patient);
+            PatientObject patient = ServerLogin.LogInWithNewPatient(new PatientObject { PatientId = 0, Firstname = "Scor", SchoolCode = 751123 });
             ContinuationBusinessManager cbm = BusinessManagers.continuationBusinessManager(patient);
             cbm.Edit();
             InterventionItem schema = cbm.createInterventionItem();
@@ -146,9 +140,7 @@ namespace PrireRel.CybeTor.Tests
         [Test]
         public void AnInvalidatedPhaseIsGoneWhenItsCommitIsAnnounced()
         {
-            ServerLogin.LogIn();
-            PatientObject patient = new PatientObject { PatientId = 0, Cpr = new Random().Next(100000000, 999999999) + "0", Firstname = "Anamnese" };
-            patient = (PatientObject)new PatientDataManager().Create(patient);
+            PatientObject patient = ServerLogin.LogInWithNewPatient(new PatientObject { PatientId = 0, Firstname = "Anamnese" });
             ContinuationBusinessManager cbm = BusinessManagers.continuationBusinessManager(patient);
             cbm.Edit();
             InterventionItem phase = cbm.createInterventionItem();
@@ -168,9 +160,7 @@ namespace PrireRel.CybeTor.Tests
         [Test]
         public void AChangedOrtoSchemaClosesWithoutSavingOnNo()
         {
-            ServerLogin.LogIn();
-            PatientObject patient = new PatientObject { PatientId = 0, Cpr = new Random().Next(100000000, 999999999) + "0", Firstname = "Orto" };
-            patient = (PatientObject)new PatientDataManager().Create(patient);
+            PatientObject patient = ServerLogin.LogInWithNewPatient(new PatientObject { PatientId = 0, Firstname = "Orto" });
             OrtoSchemaUIP uip = new OrtoSchemaUIP();
             uip.startFunction(new FunctionArguments { { "patientObject", patient }, { "interventionItem", BusinessManagers.continuationBusinessManager(patient).createInterventionItem() } });
             bool closed = false;

@@ -1,5 +1,6 @@
 using System;
 using PrireRel.CybeTor.Framework;
+using PrireRel.CybeTor.Patient.DL;
 using PrireRel.Framework;
 
 namespace PrireRel.CybeTor.Tests
@@ -21,6 +22,14 @@ namespace PrireRel.CybeTor.Tests
             PrireRel.Framework.Statics.TMCUser = new User();
             PrireRel.Framework.Statics.TMCUser.Login("admin", "admin");
             UtilityFunctions.SetupDataManagerFactory(true);
+        }
+
+        /// <summary>Logs in, and stores the patient on the stand-in server under a new CPR number.</summary>
+        public static PatientObject LogInWithNewPatient(PatientObject patient)
+        {
+            LogIn();
+            patient.Cpr = new Random().Next(100000000, 999999999) + "0";
+            return (PatientObject)new PatientDataManager().Create(patient);
         }
     }
 }
