@@ -100,6 +100,7 @@ namespace PrireRel.CybeTor.Admin.UI
             }
 
             _editControl = GetEditableDataObject();
+            PanelEdit.AutoScrollMinSize = _editControl.Size;
             _editControl.Dock = DockStyle.Fill;
             PanelEdit.Controls.Add(_editControl);
 
