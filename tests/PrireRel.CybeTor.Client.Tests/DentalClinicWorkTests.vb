@@ -95,6 +95,17 @@ Public Class DentalClinicWorkTests
     End Sub
 
     <Test>
+    Public Sub TheBlankUserBrugereOpensWithCountsAsUnchanged()
+        LoginTests.LogInAsAdmin()
+        Using form As New Form
+            form.Controls.Add(New PrireRel.CybeTor.ControlAdminDentist())
+            form.Show()
+            ' No "Vil du gemme ændringerne" when the user picks a user straight away.
+            Assert.IsFalse(form.Controls(0).Controls.OfType(Of Panel)().SelectMany(Function(p) p.Controls.OfType(Of PrireRel.CybeTor.Admin.UI.EditableDataObjectControl)()).Single().HasChanges)
+        End Using
+    End Sub
+
+    <Test>
     Public Sub ANewBookingTakesTheDurationOfASeededType()
         LoginTests.LogInAsAdmin()
         Dim m212 As New ManageBookingUIP()

@@ -106,6 +106,8 @@ namespace PrireRel.CybeTor.Admin.UI
 
             LoadList();
             ShowObject(null);
+            // The blank object shown here was not asked for (the edit controls count a new object as changed).
+            _editControl.HasChanges = false;
         }
 
         /// <summary>
@@ -176,6 +178,7 @@ namespace PrireRel.CybeTor.Admin.UI
             }
             LoadList();
             ShowObject(null);
+            _editControl.HasChanges = false;
         }
 
         /// <summary>
