@@ -117,13 +117,7 @@ namespace PrireRel.CybeTor.Tests
         public void ARegisteredScorReportNamesThePatientsSchool()
         {
             PatientObject patient = ServerLogin.LogInWithNewPatient(new PatientObject { PatientId = 0, Firstname = "Scor", SchoolCode = 751123 });
-            ContinuationBusinessManager cbm = BusinessManagers.continuationBusinessManager(patient);
-            cbm.Edit();
-            InterventionItem schema = cbm.createInterventionItem();
-            schema.SKSCode = "BEAO00";
-            schema.Location = new LocationReference(313);
-            cbm.createDiagnoseItem("DZ012", new LocationReference(313)).Interventions.Add(schema);
-            cbm.Commit();
+            InterventionItem schema = CommittedPhase(BusinessManagers.continuationBusinessManager(patient));
             SCORSchemaUIP m4009 = new SCORSchemaUIP();
             m4009.setLoggedUserProfile(new UserProfile(1, "admin", "M40", DateTime.Now) { UserConfig = new PrireRel.CybeTor.Config.UserConfiguration() });
             m4009.startFunction(new FunctionArguments { { "patientObject", patient }, { "interventionItem", schema } });
@@ -142,12 +136,7 @@ namespace PrireRel.CybeTor.Tests
         {
             PatientObject patient = ServerLogin.LogInWithNewPatient(new PatientObject { PatientId = 0, Firstname = "Anamnese" });
             ContinuationBusinessManager cbm = BusinessManagers.continuationBusinessManager(patient);
-            cbm.Edit();
-            InterventionItem phase = cbm.createInterventionItem();
-            phase.SKSCode = "BEAO00";
-            phase.Location = new LocationReference(313);
-            cbm.createDiagnoseItem("DZ012", new LocationReference(313)).Interventions.Add(phase);
-            cbm.Commit();
+            InterventionItem phase = CommittedPhase(cbm);
             // As a quick schema closed unsaved invalidates its phase; the record's lists rebuild on CommitDone.
             bool listed = true;
             cbm.CommitDone += delegate { listed = cbm.Interventions.Contains(phase); };
@@ -174,6 +163,18 @@ namespace PrireRel.CybeTor.Tests
             uip.MenuItemClose.PerformClick();
 
             Assert.IsTrue(closed);
+        }
+
+        /// <summary>A DZ012 diagnose on the whole patient with its BEAO00 phase, committed, as a quick schema's button makes them.</summary>
+        private static InterventionItem CommittedPhase(ContinuationBusinessManager cbm)
+        {
+            cbm.Edit();
+            InterventionItem phase = cbm.createInterventionItem();
+            phase.SKSCode = "BEAO00";
+            phase.Location = new LocationReference(313);
+            cbm.createDiagnoseItem("DZ012", new LocationReference(313)).Interventions.Add(phase);
+            cbm.Commit();
+            return phase;
         }
     }
 }

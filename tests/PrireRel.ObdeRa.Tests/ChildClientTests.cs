@@ -79,11 +79,7 @@ namespace PrireRel.ObdeRa.Tests
         public void ASavedChildWhoseNBOTabShowsNoSchemaIsSavedWithoutError()
         {
             ClientLogin.LogIn();
-            ChildObject child = new ChildObject();
-            child.Cpr = new PrireRel.ObdeRa.TemporaryCprNumber.CprGenerator().Generate("011224", true);
-            child.FirstName = "Nora";
-            child.LastName = "Nboløs";
-            child.localArea = 1;
+            ChildObject child = ClientLogin.NewChild("011224", "Nora", "Nboløs");
             child = (ChildObject)DataManagerFactory.childDataManager.Create(child);
             PrireRel.ObdeRa.Child.UI.NBOSchema.NBOSchemaWrapperUIP nbo = new PrireRel.ObdeRa.Child.UI.NBOSchema.NBOSchemaWrapperUIP();
             nbo.startFunction(new FunctionArguments { { "childObject", child } });
@@ -95,11 +91,7 @@ namespace PrireRel.ObdeRa.Tests
         public void ANewChildIsAnsweredWithTheBirthDayOfItsTemporaryCprNumber()
         {
             ClientLogin.LogIn();
-            ChildObject child = new ChildObject();
-            child.Cpr = new PrireRel.ObdeRa.TemporaryCprNumber.CprGenerator().Generate("150321", true);
-            child.FirstName = "Dorthe";
-            child.LastName = "Flettest";
-            child.localArea = 1;
+            ChildObject child = ClientLogin.NewChild("150321", "Dorthe", "Flettest");
             ChildObject created = (ChildObject)DataManagerFactory.childDataManager.Create(child);
             Assert.AreEqual(new DateTime(2021, 3, 15), created.BirthDay);
         }
@@ -108,11 +100,7 @@ namespace PrireRel.ObdeRa.Tests
         public void AChangedFieldOfAChildIsListedInItsHistory()
         {
             ClientLogin.LogIn();
-            ChildObject child = new ChildObject();
-            child.Cpr = new PrireRel.ObdeRa.TemporaryCprNumber.CprGenerator().Generate("150321", false);
-            child.FirstName = "Emil";
-            child.LastName = "Historik";
-            child.localArea = 1;
+            ChildObject child = ClientLogin.NewChild("150321", "Emil", "Historik", false);
             child = (ChildObject)DataManagerFactory.childDataManager.Create(child);
             child.FirstName = "Emil Ændret";
             DataManagerFactory.childDataManager.Update(child);
@@ -139,11 +127,7 @@ namespace PrireRel.ObdeRa.Tests
         public void TheLocalStatisticsFindTheChildrenBornInThePeriod()
         {
             ClientLogin.LogIn();
-            ChildObject child = new ChildObject();
-            child.Cpr = new PrireRel.ObdeRa.TemporaryCprNumber.CprGenerator().Generate("170617", true);
-            child.FirstName = "Frida";
-            child.LastName = "Statistik";
-            child.localArea = 1;
+            ChildObject child = ClientLogin.NewChild("170617", "Frida", "Statistik");
             child = (ChildObject)DataManagerFactory.childDataManager.Create(child);
 
             StatChildCriteriaObject criteria = new StatChildCriteriaObject();

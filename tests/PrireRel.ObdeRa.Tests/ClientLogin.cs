@@ -2,6 +2,7 @@ using System;
 using System.IO;
 using NUnit.Framework;
 using PrireRel.Configuration;
+using PrireRel.ObdeRa.Child.DL;
 using PrireRel.ObdeRa.Config.UI;
 using PrireRel.ObdeRa.Framework;
 
@@ -30,6 +31,12 @@ namespace PrireRel.ObdeRa.Tests
         {
             PrireRel.Framework.Statics.TMCUser.Login("admin", "admin");
             UtilityFunctions.setupDataManagerFactory();
+        }
+
+        /// <summary>A child born on the date (ddMMyy), with a temporary CPR number of its own, in local area 1; not yet stored.</summary>
+        public static ChildObject NewChild(string born, string firstName, string lastName, bool boy = true)
+        {
+            return new ChildObject { Cpr = new PrireRel.ObdeRa.TemporaryCprNumber.CprGenerator().Generate(born, boy), FirstName = firstName, LastName = lastName, localArea = 1 };
         }
 
         private class PasswordLogin : IRenmenoCareApiConfig

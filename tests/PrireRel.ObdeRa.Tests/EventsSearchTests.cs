@@ -23,11 +23,7 @@ namespace PrireRel.ObdeRa.Tests
         {
             ClientLogin.LoadConfiguration();
             ClientLogin.LogIn();
-            ChildObject child = new ChildObject();
-            child.Cpr = new PrireRel.ObdeRa.TemporaryCprNumber.CprGenerator().Generate("030319", true);
-            child.FirstName = "Hanne";
-            child.LastName = "Hændelse";
-            child.localArea = 1;
+            ChildObject child = ClientLogin.NewChild("030319", "Hanne", "Hændelse");
             child.primaryAddress = "Hændelsesvej 1";
             child = (ChildObject)DataManagerFactory.childDataManager.Create(child);
             EventObject stored = (EventObject)DataManagerFactory.eventDataManager.Create(new EventObject

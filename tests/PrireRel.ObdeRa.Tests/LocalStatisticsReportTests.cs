@@ -26,11 +26,7 @@ namespace PrireRel.ObdeRa.Tests
             ClientLogin.LogIn();
             PrireRel.Framework.ErrorHandler.Initialize();
             PrireRel.Framework.ModuleManager.Load("PrireRel.ObdeRa*.dll");
-            ChildObject child = new ChildObject();
-            child.Cpr = new PrireRel.ObdeRa.TemporaryCprNumber.CprGenerator().Generate("080818", true);
-            child.FirstName = "Rikke";
-            child.LastName = "Rapport";
-            child.localArea = 1;
+            ChildObject child = ClientLogin.NewChild("080818", "Rikke", "Rapport");
             child = (ChildObject)DataManagerFactory.childDataManager.Create(child);
 
             BaseUIP uip = (BaseUIP)PrireRel.Framework.ModuleManager.CreateInstance("F1503");
