@@ -1452,7 +1452,7 @@ Public Class ControlBookingList
         CL.BeginUpdate()
         If TextBoxSearch.Visible Then
             If TextBoxSearch.Text <> "" Then
-                For Each i In CL.Items
+                For Each i In New ArrayList(CL.Items)
                     '/* Search in booking */
                     Dim bo As BookingObject = CType(i.Tag, BookingObject)
 

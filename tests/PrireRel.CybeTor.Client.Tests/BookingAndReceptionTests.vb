@@ -5,8 +5,8 @@ Imports PrireRel.CybeTor.Framework
 Imports PrireRel.CybeTor.Patient.DL
 
 ''' <summary>
-''' Rules of the multi-booking window, the booking window, the booking calendar, the availability editor (against the
-''' application-server stand-in) and the reception mode.
+''' Rules of the multi-booking window, the booking window, the booking calendar, the availability editor, the day list
+''' and the booking clipboard (against the application-server stand-in) and the reception mode.
 ''' </summary>
 <TestFixture>
 Public Class BookingAndReceptionTests
@@ -94,6 +94,26 @@ Public Class BookingAndReceptionTests
             CType(times.Controls.Find("buttonCancel", True)(0), PrireRel.Controls.Button).PerformClick()
             Assert.IsTrue(times.IsDisposed)
         End Using
+    End Sub
+
+    <Test>
+    Public Sub TypingInTheDayListKeepsOnlyTheMatchingRows()
+        LoginTests.LogInAsAdmin()
+        Main.IsRunning = True
+        Using window As New Form(), day As New ControlBookingList()
+            window.Controls.Add(day)
+            window.Show()
+            Dim list As ListView = day.GetType().GetProperty("CL", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(day)
+            list.Items.Clear()
+            For Each name As String In {"Anna Berg", "Peter Krog", "Mette Holm"}
+                list.Items.Add(New ListViewItem(name) With {.Tag = New Booking.DL.BookingObject With {.PatientName = name}})
+            Next
+
+            ' "m", typed on the list as the day list's key handler takes it.
+            GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(day, New Object() {New KeyEventArgs(Keys.M)})
+            Assert.AreEqual({"Mette Holm"}, list.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray())
+        End Using
+        Main.IsRunning = False
     End Sub
 
 End Class
