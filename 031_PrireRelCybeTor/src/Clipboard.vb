@@ -111,9 +111,10 @@ Public MustInherit Class Clipboard
 
         If (Mode = Modes.Copy) Then
             ' Copy mode works on clones from here on, so the original records are never updated or
-            ' recreated.
+            ' recreated. A key of -1 makes Create store a new record, not update the original's.
             For i As Integer = Objects.Count - 1 To 0 Step -1
                 Objects(i) = Objects(i).Clone
+                Objects(i).UniqueKey = "-1"
             Next
         End If
 

@@ -116,4 +116,19 @@ Public Class BookingAndReceptionTests
         Main.IsRunning = False
     End Sub
 
+    <Test>
+    Public Sub APastedCopyOfABookingIsANewBooking()
+        LoginTests.LogInAsAdmin()
+        Dim day As Date = Date.Today.AddDays(7)
+        Dim original As Booking.DL.BookingObject = DataManagerFactory.BookingDataManager.Create(New Booking.DL.BookingObject With {
+            .PatientId = 1, .ChairIds = New List(Of Integer) From {1}, .PrimaryDentistId = 1, .StartTime = day.AddHours(10.5), .EndTime = day.AddHours(11), .Status = 300})
+
+        ' Ctrl+C, then Ctrl+V on the next day, as the day list does.
+        Dim clipboard As New BookingClipboard()
+        clipboard.Add(PrireRel.CybeTor.Clipboard.Modes.Copy, New ArrayList From {original})
+        Dim copy As Booking.DL.BookingObject = clipboard.Paste(New Hashtable From {{CalendarClipboard.SpecialParams_PasteNormalNewDate, day.AddDays(1)}})(0)
+
+        Assert.AreNotEqual(original.BookingId, copy.BookingId)
+    End Sub
+
 End Class
