@@ -364,6 +364,11 @@ Partial Public Class ControlAdmin
     ''' stays disabled.
     ''' </summary>
     Private Sub AbstractGetData()
+        ' Under Mono a read-only grid (Kommuner) has no new-row line, so once its list is empty
+        ' there is no row 0, and moving there or reading the first row fails; it loads as the
+        ' other grids do and is read-only again once the rows are read.
+        Dim gridReadOnly As Boolean = DataGrid.ReadOnly
+        DataGrid.ReadOnly = False
         ' Moving off column 0 ends a pending checkbox edit before the rows are cleared.
         MoveCursor(1)
         ButtonSave.Enabled = False
@@ -377,6 +382,7 @@ Partial Public Class ControlAdmin
         ' Under Mono, emptying the list moves the current cell to column 0 without ending the edit
         ' MoveCursor began in column 1, whose box then stays over row 0 and drops what is typed in it.
         DataGrid.EndEdit(DataGrid.TableStyles(0).GridColumnStyles(1), 0, True)
+        DataGrid.ReadOnly = gridReadOnly
         Main.LORVAFENStatusMessageHandler.ShowNetwork(False)
         ButtonGet.Enabled = True
     End Sub

@@ -14,7 +14,7 @@ Public Class CommandRoleAdminTests
         Dim command As String = "T" & Guid.NewGuid().ToString("N").Substring(0, 8)
 
         Using form As New Form
-            Dim grid As DataGrid = ShowTab(form)
+            Dim grid As DataGrid = ShowTab(form, New ControlCommandACL)
             ' No edit box is left showing over a cell the cursor is not in.
             Assert.That(grid.Controls.OfType(Of TextBox)().Where(Function(b) b.Visible), [Is].Empty)
             ' Typed as a user types it on the new-row line, Tab ending in the hidden isOld column.
@@ -29,15 +29,16 @@ Public Class CommandRoleAdminTests
             Assert.That(Main.LORVAFENStatusMessageHandler.GetHistory().Cast(Of String)().Last(), [Does].EndWith("1 kommando/rolle relationer gemt (1 oprettet, 0 modificeret)."))
         End Using
         Using form As New Form
-            Dim grid As DataGrid = ShowTab(form)
+            Dim grid As DataGrid = ShowTab(form, New ControlCommandACL)
             Dim count As Integer = grid.BindingContext(grid.DataSource, grid.DataMember).Count
             Assert.That(Enumerable.Range(0, count).Where(Function(i) grid(i, 1).ToString() = command).Select(Function(i) grid(i, 2)), [Is].EqualTo({"admin"}))
         End Using
     End Sub
 
-    ''' <summary>The tab's control, shown as the Administration window shows it; its grid.</summary>
-    Private Shared Function ShowTab(form As Form) As DataGrid
-        form.Controls.Add(New ControlCommandACL With {.Dock = DockStyle.Fill})
+    ''' <summary>A tab's control, shown as the Administration window shows it; its grid.</summary>
+    Friend Shared Function ShowTab(form As Form, tab As ControlAdmin) As DataGrid
+        tab.Dock = DockStyle.Fill
+        form.Controls.Add(tab)
         form.Show()
         Return CType(form.Controls.Find("DataGrid", True)(0), DataGrid)
     End Function
