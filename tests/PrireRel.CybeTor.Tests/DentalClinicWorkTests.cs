@@ -3,6 +3,8 @@ using System.Linq;
 using System.Windows.Forms;
 using NUnit.Framework;
 using PrireRel.Data;
+using PrireRel.CybeTor.Booking.UI;
+using PrireRel.CybeTor.Data;
 using PrireRel.CybeTor.Framework;
 using PrireRel.CybeTor.History.UI;
 using PrireRel.CybeTor.Journal;
@@ -20,7 +22,8 @@ namespace PrireRel.CybeTor.Tests
     /// its sender, and a letter without a receiver is refused. Digital post by mail merge (M1120):
     /// each patient's letter takes the patient's values for its merge fields. A patient's saved change
     /// is listed in its history (Historik, M650) with the login of who saved it, and the web health
-    /// schema's request (M7640B) is sent; these two against the application-server stand-in.
+    /// schema's request (M7640B) is sent; F8 in the booking search (M4500) stores the status of its
+    /// shortcut box for the selected booking; these three against the application-server stand-in.
     /// </summary>
     [TestFixture]
     public class DentalClinicWorkTests
@@ -87,6 +90,29 @@ namespace PrireRel.CybeTor.Tests
             JournalHelper.SendSchemaRequestToPatient(uip, patient.PatientId);
 
             Assert.AreEqual("Helbredsskema", shownCaption);
+        }
+
+        [Test]
+        public void F8InTheBookingSearchStoresItsStatusForTheSelectedBooking()
+        {
+            PatientObject patient = ServerLogin.LogInWithNewPatient(new PatientObject { PatientId = 0, Firstname = "Aflyst" });
+            PrireRel.Configuration.Statics.TMCGeneralConfig = new Config.GeneralConfig();
+            // On a day of its own, so that only this booking is found.
+            DateTime day = DateTime.Today.AddDays(new Random().Next(1000, 9000));
+            var booking = DataManagerFactory.BookingDataManager.Create(new Booking.DL.BookingObject { PatientId = patient.PatientId, ChairIds = new System.Collections.Generic.List<int> { 1 }, PrimaryDentistId = 1, BookingTypeId = 600000002, BookingText = "", StartTime = day.AddHours(9), EndTime = day.AddHours(10), Status = 300 });
+            FindBookingsUIP m4500 = new FindBookingsUIP();
+            m4500.setLoggedUserProfile(new UserProfile(1, "admin", "M4500", DateTime.Now) { UserConfig = new Config.UserConfiguration() });
+            m4500.startFunction(new FunctionArguments());
+            ((DateTimePicker)m4500.MainControl.Controls.Find("DateTimePickerToDate", true)[0]).Value = day.AddHours(23);
+            ((DateTimePicker)m4500.MainControl.Controls.Find("DateTimePickerFromDate", true)[0]).Value = day;
+            ((PrireRel.Controls.Button)m4500.MainControl.Controls.Find("buttonSearch", true)[0]).PerformClick();
+            ListView list = (ListView)m4500.MainControl.Controls.Find("listViewResult", true)[0];
+            list.Items[0].Selected = true;
+
+            // F8 pressed on the list, as the window's message loop hands it on.
+            typeof(Control).GetMethod("WndProc", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).Invoke(list, new object[] { Message.Create(list.Handle, 0x100, new IntPtr((int)Keys.F8), IntPtr.Zero) });
+
+            Assert.AreEqual(700, ((BookingObject)new Booking.DL.BookingDataManager().GetObjectByID(booking.UniqueKey)).Status);
         }
     }
 }

@@ -104,6 +104,7 @@ namespace PrireRel.CybeTor.Booking.UI
             this.findBookingsControl.contextMenuStatus.Popup += this.ContextMenuStatus_Popup;
             this.findBookingsControl.menuItemRemoveFromList.Click += this.menuItemRemoveFromList_Click;
             this.findBookingsControl.contextMenuResult.Popup += this.contextMenuResult_Popup;
+            this.findBookingsControl.listViewResult.KeyDown += this.listViewResult_KeyDown;
 
             this.findBookingsControl.menuItemReset.Click += this.menuItemReset_Click;
 
@@ -506,6 +507,25 @@ namespace PrireRel.CybeTor.Booking.UI
             foreach (ListViewItem item in new System.Collections.ArrayList(this.findBookingsControl.listViewResult.SelectedItems))
             {
                 this.findBookingsControl.listViewResult.Items.Remove(item);
+            }
+        }
+
+        /// <summary>
+        /// F7 and F8 give the selected bookings the status chosen in their shortcut box, as the
+        /// booking list does, and the rows show it.
+        /// </summary>
+        private void listViewResult_KeyDown(object sender, KeyEventArgs e)
+        {
+            PrireRel.Controls.ComboBox comboBox = e.KeyCode == Keys.F7 ? this.findBookingsControl.ComboBoxStatusShortcutF7 : e.KeyCode == Keys.F8 ? this.findBookingsControl.ComboBoxStatusShortcutF8 : null;
+            if (comboBox == null)
+            {
+                return;
+            }
+            foreach (BookingObject booking in this.findBookingsControl.listViewResult.SelectedDataObjects)
+            {
+                booking.Status = int.Parse(comboBox.SelectedValue.ToString());
+                DataManagerFactory.BookingDataManager.Update(booking);
+                this.findBookingsControl.listViewResult.Rebuild(booking);
             }
         }
 
