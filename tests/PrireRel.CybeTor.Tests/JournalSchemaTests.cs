@@ -1,9 +1,11 @@
 using System;
 using System.IO;
 using System.Linq;
+using System.Reflection;
 using System.Windows.Forms;
 using NUnit.Framework;
 using PrireRel.CybeTor.Framework;
+using PrireRel.CybeTor.Framework.ContextWrappers.ToolContext;
 using PrireRel.CybeTor.Journal.BM;
 using PrireRel.CybeTor.Journal.BM.Model;
 using PrireRel.CybeTor.Journal.BM.Trauma;
@@ -11,6 +13,7 @@ using PrireRel.CybeTor.Journal.UI.Dictionary;
 using PrireRel.CybeTor.Journal.UI.Orto.OrtoSchema;
 using PrireRel.CybeTor.Journal.UI.InputField;
 using PrireRel.CybeTor.Journal.UI.InputField.TextProcessors;
+using PrireRel.CybeTor.Journal.UI.MaterialProperties;
 using PrireRel.CybeTor.Journal.UI.PocheSchema.Data;
 using PrireRel.CybeTor.Journal.UI.SCOR;
 using PrireRel.CybeTor.Patient.DL;
@@ -22,7 +25,7 @@ namespace PrireRel.CybeTor.Tests
 {
     /// <summary>
     /// The journal's schemas as they are stored and read back, saved after a refusal and closed
-    /// unsaved, a phase invalidated, a SCOR report registered (M4009), a material typed for an intervention ("Tilføj/Slet materiale", M12), the term
+    /// unsaved, a question named by id shown as its sentence, a phase invalidated, a SCOR report registered (M4009), a material typed for an intervention ("Tilføj/Slet materiale", M12), the term
     /// list (Begreber, M72) and a journal line's tooth; all but the first against the
     /// application-server stand-in, started as for the other server tests.
     /// </summary>
@@ -163,6 +166,28 @@ namespace PrireRel.CybeTor.Tests
             uip.MenuItemClose.PerformClick();
 
             Assert.IsTrue(closed);
+        }
+
+        [Test]
+        public void AMaterialsNoteLeftUnaddedIsAskedAboutInWords()
+        {
+            PatientObject patient = ServerLogin.LogInWithNewPatient(new PatientObject { PatientId = 0, Firstname = "Materiale" });
+            MaterialPropertiesUIP m19 = new MaterialPropertiesUIP();
+            m19.setLoggedUserProfile(new UserProfile(1, "admin", "M19", DateTime.Now));
+            MaterialItem xylocain = BusinessManagers.continuationBusinessManager(patient).createMaterialItem();
+            xylocain.SKSCode = "N01BB02";
+            m19.startFunction(new FunctionArguments { { "materialItem", xylocain }, { "patientObject", patient } });
+            new ToolContextWrapper().WrapUIP(m19);
+            ((MaterialPropertiesControl)m19.MainControl).textBoxTA.Text = "Ny note";
+            // Luk asks "materialPropertiesUIP.ConfirmClose" by id; the box's text (Mono's UIAMessage) is read and answered No from its own message loop.
+            string shownText = null;
+            Timer no = new Timer { Interval = 100 };
+            no.Tick += delegate { foreach (Form box in Application.OpenForms.Cast<Form>().Where(f => f.GetType().Name == "MessageBoxForm").ToList()) { no.Stop(); shownText = (string)box.GetType().GetProperty("UIAMessage", BindingFlags.Instance | BindingFlags.NonPublic).GetValue(box); box.DialogResult = DialogResult.No; } };
+            no.Start();
+
+            m19.MenuItemEscapeKey.PerformClick();
+
+            Assert.AreEqual(PrireRel.CybeTor.Properties.Resources.materialPropertiesUIPConfirmClose, shownText);
         }
 
         /// <summary>A DZ012 diagnose on the whole patient with its BEAO00 phase, committed, as a quick schema's button makes them.</summary>

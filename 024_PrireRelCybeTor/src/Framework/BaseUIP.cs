@@ -54,7 +54,7 @@ namespace PrireRel.CybeTor.Framework
 		private bool _boolIsInTestEnv;
 		private bool _boolIsEnabled;
 
-		private ResourceManager _rm;
+		private ResourceManager _rm = Properties.Resources.ResourceManager;
 		private IUIController _uiController;
 		private UserControl _ucntMainControl;
 		private enumUIPContext _enumWrappingContext;

@@ -280,7 +280,7 @@ namespace PrireRel.CybeTor.Framework.ContextWrappers
             BaseUIP baseUip = _uip as BaseUIP;
             if (baseUip != null && baseUip.ResourceManager != null)
             {
-                string resourceText = baseUip.ResourceManager.GetString(args.ResourceId);
+                string resourceText = baseUip.ResourceManager.GetString(args.ResourceId.Replace(".", ""));
                 if (resourceText != null)
                     text = resourceText;
             }
