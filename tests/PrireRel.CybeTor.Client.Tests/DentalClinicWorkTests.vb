@@ -106,6 +106,39 @@ Public Class DentalClinicWorkTests
     End Sub
 
     <Test>
+    Public Sub AfterYesToTheSaveQuestionTheClickedUserIsShownAndSelected()
+        LoginTests.LogInAsAdmin()
+        Using form As New Form, yes As New Timer With {.Interval = 100}
+            Dim users As New PrireRel.CybeTor.ControlAdminDentist()
+            form.Controls.Add(users)
+            form.Show()
+            ' A new user typed, the seed user clicked, and Yes to "Vil du gemme ændringerne til bruger?".
+            users.Controls.Find("TextBoxId", True)(0).Text = CStr(New Random().Next(100000, 999999))
+            AddHandler yes.Tick, Sub() Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Text = "Gem").ToList().ForEach(Sub(f) f.DialogResult = DialogResult.Yes)
+            yes.Start()
+            users.CLV.SelectItem(users.CLV.Objects.Cast(Of PrireRel.CybeTor.Dentist.DL.DentistObject)().ToList().FindIndex(Function(d) d.DentistId = 1))
+
+            ' Slet deletes the selected rows.
+            Assert.AreEqual(1, CType(users.CLV.SelectedDataObject, PrireRel.CybeTor.Dentist.DL.DentistObject).DentistId)
+        End Using
+    End Sub
+
+    <Test>
+    Public Sub ASeededBookingTypeIsSavedWithItsCategory()
+        LoginTests.LogInAsAdmin()
+        Using form As New Form
+            Dim edit As New PrireRel.CybeTor.Admin.UI.BookingType.BookingTypeAdminEditControl()
+            form.Controls.Add(edit)
+            form.Show()
+            ' Konsultation, one of the child-health activity types the server seeds, with category 0.
+            Dim konsultation As PrireRel.Data.DataObject = DataManagerFactory.BookingTypeDataManager.GetObjectByID("600000002")
+            edit.SetDataObject(konsultation)
+
+            Assert.AreEqual(0, CType(edit.GetDataObject(), PrireRel.General.BookingTypeObject).BookingCategory)
+        End Using
+    End Sub
+
+    <Test>
     Public Sub ANewBookingTakesTheDurationOfASeededType()
         LoginTests.LogInAsAdmin()
         Dim m212 As New ManageBookingUIP()

@@ -136,7 +136,12 @@ namespace PrireRel.CybeTor.Admin.UI
             {
                 return;
             }
-            if (AskSaveChanges() == DialogResult.Cancel)
+            DialogResult answer = AskSaveChanges();
+            // Save has selected the saved object: select the one shown (the clicked one, or after Cancel the old one).
+            _selecting = true;
+            CLV.SelectObject(answer == DialogResult.Cancel ? _shownObject : selected);
+            _selecting = false;
+            if (answer == DialogResult.Cancel)
             {
                 return;
             }
