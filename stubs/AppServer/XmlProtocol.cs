@@ -542,7 +542,7 @@ namespace AppServer
                 : table.Entities.FirstOrDefault(e => stores[e.Tag].Records.Any(r => Matcher.SameValue(EntityStore.Value(r, e.Key) ?? "", patientId)));
             if (entity == null)
             {
-                return WithContact(WithPatient(record, "patientId"), "patient", "patientId");
+                return record;
             }
             XElement answered = new XElement(record);
             answered.SetElementValue("entityType", entity.Type);
@@ -599,11 +599,9 @@ namespace AppServer
         }
 
         /// <summary>
-        /// A patient event (patient in entityId) or a dental booking made by CreateBooking (the
-        /// multiple and ranged bookings; patient in patientId) as the server answers it: with the
-        /// name and CPR number (patientName, patientCpr) of the stored patient, where it holds no
-        /// name, as the care API's PostTandBooking stores them; the event and booking lists and the
-        /// calendar show them.
+        /// A patient event (patient in entityId) as the server answers it: with the name and CPR
+        /// number (patientName, patientCpr) of the stored patient, where it holds no name, as the
+        /// care API's PostTandBooking stores them; the event list shows them.
         /// </summary>
         private XElement WithPatient(XElement record, string patientIdField)
         {

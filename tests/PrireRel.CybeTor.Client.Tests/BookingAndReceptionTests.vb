@@ -59,6 +59,18 @@ Public Class BookingAndReceptionTests
     End Sub
 
     <Test>
+    Public Sub ABookingOfAPatientIsAnsweredWithThatPatient()
+        LoginTests.LogInAsAdmin()
+        Dim patient As PatientObject = DataManagerFactory.PatientDataManager.Create(New PatientObject With {.Cpr = "0303154236", .FirstName = "Karl", .LastName = "Tand"})
+
+        ' Booked as the multi-booking window does; the child-health client's Aktiviteter open the booking's entity by its type.
+        Dim booking As Booking.DL.BookingObject = DataManagerFactory.BookingDataManager.Create(New Booking.DL.BookingObject With {
+            .PatientId = patient.PatientId, .PrimaryDentistId = 1, .StartTime = Date.Today.AddHours(8), .EndTime = Date.Today.AddHours(9), .Status = 300})
+        Assert.AreEqual(PrireRel.Interfaces.EntityType.Patient, booking.EntityType)
+        Assert.AreEqual("Karl Tand", booking.PatientName)
+    End Sub
+
+    <Test>
     Public Sub ABookingSavedInTheBookingWindowHasItsChairAsDistrict()
         LoginTests.LogInAsAdmin()
         Dim m212 As New ManageBookingUIP()
