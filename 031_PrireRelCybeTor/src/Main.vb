@@ -138,16 +138,6 @@ Public Module Main
         'Plugins
         LORVAFENPatientPluginManager = New PatientPluginManager
 
-        'Undo & copy/paste
-        LORVAFENBookingUndoManager = New UndoManager(DataManagerFactory.BookingDataManager, LORVAFENConfiguration.UndoCount)
-        LORVAFENBookingClipboard = New BookingClipboard
-        Framework.Statics.LORVAFENBookingClipboard = LORVAFENBookingClipboard
-        LORVAFENBookingClipboard.UndoManager = LORVAFENBookingUndoManager
-
-        LORVAFENAvailabilityUndoManager = New UndoManager(DataManagerFactory.AvailabilityDataManager, LORVAFENConfiguration.UndoCount)
-        LORVAFENAvailabilityClipboard = New AvailabilityClipboard()
-        LORVAFENAvailabilityClipboard.UndoManager = LORVAFENAvailabilityUndoManager
-
         ' Starts unauthenticated. The exit routine checks Authenticated before saving user
         ' settings.
         PrireRel.Framework.Statics.TMCUser = New PrireRel.Framework.User
@@ -191,6 +181,16 @@ Public Module Main
         DataManagerFactory.HealthcareDataManager = New HealthcareManager()
 
         UtilityFunctions.SetupDataManagerFactory()
+
+        'Undo & copy/paste, on the data managers made just above
+        LORVAFENBookingUndoManager = New UndoManager(DataManagerFactory.BookingDataManager, LORVAFENConfiguration.UndoCount)
+        LORVAFENBookingClipboard = New BookingClipboard
+        Framework.Statics.LORVAFENBookingClipboard = LORVAFENBookingClipboard
+        LORVAFENBookingClipboard.UndoManager = LORVAFENBookingUndoManager
+
+        LORVAFENAvailabilityUndoManager = New UndoManager(DataManagerFactory.AvailabilityDataManager, LORVAFENConfiguration.UndoCount)
+        LORVAFENAvailabilityClipboard = New AvailabilityClipboard()
+        LORVAFENAvailabilityClipboard.UndoManager = LORVAFENAvailabilityUndoManager
 
         ' Created after SetupDataManagerFactory and wraps whatever BookingDataManager holds at
         ' this point.
