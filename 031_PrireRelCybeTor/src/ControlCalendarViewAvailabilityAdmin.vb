@@ -217,8 +217,9 @@ Public Class ControlCalendarViewAvailabilityAdmin
 
             For Each cvds As CalendarViewDataSlot In cdsList
                 Dim NewAvailability As PrireRel.Calendar.AvailabilityObject = cvds.Data.Clone()
+                NewAvailability.UniqueKey = "-1"
 
-                ' Neutralizing adds a one-day clone at the slot's date with the type changed
+                ' Neutralizing adds a one-day clone (key -1: a new record) at the slot's date with the type changed
                 ' (1 to 2, 2 to 4), leaving the original period in place. Type 3 entries are
                 ' removed instead.
                 If NewAvailability.AllocationType = 1 Or NewAvailability.AllocationType = 2 Then

@@ -131,4 +131,31 @@ Public Class BookingAndReceptionTests
         Assert.AreNotEqual(original.BookingId, copy.BookingId)
     End Sub
 
+    <Test>
+    Public Sub NeutralizingADayOfAnAvailabilityKeepsTheRestOfItsPeriod()
+        LoginTests.LogInAsAdmin()
+        Dim monday As Date = Date.Today.AddDays(7 - (Date.Today.DayOfWeek + 6) Mod 7)
+        Dim original As AvailabilityObject = DataManagerFactory.AvailabilityDataManager.Create(New AvailabilityObject With {
+            .DentistId = 1, .ChairId = 1, .StartTime = #1/1/1970 8:00#, .EndTime = #1/1/1970 12:00#,
+            .ValidFrom = monday, .ValidTo = monday.AddDays(7), .DayOfWeek = 0, .AllocationType = 1, .Period = 3})
+
+        ' Slet on the availability's slot on its first day in the Tilgængelighed window, answered No (neutralize).
+        Main.IsRunning = True
+        Main.LORVAFENAvailabilityClipboard = New AvailabilityClipboard With {.UndoManager = New UndoManager(DataManagerFactory.AvailabilityDataManager)}
+        Dim answer As New Timer With {.Interval = 100}
+        AddHandler answer.Tick, Sub() Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Text = "Sletning").SelectMany(Function(f) f.Controls.OfType(Of Button)()).Where(Function(b) b.Text = "No").ToList().ForEach(Sub(b) b.PerformClick())
+        Using window As New FormAdminAvailabilityEdit()
+            window.Show()
+            Dim view As ControlCalendarViewAvailabilityAdmin = window.Controls.Find("ControlCalendarView", True)(0)
+            view.GotoDate(monday)
+            view.ColumnsArrayList().ForEach(Sub(column) column.FocusedSlot = column._Slots.Find(Function(slot) slot.Data.UniqueKey = original.UniqueKey))
+            answer.Start()
+            view.DeleteItems()
+            answer.Stop()
+        End Using
+        Main.IsRunning = False
+
+        Assert.AreEqual(monday.AddDays(7), CType(New AvailabilityManager().GetObjectByID(original.UniqueKey), AvailabilityObject).ValidTo.Date)
+    End Sub
+
 End Class
