@@ -199,9 +199,10 @@ namespace AppServer
         {
             XElement record = BookingRecord(json, null);
             // Fields the server keeps itself: no notification has failed yet, no address protection
-            // (as CreateBooking gives), who made the booking and when (the calling user's dentistId).
+            // and one participant, the booking's patient (as CreateBooking gives), who made the
+            // booking and when (the calling user's dentistId).
             string now = DateTime.Now.ToString(DATE_TIME_FORMAT, CultureInfo.InvariantCulture);
-            record.Add(new XElement("notificationError", "0"), new XElement("entityAddressProtection", "0"), new XElement("documentedBy", userDentistId), new XElement("lastModifiedByUserId", userDentistId),
+            record.Add(new XElement("notificationError", "0"), new XElement("entityAddressProtection", "0"), new XElement("nrOfParticipants", "1"), new XElement("documentedBy", userDentistId), new XElement("lastModifiedByUserId", userDentistId),
                 new XElement("createdDateTime", now), new XElement("lastModifiedDateTime", now));
             AddPatient(record);
             EntityStore store = stores[STORE_BOOKING];

@@ -1,0 +1,39 @@
+using System;
+using System.Collections.Generic;
+using NUnit.Framework;
+using PrireRel.General;
+using PrireRel.ObdeRa.Activity.DL;
+using PrireRel.ObdeRa.Activity.UI.ManageActivity;
+using PrireRel.ObdeRa.Config.UI;
+using PrireRel.ObdeRa.Data;
+using PrireRel.ObdeRa.Framework;
+
+namespace PrireRel.ObdeRa.Tests
+{
+    /// <summary>
+    /// The child-health client's activity window on a booking of the other client. Runs against the
+    /// application-server stand-in with its seed user admin/admin (APPSERVER_URL names another address).
+    /// </summary>
+    [TestFixture, Apartment(System.Threading.ApartmentState.STA)]
+    public class ActivityTests
+    {
+        [Test]
+        public void ABookingMadeWithoutAParticipantCountOpensInTheActivityWindow()
+        {
+            ClientLogin.LoadConfiguration();
+            Configuration.Statics.TMCGeneralConfig = (GeneralConfig)ConfigFactory.configuration(GeneralConfig.ConfigID);
+            ClientLogin.LogIn();
+            // As the dental client's multiple booking (FormMultiBooking) creates one: no participant count.
+            DateTime start = DateTime.Today.AddDays(1).AddHours(9);
+            BookingObject booking = new BookingObject { StartTime = start, MeetingTime = start, EndTime = start.AddMinutes(30), BookingText = "Tandrens",
+                ChairIds = new List<int> { 1 }, PrimaryDentistId = PrireRel.Framework.Statics.TMCUser.UserId, Status = BookingObject.STATUS_INFORMED, BookingTypeId = 600000002 };
+            booking = (BookingObject)new BookingManager().Create(booking);
+
+            // As Aktiviteter's Alt+Enter opens it (F9100 with the listed activity).
+            ActivityObject activity = (ActivityObject)DataManagerFactory.activityDataManager.GetObjectByID(booking.UniqueKey);
+            ManageActivityUIP window = new ManageActivityUIP();
+            window.startFunction(new FunctionArguments { { "activityObject", activity } });
+            Assert.AreEqual("1", window.MainControl.Controls.Find("textBoxParticipantCount", true)[0].Text);
+        }
+    }
+}
