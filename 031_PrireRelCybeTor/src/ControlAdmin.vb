@@ -371,12 +371,17 @@ Partial Public Class ControlAdmin
         DataGrid.ReadOnly = False
         ' Moving off column 0 ends a pending checkbox edit before the rows are cleared.
         MoveCursor(1)
+        DataGrid.CurrentRowIndex = 0
+        DT.Rows.Clear()
+        ' Under Mono, emptying the list moves the current cell to column 0, where moving to row 0
+        ' (as GetData does) edits the new-row line's ticked checkbox, and Mono later writes that
+        ' tick into the first row read; in column 1 it edits a text box, which writes only a change.
+        ' Moving before the buttons are disabled keeps the new-row line's tick from enabling them.
+        MoveCursor(1)
         ButtonSave.Enabled = False
         ButtonDelete.Enabled = False
         ButtonGet.Enabled = False
 
-        DataGrid.CurrentRowIndex = 0
-        DT.Rows.Clear()
         Main.LORVAFENStatusMessageHandler.ShowNetwork(True)
         GetData()
         ' Under Mono, emptying the list moves the current cell to column 0 without ending the edit

@@ -35,6 +35,25 @@ Public Class CommandRoleAdminTests
         End Using
     End Sub
 
+    <Test>
+    Public Sub HentDataFraServerMarksNoRowAsChanged()
+        LoginTests.LogInAsAdmin()
+        Dim entry As New PrireRel.General.CommandACLEntry With {.CommandId = "T" & Guid.NewGuid().ToString("N").Substring(0, 8)}
+        entry.Roles.Add("admin")
+        PrireRel.CybeTor.Data.DataManagerFactory.SystemRequestDataManager.CreateCommandACLEntry(entry)
+
+        Using form As New Form
+            Dim grid As DataGrid = ShowTab(form, New ControlCommandACL)
+            CType(form.Controls.Find("ButtonGet", True)(0), PrireRel.Controls.Button).PerformClick()
+            ' As Tab moves on from the first row's checkbox.
+            grid.CurrentCell = New DataGridCell(0, 1)
+
+            Dim count As Integer = grid.BindingContext(grid.DataSource, grid.DataMember).Count
+            Assert.That(Enumerable.Range(0, count).Where(Function(i) CBool(grid(i, 0))), [Is].Empty)
+            Assert.That(CType(form.Controls.Find("ButtonSave", True)(0), PrireRel.Controls.Button).Enabled, [Is].False)
+        End Using
+    End Sub
+
     ''' <summary>A tab's control, shown as the Administration window shows it; its grid.</summary>
     Friend Shared Function ShowTab(form As Form, tab As ControlAdmin) As DataGrid
         tab.Dock = DockStyle.Fill
