@@ -23,7 +23,7 @@ namespace AppServer
         public string Via;
         /// <summary>A create also stores, in this store, a record holding the created record's keys (if none is there).</summary>
         public string Creates;
-        /// <summary>A create gives the record, where it lacks them, these pairs of fields: documented now, by the user.</summary>
+        /// <summary>A create gives the record, where it lacks them, these pairs of fields: documented now, by the user; an update sets them always.</summary>
         public List<string[]> Documents = new List<string[]>();
         /// <summary>A create or update sets each field to the first item of a list field, "primaryDistrictId=chairIds".</summary>
         public Dictionary<string, string> Firsts = new Dictionary<string, string>();

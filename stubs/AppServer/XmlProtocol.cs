@@ -333,7 +333,8 @@ namespace AppServer
         }
 
         /// <summary>
-        /// Merges each sent object into the stored one with the same key; one not stored yet is added.
+        /// Merges each sent object into the stored one with the same key; one not stored yet is added;
+        /// each gets the command's documents pairs set to now and the user.
         /// </summary>
         private List<XElement> Update(CommandInfo info, XElement body, string userName)
         {
@@ -358,6 +359,11 @@ namespace AppServer
                     SetCprDates(info, stored);
                     WriteHistory(info, before, stored, userName);
                     updated.Add(stored);
+                }
+                foreach (string[] pair in info.Documents)
+                {
+                    EntityStore.SetField(updated.Last(), pair[0], DateTime.Now.ToString("yyyy-MM-dd HH:mm:ss.fff", CultureInfo.InvariantCulture));
+                    EntityStore.SetField(updated.Last(), pair[1], DentistIdOf(userName) ?? "0");
                 }
             }
             store.Save();

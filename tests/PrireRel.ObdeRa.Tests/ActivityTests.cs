@@ -35,5 +35,22 @@ namespace PrireRel.ObdeRa.Tests
             window.startFunction(new FunctionArguments { { "activityObject", activity } });
             Assert.AreEqual("1", window.MainControl.Controls.Find("textBoxParticipantCount", true)[0].Text);
         }
+
+        [Test]
+        public void ASavedActivityShowsItsLastChange()
+        {
+            ClientLogin.LoadConfiguration();
+            Configuration.Statics.TMCGeneralConfig = (GeneralConfig)ConfigFactory.configuration(GeneralConfig.ConfigID);
+            ClientLogin.LogIn();
+            DateTime start = DateTime.Today.AddDays(2).AddHours(9);
+            ActivityObject activity = (ActivityObject)DataManagerFactory.activityDataManager.Create(new ActivityObject { StartTime = start, MeetingTime = start, EndTime = start.AddMinutes(30),
+                ChairIds = new List<int> { 1 }, PrimaryDentistId = PrireRel.Framework.Statics.TMCUser.UserId, Status = BookingObject.STATUS_INFORMED, BookingTypeId = 600000002 });
+
+            // As the activity window's Gem does (ManageActivityUIP.Save), then Aktiviteter's Ændret reads it.
+            activity.Notes = "Flyttet";
+            DataManagerFactory.activityDataManager.Update(activity);
+            ActivityObject saved = (ActivityObject)DataManagerFactory.activityDataManager.GetObjectByID(activity.UniqueKey);
+            Assert.Greater(saved.LastModifiedDateTime.Value, saved.CreatedDateTime.Value);
+        }
     }
 }
