@@ -36,4 +36,32 @@ Public Class PatientSearchTests
         Assert.That(Application.OpenForms.Count, [Is].EqualTo(openForms))
     End Sub
 
+    <Test>
+    Public Sub OKTakesTheSelectedPatientAsTheBookingWindowAsksForOne()
+        LoginTests.LogInAsAdmin()
+        Dim uip As BaseUIP = CType(Activator.CreateInstance(GetType(ctrlFindPatients).Assembly.GetType("PrireRel.CybeTor.Patient.UI.FindPatientsUIP")), BaseUIP)
+        Dim args As New FunctionArguments()
+        args.Add("selectMode", "SelectSingleAndClose")
+        uip.IsCallbackRequired = True
+        Main.IsRunning = True
+        uip.startFunction(args)
+        Main.IsRunning = False
+        Dim taken As Object = Nothing
+        AddHandler uip.FunctionCompleted, Sub(sender, e) taken = e.ReturnValues("patientObject")
+
+        ' Shown in the tool dialog the booking window opens it in, with its OK button.
+        Dim wrapper As New ContextWrappers.ToolContext.ToolContextWrapper()
+        wrapper.WrapUIP(uip)
+        Dim patient As New Patient.DL.PatientObject With {.Cpr = "0202902345", .FirstName = "Bent", .LastName = "Hansen"}
+        Using window As Form = wrapper.WrapperWindow
+            window.Show()
+            Dim list As PrireRel.Controls.ListView = CType(uip.MainControl.Controls.Find("CLV", True)(0), PrireRel.Controls.ListView)
+            list.Items.Add(New ListViewItem("010180-1233") With {.Tag = New Patient.DL.PatientObject With {.Cpr = "0101801233"}})
+            list.Items.Add(New ListViewItem("020290-2345") With {.Tag = patient}).Selected = True
+            window.AcceptButton.PerformClick()
+        End Using
+
+        Assert.AreSame(patient, taken)
+    End Sub
+
 End Class

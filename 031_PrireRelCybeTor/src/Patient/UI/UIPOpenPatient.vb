@@ -13,6 +13,8 @@ Namespace Patient.UI
             MyBase.setWrappingContext(Framework.enumUIPContext.Tool)
             ' The dialog's cancel button ends the search as cancelled, as the control's RequestCancel does.
             AddHandler MenuItemCancel.Click, AddressOf _ctrl_RequestCancel
+            ' Its OK button takes the chosen patients, as the control's Vælg valgte does.
+            AddHandler MenuItemOK.Click, Sub() _ctrl.ButtonOpenPatients.PerformClick()
         End Sub
 
         Public Overrides Sub startFunction()
