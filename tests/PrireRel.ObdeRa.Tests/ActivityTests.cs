@@ -20,9 +20,7 @@ namespace PrireRel.ObdeRa.Tests
         [Test]
         public void ABookingMadeWithoutAParticipantCountOpensInTheActivityWindow()
         {
-            ClientLogin.LoadConfiguration();
-            Configuration.Statics.TMCGeneralConfig = (GeneralConfig)ConfigFactory.configuration(GeneralConfig.ConfigID);
-            ClientLogin.LogIn();
+            LogIn();
             // As the dental client's multiple booking (FormMultiBooking) creates one: no participant count.
             DateTime start = DateTime.Today.AddDays(1).AddHours(9);
             BookingObject booking = new BookingObject { StartTime = start, MeetingTime = start, EndTime = start.AddMinutes(30), BookingText = "Tandrens",
@@ -39,9 +37,7 @@ namespace PrireRel.ObdeRa.Tests
         [Test]
         public void ASavedActivityShowsItsLastChange()
         {
-            ClientLogin.LoadConfiguration();
-            Configuration.Statics.TMCGeneralConfig = (GeneralConfig)ConfigFactory.configuration(GeneralConfig.ConfigID);
-            ClientLogin.LogIn();
+            LogIn();
             DateTime start = DateTime.Today.AddDays(2).AddHours(9);
             ActivityObject activity = (ActivityObject)DataManagerFactory.activityDataManager.Create(new ActivityObject { StartTime = start, MeetingTime = start, EndTime = start.AddMinutes(30),
                 ChairIds = new List<int> { 1 }, PrimaryDentistId = PrireRel.Framework.Statics.TMCUser.UserId, Status = BookingObject.STATUS_INFORMED, BookingTypeId = 600000002 });
@@ -51,6 +47,14 @@ namespace PrireRel.ObdeRa.Tests
             DataManagerFactory.activityDataManager.Update(activity);
             ActivityObject saved = (ActivityObject)DataManagerFactory.activityDataManager.GetObjectByID(activity.UniqueKey);
             Assert.Greater(saved.LastModifiedDateTime.Value, saved.CreatedDateTime.Value);
+        }
+
+        /// <summary>Logs in as the client's start does, with the general configuration the booking manager reads.</summary>
+        private static void LogIn()
+        {
+            ClientLogin.LoadConfiguration();
+            Configuration.Statics.TMCGeneralConfig = (GeneralConfig)ConfigFactory.configuration(GeneralConfig.ConfigID);
+            ClientLogin.LogIn();
         }
     }
 }
