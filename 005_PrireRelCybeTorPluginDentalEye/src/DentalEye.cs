@@ -21,9 +21,9 @@ namespace PrireRel.CybeTor.Plugin.DentalEye
 
         public override object Execute(string PatientId, string FirstName, string LastName)
         {
-            // The names given here are dropped, and with no keyword manager no configuration is
+            // The names given here are passed on, and with no keyword manager no configuration is
             // read.
-            Execute(PatientId, "", "", null);
+            Execute(PatientId, FirstName, LastName, null);
             return null;
         }
 
