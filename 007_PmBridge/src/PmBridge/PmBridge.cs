@@ -57,7 +57,7 @@ namespace PmBridge
         [DllImport("PmBridge.dll", CharSet = CharSet.Auto)]
         static extern unsafe short DxSelectPatient(IntPtr pszPatientID, out short* pnImageCount);
 
-        [DllImport("PmBridge.dll", CharSet = CharSet.Auto)]
+        [DllImport("PmBridge.dll", CharSet = CharSet.Ansi)]
         static extern short DxInsertPatient(
             IntPtr pszPatientID,
             string pszFamilyName,
@@ -66,7 +66,7 @@ namespace PmBridge
             string pszDoctor
         );
 
-        [DllImport("PmBridge.dll", CharSet = CharSet.Auto)]
+        [DllImport("PmBridge.dll", CharSet = CharSet.Ansi)]
         static extern short DxUpdatePatient(
             IntPtr pszPatientID,
             string pszFamilyName,
