@@ -79,6 +79,8 @@ namespace PrireRel.CybeTor.PRIDANIA.Export.Client
             // this is the first table listed.
             Regex tableRegex = new Regex( @"FROM\s([A-Za-z]*)\s?" );
             string tableName = tableRegex.Match( strSQL ).Groups[1].Value;
+            if( tableName.Length == 0 )
+                tableName = "Table";
 
             SqlDataAdapter adapter = new SqlDataAdapter( strSQL, sqlConn );
             DataSet ds = new DataSet();
@@ -92,8 +94,8 @@ namespace PrireRel.CybeTor.PRIDANIA.Export.Client
                 log.Error( strSQL );
                 throw;
             }
-            // Returns null if Fill named the table differently, for example when no FROM was
-            // matched and the name is empty.
+            // Returns null if Fill named the table differently; when no name was matched the
+            // default name "Table" is used.
             return ds.Tables[tableName];
         }
 
