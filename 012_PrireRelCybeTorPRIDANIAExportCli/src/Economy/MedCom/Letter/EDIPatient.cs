@@ -59,14 +59,14 @@ namespace PrireRel.CybeTor.PRIDANIA.Export.Client.Economy.MedCom.Letter
             sb.Append(Environment.NewLine);
             sb.Append("PRC+CON\'");
             sb.Append(Environment.NewLine);
-            sb.Append("DTM+194:" + startdato42 + ":102’");
+            sb.Append("DTM+194:" + startdato42 + ":102\'");
             sb.Append(Environment.NewLine);
-            sb.Append("DTM+206:" + slutdato43 + ":102’");
+            sb.Append("DTM+206:" + slutdato43 + ":102\'");
             sb.Append(Environment.NewLine);
 
             if (!String.IsNullOrEmpty(Statistik15abcde))
             {
-                sb.Append("FTX+ACF+++" + Statistik15abcde + "’");
+                sb.Append("FTX+ACF+++" + Statistik15abcde + "\'");
                 sb.Append(Environment.NewLine);
             }
 
