@@ -46,7 +46,7 @@ namespace PrireRel.CybeTor.PRIDANIA.Export.Client.Economy.MedCom.Letter
             sb.Append("BUS+1:AFR\'");
             sb.Append(Environment.NewLine);
             sb.Append(patient);
-            sb.Append("QTY+DET:" + Count + "’");
+            sb.Append("QTY+DET:" + Count + "\'");
             sb.Append(Environment.NewLine);
 
             foreach (EDIYdelse ydelse in this)
