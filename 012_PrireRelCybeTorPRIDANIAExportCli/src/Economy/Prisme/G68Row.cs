@@ -84,8 +84,8 @@ namespace PrireRel.CybeTor.PRIDANIA.Export.Client.Economy.Prisme
             		Fields.Add(new PrismeField("Udbetaling af tilgodehavende fra Pelnenia Kommunale Tandpleje til: " + DBHelper.GetCPRFromPatientId(int.Parse(invoice["patientId"].ToString())), 43, 81));
             		break;
             }            
-            // This line reuses position 43, so for NemKonto two fields carry the same tag.
-            Fields.Add(new PrismeField("Reference nr. " + invoice["invoiceNumber"].ToString(), 43, 81));
+            // For NemKonto, position 43 already holds the payout text, so this line uses 44.
+            Fields.Add(new PrismeField("Reference nr. " + invoice["invoiceNumber"].ToString(), _type == TransferType.NemKonto ? 44 : 43, 81));
             
         	log.Debug("#####G68 Output " + _type + "###### Invoice: " + invoice["invoiceNumber"].ToString());
             foreach (PrismeField f in Fields)
