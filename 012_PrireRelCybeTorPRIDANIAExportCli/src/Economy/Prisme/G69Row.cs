@@ -127,8 +127,8 @@ namespace PrireRel.CybeTor.PRIDANIA.Export.Client.Economy.Prisme
                     break;
             	case TransferType.NemKonto:
             		// For NemKonto the amount is always the negated input, whatever the action.
-            		// ToString("0") is then left-padded with zeros up to 12.
-            		Fields.Add(new PrismeField((_amount* 100 * -1).ToString("0"), 57, 12, ZeroPadding.Left));
+            		// It is formatted as 12 characters with the sign first, as for InternalAccount.
+            		Fields.Add(new PrismeField((_amount* 100 * -1).ToString("000000000000;-00000000000"), 57, 12, ZeroPadding.Left));
                 	Fields.Add(new PrismeField(_account, 47, 10, ZeroPadding.Left));
             		break;
             }
