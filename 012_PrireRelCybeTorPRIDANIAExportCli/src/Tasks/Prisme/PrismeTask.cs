@@ -160,19 +160,19 @@ namespace PrireRel.CybeTor.PRIDANIA.Export.Client.Tasks.Prisme
         }
 
         /// <summary>
-        /// Each call to Increment advances the per-CPR count, so the GE row's index is one higher
-        /// than its debtor twin. The first invoice of a CPR gives 0 for the debtor row and 1 for
-        /// the GE row.
+        /// Increment is called once per invoice, so the debtor row and its GE twin share the same
+        /// per-CPR index. The first invoice of a CPR gives 0 for both rows.
         /// </summary>
         private int MakeExternalTransfers(HashMatchCounter debitorCounter, ref int maxExportDetailId, string cpr, int invoiceId, string key)
         {
             var debitorRow = new Economy.Debitor.DebitorRow();
-            debitorRow.FillByInvoiceId(invoiceId, ++maxExportDetailId, debitorCounter.Increment(cpr) - 1);
+            var cprIndex = debitorCounter.Increment(cpr) - 1;
+            debitorRow.FillByInvoiceId(invoiceId, ++maxExportDetailId, cprIndex);
             DebitorRows.Add(debitorRow);
 
             var geDebitorRow = new GE550010QRow();
             // The GE row reuses the debtor row's detail id instead of taking a new one.
-            geDebitorRow.FillByInvoiceId(invoiceId, maxExportDetailId, debitorCounter.Increment(cpr) - 1, key);
+            geDebitorRow.FillByInvoiceId(invoiceId, maxExportDetailId, cprIndex, key);
             GE550010QRows.Add(geDebitorRow);
 
             return maxExportDetailId;
@@ -284,9 +284,9 @@ namespace PrireRel.CybeTor.PRIDANIA.Export.Client.Tasks.Prisme
                 transactionMountTotal = transactionMountTotal + row.Total;
             }
             // The sum is rounded to öre and scaled to minor units: 123.45 becomes 12345, padded to
-            // 13 digits with a trailing "+". A fractional or exponent-form double would break the
+            // 13 digits with a trailing sign. A fractional or exponent-form double would break the
             // width.
-            builder.Append((Math.Round(transactionMountTotal, 2) * 100).ToString().PadLeft(13, '0') + "+");
+            builder.Append(Math.Round(Math.Abs((decimal)transactionMountTotal) * 100).ToString("0", CultureInfo.InvariantCulture).PadLeft(13, '0') + (transactionMountTotal < 0 ? "-" : "+"));
             
             builder.Append(Environment.NewLine);
 
