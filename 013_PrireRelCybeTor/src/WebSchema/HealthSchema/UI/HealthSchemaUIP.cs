@@ -148,8 +148,8 @@ namespace PrireRel.CybeTor.WebSchema.HealthSchema.UI
         private string GetSchemaUrl()
         {
             // A new form is edited when there is no current result or when the current result is
-            // itself a health schema result. Any other result opens the view URL for its GepjId.
-            var url = (CurrentResultItem == null || CurrentResultItem.SKSCode == HEALTHSCHEMA_SKS)
+            // not a health schema result. A health schema result opens the view URL for its GepjId.
+            var url = (CurrentResultItem == null || CurrentResultItem.SKSCode != HEALTHSCHEMA_SKS)
                 ? GetEditUrl()
                 : GetViewUrl(CurrentResultItem.GepjId);
             return url;
