@@ -235,11 +235,11 @@ namespace PrireRel.CybeTor.WebSchema.PocheSchema.UI
             // Restored for both outcomes, undoing the wait cursor set when saving.
             Cursor.Current = Cursors.Arrow;
 
-            // This closes through base.Close and skips this class's Close, so no unsaved-changes
-            // prompt and no completion callback are raised on this path.
+            // This closes through this class's Close. The successful save has cleared IsDirty, so
+            // no unsaved-changes prompt appears, and the completion callback is raised when required.
             if (closeAfterSave && e.Success)
             {
-                base.Close();
+                Close();
             }
         }
 
