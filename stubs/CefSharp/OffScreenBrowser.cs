@@ -32,6 +32,11 @@ namespace CefSharp.OffScreen
             remove { }
         }
 
+        public bool IsBrowserInitialized
+        {
+            get { return true; }
+        }
+
         public void Load(string url)
         {
             browser.Load(this, LoadingStateChanged, FrameLoadEnd);
@@ -52,6 +57,10 @@ namespace CefSharp.OffScreen
         public Task<bool> PrintToPdfAsync(string path)
         {
             return Task.FromResult(false);
+        }
+
+        public void Dispose()
+        {
         }
     }
 }

@@ -103,7 +103,9 @@ namespace PrireRel.CybeTor.WebSchema.UI
             WaitForAvailable(monitor);
 
             // Result blocks until the page source is returned.
-            return offScreenBrowser.GetBrowser().MainFrame.GetSourceAsync().Result;
+            var content = offScreenBrowser.GetBrowser().MainFrame.GetSourceAsync().Result;
+            offScreenBrowser.Dispose();
+            return content;
         }
 
         // Create context for data conversion based on patientObject and invoke xslt transformation on data context
@@ -138,6 +140,7 @@ namespace PrireRel.CybeTor.WebSchema.UI
             string pdfFileName = GetPdfFileName();
             // Blocks until the PDF is written. The caller receives the file path.
             offScreenBrowser.PrintToPdfAsync(pdfFileName).Wait();
+            offScreenBrowser.Dispose();
 
             return pdfFileName;
         }
@@ -155,6 +158,11 @@ namespace PrireRel.CybeTor.WebSchema.UI
             };
 
             browser.BrowserInitialized += handler;
+            if (browser.IsBrowserInitialized)
+            {
+                browser.BrowserInitialized -= handler;
+                tcs.TrySetResult(true);
+            }
             tcs.Task.Wait();
         }
 
@@ -236,7 +244,7 @@ namespace PrireRel.CybeTor.WebSchema.UI
             string parameterString = string.Empty;
             foreach (var (paramName, paramValue) in parameters)
             {
-                parameterString += $"{paramName}: '{paramValue}',";
+                parameterString += $"{paramName}: '{paramValue?.Replace("\\", "\\\\").Replace("'", "\\'")}',";
             }
 
             if (parameters.Length > 0)
