@@ -245,6 +245,7 @@ namespace PrireRel.CybeTor.StatisticCollector
             {
                 SqlCommand deletefromTable = new SqlCommand("DELETE FROM " + table.Trim() + " WHERE maaned = " + month + " AND aar = " + year, this.destinationDb);
                 deletefromTable.CommandType = CommandType.Text;
+                deletefromTable.ExecuteNonQuery();
 
             }
         }
@@ -715,10 +716,12 @@ namespace PrireRel.CybeTor.StatisticCollector
             myConnection.ConnectionString = this.destinationDbURL();
             myConnection.Open();
             SqlCommand delCommand = myConnection.CreateCommand();
-            // The table list is put into the statement as it stands, so this works as intended
-            // when tablesInStatistic names a single table.
-            delCommand.CommandText = "DELETE FROM " + this.tablesInStatistic + " WHERE maaned = " + date.Month + " AND aar = " + date.Year;
-            log.Info("Slettede poster i " + this.tablesInStatistic + " år/måned : " + date.Year + "/" + date.Month + ". " + delCommand.ExecuteNonQuery() + " i alt.");
+            // Each table in the list is put into the statement in turn, trimmed.
+            foreach (String table in this.tablesInStatistic.Split(','))
+            {
+                delCommand.CommandText = "DELETE FROM " + table.Trim() + " WHERE maaned = " + date.Month + " AND aar = " + date.Year;
+                log.Info("Slettede poster i " + table.Trim() + " år/måned : " + date.Year + "/" + date.Month + ". " + delCommand.ExecuteNonQuery() + " i alt.");
+            }
 
         }
 
@@ -999,6 +1002,11 @@ namespace PrireRel.CybeTor.StatisticCollector
 
         protected void bw_RunWorkerCompleted(object sender, RunWorkerCompletedEventArgs e)
         {
+            if (e.Error != null)
+            {
+                log.Error(longname + " : Exception during journal patient processing");
+                log.Error(longname + " : Exception stack : " + e.Error.ToString());
+            }
         }
 
         /// <summary>
