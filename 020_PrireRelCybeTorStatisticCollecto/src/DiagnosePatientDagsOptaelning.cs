@@ -160,7 +160,7 @@ namespace PrireRel.CybeTor.StatisticCollector
 				/* PATIENT ITEMS */
 				//Patient status
 				string pData;
-				pData = ((KeywordManager)DataManagerFactory.KeywordDataManager).GetKeyword("patientStatus").GetItemText(((int)patient.PatientStatus).ToString());
+				pData = patient.PatientStatus != null ? ((KeywordManager)DataManagerFactory.KeywordDataManager).GetKeyword("patientStatus").GetItemText(((int)patient.PatientStatus).ToString()) : null;
 
 				//Stamklinik
 				mySqlCommand.Parameters["@stamklinik"].IsNullable = true;
@@ -211,8 +211,8 @@ namespace PrireRel.CybeTor.StatisticCollector
 					mySqlCommand.Parameters["@kommunekode"].Value = (int)patient.HomeCountyCode;
 				}
 
-				pData = ((KeywordManager)DataManagerFactory.KeywordDataManager).GetKeyword("patientStatus").GetItemText(((int)patient.PatientStatus).ToString());
-				mySqlCommand.Parameters["@patientstatus"].Value = pData;
+				pData = patient.PatientStatus != null ? ((KeywordManager)DataManagerFactory.KeywordDataManager).GetKeyword("patientStatus").GetItemText(((int)patient.PatientStatus).ToString()) : null;
+				mySqlCommand.Parameters["@patientstatus"].Value = (object)pData ?? System.DBNull.Value;
 				mySqlCommand.Parameters["@cpr"].Value = patient.Cpr;
 				mySqlCommand.Parameters["@foedselsdato"].Value = patient.BirthDay;
 				
@@ -301,9 +301,8 @@ namespace PrireRel.CybeTor.StatisticCollector
 						if(!counted.ContainsKey(diagnose.SKSCode))
 						{
 							List<int> tmpList = new List<int>(5);
-							// The day recorded here comes from diagnose.Status.Decided, not from
-							// the history entry that set found.
-							tmpList.Add(diagnose.Status.Decided.Date.Day);
+							// The day recorded here comes from the history entry that set found.
+							tmpList.Add(found.Day);
 
 							counted.Add(diagnose.SKSCode, tmpList);
 							save = true;
@@ -312,13 +311,13 @@ namespace PrireRel.CybeTor.StatisticCollector
 						{
 							List<int> tmpList = counted[diagnose.SKSCode];
 
-							if(tmpList.Contains(diagnose.Status.Decided.Date.Day))
+							if(tmpList.Contains(found.Day))
 							{
 								save = false;
 							}
 							else
 							{					
-								tmpList.Add(diagnose.Status.Decided.Date.Day);
+								tmpList.Add(found.Day);
 								save = true;
 							}
 						}				
@@ -366,9 +365,10 @@ namespace PrireRel.CybeTor.StatisticCollector
 							}
 							catch(Exception ex)
 							{
-								// If this block fails, the parameters keep whatever values they
-								// last held, and the insert below still runs with them.
+								// If this block fails, the insert below is skipped for this
+								// diagnose.
 								log.Error(longname + " : Patient with pId : " + patient.PatientId + ", cannot handle diagnose data : " + ex.Message);
+								continue;
 							}
 
 							//NOTE : STOP : HANDLE DIAGNOSE DATA
