@@ -406,7 +406,7 @@ namespace PrireRel.CybeTor.StatisticCollector
 									//we have a tooth!
 									mySqlCommand.Parameters["@region"].Value = "";
 									mySqlCommand.Parameters["@tand"].Value = jlo.Focus;
-									if(jlo.Laterality != null)				
+									if(jlo.Laterality != null && mySqlCommand.Parameters.Contains("@flade" + jlo.Laterality.Trim()))
 										mySqlCommand.Parameters["@flade" + jlo.Laterality.Trim()].Value = 1;
 								}
 								else

@@ -11,8 +11,9 @@ using PrireRel.CybeTor.Patient.DL;
 namespace PrireRel.CybeTor.StatisticCollector
 {
     /// <summary>
-    /// Monthly plug-in that writes one diagnosestat row per diagnosis of a patient whose chosen
-    /// decision date falls in the processed month. Weekly and daily runs are not supported.
+    /// Monthly plug-in that writes one diagnosestat row per tooth or region of each diagnosis of a
+    /// patient whose chosen decision date falls in the processed month. Weekly and daily runs are
+    /// not supported.
     /// </summary>
     class DiagnoseStatistic : AbstractStatisticPlugin
     {
@@ -128,7 +129,7 @@ namespace PrireRel.CybeTor.StatisticCollector
             {
                 this.updateStatus("Processing patient " + patient.PatientId + " - " + patient.Firstname + " " + patient.Lastname);
                 Keyword km = ((PrireRel.General.KeywordManager)PrireRel.CybeTor.Data.DataManagerFactory.KeywordDataManager).GetKeyword("patientStatus");
-                string ptStatus = km.GetItemText(Convert.ToString(patient.PatientStatus.Value));
+                string ptStatus = patient.PatientStatus != null ? km.GetItemText(Convert.ToString(patient.PatientStatus.Value)) : null;
                 // default value is to be saved
                 myCommand.Parameters["@stamklinik"].IsNullable = true;
                 myCommand.Parameters["@stamklinik"].Value = DBNull.Value;
@@ -175,8 +176,8 @@ namespace PrireRel.CybeTor.StatisticCollector
                 }
                 // The keyword lookup is repeated here, and this ptStatus is what gets written.
                 km = ((PrireRel.General.KeywordManager)PrireRel.CybeTor.Data.DataManagerFactory.KeywordDataManager).GetKeyword("patientStatus");
-                ptStatus = km.GetItemText(Convert.ToString(patient.PatientStatus.Value));
-                myCommand.Parameters["@patientstatus"].Value = ptStatus;
+                ptStatus = patient.PatientStatus != null ? km.GetItemText(Convert.ToString(patient.PatientStatus.Value)) : null;
+                myCommand.Parameters["@patientstatus"].Value = (object)ptStatus ?? DBNull.Value;
                 myCommand.Parameters["@cpr"].Value = patient.Cpr;
                 myCommand.Parameters["@foedselsdato"].Value = patient.BirthDay;
                 // default value is to be saved.
@@ -275,7 +276,7 @@ namespace PrireRel.CybeTor.StatisticCollector
                         try
                         {
                             // This block fills the per-row values. An exception here is logged,
-                            // and the insert below still runs with whatever values are set.
+                            // and no row is inserted for this diagnosis.
                             myCommand.Parameters["@begreb"].Value = diag.Term;
                             myCommand.Parameters["@tidsstempel"].Value = ts;
                             myCommand.Parameters["@behandlerid"].Value = performer;
@@ -318,20 +319,39 @@ namespace PrireRel.CybeTor.StatisticCollector
                         {
                             log.Error(this.longname + " : Patient with pId : " + patient.PatientId + ", cannot handle intervention data.");
                             log.Error(this.longname + " : Exception : " + e.ToString());
+                            continue;
                         }
                         try
                         {
-                            // All location parameters are cleared at the start of each location,
-                            // so surface flags from an earlier location are not carried over.
+                            // All location parameters are cleared at the start of each tooth or
+                            // region, so surface flags from an earlier one are not carried over;
+                            // consecutive locations with the same focus share one row.
+                            string previousFocus = null;
                             foreach (var jlo in diag.Location.Locations)
                             {
-                                myCommand.Parameters["@region"].Value = "";
-                                myCommand.Parameters["@tand"].Value = "";
-                                myCommand.Parameters["@flade1"].Value = 0;
-                                myCommand.Parameters["@flade2"].Value = 0;
-                                myCommand.Parameters["@flade3"].Value = 0;
-                                myCommand.Parameters["@flade4"].Value = 0;
-                                myCommand.Parameters["@flade5"].Value = 0;
+                                if (!jlo.Focus.Equals(previousFocus))
+                                {
+                                    if (previousFocus != null)
+                                    {
+                                        try
+                                        {
+                                            // insert the row of the previous tooth or region
+                                            myCommand.ExecuteNonQuery();
+                                        }
+                                        catch (SqlException eloc)
+                                        {
+                                            log.Error(this.longname + " : Insert diagnose : " + eloc.Message);
+                                        }
+                                    }
+                                    previousFocus = jlo.Focus;
+                                    myCommand.Parameters["@region"].Value = "";
+                                    myCommand.Parameters["@tand"].Value = "";
+                                    myCommand.Parameters["@flade1"].Value = 0;
+                                    myCommand.Parameters["@flade2"].Value = 0;
+                                    myCommand.Parameters["@flade3"].Value = 0;
+                                    myCommand.Parameters["@flade4"].Value = 0;
+                                    myCommand.Parameters["@flade5"].Value = 0;
+                                }
                                 // A focus that matches toothMatch is treated as a tooth and goes
                                 // in tand. Any other focus goes in region.
                                 if (this.toothMatch.IsMatch(jlo.Focus))
@@ -342,11 +362,11 @@ namespace PrireRel.CybeTor.StatisticCollector
                                     {
                                         // The trimmed laterality becomes part of the parameter
                                         // name, so it must be 1 to 5. Any other value names a
-                                        // parameter that does not exist. That exception is not a
-                                        // SqlException, so it skips the catch below and reaches
-                                        // the patient-level catch, ending this patient's remaining
-                                        // diagnoses.
-                                        myCommand.Parameters["@flade" + (jlo.Laterality.Trim())].Value = 1;
+                                        // parameter that does not exist, and no flag is set.
+                                        if (myCommand.Parameters.Contains("@flade" + (jlo.Laterality.Trim())))
+                                        {
+                                            myCommand.Parameters["@flade" + (jlo.Laterality.Trim())].Value = 1;
+                                        }
                                     }
                                 }
                                 else

@@ -102,6 +102,11 @@ namespace System.Data.SqlClient
             }
         }
 
+        public bool Contains(string parameterName)
+        {
+            return parameters.Exists(parameter => string.Equals(parameter.ParameterName, parameterName, StringComparison.OrdinalIgnoreCase));
+        }
+
         public SqlParameter Add(string parameterName, SqlDbType sqlDbType)
         {
             SqlParameter parameter = new SqlParameter(parameterName, sqlDbType, null);
