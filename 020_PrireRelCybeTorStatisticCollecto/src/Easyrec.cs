@@ -338,16 +338,16 @@ namespace PrireRel.CybeTor.StatisticCollector
 
                         if (!ignoreSKS.Contains(di.SKSCode))
                         {
-                            lastVal = "";
+                            String lastValI = "";
 
                             foreach (PrireRel.Journal.JournalLocationObject joi in ii.Location.Locations)
                             {
                                 lastsksvalue = joi.FocusSksCode;
 
 
-                                if (!lastVal.Equals(joi.FocusSksCode))
+                                if (!lastValI.Equals(joi.FocusSksCode))
                                 {
-                                    lastVal = joi.FocusSksCode;
+                                    lastValI = joi.FocusSksCode;
                                     // From here on, lastsksvalue holds the focus text rather than
                                     // the code, and the v3 fallback description uses it.
                                     lastsksvalue = joi.Focus;
