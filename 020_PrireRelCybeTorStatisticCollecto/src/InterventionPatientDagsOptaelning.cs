@@ -178,10 +178,9 @@ namespace PrireRel.CybeTor.StatisticCollector
 					mySqlCommand.Parameters["@kommunekode"].Value = patient.HomeCountyCode.Value;
 				}
 
-				// PatientStatus is read with .Value, so a patient without a status throws here.
-				// The outer catch then drops every row for that patient.
-				string status = ((PrireRel.General.KeywordManager)DataManagerFactory.KeywordDataManager).GetKeyword("patientStatus").GetItemText(patient.PatientStatus.Value.ToString());
-				mySqlCommand.Parameters["@patientstatus"].Value = status;
+				// A patient without a PatientStatus is stored with DBNull as status.
+				string status = patient.PatientStatus != null ? ((PrireRel.General.KeywordManager)DataManagerFactory.KeywordDataManager).GetKeyword("patientStatus").GetItemText(patient.PatientStatus.Value.ToString()) : null;
+				mySqlCommand.Parameters["@patientstatus"].Value = (object)status ?? DBNull.Value;
 				mySqlCommand.Parameters["@cpr"].Value = patient.Cpr;
 				mySqlCommand.Parameters["@foedselsdato"].Value = patient.BirthDay;
 
@@ -332,11 +331,9 @@ namespace PrireRel.CybeTor.StatisticCollector
 							log.Error(longname + " : Cannot insert intervention statistic for pId : " + patient.PatientId);
 							log.Error(longname+" : Exception : "+sqlex.Message);
 							log.Error(longname+" : Values to be inserted:");
-							// A null parameter value would throw at ToString while the values are
-							// logged here. That exception escapes to the outer catch and ends
-							// processing of this patient.
+							// A null parameter value is logged as an empty text.
 							foreach (SqlParameter sp in mySqlCommand.Parameters) {
-								log.Error(longname+" : Parameter ("+sp.ParameterName+") : "+sp.Value.ToString());
+								log.Error(longname+" : Parameter ("+sp.ParameterName+") : "+Convert.ToString(sp.Value));
 							}
 						}
 					}
