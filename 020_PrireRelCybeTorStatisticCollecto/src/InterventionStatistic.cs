@@ -186,10 +186,9 @@ namespace PrireRel.CybeTor.StatisticCollector {
 					mySqlCommandDestination.Parameters["@kommunekode"].Value = patient.HomeCountyCode.Value;
 				}
 				
-				// patient.PatientStatus.Value throws when the status is null; the outer catch then
-				// logs it and no rows are written for this patient.
-				string patientStatus = (((PrireRel.General.KeywordManager)DataManagerFactory.KeywordDataManager).GetKeyword("patientStatus")).GetItemText(patient.PatientStatus.Value.ToString());
-				mySqlCommandDestination.Parameters["@patientstatus"].Value = patientStatus;
+				// A patient without a PatientStatus is stored with DBNull as status.
+				string patientStatus = patient.PatientStatus != null ? (((PrireRel.General.KeywordManager)DataManagerFactory.KeywordDataManager).GetKeyword("patientStatus")).GetItemText(patient.PatientStatus.Value.ToString()) : null;
+				mySqlCommandDestination.Parameters["@patientstatus"].Value = (object)patientStatus ?? DBNull.Value;
 				mySqlCommandDestination.Parameters["@cpr"].Value = patient.Cpr;
 				mySqlCommandDestination.Parameters["@foedselsdato"].Value = patient.BirthDay;
 
@@ -304,7 +303,7 @@ namespace PrireRel.CybeTor.StatisticCollector {
 										log.Error(longname + " : Values to be inserted:");
 										foreach (SqlParameter p in mySqlCommandDestination.Parameters)
 										{
-											log.Error("Parameter ("+p.ParameterName+") : "+p.Value.ToString());
+											log.Error("Parameter ("+p.ParameterName+") : "+Convert.ToString(p.Value));
 										}
 									}
 									// Surface flags are reset after each written row so the
@@ -362,7 +361,7 @@ namespace PrireRel.CybeTor.StatisticCollector {
 								log.Error(longname + " : Values to be inserted : "+sqlException.ToString());
 								foreach (SqlParameter p in mySqlCommandDestination.Parameters)
 								{
-									log.Error("Parameter ("+p.ParameterName+") : "+p.Value.ToString());
+									log.Error("Parameter ("+p.ParameterName+") : "+Convert.ToString(p.Value));
 								}
 							}
 
