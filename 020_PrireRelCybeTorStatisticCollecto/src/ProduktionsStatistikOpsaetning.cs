@@ -80,8 +80,10 @@ namespace PrireRel.CybeTor.StatisticCollector
             // Denne snus ender her.
             //
 
-            while (reader.Read())
+            bool skipRead = false;
+            while (skipRead || reader.Read())
             {
+                skipRead = false;
                 // All child elements write into f, which is the definition opened most recently. A
                 // child placed outside any definition element modifies whichever f is current at
                 // that point.
@@ -435,6 +437,7 @@ namespace PrireRel.CybeTor.StatisticCollector
                             
                             
                         }
+                        skipRead = reader.NodeType == XmlNodeType.EndElement;
                         break;
                     case XmlNodeType.EndElement:
                         // Each closing definition tag checks the child lists its type needs. The
