@@ -30,7 +30,10 @@ namespace PrireRel.CybeTor.StatisticCollector
             {
                 // Look for new parameters (-,/ or --) and a
                 // possible enclosed value (=,:)
-                Parts = Spliter.Split(Txt,3);
+                // A waiting switch takes the next argument whole unless that argument starts a new switch.
+                Parts = (Parameter != null && !Txt.StartsWith("-") && !Txt.StartsWith("/"))
+                    ? new String[] { Txt }
+                    : Spliter.Split(Txt,3);
  
                 // One part means a bare value, two a switch name, three a name with an inline
                 // value.
