@@ -147,7 +147,10 @@ namespace PrireRel.CybeTor.StatisticCollector
             statusStrip.Items["statusstripLb"].Text = "Startet udlæsning til fil";
             // The suggested file name is the plugin name with a .csv extension.
             saveFileDialogOutput.FileName = selectedPlugin.name + ".csv";
-            saveFileDialogOutput.ShowDialog();
+            if (saveFileDialogOutput.ShowDialog() != DialogResult.OK)
+            {
+                return;
+            }
             // The returned count is shown to the user as the number of lines written.
             int l = selectedPlugin.saveTableToFile(saveFileDialogOutput.FileName);
             statusStrip.Items["statusstripLb"].Text = "Afsluttet udlæsning til fil : antal linier " + l;
