@@ -88,7 +88,7 @@ namespace PrireRel.Calendar
 		{
 			// Criteria type returned for finds; the validAtDate filter requires an
 			// AvailabilityCriteria.
-			return new ClinicNewCriteria();
+			return new AvailabilityCriteria();
 		}
 
 		/// <summary>
