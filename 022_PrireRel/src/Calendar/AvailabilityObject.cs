@@ -188,7 +188,7 @@ namespace PrireRel.Calendar
             {
                 return false;
             }
-            else if (DateTime.Compare(DT, Convert.ToDateTime(ValidTo).Date) > 0)
+            else if (DateTime.Compare(DT.Date, Convert.ToDateTime(ValidTo).Date) > 0)
             {
                 return false;
             }
