@@ -161,9 +161,11 @@ public class ControlHolder : System.Windows.Forms.UserControl
 		{
 			// Tving scrollbaren fra
 			this.PanelRepeater.SuspendLayout();
+			Control[] items = new Control[value.Count];
+			value.CopyTo(items, 0);
 			this.PanelRepeater.Controls.Clear();
 
-			foreach (Control c in value)
+			foreach (Control c in items)
 			{
 				this.PanelRepeater.Controls.Add(c);
 			}
