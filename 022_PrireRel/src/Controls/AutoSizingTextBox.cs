@@ -40,6 +40,12 @@ namespace PrireRel.Controls
             rtb.Text = Text;
         }
 
+        protected override void OnSizeChanged(EventArgs e)
+        {
+            base.OnSizeChanged(e);
+            rtb.Width = Width;
+        }
+
         private void rtb_ContentsResized(object sender, ContentsResizedEventArgs e)
         {
             // The measured content height plus 7 becomes the box height. For example, content 30
