@@ -144,6 +144,7 @@ namespace PrireRel.Controls
                     // block. OnDoWork then returns normally, and the abort never reaches
                     // WorkerThreadStart as an error.
                     System.Threading.Thread.ResetAbort();
+                    e.Cancel = true;
                     // Someone aborted the background thread - that's not an error
                     // so don't pass ThreadAbortException back as e.Result.
                 }
