@@ -302,6 +302,7 @@ namespace PrireRel.Controls
 		//The mouse is entering our control, change our appearance.
 		protected override void OnMouseEnter(EventArgs eventargs)
 		{
+			base.OnMouseEnter(eventargs);
 			state = States.MouseOver;
 
 			//Redraw ourselves.
@@ -311,6 +312,7 @@ namespace PrireRel.Controls
 		//The mouse is leaving our control, change our appearance.
 		protected override void OnMouseLeave(EventArgs eventargs)
 		{
+			base.OnMouseLeave(eventargs);
 			state = States.Normal;
 			//Redraw ourselves.
 			this.Invalidate(this.Region);
@@ -321,6 +323,7 @@ namespace PrireRel.Controls
 		{
 			if (!(mevent.Button == MouseButtons.Left))  {
 				//Only interested in left mouse button.
+				base.OnMouseDown(mevent);
                 return;
 			}
 
@@ -339,6 +342,7 @@ namespace PrireRel.Controls
 		{
 			if (!(mevent.Button == MouseButtons.Left))  {
 				//Only interested in left mouse button.
+				base.OnMouseUp(mevent);
                 return;
 			}
 
