@@ -33,6 +33,19 @@ namespace PrireRel.Controls
         {
             base.OnItemCheck(ice);
             checkstatechanged = true;
+            if (IsHandleCreated)
+            {
+                BeginInvoke(new MethodInvoker(RaisePendingCheckedStateChanged));
+            }
+        }
+
+        private void RaisePendingCheckedStateChanged()
+        {
+            if (checkstatechanged)
+            {
+                checkstatechanged = false;
+                OnCheckedStateChanged(EventArgs.Empty);
+            }
         }
 
         /// <summary>
