@@ -288,11 +288,16 @@ namespace PrireRel.Controls
 								if (p!=null)
 								{
 									object oo=p.GetValue(o,null);
-									if (oo.ToString().ToLower().StartsWith(searchstring.ToLower()))
+									if (oo != null && oo.ToString().ToLower().StartsWith(searchstring.ToLower()))
 									{
 										this.SelectedItem=o;
 										break;
 									}
+								}
+								else if (o.ToString().ToLower().StartsWith(searchstring.ToLower()))
+								{
+									this.SelectedItem=o;
+									break;
 								}
 							}
 						}
