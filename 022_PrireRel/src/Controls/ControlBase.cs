@@ -120,7 +120,7 @@ namespace PrireRel.Controls
                             borderRect.Right,
                             borderRect.Bottom);
 
-                        if (hVisibleRegion == (IntPtr)1)
+                        if (hdc == (IntPtr)1)
                         {
                             msg.WParam = hVisibleRegion;
                         }
