@@ -22,14 +22,22 @@ namespace PrireRel.Controls
 
         public Graphics Graphics()
         {
-            return BufferGraphics;
+            return BufferGraphics ?? this.CreateGraphics();
+        }
+
+        protected override void WndProc(ref Message m)
+        {
+            base.WndProc(ref m);
+            // The paint surface is disposed once painting ends.
+            if (m.Msg == 0x000F || m.Msg == 0x0318)
+                BufferGraphics = null;
         }
 
         protected override void OnPaint(PaintEventArgs e)
         {
             
             base.OnPaint(e);
-            // Graphics() returns null until the first paint has happened.
+            // Outside painting, Graphics() returns a new surface for the control.
             BufferGraphics = e.Graphics;
             BufferGraphics.SetClip(e.ClipRectangle);
         }
