@@ -472,6 +472,11 @@ namespace PrireRel.Controls
 
                     // get the index of the tabpage being dragged
                     int indexOfDraggedPage = FindIndex(dragPage);
+                    if (indexOfDraggedPage < 0)
+                    {
+                        e.Effect = DragDropEffects.None;
+                        return;
+                    }
 
                     // get the index of the control we are hovering over
                     int indexOfHover = FindIndex(hover);
@@ -880,6 +885,7 @@ namespace PrireRel.Controls
             }
             set
             {
+                _DateValue = value;
                 if (value.HasValue)
                 {
                     TB.Text = value.Value.ToString("dd-MM-yy");
