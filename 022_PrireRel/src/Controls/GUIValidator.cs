@@ -336,10 +336,9 @@ namespace PrireRel.Controls {
             while (en.MoveNext())
             {
                 ValidationSchema vs = (ValidationSchema)en.Current;
-                // Because of &&, once one control fails, the remaining ones are not validated at
-                // all. Only the first failing control gets focus and an error mark, and earlier
-                // marks on later controls stay as they were.
-                bAllValid = bAllValid && ValidateTextBox(vs, bsetFocusOnError, bSilent);
+                // Every control is validated and marked; only the first failing control gets focus.
+                bool bValid = ValidateTextBox(vs, bsetFocusOnError && bAllValid, bSilent);
+                bAllValid = bAllValid && bValid;
             }
             return bAllValid;
         }
@@ -386,12 +385,11 @@ namespace PrireRel.Controls {
         /// <param name="sender"></param>
         /// <param name="e"></param>
         private void vs_ValidStateChanged(object sender, EventArgs e) {
-            // CurrentState is set from the sending control alone, so one valid control can set it
-            // true while another is still invalid.
+            // CurrentState is true only when the sending control and all other controls are valid.
             String mesg = "";
             ValidationSchema vs = (ValidationSchema)sender;
             bool bValdidycheck = vs.IsValid(ref mesg);
-            UpdateCurrentState(bValdidycheck);
+            UpdateCurrentState(bValdidycheck && IsValid(false, true));
             if (!bValdidycheck) 
                 SetError(vs.ctl, mesg);
             else 
