@@ -81,6 +81,8 @@ namespace PrireRel.Controls
 			listBoxDestination.DragEnter += new System.Windows.Forms.DragEventHandler(listBoxDestination_DragEnter);
 			listBoxSource.DragDrop += new System.Windows.Forms.DragEventHandler(listBoxSource_DragDrop);
 			listBoxDestination.DragDrop += new System.Windows.Forms.DragEventHandler(listBoxDestination_DragDrop);
+			listBoxSource.MouseDown += new System.Windows.Forms.MouseEventHandler(listBoxSource_MouseDown);
+			listBoxDestination.MouseDown += new System.Windows.Forms.MouseEventHandler(listBoxDestination_MouseDown);
 		}
 
 		/// <summary>
