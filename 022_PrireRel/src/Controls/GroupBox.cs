@@ -122,7 +122,7 @@ namespace PrireRel.Controls {
         }
 
         protected Rectangle GetFrameRect () {
-            return new Rectangle(this.Left, (this.Top + this.HeaderHeight()), (this.Width - 1), (this.Height - this.HeaderHeight() - 5));
+            return new Rectangle(0, this.HeaderHeight(), (this.Width - 1), (this.Height - this.HeaderHeight() - 5));
         }
 
         /// <summary>
@@ -336,7 +336,7 @@ namespace PrireRel.Controls {
         protected override void WndProc (ref Message m) {
 
             // Handle NC Calc Size
-            if (m.Msg == Convert.ToDouble(131)) {
+            if (m.Msg == Convert.ToDouble(131) && m.WParam != IntPtr.Zero) {
 
                 base.WndProc(ref m);
 
