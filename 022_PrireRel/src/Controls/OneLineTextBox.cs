@@ -87,7 +87,7 @@ namespace PrireRel.Controls
             // 
             this.buttonShowAllText.Anchor = ((System.Windows.Forms.AnchorStyles)((System.Windows.Forms.AnchorStyles.Top | System.Windows.Forms.AnchorStyles.Right)));
             this.buttonShowAllText.BackColor = System.Drawing.Color.FromArgb(((int)(((byte)(231)))), ((int)(((byte)(243)))), ((int)(((byte)(255)))));
-            this.buttonShowAllText.DialogResult = System.Windows.Forms.DialogResult.OK;
+            this.buttonShowAllText.DialogResult = System.Windows.Forms.DialogResult.None;
             this.buttonShowAllText.Font = new System.Drawing.Font("Microsoft Sans Serif", 8.25F, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, ((byte)(0)));
             this.buttonShowAllText.Location = new System.Drawing.Point(450, 0);
             this.buttonShowAllText.Name = "buttonShowAllText";
