@@ -25,11 +25,19 @@ namespace PrireRel.Controls
         }
 
         /// <summary>
-        /// Returns null until the first Paint has run.
+        /// Outside painting, returns a new surface for the control.
         /// </summary>
         public Graphics Graphics()
         {
-            return BufferGraphics;
+            return BufferGraphics ?? this.CreateGraphics();
+        }
+
+        protected override void WndProc(ref Message m)
+        {
+            base.WndProc(ref m);
+            // The paint surface is disposed once painting ends.
+            if (m.Msg == 0x000F || m.Msg == 0x0318)
+                BufferGraphics = null;
         }
     }
 }
