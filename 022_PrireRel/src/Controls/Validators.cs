@@ -12,7 +12,9 @@ namespace PrireRel.Controls
 
         public static bool IsValidCPR(string cpr)
         {
-            if (!IsValidPartialCPR(cpr))
+            // An X or Y as the eighth digit (after a dash at the seventh place) marks a new number.
+            int eighth = cpr.IndexOf('-') == 6 ? 8 : 7;
+            if (!IsValidPartialCPR(cpr.Length > eighth && (cpr[eighth] == 'X' || cpr[eighth] == 'Y') ? cpr.Remove(eighth, 1).Insert(eighth, "0") : cpr))
                 return false;
 
             return (IsCPRValid(cpr));
