@@ -893,6 +893,9 @@ namespace PrireRel.Data
 
             List<DataObject> changedDataObjects = new List<DataObject>();
             int i = 0;
+            getMutex("CacheCreate", true);
+            try
+            {
             // Pairs each object with LC at the same index, so LC must have at least as many
             // entries as DataObjs; a shorter LC throws IndexOutOfRangeException partway through,
             // leaving earlier objects already cached.
@@ -943,6 +946,11 @@ namespace PrireRel.Data
                 }
                 i++;
             }
+            }
+            finally
+            {
+                releaseMutex("CacheCreate", true);
+            }
 
             if (!bWarnIfObjectFound)
             {
@@ -958,6 +966,9 @@ namespace PrireRel.Data
         public void CacheRemove(string[] Keys)
         {
             List<DataObject> changedDataObjects = new List<DataObject>();
+            getMutex("CacheRemove", true);
+            try
+            {
             foreach (string key in Keys)
             {
                 if (DC.ContainsKey(key))
@@ -970,6 +981,11 @@ namespace PrireRel.Data
                         DC.Remove(DataObj.UniqueKey);
                     }
                 }
+            }
+            }
+            finally
+            {
+                releaseMutex("CacheRemove", true);
             }
             if (changedDataObjects.Count > 0)
             {
