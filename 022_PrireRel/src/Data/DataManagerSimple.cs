@@ -212,10 +212,13 @@ namespace PrireRel.Data
                 foreach (var Key in ClearedKeys)
                 {
                     // The out-of-sync event fires only for keys that were actually cached.
-                    if (Cache.ContainsKey(Key))
+                    bool Removed;
+                    lock (this)
                     {
-                        Cache.Remove(Key);
-
+                        Removed = Cache.Remove(Key);
+                    }
+                    if (Removed)
+                    {
                         if (DataOutOfSyncEvent != null)
                         {
                             try
@@ -392,7 +395,7 @@ namespace PrireRel.Data
 
             object Result = this.Find(Criteria);
 
-            DataList.RemainingRecords = Int32.Parse(Result.ToString());
+            DataList.RemainingRecords = ((DataObject[])Result).Length;
         }
 
         public void ClearCache(object Key)
