@@ -556,9 +556,9 @@ namespace PrireRel.Data
             if (Items[fieldName] == null)
                 return NullableInt64.Null;
 
-            // The stored value must be a boxed int: it is unboxed as int and then widened, so a
-            // boxed long throws.
-            return new NullableInt64((long)(int)Items[fieldName]);
+            // The stored value must be a boxed long or a boxed int; a boxed int is unboxed as int
+            // and then widened.
+            return new NullableInt64(Items[fieldName] is long ? (long)Items[fieldName] : (long)(int)Items[fieldName]);
         }
 
         protected NullableDateTime GetNullableDateTimeField(string fieldName)
