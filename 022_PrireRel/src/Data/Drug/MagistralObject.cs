@@ -47,14 +47,14 @@ namespace PrireRel.Data.Drug
         }
         #endregion
         /// <summary>
-        /// The key is the id in text form; the setter stores the given string under the id item.
+        /// The key is the id in text form; the setter stores it as an integer under the id item.
         /// </summary>
         public override string UniqueKey
         {
             get {return Items[ITEM_ID].ToString();}
             set
             {
-                Items[ITEM_ID] = value;
+                Items[ITEM_ID] = Int32.Parse(value);
             }
         }
         public override string EntityTag()
