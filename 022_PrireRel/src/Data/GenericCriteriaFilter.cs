@@ -58,13 +58,13 @@ namespace PrireRel.Data
 					object oVC2 = DataObj.Items[key];
 					
 					//Handling of ArrayLists for the comparing of two criterias					
-					if(!(oVC1.GetType().ToString().Equals(oVC2.GetType().ToString())))
+					if(oVC2 == null || !(oVC1.GetType().ToString().Equals(oVC2.GetType().ToString())))
 					{
 						return false;
 					}
 					
-					// For ArrayLists the method returns immediately and the remaining keys are not
-					// checked. The criteria list must be strictly longer than the record's list,
+					// For ArrayLists the remaining keys are still checked afterwards.
+					// The criteria list must be strictly longer than the record's list,
 					// and then only the first elements are compared as text.
 					if(oVC1.GetType().ToString().Equals(new System.Collections.ArrayList().GetType().ToString()))
 					{
@@ -74,11 +74,11 @@ namespace PrireRel.Data
 						}
 						if(((System.Collections.ArrayList)oVC1).Count==0)
 						{
-							return true;
+							continue;
 						}
 						if(((System.Collections.ArrayList)oVC1)[0].ToString()==((System.Collections.ArrayList)oVC2)[0].ToString())
 						{
-							return true;
+							continue;
 						}
 						else
 						{
