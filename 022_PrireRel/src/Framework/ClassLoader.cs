@@ -94,6 +94,7 @@ namespace PrireRel.Framework
             // Any load failure other than ReflectionTypeLoadException is logged and rethrown,
             // stopping the whole scan.
             assembly = Assembly.LoadFrom(file);
+            allTypes = assembly.GetTypes();
           }
           catch (System.Reflection.ReflectionTypeLoadException rfe)
           {
@@ -101,6 +102,7 @@ namespace PrireRel.Framework
             {
               log.Error("The following LoaderException occurred: " + ex.Message, ex);
             }
+            allTypes = rfe.Types;
           }
           catch (Exception ex)
           {
@@ -108,12 +110,11 @@ namespace PrireRel.Framework
             throw;
           }
 
-          // If the ReflectionTypeLoadException branch above ran, assembly is still null and this
-          // line throws.
-          allTypes = assembly.GetTypes();
+          // If the ReflectionTypeLoadException branch above ran, the types that failed to load
+          // are null entries and are skipped.
           foreach (Type availableType in allTypes)
           {
-            if (availableType.IsClass)
+            if (availableType != null && availableType.IsClass)
             {
               if (!availableType.IsAbstract)
               {
