@@ -72,6 +72,7 @@ namespace PrireRel.Framework
             : this(title)
         {
             this.Controls.AddRange(controls);
+            AddControls(controls);
         }
         public ControlPrinter(String title, List<Control> controls)
             : this(title, controls.ToArray())
@@ -82,6 +83,7 @@ namespace PrireRel.Framework
             : this()
         {
             this.Controls.AddRange(controls);
+            AddControls(controls);
         }
         public ControlPrinter(List<Control> controls)
             : this(controls.ToArray())
@@ -644,13 +646,19 @@ namespace PrireRel.Framework
                 maxHeight = forcedHeight.Value;
             }
 
-            // Both sides are swapped after the forced values are set, so in landscape forcedWidth
-            // ends up as the height.
-            if (landscape)
+            // Both sides are swapped only when the page size was not already rotated for
+            // landscape.
+            if (landscape && doc.PageSize.Width < doc.PageSize.Height)
             {
                 int t = maxWidth;
                 maxWidth = maxHeight;
                 maxHeight = t;
+            }
+
+            textBoxSplit = 0;
+            foreach (Element el in this.elements)
+            {
+                el.normalText.Clear();
             }
 
             List<Element> elements = GeneratePrintElements(maxWidth, maxHeight);
