@@ -10,6 +10,7 @@ namespace PrireRel.Framework
 		{
 			var  enumType = value.GetType();
 			var field     = enumType.GetField(value.ToString());
+			if (field == null) return value.ToString();
 
 			var attributes = (DescriptionAttribute[])field.GetCustomAttributes(typeof(DescriptionAttribute), false);
 
