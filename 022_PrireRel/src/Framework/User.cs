@@ -198,6 +198,8 @@ namespace PrireRel.Framework
             // no user found!!!
             userName = "";
             password = "";
+            token = null;
+            authenticated = false;
             throw new UserNotFoundException(userName);
         }
 
