@@ -86,8 +86,8 @@ namespace PrireRel.Framework
         }
 
         /// <summary>
-        /// Both strings must be understood by the formatter, yet the comparison parses the raw
-        /// strings with DateTime.Parse, using the current culture.
+        /// Both strings must be understood by the formatter, and the comparison parses the
+        /// formatter's output with DateTime.Parse, using the current culture.
         /// </summary>
         public static bool IsDateBeforeOrEqual(string DateStringFrom, string DateStringTo)
         {
@@ -102,8 +102,8 @@ namespace PrireRel.Framework
                 return false;
             }
 
-            System.DateTime DateFrom = DateTime.Parse(DateStringFrom);
-            System.DateTime DateTo = DateTime.Parse(DateStringTo);
+            System.DateTime DateFrom = DateTime.Parse(DSFrom);
+            System.DateTime DateTo = DateTime.Parse(DSTo);
 
             if (DateFrom.Equals(DateTo))
             {
