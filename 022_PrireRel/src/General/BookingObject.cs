@@ -141,9 +141,9 @@ namespace PrireRel.General
                 // empty string rather than a partial number.
                 if ( ret != null && ret.Length == 10 )
                 {
-                    // Inserts the dash after the seventh character, so "0101801234" becomes
-                    // "0101801-234".
-                    ret = ret.Insert( 7 , "-" );
+                    // Inserts the dash after the sixth character, so "0101801234" becomes
+                    // "010180-1234".
+                    ret = ret.Insert( 6 , "-" );
                 }
                 else
                 {
