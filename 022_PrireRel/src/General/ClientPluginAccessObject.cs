@@ -45,8 +45,8 @@ namespace PrireRel.General
         {
             get
             {
-                // PluginName serves as UniqueKey, while KeyTags names returnValue as the primary
-                // key, so the two identities differ.
+                // PluginName serves as UniqueKey, and KeyTags names pluginName as the primary
+                // key, so the two identities match.
                 return PluginName;
             }
             set
@@ -68,7 +68,7 @@ namespace PrireRel.General
         {
             get
             {
-                return new string[] { ITEM_RETURN_VALUE };
+                return new string[] { ITEM_PLUGIN_NAME };
             }
         }
 
