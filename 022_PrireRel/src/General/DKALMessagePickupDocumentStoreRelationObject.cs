@@ -29,13 +29,13 @@ namespace PrireRel.General
         {
             get
             {
-                // ToString on a missing entry throws a NullReferenceException; the setter stores a
-                // string, which the int DocumentId getter cannot unbox afterwards.
+                // ToString on a missing entry throws a NullReferenceException; the setter parses the
+                // string so the int DocumentId getter can unbox it afterwards.
                 return Items[ITEM_DOCUMENT_ID].ToString();
             }
             set
             {
-                Items[ITEM_DOCUMENT_ID] = value;
+                Items[ITEM_DOCUMENT_ID] = int.Parse(value);
             }
         }
 
