@@ -30,12 +30,12 @@ namespace PrireRel.General
             get
             {
                 // Reading the key before relationId is set throws; assigning via UniqueKey stores
-                // a string that RelationId cannot unbox.
+                // the parsed int so that RelationId can unbox it.
                 return Items[ITEM_RELATION_ID].ToString();
             }
             set
             {
-                Items[ITEM_RELATION_ID] = value;
+                Items[ITEM_RELATION_ID] = int.Parse(value);
             }
         }
 
