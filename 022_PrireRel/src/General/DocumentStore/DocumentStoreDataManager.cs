@@ -65,7 +65,7 @@ namespace PrireRel.General.DocumentStore {
         /// </summary>
         public override string UniqueKey {
             get {
-                return Documented.ToString("dd-MM-yyyy HH:mm:ss.fff");
+                return Documented.ToString("dd-MM-yyyy HH:mm:ss.fff", System.Globalization.CultureInfo.InvariantCulture);
             }
             set {
                 // Parsing uses the same exact format with the invariant culture, so a key written
