@@ -82,9 +82,14 @@ namespace PrireRel.General
             }
             set
             {
-                // The raw text is stored as given, so a value that contains the marker also sets
-                // AssignCompletionStatus.
+                // The raw text is stored as given, keeping an existing completion marker, so a value
+                // that contains the marker also sets AssignCompletionStatus.
+                bool completed = AssignCompletionStatus;
                 SysPhraseTextRaw = value;
+                if (completed)
+                {
+                    AssignCompletionStatus = true;
+                }
             }
         }
 
