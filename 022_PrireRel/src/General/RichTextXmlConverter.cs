@@ -317,7 +317,7 @@ namespace PrireRel.General
 		}
 
 		/// <summary>
-		/// Marks a repeated opening tag, and every later end tag of that kind, as null so they drop
+		/// Marks a repeated opening tag, and the next end tag of that kind, as null so they drop
 		/// out of the output. Returns true whenever the block is this opening tag.
 		/// </summary>
 		private bool CleanBlocks(List<string> blocks, int idx, ref bool tagPresent, string begintag, string endtag)
@@ -329,7 +329,7 @@ namespace PrireRel.General
 				{
 					// Post Tage already one tag so remove this tag
 					blocks[idx] = null;
-					// remove the following end tags of this kind
+					// remove the following end tag of this kind
 					for (int i = idx + 1; i < blocks.Count; i++)
 					{
 						if (blocks[i] != null)
@@ -337,6 +337,7 @@ namespace PrireRel.General
 							if (blocks[i].Equals(endtag))
 							{
 								blocks[i] = null;
+								break;
 							}
 						}
 					}
@@ -538,6 +539,7 @@ namespace PrireRel.General
 			string tmp = xml;
 			// Replace
 			tmp = tmp.Replace("\r\n", "");
+			tmp = tmp.Replace(@"\", @"\\");
 			// Each RTF control word gets a trailing space so it cannot merge with following text.
 			tmp = tmp.Replace(BOLD_TAG_BEGIN, @"\b ");
 			tmp = tmp.Replace(BOLD_TAG_END, @"\b0 ");
