@@ -75,6 +75,7 @@ namespace PrireRel.General
             }
             catch (Exception)
             {
+                throw;
             }
 
         }
@@ -97,6 +98,7 @@ namespace PrireRel.General
             }
             catch (Exception)
             {
+                throw;
             }
 
         }
