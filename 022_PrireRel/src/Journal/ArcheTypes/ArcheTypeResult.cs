@@ -88,6 +88,7 @@ namespace PrireRel.Journal.ArcheTypes
 					throw new Exception("Path not right");
 				}
 				NELS = null;
+				ELE = null;
 				foreach (JournalRInfoElementObject e in ELS)
 				{ // FINDING_12345
 					if (Convert.ToString(e.Meaning) == token)
