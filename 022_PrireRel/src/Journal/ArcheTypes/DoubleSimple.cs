@@ -28,7 +28,7 @@ namespace PrireRel.Journal.ArcheTypes
 				try
 				{
 					string stringvalue = Convert.ToString(getSingleValue(JournalRInfoBuilder.RINFO_FINDING + "/" + Jiro.ResultType).Value);
-					return double.Parse(stringvalue.Replace(".", Thread.CurrentThread.CurrentUICulture.NumberFormat.NumberDecimalSeparator));
+					return double.Parse(stringvalue.Replace(".", Thread.CurrentThread.CurrentCulture.NumberFormat.NumberDecimalSeparator));
 				}
 				catch (Exception)
 				{
@@ -39,7 +39,7 @@ namespace PrireRel.Journal.ArcheTypes
 			set
 			{
 				string doubleAsString = Convert.ToString(value);
-				doubleAsString = doubleAsString.Replace(Thread.CurrentThread.CurrentUICulture.NumberFormat.NumberDecimalSeparator, ".");
+				doubleAsString = doubleAsString.Replace(Thread.CurrentThread.CurrentCulture.NumberFormat.NumberDecimalSeparator, ".");
 				setSingleValue(JournalRInfoBuilder.RINFO_FINDING + "/" + this.Jiro.ResultType, doubleAsString);
 			}
 		}
