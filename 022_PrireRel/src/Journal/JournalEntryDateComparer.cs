@@ -29,7 +29,7 @@ namespace PrireRel.Journal
             else if (JEO_x.InterventionStatusDocumented.HasValue &
                       !JEO_y.InterventionStatusDocumented.HasValue)
             {
-                return JEO_y.DiagnosisStatusDocumented.Value.CompareTo(JEO_x.InterventionStatusDocumented.Value);
+                return -JEO_x.InterventionStatusDocumented.Value.CompareTo(JEO_y.DiagnosisStatusDocumented);
             }
 
             // Reached when neither entry has an intervention date. The diagnosis date must then be
