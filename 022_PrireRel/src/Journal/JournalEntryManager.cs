@@ -413,8 +413,10 @@ namespace PrireRel.Journal
                 if (_journalSymbol.ClassId.ToString().StartsWith("TMTBBA09"))
                 {
                     if (log.IsDebugEnabled) log.DebugFormat("Found Tissue code : {0}", _journalSymbol);
-                    ParserSoftParts.Add(_journalSymbol.Term, new PrireRel.Journal.Parser.Model.Keyword(_journalSymbol.Term, _journalSymbol.ClassId.ToString()));
-                    ParserSoftParts.Add(_journalSymbol.Synonym, new PrireRel.Journal.Parser.Model.Keyword(_journalSymbol.Synonym, _journalSymbol.ClassId.ToString()));
+                    if (_journalSymbol.Term != null && !ParserSoftParts.ContainsKey(_journalSymbol.Term))
+                        ParserSoftParts.Add(_journalSymbol.Term, new PrireRel.Journal.Parser.Model.Keyword(_journalSymbol.Term, _journalSymbol.ClassId.ToString()));
+                    if (_journalSymbol.Synonym != null && !ParserSoftParts.ContainsKey(_journalSymbol.Synonym))
+                        ParserSoftParts.Add(_journalSymbol.Synonym, new PrireRel.Journal.Parser.Model.Keyword(_journalSymbol.Synonym, _journalSymbol.ClassId.ToString()));
                 }
             }
             log.DebugFormat("Returning a total of {0} tissue codes", ParserSoftParts.Count);
