@@ -94,10 +94,10 @@ namespace PrireRel.Journal
         {
             get
             {
-                // The parts are joined with no separator. EventId "E7", DiagnosisGepjId 3 and
-                // InterventionGepjId 45 give "E7345". A null EventId adds nothing, and the key
-                // then starts with the diagnosis id.
-                return System.Convert.ToString(EventId) + DiagnosisGepjId + InterventionGepjId;
+                // The parts are joined with '|'. EventId "E7", DiagnosisGepjId 3 and
+                // InterventionGepjId 45 give "E7|3|45". A null EventId adds nothing, and the key
+                // then starts with the separator.
+                return System.Convert.ToString(EventId) + "|" + DiagnosisGepjId + "|" + InterventionGepjId;
             }
 
             set

@@ -45,7 +45,7 @@ namespace PrireRel.Journal
 
                 foreach (JournalEntryObject jeo in conf)
                 {
-                    // Keys of the wrapped entries are joined with "$", e.g. "E7345$E7346". An
+                    // Keys of the wrapped entries are joined with "$", e.g. "E7|3|45$E7|3|46". An
                     // empty list gives "".
                     if (key != "") key += "$";
                     key += jeo.UniqueKey;
