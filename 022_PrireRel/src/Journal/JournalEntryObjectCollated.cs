@@ -79,7 +79,7 @@ namespace PrireRel.Journal
                 // A null value is ignored. Otherwise the items are copied into the existing list,
                 // so the List instance never changes, and later edits to the passed list are not
                 // seen here.
-                if (value != null)
+                if (value != null && !object.ReferenceEquals(value, _List))
                 {
                     _List.Clear();
                     _List.AddRange(value);
