@@ -904,7 +904,7 @@ public class JournalHelper {
 		int i = 0;
 		int j = 0;
 		Array strArr = ToothNames();
-		for (i = 0; i >= strArr.GetUpperBound(0); i++) {
+		for (i = 0; i <= strArr.GetUpperBound(0); i++) {
 			bool blnRemove = false;
 			string stmpToothName = ToothNames()[i];
 
@@ -947,7 +947,7 @@ public class JournalHelper {
 		int i = 0;
 		int j = 0;
 		Array strArr = PermanentToothNamesWithMilkBrothers();
-		for (i = 0; i >= strArr.GetUpperBound(0); i++) {
+		for (i = 0; i <= strArr.GetUpperBound(0); i++) {
 			string stmpToothName = PermanentToothNamesWithMilkBrothers()[i];
 			string stmpMilkToothName = MilkToothNamesWithPermanentBrothers()[i];
 
