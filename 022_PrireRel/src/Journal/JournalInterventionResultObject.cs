@@ -167,8 +167,8 @@ namespace PrireRel.Journal
     {
 
         /// <summary>
-        /// Each constructor sets only one of denman and Schema, but Populate uses both, so whatever
-        /// is left unset must be assigned before Populate runs.
+        /// Each constructor sets only one of denman and Schema, but Populate uses both, so Schema
+        /// must be assigned before Populate runs; without denman the name column shows "?".
         /// </summary>
         DentistManager denman = null;
         public IJournalSchema Schema;
@@ -213,7 +213,8 @@ namespace PrireRel.Journal
 
             tmptext = "?";
             // The name is looked up by the documenter id converted to a string.
-            tmptext = denman.GetNameById(Convert.ToString(item.StatusDocumentedBy));
+            if (denman != null)
+                tmptext = denman.GetNameById(Convert.ToString(item.StatusDocumentedBy));
             CLVI.SubItems.Add(tmptext);
         }
     }
