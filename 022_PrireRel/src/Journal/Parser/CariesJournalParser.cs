@@ -1766,6 +1766,7 @@ public void match(int t)
 					{
 					case LISTSEP:
 					{
+						rootStr = "";
 						// In this form, ids are listed first and a single operator after the last
 						// id applies to all of them as the right modifier. The trailing TOOTHLOCOP
 						// is required.
@@ -1929,11 +1930,12 @@ public void match(int t)
 					break;
 				}
 				// Jaw locations are a LISTSEP-separated list. Only the first entry can carry the
-				// rootStr prefix, because rootStr is cleared after the second entry is added.
+				// rootStr prefix, because rootStr is cleared after the first entry is added.
 				case JAW:
 				{
 					jawLoc=jawLocationTOKEN();
 					toothIdList.Add (rootStr + jawLoc);
+					rootStr = "";
 					for (;;)
 					{
 						if ((LA(1) == LISTSEP))
