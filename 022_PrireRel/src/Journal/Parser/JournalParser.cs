@@ -581,7 +581,7 @@ namespace PrireRel.Journal.Parser
 				else
 				{
 					addToothRange(results, 1, matchTeethNo, modifier, side1IsMod, toothPrefix);
-					addToothRange(results, 1, toTeethNo, modifier, side2IsMod, toothPrefix);
+					addToothRange(results, 1, toTeethNo, side2IsMod ? num2[0] : num2[num2.Length-1], side2IsMod, toothPrefix);
 				}
 			}
 			return results;
