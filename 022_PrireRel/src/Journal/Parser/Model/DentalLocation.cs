@@ -230,9 +230,10 @@ namespace PrireRel.Journal.Parser.Model
 
 		private bool checkToothRangeListsForEquality(ArrayList list1, ArrayList list2)
 		{
-			// Only checks that each range of list1 occurs in list2, so extra ranges in list2 do
-			// not make the objects unequal.
-			bool result = (list1 == null && list2 == null) || ((list1 != null) && (list2 != null));
+			// Checks that both lists hold the same number of ranges and that each range of list1
+			// occurs in list2.
+			bool result = ((list1 == null && list2 == null) || ((list1 != null) && (list2 != null)))
+				&& (list1 == null || list1.Count == list2.Count);
 
 			if (result && list1 != null)
 			{
