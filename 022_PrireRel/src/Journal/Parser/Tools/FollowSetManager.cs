@@ -100,9 +100,8 @@ namespace PrireRel.Journal.Parser.Tools
 
 		private void initialize(XmlDocument config)
 		{
-			// The display map is static and filled with Add, so it must be loaded before
-			// createFollowSetMaps reads it, and loading a config whose names are already present
-			// throws on the duplicate key.
+			// The display map is static, so it must be loaded before createFollowSetMaps reads
+			// it, and loading a config whose names are already present overwrites their entries.
 			initializeTokenDisplayMap(config); // must be defined before createFollowSetMaps
 			createFollowSetMaps(config);
 			dsFollowSet = createFollowSet(config);
@@ -340,8 +339,8 @@ namespace PrireRel.Journal.Parser.Tools
 				{
 					tokenName = att.Value;
 					tokenValue = node.InnerText.Trim();
-					// Add throws if the same token name is listed twice.
-					tokenDisplayMap.Add(tokenName, tokenValue);
+					// A token name listed again replaces the earlier display text.
+					tokenDisplayMap[tokenName] = tokenValue;
 				}
 			}
 		}
@@ -469,9 +468,10 @@ namespace PrireRel.Journal.Parser.Tools
 		{
 			if (followSetTokenMap != null)
 			{
-				// A rule with no entry yields null here; the error array is returned only while
-				// the map is null.
+				// A rule with no entry yields null here and gets the error array.
 				String[] result = (String[])followSetTokenMap[rule];
+				if (result == null)
+					return new String[] {"Invalid rule: '" + rule + "'"};
 				if (exclusionList != null)
 				{
 					String[] exFilter = filterFollowSet(result, exclusionList);
@@ -499,6 +499,8 @@ namespace PrireRel.Journal.Parser.Tools
 			{
 				// The display set is sorted; removing items keeps that order.
 				String[] result = (String[])followSetDisplayTokenMap[rule];
+				if (result == null)
+					return new String[] {"Invalid rule: '" + rule + "'"};
 				if (exclusionList != null)
 				{
 					String[] exFilter = filterDisplayFollowSet(result, exclusionList);
