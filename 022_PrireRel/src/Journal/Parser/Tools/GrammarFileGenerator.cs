@@ -54,6 +54,7 @@ namespace PrireRel.Journal.Parser.Tools
 		public void generateGrammarFile(String inputGrammarFilename, String outputGrammarFilename)
 		{
 			ArrayList lines = new ArrayList();
+			tagLineIndex.Clear();
 
 			// Read grammar file
 			try
