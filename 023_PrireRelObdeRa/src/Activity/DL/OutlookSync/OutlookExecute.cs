@@ -58,8 +58,11 @@ namespace PrireRel.ObdeRa.Activity.DL.OutlookSync
                 log.Info("Bulk synchronization started...");
                 // Start Bulk
                 outlookSync.BulkSyncRunning = true;
-                SyncAppointments();
-                outlookSync.BulkSyncRunning = false;
+                try {
+                    SyncAppointments();
+                } finally {
+                    outlookSync.BulkSyncRunning = false;
+                }
                 // Show elapsed time
                 TimeSpan elapsed = DateTime.Now - outlookSync.SyncStartDateTime;
                 // Holds the duration as a DateTime counted from 01-01-0001, so "HH:mm:ss" prints
@@ -87,15 +90,18 @@ namespace PrireRel.ObdeRa.Activity.DL.OutlookSync
             }
             // Both passes run only after the connection opened; a failed open has already been
             // reported to the user.
+            try {
             if (outlookSync.OpenConnectionSuccess) {
               outlookSync.SyncOutlookAppointments();
               outlookSync.SyncObdeRaAppointments();
             }
+            } finally {
             // Unhooking here stops progress events reaching this instance after the run; a fresh
             // delegate with the same target and method removes the one added above.
             outlookSync.oApptChanged -= new OutlookBulkSyncEventHandler(os_oApptChanged);
             // Close Outlook connection when Bulk sync is done
             if (!outlookSync.LiveSyncRunning) outlookSync.CloseOutlookConnection();
+            }
         }
 
         private void os_oApptChanged(object sender, OutlookBulkSyncEventArgs e) {
