@@ -371,7 +371,7 @@ namespace PrireRel.ObdeRa.Activity.DL.OutlookSync
                 }
                 catch (System.Exception ex) { log.Warn("Appointment was deleted by the Exchange Server! " + "\n" + ex.Message, ex); }
             }
-            ALToDelete = null;
+            ALToDelete.Clear();
         }
 
         private int CountOutlookAppointments(Microsoft.Office.Interop.Outlook.Items oRestrictedItems)
