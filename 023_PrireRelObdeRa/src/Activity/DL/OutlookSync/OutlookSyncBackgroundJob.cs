@@ -116,8 +116,8 @@ namespace PrireRel.ObdeRa.Activity.DL.OutlookSync
         public OutlookBulkSyncEventArgs(int ProgressStatus, int ItemsProcessed)
         {
             _ProgressStatus = ProgressStatus;
-            // Integer halving, for example 10 becomes 5 and 7 becomes 3.
-            _ItemsProcessed = ItemsProcessed / 2;
+            // The item count is stored as given.
+            _ItemsProcessed = ItemsProcessed;
         }
 
         public int ProgressStatus
