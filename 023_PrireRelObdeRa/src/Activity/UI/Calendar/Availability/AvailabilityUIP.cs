@@ -83,6 +83,7 @@ namespace PrireRel.ObdeRa.Activity.UI.Calendar.Availability
             this.CCC.Enabled = false;
             this.MainControl = this.CCC;
             this.CCC.CC.ZoomMode = PrireRel.Calendar.CalendarOptions.ZoomModeOptions.Dynamic;
+            string defaultChairId = null;
 
             //Load predefined LocalArea/District 
             if (args != null && args.Contains("user"))
@@ -123,6 +124,7 @@ namespace PrireRel.ObdeRa.Activity.UI.Calendar.Availability
                         this.CCC.comboBoxLocalArea.SelectedValue = defaultDistrict.ClinicId.ToString();
                         this.ddm.GetDataList(new PrireRel.Data.Filters.SingleFieldFilter("clinicId", defaultDistrict.ClinicId.ToString())).Populate(this.CCC.comboBoxDistrict, "Name", "Alle");
                         this.CCC.comboBoxDistrict.SelectedValue = defaultDistrict.ChairId.ToString();
+                        defaultChairId = defaultDistrict.ChairId.ToString();
                     }
                     else
                     {
@@ -146,6 +148,9 @@ namespace PrireRel.ObdeRa.Activity.UI.Calendar.Availability
             // Passing the local area combo as sender fills the district and dentist combos for the
             // current clinic and then refreshes, so the first view is not empty.
             this.controllerParametersChanged(CCC.comboBoxLocalArea, null);
+            // That refill resets the district combo to "Alle", so the default chair is selected again.
+            if (defaultChairId != null)
+                this.CCC.comboBoxDistrict.SelectedValue = defaultChairId;
 
             // The logged-in user is preselected only when they appear among the clinic's active
             // dentists; otherwise the "Alle" entry stays selected.
