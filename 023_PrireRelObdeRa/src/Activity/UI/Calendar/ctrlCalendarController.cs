@@ -149,23 +149,27 @@ namespace PrireRel.ObdeRa.Activity.UI.Calendar
         /// </summary>
         protected override void Dispose(bool disposing)
         {
-            // The handlers are detached before the disposing check, so this also runs on the
-            // finalizer path. Detaching from the static cc matters most, because that object holds
-            // a reference to this control for as long as it has the handler attached.
-            activityTypes.DataListChanged -= activityTypes_DataListChanged;
-            cc.ConfigChangedEvent -= cc_ConfigChangedEvent;
-            CC.Create -= CC_Create;
-            CC.Delete -= CC_Delete;
-            CC.Edit -= CC_Edit;
-            CC.SelectedColumnChanged -= CC_SelectedColumnChanged;
-            CC.SpanModeChanged -= CC_SpanModeChanged;
-            CC.ZoomModeChanged -= CC_ZoomModeChanged;
-            comboBoxShowDayAs.SelectedIndexChanged -= comboBoxShowDayAs_SelectedIndexChanged;
-            // This control disposes CC even though CC was passed in through the constructor.
-            CC.Dispose();
-
             if (disposing)
             {
+                // Detaching from the static cc matters most, because that object holds
+                // a reference to this control for as long as it has the handler attached.
+                if (activityTypes != null)
+                    activityTypes.DataListChanged -= activityTypes_DataListChanged;
+                cc.ConfigChangedEvent -= cc_ConfigChangedEvent;
+                if (CC != null)
+                {
+                    CC.Create -= CC_Create;
+                    CC.Delete -= CC_Delete;
+                    CC.Edit -= CC_Edit;
+                    CC.SelectedColumnChanged -= CC_SelectedColumnChanged;
+                    CC.SpanModeChanged -= CC_SpanModeChanged;
+                    CC.ZoomModeChanged -= CC_ZoomModeChanged;
+                }
+                comboBoxShowDayAs.SelectedIndexChanged -= comboBoxShowDayAs_SelectedIndexChanged;
+                // This control disposes CC even though CC was passed in through the constructor.
+                if (CC != null)
+                    CC.Dispose();
+
                 if (components != null)
                 {
                     components.Dispose();
