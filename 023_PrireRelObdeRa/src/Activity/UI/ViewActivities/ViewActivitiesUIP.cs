@@ -594,8 +594,8 @@ namespace PrireRel.ObdeRa.Activity.UI.ViewActivities
 
         protected void editActivityOrOpenRelation(object sender, EventArgs e)
         {
-            // Every selected activity triggers the action, and the action itself covers the whole
-            // selection, so N selected items open N times.
+            // The action itself covers the whole selection, so it runs only once when at least
+            // one activity is selected.
             foreach (ActivityObject activityObject in CLV.SelectedObjects)
             {
                 switch (mode)
@@ -607,6 +607,7 @@ namespace PrireRel.ObdeRa.Activity.UI.ViewActivities
                         ActivityHelper.OpenEntities(this, _ctrlVA.CLV.SelectedObjectsOfType<ActivityObject>());
                         break;
                 }
+                break;
             }
         }
 
