@@ -393,7 +393,8 @@ namespace PrireRel.ObdeRa.ActivityNotificationTemplate.UI
                     return null;
                 }
 
-                if ((ActivityNotificationTemplateTypes)this.comboBoxType.SelectedValue == ActivityNotificationTemplateTypes.Reminder)
+                if ((ActivityNotificationTemplateTypes)this.comboBoxType.SelectedValue == ActivityNotificationTemplateTypes.Reminder ||
+                    (ActivityNotificationTemplateTypes)this.comboBoxType.SelectedValue == ActivityNotificationTemplateTypes.ReminderHealthcarePerson)
                 {
                     if (this.TextBoxReminderOffset.Text.Trim() == "")
                     {
