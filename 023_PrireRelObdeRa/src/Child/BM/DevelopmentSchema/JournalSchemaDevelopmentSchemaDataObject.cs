@@ -904,6 +904,7 @@ namespace PrireRel.ObdeRa.Child.BM.DevelopmentSchema
                     StandsOnFlatFoot = false;
                     PullsUpByArmsFromSittingPosition = false;
                     RollsFromBackToStomach = false;
+                    RollsFromStomachToBack = false;
                     SupportsSelfOnStretchedArmsInStomachPosition = false;
                     RaisesHeadAndShouldersInStomachPosition = false;
                     HoldsHeadInMidPosition = false;
