@@ -395,10 +395,10 @@ namespace PrireRel.ObdeRa.Child.BM.PreSchoolSightHearingSchema
                     builder.AppendLine("Klasse: " + entry.ClassName);
                     builder.AppendLine("Dato: " + entry.HearingEntryDate.ToString("dd-MM-yyyy"));
 
-                    // Reading Value needs a non-null HearingEntryRight. Anything other than true,
+                    // A null HearingEntryRight counts as not set. Anything other than true,
                     // including a row meant as both ears, is written as the left ear;
                     // HearingEntryLeft is not read.
-                    if (entry.HearingEntryRight.Value == true)
+                    if (!entry.HearingEntryRight.IsNull && entry.HearingEntryRight.Value == true)
                         builder.Append("Højre øre: ");
                     else
                         builder.Append("Venstre øre: ");
