@@ -26,11 +26,11 @@ namespace PrireRel.ObdeRa.Child.DL
                 string keyStr = ((Hashtable)this.Items)[ITEM_CHILD_ID].ToString();
                 return keyStr;
             }
-            // Stores the string as it is, so a key set here makes the childId getter's int cast
-            // throw InvalidCastException.
+            // Parses the string to an int, so a key set here can be read back through the
+            // childId getter's int cast.
             set
             {
-                ((Hashtable)this.Items)[ITEM_CHILD_ID] = value;
+                ((Hashtable)this.Items)[ITEM_CHILD_ID] = int.Parse(value);
             }
         }
         public override string EntityTag()
@@ -43,8 +43,7 @@ namespace PrireRel.ObdeRa.Child.DL
             get
             {
                 // Unboxing needs an int in the entry: a missing entry throws
-                // NullReferenceException, and a string written through UniqueKey throws
-                // InvalidCastException.
+                // NullReferenceException.
                 return (int)((Hashtable)this.Items)[ITEM_CHILD_ID];
             }
             set
