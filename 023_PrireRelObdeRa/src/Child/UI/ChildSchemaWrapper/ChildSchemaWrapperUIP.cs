@@ -26,6 +26,7 @@ namespace PrireRel.ObdeRa.Child.UI.ChildSchemaWrapper
         private ChildSchemaWrapperControl ctrl;
         private string embeddedSchemaFunctionId;
         internal ChildSchemaWrapperListItem lastJSSelected;
+        private bool singleModeConfigured;
 
         protected abstract IEnumerable<ChildSchemaWrapperListItem> GetSchemaListItems(ChildObject parentObject);
         protected abstract ChildSchemaWrapperListItem CreateNew(IEnumerable<ChildSchemaWrapperListItem> existingItems, ParentObject parentObject, ChildObject childObject);
@@ -39,6 +40,7 @@ namespace PrireRel.ObdeRa.Child.UI.ChildSchemaWrapper
         {
             ctrl.comboBoxParentSelector.Visible = false;
             ctrl.labelCpr.Visible = false;
+            singleModeConfigured = true;
             ctrl.buttonCreate.Enabled = true;
         }
 
@@ -131,12 +133,11 @@ namespace PrireRel.ObdeRa.Child.UI.ChildSchemaWrapper
                 orderedListOfParents.Reverse();
                 PrireRel.Framework.Populator.Populate(ctrl.comboBoxParentSelector, orderedListOfParents, "CprMassaged", "Id");
             }
-            // With no parents the selector and the create button are both disabled.
-            // ConfigureSingleMode must run after this to re-enable the button, because a Changed
-            // event on the child runs this again and would disable it.
+            // With no parents the selector is disabled, and so is the create button unless
+            // ConfigureSingleMode has run, in which case the button stays enabled.
             var enabled = ctrl.comboBoxParentSelector.Items.Count > 0;
             ctrl.comboBoxParentSelector.Enabled = enabled;
-            ctrl.buttonCreate.Enabled = enabled;
+            ctrl.buttonCreate.Enabled = enabled || singleModeConfigured;
         }
 
         protected virtual IEnumerable<ParentObject> GetParents(ChildObject child)
