@@ -52,9 +52,9 @@ namespace PrireRel.ObdeRa.Child.UI.CreateChild
 				return;
 			}
 
-			// This only checks that the list has items, not that one is selected. SelectedValue is
+			// This checks that the list has items and that one is selected. SelectedValue is
 			// read below as a number.
-			if (this._createChildCtrl.comboBoxLocalArea.Items.Count == 0)
+			if (this._createChildCtrl.comboBoxLocalArea.Items.Count == 0 || this._createChildCtrl.comboBoxLocalArea.SelectedValue == null)
 			{
 				MessageBox.Show("A local area has to be selected");
 				return;
