@@ -29,10 +29,10 @@ namespace PrireRel.ObdeRa.Child.UI.EditChild
                         int.Parse(textBox.Text);
                         errorProvider1.SetError(textBox, "");
                     }
-                    catch (System.FormatException)
+                    catch (Exception)
                     {
-                        // Only FormatException is caught, so an out-of-range number such as
-                        // "99999999999" throws OverflowException out of the handler. Focus is
+                        // An out-of-range number such as "99999999999" is rejected the same way
+                        // as non-numeric text. Focus is
                         // moved back so the user fixes the field before going on; e.Cancel is not
                         // set.
                         errorProvider1.SetError(textBox, "Must be numeric, or empty");
