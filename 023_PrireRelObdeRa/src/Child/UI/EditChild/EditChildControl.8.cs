@@ -164,9 +164,9 @@ namespace PrireRel.ObdeRa.Child.UI.EditChild {
             child.IsPhoneNumberSecret = checkBoxIsPhoneNumberProtected.Checked;
             child.AddressProtection = checkBoxProtectedAddress.Checked;
             childDetails.LockRecipients = checkBoxLockRecipients.Checked;
-            // Index 0 is the "none" entry. With no selection at all (-1), SelectedValue is read
-            // and ToString on a null value throws.
-            if (comboBoxNotificationRecipient.SelectedIndex == 0) {
+            // Index 0 is the "none" entry. With no selection at all (-1) the recipient is also
+            // stored as null.
+            if (comboBoxNotificationRecipient.SelectedIndex <= 0) {
                 childDetails.NotificationRecipient = null;
             } else {
                 childDetails.NotificationRecipient = comboBoxNotificationRecipient.SelectedValue.ToString();
@@ -402,12 +402,15 @@ namespace PrireRel.ObdeRa.Child.UI.EditChild {
             CheckBoxYesNoChildrenOfDifferentMarriagesZero.NullableValue = childDetails.ChildOfDifferentMarriageZero;
 
             checkBoxArchived.Checked = child.Archived;
-            // Without a stored language the combo box is not reset, so it keeps the previous
-            // child's selection. The value is turned into a string because the list values are
-            // strings, e.g. 12 becomes "12".
+            // Without a stored language the combo box is reset to the "-1" entry. The value is
+            // turned into a string because the list values are strings, e.g. 12 becomes "12".
             if (childDetails.NativeLanguage != null)
             {
                 comboBoxNativeLanguage.SelectedValue = "" + childDetails.NativeLanguage.Value;
+            }
+            else
+            {
+                comboBoxNativeLanguage.SelectedValue = "-1";
             }
             textBoxLanguageSpoken.Text = childDetails.PrimaryLanguage;
         }
