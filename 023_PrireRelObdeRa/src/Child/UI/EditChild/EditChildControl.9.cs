@@ -203,9 +203,8 @@ namespace PrireRel.ObdeRa.Child.UI.EditChild
             /* combobox health care person */
             if (child.HealthcarePerson == null)
             {
-                // Sets SelectedItem, not SelectedIndex, to 0, so the current selection stays
-                // unless the list contains an item equal to the integer 0.
-                comboBoxHealthcarePerson.SelectedItem = 0;
+                // Index 0 is the combo's default item, used when no person is stored.
+                comboBoxHealthcarePerson.SelectedIndex = 0;
             }
             else
             {
@@ -216,8 +215,8 @@ namespace PrireRel.ObdeRa.Child.UI.EditChild
             /* combobox Secondary health care person */
             if (child.SecondaryHealthcarePerson == null)
             {
-                // Sets SelectedItem, not SelectedIndex, as for the primary health care person.
-                comboBoxSecondaryHealthcarePerson.SelectedItem = 0;
+                // Selects the default item, as for the primary health care person.
+                comboBoxSecondaryHealthcarePerson.SelectedIndex = 0;
             }
             else
             {
@@ -228,8 +227,8 @@ namespace PrireRel.ObdeRa.Child.UI.EditChild
             /* comboBoxAssocPhysician */
             if (child.Doctor == null)
             {
-                // Sets SelectedItem, not SelectedIndex, as for the primary health care person.
-                comboBoxAssocPhysician.SelectedItem = 0;
+                // Selects the default item, as for the primary health care person.
+                comboBoxAssocPhysician.SelectedIndex = 0;
             }
             else
             {
@@ -240,8 +239,8 @@ namespace PrireRel.ObdeRa.Child.UI.EditChild
             /* comboBoxPhysioTherapist */
             if (child.Physiotherapist == null)
             {
-                // Sets SelectedItem, not SelectedIndex, as for the primary health care person.
-                comboBoxPhysioTherapist.SelectedItem = 0;
+                // Selects the default item, as for the primary health care person.
+                comboBoxPhysioTherapist.SelectedIndex = 0;
             }
             else
             {
@@ -557,7 +556,7 @@ namespace PrireRel.ObdeRa.Child.UI.EditChild
                 // check.
                 int.Parse(zipID);
             }
-            catch (FormatException)
+            catch (Exception ex) when (ex is FormatException || ex is OverflowException)
             {
                 cityLabel.Text = "";
                 return;
