@@ -602,7 +602,13 @@ namespace PrireRel.ObdeRa.Child.UI.FindChild
             //zip code
             if (this.ctrl.textBoxZipCode.Text.Trim() != "")
             {
-                filterList.Add(new SingleFieldFilter("primaryZipCode", Int32.Parse(ctrl.textBoxZipCode.Text.Trim())));
+                int zipCode;
+                if (!Int32.TryParse(ctrl.textBoxZipCode.Text.Trim(), out zipCode))
+                {
+                    MessageBox.Show("Postnummeret skal være et tal.", "", MessageBoxButtons.OK, MessageBoxIcon.Information);
+                    return;
+                }
+                filterList.Add(new SingleFieldFilter("primaryZipCode", zipCode));
             }
 
             //phone
