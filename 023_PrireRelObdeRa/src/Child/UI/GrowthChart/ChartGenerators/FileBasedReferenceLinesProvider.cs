@@ -340,7 +340,7 @@ namespace PrireRel.ObdeRa.Child.UI.GrowthChart.ChartGenerators
                             {
                                 if (arr[i].Trim() != "")
                                 {
-                                    yValue = Double.Parse(arr[i], NumberStyles.AllowDecimalPoint, us);
+                                    yValue = Double.Parse(arr[i].Trim(), NumberStyles.AllowDecimalPoint, us);
 
                                     ((PrireRelLineItem)refLines[i - 1]).AddPoint(xValue, yValue);
                                 }
