@@ -380,6 +380,7 @@ namespace PrireRel.ObdeRa.Child.UI.GrowthChart
             this.textBoxGestationAgeDays.Font = new System.Drawing.Font("Verdana", 7F);
             this.textBoxGestationAgeDays.ForeColor = System.Drawing.SystemColors.WindowText;
             this.textBoxGestationAgeDays.Location = new System.Drawing.Point(293, 5);
+            this.guiValidator1.SetIsNumber(this.textBoxGestationAgeDays, true);
             this.textBoxGestationAgeDays.MaxLength = 1;
             this.textBoxGestationAgeDays.Name = "textBoxGestationAgeDays";
             this.guiWatcher1.SetNotifyOnChange(this.textBoxGestationAgeDays, true);
@@ -1182,7 +1183,7 @@ namespace PrireRel.ObdeRa.Child.UI.GrowthChart
             }
         }
         /// <summary>
-        /// obj must not be null. When Apgar is null, the Apgar box is left unchanged.
+        /// obj must not be null. When Apgar is null, the Apgar box is cleared.
         /// </summary>
         internal void fillGUI(JournalSchemaBirthInformationDataObject obj)
         {
@@ -1193,6 +1194,10 @@ namespace PrireRel.ObdeRa.Child.UI.GrowthChart
             if (obj.Apgar != null)
             {
                 this.textBoxApgar.Text = obj.Apgar.ToString();
+            }
+            else
+            {
+                this.textBoxApgar.Text = "";
             }
         }
 
@@ -1217,9 +1222,9 @@ namespace PrireRel.ObdeRa.Child.UI.GrowthChart
 
         internal bool IsValid()
         {
-            // This returns false only when both the weeks box and the Apgar box are empty. The
-            // days box is not considered.
-            if (this.textBoxGestationAge.Text.Length == 0 && this.textBoxApgar.Text.Length == 0)
+            // This returns false whenever the weeks box is empty. The days box and the Apgar box
+            // are not considered.
+            if (this.textBoxGestationAge.Text.Length == 0)
             {
                 return false;
             }
