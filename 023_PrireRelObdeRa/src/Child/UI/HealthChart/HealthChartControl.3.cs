@@ -230,9 +230,7 @@ namespace PrireRel.ObdeRa.Child.UI.HealthChart
         }
 
         /// <summary>
-        /// Resets the controls that fillGUI writes, so the form can show another record. The
-        /// creator and changer labels and the medicine yes/no box with its description are not
-        /// reset here.
+        /// Resets the controls that fillGUI writes, so the form can show another record.
         /// </summary>
         internal void clearGUI()
         {
@@ -306,6 +304,14 @@ namespace PrireRel.ObdeRa.Child.UI.HealthChart
             //kommentar i C5
             this.checkBoxHospitalizedWithinTwoWeeks.Checked = false;
             this.checkBoxVaccinationsOthers.Checked = false;
+            this.checkBoxVaccinationReactions.Checked = false;
+            this.CheckBoxYesNoChildMedicine.NullableValue = null;
+            this.textBoxChildMedicineDescription.Text = "";
+            this.textBoxChildMedicineDescription.Enabled = false;
+            LabelHealthCreateByHealthVisitor.Text = "";
+            LabelHealthCreateDateToDay.Text = "";
+            LabelHealthChangeByHealthVisitor.Text = "";
+            LabelHealthChangDateToDay.Text = "";
             log.Debug("clear gui end");
         }
 
