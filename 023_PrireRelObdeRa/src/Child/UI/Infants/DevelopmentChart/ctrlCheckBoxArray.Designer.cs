@@ -126,6 +126,7 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
             this.panelBackGround.Controls.Add(this.panelB);
             this.panelBackGround.Controls.Add(this.panelC);
             this.panelBackGround.Controls.Add(this.panelD);
+            this.panelBackGround.Dock = System.Windows.Forms.DockStyle.Fill;
             this.panelBackGround.Location = new System.Drawing.Point(0, 0);
             this.panelBackGround.Name = "panelBackGround";
             this.panelBackGround.Size = new System.Drawing.Size(256, 24);
