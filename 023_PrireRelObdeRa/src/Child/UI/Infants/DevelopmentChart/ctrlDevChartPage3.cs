@@ -330,7 +330,7 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
         /// </summary>
         public bool IsValid(enumVisitationType visType)
         {
-            devChart3ErrorProvider.Dispose();
+            devChart3ErrorProvider.Clear();
             // The visit's enum value is the checkbox index in every array. Adding or reordering
             // visits changes which column is read.
             int index = (int)visType;
