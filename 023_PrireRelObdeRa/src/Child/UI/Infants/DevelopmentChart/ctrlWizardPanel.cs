@@ -322,7 +322,9 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart {
 
         #region public functions
         public void RefreshWizard() {
-            showPage(this._intCurrentPage);
+            int currentPage = this._intCurrentPage;
+            this._intCurrentPage = -1;
+            showPage(currentPage);
         }
         
         public void BeginWizard() {
