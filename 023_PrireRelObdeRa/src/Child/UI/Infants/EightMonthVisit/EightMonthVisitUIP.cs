@@ -63,6 +63,8 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.EightMonthVisit
             _ctrl.Enabled = false;
             // Data loads off the UI thread and the control stays disabled until dataReady
             // re-enables it, so the user cannot edit or save a half-loaded form.
+            // The handle must exist before the worker starts so InvokeRequired reports correctly.
+            IntPtr handle = _ctrl.Handle;
             Thread thread = new Thread(new ThreadStart(this.prepareData));
             thread.Start();
         }
