@@ -215,6 +215,8 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.EstablishingVisit
             // Main control is disabled until the data is prepared, to ensure etablisment
             // visit schema is saved correctly.
             ctrl.Enabled = false;
+            // Create the window handle on this thread so prepareData can marshal back to it.
+            IntPtr ctrlHandle = ctrl.Handle;
             // The control stays disabled until dataReady runs, so nothing can be saved before
             // course and data are loaded.
             new System.Threading.Thread(new System.Threading.ThreadStart(this.prepareData)).Start();
