@@ -1805,7 +1805,8 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.FourMonthVisit
 			if (checkBoxctrlFourMonthVisitNutritionReferred.Checked 
 				|| checkBoxctrlFourMonthVisitParentReferred.Checked 
 				|| checkBoxctrlFourMonthVisitSignalReferred.Checked 
-				|| checkBoxctrlFourMonthVisitHealthReferred.Checked)
+				|| checkBoxctrlFourMonthVisitHealthReferred.Checked 
+				|| checkBoxctrlFourMonthVisitExaminationObservationReferred.Checked)
 			{
 				return true;
 			}
