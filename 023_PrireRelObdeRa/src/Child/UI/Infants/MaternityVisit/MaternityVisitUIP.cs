@@ -58,6 +58,8 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.MaternityVisit
 			// Stays disabled until dataReady has filled the form, so nothing can be edited or
 			// saved against half-loaded data.
 			_ctrl.Enabled = false;
+			// The handle must exist before the worker starts so that InvokeRequired is reliable.
+			IntPtr handle = _ctrl.Handle;
 			new Thread(new ThreadStart(prepareData)).Start();
 		
 		}
