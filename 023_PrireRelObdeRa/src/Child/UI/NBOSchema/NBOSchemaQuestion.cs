@@ -327,12 +327,15 @@ namespace PrireRel.ObdeRa.Child.UI.NBOSchema
         internal void Clear ()
         {
             this.checkBox1.Value = PrireRel.ObdeRa.Framework.choices.undetermined;
+            this.checkBox2.Checked = false;
+            this.checkBox3.Checked = false;
+            this.checkBoxNoComment.Checked = false;
             this.textBox1.Text = "";
         }
 
         public bool IsAnswered
         {
-            get { return this.checkBox1.Value == PrireRel.ObdeRa.Framework.choices.yes || this.checkBox1.Value == PrireRel.ObdeRa.Framework.choices.no; }
+            get { return this.checkBox1.Value == PrireRel.ObdeRa.Framework.choices.yes || this.checkBox1.Value == PrireRel.ObdeRa.Framework.choices.no || this.Answer != null; }
         }
 
         internal bool IsValid()
