@@ -23,10 +23,10 @@ namespace PrireRel.ObdeRa.Child.UI.NBOSchema
         NBOSchemaControl ctrl;
         ChildObject childObject;
         /// <summary>
-        /// Static, so the value from the latest startFunction call is shared by every instance and
-        /// used by ResolveCourse.
+        /// Static, so the value from the latest startFunction call is shared by every instance.
         /// </summary>
         public static int diagnosisGepjId = 0;
+        private int courseDiagnosisGepjId = 0;
         NBOSchemaBusinessManager BM;
         private NBOSchemaDataObject obj = null;
         private static readonly ILog log = LogManager.GetLogger(MethodBase.GetCurrentMethod().DeclaringType);
@@ -54,6 +54,7 @@ namespace PrireRel.ObdeRa.Child.UI.NBOSchema
 
             childObject = (ChildObject)args["childObject"];
             diagnosisGepjId = (int) args["diagnosisGepjId"];
+            courseDiagnosisGepjId = diagnosisGepjId;
             this.BM = (NBOSchemaBusinessManager)args["businessManager"];
             ctrl = new NBOSchemaControl();
 
@@ -350,7 +351,7 @@ namespace PrireRel.ObdeRa.Child.UI.NBOSchema
             {
                 foreach (JournalSchemaCourseObject entry in courses)
                 {
-                    if (entry.getJournalEntryObject().DiagnosisGepjId.Equals(diagnosisGepjId))
+                    if (entry.getJournalEntryObject().DiagnosisGepjId.Equals(courseDiagnosisGepjId))
                     {
                         return entry;
                     }
