@@ -18,10 +18,12 @@ namespace PrireRel.ObdeRa.Child.UI.PUFSchema
         private Child.DL.ChildObject childObject;
 
         /// <summary>
-        /// Static, so every instance shares the last value set by startFunction, and ResolveCourse
-        /// reads it from there.
+        /// Static, so every instance shares the last value set by startFunction; ResolveCourse
+        /// reads the instance's own copy instead.
         /// </summary>
         public static int diagnosisGepjId = 0;
+
+        private int _diagnosisGepjId;
 
         private PrireRel.ObdeRa.Child.BM.PUFSchema.PUFSchemaBusinessManager BM;
         PrireRel.ObdeRa.Child.BM.PUFSchema.PUFSchemaDataObject obj;
@@ -50,6 +52,7 @@ namespace PrireRel.ObdeRa.Child.UI.PUFSchema
             childObject = (PrireRel.ObdeRa.Child.DL.ChildObject)args["childObject"];
 
             diagnosisGepjId = (Int32)args["diagnosisGepjId"];
+            _diagnosisGepjId = diagnosisGepjId;
 
             BM = (PrireRel.ObdeRa.Child.BM.PUFSchema.PUFSchemaBusinessManager)args["businessManager"];
 
@@ -192,7 +195,7 @@ namespace PrireRel.ObdeRa.Child.UI.PUFSchema
                 // Returns the first active course whose entry has the same diagnosis id; otherwise
                 // a new Started course is made below.
                 foreach (var item in entry)
-                    if (item.getJournalEntryObject().DiagnosisGepjId.Equals(diagnosisGepjId))
+                    if (item.getJournalEntryObject().DiagnosisGepjId.Equals(_diagnosisGepjId))
                         return item;
             }
 
