@@ -88,10 +88,10 @@ namespace PrireRel.ObdeRa.Child.UI.School.IntroductorySchooling
             labelIntroductorySchoolingLastChangedDateValue.Text = obj.Documented.ToString("dd-MM-yyyy");
             dentistObject =
                 (DentistObject) DataManagerFactory.personDataManager.GetObjectByID(
-                    obj.DocumentedBy.ToString());
+                    obj.SchemaCreatedBy.ToString());
             if (dentistObject == null)
             {
-                log.Warn("No dentist found for id " + obj.DocumentedBy);
+                log.Warn("No dentist found for id " + obj.SchemaCreatedBy);
                 labelIntroductorySchoolingCreatorValue.Text = "?";
             }
             else
@@ -182,7 +182,8 @@ namespace PrireRel.ObdeRa.Child.UI.School.IntroductorySchooling
             }
 
             // Motor function 1
-            if (!obj.MotorFunction1ZeroGrade.IsNull || !obj.MotorFunction1FirstGrade.IsNull)
+            if (!obj.MotorFunction1ZeroGrade.IsNull || !obj.MotorFunction1FirstGrade.IsNull
+                || !obj.MotorFunction1OtherGrade.IsNull)
             {
                 // The examination date is taken from the record only when a grade was stored. If
                 // it wasn't, the picker keeps today's date from initializeGUI, so an unset date in
@@ -285,7 +286,7 @@ namespace PrireRel.ObdeRa.Child.UI.School.IntroductorySchooling
             if (!obj.MotorFunction2ZeroGrade.IsNull || !obj.MotorFunction2FirstGrade.IsNull
                 || !obj.MotorFunction2OtherGrade.IsNull)
             {
-                // Unlike round 1, a stored "other grade" alone is enough here to load the round 2
+                // As in round 1, a stored "other grade" alone is enough to load the round 2
                 // examination date.
                 simpleDateTimePickerIntroductorySchoolingMotorFunction2ExaminationDate.Value =
                     obj.MotorFunction2ExaminationDate;
