@@ -57,7 +57,8 @@ namespace PrireRel.ObdeRa.Child.UI.School.IntroductorySchooling
             if (this.checkBoxIntroductorySchoolingMotorFunction1Group.CheckState != System.Windows.Forms.CheckState.Indeterminate)
                 obj.MotorFunction1Group = this.checkBoxIntroductorySchoolingMotorFunction1Group.Checked;
             if (this.checkBoxIntroductorySchoolingMotorFunction1OtherGrade.CheckState != System.Windows.Forms.CheckState.Indeterminate
-                && this.textBoxIntroductorySchoolingMotorFunction1OtherGrade.Text != "")
+                && this.textBoxIntroductorySchoolingMotorFunction1OtherGrade.Text != ""
+                && Int32.TryParse(this.textBoxIntroductorySchoolingMotorFunction1OtherGrade.Text, out _))
                 obj.MotorFunction1OtherGrade = NullableTypes.NullableInt32.Parse(this.textBoxIntroductorySchoolingMotorFunction1OtherGrade.Text);
             obj.MotorFunction1GroupCount = NullableTypes.HelperFunctions.NullConvert.ToNullableInt32(this.textBoxIntroductorySchoolingMotorFunction1GroupCount.Text, "");
             if (this.checkBoxIntroductorySchoolingMotorFunction1NoComments.CheckState != System.Windows.Forms.CheckState.Indeterminate)
@@ -101,7 +102,8 @@ namespace PrireRel.ObdeRa.Child.UI.School.IntroductorySchooling
             if (this.checkBoxIntroductorySchoolingMotorFunction2Group.CheckState != System.Windows.Forms.CheckState.Indeterminate)
                 obj.MotorFunction2Group = this.checkBoxIntroductorySchoolingMotorFunction2Group.Checked;
             if (this.checkBoxIntroductorySchoolingMotorFunction2OtherGrade.CheckState != System.Windows.Forms.CheckState.Indeterminate
-                && this.textBoxIntroductorySchoolingMotorFunction2OtherGrade.Text != "")
+                && this.textBoxIntroductorySchoolingMotorFunction2OtherGrade.Text != ""
+                && Int32.TryParse(this.textBoxIntroductorySchoolingMotorFunction2OtherGrade.Text, out _))
                 obj.MotorFunction2OtherGrade = NullableTypes.NullableInt32.Parse(this.textBoxIntroductorySchoolingMotorFunction2OtherGrade.Text);
             obj.MotorFunction2GroupCount = NullableTypes.HelperFunctions.NullConvert.ToNullableInt32(this.textBoxIntroductorySchoolingMotorFunction2GroupCount.Text, "");
             if (this.checkBoxIntroductorySchoolingMotorFunction2NoComments.CheckState != System.Windows.Forms.CheckState.Indeterminate)
