@@ -109,11 +109,10 @@ namespace PrireRel.ObdeRa.Child.UI.School.PreSchoolQuestion
             labelSchemaLastChangedDateValue.Text = obj.Documented.ToString("dd-MM-yyyy");
 
             /* SCHEMA INFO */
-            if (obj.SchemaCreatedDate.Day != obj.Documented.Day)
+            if (obj.SchemaCreatedDate.Date != obj.Documented.Date)
             {
-                // Only the day-of-month numbers are compared, not the full dates. A record created
-                // on the 3rd and documented on the 3rd of a later month still counts as the same
-                // day. When the days differ, the survey section is locked.
+                // The full calendar dates are compared, ignoring the time of day. When the dates
+                // differ, the survey section is locked.
                 checkBoxSurveyControlNoComments.Enabled = false;
                 // Locking happens before the survey checkboxes are filled in below. They still
                 // receive their stored values, but the user cannot change them.
