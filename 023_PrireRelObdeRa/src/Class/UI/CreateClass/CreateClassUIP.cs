@@ -135,8 +135,14 @@ namespace PrireRel.ObdeRa.Class.UI.CreateClass
             ClassObject o = new ClassObject();
             o.ClassIdentifier = _ctrl.TextBoxClassId.Text;
             // An empty level is stored as -10, which the edit screen treats as a union class. Any
-            // other text goes to int.Parse, which throws if it is not a whole number.
-            o.ClassLevel = (_ctrl.TextBoxCreateClassClassLevel.Text == "") ? -10 : int.Parse(_ctrl.TextBoxCreateClassClassLevel.Text);
+            // other text must be a whole number, otherwise the class is not created.
+            int classLevel = -10;
+            if (_ctrl.TextBoxCreateClassClassLevel.Text != "" && !int.TryParse(_ctrl.TextBoxCreateClassClassLevel.Text, out classLevel))
+            {
+                MessageBox.Show("Klassetrin skal være et heltal.");
+                return;
+            }
+            o.ClassLevel = classLevel;
             o.ClassBranch = _ctrl.textBoxClassBranch.Text;
             o.SchoolCode = _ctrl.TextBoxCreateClassSchoolCode.Text;
             o.School = _ctrl.TextBoxCreateClassSchoolName.Text;
