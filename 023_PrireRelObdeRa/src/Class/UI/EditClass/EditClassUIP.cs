@@ -243,8 +243,8 @@ namespace PrireRel.ObdeRa.Class.UI.EditClass
             if (((EntityRelationObject)(args.RemovedDataObject)).MasterId.Equals(oclass.ClassId))
             {
                 DataManagerFactory.classDataManager.ClearCache();
-                // The object returned here is not kept. The count below is still read from oclass.
-                DataManagerFactory.classDataManager.GetObjectByID(Convert.ToString(oclass.ClassId));
+                // The object returned here replaces oclass, so the count below is read from it.
+                oclass = (ClassObject)DataManagerFactory.classDataManager.GetObjectByID(Convert.ToString(oclass.ClassId));
                 UpdateChildCount();
             }
         }
@@ -254,7 +254,7 @@ namespace PrireRel.ObdeRa.Class.UI.EditClass
             if (((EntityRelationObject)(args.CreatedDataObject)).MasterId.Equals(oclass.ClassId))
             {
                 DataManagerFactory.classDataManager.ClearCache();
-                DataManagerFactory.classDataManager.GetObjectByID(Convert.ToString(oclass.ClassId));
+                oclass = (ClassObject)DataManagerFactory.classDataManager.GetObjectByID(Convert.ToString(oclass.ClassId));
                 UpdateChildCount();
             }
         }
