@@ -216,7 +216,10 @@ namespace PrireRel.ObdeRa.Class.UI.SearchClass
 
         private void menuItemOpen_Click(object sender, EventArgs e)
         {
-            ctrl_Show(null, null);
+            if (usageMode == enumUsageMode.Associate)
+                ctrl_Associate(null, null);
+            else
+                ctrl_Show(null, null);
         }
 
         private void contextMenu1_Popup(object sender, EventArgs e)
