@@ -101,6 +101,7 @@ namespace PrireRel.ObdeRa.Config.UI
 							log.InfoFormat("Found old config file at {0}. Now trying to copy it to {1}", oldPath, configFile);
 							try
 							{
+								Directory.CreateDirectory(Path.GetDirectoryName(configFile));
 								File.Copy(oldPath, configFile);
 								log.Info("Successfully copied the old config file.");
 								copied = true;
