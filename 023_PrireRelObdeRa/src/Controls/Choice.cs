@@ -352,7 +352,10 @@ namespace PrireRel.ObdeRa.Controls
 			}
 			set
 			{
-                this.Value = choices.yes;
+                if (value)
+                    this.Value = choices.yes;
+                else if (this.Choice1)
+                    this.Value = null;
             }
 		}
 
@@ -366,7 +369,10 @@ namespace PrireRel.ObdeRa.Controls
 			}
 			set
 			{
-                this.Value = choices.no;
+                if (value)
+                    this.Value = choices.no;
+                else if (this.Choice2)
+                    this.Value = null;
             }
 		}
 
@@ -380,7 +386,10 @@ namespace PrireRel.ObdeRa.Controls
 			}
 			set
 			{
-                this.Value = choices.dontknow;
+                if (value)
+                    this.Value = choices.dontknow;
+                else if (this.Choice3)
+                    this.Value = null;
             }
 		}
 
@@ -394,7 +403,10 @@ namespace PrireRel.ObdeRa.Controls
 			}
 			set
 			{
-                this.Value = choices.other;
+                if (value)
+                    this.Value = choices.other;
+                else if (this.Choice4)
+                    this.Value = null;
             }
 		}
 	}
