@@ -96,7 +96,7 @@ namespace PrireRel.ObdeRa.Controls
 			
 			// The welcome page is recognised only by its tab text, compared case-insensitively.
 			// While it is selected, even "close all" and "close all but this" are disabled.
-			if (SelectedTab.Text.ToLower() == "velkommen")
+			if (SelectedTab == null || SelectedTab.Text.ToLower() == "velkommen")
 			{
 				MenuItemClose.Enabled = false;
 				MenuItemCloseAll.Enabled = false;
