@@ -314,7 +314,12 @@ namespace PrireRel.ObdeRa.DocumentStore.UI
 
         private void CreateDocumentStoreDocumentDragDrop(string filePath)
         {
-            DocumentStoreHelper.CreateDocumentStoreDocument(filePath, string.Empty, this.entityId, string.Empty, false);
+            var result = DocumentStoreHelper.CreateDocumentStoreDocument(filePath, string.Empty, this.entityId, string.Empty, false);
+            if (!result.Success)
+            {
+                log.Warn(result.Msg);
+                MessageBox.Show(result.Msg);
+            }
         }
 
         public override void startFunction(FunctionArguments args)
@@ -443,8 +448,13 @@ namespace PrireRel.ObdeRa.DocumentStore.UI
                     }
                     else
                     {
-                        DocumentStoreHelper.CreateDocumentStoreDocument(uploadfile.textBoxLocalFilePath.Text, uploadfile.richTextBoxDescription.Text,
+                        var result = DocumentStoreHelper.CreateDocumentStoreDocument(uploadfile.textBoxLocalFilePath.Text, uploadfile.richTextBoxDescription.Text,
                                     entityId, uploadfile.comboBoxDocumentType.Text, uploadfile.checkBoxPriviledged.Checked);
+                        if (!result.Success)
+                        {
+                            log.Warn(result.Msg);
+                            MessageBox.Show(result.Msg);
+                        }
                     }
                 }
             }
