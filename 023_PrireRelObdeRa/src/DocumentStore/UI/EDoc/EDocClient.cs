@@ -108,8 +108,9 @@ namespace PrireRel.ObdeRa.DocumentStore.UI.EDoc
 
             debug(SerializeEdocXml<PrireRel.ObdeRa.DocumentStore.UI.EDoc.Types.GetDocumentList.Root>(response)); 
 
-            // A null response here is not guarded as it is in the case search, so a reply that
-            // fails to deserialize surfaces as an exception in this loop.
+            // A null response or a missing document list gives an empty list, as in the case
+            // search.
+            if (response != null && response.Documents != null)
             foreach (Document doc in response.Documents)
             {
 				ret.Add(doc); 
