@@ -52,8 +52,11 @@ namespace PrireRel.ObdeRa.Event.BM
 					return true;
 				}
 			}
-			catch (Exception)
-			{}
+			catch (Exception ex)
+			{
+				log.Error("Event '" + objEvent.EventId + "' kunne ikke opdateres.", ex);
+				throw;
+			}
 			return false;
 		}
 
