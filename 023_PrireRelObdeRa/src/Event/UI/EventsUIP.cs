@@ -403,8 +403,11 @@ namespace PrireRel.ObdeRa.Event.UI
 					ctrl.cleverListViewEvents.FocusedItem.Selected = true;
 				return true;
 			}
-			catch (Exception)
+			catch (Exception exp)
 			{
+				objEvent.Archived = !setArchived;
+				log.Error("Exception in ArchiveEvent: " + exp.Message, exp);
+				MessageBox.Show("Der opstod en fejl under opdatering af hændelsen:\n\n" + exp.Message, "Fejl");
 				return false;
 			}
 		}
@@ -705,6 +708,8 @@ namespace PrireRel.ObdeRa.Event.UI
 							focusFirst = false;
 						}
 					}
+					if (this.IsCallbackRequired && !focusFirst)
+						break;
 				}
 				else if (obj.Type == this.nemSMS.EventTypeIdForDigitalPost)
 				{
@@ -727,7 +732,7 @@ namespace PrireRel.ObdeRa.Event.UI
 			if (this.IsCallbackRequired)
 			{
 				fcea.CompletionStatus = enumFunctionCompletionStatus.Successful;
-				fcea.ReturnValues["childObjects"] = ctrl.cleverListViewEvents.SelectedObjectsOfType<ChildObject>();
+				fcea.ReturnValues["childObjects"] = new ChildObject[] { objChild };
 				base.OnFunctionCompletion(this, fcea);
 			}
 			else
@@ -750,7 +755,7 @@ namespace PrireRel.ObdeRa.Event.UI
 			if (this.IsCallbackRequired)
 			{
 				fcea.CompletionStatus = enumFunctionCompletionStatus.Successful;
-				fcea.ReturnValues["parentObjects"] = ctrl.cleverListViewEvents.SelectedObjectsOfType<ParentObject>();
+				fcea.ReturnValues["parentObjects"] = new ParentObject[] { objParent };
 				base.OnFunctionCompletion(this, fcea);
 			}
 			else
