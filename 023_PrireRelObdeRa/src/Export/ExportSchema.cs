@@ -335,9 +335,9 @@ namespace PrireRel.ObdeRa.Export
             string s = "";
             s = dt.ToString("ddMMyyyy");
 
-            // A date that formats as 01010101 (1 January 0101) is written as an empty field. Every
-            // other date is written in full.
-            if (s.Equals("01010101"))
+            // A date that formats as 01010101 (1 January 0101) or 01010001 (the unset minimum
+            // date) is written as an empty field. Every other date is written in full.
+            if (s.Equals("01010101") || s.Equals("01010001"))
             {
                 s = "";
             }
