@@ -293,38 +293,37 @@ namespace PrireRel.ObdeRa.Export
         /// <returns></returns>
         public CsvRowData genAnswersCsv(PUFSchemaDataObject schema)
         {
-            // Unlike genAnswers there is no null check here; a null schema throws when the first
-            // property is read. The column names and their order must stay aligned with the answer
-            // order in genAnswers.
+            // As in genAnswers, a null schema yields empty answer fields. The column names and
+            // their order must stay aligned with the answer order in genAnswers.
             var row = new CsvRowData();
-            row.AddValue("Fast søvnrytme", this.AnswerToValue(schema.SleepSteady, "0"));
-            row.AddValue("Indsovning", this.AnswerToValue(schema.SleepIn, "0"));
-            row.AddValue("Sammenhængende søvn", this.AnswerToValue(schema.SleepConnected, "0"));
-            row.AddValue("Appetitregulering", this.AnswerToValue(schema.FoodAppetite, "0"));
-            row.AddValue("Småtspisende", this.AnswerToValue(schema.FoodSmall, "0"));
-            row.AddValue("Vægrer sig ved at spise", this.AnswerToValue(schema.FoodReject, "0"));
-            row.AddValue("Kaster op uden i øvrigt at være syg", this.AnswerToValue(schema.FoodThrowsUp, "0"));
-            row.AddValue("Gennemgående glad og tilfreds", this.AnswerToValue(schema.EmotionHappy, "0"));
-            row.AddValue("Ofte irritabel, pirrelig, utilfreds", this.AnswerToValue(schema.EmotionAnnoyed, "0"));
-            row.AddValue("Græder meget", this.AnswerToValue(schema.EmotionCries, "0"));
-            row.AddValue("Følelsesmæssig nedtonet", this.AnswerToValue(schema.EmotionTonedDown, "0"));
-            row.AddValue("Nysgerrig, udforskende", this.AnswerToValue(schema.CuriousExplore, "0"));
-            row.AddValue("Kan fokusere sin opmærksomhed", this.AnswerToValue(schema.AttentionFocus, "0"));
-            row.AddValue("Fastholde koncentration", this.AnswerToValue(schema.AttentionLock, "0"));
-            row.AddValue("Afledes let", this.AnswerToValue(schema.AttentionDisturbed, "0"));
-            row.AddValue("Motorisk udvikling", this.AnswerToValue(schema.MotorDevelopment, "0"));
-            row.AddValue("Generelt nedsat aktivitetsniveau", this.AnswerToValue(schema.MotorLowActivity, "0"));
-            row.AddValue("Generelt øget aktivitetsniveau", this.AnswerToValue(schema.MotorExtendedActivity, "0"));
-            row.AddValue("Impulsivitet", this.AnswerToValue(schema.MotorImpulsive, "0"));
-            row.AddValue("Øjenkontakt", this.AnswerToValue(schema.CommunicationEye, "0"));
-            row.AddValue("Kontaktsmil", this.AnswerToValue(schema.CommunicationSmile, "0"));
-            row.AddValue("Interesseret i kontakt", this.AnswerToValue(schema.CommunicationInterest, "0"));
-            row.AddValue("Gensidig kommunikation", this.AnswerToValue(schema.CommunicationMutual, "0"));
-            row.AddValue("Fælles opmærksomhed", this.AnswerToValue(schema.CommunicationTogether, "0"));
-            row.AddValue("Kropskontakt", this.AnswerToValue(schema.CommunicationBody, "0"));
-            row.AddValue("Selektivitet", this.AnswerToValue(schema.CommunicationSelective, "0"));
-            row.AddValue("Sprogforståelse", this.AnswerToValue(schema.LanguageUnderstanding, "0"));
-            row.AddValue("Sprogligt udtryk", this.AnswerToValue(schema.LanguageExpression, "0"));
+            row.AddValue("Fast søvnrytme", this.CsvAnswer(schema, s => s.SleepSteady));
+            row.AddValue("Indsovning", this.CsvAnswer(schema, s => s.SleepIn));
+            row.AddValue("Sammenhængende søvn", this.CsvAnswer(schema, s => s.SleepConnected));
+            row.AddValue("Appetitregulering", this.CsvAnswer(schema, s => s.FoodAppetite));
+            row.AddValue("Småtspisende", this.CsvAnswer(schema, s => s.FoodSmall));
+            row.AddValue("Vægrer sig ved at spise", this.CsvAnswer(schema, s => s.FoodReject));
+            row.AddValue("Kaster op uden i øvrigt at være syg", this.CsvAnswer(schema, s => s.FoodThrowsUp));
+            row.AddValue("Gennemgående glad og tilfreds", this.CsvAnswer(schema, s => s.EmotionHappy));
+            row.AddValue("Ofte irritabel, pirrelig, utilfreds", this.CsvAnswer(schema, s => s.EmotionAnnoyed));
+            row.AddValue("Græder meget", this.CsvAnswer(schema, s => s.EmotionCries));
+            row.AddValue("Følelsesmæssig nedtonet", this.CsvAnswer(schema, s => s.EmotionTonedDown));
+            row.AddValue("Nysgerrig, udforskende", this.CsvAnswer(schema, s => s.CuriousExplore));
+            row.AddValue("Kan fokusere sin opmærksomhed", this.CsvAnswer(schema, s => s.AttentionFocus));
+            row.AddValue("Fastholde koncentration", this.CsvAnswer(schema, s => s.AttentionLock));
+            row.AddValue("Afledes let", this.CsvAnswer(schema, s => s.AttentionDisturbed));
+            row.AddValue("Motorisk udvikling", this.CsvAnswer(schema, s => s.MotorDevelopment));
+            row.AddValue("Generelt nedsat aktivitetsniveau", this.CsvAnswer(schema, s => s.MotorLowActivity));
+            row.AddValue("Generelt øget aktivitetsniveau", this.CsvAnswer(schema, s => s.MotorExtendedActivity));
+            row.AddValue("Impulsivitet", this.CsvAnswer(schema, s => s.MotorImpulsive));
+            row.AddValue("Øjenkontakt", this.CsvAnswer(schema, s => s.CommunicationEye));
+            row.AddValue("Kontaktsmil", this.CsvAnswer(schema, s => s.CommunicationSmile));
+            row.AddValue("Interesseret i kontakt", this.CsvAnswer(schema, s => s.CommunicationInterest));
+            row.AddValue("Gensidig kommunikation", this.CsvAnswer(schema, s => s.CommunicationMutual));
+            row.AddValue("Fælles opmærksomhed", this.CsvAnswer(schema, s => s.CommunicationTogether));
+            row.AddValue("Kropskontakt", this.CsvAnswer(schema, s => s.CommunicationBody));
+            row.AddValue("Selektivitet", this.CsvAnswer(schema, s => s.CommunicationSelective));
+            row.AddValue("Sprogforståelse", this.CsvAnswer(schema, s => s.LanguageUnderstanding));
+            row.AddValue("Sprogligt udtryk", this.CsvAnswer(schema, s => s.LanguageExpression));
 
             return row;
         }
@@ -366,6 +365,11 @@ namespace PrireRel.ObdeRa.Export
             retString = retString + separator;
 
             return retString;
+        }
+
+        private string CsvAnswer(PUFSchemaDataObject schema, Func<PUFSchemaDataObject, PUFSchemaDataObject.Answers?> answer)
+        {
+            return schema == null ? "" : this.AnswerToValue(answer(schema), "0");
         }
     }
 }
