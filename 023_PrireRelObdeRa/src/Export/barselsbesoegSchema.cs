@@ -175,15 +175,15 @@ namespace PrireRel.ObdeRa.Export
         /// </summary>
         public string genKommuneNr(ChildObject c)
         {
-            // Only fetched when a child is given. Inside the branch below, cdo is dereferenced
-            // without a null check, so a child whose details are not found is not handled here.
+            // Only fetched when a child is given. Inside the branch below, a child whose details
+            // are not found falls back to the default, as in the CSV form.
             ChildDetailsObject cdo = c == null ? null : (ChildDetailsObject)DataManagerFactory.ChildDetailsDataManager.GetObjectByID(c.ChildId.ToString());
 
             string temp = "";
 
             if (c != null)
             {
-                temp += handleIntNullableValueProper(cdo.HomeCountyCode, "999");
+                temp += handleIntNullableValueProper(cdo?.HomeCountyCode, "999");
             }
             else
             {
