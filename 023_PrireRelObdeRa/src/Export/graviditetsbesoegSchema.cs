@@ -542,12 +542,12 @@ namespace PrireRel.ObdeRa.Export
 		public CsvRowData genMorsPsykiskeTilstandCsv(PregnancyJournalSchemaDataObject ps)
 		{
 			var rowData = new CsvRowData();
-			rowData.AddValue("Dato", handleBool(ps?.MorsPsykiskeTilstandIngenBemaerkninger));
-			rowData.AddValue("Dato", handleBool(ps?.MorsPsykiskeTilstandKedAfDetTrist));
-			rowData.AddValue("Dato", handleBool(ps?.MorsPsykiskeTilstandAngst));
-			rowData.AddValue("Dato", handleBool(ps?.MorsPsykiskeTilstandSoevnproblemer));
-			rowData.AddValue("Dato", handleBool(ps?.MorsPsykiskeTilstandBangeForFoedslen));
-			rowData.AddValue("Dato", handleBool(ps?.MorsPsykiskeTilstandAndet));
+			rowData.AddValue("Psykisk tilstand: ingen bemærkninger", handleBool(ps?.MorsPsykiskeTilstandIngenBemaerkninger));
+			rowData.AddValue("Psykisk tilstand: ked af det/trist", handleBool(ps?.MorsPsykiskeTilstandKedAfDetTrist));
+			rowData.AddValue("Psykisk tilstand: angst", handleBool(ps?.MorsPsykiskeTilstandAngst));
+			rowData.AddValue("Psykisk tilstand: søvnproblemer", handleBool(ps?.MorsPsykiskeTilstandSoevnproblemer));
+			rowData.AddValue("Psykisk tilstand: bange for fødslen", handleBool(ps?.MorsPsykiskeTilstandBangeForFoedslen));
+			rowData.AddValue("Psykisk tilstand: andet", handleBool(ps?.MorsPsykiskeTilstandAndet));
 			return rowData;
 		}
 
