@@ -171,7 +171,7 @@ namespace PrireRel.ObdeRa.Export
                     sb += c.Cpr;
                 }
                 sb += separator;
-                if (cd.HomeCountyCode != null)
+                if (cd?.HomeCountyCode != null)
                 {
                     sb += cd.HomeCountyCode;
                 }
