@@ -89,7 +89,7 @@ namespace PrireRel.ObdeRa.Export {
         /// <param name="c">Barnet</param>
         /// <returns>Schema Header</returns>
         public String genSchemaHeader(ChildObject c) {
-            ChildDetailsObject childDetails = (ChildDetailsObject)DataManagerFactory.ChildDetailsDataManager.GetObjectByID(c.ChildId.ToString());
+            ChildDetailsObject childDetails = c != null ? (ChildDetailsObject)DataManagerFactory.ChildDetailsDataManager.GetObjectByID(c.ChildId.ToString()) : null;
 
             String result = "";
             // The header always starts with "2" and then ObdeRaId, each followed by the separator,
@@ -97,7 +97,7 @@ namespace PrireRel.ObdeRa.Export {
             result += "2" + separator; //Nærhed
             result += ObdeRaId + separator; //Implementering/egen institution/it-platform
             if (c != null) {
-                result += handleIntNullableValueProper(childDetails.HomeCountyCode, "0",  4); //Bopæl
+                result += handleIntNullableValueProper(childDetails?.HomeCountyCode, "0",  4); //Bopæl
             } else {
                 // With no child, the residence code is written as "0000" followed by the
                 // separator.
@@ -278,8 +278,11 @@ namespace PrireRel.ObdeRa.Export {
         {
             CsvRowData row = new CsvRowData();
 
-            // This version uses parent and cd directly, with no check for a null parent like the
-            // one in genForaelderData.
+            // Like genForaelderData, nothing is added for a null parent; otherwise parent and cd
+            // are used directly.
+            if (parent == null) {
+                return row;
+            }
             row.AddValue("education 10 grade", handleChoices(parent.education10gradeOrLower, "1", "2", "0", "0"));
             row.AddValue("education Upper 2nd School", handleChoices(parent.educationUpperSecondarySchool, "1", "2", "0", "0"));
             row.AddValue("education Vocational training", handleChoices(parent.VocationalTraining, "1", "2", "0", "0"));
