@@ -324,9 +324,8 @@ namespace PrireRel.ObdeRa.Export
             }
             else
             {
-                // An absent parent writes two fields, while a present parent writes only one. The
-                // width of this block therefore depends on whether the parent exists.
-                end.Append("0" + this.separator);
+                // An absent parent writes one field, like a present parent, so the width of this
+                // block does not depend on whether the parent exists.
                 end.Append("0" + this.separator);
             }
             return end.ToString();
@@ -1298,9 +1297,8 @@ namespace PrireRel.ObdeRa.Export
             }
             else
             {
-                // The fallback literal has eight fields, while the branch above writes two. It
-                // also uses ';' directly, not the separator.
-                end = "0;0;0;0;0;;;";
+                // The fallback writes two fields, like the branch above.
+                end = "0" + this.separator + "0" + this.separator;
             }
 
             return end;
@@ -1868,11 +1866,7 @@ namespace PrireRel.ObdeRa.Export
             }
             else
             {
-                // The fallback writes 13 fields, far more than the four or so fields of the filled
-                // branch.
-                end.Append("0" + this.separator + this.separator + this.separator);
-                end.Append("0" + this.separator + this.separator + this.separator);
-                end.Append("0" + this.separator + this.separator + this.separator);
+                // The fallback writes four fields, like the filled branch.
                 end.Append("0" + this.separator + this.separator + this.separator + this.separator);
             }
             return end.ToString();
@@ -1948,12 +1942,12 @@ namespace PrireRel.ObdeRa.Export
                 end += this.separator;
                 if (child.DiseaseFather == choices.yes)
                 {
-                    end += child.DiseaseFatherDescription.Replace(";", ":");
+                    end += child.DiseaseFatherDescription?.Replace(";", ":");
                 }
                 end += this.separator;
                 if (child.DiseaseSiblings == choices.yes)
                 {
-                    end += child.DiseaseSiblingsDescription.Replace(";", ":");
+                    end += child.DiseaseSiblingsDescription?.Replace(";", ":");
                 }
                 end += this.separator;
             }
@@ -2289,10 +2283,9 @@ namespace PrireRel.ObdeRa.Export
             }
 
 
-            // Only the first entry of the list is examined in each age band, because every branch
-            // ends in break. If that entry falls outside the band, the band gets the unknown codes
-            // even when a later entry would fit. Each of the three loops therefore adds exactly
-            // one height/weight pair.
+            // In each age band the first entry that fits is used. When no entry fits, the band
+            // gets the unknown codes once the last entry has been examined. Each of the three
+            // loops therefore adds exactly one height/weight pair.
             if ((gclMother != null) && (gclMother.Count > 0))
             {
                 //hvis søgning igennem barnets jounal har resulteret i et resultat
@@ -2308,10 +2301,9 @@ namespace PrireRel.ObdeRa.Export
                         end.Append(this.genMorFarHoejdeVaegt(gcM));
                         break;
                     }
-                    else
+                    else if (object.ReferenceEquals(gcM, gclMother[gclMother.Count - 1]))
                     {
                         end.Append(this.genMorFarHoejdeVaegt(null));
-                        break;
                     }
                 }
                 foreach (
@@ -2326,10 +2318,9 @@ namespace PrireRel.ObdeRa.Export
                         end.Append(this.genMorFarHoejdeVaegt(gcM));
                         break;
                     }
-                    else
+                    else if (object.ReferenceEquals(gcM, gclMother[gclMother.Count - 1]))
                     {
                         end.Append(this.genMorFarHoejdeVaegt(null));
-                        break;
                     }
 
                 }
@@ -2345,10 +2336,9 @@ namespace PrireRel.ObdeRa.Export
                         end.Append(this.genMorFarHoejdeVaegt(gcM));
                         break;
                     }
-                    else
+                    else if (object.ReferenceEquals(gcM, gclMother[gclMother.Count - 1]))
                     {
                         end.Append(this.genMorFarHoejdeVaegt(null));
-                        break;
                     }
                 }
             }
@@ -2371,10 +2361,9 @@ namespace PrireRel.ObdeRa.Export
                         end.Append(this.genMorFarHoejdeVaegt(gcF));
                         break;
                     }
-                    else
+                    else if (object.ReferenceEquals(gcF, gclFather[gclFather.Count - 1]))
                     {
                         end.Append(this.genMorFarHoejdeVaegt(null));
-                        break;
                     }
                 }
                 foreach (
@@ -2387,10 +2376,9 @@ namespace PrireRel.ObdeRa.Export
                         end.Append(this.genMorFarHoejdeVaegt(gcF));
                         break;
                     }
-                    else
+                    else if (object.ReferenceEquals(gcF, gclFather[gclFather.Count - 1]))
                     {
                         end.Append(this.genMorFarHoejdeVaegt(null));
-                        break;
                     }
                 }
                 foreach (
@@ -2403,10 +2391,9 @@ namespace PrireRel.ObdeRa.Export
                         end.Append(this.genMorFarHoejdeVaegt(gcF));
                         break;
                     }
-                    else
+                    else if (object.ReferenceEquals(gcF, gclFather[gclFather.Count - 1]))
                     {
                         end.Append(this.genMorFarHoejdeVaegt(null));
-                        break;
                     }
                 }
             }
@@ -2446,10 +2433,9 @@ namespace PrireRel.ObdeRa.Export
                         result.AddMultiple(this.genMorFarHoejdeVaegtCsv(gcM, motherSuffix));
                         break;
                     }
-                    else
+                    else if (object.ReferenceEquals(gcM, gclMother[gclMother.Count - 1]))
                     {
                         result.AddMultiple(this.genMorFarHoejdeVaegtCsv(null, motherSuffix));
-                        break;
                     }
                 }
 
@@ -2464,10 +2450,9 @@ namespace PrireRel.ObdeRa.Export
                         result.AddMultiple(this.genMorFarHoejdeVaegtCsv(gcM, motherSuffix));
                         break;
                     }
-                    else
+                    else if (object.ReferenceEquals(gcM, gclMother[gclMother.Count - 1]))
                     {
                         result.AddMultiple(this.genMorFarHoejdeVaegtCsv(null, motherSuffix));
-                        break;
                     }
 
                 }
@@ -2483,10 +2468,9 @@ namespace PrireRel.ObdeRa.Export
                         result.AddMultiple(this.genMorFarHoejdeVaegtCsv(gcM, motherSuffix));
                         break;
                     }
-                    else
+                    else if (object.ReferenceEquals(gcM, gclMother[gclMother.Count - 1]))
                     {
                         result.AddMultiple(this.genMorFarHoejdeVaegtCsv(null, motherSuffix));
-                        break;
                     }
                 }
             }
@@ -2511,10 +2495,9 @@ namespace PrireRel.ObdeRa.Export
                         result.AddMultiple(this.genMorFarHoejdeVaegtCsv(gcF, motherSuffix));
                         break;
                     }
-                    else
+                    else if (object.ReferenceEquals(gcF, gclFather[gclFather.Count - 1]))
                     {
                         result.AddMultiple(this.genMorFarHoejdeVaegtCsv(null, motherSuffix));
-                        break;
                     }
                 }
 
@@ -2529,10 +2512,9 @@ namespace PrireRel.ObdeRa.Export
                         result.AddMultiple(this.genMorFarHoejdeVaegtCsv(gcF, motherSuffix));
                         break;
                     }
-                    else
+                    else if (object.ReferenceEquals(gcF, gclFather[gclFather.Count - 1]))
                     {
                         result.AddMultiple(this.genMorFarHoejdeVaegtCsv(null, motherSuffix));
-                        break;
                     }
                 }
                 motherSuffix = "far 5";
@@ -2546,10 +2528,9 @@ namespace PrireRel.ObdeRa.Export
                         result.AddMultiple(this.genMorFarHoejdeVaegtCsv(gcF, motherSuffix));
                         break;
                     }
-                    else
+                    else if (object.ReferenceEquals(gcF, gclFather[gclFather.Count - 1]))
                     {
                         result.AddMultiple(this.genMorFarHoejdeVaegtCsv(null, motherSuffix));
-                        break;
                     }
                 }
             }
