@@ -272,11 +272,11 @@ namespace PrireRel.ObdeRa.Export
                 {
                     if (pse.ClassName.Length > 0)
                     {
-                        // The length check uses the untrimmed name while the cut uses the trimmed
-                        // one. Substring(0, 3) is therefore reached only when the raw name is
-                        // longer than 3, which guards against an out-of-range cut on short names.
-                        // For example, " 2a " (length 4) trims to "2a", and Substring would throw.
-                        if (pse.ClassName.Length > 3)
+                        // The length check and the cut both use the trimmed name. Substring(0, 3)
+                        // is therefore reached only when the trimmed name is longer than 3, which
+                        // guards against an out-of-range cut on short names.
+                        // For example, " 2a " (length 4) trims to "2a" and is written whole.
+                        if (pse.ClassName.Trim().Length > 3)
                         {
                             sb.Append(pse.ClassName.Trim().Substring(0, 3).Trim() + separator);
                         }
@@ -446,7 +446,7 @@ namespace PrireRel.ObdeRa.Export
                 {
                     if (phe.ClassName.Length > 0)
                     {
-                        if (phe.ClassName.Length > 3)
+                        if (phe.ClassName.Trim().Length > 3)
                         {
                             sb.Append(phe.ClassName.Trim().Substring(0, 3).Trim() + separator);
                         }
@@ -580,8 +580,8 @@ namespace PrireRel.ObdeRa.Export
             string tekst = "";
             if (c != null)
             {
-                // cdo is not checked, so an unknown child ID makes this dereference throw.
-                tekst += this.handleIntNullableValueProper(cdo.HomeCountyCode, "999");
+                // A child whose details are not found gets "999", as a missing code does.
+                tekst += this.handleIntNullableValueProper(cdo?.HomeCountyCode, "999");
             }
             else
             {
