@@ -65,8 +65,7 @@ namespace PrireRel.ObdeRa.Export
 
 			#region Hoved
 
-			// When a1 is null this section writes no fields at all, while the other sections write
-			// placeholders.
+			// When a1 is null each section writes placeholders.
 			sb.Append(gen_A1_reflekser(a1));
 			sb.Append(gen_A1_hoved(a1));
 			sb.Append(gen_B1_hoved(b1));
@@ -365,7 +364,7 @@ namespace PrireRel.ObdeRa.Export
 				}
 
 				res = res + separator;
-				res = res + handleIntNullableValueProper(cd.HomeCountyCode, "");
+				res = res + handleIntNullableValueProper(cd?.HomeCountyCode, "");
 			}
 			else
 			{
@@ -450,6 +449,7 @@ namespace PrireRel.ObdeRa.Export
 			else
 			{
 				// Without birth information, each field is written as "0" rather than left empty.
+				res = res + "0" + separator;
 				res = res + "0" + separator;
 				res = res + "0" + separator;
 				res = res + "0" + separator;
@@ -567,6 +567,10 @@ namespace PrireRel.ObdeRa.Export
 				res = res + handleBooleanNullable(a1.Searching);
 				res = res + handleBooleanNullable(a1.Grasping);
 				res = res + handleBooleanNullable(a1.Grasps);
+			}
+			else
+			{
+				res = res + generateFalse(5);
 			}
 			return res;
 		}
@@ -1284,9 +1288,8 @@ namespace PrireRel.ObdeRa.Export
 			{
 				res.AddValue("Hud og navle C, ingen bemærkninger", handleBooleanNullable(c1?.NormalConditionsSkinNavel));
 				res.AddValue("Farver C", handleBooleanNullable(c1?.Colours));
-				// This column reads DrySkin under the jaundice label, and the following columns
-				// shift by one label relative to the journal line.
-				res.AddValue("Gulsot C", handleBooleanNullable(c1?.DrySkin));
+				// Visit C has no jaundice field, so this column holds DrySkin.
+				res.AddValue("Huden C", handleBooleanNullable(c1?.DrySkin));
 				res.AddValue("Hæmangiom C", handleBooleanNullable(c1?.SkinInDiaperRegion));
 				res.AddValue("Navle C", handleBooleanNullable(c1?.Navel));
 				res.AddValue("Trøske C", handleBooleanNullable(c1?.Troeske));
@@ -1630,8 +1633,8 @@ namespace PrireRel.ObdeRa.Export
 			{
 				res.AddValue("Hud og navle D, ingen bemærkninger", handleBooleanNullable(d1?.NormalConditionsSkinNavel));
 				res.AddValue("Farver D", handleBooleanNullable(d1?.Colours));
-				res.AddValue("Gulsot D", handleBooleanNullable(d1?.DrySkin));
-				res.AddValue("Huden D", handleBooleanNullable(d1?.SkinInDiaperRegion));
+				res.AddValue("Huden D", handleBooleanNullable(d1?.DrySkin));
+				res.AddValue("Hæmangiom D", handleBooleanNullable(d1?.SkinInDiaperRegion));
 				res.AddValue("Navle D", handleBooleanNullable(d1?.Navel));
 				res.AddValue("Trøske D", handleBooleanNullable(d1?.Troeske));
 				res.AddValue("Eksem D", handleBooleanNullable(d1?.Eczema));
