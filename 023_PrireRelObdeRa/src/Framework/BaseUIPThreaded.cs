@@ -31,6 +31,12 @@ namespace PrireRel.ObdeRa.Framework
             bw.RunWorkerCompleted -= bw_RunWorkerCompleted;
             bw.Dispose();
 
+            if (e.Error != null)
+            {
+                // Loading failed: DataReady is skipped and the control stays disabled.
+                throw new InvalidOperationException("PrepareData failed.", e.Error);
+            }
+
             DataReady();
 
             // Enabled is only restored after DataReady returns; if DataReady throws, the control
@@ -47,7 +53,7 @@ namespace PrireRel.ObdeRa.Framework
         void bw_DoWork(object sender, DoWorkEventArgs e)
         {
             // Runs on a pool thread and must not touch controls. An exception here is captured in
-            // e.Error, which is not inspected, so DataReady still runs.
+            // e.Error, and DataReady is then not run.
             PrepareData();
         }
 
