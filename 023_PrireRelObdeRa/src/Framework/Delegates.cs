@@ -193,9 +193,9 @@ namespace PrireRel.ObdeRa.Framework
             // order, which is not defined. A delegate that adds or removes subscribers during this
             // loop makes the enumeration throw.
             foreach(ObjectPushSubscriber o in this.Values) {
-                // A subscriber that has no entry for this exact push type is skipped, so the -1
-                // lookup below is only reached when the entry exists but holds null.
-                if (o.Subscriptions.Contains(args.PushType)) {
+                // A subscriber that has neither an entry for this exact push type nor a -1 entry
+                // is skipped; a missing or null entry for the push type falls back to -1.
+                if (o.Subscriptions.Contains(args.PushType) || o.Subscriptions.Contains(-1)) {
                     ObjectPushSubscription t = o.Subscriptions[args.PushType];
                     if (t != null) {
                         t.SubscriptionDelegate.Invoke(uip, args);
