@@ -561,9 +561,9 @@ namespace PrireRel.ObdeRa.Framework
         private void uip_UIPHasChanges(IUIProcess sender, bool hasChanges)
         {
             log.Debug("uipmanager catched uip has changes change to - " + hasChanges.ToString());
-            // Raised without a null check, so UIPHasChangesChanged must have a subscriber before
-            // any UIP reports a change.
-            this.UIPHasChangesChanged(sender, null);
+            // Raised only when UIPHasChangesChanged has a subscriber.
+            if (this.UIPHasChangesChanged != null)
+                this.UIPHasChangesChanged(sender, null);
         }
 
         /// <summary>
