@@ -37,13 +37,13 @@ namespace PrireRel.ObdeRa.Group.DL
 			get
 			{
 				// Returns GroupId as text, so the key sorts and compares as a string rather than a
-				// number; the setter stores the string under the same field that GroupId casts to
-				// int.
+				// number; the setter parses the string back to an int before storing it under the
+				// same field that GroupId casts to int.
 				return Items[ITEM_GROUP_ID].ToString();
 			}
 			set
 			{
-				Items[ITEM_GROUP_ID] = value;
+				Items[ITEM_GROUP_ID] = int.Parse(value);
 			}
 		}
 		
@@ -59,8 +59,7 @@ namespace PrireRel.ObdeRa.Group.DL
 		[DataField("groupId")]
 		public int GroupId
 		{
-			// An unboxing cast, so it throws if the field has not been set yet or holds a string
-			// placed there through UniqueKey.
+			// An unboxing cast, so it throws if the field has not been set yet.
 			get{ return (int)Items[ITEM_GROUP_ID]; }
 			set{ Items[ITEM_GROUP_ID] = value; }
 		}
