@@ -81,8 +81,12 @@ namespace PrireRel.ObdeRa.Group.UI.CreateGroup
 
             GroupObject groupObject = new GroupObject();
             groupObject.Identifier = this.ctrl.textBoxId.Text;
-            // Throws if no type is selected, because the cast yields null and int.Parse rejects
-            // it.
+            // When no type is selected the user is told so and no group is created.
+            if (ctrl.ComboBoxCreateGroupType.SelectedValue == null)
+            {
+                MessageBox.Show("Vælg en gruppetype.", this.FunctionName);
+                return;
+            }
             groupObject.GroupType = int.Parse((string)ctrl.ComboBoxCreateGroupType.SelectedValue);
             groupObject.Name = this.ctrl.textBoxCreateGroupeNamee.Text;
             // we should not do simple null-checks, since the combobox might not be null, but -, which does not make sense with an int.
