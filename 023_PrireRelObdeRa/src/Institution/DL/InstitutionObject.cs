@@ -93,8 +93,8 @@ namespace PrireRel.ObdeRa.Institution.DL
 		{
 			// The key is the institution ID rendered as text, for example 42 becomes "42".
 			get { return Items[ITEM_INSTITUTION_ID].ToString(); }
-			// This stores the string itself rather than converting it to an int.
-			set { Items[ITEM_INSTITUTION_ID] = value; }
+			// This converts the string to an int before storing it.
+			set { Items[ITEM_INSTITUTION_ID] = int.Parse(value); }
 		}
 
 		/// <summary>
