@@ -105,7 +105,12 @@ namespace PrireRel.ObdeRa.Institution.UI.CreateInstitution
             InstitutionObject institution = new InstitutionObject();
             institution.Name = ctrl.textBoxCreateInstitutionNamee.Text;
             institution.InstitutionCode = ctrl.textBoxCreateInstitutionCode.Text;
-            // Throws if no type is selected, because the null SelectedValue cannot be parsed.
+            // A type must be selected, because a null SelectedValue cannot be parsed.
+            if (ctrl.ComboBoxCreateInstitutionType.SelectedValue == null)
+            {
+                MessageBox.Show("Vælg en institutionstype.", this.FunctionName);
+                return;
+            }
             institution.InstitutionType = int.Parse((string)ctrl.ComboBoxCreateInstitutionType.SelectedValue);
             // Index 0 is the "-" entry; choosing it leaves HealthcarePerson1 unset.
             if (ctrl.ComboBoxCreateInstitutionHealthVisitor.SelectedIndex > 0)
