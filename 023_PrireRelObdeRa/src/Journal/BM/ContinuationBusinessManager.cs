@@ -23,9 +23,19 @@ namespace PrireRel.ObdeRa.Journal.BM
     public ContinuationBusinessManager(int _entityId)
     {
       entityId = _entityId;
-      // The subscription is never removed, so the shared journal manager keeps this instance alive
-      // and keeps calling it.
-      DataManagerFactory.journalEntryManager.DataOutOfSyncEvent += new PrireRel.Data.DataManagerSimple.DataOutOfSyncEventEventHandler(journalEntryManager_DataOutOfSyncEvent);
+      // The shared journal manager holds this instance only weakly; once the instance is collected
+      // the handler removes itself on its next call.
+      WeakReference weakSelf = new WeakReference(this);
+      PrireRel.Data.DataManagerSimple.DataOutOfSyncEventEventHandler handler = null;
+      handler = delegate(string key)
+      {
+        ContinuationBusinessManager target = weakSelf.Target as ContinuationBusinessManager;
+        if (target != null)
+          target.journalEntryManager_DataOutOfSyncEvent(key);
+        else
+          DataManagerFactory.journalEntryManager.DataOutOfSyncEvent -= handler;
+      };
+      DataManagerFactory.journalEntryManager.DataOutOfSyncEvent += handler;
     }
 
     public event EventHandler DataChanged;
