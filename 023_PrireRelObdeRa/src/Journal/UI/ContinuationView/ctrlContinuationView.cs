@@ -693,9 +693,9 @@ namespace PrireRel.ObdeRa.Journal.UI.ContinuationView
 
     private void buttonSendLinesToConnectedChildren_Click(object sender, EventArgs e)
     {
-      // Invoked without a null check, so clicking Send throws unless a handler is attached to
+      // Clicking Send does nothing unless a handler is attached to
       // SendLinesToConnectedChildren.
-      SendLinesToConnectedChildren.Invoke(sender, e);
+      SendLinesToConnectedChildren?.Invoke(sender, e);
     }
 
 		private void listViewLines_ItemActivate(object sender, System.EventArgs e)
