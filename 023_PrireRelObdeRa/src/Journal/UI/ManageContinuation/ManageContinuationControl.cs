@@ -136,6 +136,10 @@ namespace PrireRel.ObdeRa.Journal.UI.ManageContinuation
                         NoteHeader = titleText.Substring(0, pos);
                         textBoxText.Text = _continuationItem.Text.Substring(pos + Environment.NewLine.Length);
                     }
+                    else
+                    {
+                        textBoxText.Text = titleText;
+                    }
                 }
                 else
                 {
