@@ -311,16 +311,19 @@ namespace PrireRel.ObdeRa.Journal.UI.ManageContinuation
                 {
                     if (usageMode == enumContinuationUsageMode.Activity)
                     {
-                        // Without an activity list the note goes to entityId. That field stays 0
-                        // when the entityId argument was not given.
+                        // Without an activity list the note goes to each of entityIds when given,
+                        // otherwise to entityId.
                         if (this.activitiesToSaveWithNote == null)
                         {
-                            ContinuationItem continuationItem = new ContinuationItem();
-                            continuationItem.ContinuationType = (enumContinuationType) ctrl.comboBoxType.SelectedValue;
-                            continuationItem.ContinuationCategory = ContinuationHelper.ContinuationTypeToContinuationCategory(continuationItem.ContinuationType, ctrl.checkBoxBVL.Checked);
-                            continuationItem.Text = ctrl.NoteText;
-                            ContinuationBusinessManager bm = new ContinuationBusinessManager(entityId);
-                            bm.add(continuationItem);
+                            foreach (int id in this.entityIds ?? new[] { entityId })
+                            {
+                                ContinuationItem continuationItem = new ContinuationItem();
+                                continuationItem.ContinuationType = (enumContinuationType) ctrl.comboBoxType.SelectedValue;
+                                continuationItem.ContinuationCategory = ContinuationHelper.ContinuationTypeToContinuationCategory(continuationItem.ContinuationType, ctrl.checkBoxBVL.Checked);
+                                continuationItem.Text = ctrl.NoteText;
+                                ContinuationBusinessManager bm = new ContinuationBusinessManager(id);
+                                bm.add(continuationItem);
+                            }
                         }
                         else
                         {
