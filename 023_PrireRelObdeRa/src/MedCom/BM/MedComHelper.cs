@@ -213,10 +213,10 @@ namespace PrireRel.ObdeRa.MedCom.BM
                     if (allChildrenExists)
                     {
                         MessageBox.Show("Auto-oprettelsen kan ikke gennemføres, da alle børn i denne fødselsanmeldelse allerede findes i systemet.", "Advarsel", MessageBoxButtons.OK, MessageBoxIcon.Warning);
-                        // Returning here also abandons every later BirthNotification in the same
-                        // message, not just this one; records made for earlier notifications stay
+                        // Only this BirthNotification is skipped; later ones in the same message
+                        // are still processed, and records made for earlier notifications stay
                         // in place.
-                        return;
+                        continue;
                     }
                 }
                 // Both found and created mothers are added, so an existing mother is also opened
@@ -484,9 +484,9 @@ namespace PrireRel.ObdeRa.MedCom.BM
                         {
                             var childDetails = (ChildDetailsObject)DataManagerFactory.ChildDetailsDataManager.GetObjectByID(newChild.ChildId.ToString());
                             // The practitioner text is appended to any existing PartnerPhysician,
-                            // e.g. "Clinic(X:123)", on the loaded object only; nothing here saves
-                            // the details object.
+                            // e.g. "Clinic(X:123)", and the details object is then saved.
                             childDetails.PartnerPhysician = childDetails.PartnerPhysician + bnt.Practitioner.OrganisationName + "(" + bnt.Practitioner.IdentifierCode + ":" + bnt.Practitioner.Identifier + ")";                            
+                            DataManagerFactory.ChildDetailsDataManager.Update(childDetails);
                         }
 
                         AddCreatedFromBirthNotificationHistoryEntry(newChild);
