@@ -60,6 +60,11 @@ namespace PrireRel.ObdeRa.MedCom.UI.Address
 		{
 			// Fills the labels from the final result; the counts are only meaningful once the job
 			// reports done.
+			if (e.Result == null)
+			{
+				ctrl.labelStatusValue.Text = "Importen fejlede";
+				return;
+			}
 			ctrl.labelStatusValue.Text = e.Result.State;
 			ctrl.labelCreatedValue.Text = e.Result.Created.ToString();
 			ctrl.labelRemovedValue.Text = e.Result.Removed.ToString();
