@@ -71,11 +71,11 @@ namespace PrireRel.CybeTor.Plugin.Romexis
 		static private unsafe extern Int16 DxSelectPatient(IntPtr pszPatientID, out Int16 *pnImageCount);
 
 		// InsertPatient function
-		[DllImport("PmBridge.dll", CharSet=CharSet.Auto)]
+		[DllImport("PmBridge.dll", CharSet=CharSet.Ansi)]
 		static private extern Int16 DxInsertPatient(IntPtr pszPatientID, String pszFamilyName, String pszFirstName, IntPtr pszBirthDate, String pszDoctor);
 
 		// UpdatePatient function
-		[DllImport("PmBridge.dll", CharSet=CharSet.Auto)]
+		[DllImport("PmBridge.dll", CharSet=CharSet.Ansi)]
 		static private extern Int16 DxUpdatePatient(IntPtr pszPatientID, String pszFamilyName, String pszFirstName, IntPtr pszBirthDate, String pszDoctor);
 
 		// DxGetDBStatus function
