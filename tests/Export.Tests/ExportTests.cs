@@ -3,6 +3,7 @@ using System.Configuration;
 using System.Data;
 using System.IO;
 using System.Linq;
+using System.Text.RegularExpressions;
 using System.Xml;
 using NUnit.Framework;
 using PrireRel.CybeTor.PRIDANIA.Export.Client.Base;
@@ -165,6 +166,33 @@ namespace PrireRel.CybeTor.PRIDANIA.Export.Client.Tests
             Assert.That(SimpleTaskWriterBase.WrittenFiles.Count, Is.EqualTo(writtenFiles));
             Assert.That(Count("PRIDANIA_MEDCOM_LOG"), Is.EqualTo(4));
             Assert.That(Count("PRIDANIAInvoiceExportItem"), Is.EqualTo(exportItems));
+        }
+
+        [Test]
+        public void AnotherInvoiceOfTheSameDebtorTakesTheNextIndex()
+        {
+            DataManager.ExecuteNonQuery("UPDATE PRIDANIAInvoice SET total = 75 WHERE invoiceId = 6", "PrireRel");
+
+            string exportId = (DateTime.Now - DBHelper.BATCHSTARTDATE).Days.ToString();
+            new TaskExecuter(TaskConfigWithoutShutdown()).ExecuteTasks();
+
+            string[] lines = File.ReadAllLines(Path.Combine(outputDirectory, "Debitor_" + exportId + ".txt"));
+            Assert.That(lines.Where(line => line.StartsWith("02$0101701018$")).Select(line => line.Split('$')[3]).OrderBy(index => index),
+                        Is.EqualTo(new[] { "0", "1" }));
+        }
+
+        [Test]
+        public void EachFieldOfAPayoutRecordHasItsOwnTag()
+        {
+            string exportId = (DateTime.Now - DBHelper.BATCHSTARTDATE).Days.ToString();
+            new TaskExecuter(TaskConfigWithoutShutdown()).ExecuteTasks();
+
+            string[] payouts = File.ReadAllLines(Path.Combine(outputDirectory, "G68_G69_" + exportId + ".txt")).Where(line => line.StartsWith("LORVAFENG68")).ToArray();
+            Assert.That(payouts.Length, Is.EqualTo(2));
+            foreach (string payout in payouts)
+            {
+                Assert.That(Regex.Matches(payout, "&[0-9]{2}").Cast<Match>().Select(tag => tag.Value), Is.Unique);
+            }
         }
 
         [Test]
