@@ -143,5 +143,76 @@ namespace PrireRel.CybeTor.PRIDANIA.Export.Client.Tests
                 }
             }
         }
+
+        [Test]
+        public void DiagnoseStatisticWritesARowPerToothOfADiagnosisOnTwoTeeth()
+        {
+            AbstractStatisticPlugin statistic = new PluginManager().plugins.Find(plugin => plugin.name == "DiagnoseStatistic");
+            string configFolder = Path.Combine(TestContext.CurrentContext.TestDirectory, "Config");
+            string folder = Path.Combine(Path.GetTempPath(), "statistic-collector-tests-" + Guid.NewGuid().ToString("N"));
+            Directory.CreateDirectory(folder);
+            File.WriteAllText(Path.Combine(folder, "LORVAFENServerConfig.xml"),
+                              File.ReadAllText(Path.Combine(configFolder, "LORVAFENServerConfig.xml"))
+                                  .Replace(ShippedServerUrl, Environment.GetEnvironmentVariable("APPSERVER_URL") ?? ShippedServerUrl));
+            ConfigurationManager config = new ConfigurationManager(TestContext.CurrentContext.TestDirectory, ConfigurationManager.ClientLanguage.da, "LORVAFEN - ", folder);
+            config.LoadConfiguration();
+            PrireRel.Configuration.Statics.TMCGeneralConfig = config;
+            PrireRel.Configuration.Statics.TMCJournalConfig = config;
+            PrireRel.Configuration.Statics.TMCPrinterConfig = config;
+            PrireRel.Configuration.Statics.TMCServerConfig = config;
+            PrireRel.Configuration.Statics.RenmenoCareApiConfig = config;
+            PrireRel.Framework.Statics.TMCUser = new PrireRel.Framework.User();
+            PrireRel.Framework.Statics.TMCUser.Login("admin", "admin");
+            PrireRel.CybeTor.Framework.UtilityFunctions.SetupDataManagerFactory(true);
+
+            // One diagnosis on the surfaces 1 and 2 of +6 and on 6+.
+            string cpr = "010110" + (4000 + (Environment.TickCount & 0x7fffffff) % 6000);
+            PatientObject patient = new PatientObject();
+            patient.Firstname = "Statistik";
+            patient.Lastname = "Test";
+            patient.Cpr = cpr;
+            patient.PatientStatus = 1;
+            patient.ManualEditingAllowed = true;
+            patient = (PatientObject)DataManagerFactory.PatientDataManager.Create(patient);
+            ContinuationBusinessManager cbm = new ContinuationBusinessManager(patient);
+            cbm.Edit();
+            cbm.createDiagnoseItem("DK004Q", new LocationReference(new int[] { 230, 231, 295 }));
+            cbm.Commit();
+
+            DbConnectionStringBuilder database = new DbConnectionStringBuilder();
+            database.ConnectionString = Environment.GetEnvironmentVariable("EXPORT_TEST_DB") ?? DefaultConnectionString;
+            statistic.databaseServer = (string)database["Data Source"];
+            statistic.databaseName = (string)database["Initial Catalog"];
+            statistic.databaseUser = (string)database["User ID"];
+            statistic.databasePassword = (string)database["Password"];
+            statistic.log = log4net.LogManager.GetLogger(typeof(StatisticCollectorTests));
+            statistic.patientCache = new Dictionary<int, PatientObject>();
+            DateTime now = DateTime.Now;
+            statistic.before(now);
+            statistic.runMonth(now);
+            statistic.after(now);
+            Directory.Delete(folder, true);
+
+            string[] hostAndPort = statistic.databaseServer.Split(',');
+            NpgsqlConnectionStringBuilder postgres = new NpgsqlConnectionStringBuilder
+            {
+                Host = hostAndPort[0], Port = hostAndPort.Length > 1 ? int.Parse(hostAndPort[1]) : 5432,
+                Database = statistic.databaseName, Username = statistic.databaseUser, Password = statistic.databasePassword
+            };
+            using (NpgsqlConnection connection = new NpgsqlConnection(postgres.ConnectionString))
+            using (NpgsqlCommand rows = new NpgsqlCommand("SELECT begreb, tand, flade1, flade2 FROM diagnosestat WHERE cpr = @cpr ORDER BY tand", connection))
+            {
+                connection.Open();
+                rows.Parameters.AddWithValue("cpr", cpr);
+                using (NpgsqlDataReader row = rows.ExecuteReader())
+                {
+                    Assert.That(row.Read(), Is.True, "no row for the patient");
+                    Assert.That(new[] { row["begreb"], ((string)row["tand"]).Trim(), row["flade1"], row["flade2"] }, Is.EqualTo(new object[] { "DK004Q", "+6", 1, 1 }));
+                    Assert.That(row.Read(), Is.True, "no row for the second tooth");
+                    Assert.That(new[] { row["begreb"], ((string)row["tand"]).Trim(), row["flade1"], row["flade2"] }, Is.EqualTo(new object[] { "DK004Q", "6+", 0, 0 }));
+                    Assert.That(row.Read(), Is.False, "one row per tooth");
+                }
+            }
+        }
     }
 }
