@@ -23,15 +23,14 @@ namespace PrireRel.CybeTor.BookingNotificationTemplate.DL
         {
             get
             {
-                // UniqueKey returns the id as text, while the setter stores whatever string it is
-                // given. A later read of the int BookingNotificationTemplateId would then fail to
-                // unbox.
+                // UniqueKey returns the id as text; the setter parses it back to the int that
+                // BookingNotificationTemplateId reads.
                 return Items[ITEM_BOOKING_NOTIFICATION_TEMPLATE_ID].ToString();
             }
 
             set
             {
-                Items[ITEM_BOOKING_NOTIFICATION_TEMPLATE_ID] = value;
+                Items[ITEM_BOOKING_NOTIFICATION_TEMPLATE_ID] = int.Parse(value);
             }
         }
 
