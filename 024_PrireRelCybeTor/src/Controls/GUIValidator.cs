@@ -399,10 +399,9 @@ namespace PrireRel.CybeTor.Controls
 			while (vsEnum.MoveNext())
 			{
 				ValidationSchema vs = (ValidationSchema)vsEnum.Current;
-				// Because of &&, validation stops at the first failing schema. Later controls are
-				// not checked and their icons are not updated, and Hashtable order decides which
-				// schema fails first.
-				bResult = (bResult && ValidateTextBox(vs,bsetFocusOnError, bSilent));
+				// Every schema is validated and marked; only the first failing control gets focus.
+				bool bValid = ValidateTextBox(vs, bsetFocusOnError && bResult, bSilent);
+				bResult = bResult && bValid;
 			}
 			return bResult;
 		}
@@ -455,8 +454,8 @@ namespace PrireRel.CybeTor.Controls
 
 
 		/// <summary>
-		/// Revalidates only the schema that raised the event. CurrentState then reflects that one
-		/// control, not the whole form.
+		/// Revalidates the schema that raised the event. CurrentState is true only when it and all
+		/// other controls are valid.
 		/// </summary>
 		private void vs_ValidStateChanged(object sender, System.EventArgs e)
 		{
@@ -464,7 +463,7 @@ namespace PrireRel.CybeTor.Controls
 			ValidationSchema vs = (ValidationSchema)sender;
 			bool valid = vs.IsValid(ref Msg);
 			// StatusChanged is raised before the error icon is updated.
-			UpdateCurrentState(valid);
+			UpdateCurrentState(valid && IsValid(false, true));
 			if (!valid)
 				SetError(vs.ctl, Msg);
 			else
