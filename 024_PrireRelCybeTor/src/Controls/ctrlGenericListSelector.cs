@@ -87,6 +87,8 @@ namespace PrireRel.CybeTor.Controls
 
 			listBoxSource.DragDrop +=new DragEventHandler(listBoxSource_DragDrop);
 			listBoxDestination.DragDrop +=new DragEventHandler(listBoxDestination_DragDrop);
+			listBoxSource.MouseDown +=new MouseEventHandler(listBoxSource_MouseDown);
+			listBoxDestination.MouseDown +=new MouseEventHandler(listBoxDestination_MouseDown);
 		}
 
 		/// <summary>
