@@ -31,10 +31,9 @@ Public Class Validator
             Return False
         End If
 
-        ' Date.Parse reads the original strings, not the converted ones. Both must therefore also
-        ' parse under the current culture, or this line throws.
-        Dim FromDate As Date = Date.Parse(DateStringFrom)
-        Dim ToDate As Date = Date.Parse(DateStringTo)
+        ' Date.Parse reads the converted strings, which parse under any culture.
+        Dim FromDate As Date = Date.Parse(ConvertedFromString)
+        Dim ToDate As Date = Date.Parse(ConvertedToString)
         If FromDate.Equals(ToDate) Then
             Return True
         End If
