@@ -15,7 +15,7 @@ namespace PrireRel.General
         public override string UniqueKey
         {
             get { return Items[ITEM_RELATION_ID].ToString(); }
-            set { Items[ITEM_RELATION_ID] = value; }
+            set { Items[ITEM_RELATION_ID] = int.Parse(value); }
         }
 
         public override string EntityTag()
