@@ -64,4 +64,11 @@ Public Class PatientSearchTests
         Assert.AreSame(patient, taken)
     End Sub
 
+    <Test>
+    Public Sub TheFrontWindowsBirthDateIntervalIsReadDayFirst()
+        ' FormFront checks its Fra and Til birth dates so before it searches.
+        Assert.IsTrue(Validator.IsDateBeforeOrEqual("01-02-2010", "25-12-2010"))
+        Assert.IsTrue(Validator.IsDateBeforeOrEqual("02-01-2010", "01-02-2010"))
+    End Sub
+
 End Class
