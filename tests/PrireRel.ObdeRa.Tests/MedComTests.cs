@@ -87,6 +87,18 @@ namespace PrireRel.ObdeRa.Tests
             Assert.AreEqual("Hej <Bold>med</Bold>dig<Break />", text);
         }
 
+        [Test]
+        public void ABackslashInTheMessageTextIsShownAgain()
+        {
+            PrireRel.General.RichTextXmlConverter converter = new PrireRel.General.RichTextXmlConverter();
+            string text = converter.ParseRichText(@"{\rtf1\ansi Se C:\\temp\par}", false);
+            using (PrireRel.Controls.RichTextBox box = new PrireRel.Controls.RichTextBox())
+            {
+                box.Rtf = converter.ConvertToRTF(text);
+                StringAssert.StartsWith(@"Se C:\temp", box.Text);
+            }
+        }
+
         private static string CreateAddress()
         {
             MedComAddressObject address = new MedComAddressObject();
