@@ -212,7 +212,7 @@ Namespace Patient.UI
                 If AgeToStr = "" Then
                     AgeToStr = DateTime.MaxValue.ToString("dd-MM-yyyy")
                 End If
-                dataFilterList.Add(New BirthDayFilter(AgeFromStr, AgeToStr))
+                dataFilterList.Add(New BirthDayFilter(Date.Parse(Main.LORVAFENTools.ConvertStringToParseableDateString(AgeFromStr)), Date.Parse(Main.LORVAFENTools.ConvertStringToParseableDateString(AgeToStr))))
             End If
 
             ' Both or neither checked adds no archive filter.
