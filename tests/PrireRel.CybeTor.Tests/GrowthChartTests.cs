@@ -1,6 +1,9 @@
 using System;
 using System.Collections;
+using System.Globalization;
+using System.Threading;
 using NUnit.Framework;
+using PrireRel.CybeTor.Journal.BM.Model;
 using PrireRel.CybeTor.Journal.UI.GrowthChart.ChartGenerators;
 using PrireRel.Framework;
 using ZedGraph;
@@ -44,6 +47,30 @@ namespace PrireRel.CybeTor.Tests
             Assert.AreEqual(2.5, points[1].X);
             Assert.AreEqual(92.0, points[1].Y);
             Assert.IsTrue(generator.isBoy());
+        }
+
+        /// <summary>
+        /// A height is stored with a dot and read back as it was, under the da-DK UI culture the
+        /// client sets (Main.vb) on a machine whose own culture is en-US.
+        /// </summary>
+        [Test]
+        public void AStoredHeightReadsBackUnderTheClientsUiCulture()
+        {
+            CultureInfo culture = Thread.CurrentThread.CurrentCulture, uiCulture = Thread.CurrentThread.CurrentUICulture;
+            try
+            {
+                Thread.CurrentThread.CurrentCulture = new CultureInfo("en-US");
+                Thread.CurrentThread.CurrentUICulture = new CultureInfo("da-DK");
+                ResultItem result = new ResultItem { SKSCode = "TMTDJA", GepjId = -1 };
+                result.addDouble("TMTDJA001", 152.5);
+
+                Assert.AreEqual(152.5, GrowthChartDataObject.FromResult(result).HeightInCm);
+            }
+            finally
+            {
+                Thread.CurrentThread.CurrentCulture = culture;
+                Thread.CurrentThread.CurrentUICulture = uiCulture;
+            }
         }
     }
 }
