@@ -1,5 +1,8 @@
+using System.Collections.Generic;
+using System.Collections.Specialized;
 using System.IO;
 using NUnit.Framework;
+using PrireRel.Journal;
 using PrireRel.Journal.Parser;
 using PrireRel.Journal.Parser.Exceptions;
 using PrireRel.Journal.Parser.Model;
@@ -115,6 +118,44 @@ namespace PrireRel.Tests
 
             Assert.IsTrue(ex.HelpMessage.MarkLine);
             StringAssert.Contains("mælketænder", ex.HelpMessage.Message);
+        }
+
+        /// <summary>
+        /// A location modifier written before the first of a list of teeth or jaws belongs to that
+        /// first one alone.
+        /// </summary>
+        [Test]
+        public void ALocationModifierBeforeAListStaysOnItsFirstEntry()
+        {
+            Assert.AreEqual("{(m6+)(7+)(8+)}", new CariesJournalParser(new CariesJournalLexer(new StringReader("m6,7,8+ "))).toothlocation().ToString());
+            Assert.AreEqual("{(MOK)(UK)}", new CariesJournalParser(new CariesJournalLexer(new StringReader("M OK,UK "))).toothlocation().ToString());
+        }
+
+        /// <summary>
+        /// The soft parts the journal manager gives the parser from its tissue symbols: a symbol
+        /// without a synonym, or with its term as synonym, gives its term once.
+        /// </summary>
+        [Test]
+        public void TissueSymbolsWithoutOrWithTheTermAsSynonymGiveOneSoftPartEach()
+        {
+            Assert.AreEqual(2, new TissueSymbols().ParserSoftParts.Count);
+        }
+
+        private class TissueSymbols : JournalEntryManager
+        {
+            public TissueSymbols() : base(null) { }
+
+            protected override void GetSymbols()
+            {
+                ParserSoftParts = CollectionsUtil.CreateCaseInsensitiveHashtable();
+                Symbols = new Dictionary<string, JournalSymbolObject>();
+                Symbols.Add("TMTBBA0902", new JournalSymbolObject { ClassId = "TMTBBA0902", Term = "Papil" });
+                Symbols.Add("TMTBBA0903", new JournalSymbolObject { ClassId = "TMTBBA0903", Term = "Tunge", Synonym = "tunge" });
+            }
+
+            protected override void GetLocations() { }
+
+            protected override void GetVisualMetaData() { }
         }
     }
 }
