@@ -117,13 +117,13 @@ namespace PrireRel.ObdeRa.Child.DL
 		{
 			get
 			{
-				// UniqueKey and ChildId share one item. The setter stores a string, and once it
-				// has, the (int) cast in ChildId throws InvalidCastException.
+				// UniqueKey and ChildId share one item. The setter parses the string to an int,
+				// so the (int) cast in ChildId still holds.
 				return this.Items[ITEM_CHILD_ID].ToString();
 			}
 			set
 			{
-				this.Items[ITEM_CHILD_ID] = value;
+				this.Items[ITEM_CHILD_ID] = int.Parse(value);
 			}
 		}
 
