@@ -1155,7 +1155,7 @@ namespace PrireRel.ObdeRa.ChildDetails.DL
 		public override string UniqueKey
 		{
 			get { return Items[ITEM_CHILD_ID].ToString(); }
-			set { Items[ITEM_CHILD_ID] = value; }
+			set { Items[ITEM_CHILD_ID] = int.Parse(value); }
 		}
 
 		public override string EntityTag()
