@@ -38,10 +38,10 @@ namespace PrireRel.ObdeRa.Class.DL {
 
         #region DataObject
         public override string UniqueKey {
-            // Unlike ClassId, this reads the entry as text, so a value stored here as a string
-            // still works, while ClassId would then fail its int cast.
+            // Unlike ClassId, this reads the entry as text; the setter parses it back to the int
+            // that ClassId casts.
             get { return (Items[ITEM_CLASS_ID]).ToString(); }
-            set { Items[ITEM_CLASS_ID] = value; }
+            set { Items[ITEM_CLASS_ID] = int.Parse(value); }
         }
         #endregion
 
