@@ -51,7 +51,7 @@ namespace PrireRel.HelpText.DL
 		public override string UniqueKey
 		{
 			get { return this.Items[ITEM_HELP_TEXT_ID].ToString(); }
-			set { this.Items[ITEM_HELP_TEXT_ID] = value; }
+			set { this.Items[ITEM_HELP_TEXT_ID] = int.Parse(value); }
 		}
 
 		public override String EntityTag()
