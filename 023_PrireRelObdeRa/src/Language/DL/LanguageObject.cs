@@ -46,8 +46,7 @@ namespace PrireRel.ObdeRa.Language.DL
 		{
 			get
 			{
-				// The cast throws if no id has been set yet, and also if the id was stored as text
-				// through UniqueKey.
+				// The cast throws if no id has been set yet.
 				return (int)this.Items[ITEM_LANGUAGE_ID];
 			}
 			set
@@ -97,12 +96,12 @@ namespace PrireRel.ObdeRa.Language.DL
 			get
 			{
 				// UniqueKey reads and writes the same item as Id, so setting it replaces the
-				// language id with a string value.
+				// language id with the value parsed to an int.
 				return this.Items[ITEM_LANGUAGE_ID].ToString();
 			}
 			set
 			{
-				this.Items[ITEM_LANGUAGE_ID] = value;
+				this.Items[ITEM_LANGUAGE_ID] = int.Parse(value);
 			}
 		}
 
