@@ -534,7 +534,7 @@ namespace PrireRel.ObdeRa.Parent.DL
             // The key is the parent id turned into text, such as 42 giving "42". Reading before an
             // id is stored throws.
             get { return ((Hashtable)this.Items)[ITEM_PARENT_ID].ToString(); }
-            set { ((Hashtable)this.Items)[ITEM_PARENT_ID] = value; }
+            set { ((Hashtable)this.Items)[ITEM_PARENT_ID] = int.Parse(value); }
         }
 
         [DatabaseField("yellowNote")]
