@@ -28,7 +28,7 @@ namespace PrireRel.ObdeRa.Relation.DL
 			// ToString throws when no relation id has been set yet, so a new object has no unique
 			// key until the id is assigned.
 			get {return ((Hashtable)Items)[ITEM_ENTITY_RELATION_ID].ToString();}
-			set {((Hashtable)Items)[ITEM_ENTITY_RELATION_ID] = value;}
+			set {((Hashtable)Items)[ITEM_ENTITY_RELATION_ID] = int.Parse(value);}
 		}
 
 		/// <summary>
@@ -46,8 +46,7 @@ namespace PrireRel.ObdeRa.Relation.DL
 		[DatabaseFieldAttribute("entityRelationId")]
 		public int EntityRelationId
 		{
-			// The unboxing cast requires a boxed int; reading before the item is set, or after the
-			// unique key setter stored a string, throws.
+			// The unboxing cast requires a boxed int; reading before the item is set throws.
 			get {return (int)((Hashtable)Items)[ITEM_ENTITY_RELATION_ID];}
 			set {((Hashtable)Items)[ITEM_ENTITY_RELATION_ID] = value;}
 		}
