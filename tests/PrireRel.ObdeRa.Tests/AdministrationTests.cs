@@ -168,6 +168,19 @@ namespace PrireRel.ObdeRa.Tests
                 .GetDataList(new SingleFieldFilter("eANIdentifier", ean)).First).UnitName);
         }
 
+        [Test]
+        public void AnAddressImportThatFailsIsReportedInItsWindow()
+        {
+            PrireRel.ObdeRa.MedCom.UI.Address.MedComAddressImportUIP uip = new PrireRel.ObdeRa.MedCom.UI.Address.MedComAddressImportUIP();
+            uip.startFunction();
+
+            // What the import's worker reports when the chosen file cannot be read.
+            typeof(PrireRel.ObdeRa.MedCom.UI.Address.MedComAddressImportUIP).GetMethod("MedComAddressImportThread_ThreadDone", BindingFlags.NonPublic | BindingFlags.Instance)
+                .Invoke(uip, new object[] { null, new PrireRel.ObdeRa.MedCom.UI.Address.MedComAddressImportEventArgs(new System.IO.FileNotFoundException()) });
+
+            Assert.AreEqual("Importen fejlede", uip.MainControl.Controls.Find("labelStatusValue", true).Single().Text);
+        }
+
         private static void Click(Control screen, string button)
         {
             typeof(Control).GetMethod("OnClick", BindingFlags.NonPublic | BindingFlags.Instance)
