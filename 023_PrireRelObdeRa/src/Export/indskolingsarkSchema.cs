@@ -112,8 +112,8 @@ namespace PrireRel.ObdeRa.Export
 			if (c != null)
 			{
 				result = result + c.Cpr + separator;
-				result = result + handleIntNullableValueProper(cd.SchoolCode, "");
-				result = result + handleIntNullableValueProper(cd.HomeCountyCode, "");
+				result = result + handleIntNullableValueProper(cd?.SchoolCode, "");
+				result = result + handleIntNullableValueProper(cd?.HomeCountyCode, "");
 
 			}
 			else
