@@ -73,7 +73,7 @@ namespace PrireRel.ObdeRa.Export
                 }
                 sb += separator;
                 // The county code is passed with "" and 4 to handleIntNullableValueProper.
-                sb += handleIntNullableValueProper(cd.HomeCountyCode, "", 4);
+                sb += handleIntNullableValueProper(cd?.HomeCountyCode, "", 4);
 
             }
             else
