@@ -168,7 +168,7 @@ namespace PrireRel.ObdeRa.Export.DKSJ
                 ret += separator;
                 // The municipality code is formatted with an empty fallback, so a missing code
                 // leaves an empty field rather than a placeholder.
-                ret += handleIntNullableValueProper(childDetails.HomeCountyCode, "");
+                ret += handleIntNullableValueProper(childDetails?.HomeCountyCode, "");
             }
             else
             {
@@ -185,7 +185,7 @@ namespace PrireRel.ObdeRa.Export.DKSJ
             // The null-conditional puts a null value in the Cpr column when there is no child
             // object.
             csvRowData.AddValue("Cpr", c?.Cpr);
-            csvRowData.AddValue("Kommune Nr", handleIntNullableValueProper(childDetails.HomeCountyCode, ""));
+            csvRowData.AddValue("Kommune Nr", handleIntNullableValueProper(childDetails?.HomeCountyCode, ""));
             return csvRowData;
         }
 
