@@ -19,9 +19,9 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
         /// <returns>True if no missing input fields, false if missing input fields.</returns>
         public bool IsBOELValid(enumBOELType BOELType )
         {
-            // The error provider is disposed before any check runs. The SetError calls below then
+            // The error provider is cleared before any check runs. The SetError calls below then
             // mark the row labels on the same instance.
-            devChart3ErrorProvider.Dispose();
+            devChart3ErrorProvider.Clear();
 
             switch (BOELType)
             {
