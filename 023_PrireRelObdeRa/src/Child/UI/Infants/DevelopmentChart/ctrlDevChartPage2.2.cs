@@ -13,7 +13,7 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
             // Returns false for the first area that fails and puts the error on that area's label.
             // Returns true otherwise. Areas are checked in a fixed order: hand-eye, vision,
             // communication, touch, malformations.
-            devChartErrorProvider.Dispose();
+            devChartErrorProvider.Clear();
 
             // The visit type's integer value is the column index passed to getCheckBoxItem. Each
             // visit therefore reads its own column of every checkbox row. The enum order must
