@@ -87,9 +87,9 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
 
 		public bool IsValid(DevelopmentSchema.enumVisitationType visType)
 		{
-			// The error provider is disposed before each validation run, and later calls still
-			// call SetError on it. Any error icons from an earlier run are cleared this way.
-			devChartErrorProvider.Dispose();
+			// The error provider is cleared before each validation run, so any error icons from
+			// an earlier run are gone.
+			devChartErrorProvider.Clear();
 			int columnIndex = (int)visType;
 
 			SimpleDateTimePicker cbaVisDate = null;
