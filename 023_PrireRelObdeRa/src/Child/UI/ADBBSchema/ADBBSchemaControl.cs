@@ -453,7 +453,7 @@ namespace PrireRel.ObdeRa.Child.UI.ADBBSchema
         {
             // Runs before any checks, so icons from an earlier pass are gone before new errors are
             // set.
-            errorProvider1.Dispose();
+            errorProvider1.Clear();
             bool valid = true; // return value
 
             // Always do this
