@@ -8,6 +8,8 @@ using PrireRel.Configuration;
 using PrireRel.Data.Filters;
 using PrireRel.General.MedCom;
 using PrireRel.ObdeRa.Activity.UI.ManageAvailability;
+using PrireRel.ObdeRa.ActivityNotificationTemplate.DL;
+using PrireRel.ObdeRa.ActivityNotificationTemplate.UI;
 using PrireRel.ObdeRa.Child.DL;
 using PrireRel.ObdeRa.Child.UI.FindChild;
 using PrireRel.ObdeRa.Class.DL;
@@ -100,6 +102,19 @@ namespace PrireRel.ObdeRa.Tests
 
             Assert.AreEqual(new[] { child.ChildId }, DataManagerFactory.entityRelationDataManager
                 .GetDataList(new SingleFieldFilter(EntityRelationObject.ITEM_MASTER_ID, schoolClass.ClassId)).ToList<EntityRelationObject>().Select(r => r.SlaveId).ToArray());
+        }
+
+        [Test]
+        public void AReminderTemplateForTheUserKeepsItsHoursBeforeTheActivity()
+        {
+            // As Beskedskabeloner's Opret starts a template, of type "Påmindelse til bruger", 24 hours before.
+            ActivityNotificationTemplateAdminControl editor = new ActivityNotificationTemplateAdminControl();
+            editor.DataObject = null;
+            ((ComboBox)editor.Controls.Find("comboBoxType", true)[0]).SelectedValue = ActivityNotificationTemplateTypes.ReminderHealthcarePerson;
+            editor.Controls.Find("TextBoxReminderOffset", true)[0].Text = "24";
+            editor.Controls.Find("TextBoxMessage", true)[0].Text = "Husk aftalen";
+
+            Assert.AreEqual(-24, ((ActivityNotificationTemplateObject)editor.DataObject).ReminderOffset);
         }
 
         [Test]
