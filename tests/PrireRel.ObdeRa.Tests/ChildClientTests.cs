@@ -88,6 +88,18 @@ namespace PrireRel.ObdeRa.Tests
         }
 
         [Test]
+        public void TheNBOTabOfAChildWithoutParentsStillCreatesASchemaAfterTheChildIsSaved()
+        {
+            ClientLogin.LogIn();
+            ChildObject child = (ChildObject)DataManagerFactory.childDataManager.Create(ClientLogin.NewChild("021224", "Nina", "Nbogem"));
+            PrireRel.ObdeRa.Child.UI.NBOSchema.NBOSchemaWrapperUIP nbo = new PrireRel.ObdeRa.Child.UI.NBOSchema.NBOSchemaWrapperUIP();
+            nbo.startFunction(new FunctionArguments { { "childObject", child } });
+            // As Ctrl+S saves the child whose NBO tab is open.
+            DataManagerFactory.childDataManager.Update(child);
+            Assert.IsTrue(Find(nbo.MainControl, "buttonCreate").Enabled);
+        }
+
+        [Test]
         public void ANewChildIsAnsweredWithTheBirthDayOfItsTemporaryCprNumber()
         {
             ClientLogin.LogIn();
