@@ -24,11 +24,11 @@ namespace PrireRel.ObdeRa.Child.UI.EditChild {
             child.PrimaryEmail = textBoxEmail.Text;
             child.primaryAddress = textBoxAddress.Text;
             try {
-                // An empty or non-numeric zip is caught and stored as null. A number too large for
-                // an int raises OverflowException instead, which this catch does not handle.
+                // An empty or non-numeric zip, or a number too large for an int, is caught and
+                // stored as null.
                 child.primaryZipCode = Int32.Parse(textBoxZip.Text);
             }
-            catch (FormatException) {
+            catch (Exception ex) when (ex is FormatException || ex is OverflowException) {
                 child.primaryZipCode = null;
             }
             // Index 0 is the "nothing chosen" entry, so it maps to null; every other entry's value
