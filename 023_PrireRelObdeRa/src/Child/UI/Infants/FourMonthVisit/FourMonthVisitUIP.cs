@@ -149,6 +149,8 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.FourMonthVisit
 
             // Loading runs off the UI thread so the screen appears at once. It stays disabled
             // until dataReady enables it.
+            // The handle must exist before the worker starts so that InvokeRequired is reliable.
+            IntPtr handle = ctrl.Handle;
             new Thread(prepareData).Start();
         }
 
