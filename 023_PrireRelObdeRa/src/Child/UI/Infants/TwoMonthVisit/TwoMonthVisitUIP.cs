@@ -75,6 +75,8 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.TwoMonthVisit
 
             // Loading runs off the GUI thread so the form stays responsive while records are
             // fetched.
+            // The handle must exist before the worker starts so that InvokeRequired is reliable.
+            IntPtr handle = _ctrl.Handle;
             System.Threading.Thread t = new System.Threading.Thread(prepareData);
             t.Start();
         }
