@@ -67,6 +67,8 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.NineMonthVisit
             _ctrl.Enabled = false;
             // Loading runs on a new thread with the control disabled, so nothing can be edited
             // until dataReady re-enables it on the UI thread.
+            // The handle must exist before the worker starts so that InvokeRequired is reliable.
+            IntPtr handle = _ctrl.Handle;
             new Thread(prepareData).Start();
         }
 
