@@ -88,6 +88,8 @@ namespace PrireRel.ObdeRa.Child.UI.School.LeavingSchool
 
             // In the test environment no data is loaded, and the control stays disabled until a
             // test drives it.
+            // The handle must exist before the worker starts so that InvokeRequired is reliable.
+            IntPtr handle = ctrl.Handle;
             if (!IsInTestEnv)
                 new Thread(this.prepareData).Start();
         }
