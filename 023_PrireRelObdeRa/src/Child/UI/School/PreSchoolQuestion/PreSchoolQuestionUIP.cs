@@ -66,6 +66,8 @@ namespace PrireRel.ObdeRa.Child.UI.School.PreSchoolQuestion
             // form.
             _ctrl.Enabled = false;
 
+            // The handle must exist before the worker starts so that InvokeRequired is reliable.
+            IntPtr handle = _ctrl.Handle;
             new Thread(prepareData).Start();
         }
 
