@@ -56,6 +56,8 @@ namespace PrireRel.ObdeRa.Child.UI.School.PreSchoolHealth
 
             // Loading runs off the UI thread. dataReady is marshalled back to the control's
             // thread.
+            // The handle must exist before the worker starts so that InvokeRequired is reliable.
+            IntPtr handle = _ctrl.Handle;
             Thread thread = new Thread(new ThreadStart(this.prepareData));
             thread.Start();
         }
