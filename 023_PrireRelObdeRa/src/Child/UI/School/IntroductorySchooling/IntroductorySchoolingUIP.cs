@@ -54,6 +54,8 @@ namespace PrireRel.ObdeRa.Child.UI.School.IntroductorySchooling
             // prepareData.
             _ctrl.Enabled = false;
 
+            // The handle must exist before the worker starts so that InvokeRequired is reliable.
+            IntPtr handle = _ctrl.Handle;
             System.Threading.Thread loadThread = new System.Threading.Thread(prepareData);
             loadThread.Start();
         }
