@@ -59,6 +59,8 @@ namespace PrireRel.ObdeRa.Child.UI.School.BasicSchoolData
             // BM, course and obj.
             _ctrl.Enabled = false;
 
+            // The handle must exist before the worker starts so that InvokeRequired is reliable.
+            IntPtr handle = _ctrl.Handle;
             System.Threading.Thread loadThread = new System.Threading.Thread(prepareData);
             loadThread.Start();
 
