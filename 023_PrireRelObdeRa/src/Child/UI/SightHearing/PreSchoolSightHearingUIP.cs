@@ -53,6 +53,8 @@ namespace PrireRel.ObdeRa.Child.UI.SightHearing
             // Disabled until dataReady has filled it.
             _ctrl.Enabled = false;
 
+            // The handle must exist before the worker starts so that InvokeRequired is reliable.
+            IntPtr handle = _ctrl.Handle;
             Thread thread = new Thread(new ThreadStart(this.prepareData));
             thread.Start();
         }
