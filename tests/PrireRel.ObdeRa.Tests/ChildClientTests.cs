@@ -1,6 +1,7 @@
 using System;
 using System.IO;
 using System.Linq;
+using System.Reflection;
 using System.Windows.Forms;
 using NUnit.Framework;
 using PrireRel.Configuration;
@@ -149,6 +150,16 @@ namespace PrireRel.ObdeRa.Tests
             CollectionAssert.Contains(found, child.ChildId);
             criteria.BirthDayIntervalFrom = new DateTime(2017, 6, 18);
             CollectionAssert.DoesNotContain(((ChildDataManager)DataManagerFactory.childDataManager).FindChildStatObjects(criteria).Select(c => c.childId).ToList(), child.ChildId);
+        }
+
+        [Test]
+        public void AFourMonthVisitReferredForItsExaminationCountsAsReferred()
+        {
+            var visit = new PrireRel.ObdeRa.Child.UI.Infants.FourMonthVisit.FourMonthVisitControl();
+            // As its screen does, something listens to its changes.
+            visit.GetType().GetEvent("ContentChanged", BindingFlags.NonPublic | BindingFlags.Instance).GetAddMethod(true).Invoke(visit, new object[] { (EventHandler)delegate { } });
+            ((CheckBox)Find(visit, "checkBoxctrlFourMonthVisitExaminationObservationReferred")).Checked = true;
+            Assert.IsTrue((bool)visit.GetType().GetMethod("IsReferred", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(visit, null));
         }
 
         private class CompletionRecordingCreateChildUIP : CreateChildUIP
