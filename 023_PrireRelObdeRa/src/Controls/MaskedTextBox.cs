@@ -54,7 +54,11 @@ namespace PrireRel.ObdeRa.Controls
             {
                 try
                 {
-                    ForeColor = oldColor;
+                    if (!oldColor.IsEmpty)
+                    {
+                        ForeColor = oldColor;
+                        oldColor = Color.Empty;
+                    }
                 }
                 catch
                 {
