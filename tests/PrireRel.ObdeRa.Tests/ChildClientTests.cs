@@ -162,6 +162,18 @@ namespace PrireRel.ObdeRa.Tests
             Assert.IsTrue((bool)visit.GetType().GetMethod("IsReferred", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(visit, null));
         }
 
+        [Test]
+        public void AnIntroductorySchoolingFormWhoseOtherGradeIsALetterIsStillFilledIn()
+        {
+            var form = new PrireRel.ObdeRa.Child.UI.School.IntroductorySchooling.IntroductorySchoolingControl();
+            form.GetType().GetEvent("ContentChanged", BindingFlags.NonPublic | BindingFlags.Instance).GetAddMethod(true).Invoke(form, new object[] { (EventHandler)delegate { } });
+            ((CheckBox)Find(form, "checkBoxIntroductorySchoolingMotorFunction2ZeroGrade")).Checked = true;
+            ((CheckBox)Find(form, "checkBoxIntroductorySchoolingMotorFunction2OtherGrade")).Checked = true;
+            Find(form, "textBoxIntroductorySchoolingMotorFunction2OtherGrade").Text = "x";
+            Assert.DoesNotThrow(() => form.GetType().GetMethod("fillDataObj", BindingFlags.NonPublic | BindingFlags.Instance)
+                .Invoke(form, new object[] { new PrireRel.ObdeRa.Child.BM.IntroductorySchoolingSchema.IntroductorySchoolingDataObject() }));
+        }
+
         private class CompletionRecordingCreateChildUIP : CreateChildUIP
         {
             public FunctionCompleteEventArgs Completion;
