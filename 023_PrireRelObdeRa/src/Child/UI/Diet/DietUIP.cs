@@ -360,6 +360,8 @@ namespace PrireRel.ObdeRa.Child.UI.Diet
 
 			// Data is loaded off the UI thread. The control stays disabled until DataReady enables
 			// it.
+			// The handle must exist before the worker starts so that InvokeRequired is reliable.
+			IntPtr handle = _dietCtrl.Handle;
 			new Thread(new ThreadStart(PrepareData)).Start();
 		}
 
