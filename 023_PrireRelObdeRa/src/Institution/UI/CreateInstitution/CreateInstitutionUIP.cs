@@ -84,6 +84,8 @@ namespace PrireRel.ObdeRa.Institution.UI.CreateInstitution
             }
             // Create and Cancel are wired up on the control's thread once PrepareData finishes;
             // until then the control stays disabled.
+            // The handle must exist before the worker starts so that InvokeRequired is reliable.
+            IntPtr handle = ctrl.Handle;
             Thread bw = new Thread(new ThreadStart(PrepareData));
             bw.Start();
         }
