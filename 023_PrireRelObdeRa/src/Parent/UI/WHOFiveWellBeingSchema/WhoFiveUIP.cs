@@ -23,10 +23,11 @@ namespace PrireRel.ObdeRa.Parent.UI.WHOFiveWellBeingSchema
         private WellBeingJournalSchemaDataObject obj;
         private JournalSchemaDataHeaderObject header;
         /// <summary>
-        /// Static, so every WHOFiveUIP instance shares the last value set by startFunction, and
-        /// ResolveWHOFiveCourse reads it from a static context.
+        /// Static, so every WHOFiveUIP instance shares the last value set by startFunction;
+        /// ResolveWHOFiveCourse reads the instance's own copy instead.
         /// </summary>
         public static int diagnosisGepjId; //holds the id of a story that must be associated with the WHO-5 schema
+        private int _diagnosisGepjId;
 
         #endregion
 
@@ -49,6 +50,7 @@ namespace PrireRel.ObdeRa.Parent.UI.WHOFiveWellBeingSchema
             // The argument must be a boxed int; any other type makes this cast throw
             // InvalidCastException.
             diagnosisGepjId=(int) args["diagnosisGepjId"];
+            _diagnosisGepjId = diagnosisGepjId;
 
             if (args["businessManager"] != null)
             {
@@ -113,14 +115,14 @@ namespace PrireRel.ObdeRa.Parent.UI.WHOFiveWellBeingSchema
         /// Returns the first active course whose journal entry matches diagnosisGepjId; with no
         /// match it creates a new ongoing course for the current user instead of failing.
         /// </summary>
-        private static JournalSchemaCourseObject ResolveWHOFiveCourse(GenericOneItemManager BM)
+        private JournalSchemaCourseObject ResolveWHOFiveCourse(GenericOneItemManager BM)
         {
             JournalSchemaCourseObject[] activeCourses = BM.getActiveCourses();
             if (activeCourses.Length > 0)
             {
                 foreach (JournalSchemaCourseObject jsco in activeCourses)
                 {
-                    if (jsco.getJournalEntryObject().DiagnosisGepjId.Equals(diagnosisGepjId))
+                    if (jsco.getJournalEntryObject().DiagnosisGepjId.Equals(_diagnosisGepjId))
                     {
                         return jsco;
                     }
