@@ -61,40 +61,12 @@ namespace PrireRel.CybeTor.PRIDANIA.Export.Client.Tests
         [Test]
         public void InterventionStatisticWritesARowPerToothOfAnInterventionDecidedThisMonth()
         {
-            // The plugins come first, as in the collector's window: loading them loads the client
-            // settings of the machine, which the settings below then replace.
-            AbstractStatisticPlugin statistic = new PluginManager().plugins.Find(plugin => plugin.name == "InterventionStatistic");
-            string configFolder = Path.Combine(TestContext.CurrentContext.TestDirectory, "Config");
-            clientFolder = Path.Combine(Path.GetTempPath(), "statistic-collector-tests-" + Guid.NewGuid().ToString("N"));
-            Directory.CreateDirectory(clientFolder);
-            File.WriteAllText(Path.Combine(clientFolder, "LORVAFENServerConfig.xml"),
-                              File.ReadAllText(Path.Combine(configFolder, "LORVAFENServerConfig.xml"))
-                                  .Replace(ShippedServerUrl, Environment.GetEnvironmentVariable("APPSERVER_URL") ?? ShippedServerUrl));
-            ConfigurationManager config = new ConfigurationManager(TestContext.CurrentContext.TestDirectory, ConfigurationManager.ClientLanguage.da, "LORVAFEN - ", clientFolder);
-            config.LoadConfiguration();
-            PrireRel.Configuration.Statics.TMCGeneralConfig = config;
-            PrireRel.Configuration.Statics.TMCJournalConfig = config;
-            PrireRel.Configuration.Statics.TMCPrinterConfig = config;
-            PrireRel.Configuration.Statics.TMCServerConfig = config;
-            PrireRel.Configuration.Statics.RenmenoCareApiConfig = config;
-            PrireRel.Framework.Statics.TMCUser = new PrireRel.Framework.User();
-            PrireRel.Framework.Statics.TMCUser.Login("admin", "admin");
-            PrireRel.CybeTor.Framework.UtilityFunctions.SetupDataManagerFactory(true);
+            AbstractStatisticPlugin statistic = LogIn("InterventionStatistic");
 
             // A patient with a diagnosis on +6 and a filling on its surfaces 1 and 2, stored as the
             // journal input stores it; the server decides new items at once.
-            // A number of its own for each run; its serial from 4000 on gives a birth year of 2010.
-            string cpr = "010110" + (4000 + (Environment.TickCount & 0x7fffffff) % 6000);
-            PatientObject patient = new PatientObject();
-            patient.Firstname = "Statistik";
-            patient.Lastname = "Test";
-            patient.Cpr = cpr;
-            patient.PatientStatus = 1;
-            patient.PreferredDentalClinicid = 1;
-            patient.ManualEditingAllowed = true;
-            patient = (PatientObject)DataManagerFactory.PatientDataManager.Create(patient);
-            ContinuationBusinessManager cbm = new ContinuationBusinessManager(patient);
-            cbm.Edit();
+            string cpr;
+            ContinuationBusinessManager cbm = NewPatient(out cpr);
             DiagnoseItem diagnose = cbm.createDiagnoseItem("DK004Q", new LocationReference(229));
             InterventionItem filling = cbm.createInterventionItem();
             filling.SKSCode = "BEAO00";
@@ -102,30 +74,11 @@ namespace PrireRel.CybeTor.PRIDANIA.Export.Client.Tests
             diagnose.Interventions.Add(filling);
             cbm.Commit();
 
-            DbConnectionStringBuilder database = new DbConnectionStringBuilder();
-            database.ConnectionString = Environment.GetEnvironmentVariable("EXPORT_TEST_DB") ?? DefaultConnectionString;
-            statistic.databaseServer = (string)database["Data Source"];
-            statistic.databaseName = (string)database["Initial Catalog"];
-            statistic.databaseUser = (string)database["User ID"];
-            statistic.databasePassword = (string)database["Password"];
-            statistic.log = log4net.LogManager.GetLogger(typeof(StatisticCollectorTests));
-            statistic.patientCache = new Dictionary<int, PatientObject>();
             DateTime now = DateTime.Now;
-            statistic.before(now);
-            statistic.runMonth(now);
-            statistic.after(now);
-
-            string[] hostAndPort = statistic.databaseServer.Split(',');
-            NpgsqlConnectionStringBuilder postgres = new NpgsqlConnectionStringBuilder
-            {
-                Host = hostAndPort[0], Port = hostAndPort.Length > 1 ? int.Parse(hostAndPort[1]) : 5432,
-                Database = statistic.databaseName, Username = statistic.databaseUser, Password = statistic.databasePassword
-            };
-            using (NpgsqlConnection connection = new NpgsqlConnection(postgres.ConnectionString))
+            using (NpgsqlConnection connection = Run(statistic, now))
             using (NpgsqlCommand rows = new NpgsqlCommand("SELECT begreb, aar, maaned, tand, flade1, flade2, flade3, behandlerid, status, stamklinikid, foedselsaar"
                                                          + " FROM interventionStat WHERE cpr = @cpr", connection))
             {
-                connection.Open();
                 rows.Parameters.AddWithValue("cpr", cpr);
                 using (NpgsqlDataReader row = rows.ExecuteReader())
                 {
@@ -147,62 +100,17 @@ namespace PrireRel.CybeTor.PRIDANIA.Export.Client.Tests
         [Test]
         public void DiagnoseStatisticWritesARowPerToothOfADiagnosisOnTwoTeeth()
         {
-            AbstractStatisticPlugin statistic = new PluginManager().plugins.Find(plugin => plugin.name == "DiagnoseStatistic");
-            string configFolder = Path.Combine(TestContext.CurrentContext.TestDirectory, "Config");
-            string folder = Path.Combine(Path.GetTempPath(), "statistic-collector-tests-" + Guid.NewGuid().ToString("N"));
-            Directory.CreateDirectory(folder);
-            File.WriteAllText(Path.Combine(folder, "LORVAFENServerConfig.xml"),
-                              File.ReadAllText(Path.Combine(configFolder, "LORVAFENServerConfig.xml"))
-                                  .Replace(ShippedServerUrl, Environment.GetEnvironmentVariable("APPSERVER_URL") ?? ShippedServerUrl));
-            ConfigurationManager config = new ConfigurationManager(TestContext.CurrentContext.TestDirectory, ConfigurationManager.ClientLanguage.da, "LORVAFEN - ", folder);
-            config.LoadConfiguration();
-            PrireRel.Configuration.Statics.TMCGeneralConfig = config;
-            PrireRel.Configuration.Statics.TMCJournalConfig = config;
-            PrireRel.Configuration.Statics.TMCPrinterConfig = config;
-            PrireRel.Configuration.Statics.TMCServerConfig = config;
-            PrireRel.Configuration.Statics.RenmenoCareApiConfig = config;
-            PrireRel.Framework.Statics.TMCUser = new PrireRel.Framework.User();
-            PrireRel.Framework.Statics.TMCUser.Login("admin", "admin");
-            PrireRel.CybeTor.Framework.UtilityFunctions.SetupDataManagerFactory(true);
+            AbstractStatisticPlugin statistic = LogIn("DiagnoseStatistic");
 
             // One diagnosis on the surfaces 1 and 2 of +6 and on 6+.
-            string cpr = "010110" + (4000 + (Environment.TickCount & 0x7fffffff) % 6000);
-            PatientObject patient = new PatientObject();
-            patient.Firstname = "Statistik";
-            patient.Lastname = "Test";
-            patient.Cpr = cpr;
-            patient.PatientStatus = 1;
-            patient.ManualEditingAllowed = true;
-            patient = (PatientObject)DataManagerFactory.PatientDataManager.Create(patient);
-            ContinuationBusinessManager cbm = new ContinuationBusinessManager(patient);
-            cbm.Edit();
+            string cpr;
+            ContinuationBusinessManager cbm = NewPatient(out cpr);
             cbm.createDiagnoseItem("DK004Q", new LocationReference(new int[] { 230, 231, 295 }));
             cbm.Commit();
 
-            DbConnectionStringBuilder database = new DbConnectionStringBuilder();
-            database.ConnectionString = Environment.GetEnvironmentVariable("EXPORT_TEST_DB") ?? DefaultConnectionString;
-            statistic.databaseServer = (string)database["Data Source"];
-            statistic.databaseName = (string)database["Initial Catalog"];
-            statistic.databaseUser = (string)database["User ID"];
-            statistic.databasePassword = (string)database["Password"];
-            statistic.log = log4net.LogManager.GetLogger(typeof(StatisticCollectorTests));
-            statistic.patientCache = new Dictionary<int, PatientObject>();
-            DateTime now = DateTime.Now;
-            statistic.before(now);
-            statistic.runMonth(now);
-            statistic.after(now);
-            Directory.Delete(folder, true);
-
-            string[] hostAndPort = statistic.databaseServer.Split(',');
-            NpgsqlConnectionStringBuilder postgres = new NpgsqlConnectionStringBuilder
-            {
-                Host = hostAndPort[0], Port = hostAndPort.Length > 1 ? int.Parse(hostAndPort[1]) : 5432,
-                Database = statistic.databaseName, Username = statistic.databaseUser, Password = statistic.databasePassword
-            };
-            using (NpgsqlConnection connection = new NpgsqlConnection(postgres.ConnectionString))
+            using (NpgsqlConnection connection = Run(statistic, DateTime.Now))
             using (NpgsqlCommand rows = new NpgsqlCommand("SELECT begreb, tand, flade1, flade2 FROM diagnosestat WHERE cpr = @cpr ORDER BY tand", connection))
             {
-                connection.Open();
                 rows.Parameters.AddWithValue("cpr", cpr);
                 using (NpgsqlDataReader row = rows.ExecuteReader())
                 {
@@ -213,6 +121,80 @@ namespace PrireRel.CybeTor.PRIDANIA.Export.Client.Tests
                     Assert.That(row.Read(), Is.False, "one row per tooth");
                 }
             }
+        }
+
+        /// <summary>
+        /// The plugins come first, as in the collector's window: loading them loads the client
+        /// settings of the machine, which the settings here then replace.
+        /// </summary>
+        private AbstractStatisticPlugin LogIn(string name)
+        {
+            AbstractStatisticPlugin statistic = new PluginManager().plugins.Find(plugin => plugin.name == name);
+            string configFolder = Path.Combine(TestContext.CurrentContext.TestDirectory, "Config");
+            clientFolder = clientFolder ?? Path.Combine(Path.GetTempPath(), "statistic-collector-tests-" + Guid.NewGuid().ToString("N"));
+            Directory.CreateDirectory(clientFolder);
+            File.WriteAllText(Path.Combine(clientFolder, "LORVAFENServerConfig.xml"),
+                              File.ReadAllText(Path.Combine(configFolder, "LORVAFENServerConfig.xml"))
+                                  .Replace(ShippedServerUrl, Environment.GetEnvironmentVariable("APPSERVER_URL") ?? ShippedServerUrl));
+            ConfigurationManager config = new ConfigurationManager(TestContext.CurrentContext.TestDirectory, ConfigurationManager.ClientLanguage.da, "LORVAFEN - ", clientFolder);
+            config.LoadConfiguration();
+            PrireRel.Configuration.Statics.TMCGeneralConfig = config;
+            PrireRel.Configuration.Statics.TMCJournalConfig = config;
+            PrireRel.Configuration.Statics.TMCPrinterConfig = config;
+            PrireRel.Configuration.Statics.TMCServerConfig = config;
+            PrireRel.Configuration.Statics.RenmenoCareApiConfig = config;
+            PrireRel.Framework.Statics.TMCUser = new PrireRel.Framework.User();
+            PrireRel.Framework.Statics.TMCUser.Login("admin", "admin");
+            PrireRel.CybeTor.Framework.UtilityFunctions.SetupDataManagerFactory(true);
+            return statistic;
+        }
+
+        /// <summary>
+        /// A patient of clinic 1 with a number of its own for each run; its serial from 4000 on
+        /// gives a birth year of 2010. The journal is open for editing.
+        /// </summary>
+        private static ContinuationBusinessManager NewPatient(out string cpr)
+        {
+            cpr = "010110" + (4000 + (Environment.TickCount & 0x7fffffff) % 6000);
+            PatientObject patient = new PatientObject();
+            patient.Firstname = "Statistik";
+            patient.Lastname = "Test";
+            patient.Cpr = cpr;
+            patient.PatientStatus = 1;
+            patient.PreferredDentalClinicid = 1;
+            patient.ManualEditingAllowed = true;
+            patient = (PatientObject)DataManagerFactory.PatientDataManager.Create(patient);
+            ContinuationBusinessManager cbm = new ContinuationBusinessManager(patient);
+            cbm.Edit();
+            return cbm;
+        }
+
+        /// <summary>
+        /// Runs the statistic for the month of now into the test database and opens that database.
+        /// </summary>
+        private static NpgsqlConnection Run(AbstractStatisticPlugin statistic, DateTime now)
+        {
+            DbConnectionStringBuilder database = new DbConnectionStringBuilder();
+            database.ConnectionString = Environment.GetEnvironmentVariable("EXPORT_TEST_DB") ?? DefaultConnectionString;
+            statistic.databaseServer = (string)database["Data Source"];
+            statistic.databaseName = (string)database["Initial Catalog"];
+            statistic.databaseUser = (string)database["User ID"];
+            statistic.databasePassword = (string)database["Password"];
+            statistic.log = log4net.LogManager.GetLogger(typeof(StatisticCollectorTests));
+            statistic.patientCache = new Dictionary<int, PatientObject>();
+            statistic.before(now);
+            statistic.runMonth(now);
+            statistic.after(now);
+
+            string[] hostAndPort = statistic.databaseServer.Split(',');
+            NpgsqlConnectionStringBuilder postgres = new NpgsqlConnectionStringBuilder
+            {
+                Host = hostAndPort[0], Port = hostAndPort.Length > 1 ? int.Parse(hostAndPort[1]) : 5432,
+                Database = statistic.databaseName, Username = statistic.databaseUser, Password = statistic.databasePassword
+            };
+            NpgsqlConnection connection = new NpgsqlConnection(postgres.ConnectionString);
+            connection.Open();
+            return connection;
         }
     }
 }
