@@ -288,7 +288,7 @@ namespace PrireRel.ObdeRa.Parent.UI.BrilatoSchema
         {
             var schemaValidationErrorMessage = "Svar med præcis et kryds";
 
-            BrilatoErrorProvider.Dispose();
+            BrilatoErrorProvider.Clear();
 
             // Either the first-born or the second-born box must be ticked; their handlers keep at
             // most one of them ticked.
