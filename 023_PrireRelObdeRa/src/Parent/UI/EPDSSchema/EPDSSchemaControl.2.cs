@@ -226,7 +226,7 @@ namespace PrireRel.ObdeRa.Parent.UI.EPDSSchema
         /// </summary>
         internal bool IsValid()
         {
-            this.ePDSErrorProvider.Dispose();
+            this.ePDSErrorProvider.Clear();
             // At least one of the two birth-order boxes must be checked. This check comes before
             // the skip test, so it applies even when the questionnaire was skipped.
             if (!this.checkBoxEPDSFirstBorn.Checked && !this.checkBoxEPDSSecondBorn.Checked)
