@@ -417,7 +417,7 @@ namespace PrireRel.ObdeRa.Parent.UI.ParentWelfareSchema
         {
 
             //dispose the invalid data marking before refilling with new validation results
-            this.errorProvider1.Dispose();
+            this.errorProvider1.Clear();
 
             PrireRel.ObdeRa.Controls.SimpleDateTimePicker Picker = null;
             if (visType == ParentWelfareFatherSchemaVisitationTypes.A1)
