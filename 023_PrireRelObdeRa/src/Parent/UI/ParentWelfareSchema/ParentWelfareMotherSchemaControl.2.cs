@@ -91,7 +91,7 @@ namespace PrireRel.ObdeRa.Parent.UI.ParentWelfareSchema
         /// </summary>
         public bool IsValid(ParentWelfareMotherSchemaVisitationTypes visType)
         {
-            errorProvider1.Dispose();
+            errorProvider1.Clear();
             PrireRel.ObdeRa.Controls.SimpleDateTimePicker dt = null;
             if (visType == ParentWelfareMotherSchemaVisitationTypes.BA)
                 dt = simpleDateTimePickerVisitationDateBA;
