@@ -278,7 +278,7 @@ namespace PrireRel.ObdeRa.Parent.UI.AlcoholSchema
         internal bool IsValid()
         {
             var errorMessage = "Svar med præcis et kryds";
-            AlcoholErrorProvider.Dispose();
+            AlcoholErrorProvider.Clear();
 
             if (!this.checkBoxAlcoholSummarizeReasons.Checked && !this.checkBoxAlcoholSummarizeNoFillIn.Checked)
             {
