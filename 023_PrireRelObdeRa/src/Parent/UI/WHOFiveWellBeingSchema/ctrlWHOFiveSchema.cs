@@ -331,7 +331,7 @@ namespace PrireRel.ObdeRa.Parent.UI.WHOFiveWellBeingSchema
         {
             string errorMessage = "Svar med præcis et kryds";
             
-            this.WHOErrorProvider.Dispose();
+            this.WHOErrorProvider.Clear();
 
             if (this.checkBoxWHOSummarizeReasons.Checked == false
                 && this.checkBoxWHOSummarizeNoFillIn.Checked == false)
