@@ -17,7 +17,7 @@ namespace PrireRel.ObdeRa.Parent.UI.PregnancySchema
         /// </summary>
         internal bool IsValid(bool showErrors)
         {
-            pregnancyErrorProvider.Dispose();
+            pregnancyErrorProvider.Clear();
 
             // At least one person present at the visit must be ticked; several may be.
             if (!checkBoxPersonalRelationPregnancyMotherPresent.Checked && !checkBoxPersonalRelationPregnancyFatherPresent.Checked &&
