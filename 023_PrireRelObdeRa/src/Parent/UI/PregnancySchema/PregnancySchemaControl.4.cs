@@ -19,7 +19,7 @@ namespace PrireRel.ObdeRa.Parent.UI.PregnancySchema
         internal bool IsValid(bool showErrors)
         {
             // Runs before any check so each call starts over.
-            pregnancyErrorProvider.Dispose();
+            pregnancyErrorProvider.Clear();
 
             // At least one of mother, father or others must be ticked. Any one of them is enough.
             if (!checkBoxPersonalRelationPregnancyMotherPresent.Checked && !checkBoxPersonalRelationPregnancyFatherPresent.Checked && !checkBoxPersonalRelationPregnancyOthersPresent.Checked)
