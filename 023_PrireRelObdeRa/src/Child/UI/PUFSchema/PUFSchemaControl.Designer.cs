@@ -383,7 +383,7 @@ namespace PrireRel.ObdeRa.Child.UI.PUFSchema
         /// <returns></returns>
         internal Boolean IsValid()
         {
-            this.errorProvider1.Dispose();
+            this.errorProvider1.Clear();
             Boolean isValid = true;
             if (!simpleDateTimePickerVisitationonDate.CanTextParseAsDate)
             {
