@@ -427,7 +427,7 @@ namespace PrireRel.ObdeRa.Child.UI.NBOSchema
 
         internal bool IsValid()
         {
-            errorProvider1.Dispose();
+            errorProvider1.Clear();
 
             // No check returns early, so every failing field gets its error marker in a single
             // pass.
