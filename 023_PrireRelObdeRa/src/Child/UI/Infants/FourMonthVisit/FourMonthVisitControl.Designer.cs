@@ -1715,7 +1715,7 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.FourMonthVisit
         internal bool IsValid()
         {
 
-			fourMonthVisitErrorProvider.Dispose();
+			fourMonthVisitErrorProvider.Clear();
 			
 			if (!checkBoxctrlFourMonthVisitationMotherPresent.Checked 
 				&& !checkBoxctrlFourMonthVisitationFatherPresent.Checked 
