@@ -1718,7 +1718,7 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.EightMonthVisit
         #region metoder til KUN create-side, IKKE rediger-siden.
         internal bool IsValid()
         {
-            eightMonthVisitErrorProvider.Dispose();
+            eightMonthVisitErrorProvider.Clear();
 
             if (!(checkBoxctrlEightMonthVisitationMotherPresent.Checked ||
                 checkBoxctrlEightMonthVisitationFatherPresent.Checked ||
