@@ -193,7 +193,7 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.TwoMonthVisit
         {
             // Runs before any check so that an icon set by an earlier call is not left on a
             // section that has since been filled in.
-            this.twoMonthVisitErrorProvider.Dispose();
+            this.twoMonthVisitErrorProvider.Clear();
 
 
             // The checks stop at the first empty group and return false, so at most one error icon
