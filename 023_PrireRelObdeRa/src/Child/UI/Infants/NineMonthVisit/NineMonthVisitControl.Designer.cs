@@ -1713,7 +1713,7 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.NineMonthVisit {
         /// </summary>
         /// <returns></returns>
         internal bool IsValid() {
-            this.errorProvider.Dispose();
+            this.errorProvider.Clear();
 
             // check if presence check boxes have been filled
             if (!checkBoxFatherPresent.Checked && !checkBoxMotherPresent.Checked && !checkBoxOthersPresent.Checked) {
