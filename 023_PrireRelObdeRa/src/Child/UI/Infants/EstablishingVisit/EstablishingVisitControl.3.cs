@@ -208,7 +208,7 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.EstablishingVisit
         /// </summary>
         internal bool IsValid()
         {
-            establishingVisSchemaErrorProvider.Dispose();
+            establishingVisSchemaErrorProvider.Clear();
 
             // check present checkboxes
             if (!checkBoxMotherPresent.Checked && !checkBoxFatherPresent.Checked && !checkBoxOthersPresent.Checked)
