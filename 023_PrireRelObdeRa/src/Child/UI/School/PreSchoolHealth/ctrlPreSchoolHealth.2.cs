@@ -390,7 +390,7 @@ namespace PrireRel.ObdeRa.Child.UI.School.PreSchoolHealth
         {
             // Runs before every check, so a marker left by an earlier failed check is cleared
             // before the first missing group is marked again.
-            preschoolHealthErrorProvider.Dispose();
+            preschoolHealthErrorProvider.Clear();
             
             // The checks stop at the first empty group, so at most one error marker shows at a
             // time, in the order class level, attendance, well-being at home, well-being at
