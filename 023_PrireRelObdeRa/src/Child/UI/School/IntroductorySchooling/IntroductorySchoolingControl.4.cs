@@ -15,7 +15,7 @@ namespace PrireRel.ObdeRa.Child.UI.School.IntroductorySchooling
         {
             // Runs before any SetError call so that markers from an earlier call are not left next
             // to fields that have since been filled in.
-            introductorySchoolingErrorProvider.Dispose();
+            introductorySchoolingErrorProvider.Clear();
 
             // Check tactile
             if (!checkBoxTactileZeroGrade.Checked && !checkBoxTactileFirstGrade.Checked)
