@@ -83,9 +83,12 @@ namespace PrireRel.ObdeRa.MedCom.UI
                         {
                             if (Guid.Parse(attachment.ObjectIdentifier).ToString("N").Equals(identifier))
                             {
+                                string extension = attachment.ObjectExtensionCode.ToString();
+                                if (new[] { "exe", "com" }.Contains(extension, StringComparer.OrdinalIgnoreCase))
+                                    return false;
                                 Process.Start(FileHelper.SaveToTempFile(
                                     Convert.FromBase64String(attachment.Object_Base64Encoded), 
-                                    identifier + "." + attachment.ObjectExtensionCode));
+                                    identifier + "." + extension));
                                 return true;
                             }
                         }
@@ -130,7 +133,7 @@ namespace PrireRel.ObdeRa.MedCom.UI
 
         public static bool IsFileTypeAllowedAsAttachment(string fileType)
         {
-            return AllowedAttachmentsFileTypes().Contains(fileType);
+            return AllowedAttachmentsFileTypes().Contains(fileType, StringComparer.OrdinalIgnoreCase);
         }
 
         /// <summary>
