@@ -213,12 +213,14 @@ namespace PrireRel.ObdeRa.MedCom.UI.Messages
             this.ToolStripMenuItemOpen.Name = "ToolStripMenuItemOpen";
             this.ToolStripMenuItemOpen.Size = new System.Drawing.Size(149, 22);
             this.ToolStripMenuItemOpen.Text = "&Åbn";
+            this.ToolStripMenuItemOpen.Click += new System.EventHandler(this.ToolStripMenuItemOpen_Click);
             // 
             // ToolStripMenuItemShow
             // 
             this.ToolStripMenuItemShow.Name = "ToolStripMenuItemShow";
             this.ToolStripMenuItemShow.Size = new System.Drawing.Size(149, 22);
             this.ToolStripMenuItemShow.Text = "&Vis beskrivelse";
+            this.ToolStripMenuItemShow.Click += new System.EventHandler(this.ToolStripMenuItemShow_Click);
             // 
             // errorProvider1
             // 
