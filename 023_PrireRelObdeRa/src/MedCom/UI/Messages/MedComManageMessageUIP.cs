@@ -616,11 +616,11 @@ namespace PrireRel.ObdeRa.MedCom.UI.Messages
                             r.Description = reference.RefDescription;
                             ReferenceBIN binReference = (ReferenceBIN)reference.Item;
                             r.BinExtension = binReference.ObjectExtensionCode;
-                            r.BinFile = new FileInfo(reference.RefDescription);
 
                             // The identifier must be a parseable Guid; otherwise Guid.Parse throws
                             // and filling the form stops.
                             r.ObjectIdentifier = Guid.Parse(binReference.ObjectIdentifier);
+                            r.BinFile = new FileInfo(GetAttachmentFileName(r));
                         }
                         // Every reference kind gets the description that the combo shows.
                         r.Description = reference.RefDescription;
