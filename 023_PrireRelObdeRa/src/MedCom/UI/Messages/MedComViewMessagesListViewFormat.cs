@@ -156,6 +156,7 @@ namespace PrireRel.ObdeRa.MedCom.UI.Messages
 			// Colour and font are reset first because list items are reused and would otherwise
 			// keep the styling of a previous status.
 			CLVI.BackColor = System.Drawing.Color.White;
+			CLVI.ForeColor = System.Drawing.SystemColors.WindowText;
 			CLVI.Font = new System.Drawing.Font(CLVI.Font, System.Drawing.FontStyle.Regular);
 
 			if (mm.Status == MedComMessageObject.StatusValues.New)
