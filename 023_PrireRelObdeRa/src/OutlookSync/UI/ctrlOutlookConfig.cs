@@ -1154,7 +1154,7 @@ namespace PrireRel.ObdeRa.OutlookSync.UI
                 if (comboBoxLocalArea.SelectedItem != null)
                 {
                     DataManagerFactory.districtDataManager.GetDataList((new SingleFieldFilter("clinicId", comboBoxLocalArea.SelectedValue)))
-                                                .Populate(comboBoxDistrict, "Name");
+                                                .Populate(comboBoxDistrict, "Name", "-");
                 }
             }
         }
