@@ -309,12 +309,12 @@ namespace PrireRel.ObdeRa.Parent.BM.AlcoholSchema
                 }
                 else if (child.ResultType == ELEM_Alcohol_SUMMARIZE)
                 {
-                    // Each summary entry overwrites all three flags, so with several entries only
-                    // the last one after sorting remains true.
+                    // Each summary entry sets its own flag to true and keeps flags already true,
+                    // so several entries can all remain true.
                     var val = ((new KlassSimple(child)).KlassIdValue);
-                    AlcoholSummarizeNoFillIn = val == CONST_Alcohol_SUMMARIZE_NO_FILL_IN;
-                    AlcoholSummarizeReasons = val == CONST_Alcohol_SUMMARIZE_REASONS;
-                    AlcoholSummarizeReference = val == CONST_Alcohol_SUMMARIZE_REFERENCE;
+                    AlcoholSummarizeNoFillIn = (AlcoholSummarizeNoFillIn ?? false) || val == CONST_Alcohol_SUMMARIZE_NO_FILL_IN;
+                    AlcoholSummarizeReasons = (AlcoholSummarizeReasons ?? false) || val == CONST_Alcohol_SUMMARIZE_REASONS;
+                    AlcoholSummarizeReference = (AlcoholSummarizeReference ?? false) || val == CONST_Alcohol_SUMMARIZE_REFERENCE;
                 }
                 else if (child.ResultType == ELEM_Alcohol_SUMMARIZE_REASONS_TEXT)
                 {
