@@ -99,9 +99,7 @@ namespace PrireRel.ObdeRa.Parent.BM.BrilatoSchema
 
             if (calculateResult)
             {
-                // Unanswered questions are stored as -1 and count as minus one each in the sum.
-                // With several of them the total can fall below zero, and then no score line is
-                // written.
+                // Unanswered questions are stored as -1 and are left out of the sum.
                 if(obj.BrilatoSummarizeScore >= 0)
                 builder.AppendLine("Samlet score: " + obj.BrilatoSummarizeScore + ".");
             }
@@ -308,9 +306,9 @@ namespace PrireRel.ObdeRa.Parent.BM.BrilatoSchema
         {
             get
             {
-                // Sums the raw stored values, so any -1 left by SetScoreForQuestion lowers the
-                // total. Example: answers 3, 2, then eleven unset questions at -1 give -6.
-                return Questions.Sum(x => x != null ? (int)x : 0);
+                // Sums the stored values, skipping any -1 left by SetScoreForQuestion for an
+                // unanswered question.
+                return Questions.Sum(x => x != null && x >= 0 ? (int)x : 0);
             }
         }
 
@@ -348,8 +346,7 @@ namespace PrireRel.ObdeRa.Parent.BM.BrilatoSchema
             }
             else
             {
-                // A null score is stored as -1 and not as null, so the question then counts as -1
-                // in BrilatoSummarizeScore.
+                // A null score is stored as -1 and not as null; BrilatoSummarizeScore skips it.
                 Questions[question - 1] = -1;
             }
 
@@ -588,11 +585,11 @@ namespace PrireRel.ObdeRa.Parent.BM.BrilatoSchema
                 {
                     string key = new ArcheTypes.KlassSimple(result).KlassIdValue;
 
-                    // Each summary sub-result overwrites all three flags, so after a reload only
-                    // the last one seen stays true even if several were saved.
-                    BrilatoSummarizeNoFillIn = (key == CONST_Brilato_SUMMARIZE_NO_FILL_IN);
-                    BrilatoSummarizeReasons = (key == CONST_Brilato_SUMMARIZE_REASONS);
-                    BrilatoSummarizeReference = (key == CONST_Brilato_SUMMARIZE_REFERENCE);
+                    // Each summary sub-result sets its own flag and keeps any flag already set
+                    // by an earlier sub-result.
+                    BrilatoSummarizeNoFillIn = (key == CONST_Brilato_SUMMARIZE_NO_FILL_IN) || BrilatoSummarizeNoFillIn == true;
+                    BrilatoSummarizeReasons = (key == CONST_Brilato_SUMMARIZE_REASONS) || BrilatoSummarizeReasons == true;
+                    BrilatoSummarizeReference = (key == CONST_Brilato_SUMMARIZE_REFERENCE) || BrilatoSummarizeReference == true;
                 }
                 else if (result.ResultType == ELEM_Brilato_SUMMARIZE_REASONS_TEXT)
                 {
