@@ -139,10 +139,9 @@ namespace PrireRel.ObdeRa.Parent.BM.WellBeingSchema
         public string WHOFiveSummarizeReasonsText { get => _WHOFiveSummarizeReasonsText; set => _WHOFiveSummarizeReasonsText = value; }
         /// <summary>
         /// Sums the stored question scores and multiplies by four; for example, scores 3, 4, 2, 5
-        /// and 1 give 15 * 4 = 60. A question marked unanswered holds -1, so it lowers the sum by
-        /// one before the multiplication.
+        /// and 1 give 15 * 4 = 60. A question marked unanswered holds -1 and counts as zero.
         /// </summary>
-        public int WHOFiveSummarizeScore { get => Questions.Sum(x => x.HasValue ? x.Value : 0) * 4; }
+        public int WHOFiveSummarizeScore { get => Questions.Sum(x => x.HasValue && x.Value >= 0 ? x.Value : 0) * 4; }
 
         /// <summary>
         /// Question numbers are 1 to 5 and index slot question - 1; a 0 or a number past the array
