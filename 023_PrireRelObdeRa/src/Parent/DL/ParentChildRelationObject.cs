@@ -44,15 +44,15 @@ namespace PrireRel.ObdeRa.Parent.DL
 					"$$$" +
 					 Items[ITEM_PARENTCHILDRELATION_CHILD_ID].ToString();
 			}
-			// This is the inverse of the getter. The parts are stored as strings, not ints, so the
-			// int getters below would fail on them until they are reassigned. A value without
+			// This is the inverse of the getter. The parts are stored as ints, as the int getters
+			// below expect. A value without
 			// "$$$" throws when index 1 is read.
 			set
 			{
 				Items[ITEM_PARENTCHILDRELATION_PARENT_ID] =
-					value.Split(new string[] { "$$$" }, StringSplitOptions.None).GetValue(0);
+					int.Parse((string)value.Split(new string[] { "$$$" }, StringSplitOptions.None).GetValue(0));
 				Items[ITEM_PARENTCHILDRELATION_CHILD_ID] =
-					value.Split(new string[] { "$$$" }, StringSplitOptions.None).GetValue(1);
+					int.Parse((string)value.Split(new string[] { "$$$" }, StringSplitOptions.None).GetValue(1));
 			}
 
 		}
@@ -88,8 +88,8 @@ namespace PrireRel.ObdeRa.Parent.DL
 		[DatabaseField("parentId")]
 		public int ParentId
 		{
-			// This is an unboxing cast, so the item must be a boxed int. A string, such as one
-			// stored by the UniqueKey setter, throws here.
+			// This is an unboxing cast, so the item must be a boxed int. A string
+			// throws here.
 			get { return (int)Items[ITEM_PARENTCHILDRELATION_PARENT_ID]; }
 			set
 			{
