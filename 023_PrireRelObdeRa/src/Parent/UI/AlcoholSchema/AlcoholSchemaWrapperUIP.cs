@@ -76,8 +76,8 @@ namespace PrireRel.ObdeRa.Parent.UI.AlcoholSchema
                     DataManagerFactory.journalInterventionResultManager, DataManagerFactory.journalEntryManager);
                 course = bm3.FindCourse(childObject.ChildId);
 
-                // The header check here uses bm1 with the course from bm3.
-                if (course != null && bm1.getHeaders(course).Length > 0)
+                // The header check here uses bm3 with the course from bm3.
+                if (course != null && bm3.getHeaders(course).Length > 0)
                 {
                     var item = CreateSchemaListItem(childObject, bm3, course);
                     parentSchemaWrapperList.Add(item);
