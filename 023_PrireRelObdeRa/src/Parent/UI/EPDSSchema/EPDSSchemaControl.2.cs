@@ -212,7 +212,7 @@ namespace PrireRel.ObdeRa.Parent.UI.EPDSSchema
                 obj.EPDSSummarizeReference = (NullableBoolean)this.checkBoxEPDSSummarizeReference.Checked;
             }
 
-             if (obj.EPDSSummarizeReasonsText != null)
+             if (this.textBoxEPDSSummarizeReasons.Text != null)
              {
                      obj.EPDSSummarizeReasonsText = this.textBoxEPDSSummarizeReasons.Text;
              }
