@@ -74,6 +74,12 @@ namespace PrireRel.ObdeRa.Parent.UI.EPDSSchema
                 var newChild = (ChildObject)frm.listViewMain.SelectedItems[0].Tag;
                 this.childObject = newChild;
                 _ctrl.labelCprValue.Text = this.childObject.CprMassaged;
+                // With no stored form yet there is nothing to move; a later save stores it on the
+                // chosen child.
+                if (this.obj == null)
+                {
+                    return;
+                }
                 ContinuationBusinessManager continuationBM = new ContinuationBusinessManager(parentObject.EntityId);
                 JournalEntryObject entry = this.obj.Course.getJournalEntryObject();
                 // The move is recorded as a journal note made of the manager's prefix followed by
