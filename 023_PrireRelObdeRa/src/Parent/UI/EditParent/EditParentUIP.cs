@@ -878,9 +878,8 @@ namespace PrireRel.ObdeRa.Parent.UI.EditParent
             obj.IsPhoneNumberSecret = ctrl.checkBoxIsPhoneNumberProtected.Checked;
             obj.AddressProtection = ctrl.checkBoxAddressProtection.Checked;
             obj.PermissionToForwardToOtherMunicipality = ctrl.checkBoxYesNoPermissionToForwardToOtherMunicipality.NullableBoolean;
-            // Unlike the other lookups, this line checks only for "-1", not for a null selection.
-            // int.Parse throws on null.
-            obj.PermissionToForwardToMunicipality = ((string)ctrl.comboBoxForwardMunicipality.SelectedValue) == "-1" ? null : (int?)int.Parse((string)ctrl.comboBoxForwardMunicipality.SelectedValue);
+            // Like the other lookups, a null selection and the "-1" entry both map to null.
+            obj.PermissionToForwardToMunicipality = ctrl.comboBoxForwardMunicipality.SelectedValue == null || ((string)ctrl.comboBoxForwardMunicipality.SelectedValue) == "-1" ? null : (int?)int.Parse((string)ctrl.comboBoxForwardMunicipality.SelectedValue);
 
             return obj;
         }
