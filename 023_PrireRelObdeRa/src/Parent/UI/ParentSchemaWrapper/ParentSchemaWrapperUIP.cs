@@ -148,7 +148,7 @@ namespace PrireRel.ObdeRa.Parent.UI.ParentSchemaWrapper
             {
                 if(!p1.Documented.HasValue)
                 {
-                    return 1;
+                    return p2.Documented.HasValue ? 1 : 0;
                 }
                 if(!p2.Documented.HasValue)
                 {
@@ -349,6 +349,7 @@ namespace PrireRel.ObdeRa.Parent.UI.ParentSchemaWrapper
             ctrl.listBoxSchemas.SelectedValueChanged -= new System.EventHandler(this.listBoxSchemas_SelectedValueChanged);
 
             int? childIdFromSelected = null;
+            ParentSchemaWrapperListItem previousSelected = (ParentSchemaWrapperListItem)ctrl.listBoxSchemas.SelectedItem;
 
             if (ctrl.listBoxSchemas.SelectedItem != null)
             {
@@ -362,6 +363,10 @@ namespace PrireRel.ObdeRa.Parent.UI.ParentSchemaWrapper
             if (childIdFromSelected.HasValue)
             {
                 SelectSchemaItemWithChildId(childIdFromSelected.Value);
+                if (ctrl.listBoxSchemas.SelectedItem != null)
+                {
+                    ((ParentSchemaWrapperListItem)ctrl.listBoxSchemas.SelectedItem).UIPGuid = previousSelected.UIPGuid;
+                }
             }
             ctrl.listBoxSchemas.SelectedValueChanged += new System.EventHandler(this.listBoxSchemas_SelectedValueChanged);
         }
