@@ -147,8 +147,13 @@ namespace PrireRel.ObdeRa.Parent.UI.ParentWelfareSchema
         {
             base.Save();
 
-            // Assumes a visit was opened through _ctrl_EditVisitation; otherwise this slot may be
-            // null.
+            // Only a visit opened through _ctrl_EditVisitation is saved; with none open there is
+            // nothing to store.
+            if (!isEditing)
+            {
+                SetUIStatuses();
+                return true;
+            }
             ParentWelfareFatherJournalSchemaDataObject obj = journalSchemaParentWelfareFatherSchemaDataObjects[(int)currentEditingVistation];
 
             // The data object is filled before validation, so rejected input still stays in the
