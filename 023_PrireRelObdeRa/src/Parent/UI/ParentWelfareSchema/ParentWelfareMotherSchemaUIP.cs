@@ -108,9 +108,9 @@ namespace PrireRel.ObdeRa.Parent.UI.ParentWelfareSchema
                 {
                     Log.Debug("Unable to edit this schema.");
                 }
-                // Save and cancel are shown even when editing was refused, so the user can close
-                // the attempt.
-                ctrl.EnableSaveCancel(true);
+                // Save and cancel are shown only when editing was granted, so Save always has an
+                // open visit.
+                ctrl.EnableSaveCancel(isEditing);
             }
 
         }
