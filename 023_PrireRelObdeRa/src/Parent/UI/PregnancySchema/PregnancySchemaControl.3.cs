@@ -360,6 +360,7 @@ namespace PrireRel.ObdeRa.Parent.UI.PregnancySchema
             checkBoxPersonalRelationPregnancyOthersPresent.Checked = false;
             checkBoxPersonalRelationPregnancyPrePregYes.Checked = false;
             checkBoxPersonalRelationPregnancyPrePregNo.Checked = false;
+            checkBoxPersonalRelationPregnancyPrePregNA.Checked = false;
             checkBoxPersonalRelationPragnancyPrePregNoCom.Checked = false;
             checkBoxPersonalRelationPregnancyPrePregMentalCom.Checked = false;
             checkBoxPersonalRelationPregnancyPrePregPhysicalCom.Checked = false;
@@ -369,6 +370,7 @@ namespace PrireRel.ObdeRa.Parent.UI.PregnancySchema
             textBoxPersonalRelationPregnancyPrePregComments.Text = null;
             CheckBoxPersonalRelationPregnancyPreBirYes.Checked = false;
             CheckBoxPersonalRelationPregnancyPreBirNo.Checked = false;
+            CheckBoxPersonalRelationPregnancyPreBirNA.Checked = false;
             CheckBoxPersonalRelationPregnancyPreBirNoComments.Checked = false;
             checkBoxPersonalRelationPregnancyPreBirComplications.Checked = false;
             checkBoxPersonalRelationPregnancyPreBirHasLostChild.Checked = false;
