@@ -90,7 +90,7 @@ namespace PrireRel.ObdeRa.Parent.UI.PregnancySchema
             this.DateTimePickerPersonalRelationPregnancyBirthPlaceDate.Value = obj.AktuelGraviditetTermin;
             // An empty or whitespace birthplace selects index 0 rather than being assigned as
             // SelectedValue. fillDataObj treats index 0 as "nothing chosen", so the empty case
-            // reads back without writing the field.
+            // reads back as an empty string.
             if (string.IsNullOrWhiteSpace(obj.AktuelGraviditetPlanlagtFoedested)){
                 this.ComboBoxPersonalRelationPregnancyBirthPlaceExpected.SelectedIndex = 0;
             }
@@ -190,15 +190,18 @@ namespace PrireRel.ObdeRa.Parent.UI.PregnancySchema
 
             obj.AktuelGraviditetTermin = this.DateTimePickerPersonalRelationPregnancyBirthPlaceDate.Value;
             // Index 0 is the entry that fillGUI selects when the planned birthplace is empty or
-            // whitespace, so only a later entry is written back. At index 0 this method never
-            // assigns AktuelGraviditetPlanlagtFoedested, and the object keeps whatever value it
-            // already held.
+            // whitespace, so only a later entry is written back as a value. At index 0 this method
+            // sets AktuelGraviditetPlanlagtFoedested to an empty string.
             if (this.ComboBoxPersonalRelationPregnancyBirthPlaceExpected.SelectedIndex > 0)
             {
                 // SelectedValue is read as a string because fillGUI assigns the stored text
                 // straight to SelectedValue. The combo box's values must therefore be the same
                 // strings that are stored on the object.
                 obj.AktuelGraviditetPlanlagtFoedested = this.ComboBoxPersonalRelationPregnancyBirthPlaceExpected.SelectedValue.ToString();
+            }
+            else if (this.ComboBoxPersonalRelationPregnancyBirthPlaceExpected.SelectedIndex == 0)
+            {
+                obj.AktuelGraviditetPlanlagtFoedested = string.Empty;
             }
             obj.AktuelGraviditetPlanlagtFoedestedHjemme = this.checkBoxPersonalRelationPregnancyBirthPlaceHome.Checked;
             obj.AktuelGraviditetPlanlagtFoedestedKlinik = this.checkBoxPersonalRelationPregnancyBirthPlaceClinic.Checked;
