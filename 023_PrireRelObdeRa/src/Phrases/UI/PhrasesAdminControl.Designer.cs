@@ -28,6 +28,7 @@ namespace PrireRel.ObdeRa.Phrases.UI {
 
         public PhrasesAdminControl() {
             this.InitializeComponent();
+            this.guiWatcher1.ContentChanged += new System.EventHandler(this.GuiWatcher1_ContentChanged);
         }
         #endregion
 
