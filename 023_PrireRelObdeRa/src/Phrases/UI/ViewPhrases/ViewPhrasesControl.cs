@@ -288,6 +288,7 @@ namespace PrireRel.ObdeRa.Phrases.UI.ViewPhrases {
             // 
             this.menuItemCreate.Index = 2;
             this.menuItemCreate.Text = "&Opret";
+            this.menuItemCreate.Click += new System.EventHandler(this.buttonCreate_Click);
             // 
             // menuItemDelete
             // 
