@@ -63,7 +63,6 @@ namespace PrireRel.ObdeRa.Print.DataSets
             DataTable dt = this.Tables[this.Tables.IndexOf("activityData")];
 
             DataList actTypeList = DataManagerFactory.activityTypeDataManager.GetDataList();
-            string timeString = "?";
 
             Keyword bookingStatus = DataManagerFactory.keywordManager.GetKeyword("bookingStatus");
 
@@ -77,19 +76,8 @@ namespace PrireRel.ObdeRa.Print.DataSets
 
                 row["OprettelsesDato"] = actObj.StartTime;
                 row["StartDato"] = actObj.CEStartTime;
-                // Reset on each row so a failed format never carries the previous row's time
-                // forward.
-                timeString = "?";
-                try
-                {
-                    timeString = actObj.CEEndTime.ToString("HH:mm");
-                }
-                catch (Exception)
-                {
-                }
-                // The value is a string in a DateTime column, so ADO.NET has to convert it. "?" or
-                // an "HH:mm" text will not become the end time of the right day.
-                row["SlutDato"] = timeString;
+                // The end time is stored as a DateTime, so it keeps its own day.
+                row["SlutDato"] = actObj.CEEndTime;
                 // Throws if the booking type id is missing from the type list, because the cast
                 // result is dereferenced directly.
                 row["Type"] = ((ActivityTypeObject)actTypeList.GetDataObjectByKey(actObj.BookingTypeId.ToString())).Description;
@@ -149,13 +137,12 @@ namespace PrireRel.ObdeRa.Print.DataSets
                 row["Notat"] = actObj.Notes != null ? actObj.Notes : "";
                 if (actObj.LastModifiedDateTime.HasValue)
                 {
-                    // This writes a formatted string, or "Ukendt" in the else branch, into a
-                    // DateTime column, so ADO.NET must parse it.
-                    row["AendretDato"] = actObj.LastModifiedDateTime.Value.ToString("dd-MM-yyyy HH:mm") ?? "";
+                    // The time is stored as a DateTime; the else branch leaves the value empty.
+                    row["AendretDato"] = actObj.LastModifiedDateTime.Value;
                 }
                 else
                 {
-                    row["AendretDato"] = "Ukendt";
+                    row["AendretDato"] = DBNull.Value;
                 }
                 var district = (DistrictObject)districtDataList.GetDataObjectByKey(actObj.PrimaryDistrictId.ToString());
                 // The local area is looked up with the district's ClinicId as its key. A missing
@@ -176,9 +163,9 @@ namespace PrireRel.ObdeRa.Print.DataSets
 
                 try
                 {
-                    // This is the start counter minus the end counter, e.g. 1200 - 1250 gives
-                    // "-50".
-                    row["KoertAfstand"] = (actObj.tripCounterStart - actObj.tripCounterEnd) + "";
+                    // This is the end counter minus the start counter, e.g. 1250 - 1200 gives
+                    // "50".
+                    row["KoertAfstand"] = (actObj.tripCounterEnd - actObj.tripCounterStart) + "";
                 }
                 catch
                 {
