@@ -34,7 +34,7 @@ namespace PrireRel.ObdeRa.Print.DataSets
                     var row = NewRow();
                     row["continuationCategoryAsString"] = continuationLine.ContinuationCategoryAsString;
                     row["continuationTypeAsString"] = continuationLine.ContinuationTypeAsString;
-                    row["creator"] = continuationLine.Creator.Name;
+                    row["creator"] = (object)continuationLine.Creator?.Name ?? DBNull.Value;
                     row["date"] = continuationLine.Date;
                     row["richText"] = continuationLine.RichText;
                     row["text"] = continuationLine.Text;
@@ -67,7 +67,7 @@ namespace PrireRel.ObdeRa.Print.DataSets
                     var row = NewRow();
                     row["continuationCategoryAsString"] = continuationLine.ContinuationCategoryAsString;
                     row["continuationTypeAsString"] = continuationLine.ContinuationTypeAsString;
-                    row["creator"] = continuationLine.Creator.Name;
+                    row["creator"] = (object)continuationLine.Creator?.Name ?? DBNull.Value;
                     row["date"] = continuationLine.Date;
                     row["richText"] = continuationLine.RichText;
                     row["text"] = continuationLine.Text;
