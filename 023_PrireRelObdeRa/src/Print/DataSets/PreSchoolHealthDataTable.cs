@@ -122,7 +122,7 @@ namespace PrireRel.ObdeRa.Print.DataSets
                 // Free-text comments are copied as they stand rather than through GetString, as
                 // are the meal and relation comments below.
                 dr["FysiskBemaerkninger"] = Obj.PhysicalActivityComments;
-                dr["FysiskAktivitetHenvist"] = FormatHelper.GetString(Obj.ParentChildRelationReferral);
+                dr["FysiskAktivitetHenvist"] = FormatHelper.GetString(Obj.PhysicalActivityReferral);
 
                 dr["MadIngenBemaerkninger"] = FormatHelper.GetString(Obj.MealNoComments);
                 dr["MadMorgenmad"] = FormatHelper.GetString(Obj.MealBreakfast);
