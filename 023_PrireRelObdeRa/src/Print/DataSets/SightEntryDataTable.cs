@@ -51,10 +51,10 @@ namespace PrireRel.ObdeRa.Print.DataSets
 				dr["SynsEntryVenstreUdenKorr"] = pse.LeftEyeWithoutCorrection;
 				dr["SynsEntryHoejreMedKorr"] = pse.RightEyeWithCorrection;
 				dr["SynsEntryVenstreMedKorr"] = pse.LeftEyeWithCorrection;
-				// The binocular flag is negated before formatting, so a true SightEntryBinocular
-				// is printed as the string for false.
-				dr["SynsEntrySamsyn"] = FormatHelper.GetString(!pse.SightEntryBinocular);
-				// The referral flag goes through FormatHelper.GetString without negation, unlike
+				// The binocular flag is formatted as recorded, so a true SightEntryBinocular
+				// is printed as the string for true.
+				dr["SynsEntrySamsyn"] = FormatHelper.GetString(pse.SightEntryBinocular);
+				// The referral flag goes through FormatHelper.GetString without negation, like
 				// the binocular flag above.
 				dr["SynsEntryBemaerkninger"] = FormatHelper.GetString(pse.SightEntryReferral);
 				Rows.Add(dr);
