@@ -170,10 +170,10 @@ namespace PrireRel.ObdeRa.Print
                         // A value counts as numeric only if long.TryParse accepts it and it does
                         // not look like a code with a leading zero. For example, "42" and "-5"
                         // become numbers, "007" and "0123" keep the column as text so their zeros
-                        // are not lost, and "00" still becomes the number 0 because its second
-                        // character is '0'. Values outside the long range also fail the parse and
+                        // are not lost, and "00" still becomes the number 0 because it holds
+                        // only zeros. Values outside the long range also fail the parse and
                         // fall back to text.
-                        if (!long.TryParse(r, out tmp) || (r.Length > 1 && r.StartsWith("0") && r.Substring(1, 1) != "0"))
+                        if (!long.TryParse(r, out tmp) || (r.Length > 1 && r.StartsWith("0") && r.TrimStart('0').Length > 0))
                         {
                             isNumeric = false;
                             // Stops the scan at the first non-numeric value. tmpData is then
