@@ -342,21 +342,22 @@ namespace PrireRel.ObdeRa.Print
         /// </summary>
         private void selectAndPrintReport(DataSet ds, string folderName, string printer, string papersource)
         {
+            string templateFolder;
             if (PrintingTemplates == "")
             {
-                PrintingTemplates = PrintHelper.ReportsPath + @"\" + folderName + @"\";
+                templateFolder = PrintHelper.ReportsPath + @"\" + folderName + @"\";
             }
             else
             {
-                PrintingTemplates = PrintingTemplates + folderName + @"\";
+                templateFolder = PrintingTemplates + folderName + @"\";
             }
 
-            log.Debug($"Initializing Report Selector using reports found at: {PrintingTemplates}");
+            log.Debug($"Initializing Report Selector using reports found at: {templateFolder}");
             var rs = new ReportSelector();
-            GetReports(rs.comboBoxReports, PrintingTemplates);
+            GetReports(rs.comboBoxReports, templateFolder);
             log.Debug("Finished intializing Report Selector. Number of reports loaded: " + ALReports.Count);
             if (rs.comboBoxReports.Items.Count == 0) {
-                System.Windows.Forms.MessageBox.Show("Der findes ingen rapporter i folderen '" + PrintingTemplates + "'. ");  
+                System.Windows.Forms.MessageBox.Show("Der findes ingen rapporter i folderen '" + templateFolder + "'. ");  
                 return;
             }
             
@@ -369,7 +370,7 @@ namespace PrireRel.ObdeRa.Print
                 {
                     // The combo box index and the ALReports index line up because GetReports fills
                     // both in the same loop.
-                    StandardPrint(PrintingTemplates + ((ReportSummaryInfo)ALReports[rs.comboBoxReports.SelectedIndex]).FileName, ds, printer, papersource);
+                    StandardPrint(templateFolder + ((ReportSummaryInfo)ALReports[rs.comboBoxReports.SelectedIndex]).FileName, ds, printer, papersource);
                 }
                 rs.IndexChanged -= new EventHandler(rs_IndexChanged);
             }
@@ -377,10 +378,10 @@ namespace PrireRel.ObdeRa.Print
             {
                 if (rs.comboBoxReports.Items.Count == 1)
                 {
-                    StandardPrint(PrintingTemplates + ((ReportSummaryInfo)ALReports[0]).FileName, ds, printer, papersource);
+                    StandardPrint(templateFolder + ((ReportSummaryInfo)ALReports[0]).FileName, ds, printer, papersource);
                 }
                 else
-                    System.Windows.Forms.MessageBox.Show("Der opstod fejl i søgningen efter rapporter i folderen '" + PrintingTemplates + "'.");  
+                    System.Windows.Forms.MessageBox.Show("Der opstod fejl i søgningen efter rapporter i folderen '" + templateFolder + "'.");  
             }
         }
 
