@@ -284,16 +284,20 @@ namespace PrireRel.ObdeRa.Relation.UI.ManageRelation
                         {
                             //Hvis relationen ikke er til en klasse eller et barn uden klasse så bliver der ikke sat noget klassetrin
                             if (classobject == null)
+                            {
+                                columnData.Add("");
+                                sortData.Add("");
                                 break;
+                            }
 
                             string childClass = "";
 
                             //Hvis det er et barn så har vi brug for at finde om det er i en SKOLE-CPR klasse.
                             if (child != null)
                             {
-                                // The result is not checked for null before SchoolClass is read.
+                                // The result is null when the child has no details record.
                                 var childDetails = (ChildDetailsObject)DataManagerFactory.ChildDetailsDataManager.GetObjectByID(child.ChildId.ToString());
-                                if (childDetails.SchoolClass != null)
+                                if (childDetails != null && childDetails.SchoolClass != null)
                                 {
                                     childClass = childDetails.SchoolClass;
                                     // Der skal vises en tom string i klassetrinnet, hvis det er et cpr<->sundundersøgelse barn
