@@ -163,8 +163,8 @@ namespace PrireRel.ObdeRa.Statistics.UI.LocalStatistics
         private void ButtonExcel_Click(object sender, EventArgs e)
         {
             // The reports combo always holds at least one entry after InitReports, even when no
-            // report exists; this check only guards an empty list.
-            if (ctrl.comboBoxReports.Items.Count <= 0) {
+            // report exists; this check guards an empty list or a placeholder entry.
+            if (ctrl.comboBoxReports.Items.Count <= 0 || !(ctrl.comboBoxReports.SelectedItem is Report)) {
                 return;
             }
 
@@ -187,7 +187,7 @@ namespace PrireRel.ObdeRa.Statistics.UI.LocalStatistics
 
         private void ButtonGenerate_Click(object sender, EventArgs e)
         {
-            if (ctrl.comboBoxReports.Items.Count <= 0)
+            if (ctrl.comboBoxReports.Items.Count <= 0 || !(ctrl.comboBoxReports.SelectedItem is Report))
             {
                 return;
             }
