@@ -227,9 +227,9 @@ namespace PrireRel.CybeTor.Admin.UI.BookingNotificationTemplate
 
             if ((BookingNotificationTemplateTypes)comboBoxType.SelectedValue == BookingNotificationTemplateTypes.Reminder)
             {
-                // Only an empty box is rejected here; "0" passes and is saved as 0 even though the
-                // message asks for more than zero.
-                if (TextBoxReminderOffset.Text.Trim() == "")
+                // An empty box or a zero offset is rejected here, as the message asks for more
+                // than zero.
+                if (TextBoxReminderOffset.Text.Trim() == "" || Int32.Parse(TextBoxReminderOffset.Text) == 0)
                 {
                     MessageBox.Show("Påmindelser kræver et antal timer større end 0.");
                     return null;
