@@ -216,7 +216,9 @@ namespace PrireRel.CybeTor.Admin.UI.BookingType
 				CheckBoxAllowMultiBook.Checked = BookingType.AllowMultiBook;
 				CheckBoxAllowCitizenAccess.Checked = BookingType.AllowCitizenAccess;
 				CheckBoxAllowCitizenEditing.Checked = BookingType.AllowCitizenEditing;
+				CheckBoxAllowCitizenEditing.Enabled = true;
 				CheckBoxAllowCitizenRescheduling.Checked = BookingType.AllowCitizenRescheduling;
+				CheckBoxAllowCitizenRescheduling.Enabled = true;
 				// This is the reverse of the encoding written in GetDataObject. The day box is
 				// only editable when a day count is stored.
 				if (BookingType.RequestHealthSchema.HasValue)
