@@ -496,7 +496,7 @@ namespace PrireRel.CybeTor.Admin.UI.Keywords
             String keywordText = item.SubItems[1].Text;
             // Windows text boxes break lines only on CRLF, so a stored "a\nb" is shown as
             // "a\r\nb".
-            if (keywordText != null) keywordText = keywordText.Replace("\n", Environment.NewLine);
+            if (keywordText != null) keywordText = keywordText.Replace("\r\n", "\n").Replace("\n", Environment.NewLine);
             ctrl.textBoxText.Text = System.Convert.ToString(item.SubItems[0].Text);
             ctrl.textBoxValue.Text = keywordText;
             ctrl.textBoxSortOrder.Text = System.Convert.ToString(item.SubItems[2].Text);
