@@ -75,8 +75,8 @@ namespace PrireRel.CybeTor.Admin.UI.MagistralOrdination
     {
       MagistralObject drug;
 
-      // The create path is taken only after the create menu item was used. Otherwise exactly one
-      // list item must be selected, because SelectedItems[0] is read below.
+      // The create path is taken only after the create menu item was used. Otherwise a change is
+      // saved only while exactly one list item is selected.
       if (newDrug)
       {
         // create new Magistral drug
@@ -91,6 +91,8 @@ namespace PrireRel.CybeTor.Admin.UI.MagistralOrdination
       else
       {
         // change existing magistral drug
+        if (this.ctrl.magistralDrugsCLV.SelectedItems.Count != 1)
+          return;
         drug = this.ctrl.magistralDrugsCLV.SelectedItems[0].Tag as MagistralObject;
 
         drug.DrugName = this.ctrl.textBoxName.Text;
