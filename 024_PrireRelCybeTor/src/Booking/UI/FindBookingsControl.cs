@@ -598,9 +598,9 @@ namespace PrireRel.CybeTor.Booking.UI
             | System.Windows.Forms.AnchorStyles.Right)));
 			this.groupBoxResults.BackColor = System.Drawing.Color.FromArgb(((System.Byte)(242)), ((System.Byte)(248)), ((System.Byte)(253)));
 			this.groupBoxResults.Controls.Add(this.listViewResult);
-			this.groupBoxResults.Location = new System.Drawing.Point(0, 183);
+			this.groupBoxResults.Location = new System.Drawing.Point(0, 204);
 			this.groupBoxResults.Name = "groupBoxResults";
-			this.groupBoxResults.Size = new System.Drawing.Size(992, 482);
+			this.groupBoxResults.Size = new System.Drawing.Size(992, 461);
 			this.groupBoxResults.TabIndex = 500;
 			this.groupBoxResults.TabStop = false;
 			this.groupBoxResults.Text = "&Resultat";
