@@ -891,6 +891,7 @@ namespace PrireRel.CybeTor.Booking.UI
       {
         _OldBookingStarttime = passedBooking.StartTime;
         _OldBookingEndtime = passedBooking.EndTime;
+        _OldBookingStatus = passedBooking.Status;
         // An existing booking also lists its own archived type, so the combo can still show it.
         List<BookingTypeObject> bookingTypeList =
           DataManagerFactory.BookingTypeDataManager.GetDataList().Cast<BookingTypeObject>().Where(x => !x.IsArchived ||  x.BookingTypeId == passedBooking.BookingTypeId).ToList();
@@ -1544,9 +1545,10 @@ namespace PrireRel.CybeTor.Booking.UI
         }
         if (_BDO.PatientId != null)
         {
-          if (PatientHelper.GetPatient(_BDO.PatientId.Value).PreferredDentalClinicid != null)
+          var bookingPatient = PatientHelper.GetPatient(_BDO.PatientId.Value);
+          if (bookingPatient.PreferredDentalClinicid != null)
           {
-            return (ClinicObject)DataManagerFactory.ClinicDataManager.GetObjectByID(this.Patient.PreferredDentalClinicid.Value.ToString());
+            return (ClinicObject)DataManagerFactory.ClinicDataManager.GetObjectByID(bookingPatient.PreferredDentalClinicid.Value.ToString());
           }
         }
         if (TMCGeneralConfig.DefaultClinicId != null)
