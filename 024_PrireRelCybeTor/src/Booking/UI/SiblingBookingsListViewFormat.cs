@@ -74,10 +74,10 @@ namespace PrireRel.CybeTor.Booking.UI
                         Objects.Add(DataItem.Duration.ToString());
                         break;
                     case "starttid":
-                        // Shown as day-month-year with 24-hour time. The sort object is the same
-                        // string, so ordering is textual.
+                        // Shown as day-month-year with 24-hour time. The sort object is the
+                        // DateTime itself, so ordering is chronological.
                         Strings.Add(DataItem.StartTime.ToString("dd-MM-yyyy HH:mm"));
-                        Objects.Add(DataItem.StartTime.ToString("dd-MM-yyyy HH:mm"));
+                        Objects.Add(DataItem.StartTime);
                         break;
                     case "aftaletype":
                         Strings.Add(DataItem.BookingType);
