@@ -8,7 +8,7 @@ namespace PrireRel.CybeTor.Config
     /// Summary description for ServerConfig.
     /// </summary>
     [XmlRoot("ServerConfig")]
-    internal class BookingConfig : BaseConfig, IBookingConfig
+    public class BookingConfig : BaseConfig, IBookingConfig
     {
         /// <summary>
         /// XmlSerializer needs a public parameterless constructor to create this type when loading
@@ -70,7 +70,19 @@ namespace PrireRel.CybeTor.Config
         public int DefaultBookingType { get; set; }
         public bool UseDefaultBookingType { get; set; }
         public bool UseDefaultBookingStatus { get; set; }
+        [XmlIgnore]
         public Color BookingAvailabilityBackgroundColor { get; set; }
+
+        [XmlElement("BookingAvailabilityBackgroundColor")]
+        public string BookingAvailabilityBackgroundColorHtml
+        {
+            get => ColorTranslator.ToHtml(BookingAvailabilityBackgroundColor);
+            set
+            {
+                if (!string.IsNullOrEmpty(value))
+                    BookingAvailabilityBackgroundColor = ColorTranslator.FromHtml(value);
+            }
+        }
 
         public int this[object OverviewDefaultRange]
         {
