@@ -132,6 +132,7 @@ namespace PrireRel.CybeTor.Config
             {
                 log.Error("Config file load problem!", e);
                 MessageBox.Show("Der opstod en fejl da den nye konfiguration skulle hentes.");
+                return;
             }
             finally
             {
