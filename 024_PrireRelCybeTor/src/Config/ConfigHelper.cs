@@ -56,9 +56,10 @@ namespace PrireRel.CybeTor.Config
 		}
 
         /// <summary>
-        /// Writes url into both serverUrl and serverUrlHistory in LORVAFENServerConfig.xml under
-        /// ClientConfigFolderProper, replacing the whole text of the history element. Any failure
-        /// (missing file, missing element, save error) is only logged, so callers get no signal.
+        /// Writes url into serverUrl, and into serverUrlHistory where the file has one, in
+        /// LORVAFENServerConfig.xml under ClientConfigFolderProper, replacing the whole text of the
+        /// history element. Any failure (missing file, missing serverUrl, save error) is only
+        /// logged, so callers get no signal.
         /// </summary>
         public static void SetServerURLDirect(string url)
         {
@@ -78,9 +79,12 @@ namespace PrireRel.CybeTor.Config
                 node.InnerText = url;
 
                 // The default server file written by CreateDefaultConfigFile has no
-                // serverUrlHistory element, so on such a file this line throws after serverUrl is
-                // set in memory, and nothing is saved.
-                xd.GetElementsByTagName("serverUrlHistory")[0].InnerText = url;
+                // serverUrlHistory element, so on such a file only serverUrl is updated.
+                XmlNode historyNode = xd.GetElementsByTagName("serverUrlHistory")[0];
+                if (historyNode != null)
+                {
+                    historyNode.InnerText = url;
+                }
 
                 xd.Save(configFile);
 
