@@ -104,6 +104,10 @@ namespace PrireRel.CybeTor.Controls.ExGlacialListView {
             }
 
             args.Graphics.DrawString(args.Column.Text, normalFont, textBrush, args.ClientRect.Left + 4, args.ClientRect.Top + 2);
+            normalFont.Dispose();
+            textBrush.Dispose();
+            b.Dispose();
+            p.Dispose();
             
             // Marks the header as fully drawn, so the list's own header drawing for this column is
             // skipped.
@@ -129,6 +133,8 @@ namespace PrireRel.CybeTor.Controls.ExGlacialListView {
             
             Pen p = new Pen(Color.FromArgb(55, 188, 254), 1f);
             args.Graphics.DrawRectangle(p, new Rectangle(scrollPos + headerWidth, args.ClientRect.Y, args.ClientRect.Width - scrollPos - headerWidth, args.ClientRect.Height - 1));
+            b.Dispose();
+            p.Dispose();
         }        
 
         /// <summary>
@@ -566,14 +572,15 @@ namespace PrireRel.CybeTor.Controls.ExGlacialListView {
                         i++;
                     }
                 }
-                // Appends by index from i onwards, which assumes the stored order followed the
-                // original column order; otherwise columns may repeat or be skipped.
-                for (; i < tempColumns.Count; i++) {
-                    Columns.Add(tempColumns[i]);
+                // Appends every column not yet added, in its original order.
+                for (i = 0; i < tempColumns.Count; i++) {
+                    if (Columns[tempColumns[i].Name] == null) {
+                        Columns.Add(tempColumns[i]);
+                    }
                 }
             }
 
-            if (!string.IsNullOrEmpty(sortColumn)) {
+            if (!string.IsNullOrEmpty(sortColumn) && Columns[sortColumn] != null) {
                 // Applies the stored direction before sorting so Sort uses it rather than the
                 // column's current direction.
                 Columns[sortColumn].SortDirection = ascending ? GlacialComponents.Controls.GLVCommon.GSortDirectionTypes.Ascending : GlacialComponents.Controls.GLVCommon.GSortDirectionTypes.Descending;
