@@ -220,6 +220,7 @@ namespace PrireRel.CybeTor.Controls.Menu
                     fItemLeft = 5;
 
                     sf.FormatFlags = StringFormatFlags.DirectionRightToLeft;
+                    sf.Alignment = StringAlignment.Far;
                     szText = szText.ToUpper();
                 }
                 else if (this.m_state == PrireRel.CybeTor.Framework.enumCommandState.Alert)
@@ -318,14 +319,14 @@ namespace PrireRel.CybeTor.Controls.Menu
                 sfMeasureText.Trimming = StringTrimming.None;
 
                 int iTextSize = szText.Length;
-                // GDI+ allows at most 32 measurable character ranges. Longer captions that contain
-                // '&' make MeasureCharacterRanges throw.
+                // GDI+ allows at most 32 measurable character ranges, so only the range of the
+                // marked character is passed to MeasureCharacterRanges.
                 CharacterRange[] charRanges = new CharacterRange[iTextSize];
                 for (int i = 0; i < iTextSize; i++)
                 {
                     charRanges[i] = new CharacterRange(i, 1);
                 }
-                sfMeasureText.SetMeasurableCharacterRanges(charRanges);
+                sfMeasureText.SetMeasurableCharacterRanges(new CharacterRange[] { charRanges[iAmperIndex] });
 
                 RectangleF sfLayout = new RectangleF(fItemLeft, 0, Width - fItemLeft, Height);
 
@@ -335,7 +336,7 @@ namespace PrireRel.CybeTor.Controls.Menu
 
                 // The marked character is erased by painting the background over its bounds, then
                 // redrawn bold and underlined in the same place.
-                RectangleF rect = measureRegions[iAmperIndex].GetBounds(e.Graphics);
+                RectangleF rect = measureRegions[0].GetBounds(e.Graphics);
 
                 //Painting the selection rectangle (Invert selection)
                 e.Graphics.FillRectangle(brBck, rect);
