@@ -183,15 +183,15 @@ namespace PrireRel.CybeTor.Controls.NavigationMenu
                     // does not touch them.
                     if ("ijl1".IndexOf(ch) >= 0) startofbits += 2;
                 }
-                // Throws ArgumentOutOfRangeException if "&" is the last character of Text.
-                text = this.Text.Substring(andBit, 1);
+                // Empty if "&" is the last character of Text.
+                text = andBit < this.Text.Length ? this.Text.Substring(andBit, 1) : "";
                 Font f = new Font(this.Font, FontStyle.Bold | FontStyle.Underline);
                 if (text != "")
                 {
                     e.Graphics.DrawString(text, f, fontBrush, startofbits, 4);
                 }
                 startofbits += e.Graphics.MeasureString(text, f, zero, sfn).Width;
-                text = this.Text.Substring(andBit += 1);
+                text = andBit < this.Text.Length ? this.Text.Substring(andBit += 1) : "";
                 if (text != "")
                 {
                     e.Graphics.DrawString(text, this.Font, fontBrush, startofbits, 4);
