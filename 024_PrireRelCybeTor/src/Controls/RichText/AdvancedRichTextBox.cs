@@ -353,7 +353,7 @@ namespace PrireRel.CybeTor.Controls.RichText
             documentArea.Append(" ");
 
             // add text
-            documentArea.Append(_text.Replace("\n", @"\par "));
+            documentArea.Append(_text.Replace("\\", "\\\\").Replace("{", "\\{").Replace("}", "\\}").Replace("\n", @"\par "));
 
             // reset formatting
             documentArea.Append("\\highlight0");
@@ -410,7 +410,6 @@ namespace PrireRel.CybeTor.Controls.RichText
         {
             StringBuilder fontTable = new StringBuilder();
             fontTable.Append("{\\fonttbl{\\f0");
-            fontTable.Append("\\");
             if (this.rtfFontFamily.Contains(_font.FontFamily.Name))
             {
                 fontTable.Append(this.rtfFontFamily[_font.FontFamily.Name]);
