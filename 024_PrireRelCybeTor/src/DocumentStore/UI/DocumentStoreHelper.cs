@@ -10,6 +10,8 @@ using System;
 using System.Collections.Generic;
 using System.Drawing;
 using System.Linq;
+using System.IO;
+using System.Net;
 using System.Windows.Forms;
 using System.Reflection;
 using log4net;
@@ -149,8 +151,14 @@ namespace PrireRel.CybeTor.DocumentStore.UI
 
         private void setPatientFoto(PictureBox pb, string filepath)
         {
-            // Image.FromFile keeps the file open for as long as the returned Image lives.
-            Image source = Image.FromFile(filepath);
+            // The image is read from the downloaded bytes; the memory stream stays open for as long as the returned Image lives.
+            Image source;
+            using (WebClient client = new WebClient())
+            {
+                // The signed-in user's credentials are sent, as for the other document store requests.
+                client.UseDefaultCredentials = true;
+                source = Image.FromStream(new MemoryStream(client.DownloadData(filepath)));
+            }
             pb.Image = ConvertImage(source, pb.Width, pb.Height);
             pb.BackgroundImage = null;
         }
