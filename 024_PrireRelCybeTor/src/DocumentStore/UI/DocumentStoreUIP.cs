@@ -169,11 +169,10 @@ namespace PrireRel.CybeTor.DocumentStore.UI
 
             foreach (var pair in filepathDocumentNameDictionary)
             {
-                // Each copy is named after the document's original filename directly in the system
-                // temp folder, so an earlier drag with the same name is deleted and overwritten,
-                // and two selected documents sharing an original filename end up as the same file
-                // in the drop list.
-                string tempFilePath = Path.GetTempPath() + pair.Value;
+                // Each copy is named after the document's original filename in its own unique
+                // temp folder, so selected documents sharing an original filename stay separate
+                // files in the drop list.
+                string tempFilePath = Path.Combine(FileHelper.CreateUniqueTempFolder("PrireRel"), pair.Value);
                 if (File.Exists(tempFilePath))
                     File.Delete(tempFilePath);
                 File.Copy(pair.Key, tempFilePath);
@@ -601,8 +600,7 @@ namespace PrireRel.CybeTor.DocumentStore.UI
                 DocumentStoreStatusObject newStatusObject = new DocumentStoreStatusObject();
 
                 // Only deleted documents get a new status id: approved when a dentist recovers
-                // them, current otherwise. Documents in any other state still get a new status
-                // entry with the default id.
+                // them, current otherwise. Documents in any other state are skipped.
                 if (statusObject.DocumentStoreStatusId == DocumentStoreStatusObject.STATUSID_DELETED)
                 {
                     if (Statics.TMCUser.Roles.Contains("LORVAFENDentist"))
@@ -613,6 +611,10 @@ namespace PrireRel.CybeTor.DocumentStore.UI
                     {
                         newStatusObject.DocumentStoreStatusId = DocumentStoreStatusObject.STATUSID_CURRENT;
                     }
+                }
+                else
+                {
+                    continue;
                 }
 
                 newStatusObject.Documented = statusObject.Documented;
