@@ -96,8 +96,8 @@ namespace PrireRel.CybeTor.Drug.DL
     }
 
     /// <summary>
-    /// The getter throws on a missing id. The setter writes a string into the item that Id casts to
-    /// int, so the two cannot be mixed.
+    /// The getter throws on a missing id. The setter stores the key as an int, the type that Id
+    /// casts to.
     /// </summary>
     public override string UniqueKey
     {
@@ -107,7 +107,7 @@ namespace PrireRel.CybeTor.Drug.DL
       }
       set
       {
-        ((Hashtable)base.Items)[ITEM_ID] = value;
+        ((Hashtable)base.Items)[ITEM_ID] = int.Parse(value);
       }
     }
 
