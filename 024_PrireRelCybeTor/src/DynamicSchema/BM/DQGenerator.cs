@@ -199,7 +199,7 @@ namespace PrireRel.CybeTor.DynamicSchema.BM
 
             dq.SetFont(dtQuestions.Rows[questionIndex]["font"]);
 
-            if (dtQuestions.Rows[questionIndex]["width"] != null)
+            if (!(dtQuestions.Rows[questionIndex]["width"] is DBNull))
             {
                 dq.Width = short.Parse(dtQuestions.Rows[questionIndex]["width"].ToString());
             }
