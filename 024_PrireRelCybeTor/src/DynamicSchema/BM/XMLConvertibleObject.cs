@@ -16,7 +16,7 @@ namespace PrireRel.CybeTor.DynamicSchema.BM
 		protected string Encode(string text)
 		{
 			// Escape XML chars.
-			string txt = (string)text.Clone();
+			string txt = text == null ? string.Empty : (string)text.Clone();
 			
 			// Ampersand must be replaced first, otherwise the ampersands in the entities added for
 			// angle brackets would be escaped again.
