@@ -314,7 +314,7 @@ namespace PrireRel.CybeTor.DynamicSchema
                 }
             }
 
-            return (int)(nOriginalWidth + w2);
+            return w2;
         }
         /// <summary>
         /// Helper method to measure a string with a specific font in a specific graphics context.
