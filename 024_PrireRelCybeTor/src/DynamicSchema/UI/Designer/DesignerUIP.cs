@@ -835,6 +835,8 @@ namespace PrireRel.CybeTor.DynamicSchema.UI.Designer
         /// </summary>
         private void tv_AfterSelect(Object sender, TreeViewEventArgs e)
         {
+            bool wasDirty = this.IsDirty;
+            bool applyWasEnabled = this.MenuItemApply.Enabled;
             ClearEditView();
             ctrl.grpAnswers.Enabled = false;
             ctrl.grpQuestion.Enabled = false;
@@ -872,6 +874,10 @@ namespace PrireRel.CybeTor.DynamicSchema.UI.Designer
                 ctrl.grpQuestion.Enabled = true;
                 ctrl.grpGroups.Enabled = true;
             }
+
+            // Filling the edit fields from the selection is not an edit.
+            this.IsDirty = wasDirty;
+            this.MenuItemApply.Enabled = applyWasEnabled;
         }
 
         private void buttonGeneratePreview_Click(object sender, EventArgs e)
