@@ -1,5 +1,6 @@
 using System;
 using System.Collections;
+using System.Security;
 using System.Windows.Forms;
 using PrireRel.CybeTor.DynamicSchema.UI.DynamicQs.Controls;
 using PrireRel.CybeTor.DynamicSchema.UI.DynamicQs.Controls.PropertyHelpers;
@@ -119,7 +120,7 @@ namespace PrireRel.CybeTor.DynamicSchema.UI.DynamicQs.Backend
             string _answer = "<ctl><type>{0}</type><ansprop>{1}</ansprop><value>{2}</value>\r\n{3}<validators>{4}</validators></ctl>";
             string allprops = GetXMLStringForProperties();
 
-            return string.Format(_answer, new object[] { AnswerControlType, AnswerProperty, AnswerValue, allprops, validators });
+            return string.Format(_answer, new object[] { AnswerControlType, AnswerProperty, SecurityElement.Escape(AnswerValue), allprops, SecurityElement.Escape(validators) });
         }
 
 
