@@ -184,7 +184,7 @@ namespace PrireRel.CybeTor.DynamicSchema.UI.DynamicQs.Controls
 				{
 					CheckBoxEx rb = (CheckBoxEx)c;
 					string skscode = (string)rb.Tag;
-					bool value = (bool)ht[skscode];
+					bool value = ht[skscode] != null && (bool)ht[skscode];
 					rb.Checked = value;
 				}
 			}
