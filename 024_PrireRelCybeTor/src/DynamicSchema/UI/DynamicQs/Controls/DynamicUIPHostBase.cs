@@ -354,6 +354,7 @@ namespace PrireRel.CybeTor.DynamicSchema.UI.DynamicQs.Controls
             }
             else
             {
+                if (this.UIP == null) return false;
                 return ((IDynamicSchemaUIP)this.UIP).DynamicIsValid();
             }
 
@@ -423,7 +424,7 @@ namespace PrireRel.CybeTor.DynamicSchema.UI.DynamicQs.Controls
                                 // The first match is taken before the date test. This is why a
                                 // result later than time can still be chosen when no earlier one
                                 // exists.
-                                if (ri.Status.Documented.Date <= time && bestMatch.Status.Documented.Date <= ri.Status.Documented.Date)
+                                if (ri.Status.Documented.Date <= time && (bestMatch.Status.Documented.Date > time || bestMatch.Status.Documented.Date <= ri.Status.Documented.Date))
                                 {
                                     bestMatch = ri;
                                 }
