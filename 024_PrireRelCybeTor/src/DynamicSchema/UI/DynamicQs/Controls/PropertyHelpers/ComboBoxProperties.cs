@@ -99,6 +99,7 @@ namespace PrireRel.CybeTor.DynamicSchema.UI.DynamicQs.Controls.PropertyHelpers
 			{
 				// convert inline properities name i.e.  Item1, Item2 to Items[0], Items[1]
 				SortedList sl = new SortedList();
+				ArrayList itemKeys = new ArrayList();
 				foreach (DictionaryEntry de in this._htProperties)
 				{
 					string key = (string)de.Key;
@@ -113,12 +114,17 @@ namespace PrireRel.CybeTor.DynamicSchema.UI.DynamicQs.Controls.PropertyHelpers
 							// Keying by int puts Item10 after Item2, which string order would not.
 							// A repeated number throws on Add and that entry is skipped.
 							sl.Add(Int32.Parse(subkey), de.Value);
+							itemKeys.Add(key);
 						}
 						catch (Exception exp)
 						{
 							Console.Write(exp);
 						}
 					}
+				}
+				foreach (string itemKey in itemKeys)
+				{
+					this._htProperties.Remove(itemKey);
 				}
 				foreach (DictionaryEntry de in sl)
 				{
