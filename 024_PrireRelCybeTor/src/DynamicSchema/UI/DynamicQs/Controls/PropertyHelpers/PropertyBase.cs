@@ -18,7 +18,7 @@ namespace PrireRel.CybeTor.DynamicSchema.UI.DynamicQs.Controls.PropertyHelpers
         protected string FormatXMLProperty(object key, object value)
         {
             // Key and value must not be null, because ToString is called on each.
-            return string.Format("<property><name>{0}</name><value>{1}</value></property>\n", key.ToString(),  value.ToString());
+            return string.Format("<property><name>{0}</name><value>{1}</value></property>\n", System.Security.SecurityElement.Escape(key.ToString()),  System.Security.SecurityElement.Escape(value.ToString()));
         }
 
         #region Properties
