@@ -112,19 +112,20 @@ namespace PrireRel.CybeTor.DynamicSchema.UI.DynamicQs.Controls
         private void ScrollToPoint(int x, int y)
         {
             System.Console.WriteLine("Scrolling to point ({0},{1})", x, y);
-            // The target y is clamped to the range from -Maximum to 0, and the bar's value is then
-            // set from the panel's final position.
+            // The target y is clamped to the range from minus the content overflow to 0, and the
+            // bar's value is then set from the panel's final position.
+            int limit = Math.Max(0, panel.Height - vScrollBar1.Height);
             if (y > 0)  // scolling at top of panel
             {
                 y = 0;
             }
-            if (Math.Abs(y) < vScrollBar1.Maximum)
+            if (Math.Abs(y) < limit)
             {  // scrolling at middle of panel
                 panel.Location = new Point(x, y);
             }
             else
             {  // scolling at bottom of panel
-                panel.Location = new Point(x, vScrollBar1.Maximum * -1);
+                panel.Location = new Point(x, limit * -1);
             }
             System.Console.WriteLine("Scrolled to {0}", panel.Location);
             vScrollBar1.Value = Math.Abs(panel.Location.Y);
@@ -203,6 +204,7 @@ namespace PrireRel.CybeTor.DynamicSchema.UI.DynamicQs.Controls
             panel.Height = height;
             panel.Width = innerWidth;
             DisplayScrollBars();
+            ScrollToPoint(0, panel.Location.Y);
         }
 
         private void ScrollablePanel_Resize(object sender, EventArgs e)
