@@ -40,7 +40,7 @@ namespace PrireRel.CybeTor.DynamicSchema.UI.DynamicQs.Designer
 
 		public override void startFunction (FunctionArguments args)
 		{
-			base.startFunction ();
+			this.startFunction ();
 		}
 
 		public override System.Drawing.Size MaximumSize
