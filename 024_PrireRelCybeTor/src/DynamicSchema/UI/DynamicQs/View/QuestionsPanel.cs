@@ -202,7 +202,7 @@ namespace PrireRel.CybeTor.DynamicSchema.UI.DynamicQs.View
         private void AddControlsToView(ArrayList al)
         {
             // Each render builds a new ScrollablePanel. Clear removes the previous one from the
-            // Controls collection but does not dispose it.
+            // Controls collection and disposes it.
             this.ScrollPanel = new ScrollablePanel();
             ScrollPanel.Dock = DockStyle.Fill;
 
@@ -221,6 +221,10 @@ namespace PrireRel.CybeTor.DynamicSchema.UI.DynamicQs.View
         private void ClearControlsFromView()
         {
             this.Controls.Clear();
+            if (this.ScrollPanel != null)
+            {
+                this.ScrollPanel.Dispose();
+            }
         }
 
         private void PreloadQuestions(List<DQObject> alDQObjects)
