@@ -144,9 +144,9 @@ namespace PrireRel.CybeTor.DynamicSchema.UI.Export
 					clinic += clinicid.ToString();
 				}
 
-				// Each field sits on its own CRLF-terminated line. The version uses "hh", a
-				// 12-hour clock with no AM/PM, so 14:05 and 02:05 both come out as "02:05".
-				var data = $"Name:{schemadef.Name}\r\nTypeId:{schemadef.TypeId}\r\nSKSCode:{schemadef.SKSKode}\r\nVersion:{schemadef.Version.ToString("dd-MM-yyyy hh:mm:ss")}\r\nClinics:{clinic}\r\nXML:{xmlData}\r\n";
+				// Each field sits on its own CRLF-terminated line. The version uses "HH", a
+				// 24-hour clock, so 14:05 and 02:05 come out as "14:05" and "02:05".
+				var data = $"Name:{schemadef.Name}\r\nTypeId:{schemadef.TypeId}\r\nSKSCode:{schemadef.SKSKode}\r\nVersion:{schemadef.Version.ToString("dd-MM-yyyy HH:mm:ss")}\r\nClinics:{clinic}\r\nXML:{xmlData}\r\n";
 
 				// The file name is built from the schema name as is, so two selected schemas with
 				// the same name write to the same file and the later one overwrites the earlier.
