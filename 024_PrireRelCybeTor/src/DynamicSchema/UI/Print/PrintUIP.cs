@@ -404,9 +404,12 @@ namespace PrireRel.CybeTor.DynamicSchema.UI.Print
 			}
 			foreach(QuestionItem qi in qPanel.QuestionItems)
 			{
-				// Requires a Documented status on the result, since its date is read without a
-				// null check.
-				qi.PickResultItem(ri.Status.Documented.Date);
+				// Without a Documented status on the result there is no date to pick by, so
+				// nothing is picked.
+				if(ri.Status.Documented != null)
+				{
+					qi.PickResultItem(ri.Status.Documented.Date);
+				}
 			}
 		}
 
@@ -473,7 +476,7 @@ namespace PrireRel.CybeTor.DynamicSchema.UI.Print
 						{
 							// An older stored result stays only when it is strictly newer. With
 							// equal dates, the later result in the list replaces it.
-							if (toShow[ii.GepjId.ToString() + ri.SKSCode + "#" + iIndex.ToString()].Status.Documented.Date > ri.Status.Documented.Date)
+							if (toShow[ii.GepjId.ToString() + ri.SKSCode + "#" + iIndex.ToString()].Status.Documented != null && ri.Status.Documented != null && toShow[ii.GepjId.ToString() + ri.SKSCode + "#" + iIndex.ToString()].Status.Documented.Date > ri.Status.Documented.Date)
 							{
 								continue;
 							}
@@ -496,7 +499,7 @@ namespace PrireRel.CybeTor.DynamicSchema.UI.Print
 						{
 							if (toShow.ContainsKey(child.GepjId.ToString() + ri.SKSCode + "##" + children.ToString()))
 							{
-								if (toShow[child.GepjId.ToString() + ri.SKSCode + "##" + children.ToString()].Status.Documented.Date > ri.Status.Documented.Date)
+								if (toShow[child.GepjId.ToString() + ri.SKSCode + "##" + children.ToString()].Status.Documented != null && ri.Status.Documented != null && toShow[child.GepjId.ToString() + ri.SKSCode + "##" + children.ToString()].Status.Documented.Date > ri.Status.Documented.Date)
 								{
 									continue;
 								}
