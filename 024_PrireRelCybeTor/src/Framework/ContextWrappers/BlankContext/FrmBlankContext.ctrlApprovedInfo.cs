@@ -337,7 +337,7 @@ namespace PrireRel.CybeTor.Framework.ContextWrappers.BlankContext {
             this.labelApprovedDate.Name = "labelApprovedDate";
             this.labelApprovedDate.Size = new System.Drawing.Size(98, 20);
             this.labelApprovedDate.TabIndex = 1;
-            this.labelApprovedDate.Text = "Rettet";
+            this.labelApprovedDate.Text = "Godkendt";
             this.labelApprovedDate.TextAlign = System.Drawing.ContentAlignment.MiddleLeft;
             // 
             // labelInfoApprovedDate
