@@ -1161,16 +1161,15 @@ namespace PrireRel.CybeTor.Framework.ContextWrappers.BlankContext
 
 			switch (context)
 			{
-				// Patient falls through to User, so both contexts add the info panel height and,
-				// when it is visible, the left menu width.
+				// Patient falls through to User, so both contexts add the info panel height and the
+				// left menu width.
 				case enumUIPContext.Patient:	
 					
 				case enumUIPContext.User:
 					height = height + infoPanel.Height;				
-					// The Visible test means the result depends on the current visibility.
-					// CurrentContext should therefore be set before SetFormSize.
-					if (panelLHSmenu.Visible)
-						width = width + panelLHSmenu.Width;
+					// Only the journal hides the left menu, so these contexts always add its
+					// width; its Visible stays false until the window is shown.
+					width = width + panelLHSmenu.Width;
 					break;
 				case enumUIPContext.PatientJournal:
 					height = height + infoPanel.Height;				
@@ -1203,13 +1202,16 @@ namespace PrireRel.CybeTor.Framework.ContextWrappers.BlankContext
 
 			infoPanel.Top = 0;		
 
-			viewPortPanel.Left = 0;		
-			viewPortPanel.Top = 0;
-			viewPortPanel.Width = ClientSize.Width;
-			viewPortPanel.Height = ClientSize.Height;
+			// The patient and user contexts keep the view port beside the left menu and below the
+			// info panel, as their sizing reserves; the other contexts reserve no room for them.
+			bool besidePanels = this.CurrentContext == enumUIPContext.Patient || this.CurrentContext == enumUIPContext.User;
+			viewPortPanel.Left = besidePanels ? panelLHSmenu.Width : 0;		
+			viewPortPanel.Top = besidePanels ? infoPanel.Height : 0;
+			viewPortPanel.Width = ClientSize.Width - viewPortPanel.Left;
+			viewPortPanel.Height = ClientSize.Height - viewPortPanel.Top;
 
 			// Only the journal context lays out the side panels. In every other context the view
-			// port keeps the full client area set above and covers the menu and info panel.
+			// port keeps the area set above.
 			if (this.CurrentContext == enumUIPContext.PatientJournal)
 			{				
 				// The left menu is collapsed to zero width in the journal, so the info panel and
