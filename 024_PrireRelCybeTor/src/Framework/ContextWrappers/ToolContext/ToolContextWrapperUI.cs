@@ -181,6 +181,7 @@ namespace PrireRel.CybeTor.Framework.ContextWrappers.ToolContext
 			int _intCtrlWidth = ctrl.Width+10;
 			// One gap before each button and one after the last. Example: 3 buttons need 3*72 +
 			// 4*8 = 248 pixels.
+			_intButtonCount = this._arrButtons.Count + (this._tsmibAccept != null ? 1 : 0) + (this._tsmibCancel != null ? 1 : 0) + (this._tsmibApply != null ? 1 : 0);
 			int _intButtonsRequiredWidth = (CONST_BUTTON_WIDTH * _intButtonCount) + (CONST_BUTTON_GAP *(_intButtonCount+1));
 
 			//Calculate the Width
