@@ -58,6 +58,7 @@ namespace PrireRel.CybeTor.Framework
             this._monthCalendarCtrl.TitleBackColor = System.Drawing.Color.FromArgb(55, 188, 254);
             this._monthCalendarCtrl.TitleForeColor = System.Drawing.Color.Black;
             this._monthCalendarCtrl.DateSelected += new System.Windows.Forms.DateRangeEventHandler(this.OnDateSelected);
+            this._monthCalendarCtrl.DateChanged += new System.Windows.Forms.DateRangeEventHandler(this.OnDateSelected);
 
             this.calendarPanel.BorderColor = System.Drawing.Color.FromArgb(55, 188, 254);
             this.calendarPanel.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle;
@@ -87,7 +88,7 @@ namespace PrireRel.CybeTor.Framework
         private void OnDateSelected(object sender, System.Windows.Forms.DateRangeEventArgs e)
         {
             // MonthCalendar raises DateSelected for an explicit mouse selection. Moving the
-            // selection by keyboard does not reach this handler.
+            // selection by keyboard reaches this handler through DateChanged.
             if (_dateSet != null)
             {
                 _dateSet(sender, e);
