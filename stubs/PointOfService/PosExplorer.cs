@@ -14,12 +14,21 @@ namespace Microsoft.PointOfService
 
         public PosExplorer()
         {
-            devices.Add(new DeviceInfo("standin:scanner"));
+            devices.Add(new DeviceInfo(DeviceType.Scanner, "standin:scanner"));
         }
 
         public DeviceCollection GetDevices()
         {
             return devices;
+        }
+
+        public DeviceCollection GetDevices(string type)
+        {
+            DeviceCollection ofType = new DeviceCollection();
+            foreach (DeviceInfo device in devices)
+                if (device.Type == type)
+                    ofType.Add(device);
+            return ofType;
         }
 
         public PosCommon CreateInstance(DeviceInfo device)
@@ -38,10 +47,13 @@ namespace Microsoft.PointOfService
 
     public class DeviceInfo
     {
-        internal DeviceInfo(string hardwarePath)
+        internal DeviceInfo(string type, string hardwarePath)
         {
+            Type = type;
             HardwarePath = hardwarePath;
         }
+
+        public string Type { get; private set; }
 
         public string HardwarePath { get; private set; }
 
@@ -53,6 +65,11 @@ namespace Microsoft.PointOfService
             StandInScanner scanner = device as StandInScanner;
             return scanner != null && scanner.Info == this;
         }
+    }
+
+    public static class DeviceType
+    {
+        public const string Scanner = "Scanner";
     }
 
     public enum ControlState

@@ -71,11 +71,11 @@ namespace PrireRel.CybeTor.Framework
                 this.DeactivateScanner();
             }
             this.posexplorer = explorer;
-            // Only the first device with a non-empty HardwarePath is activated. If none has one,
+            // Only the first scanner with a non-empty HardwarePath is activated. If none has one,
             // ActiveScanner stays null and IsOpen stays false.
-            foreach (DeviceInfo di in posexplorer.GetDevices())
+            foreach (DeviceInfo di in posexplorer.GetDevices(DeviceType.Scanner))
             {
-                if (di.HardwarePath != "")
+                if (!string.IsNullOrEmpty(di.HardwarePath))
                 {
                     this.ActivateScanner(di);
                     break;
@@ -165,8 +165,17 @@ namespace PrireRel.CybeTor.Framework
                 this.isOpen = false;
                 if (this.activeScanner != null)
                 {
-                    this.activeScanner.PosCommon.Release();
-                    this.activeScanner.PosCommon.Close();
+                    try
+                    {
+                        if (this.activeScanner.PosCommon.Claimed)
+                            this.activeScanner.PosCommon.Release();
+                        if (this.activeScanner.PosCommon.State != ControlState.Closed)
+                            this.activeScanner.PosCommon.Close();
+                    }
+                    catch (PosException cleanupEx)
+                    {
+                        log.Error("PosForNET: " + cleanupEx.Message);
+                    }
                 }
                 log.Error("PosForNET: " + ex.Message);  
             }
