@@ -70,10 +70,15 @@ namespace PrireRel.CybeTor.Framework
             _arlOpenCaveDiags = new ArrayList();
 
             //And hook up the functions
+            this.MenuItemAdminStamkort.Click -= new EventHandler(AdminStamkort_Click);
             this.MenuItemAdminStamkort.Click += new EventHandler(AdminStamkort_Click);
+            this.MenuItemKliniskStamkort.Click -= new EventHandler(KliniskStamkort_Click);
             this.MenuItemKliniskStamkort.Click += new EventHandler(KliniskStamkort_Click);
+            this.MenuItemSpecialJournal.Click -= new EventHandler(SpecialJournal_Click);
             this.MenuItemSpecialJournal.Click += new EventHandler(SpecialJournal_Click);
+            this.MenuItemCave.Click -= new EventHandler(Cave_Click);
             this.MenuItemCave.Click += new EventHandler(Cave_Click);
+            this.MenuItemBesked.Click -= new EventHandler(Besked_Click);
             this.MenuItemBesked.Click += new EventHandler(Besked_Click);
 
             AddQuickSkemaButtons();
