@@ -18,10 +18,9 @@ namespace PrireRel.CybeTor.Institution.DL
         public override string EntityTag() { return XMLTAG_ENTITY; }
 
         /// <summary>
-        /// The key tag here is the entity tag itself, while UniqueKey below uses the institution
-        /// id.
+        /// The key tag here is the institution id, matching UniqueKey below.
         /// </summary>
-        public override string[] KeyTags => new string[] { XMLTAG_ENTITY };
+        public override string[] KeyTags => new string[] { ITEM_INSTITUTION_ID };
 
         /// <summary>
         /// Setting the key parses the text as an int, so a non-numeric key throws.
