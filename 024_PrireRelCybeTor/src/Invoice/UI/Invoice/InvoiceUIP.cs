@@ -2181,7 +2181,7 @@ namespace PrireRel.CybeTor.Invoice.UI.Invoice
             if (CheckInvoiceItems())
             {               
                 // With status 700 nothing is saved and no message is shown, yet the method still
-                // returns true. A failed 1140 check also skips saving.
+                // returns true. A failed 1140 check skips saving and returns false.
                 if (CheckError1140() && invoice.InvoiceStatus != 700)
                 {
                     // check if the elder plan is selected.
@@ -2193,6 +2193,7 @@ namespace PrireRel.CybeTor.Invoice.UI.Invoice
                             {
                                 MessageBox.Show("Udfyld Ældretandplejeordning");
                             }
+                            return false;
                     }
                     else
                     {
@@ -2205,6 +2206,7 @@ namespace PrireRel.CybeTor.Invoice.UI.Invoice
                             {
                                 MessageBox.Show(depCheck);
                             }
+                            return false;
                         }
                         else
                         {
@@ -2334,6 +2336,10 @@ namespace PrireRel.CybeTor.Invoice.UI.Invoice
                             }
                         }
                     }
+                }
+                else if (invoice.InvoiceStatus != 700)
+                {
+                    return false;
                 }
             }
             else
@@ -2663,7 +2669,7 @@ namespace PrireRel.CybeTor.Invoice.UI.Invoice
                 }
 
                 //Also, add a note to the patients journal
-                string notestr = DataManagerFactory.KeywordDataManager.GetKeyword("invoiceStatus").GetItemText("300");
+                string notestr = DataManagerFactory.KeywordDataManager.GetKeyword("invoiceStatus").GetItemText(newStatus.ToString());
                 PatientObject patient = (DataManagerFactory.PatientDataManager.GetObjectByID("" + invoice.PatientId.ToString()) as PatientObject);
                 StringBuilder noteText = new StringBuilder();
                 noteText.Append("Patient notat : " + notestr + ":");
