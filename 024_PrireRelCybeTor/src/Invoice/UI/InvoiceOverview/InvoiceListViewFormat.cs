@@ -161,9 +161,9 @@ namespace PrireRel.CybeTor.Invoice.UI.InvoiceOverview
 						break;
 
 					case "oprettet":
-						// Unlike the other lookups this one has no try/catch, so an unknown
-						// creator key fails the whole row.
-						string createdBy = ((DentistObject)this.dentists.GetDataObjectByKey(invoice.CreatedBy.ToString())).Initials.ToUpper();
+						// An unknown creator key shows "-" like the other lookups.
+						DentistObject creator = (DentistObject)this.dentists.GetDataObjectByKey(invoice.CreatedBy.ToString());
+						string createdBy = creator != null ? creator.Initials.ToUpper() : "-";
 
 						stringList.Add(createdBy);
 						objectList.Add(createdBy);
