@@ -542,10 +542,10 @@ namespace PrireRel.CybeTor.Invoice.UI.InvoiceOverview
                 }
                 else
                 {
-                    // Unlike the branch below, dashes are not removed here before the lookup, so
-                    // the text goes to the exact CPR filter as typed.
+                    // As in the branch below, dashes are removed here before the lookup, so the
+                    // exact CPR filter gets the digits only.
                     InvoicePatientInfoObject tempPatientObject =
-                        GetPatientInfoObjectByCpr(ctrl.textBoxCpr.Text);
+                        GetPatientInfoObjectByCpr(ctrl.textBoxCpr.Text.Replace("-", ""));
                     if (tempPatientObject != null)
                     {
                         args["invoicePatientInfoObject"] = tempPatientObject;
@@ -797,31 +797,14 @@ namespace PrireRel.CybeTor.Invoice.UI.InvoiceOverview
                     else if (newStatus == InvoiceStatus.regretInvoice)
                     {
                         // Regretting a sent or paid invoice subtracts both grant amounts from the
-                        // patient's current balance. A draft or proposal never changed the
-                        // balance, so nothing is subtracted for it.
-                        if (invoice.InvoiceStatus == (int)InvoiceStatus.invoiceSent ||
-                            invoice.InvoiceStatus == (int)InvoiceStatus.invoicePaid)
-                        {
-                            // The adjustment applies to patientInfo, the patient in context, not
-                            // to the invoice's own patient id. With no patient in context the
-                            // balance stays as it is.
-                            if (patientInfo != null)
-                            {
-                                if (invoice.BkGrantWithoutTCard != null)
-                                {
-                                    patientInfo.CurrentGrantBalance -= invoice.BkGrantWithoutTCard;
-                                }
-                                if (invoice.BkGrantWithTCard != null)
-                                {
-                                    patientInfo.CurrentGrantBalance -= invoice.BkGrantWithTCard;
-                                }
-                                try
-                                {
-                                    DataManagerFactory.invoicePatientInfoDataManager.Update(patientInfo);
-                                }
-                                catch { }
-                            }
-                        }
+                        // patient's current balance once the invoice is saved. A draft or proposal
+                        // never changed the balance, so nothing is subtracted for it. Only plans
+                        // "2" and "3" without last year's balance added the grants to the current
+                        // balance, so only those are subtracted.
+                        bool reverseGrants = (invoice.InvoiceStatus == (int)InvoiceStatus.invoiceSent ||
+                            invoice.InvoiceStatus == (int)InvoiceStatus.invoicePaid) &&
+                            (invoice.ElderCarePlan == "2" || invoice.ElderCarePlan == "3") &&
+                            !invoice.ConsiderLastYearBalance;
 
                         invoice.InvoiceStatus = (int)InvoiceStatus.regretInvoice;
 
@@ -840,6 +823,29 @@ namespace PrireRel.CybeTor.Invoice.UI.InvoiceOverview
                         {
                             invoice = (InvoiceObject) DataManagerFactory.invoiceDataManager.Update(invoice);
 
+                            if (reverseGrants)
+                            {
+                                // The adjustment applies to patientInfo, the patient in context, not
+                                // to the invoice's own patient id. With no patient in context the
+                                // balance stays as it is.
+                                if (patientInfo != null)
+                                {
+                                    if (invoice.BkGrantWithoutTCard != null)
+                                    {
+                                        patientInfo.CurrentGrantBalance -= invoice.BkGrantWithoutTCard;
+                                    }
+                                    if (invoice.BkGrantWithTCard != null)
+                                    {
+                                        patientInfo.CurrentGrantBalance -= invoice.BkGrantWithTCard;
+                                    }
+                                    try
+                                    {
+                                        DataManagerFactory.invoicePatientInfoDataManager.Update(patientInfo);
+                                    }
+                                    catch { }
+                                }
+                            }
+
                             string invText = DataManagerFactory.KeywordDataManager.GetKeyword ("invoiceStatus").GetItemText(((int)InvoiceStatus.regretInvoice).ToString());
                             PatientObject patient = DataManagerFactory.PatientDataManager.GetObjectByID(invoice.PatientId.ToString()) as PatientObject;
                             string note = "Patient notat : " + invText + ":" + invoice.InvoiceNumber;
@@ -851,31 +857,35 @@ namespace PrireRel.CybeTor.Invoice.UI.InvoiceOverview
                     {
                         // Cancelling reverses the balance under the same rule as regret, but
                         // leaves the acceptance fields and writes no journal note.
-                        if (invoice.InvoiceStatus == (int)InvoiceStatus.invoiceSent ||
-                            invoice.InvoiceStatus == (int)InvoiceStatus.invoicePaid)
-                        {
-                            if (patientInfo != null)
-                            {
-                                if (invoice.BkGrantWithoutTCard != null)
-                                {
-                                    patientInfo.CurrentGrantBalance -= invoice.BkGrantWithoutTCard;
-                                }
-                                if (invoice.BkGrantWithTCard != null)
-                                {
-                                    patientInfo.CurrentGrantBalance -= invoice.BkGrantWithTCard;
-                                }
-                                try
-                                {
-                                    DataManagerFactory.invoicePatientInfoDataManager.Update(patientInfo);
-                                }
-                                catch { }
-                            }
-                        }
+                        bool reverseGrants = (invoice.InvoiceStatus == (int)InvoiceStatus.invoiceSent ||
+                            invoice.InvoiceStatus == (int)InvoiceStatus.invoicePaid) &&
+                            (invoice.ElderCarePlan == "2" || invoice.ElderCarePlan == "3") &&
+                            !invoice.ConsiderLastYearBalance;
 
                         invoice.InvoiceStatus = (int)newStatus;
                         try
                         {
                             invoice = (InvoiceObject)DataManagerFactory.invoiceDataManager.Update(invoice);
+
+                            if (reverseGrants)
+                            {
+                                if (patientInfo != null)
+                                {
+                                    if (invoice.BkGrantWithoutTCard != null)
+                                    {
+                                        patientInfo.CurrentGrantBalance -= invoice.BkGrantWithoutTCard;
+                                    }
+                                    if (invoice.BkGrantWithTCard != null)
+                                    {
+                                        patientInfo.CurrentGrantBalance -= invoice.BkGrantWithTCard;
+                                    }
+                                    try
+                                    {
+                                        DataManagerFactory.invoicePatientInfoDataManager.Update(patientInfo);
+                                    }
+                                    catch { }
+                                }
+                            }
                         }
                         catch { }
                     }
@@ -912,12 +922,12 @@ namespace PrireRel.CybeTor.Invoice.UI.InvoiceOverview
                 invoice.PublicInsAcceptedDate = System.DateTime.Today;
                 invoice.EconomyAcceptedDate = System.DateTime.Today;
                 invoice.CreatedDate = System.DateTime.Today;
-                // Here the balance is set before the invoice update, so the balance changes even
-                // if the update then fails. The order is the reverse of ChangeIvoiceStatus.
-                SetNewBalance(invoice);
                 try
                 {
                     invoice = (InvoiceObject)DataManagerFactory.invoiceDataManager.Update(invoice);
+                    // As in ChangeIvoiceStatus, the balance is set only after the invoice update
+                    // succeeds, so a failed update leaves the balance unchanged.
+                    SetNewBalance(invoice);
                     string invText = DataManagerFactory.KeywordDataManager.GetKeyword ("invoiceStatus").GetItemText(((int)InvoiceStatus.invoiceSent).ToString());
                     PatientObject patient = DataManagerFactory.PatientDataManager.GetObjectByID(invoice.PatientId.ToString()) as PatientObject;
                     string note = "Patient notat : " + invText + ":" + invoice.InvoiceNumber;
