@@ -485,7 +485,7 @@ namespace PrireRel.CybeTor.Invoice.UI.ListViewEx
 				}
 			}
 			// No editable column lies to the left, so move to the last editable column of the row
-			// above. On row 0, row stays -1 and that becomes currRow.
+			// above. On row 0, it stays on row 0 at the first editable column.
 			if(column == -1){
 				for(int r = this.myColumns.Length-1;r > -1;r--) 
 				{
@@ -495,6 +495,16 @@ namespace PrireRel.CybeTor.Invoice.UI.ListViewEx
 						this.currRow--;
 						if(this.currRow <= -1) 
 						{
+							this.currRow = 0;
+							row = 0;
+							for(int c = 0;c < this.myColumns.Length;c++) 
+							{
+								if(!myColumns[c].readOnly) 
+								{
+									column = c;
+									break;
+								}
+							}
 							break;
 						}
 						row = this.currRow;
@@ -777,8 +787,7 @@ namespace PrireRel.CybeTor.Invoice.UI.ListViewEx
 							if(this.Items[lastRow].SubItems[lastCol].Text != editBox.Text) 
 							{
 								this.Items[lastRow].SubItems[lastCol].Text = editBox.Text;
-								CellValueChanged(lastCol);
-								CellValueChanged(currRow);
+								CellValueChanged(lastRow);
 							}
 							EditBoxShown(currRow);
 						}
