@@ -86,9 +86,11 @@ namespace PrireRel.CybeTor.Invoice.UI.ListViewEx
 
         private void lve_EditBoxShown(int rowNumber)
         {
-            // EditBoxShown is raised without a null check, so a handler must be attached before
-            // the grid opens an edit box.
-            EditBoxShown(rowNumber);
+            // EditBoxShown is raised only when a handler is attached.
+            if (EditBoxShown != null)
+            {
+                EditBoxShown(rowNumber);
+            }
         }
 
         public Sheet()
@@ -238,8 +240,8 @@ namespace PrireRel.CybeTor.Invoice.UI.ListViewEx
         }
 
         /// <summary>
-        /// Does the same recomputation without raising ValuesChanged. Only the Double and Int64
-        /// column types are handled here, so an Int32 column keeps whatever total it had.
+        /// Does the same recomputation without raising ValuesChanged. The Double, Int64 and Int32
+        /// column types are handled here.
         /// </summary>
         private void updateSums(int rowNumber)
         {
@@ -274,6 +276,17 @@ namespace PrireRel.CybeTor.Invoice.UI.ListViewEx
                                 }
                             }
                             sumVals[f.Index] = longSum.ToString();
+                            break;
+                        case "System.Int32":
+                            int intSum = 0;
+                            for (int i = 0; i < lve.Items.Count; i++)
+                            {
+                                if (lve.Items[i].SubItems[f.Index].Text != "")
+                                {
+                                    intSum += int.Parse(lve.Items[i].SubItems[f.Index].Text);
+                                }
+                            }
+                            sumVals[f.Index] = intSum.ToString();
                             break;
                     }
                 }
