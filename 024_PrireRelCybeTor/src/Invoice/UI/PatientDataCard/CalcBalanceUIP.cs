@@ -191,6 +191,7 @@ namespace PrireRel.CybeTor.Invoice.UI.PatientDataCard
 						FunctionArguments returnArgs = new FunctionArguments();
 						returnArgs["currYearBalance"] = currYearBalance;
 						returnArgs["lastYearBalance"] = lastYearBalance;
+						IsDirty = false;
 						OnFunctionCompletion(this,
 							new FunctionCompleteEventArgs(
 							enumFunctionCompletionStatus.Successful, returnArgs));
@@ -202,12 +203,17 @@ namespace PrireRel.CybeTor.Invoice.UI.PatientDataCard
 				#region private void buttonCancel_Click(object sender, System.EventArgs e)
 				/// <summary>
 				/// Returns the current balances with Canceled status, and only if QueryClose allows
-				/// closing.
+				/// closing without the change having been saved.
 				/// </summary>
 				private void buttonCancel_Click(object sender, EventArgs e)
 				{
+					bool wasDirty = IsDirty;
 					if (QueryClose())
 					{
+						if (wasDirty && !IsDirty)
+						{
+							return;
+						}
 						FunctionArguments retArgs = new FunctionArguments();
 						retArgs["currYearBalance"] = currYearBalance;
 						retArgs["lastYearBalance"] = lastYearBalance;
