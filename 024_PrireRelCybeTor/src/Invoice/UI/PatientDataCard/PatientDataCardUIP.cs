@@ -310,7 +310,7 @@ namespace PrireRel.CybeTor.Invoice.UI.PatientDataCard {
             // last-year balance is always zeroed.
             if (this.ctrl.dateTimePickerLatestRDU.Checked) {
 
-                this.ctrl.textBoxBalance.Text = ((12.0 - this.ctrl.dateTimePickerLatestRDU.Value.Month) / Double.Parse((12.0 * maxBalance).ToString())).ToString("0.00");
+                this.ctrl.textBoxBalance.Text = ((12.0 - this.ctrl.dateTimePickerLatestRDU.Value.Month) / 12.0 * maxBalance).ToString("0.00");
 
             }
         }
