@@ -86,15 +86,15 @@ namespace PrireRel.CybeTor.Journal.BM.Filters
 
         public static bool IsMaterialImported(MaterialItem material)
         {
-            // Assumes at least one intervention with at least one diagnose; an empty list throws
-            // here. Only the first one decides.
-            return material.Interventions[0].Diagnoses[0].ParentDiagnose?.Status?.SKScode == "TMTABA04";
+            // A material with no interventions, or whose first intervention has no diagnoses,
+            // counts as not imported. Only the first one decides.
+            return material.Interventions.Count > 0 && material.Interventions[0].Diagnoses.Count > 0 && material.Interventions[0].Diagnoses[0].ParentDiagnose?.Status?.SKScode == "TMTABA04";
         }
 
         public static bool IsResultImported(ResultItem result)
         {
             // Only the first diagnose of the linked intervention decides.
-            return result.ForFilterOnlyInterventionItem.Diagnoses[0].ParentDiagnose?.Status?.SKScode == "TMTABA04";
+            return result.ForFilterOnlyInterventionItem.Diagnoses.Count > 0 && result.ForFilterOnlyInterventionItem.Diagnoses[0].ParentDiagnose?.Status?.SKScode == "TMTABA04";
         }
 
         public static bool IsSchemaImported(SchemaItem schema)
