@@ -81,6 +81,7 @@ namespace PrireRel.CybeTor.Journal.BM.Model
 			if (index >= 0)
 			{
 				log.Error("Duplicate entry in list during ID Change event : " + item + " " + this);
+				this.Insert(index, item);
 				throw new InvalidOperationException("Duplicate entry : " + item);
 			}
 			this.Insert(~index, item);
