@@ -770,6 +770,7 @@ namespace PrireRel.CybeTor.Journal.BM.Model
 
         }
       }
+      sbNew.Insert(lastInd,s);
       return sbNew;
     }
 
