@@ -112,6 +112,7 @@ namespace PrireRel.CybeTor.Journal.BM.Model
             (ni as MaterialStatusItem).ExpectedStart = this.ExpectedStart;
             (ni as MaterialStatusItem).ExpectedDuration = this.ExpectedDuration;
             (ni as MaterialStatusItem).Department = this.Department;
+            (ni as MaterialStatusItem).Priority = this.Priority;
 
         }
     }
