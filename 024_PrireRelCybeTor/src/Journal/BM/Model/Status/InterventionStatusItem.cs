@@ -118,6 +118,7 @@ namespace PrireRel.CybeTor.Journal.BM.Model.Status
             (ni as InterventionStatusItem).ExpectedStart = this.ExpectedStart;
             (ni as InterventionStatusItem).ExpectedDuration = this.ExpectedDuration;
             (ni as InterventionStatusItem).Department = this.Department;
+            (ni as InterventionStatusItem).Priority = this.Priority;
 
         }
 
