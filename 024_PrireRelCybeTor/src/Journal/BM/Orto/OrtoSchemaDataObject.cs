@@ -1030,7 +1030,8 @@ namespace PrireRel.CybeTor.Journal.BM.Orto
                             }
                             else
                             {
-                                Leading = new OrtoKlassEventSpace(new PrireRel.Journal.ArcheTypes.KlassSimple(vio).KlassIdValue);
+                                Leading = new OrtoKlassEventSpace(new PrireRel.Journal.ArcheTypes.KlassSimple(vio).KlassIdValue,
+                                    Leading.SelectedNoteKlassId, Leading.EventSpaceNoteKlassId, Leading.CustomNote);
                             }
                             break;
                         case RESULT_LEADING_NOTE:
