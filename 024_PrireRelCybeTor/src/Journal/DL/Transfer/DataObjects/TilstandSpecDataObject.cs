@@ -19,7 +19,7 @@ namespace PrireRel.CybeTor.Journal.DL.Transfer.DataObjects
 		{
 			get
 			{
-				return new string[] { XMLTAG_ENTITY };
+				return new string[] { ITEM_TILSTAND_SPEC_ID };
 			}
 		}
 
