@@ -674,8 +674,9 @@ namespace PrireRel.CybeTor.Journal
                 }
             }
             if (sortlist.Count > 0){
-                // After Reverse, index 0 holds the last date added in loop order, across all TMTDA
+                // After Sort and Reverse, index 0 holds the latest date across all TMTDA
                 // results and their status histories.
+                sortlist.Sort();
                 sortlist.Reverse();
                 return sortlist[0];
             }else{
