@@ -47,8 +47,8 @@ namespace PrireRel.CybeTor.Journal.Transfer.DL
 			[DatabaseField("forloebId")]
 			public int ForloebID
 			{
-                // The stored value must be a boxed int, or this cast throws.
-                get { return (int)((System.Collections.Hashtable)Items)[ITEM_FORLOEB_ID]; }
+                // The stored value may be a boxed int or a numeric string set through UniqueKey.
+                get { return System.Convert.ToInt32(((System.Collections.Hashtable)Items)[ITEM_FORLOEB_ID]); }
                 set { ((System.Collections.Hashtable)Items)[ITEM_FORLOEB_ID] = value; }
 			}
 
