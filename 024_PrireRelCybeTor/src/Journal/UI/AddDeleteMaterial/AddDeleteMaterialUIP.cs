@@ -231,9 +231,11 @@ namespace PrireRel.CybeTor.Journal.UI.AddDeleteMaterial
                         _materialterm = materialeitem.Term;
                         _statusterm = materialeitem.Status.Term;
                         _placering = materialeitem.Location.Text;
-                        // ExpectedDuration.Value throws when the duration has no value, and the
-                        // catch below then drops that material from the list without notice.
-                        _varighed = materialeitem.Status.ExpectedDuration.Value.ToString();
+                        // A duration with no value is shown as an empty string.
+                        if (materialeitem.Status.ExpectedDuration.HasValue)
+                            _varighed = materialeitem.Status.ExpectedDuration.Value.ToString();
+                        else
+                            _varighed = string.Empty;
                      
                     if (materialeitem.DrugMeasure.HasValue)
                         _dosering = Convert.ToString(materialeitem.DrugMeasure.Value);
@@ -574,10 +576,10 @@ namespace PrireRel.CybeTor.Journal.UI.AddDeleteMaterial
                 // month is 28 or 29 Feb.
                 materialItem.Status.ExpectedStart = materialItem.Status.ExpectedStart.Value.AddMonths(months);
                 materialItem.Status.ExpectedStart = materialItem.Status.ExpectedStart.Value.AddDays(days);
-                // The list is not refreshed here, unlike in SetStatus, so the displayed start
-                // dates keep their old values until the next rebuild.
+                // The list is rebuilt once after the loop, as in SetStatus.
                 cbm.Commit();
             }
+            showMaterial();
         }
         private void SetStatus(string SKScode)
         {
