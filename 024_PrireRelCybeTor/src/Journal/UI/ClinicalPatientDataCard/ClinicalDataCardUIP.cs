@@ -424,6 +424,7 @@ namespace PrireRel.CybeTor.Journal.UI.ClinicalPatientDataCard
 			{
 				if (item.SKSCode.StartsWith("TMTJOUR"))
 				{
+					item.StatusChanged -= new EventHandler(di_StatusChanged);
 					item.StatusChanged += new EventHandler(di_StatusChanged);
 					if (journals.ContainsKey(item.GepjId) && !journals[item.GepjId].Contains("RemoveFromList"))
 					{
@@ -458,6 +459,7 @@ namespace PrireRel.CybeTor.Journal.UI.ClinicalPatientDataCard
 			else // Otherwise create it
 			{
 				defaultItem = this.ResolveDepartmentJournal(sksCodeForDepartmentJournal);
+				defaultItem.StatusChanged -= new EventHandler(di_StatusChanged);
 				defaultItem.StatusChanged += new EventHandler(di_StatusChanged);
 
 				comboData.Add(new JournalComboboxItem(defaultItem, ""));
