@@ -302,7 +302,7 @@ namespace PrireRel.CybeTor.Journal.UI.Courses
 		}
 		private void OnKeyUp(object sender, System.Windows.Forms.KeyEventArgs e)
 		{
-			if(e.Alt == true)
+			if(e.Alt == true || e.KeyCode == Keys.Menu)
 				_altDown = false;
 		}
 
