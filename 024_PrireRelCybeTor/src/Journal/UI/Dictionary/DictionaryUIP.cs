@@ -19,6 +19,7 @@ namespace PrireRel.CybeTor.Journal.UI.Dictionary
 		private SearchKlassHandler TargetHandler;
 		private AsyncCallback CallbackHandler;
 		private DataSet dsGEpj = new DataSet("GEpj");
+		private volatile int searchSeq;
 		private delegate DataRow[] SearchKlassHandler(string SQLCriteria);
 		public delegate void UpdateUIHandler(DataRow[] ResultRows);
 
@@ -83,6 +84,7 @@ namespace PrireRel.CybeTor.Journal.UI.Dictionary
 			ctrl.chkShowKlassDiagnose.CheckedChanged += chkSearchCriteriaChanged;
 			ctrl.chkShowKlassIntervention.CheckedChanged += chkSearchCriteriaChanged;
 			ctrl.chkShowKlassMateriale.CheckedChanged += chkSearchCriteriaChanged;
+			ctrl.chkShowKlassResults.CheckedChanged += chkSearchCriteriaChanged;
 
 			ctrl.chkKlassBegreb.CheckedChanged += chkHandlerSearch;
 			ctrl.chkKlassForklaring.CheckedChanged += chkHandlerSearch;
@@ -201,7 +203,8 @@ namespace PrireRel.CybeTor.Journal.UI.Dictionary
 			this.UpdateUI (null);
 			// The Select runs on a thread-pool thread through the delegate. Results return in
 			// CollectSearchKlassResults on that same thread.
-			this.TargetHandler.BeginInvoke (this.GenerateSQL(), this.CallbackHandler, null);
+			int seq = ++this.searchSeq;
+			this.TargetHandler.BeginInvoke (this.GenerateSQL(), this.CallbackHandler, seq);
 		}
 		private DataRow[] GetKlassResults(string SQLCriteria)
 		{
@@ -216,7 +219,8 @@ namespace PrireRel.CybeTor.Journal.UI.Dictionary
 				// filter expression. It is shown to the user instead of being lost on the worker
 				// thread.
 				dtrResults = this.TargetHandler.EndInvoke (iAR);
-				this.UpdateUI (dtrResults);
+				if ((int)iAR.AsyncState == this.searchSeq)
+					this.UpdateUI (dtrResults);
 			}
 			catch (Exception ex) 
 			{
