@@ -528,14 +528,15 @@ namespace PrireRel.CybeTor.Journal.UI.Epicrise
                 foreach (InterventionItem item in interventions)
                 {
                     if (item.ParentIntervention == ii 
+                        && ii.ParentIntervention == null
                         && ii.Status.SKScode == "TMTABB10"
                         && ii.Status.isApproved
-                        && ii.HasNotes)
+                        && item.HasNotes)
                     {
                         // Behandling - Title part
-                        content.Append(ii.Status.Documented.Date.ToString(CONST_DATEFORMAT));
+                        content.Append(item.Status.Documented.Date.ToString(CONST_DATEFORMAT));
                         AddNewLine(content);
-                        content.Append(ii.Status.Note);
+                        content.Append(item.Status.Note);
                         AddNewLine(content);
                         noNotes = true;
                     }
