@@ -70,7 +70,9 @@ namespace PrireRel.CybeTor.Journal.UI.GrowthChart.ChartGenerators
                     int daysBetween = data.MeasurementDate.Subtract(prev.MeasurementDate).Days;
 
                     // The speed is in cm per year. For example, 3 cm over 182 days gives 3 / 182 *
-                    // 365 ≈ 6.0. With two measurements on the same day, this divides by zero.
+                    // 365 ≈ 6.0. With two measurements on the same day, the speed is given as zero.
+                    if (daysBetween == 0)
+                        return 0;
                     return heightDiff / daysBetween * 365;
                 }
                 return 0;
