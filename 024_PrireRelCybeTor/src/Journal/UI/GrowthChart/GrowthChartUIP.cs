@@ -67,8 +67,9 @@ namespace PrireRel.CybeTor.Journal.UI.GrowthChart
 			// here only if the base call tolerated it.
 			if( args.Contains("print") )
 				Print( false );
-			// InitUIP already hooks OnPrint to the same menu item, so one click runs both the full
-			// Print and the single-graph DoPrint.
+			// InitUIP hooks OnPrint to the same menu item; it is replaced here so one click runs
+			// only the full Print.
+			this.MenuItemPrint.Click -= new EventHandler(this.OnPrint);
 			this.MenuItemPrint.Click += new EventHandler(this.MenuItemPrint_Click);
 
 			// View-only needs all three conditions: the key present, a bool value, and true; any
