@@ -316,7 +316,7 @@ namespace PrireRel.CybeTor.Journal.UI.HealthSchema
                 if (dataobjLast == null) dataobjLast = new HealthSchemaDataObject();
 
                 // A fresh result item is created for every save, and the loaded _resultItem is
-                // left untouched.
+                // not edited.
                 dataobj = (HealthSchemaDataObject)CBM.createResultItem("TMTDA");
 
                 this.CollectAndPrepareSave(dataobj);
@@ -328,6 +328,7 @@ namespace PrireRel.CybeTor.Journal.UI.HealthSchema
 
                 CBM.Commit();
                 this.CurrentResultItem = dataobj;
+                this._resultItem = dataobj;
                 if (LoggedUserProfile.IsInRole(enumUserRoles.Dentist))
                 {
                     MenuItemApprove.Enabled = !dataobj.Status.isApproved;
@@ -388,8 +389,7 @@ namespace PrireRel.CybeTor.Journal.UI.HealthSchema
 
                 CBM.Edit();
 
-                // This approves _resultItem, the loaded result, and not the CurrentResultItem set
-                // by a later save.
+                // This approves _resultItem, which a save replaces with the newly saved result.
                 this._resultItem.Status.Approve(this.LoggedUserProfile.UserId);
 
                 CBM.Commit();
