@@ -1,5 +1,6 @@
 using System;
 using System.Runtime.InteropServices;
+using System.Text;
 
 namespace PrireRel.CybeTor.Journal.UI.InputField.Control
 {
@@ -29,8 +30,8 @@ namespace PrireRel.CybeTor.Journal.UI.InputField.Control
         [DllImport("user32", CharSet = System.Runtime.InteropServices.CharSet.Ansi, EntryPoint = "SendMessageA", ExactSpelling = true, SetLastError = true)]
         public static extern int SendMessage(IntPtr hwnd, int wMsg, int wParam, string lParam);
 
-        [DllImport("kernel32", CharSet = System.Runtime.InteropServices.CharSet.Auto, EntryPoint = "FormatMessageA", SetLastError = true)]
-        private static extern int FormatMessage(int dwFlags, ref object lpSource, int dwMessageId, int dwLanguageId, string lpBuffer, int nSize, ref int Arguments);
+        [DllImport("kernel32", CharSet = System.Runtime.InteropServices.CharSet.Ansi, EntryPoint = "FormatMessageA", SetLastError = true)]
+        private static extern int FormatMessage(int dwFlags, ref object lpSource, int dwMessageId, int dwLanguageId, StringBuilder lpBuffer, int nSize, ref int Arguments);
 
         public static string GetLastErrorMessageDescription()
         {
@@ -41,18 +42,18 @@ namespace PrireRel.CybeTor.Journal.UI.InputField.Control
             errorCode = Marshal.GetLastWin32Error();
 
             // FormatMessage writes into this 999-character buffer, and nSize below must not exceed
-            // its length.
-            errorMessage = string.Empty.PadLeft(999);
+            // its capacity.
+            StringBuilder messageBuffer = new StringBuilder(999);
 
             object objNull = 0;
             int loopCount = 0;
 
             // 0x1000 asks the system message table for the error's text; language 0 lets the
             // system pick.
-            FormatMessage(0x1000, ref objNull, errorCode, 0, errorMessage, 999, ref loopCount);
+            FormatMessage(0x1000, ref objNull, errorCode, 0, messageBuffer, 999, ref loopCount);
+            errorMessage = messageBuffer.ToString();
 
-            // Trimming removes the unused padding and the trailing line break the system text
-            // carries.
+            // Trimming removes the trailing line break the system text carries.
             return errorMessage.Trim();
         }
     }
