@@ -301,11 +301,11 @@ namespace PrireRel.CybeTor.Journal.UI.InputField.Control
 		internal void InsertTextAtPosition(string text, int pos)
 		{
 			String postText = "";
-			if (pos <= InputText.Length) {
-				postText = InputText.Substring(pos);
+			if (pos <= RichTextBoxInput.Text.Length) {
+				postText = RichTextBoxInput.Text.Substring(pos);
 			}
-			InputText = InputText.Substring(0, Math.Min(pos, InputText.Length));
-			InputText = InputText + text + postText;
+			RichTextBoxInput.Text = RichTextBoxInput.Text.Substring(0, Math.Min(pos, RichTextBoxInput.Text.Length));
+			RichTextBoxInput.Text = RichTextBoxInput.Text + text + postText;
 			int lineNo = RichTextBoxInput.GetLineFromCharIndex(pos);
 			RichTextBoxInput.Select(pos + text.Length, 0);
 		}
@@ -319,12 +319,11 @@ namespace PrireRel.CybeTor.Journal.UI.InputField.Control
 			int cursorPos = RichTextBoxInput.SelectionStart;
 			string currentLine = "";
 			if (cursorPos > 0) {
-				String inputStr = InputText;
+				String inputStr = RichTextBoxInput.Text;
 				bool lineFound = false;
 				int currentIndex = cursorPos;
 				while (currentIndex > 0 && !lineFound) {
-					// Indexes InputText with a caret offset from the box, so the two are assumed
-					// to agree, which means no collapsed blank lines.
+					// Indexes the box's own text with its caret offset, blank lines included.
 					char currentChar = inputStr[currentIndex - 1];
 					if (Convert.ToInt32(currentChar) == 10 | Convert.ToInt32(currentChar) == 13) {
 						lineFound = true;
@@ -906,6 +905,7 @@ namespace PrireRel.CybeTor.Journal.UI.InputField.Control
 				fs = TextProcessor.PartialParse(currentLine);
 			} catch (System.Exception ex) {
 				Console.WriteLine(ex.Message);
+				return;
 			}
 
 			LabelHelp.Text = "Tilladt: " + GetHelpString(fs.ValidDisplayTokens);
@@ -987,8 +987,8 @@ namespace PrireRel.CybeTor.Journal.UI.InputField.Control
 				// text that remains.
 				if (wordPositionBeforeDropDown.Word.Length > 0) {
 					int wordLen = wordPositionBeforeDropDown.Word.Length;
-					wordLen = Math.Min(InputText.Length - writePos, wordLen);
-					InputText = InputText.Remove(writePos, wordLen);
+					wordLen = Math.Min(RichTextBoxInput.Text.Length - writePos, wordLen);
+					RichTextBoxInput.Text = RichTextBoxInput.Text.Remove(writePos, wordLen);
 				}
 				InsertTextAtPosition(input + extraChar, writePos);
 			} else {
