@@ -37,6 +37,7 @@ namespace PrireRel.CybeTor.Journal.UI.InputField
         private static readonly string CONFIG_FILE = Path.Combine("Config", "JournalParserConfig.xml");
 
         private BM.ContinuationBusinessManager cbm;
+        private object cbmPatient;
 
         public override void NotifyEnvironmentChange(FunctionArguments args)
         {
@@ -45,8 +46,9 @@ namespace PrireRel.CybeTor.Journal.UI.InputField
             SetFunctionArguments( args );
 
             // The "focus" and "requestSave" arguments are handled after the arguments are applied.
-            // A save request therefore sees the new text and enabled state, and it goes through
-            // the button so it follows the same validity check as a click.
+            // A save request therefore sees the new text and enabled state. It calls the save
+            // click handler while the save button is enabled, also when it is hidden, so it
+            // follows the same validity check as a click.
             if ( args.Contains( "focus" ) )
             {
                 _parserInput.SetFocusInInputBox();
@@ -54,7 +56,8 @@ namespace PrireRel.CybeTor.Journal.UI.InputField
 
             if (args.Contains(CONST_REQUEST_SAVE))
             {
-                ctrl.buttonSave.PerformClick();
+                if (ctrl.buttonSave.Enabled)
+                    buttonSave_Click(ctrl.buttonSave, EventArgs.Empty);
             }
         }
 
@@ -143,10 +146,9 @@ namespace PrireRel.CybeTor.Journal.UI.InputField
                     {
                         if (ctrl.GetType().Equals(typeof(PrireRel.Controls.Button)))
                         {
-                            // The match is on the visible caption, so changing the "&Gem" text in
-                            // Init or in the resources would stop this from hiding the save
-                            // button.
-                            if (ctrl.Text == "&Gem")
+                            // The match is on the save button itself, so its caption does not
+                            // affect whether it is hidden or shown.
+                            if (ctrl == this.ctrl.buttonSave)
                             {
                                 ctrl.Visible = !hideButtons;
                             }
@@ -400,14 +402,15 @@ namespace PrireRel.CybeTor.Journal.UI.InputField
 
         protected virtual BM.ContinuationBusinessManager getCBMInstance()
         {
-            // The CBM is created lazily once per screen and then reused. A later change of
-            // PatientObject does not replace it.
-            if (cbm == null)
+            // The CBM is created lazily and then reused. A later change of
+            // PatientObject replaces it.
+            if (cbm == null || cbmPatient != (object)PatientObject)
             {
                 if (PatientObject == null)
                     throw new ArgumentException("patientObject required for M70");
 
                 this.cbm = BusinessManagers.continuationBusinessManager(PatientObject);
+                this.cbmPatient = PatientObject;
             }
 
             return cbm;
