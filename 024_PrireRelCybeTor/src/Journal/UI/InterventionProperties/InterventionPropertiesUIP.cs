@@ -223,19 +223,19 @@ namespace PrireRel.CybeTor.Journal.UI.InterventionProperties
 		{
 			String retVal;
 			// Check if its a multiple of weeks
-			if (duration > 60 * 60 * 24 * 7)		// 7 days
+			if (duration > 60 * 60 * 24 * 7 && duration % (60 * 60 * 24 * 7) == 0)		// 7 days
 			{
 				retVal = "weeks";
 				duration = (Int32)(1.0 * duration / (60 * 60 * 24 * 7));
 			}
 			// Check if its a multiple of days
-			else if (duration > 60 * 60 * 24)		// 1 day
+			else if (duration > 60 * 60 * 24 && duration % (60 * 60 * 24) == 0)		// 1 day
 			{
 				retVal = "days";
 				duration = (Int32)(1.0 * duration / (60 * 60 * 24));
 			}
 			// Check if its a multiple of hours
-			else if (duration > 60 * 60)		// 1 hour
+			else if (duration > 60 * 60 && duration % (60 * 60) == 0)		// 1 hour
 			{
 				retVal = "hours";
 				duration = (Int32)(1.0 * duration / (60 * 60));
