@@ -111,7 +111,7 @@ namespace PrireRel.CybeTor.Journal.UI.InterventionsView
 				htSort["Sted"] = ii.Location.Locations[0].FocusSksCode;
 				// A missing start sorts as DateTime.MinValue, ahead of every real date.
 				htSort["Start"] = ii.Status.ExpectedStart.HasValue ? ii.Status.ExpectedStart.Value : DateTime.MinValue;
-				htSort["Varighed"] = DurationText(ii.Status.ExpectedDuration);
+				htSort["Varighed"] = ii.Status.ExpectedDuration.HasValue ? ii.Status.ExpectedDuration.Value : int.MinValue;
 				htSort["Afdeling"] = GetDepartmentName(ii.Status.Department);
 				htSort["Status"] = ii.Status.Term;
 				htSort["Årsag/Diagnose"] = JournalHelper.ConvertToCSV(ii.Diagnoses, false);
