@@ -867,10 +867,9 @@ namespace PrireRel.CybeTor.Journal.UI.InterventionsView
 		private void SetInterventionStatus(InterventionItem ii, string newstatus) {
 			cbm.Edit();
 			ii.Status.SKScode = newstatus;
-			// Reads Diagnoses[0] without a count check, so an intervention with no diagnoses
-			// throws here after Edit has already been called. The check is also only reached when
-			// the intervention's own location does not equal 313.
-			if (ii.Location.Equals(313) || ii.Diagnoses[0].Location.Equals(313)) {
+			// Reads Diagnoses[0] only when the intervention has at least one diagnosis. The check
+			// is also only reached when the intervention's own location does not equal 313.
+			if (ii.Location.Equals(313) || (ii.Diagnoses.Count > 0 && ii.Diagnoses[0].Location.Equals(313))) {
 				log.Debug("CYBETOR MODE ONLY LOGIC : Not prompting for close of related items because the intervention is located on the whole patient.");
 				cbm.Commit();
 				return;
@@ -1156,9 +1155,9 @@ namespace PrireRel.CybeTor.Journal.UI.InterventionsView
 			if (!ctrl.Visible)
 				return;
 
-			// Passing null lists all of the patient's interventions rather than the list passed at
-			// start.
-			setupSolutionView(null, null);
+			// The list passed at start is kept; when none was passed, all of the patient's
+			// interventions are listed.
+			setupSolutionView(null, this.alInterventions);
 		}
 
 		private void mnuEvalution_Click(object sender, EventArgs e) {
