@@ -167,10 +167,19 @@ namespace PrireRel.CybeTor.Journal.UI.MaterialSchema
             // Nothing is printed before a result exists, for example on a new, unsaved schema.
             if (CurrentResultItem == null) return;
 
+            // Unsaved edits are offered for saving first, so the result reloaded below is the
+            // latest stored one.
+            if (IsDirty)
+            {
+                if (MessageBox.Show("Skal ændringerne gemmes?", "", MessageBoxButtons.YesNo) == DialogResult.Yes)
+                    SaveMaterialSchema(this, new EventArgs());
+                IsDirty = false;
+            }
+
             var args = new FunctionArguments();  //Create agrument list
             args["newResultItem"] = CurrentResultItem;  //Place new resultitem in the list.
-            // This reloads the current result, and first asks to save any unsaved edits. The
-            // printout then matches the stored schema, not unsaved input.
+            // This reloads the current result. The printout then matches the stored schema, not
+            // unsaved input.
             this.NotifyEnvironmentChange(args);  //Name the environment change function with the list
 
 
