@@ -717,18 +717,22 @@ namespace PrireRel.CybeTor.Journal.UI.MaterialsView
                         break;
                     case "Sted": list.Add(mi.Location.Text);
                         // The sort key is the focus code of the first location, not the shown
-                        // location text, so rows sort by code; a material with no locations throws
-                        // here.
-                        sortByValues.Add(mi.Location.Locations[0].FocusSksCode);
+                        // location text, so rows sort by code; a material with no locations sorts
+                        // by an empty key.
+                        if (mi.Location.Locations.Length > 0)
+                            sortByValues.Add(mi.Location.Locations[0].FocusSksCode);
+                        else
+                            sortByValues.Add(string.Empty);
                         break;
                     case "Status": list.Add(mi.Status.Term);
                         sortByValues.Add(mi.Status.Term);
                         break;
                     case "Årsag/Diagnose": 
-                        // Index 0 is read directly, so a material with no interventions, or an
-                        // intervention with no diagnoses, throws here; the null checks only cover
-                        // null entries, not empty lists.
-                        string diag = mi.Interventions[0]?.Diagnoses[0]?.Term ?? string.Empty;
+                        // A material with no interventions, or an intervention with no diagnoses,
+                        // shows an empty cell.
+                        string diag = string.Empty;
+                        if (mi.Interventions.Count > 0 && mi.Interventions[0] != null && mi.Interventions[0].Diagnoses.Count > 0)
+                            diag = mi.Interventions[0].Diagnoses[0]?.Term ?? string.Empty;
                         list.Add(diag);
                         sortByValues.Add(diag);
                         break;
