@@ -207,6 +207,8 @@ namespace PrireRel.CybeTor.Journal.UI.NotesView {
         /// Imported notes never open the properties dialog. The first selected row decides this.
         /// </summary>
         private void exGLVNotesList_DoubleClick(object sender, EventArgs e) {
+            if (ctrl.exGLVNotesList.SelectedIndices.Count == 0)
+                return;
             // Do not allow editing of imported notes
             if (ImportedJournalItemsFilter.IsNoteImported((NoteItem)ctrl.exGLVNotesList.SelectedItems[0].Tag))
                 return;
