@@ -113,10 +113,13 @@ namespace PrireRel.CybeTor.Journal.UI.Orto
 
         public void populate(ComboBox CB)
         {
-            // Sorting reorders PickList in place after NoteIdx was fixed in the constructor, so
-            // NoteIdx can then point at another entry.
+            // Sorting reorders PickList in place, so NoteIdx is looked up again after the sort.
             if (_comparer != null)
+            {
+                JournalSymbolObject note = NoteIdx >= 0 ? PickList[NoteIdx] : null;
                 Array.Sort(PickList, _comparer);
+                if (note != null) NoteIdx = Array.IndexOf(PickList, note);
+            }
 
             CB.Items.Clear(); // Clear current contents
             // Clearing the items first means the -1 assignment cannot fall out of range.
