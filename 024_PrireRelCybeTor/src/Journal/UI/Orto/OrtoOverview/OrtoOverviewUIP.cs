@@ -349,6 +349,7 @@ namespace PrireRel.CybeTor.Journal.UI.Orto.OrtoOverview
 
             // The filter is added to the AND filter object itself. A caller-supplied filter is
             // therefore modified and shared with the launched function.
+            _jifAndFilterFaser.Add(_objInterventionStatusFilter);
             _jifAndFilterFaser.Add(nullFilter);
 
             // stash the filter that was constructed, or is in use in the function arguments
