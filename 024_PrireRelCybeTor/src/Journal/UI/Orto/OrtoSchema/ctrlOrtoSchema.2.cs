@@ -393,13 +393,14 @@ namespace PrireRel.CybeTor.Journal.UI.Orto.OrtoSchema
         }
 
         /// <summary>
-        /// Null counts as not numeric. The pattern is not anchored, so it is true for any text that
-        /// holds a run of digits somewhere.
+        /// Null counts as not numeric. It is true only for text that double.Parse accepts as a
+        /// whole.
         /// </summary>
         private static bool IsNumeric(string subject)
         {
             if (subject == null) return false;
-            return Regex.IsMatch(subject, @"[-+]?\b\d+\b");
+            double parsed;
+            return double.TryParse(subject, out parsed);
         }
 
         private void buttonPladsBigSmall_Click(object sender, EventArgs e)
