@@ -66,7 +66,7 @@ namespace PrireRel.CybeTor.Journal.UI.Phrases
             {
                 this.SelectComboboxItem(selectedCategoryID);
             }
-            else
+            else if (this.ctrl.cmbCategories.Items.Count > 0)
             {
                 this.ctrl.cmbCategories.SelectedIndex = 0;
             }
