@@ -294,7 +294,10 @@ namespace PrireRel.CybeTor.Journal.UI.Phrases  {
         private void ButtonDelete_Click(object sender, EventArgs e)
         {
             // Only Yes deletes; No and Cancel both leave the phrase.
-            if (MessageBox.Show("Vil du slette ' " + ((PhraseObject)ctrl.ListViewPhrases.SelectedDataObject).PhraseText + "' ?", "Bekræft", MessageBoxButtons.YesNoCancel) == System.Windows.Forms.DialogResult.Yes)
+            PhraseObject selectedPhrase = ctrl.ListViewPhrases.SelectedDataObject as PhraseObject;
+            if (selectedPhrase == null)
+                return;
+            if (MessageBox.Show("Vil du slette ' " + selectedPhrase.PhraseText + "' ?", "Bekræft", MessageBoxButtons.YesNoCancel) == System.Windows.Forms.DialogResult.Yes)
             {
                 DataManagerFactory.PhraseDataManager.Remove(ctrl.ListViewPhrases.SelectedDataObject);
             }
