@@ -295,9 +295,9 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Data
             long total = 0;
             foreach (DictionaryEntry de in ht)
             {
-                total = total + (int)de.Value;
+                total = total + GetMeasurementInt((string)de.Key);
             }
-            return (total / ht.Count) * 100;
+            return ((float)total / ht.Count) * 100;
         }
 
         /// <summary>
