@@ -125,6 +125,7 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Data
                 catch (Exception e)
                 {
                     log.Error("Poche Commit fails", e);
+                    throw;
                 }
             }
         } 
