@@ -238,7 +238,7 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Data
                 if (!pdo.Date.IsNull && System.DateTime.Compare(dt.Date, pdo.Date.Value.Date) == 0)
                 {
                     TimeSpan ts = dt.Subtract(pdo.Date.Value);
-                    if (ts.Milliseconds < 10)
+                    if (Math.Abs(ts.TotalMilliseconds) < 10)
                     {
                         return pdo;
                     }
@@ -263,6 +263,10 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Data
         {
             try
             {
+                if (this.Cbm != null)
+                {
+                    this.Cbm.Results.ItemAdded -= new BM.Model.ResultAdded(Results_ItemAdded);
+                }
                 this.Cbm = null;
                 this._intervention = null;
                 foreach (PocheDataObject pod in _pocheData)
