@@ -31,6 +31,7 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Graphics.Layers
 		public override void Dispose()
 		{
 			base.Dispose();
+			if (bridgePoints != null)
 			foreach (BridgeDrawing bd in bridgePoints) 
 			{
 				bd.Dispose();
@@ -107,6 +108,8 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Graphics.Layers
 
 		private BridgeDrawing HitTest(Point point)
 		{
+			if (bridgePoints == null)
+				return null;
 			foreach (BridgeDrawing d in bridgePoints) 
 			{
 				if (d.ContainsPoint(point))
@@ -119,6 +122,8 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Graphics.Layers
 
 		public override void NotifyMouseMove(MouseEventArgs e)
 		{
+			if (this.bridgePoints == null)
+				return;
 			if (this.IsActive) 
 			{
 				Point p = new Point (e.X, e.Y);
@@ -132,6 +137,8 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Graphics.Layers
 		public override void Activate()
 		{
 			base.Activate();
+			if (this.bridgePoints == null)
+				this.calculateBridgePoints();
 			foreach (BridgeDrawing d in this.bridgePoints)
 			{
 				d.IsActive = true;
@@ -141,6 +148,7 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Graphics.Layers
 		public override void DeActivate()
 		{
 			base.DeActivate();
+			if (this.bridgePoints != null)
 			foreach (BridgeDrawing d in this.bridgePoints)
 			{
 				d.IsActive= false;
