@@ -471,33 +471,39 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Graphics.Layers
         private void _dataBoundMeasureObject_MeasurementChanged(object sender, MeasurementChangedEventArgs e)
         {
             measureObjectChanged = true;
-            string key = e.key;
-            // Keys like "11.2" are cut to their first two characters to find the tooth, for
-            // example "11". This assumes every tooth name is exactly two characters long.
-            if (key.Length > 2)
+            try
             {
-                key = key.Substring(0, 2);
+                string key = e.key;
+                // Keys like "11.2" are cut to their first two characters to find the tooth, for
+                // example "11". This assumes every tooth name is exactly two characters long.
+                if (key.Length > 2)
+                {
+                    key = key.Substring(0, 2);
+                }
+                ContourPoint cp = htcp[key] as ContourPoint;
+                if (cp != null)
+                {
+                    // The full key, including the suffix, selects the movable object. An unknown key
+                    // gives null and the change is skipped.
+                    MovableObject mo = cp.P[e.key] as MovableObject;
+                    string val = e.value as string;
+                    if (mo != null && val != null)
+                    {
+                        // The leading "0" makes an empty string parse as 0, for example "" → 0 and "5"
+                        // → 5; a negative value such as "-3" is parsed as it is. Non-digit text still throws.
+                        mo.SetMeasurement(val.StartsWith("-") ? Int32.Parse(val) : Int32.Parse("0" + val));
+                    }
+                    else if (mo != null && e.value is Int32)
+                    {
+                        mo.SetMeasurement((int)e.value);
+                    }
+                }
             }
-            ContourPoint cp = htcp[key] as ContourPoint;
-            if (cp != null)
+            finally
             {
-                // The full key, including the suffix, selects the movable object. An unknown key
-                // gives null and throws on SetMeasurement.
-                MovableObject mo = cp.P[e.key] as MovableObject;
-                string val = e.value as string;
-                if (val != null)
-                {
-                    // The leading "0" makes an empty string parse as 0, for example "" → 0 and "5"
-                    // → 5. Non-digit text still throws.
-                    mo.SetMeasurement(Int32.Parse("0" + val));
-                }
-                else if (e.value is Int32)
-                {
-                    mo.SetMeasurement((int)e.value);
-                }
+                // The flag is reset even if parsing throws, so later ContourChanged events are reported.
+                measureObjectChanged = false;
             }
-            // If parsing throws, this flag stays true and every later ContourChanged is ignored.
-            measureObjectChanged = false;
             Invalidate();
         }
 
