@@ -75,12 +75,16 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Graphics.Layers
 				return;
 			}
 			string toothName = HitTest(e.X, e.Y);
-			// Repaint only on entering or leaving a tooth; moving straight from one tooth to a
-			// touching one keeps the old selection.
-			if ((selectedToothName == null && toothName != null) || (selectedToothName != null && toothName == null))
+			// Repaint only when the tooth under the mouse changes, including moving straight from
+			// one tooth to a touching one.
+			if (selectedToothName != toothName)
 			{
 				// invalidate selected
 				Rectangle rcOver = (Rectangle)Parent.ToothBounds[selectedToothName == null ? toothName : selectedToothName];
+				if (selectedToothName != null && toothName != null)
+				{
+					Invalidate((Rectangle)Parent.ToothBounds[toothName]);
+				}
 				selectedToothName = toothName;
 				Invalidate(rcOver);
 			}
