@@ -15,7 +15,7 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Graphics.Support
 		{
 			Font font = new Font("Arial", 12f);
 			
-			int topMargin = 10;
+			int topMargin = font.Height;
 			int MaxWidth =  Math.Max(bmpGrid.Width, bmpDiagram.Width);
 			int lmargin = 50;
 			
