@@ -172,10 +172,11 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Grid
                 if (gc.Key == "date")
                 {
                     tb.Tag = null;
-                    dtp.Tag = gc;
+                    dtp.Tag = null;
                     // Assumes Value holds a DateTime when it is not null; any other type throws
                     // here.
                     dtp.Value = gc.Value == null ? DateTime.Now : (DateTime)gc.Value;
+                    dtp.Tag = gc;
                     // The offsets keep the editor inside the cell's one-pixel border, e.g. a 18x20
                     // cell at (36,40) gives an editor at (38,41) of size 15x18.
                     dtp.Left = gc.X + 2;
@@ -413,7 +414,7 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Grid
             Int32 value = -1000;
             try
             {
-                value = Int32.Parse("0" + newtext);
+                value = newtext.StartsWith("-") ? Int32.Parse(newtext) : Int32.Parse("0" + newtext);
             }
             catch (Exception)
             {
@@ -428,7 +429,7 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Grid
                 case InterfacesAndEnums.PocheObjectTypes.Muco:
                     return (Math.Abs(value) <= 15);
                 case InterfacesAndEnums.PocheObjectTypes.Poche:
-                    return (value <= 15);
+                    return (value != -1000 && value <= 15);
                 case InterfacesAndEnums.PocheObjectTypes.Losning:
                     // Losning allows only 1..3, so an empty box (0) is rejected.
                     return (value >= 1 && value <= 3);
