@@ -424,9 +424,9 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Grid
             AddRow(PocheObjectTypes.Fastetab, 3, true, 0);
 
             // Add the three levels of Poche
-            AddRow(PocheObjectTypes.Poche, 3, true, 2);
+            AddRow(PocheObjectTypes.Poche, 3, false, 2);
             AddRow(PocheObjectTypes.Poche, 3, false, 1);
-            AddRow(PocheObjectTypes.Poche, 3, false, 0);
+            AddRow(PocheObjectTypes.Poche, 3, true, 0);
         }
 
         private void AddHeaderRow()
