@@ -190,6 +190,8 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Options
 
                 // Every known option is first hidden and undated, so an option with no matching
                 // entry in value ends up hidden instead of keeping its old state.
+                if (htOptions == null)
+                    InitOptions();
                 foreach (PocheOption pOpt in htOptions.Values)
                 {
                     pOpt.IsVisibleInDiagram = false;
@@ -198,7 +200,7 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Options
                 }
                 foreach (PocheOption pOpt in value.Values)
                 {
-                    PocheOption pocheOption = htOptions[pOpt.option] as PocheOption;
+                    PocheOption pocheOption = htOptions[pOpt.Key] as PocheOption;
                     // Entries with no counterpart in htOptions are ignored.
                     if (pocheOption != null)
                     {
