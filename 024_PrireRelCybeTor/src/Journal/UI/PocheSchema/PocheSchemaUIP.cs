@@ -215,7 +215,7 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema
 				ResultItem resultItem = pdo.Result;
 				this.CurrentResultItem = resultItem;
 				
-				if(resultItem!=null && !resultItem.Status.isApproved)
+				if(resultItem!=null && !resultItem.Status.isApproved && this.LoggedUserProfile.IsInRole(enumUserRoles.Dentist))
 					MenuItemApprove.Enabled = true;
 				else
 					MenuItemApprove.Enabled = false;
@@ -350,7 +350,7 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema
 				DateTime dt = ctrl.combinePocheDiagram1.PocheDataManager.ActiveDataSet.Date.Value;
 				// The date is returned in the same format that DynamicDataLoad parses. On any
 				// exception the method returns " " instead.
-				return dt.ToString("dd-MM-yyyy HH:mm:ss");
+				return dt.ToString("dd-MM-yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat);
 			}
 			catch(Exception exc)
 			{
