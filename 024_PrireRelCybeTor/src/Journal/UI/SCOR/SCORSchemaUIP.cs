@@ -552,6 +552,7 @@ namespace PrireRel.CybeTor.Journal.UI.SCOR
                 {
                     case DialogResult.Yes: // Save the changes, then close
                         SaveChanges();
+                        if (IsDirty) { return false; }
                         break;
                     case DialogResult.No:
                         IsDirty = false;
@@ -766,8 +767,16 @@ namespace PrireRel.CybeTor.Journal.UI.SCOR
             if (LoggedUserProfile.IsInRole(enumUserRoles.Dentist))
             {
                 _cbm.Edit();
-                _resultItem.Status.Approve(LoggedUserProfile.UserId);
-                _cbm.Commit();
+                try
+                {
+                    _scorData.Status.Approve(LoggedUserProfile.UserId);
+                    _cbm.Commit();
+                }
+                catch
+                {
+                    if (_cbm.InEditMode) { _cbm.Cancel(); }
+                    throw;
+                }
                 MenuItemApprove.Enabled = false;
                 OnApproveSatusChanged(sender, e);
             }
@@ -1248,9 +1257,8 @@ namespace PrireRel.CybeTor.Journal.UI.SCOR
             foreach (int val in dataObj.ScorCode6)
             {
                 int fdi = (int)JournalHelper.AnatomyIdToFDI(val);
-                // Only teeth listed in ParodontalToothId get the X markers. The check is "> 0", so
-                // index 0 (tooth 16) never matches and tooth 16 gets no X markers here.
-                if (Array.IndexOf(ParodontalToothId, fdi) > 0)
+                // Only teeth listed in ParodontalToothId get the X markers.
+                if (Array.IndexOf(ParodontalToothId, fdi) >= 0)
                 {
                     sb.Append("POB+G:" + fdi + ":X'");
                     sb.Append("POB+P:" + fdi + ":X'");
@@ -1260,7 +1268,7 @@ namespace PrireRel.CybeTor.Journal.UI.SCOR
             foreach (int val in dataObj.ScorCode7)
             {
                 int fdi = (int)JournalHelper.AnatomyIdToFDI(val);
-                if (Array.IndexOf(ParodontalToothId, fdi) > 0)
+                if (Array.IndexOf(ParodontalToothId, fdi) >= 0)
                 {
                     sb.Append("POB+G:" + fdi + ":X'");
                     sb.Append("POB+P:" + fdi + ":X'");
@@ -1391,10 +1399,10 @@ namespace PrireRel.CybeTor.Journal.UI.SCOR
             log.Debug("Register begin");
 
             // Forces a save with transfer first. Registration and closing only follow when saved
-            // data exists.
+            // data exists and the save succeeded.
             SaveChangesForceTransfer();
 
-            if (_scorData != null)
+            if (_scorData != null && !IsDirty)
             {
                 CreateSCORRegistration(_scorData);
                 CloseSCORSchema(null, null);
