@@ -87,8 +87,6 @@ namespace PrireRel.CybeTor.Journal.UI.SchemaView
             MenuItemPrint.Click += new System.EventHandler(PrintSchemaList);
             MainControl = _ctrl;
 
-            MenuItemPrint.Click += new System.EventHandler(PrintSchemaList);
-
             _CBM = BusinessManagers.continuationBusinessManager(_patient);
             // Newly added results trigger a full refresh.
             _CBM.Results.ItemAdded += new ResultAdded(Results_ItemAdded);
@@ -306,7 +304,7 @@ namespace PrireRel.CybeTor.Journal.UI.SchemaView
                         continue;
                     }
                 }
-                showList.Add(new SchemaItem(kv.Value, innerIntervention, kv.Key, SchemaDateLookup[kv.Key])); // add schemaDate to the model 
+                showList.Add(new SchemaItem(kv.Value, innerIntervention, kv.Key, SchemaDateLookup.ContainsKey(kv.Key) ? SchemaDateLookup[kv.Key] : kv.Value.statusHistory[kv.Value.statusHistory.Count - 1].Documented)); // add schemaDate to the model 
                 // Show runs on every refresh. Removing the handler before adding it keeps exactly
                 // one subscription per result, because delegates to the same method on the same
                 // instance compare equal.
