@@ -410,7 +410,7 @@ namespace PrireRel.CybeTor.Journal.UI.SchemaView
         }
 
         private void OnKeyUp(object sender, KeyEventArgs e) {
-            if (e.Alt) { _altDown = false; }
+            if (e.Alt || e.KeyCode == Keys.Menu) { _altDown = false; }
         }
 
         private void OnShowSchemaDetails(object sender, EventArgs e) {
