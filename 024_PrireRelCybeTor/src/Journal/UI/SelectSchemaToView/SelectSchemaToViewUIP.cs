@@ -183,8 +183,9 @@ namespace PrireRel.CybeTor.Journal.UI.SelectSchemaToView
                 {
                     object objond = (clinicId);
                     clinicList = DataManagerFactory.ClinicDataManager.GetDataList(new SingleFieldFilter("clinicId", objond.ToString())); 
-                    // This assumes every listed clinic id resolves to at least one clinic record.
-                    sb += ((ClinicObject)clinicList.First).ShortName + ", ";
+                    // A clinic id with no clinic record is skipped.
+                    if (clinicList.Count > 0)
+                        sb += ((ClinicObject)clinicList.First).ShortName + ", ";
                 }
             }
             
