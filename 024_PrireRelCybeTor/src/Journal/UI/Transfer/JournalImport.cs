@@ -183,11 +183,20 @@ namespace PrireRel.CybeTor.Journal.UI.Transfer
 		// Event handlers
 		private void JournalImportThread_ThreadDone(object sender, JournalImportThreadDoneEventArgs e)
 		{
+			if (InvokeRequired)
+			{
+				BeginInvoke(new JournalImportThreadDoneEventHandler(JournalImportThread_ThreadDone), sender, e);
+				return;
+			}
+
 			try
 			{
-				// Rethrown inside try so the finally still re-enables the button and raises Stop.
-				// The exception then leaves this handler.
-				if (e.Exception != null) throw e.Exception;
+				// Reported inside try so the finally still re-enables the button and raises Stop.
+				if (e.Exception != null)
+				{
+					MessageBox.Show(this, e.Exception.Message, "Journal import", MessageBoxButtons.OK, MessageBoxIcon.Error);
+					return;
+				}
 
 				// Opdater listviewet
 				if (listViewFiles.InvokeRequired)
@@ -259,9 +268,12 @@ namespace PrireRel.CybeTor.Journal.UI.Transfer
 				// Opret import item
 				ImportListItem ili = new ImportListItem();
 				ili.Filename = filename;
-				// Added before parsing. If the parse throws, DoWork ends and the list is not
-				// populated at all.
+				// Added before parsing. If the parse throws, the row is kept with status
+				// ExceptionCaught.
 				al.Add(ili);
+
+				try
+				{
 
 				// Fortolk filen
 				XmlDocument xmlDoc = new XmlDocument();
@@ -291,6 +303,12 @@ namespace PrireRel.CybeTor.Journal.UI.Transfer
 					ili.FirstName = mPatient.Firstname;
 					ili.LastName = mPatient.Lastname;
 					ili.Status = ImportListStatus.Ok;
+				}
+				}
+				catch (Exception ex)
+				{
+					ili.Status = ImportListStatus.ExceptionCaught;
+					ili.Additional = ex;
 				}
 			}
 
