@@ -325,7 +325,8 @@ namespace PrireRel.CybeTor.Journal.UI.TraumaSchema
 
             base.NotifyEnvironmentChange(args);
             this.ResultI = args["newResultItem"] as ResultItem;
-            this.populate(this.ResultI as LORVAFENTraumaSchemaDataObject);
+            if (this.ResultI is LORVAFENTraumaSchemaDataObject)
+                this.populate((LORVAFENTraumaSchemaDataObject)this.ResultI);
             this.CurrentResultItem = ResultI;
             if (this.ResultI != null)
             {
@@ -628,6 +629,7 @@ namespace PrireRel.CybeTor.Journal.UI.TraumaSchema
                     this.InterventionI.Results.Add(prepareForSave(tsd));
                     tsd.Status.SKScode = "TMTAB01";
                     CurrentResultItem = tsd;
+                    this.ResultI = tsd;
                     if (this.LoggedUserProfile.IsInRole(enumUserRoles.Dentist))
                     {
                         this.MenuItemApprove.Enabled = !tsd.Status.isApproved;
