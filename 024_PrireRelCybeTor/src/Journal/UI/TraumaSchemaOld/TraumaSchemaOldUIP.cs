@@ -200,6 +200,7 @@ namespace PrireRel.CybeTor.Journal.UI.TraumaSchemaOld
 					TraumaSchemaDateTime.Add(tsd.Status.Documented.Date);
 					//Update current result item to be a Undersøgelse
 					CurrentResultItem = tsd;
+					ResultI = tsd;
 
 					//Approve is only enabled for a dentist when the result is not yet approved
 					if (LoggedUserProfile.IsInRole(enumUserRoles.Dentist))
@@ -354,7 +355,8 @@ namespace PrireRel.CybeTor.Journal.UI.TraumaSchemaOld
 			
 			//get new RI
 			this.ResultI = args["newResultItem"] as ResultItem;
-			populate(this.ResultI as TraumaSchemaDataObject);
+			if (this.ResultI is TraumaSchemaDataObject)
+				populate((TraumaSchemaDataObject)this.ResultI);
 			this.CurrentResultItem = ResultI;
 
 			if (this.ResultI != null)
@@ -377,7 +379,7 @@ namespace PrireRel.CybeTor.Journal.UI.TraumaSchemaOld
 				ctrl.clearControls();
 				ctrl.Button1.Enabled = true;
 				//Find the date based off the current control date
-				DateTime tscdDate = calcNextSavedDate(ResultI.Status.Documented.Date);
+				DateTime tscdDate = ResultI != null ? calcNextSavedDate(ResultI.Status.Documented.Date) : System.DateTime.Now.AddYears(1);
 
 				foreach (TraumaSchemaControlDataObject ctc in TraumaSchemaControlCollection)
 				{
@@ -391,7 +393,7 @@ namespace PrireRel.CybeTor.Journal.UI.TraumaSchemaOld
 			if (ctrl.NewControlsSinceLast.Count != 0)
 			{
 				ctrl.Button1.Enabled = true;
-				DateTime tscdDate = calcNextSavedDate(ResultI.Status.Documented.Date);
+				DateTime tscdDate = ResultI != null ? calcNextSavedDate(ResultI.Status.Documented.Date) : System.DateTime.Now.AddYears(1);
 				foreach (ctrlTraumaConsultationOld ctrl2 in ctrl.NewControlsSinceLast)
 				{
 					// Unsaved consultations keep their date only as label text, so the date is
