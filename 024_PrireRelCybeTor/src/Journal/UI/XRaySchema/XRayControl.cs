@@ -556,7 +556,7 @@ namespace PrireRel.CybeTor.Journal.UI.XRaySchema
 				// Reading the whole file into a MemoryStream lets the file be closed right away.
 				// Image.FromStream needs its stream to stay usable for the image's lifetime, and
 				// the MemoryStream can stay open without holding the file.
-				FileStream fileStream = File.Open(FileHelper.FindFileInSubDirs(arionPath, infoPack._imageFileName), FileMode.Open);
+				FileStream fileStream = File.Open(FileHelper.FindFileInSubDirs(arionPath, infoPack._imageFileName), FileMode.Open, FileAccess.Read, FileShare.ReadWrite);
 				BinaryReader br = new BinaryReader(fileStream);
 				byte[] content = br.ReadBytes((int)br.BaseStream.Length);
 				br.Close();
@@ -610,7 +610,7 @@ namespace PrireRel.CybeTor.Journal.UI.XRaySchema
 		{
 			try
 			{
-				FileStream fileStream = File.Open(FileHelper.FindFileInSubDirs(arionPath, infoPack._imageFileName), FileMode.Open);
+				FileStream fileStream = File.Open(FileHelper.FindFileInSubDirs(arionPath, infoPack._imageFileName), FileMode.Open, FileAccess.Read, FileShare.ReadWrite);
 				BinaryReader br = new BinaryReader(fileStream);
 				byte[] content = br.ReadBytes((int)br.BaseStream.Length);
 				br.Close();
@@ -667,7 +667,7 @@ namespace PrireRel.CybeTor.Journal.UI.XRaySchema
 					_textBoxRight.Text = infoPack._note;
 					_pictureBoxRight.Image = img;
 					_pictureBoxRight.Invalidate();
-					_right += 1;
+					_right = _left + 1;
 				}
 				else
 				{
@@ -1021,7 +1021,7 @@ namespace PrireRel.CybeTor.Journal.UI.XRaySchema
 				_leftOccupied = item1ImageInfo;
 				_dateTimePickerLeft.Value = item1ImageInfo._imageDateTime;
 				_textBoxLeft.Text = item1ImageInfo._note;
-				_pictureBoxLeft.Image = (Image)_imageList[0];
+				_pictureBoxLeft.Image = (Image)_imageList[item1ImageInfo._index];
 				_pictureBoxLeft.Invalidate();
 				_left = 0;
 
@@ -1031,7 +1031,7 @@ namespace PrireRel.CybeTor.Journal.UI.XRaySchema
 					_rightOccupied = item2ImageInfo;
 					_dateTimePickerRight.Value = item2ImageInfo._imageDateTime;
 					_textBoxRight.Text = item2ImageInfo._note;
-					_pictureBoxRight.Image = (Image)_imageList[1];
+					_pictureBoxRight.Image = (Image)_imageList[item2ImageInfo._index];
 					_pictureBoxRight.Invalidate();
 					_right = 1;
 				}
@@ -1179,7 +1179,7 @@ namespace PrireRel.CybeTor.Journal.UI.XRaySchema
 
 		private void OnKeyUp(object sender, System.Windows.Forms.KeyEventArgs e)
 		{
-			if (e.KeyCode == Keys.Up || e.KeyCode == Keys.Down)
+			if ((e.KeyCode == Keys.Up || e.KeyCode == Keys.Down) && this._imageNamesListView.FocusedItem != null)
 			{
 				// Arrow keys move the focus; the focused row is selected and OnRowClicked is rerun
 				// so keyboard navigation refills the boxes like a click.
