@@ -167,6 +167,7 @@ namespace PrireRel.CybeTor.Journal.UI.XRaySchema
 			this._ctrl._deleteImage += new XRayControl.ImageEvent(this.DeleteImage);
 			this._ctrl._exportImage += new XRayControl.ImageEvent(this.ExportImage);
 			ReadPictureData();
+			_rItemLatest = _rItem;
 
 			// Save stays disabled until an image is added or deleted or the control reports an
 			// edit.
