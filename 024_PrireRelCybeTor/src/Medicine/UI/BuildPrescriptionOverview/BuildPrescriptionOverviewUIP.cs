@@ -353,14 +353,16 @@ namespace PrireRel.CybeTor.Medicine.UI.BuildPrescriptionOverview {
 		#region SyncUIandPrescription
 		private void SyncUIandPrescription() {
 
-			// A pharmacy must be selected before saving; with none selected selPharmacy is null
-			// and the next line throws.
+			// With no pharmacy selected selPharmacy is null and the pharmacy fields are left
+			// as they are.
 			PharmacyObject selPharmacy = userCtrl.pharmacyComboBox.SelectedItem as PharmacyObject;
 
-			currPrescription.PharmacyName = selPharmacy.PharmacyName;
-			currPrescription.PharmacyAddress = selPharmacy.PharmacyAddress;
-			currPrescription.PharmacyId = selPharmacy.Id.ToString();
-			currPrescription.PharmacyZipCity = selPharmacy.PharmacyZip;
+			if (selPharmacy != null) {
+				currPrescription.PharmacyName = selPharmacy.PharmacyName;
+				currPrescription.PharmacyAddress = selPharmacy.PharmacyAddress;
+				currPrescription.PharmacyId = selPharmacy.Id.ToString();
+				currPrescription.PharmacyZipCity = selPharmacy.PharmacyZip;
+			}
 
 			currPrescription.DocumentedBy = LoggedUserProfile.UserId;
 			currPrescription.Documented = DateTime.Now;
@@ -488,14 +490,16 @@ namespace PrireRel.CybeTor.Medicine.UI.BuildPrescriptionOverview {
 		private PrescriptionObject SyncUIandPrescriptionForObjectPush() {
 			PrescriptionObject newObj = new PrescriptionObject();
 
-			// Assumes a pharmacy is selected; with no selection selPharmacy is null and the next
-			// line throws.
+			// With no selection selPharmacy is null and the pharmacy fields keep their
+			// defaults.
 			PharmacyObject selPharmacy = userCtrl.pharmacyComboBox.SelectedItem as PharmacyObject;
 
-			newObj.PharmacyName = selPharmacy.PharmacyName;
-			newObj.PharmacyAddress = selPharmacy.PharmacyAddress;
-			newObj.PharmacyId = selPharmacy.Id.ToString();
-			newObj.PharmacyZipCity = selPharmacy.PharmacyZip;
+			if (selPharmacy != null) {
+				newObj.PharmacyName = selPharmacy.PharmacyName;
+				newObj.PharmacyAddress = selPharmacy.PharmacyAddress;
+				newObj.PharmacyId = selPharmacy.Id.ToString();
+				newObj.PharmacyZipCity = selPharmacy.PharmacyZip;
+			}
 
 			newObj.DocumentedBy = LoggedUserProfile.UserId;
 			newObj.Documented = DateTime.Now;
