@@ -14,6 +14,8 @@ namespace PrireRel.CybeTor.Medicine.UI.FindDrug
 
 		private ctrlFindDrug userCtrl;
 
+		private bool drugSelected;
+
 		private static log4net.ILog log = log4net.LogManager.GetLogger(System.Reflection.MethodBase.GetCurrentMethod().DeclaringType);
 
 		public FindDrugUIP()
@@ -41,6 +43,7 @@ namespace PrireRel.CybeTor.Medicine.UI.FindDrug
 		{
 			userCtrl = new ctrlFindDrug();
 			MainControl = userCtrl;
+			drugSelected = false;
 			
 			setWrappingContext(enumUIPContext.Tool);
 			
@@ -285,8 +288,9 @@ namespace PrireRel.CybeTor.Medicine.UI.FindDrug
 		private void OnSelectingDrug(object sender, EventArgs e)
 		{
 			// Return object when OK has been pressed
-			if (userCtrl.searchResultsCLV.SelectedItems.Count == 1)
+			if (userCtrl.searchResultsCLV.SelectedItems.Count == 1 && !drugSelected)
 			{
+				drugSelected = true;
 				DrugDescriptorObject drugdesc = (DrugDescriptorObject) userCtrl.searchResultsCLV.SelectedItems[0].Tag;
 
 				// The result is only passed back when a caller asked for it. It is sent before
