@@ -649,7 +649,23 @@ namespace PrireRel.CybeTor.Medicine.UI.OrdinationHistory
 			/// <returns></returns>
 			private string GetDrugToPrescriptionAssociationDate(OrdinationObject ordObj)
 			{
-				return ordObj.Documented.ToShortDateString();
+				DateTime? latest = null;
+				PrireRel.Data.DataList prescripionsList = PrireRel.CybeTor.Data.DataManagerFactory.PrescriptionDataManager.GetDataList(new SingleFieldFilter("patientId", ordObj.PatientId));
+				foreach (PrescriptionObject prescription in prescripionsList)
+				{
+					foreach (OrdinationObject ordination in PrireRel.CybeTor.Data.DataManagerFactory.PrescriptionDataManager.FindPrescriptionsOrdinations(prescription.Id))
+					{
+						if (ordObj.Id == ordination.Id)
+						{
+							if ((latest == null) || (prescription.Documented > latest.Value))
+							{
+								latest = prescription.Documented;
+							}
+							break;
+						}
+					}
+				}
+				return (latest == null ? String.Empty : latest.Value.ToShortDateString());
 			}
 
 			/// <summary>
