@@ -43,6 +43,7 @@ namespace PrireRel.CybeTor.Patient.UI
 		private PatientObject patient;
 		private int PatientId;
 		private ContinuationBusinessManager cbm;
+		private PrireRel.Interfaces.IPatient cbmPatient;
 		private DiagnosisStatusFilter dsf;
 		private const string CONST_FILTER_CLASS_ARGS_KEY = "filterClass";
 		private System.ComponentModel.IContainer components;
@@ -102,12 +103,17 @@ namespace PrireRel.CybeTor.Patient.UI
         private void GetJournalEntries(PrireRel.Interfaces.IPatient P)
 		{
 			List<DiagnoseItem> searchResultDiagnosis = new List<DiagnoseItem>();
-			// The business manager is created and subscribed once per control. Dispose removes the
+			// The business manager is created and subscribed once per patient object. Dispose removes the
 			// CommitDone handler.
-			if (cbm == null)
+			if (cbm == null || !ReferenceEquals(cbmPatient, P))
 			{
+				if (cbm != null)
+				{
+					cbm.CommitDone -= cbm_CommitDone;
+				}
 				cbm = BusinessManagers.continuationBusinessManager(P);
 				cbm.CommitDone += cbm_CommitDone;
+				cbmPatient = P;
 
             }
 
