@@ -197,6 +197,11 @@ namespace PrireRel.CybeTor.Patient.UI.Scanner
 
         private void CloseFormInvoke(object source, DataEventArgs d)
         {
+            if (this.ctrl.InvokeRequired)
+            {
+                this.ctrl.Invoke(new CloseFormCallback(delegate { CloseFormInvoke(source, d); }));
+                return;
+            }
             if (QueryClose())
             {
                 // A completion event is raised only when the caller asked for a callback; the
