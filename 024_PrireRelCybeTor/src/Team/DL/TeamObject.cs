@@ -34,7 +34,7 @@ namespace PrireRel.CybeTor.Team.DL
 		override public string UniqueKey
 		{
 			get { return Items[ITEM_TEAM_ID].ToString(); }
-			set { Items[ITEM_TEAM_ID] = value; }
+			set { Items[ITEM_TEAM_ID] = Int32.Parse(value); }
 		}
 
 		override public string EntityTag()
