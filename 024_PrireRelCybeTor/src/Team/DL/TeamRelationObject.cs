@@ -41,7 +41,7 @@ namespace PrireRel.CybeTor.Team.DL
 		override public string UniqueKey
 		{
 			get { return Items[ITEM_TEAM_RELATION_ID].ToString(); }
-			set { Items[ITEM_TEAM_RELATION_ID] = value; }
+			set { Items[ITEM_TEAM_RELATION_ID] = Int32.Parse(value); }
 		}
 
 		override public string EntityTag()
