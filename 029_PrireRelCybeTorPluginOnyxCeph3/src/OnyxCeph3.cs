@@ -71,7 +71,15 @@ namespace PrireRel.CybeTor.Plugin.OnyxCeph3
                 // The sex comes from patient.Cpr, which is never dashed, taking everything from
                 // the tenth character on: odd gives M, even gives F. For example, "0101801235"
                 // ends in 5 and gives M.
-                if (Int32.Parse(patient.Cpr.Substring(9)) % 2 == 1)
+                int sexDigit;
+                if (patient.Cpr.Length < 10 || !Int32.TryParse(patient.Cpr.Substring(9), out sexDigit))
+                {
+                    LogClientPluginAccess(-1, ga);
+                    MessageBox.Show("Der opstod en fejl ved opstarten Onyx Ceph3.\n Patientens CPR-nummer er ugyldigt.");
+                    log.Error("Der opstod en fejl ved opstarten af Onyx Ceph3. Patientens CPR-nummer er ugyldigt.");
+                    return null;
+                }
+                if (sexDigit % 2 == 1)
                 {
                     arguments.Append("M");
                 }
