@@ -1118,7 +1118,8 @@ namespace PrireRel.ObdeRa.Parent.BM.EPDSSchema
 
                 // Each option flag that is true adds one coded result under its question's element
                 // code. Several true flags in the same group would each be written as a separate
-                // sub-result with the same element code. On reload, the last one read wins.
+                // sub-result with the same element code. On reload, the last one read wins, but
+                // for the summary flags, which all stay true.
                 if (this.EPDS1stTime.IsTrue)
                 {
                     KlassSimple screen = new KlassSimple(ELEM_EPDS_EDITION, CONST_EPDS_1ST_TIME);
@@ -1542,11 +1543,11 @@ namespace PrireRel.ObdeRa.Parent.BM.EPDSSchema
                 {
                     KlassSimple screen = new KlassSimple(jiro);
                     string val = screen.KlassIdValue;
-                    // The three summary flags are set from one stored code, so at most one of them
-                    // is true after a reload.
-                    this.EPDSSummarizeNoFillIn = (val == CONST_EPDS_SUMMARIZE_NO_FILL_IN);
-                    this.EPDSSummarizeReasons = (val == CONST_EPDS_SUMMARIZE_REASONS);
-                    this.EPDSSummarizeReference = (val == CONST_EPDS_SUMMARIZE_REFERENCE);
+                    // Each summary entry sets its own flag and keeps flags already set by an
+                    // earlier entry, so several stored flags all stay true after a reload.
+                    this.EPDSSummarizeNoFillIn = (val == CONST_EPDS_SUMMARIZE_NO_FILL_IN) || this.EPDSSummarizeNoFillIn.IsTrue;
+                    this.EPDSSummarizeReasons = (val == CONST_EPDS_SUMMARIZE_REASONS) || this.EPDSSummarizeReasons.IsTrue;
+                    this.EPDSSummarizeReference = (val == CONST_EPDS_SUMMARIZE_REFERENCE) || this.EPDSSummarizeReference.IsTrue;
                 }
                 if (jiro.ResultType == ELEM_EPDS_SUMMARIZE_REASONS_TEXT)
                 {
