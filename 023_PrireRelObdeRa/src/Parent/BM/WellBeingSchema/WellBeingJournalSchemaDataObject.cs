@@ -266,11 +266,11 @@ namespace PrireRel.ObdeRa.Parent.BM.WellBeingSchema
                 {
                     string dropid = new KlassSimple(jiro).KlassIdValue;
 
-                    // Each summary entry resets all three flags, so when several entries are
-                    // present the last one in sorted order wins.
-                    WHOFiveSummarizeNoFillIn = dropid == CONST_WHOFive_SUMMARIZE_NO_FILL_IN;
-                    WHOFiveSummarizeReasons = dropid == CONST_WHOFive_SUMMARIZE_REASONS;
-                    WHOFiveSummarizeReference = dropid == CONST_WHOFive_SUMMARIZE_REFERENCE;
+                    // Each summary entry sets its own flag and keeps flags already set by an
+                    // earlier entry, so several stored flags all stay true.
+                    WHOFiveSummarizeNoFillIn = dropid == CONST_WHOFive_SUMMARIZE_NO_FILL_IN || WHOFiveSummarizeNoFillIn.IsTrue;
+                    WHOFiveSummarizeReasons = dropid == CONST_WHOFive_SUMMARIZE_REASONS || WHOFiveSummarizeReasons.IsTrue;
+                    WHOFiveSummarizeReference = dropid == CONST_WHOFive_SUMMARIZE_REFERENCE || WHOFiveSummarizeReference.IsTrue;
                 }
                 else if (jiro.ResultType == ELEM_WHOFive_SUMMARIZE_REASONS_TEXT)
                 {
