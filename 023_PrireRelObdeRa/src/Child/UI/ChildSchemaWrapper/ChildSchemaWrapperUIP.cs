@@ -105,9 +105,9 @@ namespace PrireRel.ObdeRa.Child.UI.ChildSchemaWrapper
             sortedListItems.AddRange(this.GetSchemaListItems(childObject));
             sortedListItems.Sort((ChildSchemaWrapperListItem p1, ChildSchemaWrapperListItem p2) =>
             {
-                // Items without a documented date count as larger than any dated item. Two undated
-                // items return 1 both ways, so their relative order is not stable.
-                if (!p1.Documented.HasValue) return 1;
+                // Items without a documented date count as larger than any dated item; two undated
+                // items count as equal.
+                if (!p1.Documented.HasValue) return p2.Documented.HasValue ? 1 : 0;
                 if (!p2.Documented.HasValue) return -1;
                 return p1.Documented.Value.CompareTo(p2.Documented.Value);
             });
