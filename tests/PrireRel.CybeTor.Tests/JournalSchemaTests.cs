@@ -15,6 +15,7 @@ using PrireRel.CybeTor.Journal.UI.InputField;
 using PrireRel.CybeTor.Journal.UI.InputField.TextProcessors;
 using PrireRel.CybeTor.Journal.UI.MaterialProperties;
 using PrireRel.CybeTor.Journal.UI.PocheSchema.Data;
+using PrireRel.CybeTor.Journal.UI.PocheSchema.Options;
 using PrireRel.CybeTor.Journal.UI.SCOR;
 using PrireRel.CybeTor.Patient.DL;
 using PrireRel.Framework;
@@ -166,6 +167,35 @@ namespace PrireRel.CybeTor.Tests
             uip.MenuItemClose.PerformClick();
 
             Assert.IsTrue(closed);
+        }
+
+        [Test]
+        public void AnOrtoSchemaWithAUnitAfterANumberIsSaved()
+        {
+            PatientObject patient = ServerLogin.LogInWithNewPatient(new PatientObject { PatientId = 0, Firstname = "Orto" });
+            InterventionItem phase = BusinessManagers.continuationBusinessManager(patient).createInterventionItem();
+            OrtoSchemaUIP uip = new OrtoSchemaUIP();
+            uip.setLoggedUserProfile(new UserProfile(1, "admin", "M10320", DateTime.Now));
+            uip.startFunction(new FunctionArguments { { "patientObject", patient }, { "interventionItem", phase } });
+            uip.MainControl.Controls.Find("TextBoxDiastema", true)[0].Text = "2 mm";
+
+            uip.MenuItemSave.PerformClick();
+
+            Assert.AreEqual(1, phase.Results.Count);
+        }
+
+        [Test]
+        public void ThePocheChartsOptionsOpenWithTheChartsSettings()
+        {
+            PatientObject patient = ServerLogin.LogInWithNewPatient(new PatientObject { PatientId = 0, Firstname = "Poche" });
+            using (dlgPocheOptions valg = new dlgPocheOptions())
+            {
+                valg.PocheDataManager = new PocheDataManager(patient, BusinessManagers.continuationBusinessManager(patient).createInterventionItem());
+
+                valg.DisplaySettings = OptionUtils.GetDefaultOptions();
+
+                Assert.IsTrue(((PocheOption)valg.DisplaySettings[PocheOption.GetKey(PrireRel.CybeTor.Journal.UI.PocheSchema.InterfacesAndEnums.PocheObjectTypes.Margo, 0)]).IsVisibleInTable);
+            }
         }
 
         [Test]
