@@ -190,29 +190,30 @@ namespace PrireRel.CybeTor.Journal.UI.InterventionsView
 		}
 
 		/// <summary>
-		/// Converts seconds in place to a whole count of the largest unit it exceeds, truncating.
-		/// 90000 s gives 1 "dage"; exactly 86400 s gives 24 "timer" because the tests are strict.
+		/// Converts seconds in place to a whole count of the largest unit it exceeds and that
+		/// divides it evenly. 90000 s gives 25 "timer"; exactly 86400 s gives 24 "timer" because
+		/// the tests are strict.
 		/// </summary>
 		internal String NormalizeDuration(ref int duration)
 		{
 			String text;
 			// A month is taken as four weeks.
-			if (duration > (4 * 7 * 24 * 3600))
+			if (duration > (4 * 7 * 24 * 3600) && duration % (4 * 7 * 24 * 3600) == 0)
 			{
 				text = "måneder";
 				duration = (int)(1.0 * duration) / (4 * 7 * 24 * 3600);
 			}
-			else if (duration > (7 * 24 * 3600))
+			else if (duration > (7 * 24 * 3600) && duration % (7 * 24 * 3600) == 0)
 			{
 				text = "uger";
 				duration = (int)(1.0 * duration) / (7 * 24 * 3600);
 			}
-			else if (duration > (24 * 3600))
+			else if (duration > (24 * 3600) && duration % (24 * 3600) == 0)
 			{
 				text = "dage";
 				duration = (int)(1.0 * duration) / (24 * 3600);
 			}
-			else if (duration > 3600)
+			else if (duration > 3600 && duration % 3600 == 0)
 			{
 				text = "timer";
 				duration = (int)(1.0 * duration) / 3600;
