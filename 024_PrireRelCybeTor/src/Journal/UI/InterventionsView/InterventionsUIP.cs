@@ -321,8 +321,8 @@ namespace PrireRel.CybeTor.Journal.UI.InterventionsView
 		#region Duration Helpers
 		/// <summary>
 		/// Takes a duration in seconds and rewrites it in place as a whole count of the largest
-		/// unit above the threshold. It returns that unit's name, so the caller must use both the
-		/// ref value and the return value together.
+		/// unit above the threshold that divides it evenly. It returns that unit's name, so the
+		/// caller must use both the ref value and the return value together.
 		/// </summary>
 		internal string NormalizeDuration(ref int duration)
 		{
@@ -331,28 +331,29 @@ namespace PrireRel.CybeTor.Journal.UI.InterventionsView
 			// The thresholds use strictly greater-than, so exactly 604800 seconds (one week) falls
 			// through to "days" and shows as 7 days. Likewise 86400 shows as 24 hours and 3600 as
 			// 60 minutes.
-			if (duration > 604800)
+			if (duration > 604800 && duration % 604800 == 0)
 			{
 				largestUnit = "weeks";
-				// Integer division truncates: 1,209,600 seconds (14 days) gives 2 weeks, and
-				// 900,000 seconds (about 10.4 days) gives 1 week. The 1.0 factor has no effect,
-				// because the cast back to int happens before the division.
+				// 1,209,600 seconds (14 days) gives 2 weeks; 900,000 seconds (about 10.4 days)
+				// is no whole number of weeks or days and gives 250 hours. The 1.0 factor has no
+				// effect, because the cast back to int happens before the division.
 				duration = (int)(1.0 * duration) / 604800;
 			}
-			else if (duration > 86400)
+			else if (duration > 86400 && duration % 86400 == 0)
 			{
 				largestUnit = "days";
 				duration = (int)(1.0 * duration) / 86400;
 			}
-			else if (duration > 3600)
+			else if (duration > 3600 && duration % 3600 == 0)
 			{
 				largestUnit = "hours";
 				duration = (int)(1.0 * duration) / 3600;				
 			}
 			else 
 			{
-				// Anything up to 3600 seconds ends up here. Values under 60 seconds, zero and
-				// negative inputs give 0 minutes or a truncated negative count.
+				// Anything up to 3600 seconds, or no whole number of hours, ends up here. Values
+				// under 60 seconds, zero and negative inputs give 0 minutes or a truncated negative
+				// count.
 				largestUnit = "minutes";
 				duration = (int)(1.0 * duration) / 60;
 			}
