@@ -218,28 +218,29 @@ namespace PrireRel.CybeTor.Journal.UI.MaterialProperties
         }
 
         /// <summary>
-        /// Converts a duration in seconds to the largest unit it exceeds. The rescaled value is
-        /// written back through the ref argument and the unit name is returned.
+        /// Converts a duration in seconds to the largest unit it exceeds and that divides it
+        /// evenly. The rescaled value is written back through the ref argument and the unit name
+        /// is returned.
         /// </summary>
         internal string NormalizeDuration(ref int duration)
         {
             string retstring;
 
-            // Thresholds are exclusive and the result is truncated, not rounded. For example,
-            // 604800 s gives "7 days", 90000 s gives "1 days", 5399 s gives "1 hours", 3600 s
-            // gives "60 minutes", and anything under 60 s gives "0 minutes". The unit text is
-            // never singular.
-            if (duration > 604800)
+            // Thresholds are exclusive, and only minutes are truncated. For example, 604800 s
+            // gives "7 days", 90000 s gives "25 hours", 5399 s gives "89 minutes", 3600 s gives
+            // "60 minutes", and anything under 60 s gives "0 minutes". The unit text is never
+            // singular.
+            if (duration > 604800 && duration % 604800 == 0)
             {
                 retstring = "weeks";
                 duration = (int)(1.0 * duration / (7 * 24 * 3600));
             }
-            else if (duration > 86400)
+            else if (duration > 86400 && duration % 86400 == 0)
             {
                 retstring = "days";
                 duration = (int)(1.0 * duration / (1 * 24 * 3600));
             }
-            else if (duration > 3600)
+            else if (duration > 3600 && duration % 3600 == 0)
             {
                 retstring = "hours";
                 duration = (int)(1.0 * duration / (1 * 3600));
