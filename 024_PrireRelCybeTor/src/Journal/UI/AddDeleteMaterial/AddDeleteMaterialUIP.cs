@@ -446,11 +446,11 @@ namespace PrireRel.CybeTor.Journal.UI.AddDeleteMaterial
         #endregion listView contextmenu functionality
         private void LV_KeyDown(object sender, System.Windows.Forms.KeyEventArgs e)
         {
-            // With no selected row the key is ignored and the Alt flag is not recorded.
+            // With no selected row the key is ignored and the Alt flag is not recorded. The flag
+            // follows Alt on every key, so an Alt released before Enter is not taken for Alt+Enter.
             if (ctrl.listViewMaterialer.SelectedItems.Count == 0)
                 return;
-            if (e.Alt)
-                _altDown = true;
+            _altDown = e.Alt;
 
             if (e.KeyCode == Keys.Return)
             {
