@@ -600,19 +600,16 @@ namespace PrireRel.CybeTor.Journal.UI.MaterialsView
             SetStatus("TMTABB10");
         }
         /// <summary>
-        /// Alt is remembered from one key event to the next, so Alt followed by Return opens
-        /// details. Nothing opens when any selected material is imported, and the flag is cleared
-        /// before that check.
+        /// The Alt flag follows Alt on every key, so Return with Alt held opens details and a
+        /// Return after Alt was released does not. Nothing opens when any selected material is
+        /// imported, and the flag is cleared before that check.
         /// </summary>
         private void LV_KeyDown(object sender, KeyEventArgs e)
         {
             if (ctrl.LV.SelectedItems.Count == 0)
                 return;
 
-            if (e.Alt)
-            {
-                _altDown = true;
-            }
+            _altDown = e.Alt;
             if (e.KeyCode == Keys.Return && _altDown == true)
             {
                 _altDown = false;
