@@ -1,4 +1,5 @@
 using System;
+using System.Collections;
 using System.IO;
 using System.Linq;
 using System.Reflection;
@@ -13,7 +14,10 @@ using PrireRel.CybeTor.Journal.UI.Dictionary;
 using PrireRel.CybeTor.Journal.UI.Orto.OrtoSchema;
 using PrireRel.CybeTor.Journal.UI.InputField;
 using PrireRel.CybeTor.Journal.UI.InputField.TextProcessors;
+using PrireRel.CybeTor.Journal.UI.InterventionProperties;
+using PrireRel.CybeTor.Journal.UI.InterventionsView;
 using PrireRel.CybeTor.Journal.UI.MaterialProperties;
+using PrireRel.CybeTor.Journal.UI.MaterialsView;
 using PrireRel.CybeTor.Journal.UI.PocheSchema.Data;
 using PrireRel.CybeTor.Journal.UI.PocheSchema.Options;
 using PrireRel.CybeTor.Journal.UI.SCOR;
@@ -26,8 +30,8 @@ namespace PrireRel.CybeTor.Tests
 {
     /// <summary>
     /// The journal's schemas as they are stored and read back, saved after a refusal and closed
-    /// unsaved, a question named by id shown as its sentence, a phase invalidated, a SCOR report registered (M4009), a material typed for an intervention ("Tilføj/Slet materiale", M12), the term
-    /// list (Begreber, M72) and a journal line's tooth; all but the first against the
+    /// unsaved, a question named by id shown as its sentence, a phase invalidated, a phase's duration shown, a SCOR report registered (M4009), a material typed for an intervention ("Tilføj/Slet materiale", M12) and listed (M14), the term
+    /// list (Begreber, M72) and a journal line's tooth; all but the first and the duration against the
     /// application-server stand-in, started as for the other server tests.
     /// </summary>
     [TestFixture]
@@ -57,6 +61,38 @@ namespace PrireRel.CybeTor.Tests
 
             Assert.AreEqual(1, filling.Materials.Count);
             cbm.Cancel();
+        }
+
+        [Test]
+        public void AMaterialOfAPhaseWithoutDiagnoseIsListed()
+        {
+            PatientObject patient = ServerLogin.LogInWithNewPatient(new PatientObject { PatientId = 0, Firstname = "Materiale" });
+            ContinuationBusinessManager cbm = BusinessManagers.continuationBusinessManager(patient);
+            cbm.Edit();
+            InterventionItem phase = cbm.createInterventionItem();
+            phase.SKSCode = "BEAO00";
+            phase.Location = new LocationReference(295);
+            // A line with a phase and no diagnose is added so (GenericTextProcessor.InsertPureIntervention).
+            cbm.Interventions.Add(phase);
+            MaterialItem xylocain = cbm.createMaterialItem();
+            xylocain.SKSCode = "N01BB02";
+            xylocain.Location = phase.Location;
+            phase.Materials.Add(xylocain);
+            cbm.Commit();
+            MaterialListUIP m14 = new MaterialListUIP();
+
+            m14.startFunction(new FunctionArguments { { "materials", new ArrayList { xylocain } }, { "patientObject", patient } });
+
+            Assert.AreEqual(1, ((ctrlMaterialList)m14.MainControl).LV.Items.Count);
+        }
+
+        [Test]
+        public void APhaseOfTenDaysIsShownAsTenDays()
+        {
+            const int tenDays = 10 * 24 * 3600;
+
+            Assert.AreEqual("10 days", new InterventionPropertiesUIP().DurationText(tenDays));
+            Assert.AreEqual("10 dage", new InterventionListViewItem(new InterventionItem(), null).DurationText(tenDays));
         }
 
         [Test]
