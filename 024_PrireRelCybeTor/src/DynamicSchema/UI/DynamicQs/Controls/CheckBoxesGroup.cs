@@ -229,6 +229,10 @@ namespace PrireRel.CybeTor.DynamicSchema.UI.DynamicQs.Controls
 				}
 				catch(Exception e) {}
 			}
+			else
+			{
+				this.SKSCode = ans.SKSCode;
+			}
 
 			
 			if(ans.AnswerControlProperties["ValidationRules"] != null)
