@@ -253,7 +253,7 @@ namespace PrireRel.CybeTor.DynamicSchema.UI.Import
 			catch (Exception) {}
 
 			lvi = new
-				ListViewItem(new string[]{sdo.Name, sdo.Version.ToString("dd-MM-yyyy hh:mm:ss"), 
+				ListViewItem(new string[]{sdo.Name, sdo.Version.ToString("dd-MM-yyyy HH:mm:ss"), 
 														 clinicids});
 			lvi.Tag = sdo;
 			ctrl.listView1.Items.Add(lvi);
@@ -353,7 +353,7 @@ namespace PrireRel.CybeTor.DynamicSchema.UI.Import
 			catch(Exception) {}
 			try
 			{
-				sdo.Version = DateTime.ParseExact(version, "dd-MM-yyyy hh:mm:ss", CultureInfo.InvariantCulture);
+				sdo.Version = DateTime.ParseExact(version, "dd-MM-yyyy HH:mm:ss", CultureInfo.InvariantCulture);
 			}	
 			catch (Exception) {}
 
