@@ -2297,8 +2297,12 @@ namespace PrireRel.CybeTor.Invoice.UI.Invoice
 
                                     // A move from 300 or 400 to 600 gives the grants back. The
                                     // stored grants are negative, so subtracting them raises the
-                                    // balance. For example, 500 - (-300) - (-200) = 1000.
-                                    if (isReversingCharges(oldStatus, invoice))
+                                    // balance. For example, 500 - (-300) - (-200) = 1000. Only
+                                    // plans 2 and 3 without last year's balance took the grants
+                                    // from the current balance, so only those give them back.
+                                    if (isReversingCharges(oldStatus, invoice) &&
+                                        (invoice.ElderCarePlan == "2" || invoice.ElderCarePlan == "3") &&
+                                        !invoice.ConsiderLastYearBalance)
                                     {
                                         if (invoice.BkGrantWithoutTCard != null)
                                             patientInfo.CurrentGrantBalance = patientInfo.CurrentGrantBalance - invoice.BkGrantWithoutTCard.Value;
