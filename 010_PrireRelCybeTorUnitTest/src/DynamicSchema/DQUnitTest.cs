@@ -8,7 +8,9 @@ using System.Reflection;
 using NUnit.Framework;
 
 using PrireRel.CybeTor.DynamicSchema.BM;
+using PrireRel.CybeTor.DynamicSchema.UI.DynamicQs.Backend;
 using PrireRel.CybeTor.DynamicSchema.UI.DynamicQs.View;
+using PrireRel.CybeTor.DynamicSchema.UI.Import;
 
 namespace PrireRel.CybeTor.UnitTest.DynamicSchema
 {
@@ -74,6 +76,38 @@ namespace PrireRel.CybeTor.UnitTest.DynamicSchema
                 // groupid is a string, so the group id is compared in its string form.
                 Assert.AreEqual(fobj.groupid, grp.GroupId.ToString());
             }
+        }
+
+        [Test]
+        public void AnAnswerAndACaptionWithAmpersandAndBracketsReadBack()
+        {
+            Stream str = Assembly.GetExecutingAssembly().GetManifestResourceStream(Assembly.GetExecutingAssembly().GetName().Name + @".DynamicSchema.testdata.xml");
+            List<DQObject> dqObjects = new DQGenerator(true).GetAllObjects(str);
+            str.Close();
+            DQAnswer answer = (DQAnswer)dqObjects[0].AnswerControlCollection[0];
+            answer.AnswerValue = "Ja & <nej>";
+            answer.PropertiesDesigner.SKSDescription = "Mund & tænder";
+
+            string xml = DQGenerator.GenerateXML(dqObjects, new List<Group>());
+            List<DQObject> readBack = new DQGenerator(true).GetAllObjects(xml);
+
+            Assert.AreEqual(1, readBack.Count);
+            DQAnswer readAnswer = (DQAnswer)readBack[0].AnswerControlCollection[0];
+            Assert.AreEqual("Ja & <nej>", readAnswer.AnswerValue);
+            Assert.AreEqual("Mund & tænder", readAnswer.AnswerControlProperties["SKSDescription"]);
+        }
+
+        [Test]
+        public void AnImportedSchemaKeepsTheAfternoonHourOfItsVersion()
+        {
+            Stream str = Assembly.GetExecutingAssembly().GetManifestResourceStream(Assembly.GetExecutingAssembly().GetName().Name + @".DynamicSchema.testdata.xml");
+            string xml = new StreamReader(str).ReadToEnd();
+            str.Close();
+            string file = "Name:Skema\r\nTypeId:1\r\nSKSCode:TMSD001\r\nVersion:15-12-2026 14:05:00\r\nClinics:\r\nXML:" + xml + "\r\n";
+
+            PrireRel.General.SchemaDefinitionObject sdo = ImportExportUIP.ImportSchemaDefinition(file, false);
+
+            Assert.AreEqual(new DateTime(2026, 12, 15, 14, 5, 0), sdo.Version);
         }
 
         private static string AssemblyDirectory
