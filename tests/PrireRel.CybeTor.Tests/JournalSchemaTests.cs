@@ -108,6 +108,14 @@ namespace PrireRel.CybeTor.Tests
         }
 
         [Test]
+        public void ALocationsTextKeepsASurfaceOfAToothBeyondTheOthers()
+        {
+            ServerLogin.LogIn();
+
+            Assert.AreEqual("+5,+7,+8.1", new LocationReference(new[] { 223, 235, 218 }).Text);
+        }
+
+        [Test]
         public void TheTermListShowsTheMaterialsWhenTheyAreTicked()
         {
             ServerLogin.LogIn();
