@@ -77,6 +77,7 @@ namespace PrireRel.CybeTor.Journal.BM.Model
 			if (index >= 0)
 			{
 				log.Error("Duplicate entry in list during GepjID Change event : " + item + " " + this);
+				Insert(index, item);
 				throw new InvalidOperationException("Duplicate entry : " + item);
 			}
 			Insert(~index, item);
