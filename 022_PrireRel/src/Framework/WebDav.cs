@@ -90,13 +90,12 @@ namespace PrireRel.Framework
         }
 
         /// <summary>
-        /// Fetches the document into the temp folder under its original name and returns the path.
+        /// Fetches the document into a new temp folder under its original name and returns the
+        /// path, so documents that share a name get paths of their own.
         /// </summary>
         public string DownloadFileToTempDir(DocumentStoreObject document)
         {
-            string file = Path.Combine(Path.GetTempPath(), document.OriginalFilename);
-            File.WriteAllBytes(file, Send("GET", GetHTTPAddess(document), null, null));
-            return file;
+            return FileHelper.SaveToTempFile(Send("GET", GetHTTPAddess(document), null, null), document.OriginalFilename);
         }
 
         /// <summary>
