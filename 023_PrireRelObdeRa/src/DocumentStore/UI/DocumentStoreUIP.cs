@@ -295,9 +295,9 @@ namespace PrireRel.ObdeRa.DocumentStore.UI
             foreach (KeyValuePair<string, string> keyValuePair in fileListForCopy)
             {
                 // Each download is copied under its original file name so the drop target receives
-                // readable names rather than the temp names. Two selected documents with the same
-                // original name map to the same path, and the later copy replaces the earlier one.
-                var fileForCopy = Path.Combine(Path.GetTempPath(), Path.GetFileName(keyValuePair.Value));
+                // readable names rather than the temp names, each in its own temp folder, so two
+                // selected documents with the same original name stay separate files.
+                var fileForCopy = Path.Combine(FileHelper.CreateUniqueTempFolder("PrireRel"), Path.GetFileName(keyValuePair.Value));
                 // File.Copy cannot overwrite existing files
                 if (File.Exists(fileForCopy))
                 {
