@@ -24,6 +24,7 @@ namespace PrireRel.CybeTor.Tests
     /// is listed in its history (Historik, M650) with the login of who saved it, and the web health
     /// schema's request (M7640B) is sent; F8 in the booking search (M4500) stores the status of its
     /// shortcut box for the selected booking; these three against the application-server stand-in.
+    /// A patient window shows its screen beside its left menu, not over it.
     /// </summary>
     [TestFixture]
     public class DentalClinicWorkTests
@@ -113,6 +114,20 @@ namespace PrireRel.CybeTor.Tests
             typeof(Control).GetMethod("WndProc", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).Invoke(list, new object[] { Message.Create(list.Handle, 0x100, new IntPtr((int)Keys.F8), IntPtr.Zero) });
 
             Assert.AreEqual(700, ((BookingObject)new Booking.DL.BookingDataManager().GetObjectByID(booking.UniqueKey)).Status);
+        }
+
+        [Test]
+        public void APatientWindowShowsItsScreenBesideTheLeftMenu()
+        {
+            using (var frame = new Framework.ContextWrappers.BlankContext.MainFrame())
+            {
+                frame.CurrentContext = enumUIPContext.Patient;
+                frame.SetFormSize(new System.Drawing.Size(600, 400), System.Drawing.Size.Empty, System.Drawing.Size.Empty);
+                Control viewPort = frame.Controls.Find("viewPortPanel", true)[0];
+
+                Assert.IsFalse(viewPort.Bounds.IntersectsWith(frame.Controls.Find("panelLHSmenu", true)[0].Bounds));
+                Assert.AreEqual(new System.Drawing.Size(600, 400), viewPort.Size);
+            }
         }
     }
 }

@@ -137,6 +137,19 @@ namespace PrireRel.ObdeRa.Tests
         }
 
         [Test]
+        public void TwoDocumentsOfTheSameNameDownloadToFilesOfTheirOwn()
+        {
+            ClientLogin.LogIn();
+            string webDav = ClientLogin.Url.Substring(0, ClientLogin.Url.IndexOf("/PRIREREL/")) + "/webdav/";
+            var dav = new PrireRel.Framework.WebDav(DataManagerFactory.documentStoreDataManager, webDav + "documents", webDav + "protected", "", null, false);
+            string first = dav.DownloadFileToTempDir(dav.UploadStringToWebDavServer("Første brev", "brev.txt", "1", "Epikrise", "txt", false).Document);
+            string second = dav.DownloadFileToTempDir(dav.UploadStringToWebDavServer("Andet brev", "brev.txt", "1", "Epikrise", "txt", false).Document);
+
+            Assert.AreEqual("Første brev", System.IO.File.ReadAllText(first));
+            Assert.AreEqual("Andet brev", System.IO.File.ReadAllText(second));
+        }
+
+        [Test]
         public void TheLocalStatisticsFindTheChildrenBornInThePeriod()
         {
             ClientLogin.LogIn();
