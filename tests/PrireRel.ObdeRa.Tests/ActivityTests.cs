@@ -49,6 +49,22 @@ namespace PrireRel.ObdeRa.Tests
             Assert.Greater(saved.LastModifiedDateTime.Value, saved.CreatedDateTime.Value);
         }
 
+        [Test]
+        public void AChangedActivityIsPrintedWithItsLastChange()
+        {
+            LogIn();
+            DateTime start = DateTime.Today.AddDays(3).AddHours(9);
+            ActivityObject activity = (ActivityObject)DataManagerFactory.activityDataManager.Create(new ActivityObject { StartTime = start, MeetingTime = start, EndTime = start.AddMinutes(30),
+                ChairIds = new List<int> { 1 }, PrimaryDentistId = PrireRel.Framework.Statics.TMCUser.UserId, Status = BookingObject.STATUS_INFORMED, BookingTypeId = 600000002 });
+            activity.Notes = "Flyttet";
+            DataManagerFactory.activityDataManager.Update(activity);
+            ActivityObject saved = (ActivityObject)DataManagerFactory.activityDataManager.GetObjectByID(activity.UniqueKey);
+
+            // As Aktiviteter's "Udskriv aktivitet(er)" builds its report data.
+            var row = new PrireRel.ObdeRa.Print.DataSets.ActivityDataSet(new[] { saved }).Tables["activityData"].Rows[0];
+            Assert.AreEqual(saved.LastModifiedDateTime.Value, row["AendretDato"]);
+        }
+
         /// <summary>Logs in as the client's start does, with the general configuration the booking manager reads.</summary>
         private static void LogIn()
         {

@@ -187,6 +187,16 @@ namespace PrireRel.ObdeRa.Tests
                 .Invoke(form, new object[] { new PrireRel.ObdeRa.Child.BM.IntroductorySchoolingSchema.IntroductorySchoolingDataObject() }));
         }
 
+        [Test]
+        public void APrintedSightEntryShowsTheBinocularVisionAsRecorded()
+        {
+            var schema = new PrireRel.ObdeRa.Child.BM.PreSchoolSightHearingSchema.PreSchoolSightHearingDataObject();
+            schema.SightEntries.Add(new PrireRel.ObdeRa.Child.BM.PreSchoolSightHearingSchema.PreSchoolSightEntry { SightEntryDate = DateTime.Today, SightEntryBinocular = true });
+            var table = new PrireRel.ObdeRa.Print.DataSets.SightEntryDataTable();
+            table.Populate(schema);
+            Assert.AreEqual("X", table.Rows[0]["SynsEntrySamsyn"]);
+        }
+
         private class CompletionRecordingCreateChildUIP : CreateChildUIP
         {
             public FunctionCompleteEventArgs Completion;
