@@ -375,6 +375,9 @@ namespace PrireRel.ObdeRa.MedCom.UI.Messages
             MedComReference selectedReference = ctrl.comboBoxReference.SelectedItem as MedComReference;
             if (AttachmentExists(selectedReference))
             {
+                // A received program is not started; it can still be saved with "Gem fil".
+                if (new[] { ".exe", ".com" }.Contains(Path.GetExtension(GetAttachmentFileName(selectedReference)), StringComparer.OrdinalIgnoreCase))
+                    return;
                 byte[] attachmentReferenceData = attachments[selectedReference.ObjectIdentifier];
                 NemSMSHelper helper = new NemSMSHelper();
                 // The data is written to a temp file first, because Process.Start opens a path
