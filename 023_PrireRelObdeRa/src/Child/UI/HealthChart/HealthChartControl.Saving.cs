@@ -95,75 +95,75 @@ namespace PrireRel.ObdeRa.Child.UI.HealthChart
                     return true;
                 }
             }
-            if ((int)CheckBoxYesNoMedicalExamination1Week.Value != 0)
+            if (CheckBoxYesNoMedicalExamination1Week.Value != choices.undetermined)
             {
                 return true;
             }
-            if ((int)CheckBoxYesNoMedicalExamination5Weeks.Value != 0)
+            if (CheckBoxYesNoMedicalExamination5Weeks.Value != choices.undetermined)
             {
                 return true;
             }
-            if ((int)CheckBoxYesNoMedicalExamination5Months.Value != 0)
+            if (CheckBoxYesNoMedicalExamination5Months.Value != choices.undetermined)
             {
                 return true;
             }
-            if ((int)CheckBoxYesNoMedicalExamination12Months.Value != 0)
+            if (CheckBoxYesNoMedicalExamination12Months.Value != choices.undetermined)
             {
                 return true;
             }
-            if ((int)CheckBoxYesNoMedicalExamination2Years.Value != 0)
+            if (CheckBoxYesNoMedicalExamination2Years.Value != choices.undetermined)
             {
                 return true;
             }
-            if ((int)CheckBoxYesNoMedicalExamination4Years.Value != 0)
+            if (CheckBoxYesNoMedicalExamination4Years.Value != choices.undetermined)
             {
                 return true;
             }
-            if ((int)CheckBoxYesNoMedicalExamination5Years.Value != 0)
+            if (CheckBoxYesNoMedicalExamination5Years.Value != choices.undetermined)
             {
                 return true;
             }
-            if ((int)CheckBoxYesNoMedicalExaminationMother8Weeks.Value != 0)
+            if (CheckBoxYesNoMedicalExaminationMother8Weeks.Value != choices.undetermined)
             {
                 return true;
             }
-            if ((int)CheckBoxYesNoSksCodeTmsadb002A.Value != 0)
+            if (CheckBoxYesNoSksCodeTmsadb002A.Value != choices.undetermined)
             {
                 return true;
             }
-            if ((int)CheckBoxYesNoSksCodeTmsadb002B.Value != 0)
+            if (CheckBoxYesNoSksCodeTmsadb002B.Value != choices.undetermined)
             {
                 return true;
             }
-            if ((int)CheckBoxYesNoSksCodeTmsadb002C.Value != 0)
+            if (CheckBoxYesNoSksCodeTmsadb002C.Value != choices.undetermined)
             {
                 return true;
             }
-            if ((int)CheckBoxYesNoSksCodeTmsadb002D.Value != 0)
+            if (CheckBoxYesNoSksCodeTmsadb002D.Value != choices.undetermined)
             {
                 return true;
             }
-            if ((int)CheckBoxYesNoSksCodeTmsadb002E.Value != 0)
+            if (CheckBoxYesNoSksCodeTmsadb002E.Value != choices.undetermined)
             {
                 return true;
             }
-            if ((int)CheckBoxYesNoSksCodeTmsadb002F.Value != 0)
+            if (CheckBoxYesNoSksCodeTmsadb002F.Value != choices.undetermined)
             {
                 return true;
             }
-            if ((int)CheckBoxYesNoSksCodeTmsadb002G.Value != 0)
+            if (CheckBoxYesNoSksCodeTmsadb002G.Value != choices.undetermined)
             {
                 return true;
             }
-            if ((int)CheckBoxYesNoSksCodeTmsadb002H.Value != 0)
+            if (CheckBoxYesNoSksCodeTmsadb002H.Value != choices.undetermined)
             {
                 return true;
             }
-            if ((int)CheckBoxYesNoSksCodeTmsadb002I.Value != 0)
+            if (CheckBoxYesNoSksCodeTmsadb002I.Value != choices.undetermined)
             {
                 return true;
             }
-            if ((int)CheckBoxYesNoSksCodeTmsadb002J.Value != 0)
+            if (CheckBoxYesNoSksCodeTmsadb002J.Value != choices.undetermined)
             {
                 return true;
             }
