@@ -35,60 +35,58 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
                     obj.VisitationDate = this.simpleDateTimePickerVisitationDateD1.Value;
                     break;
             }
-            // Each cast to CheckBox throws InvalidCastException if an array holds any other
-            // control at this index. Every flag is overwritten, so unticked boxes clear values
-            // already on the record.
-            obj.NormalConditionReflexes = ((CheckBox)cbaReflexesNormal.getCheckBoxItem(idxValue)).Checked;
-            obj.Suckling = ((CheckBox)cbaReflexesSuckling.getCheckBoxItem(idxValue)).Checked;
-            obj.Searching = ((CheckBox)cbaReflexesSearching.getCheckBoxItem(idxValue)).Checked;
-            obj.Walking = ((CheckBox)cbaReflexesWalking.getCheckBoxItem(idxValue)).Checked;
-            obj.CreepingCrawling = ((CheckBox)cbaReflexesCreeping.getCheckBoxItem(idxValue)).Checked;
-            obj.Grasping = ((CheckBox)cbaReflexesGrasping.getCheckBoxItem(idxValue)).Checked;
-            obj.Moro = ((CheckBox)cbaReflexesMoro.getCheckBoxItem(idxValue)).Checked;
-            obj.Babinski = ((CheckBox)cbaReflexesBabinski.getCheckBoxItem(idxValue)).Checked;
+            // Every flag is overwritten, so unticked boxes clear values already on the record.
+            obj.NormalConditionReflexes = cbaReflexesNormal.getCheckBoxItem(idxValue).Checked;
+            obj.Suckling = cbaReflexesSuckling.getCheckBoxItem(idxValue).Checked;
+            obj.Searching = cbaReflexesSearching.getCheckBoxItem(idxValue).Checked;
+            obj.Walking = cbaReflexesWalking.getCheckBoxItem(idxValue).Checked;
+            obj.CreepingCrawling = cbaReflexesCreeping.getCheckBoxItem(idxValue).Checked;
+            obj.Grasping = cbaReflexesGrasping.getCheckBoxItem(idxValue).Checked;
+            obj.Moro = cbaReflexesMoro.getCheckBoxItem(idxValue).Checked;
+            obj.Babinski = cbaReflexesBabinski.getCheckBoxItem(idxValue).Checked;
 
-            obj.NormalConditionsHead = ((CheckBox)cbaHeadNormal.getCheckBoxItem(idxValue)).Checked;
-            obj.LargeFontanelle = ((CheckBox)cbaHeadLargeFontanelle.getCheckBoxItem(idxValue)).Checked;
+            obj.NormalConditionsHead = cbaHeadNormal.getCheckBoxItem(idxValue).Checked;
+            obj.LargeFontanelle = cbaHeadLargeFontanelle.getCheckBoxItem(idxValue).Checked;
             // The ctrlCheckBoxArray and checkBoxArray fields are read the same way as the cba
             // fields. Only the field names differ.
-            obj.BagesteFontanelle = ((CheckBox)ctrlCheckBoxArrayHeadBagesteFontanelle.getCheckBoxItem(idxValue)).Checked;
-            obj.Symmetric = ((CheckBox)cbaHeadSymmetric.getCheckBoxItem(idxValue)).Checked;
-            obj.Kraniefurer = ((CheckBox)ctrlCheckBoxArrayHeadKraniefurer.getCheckBoxItem(idxValue)).Checked;
-            obj.Craniotabes = ((CheckBox)cbaHeadCraniotabes.getCheckBoxItem(idxValue)).Checked;
-            obj.Haematom = ((CheckBox)ctrlCheckBoxArrayHeadHaematom.getCheckBoxItem(idxValue)).Checked;
-            obj.Clavikelfraktur = ((CheckBox)ctrlCheckBoxArrayHeadClavikelfraktur.getCheckBoxItem(idxValue)).Checked;
-            obj.Torticollis = ((CheckBox)ctrlCheckBoxArrayHeadTorticollis.getCheckBoxItem(idxValue)).Checked;
+            obj.BagesteFontanelle = ctrlCheckBoxArrayHeadBagesteFontanelle.getCheckBoxItem(idxValue).Checked;
+            obj.Symmetric = cbaHeadSymmetric.getCheckBoxItem(idxValue).Checked;
+            obj.Kraniefurer = ctrlCheckBoxArrayHeadKraniefurer.getCheckBoxItem(idxValue).Checked;
+            obj.Craniotabes = cbaHeadCraniotabes.getCheckBoxItem(idxValue).Checked;
+            obj.Haematom = ctrlCheckBoxArrayHeadHaematom.getCheckBoxItem(idxValue).Checked;
+            obj.Clavikelfraktur = ctrlCheckBoxArrayHeadClavikelfraktur.getCheckBoxItem(idxValue).Checked;
+            obj.Torticollis = ctrlCheckBoxArrayHeadTorticollis.getCheckBoxItem(idxValue).Checked;
             
 
             // Skin and navel flags are read from the same visit column as the head and reflex
             // flags above.
-            obj.NormalConditionsSkinNavel = ((CheckBox)cbaSkinAndNavelNormal.getCheckBoxItem(idxValue)).Checked;
-            obj.Colours= ((CheckBox)cbaSkinNavelColours.getCheckBoxItem(idxValue)).Checked;
-            obj.Gulsot=  ((CheckBox)ctrlCheckBoxArraySkinNavelGulsot.getCheckBoxItem(idxValue)).Checked;
-            obj.SkinInDiaperRegion = ((CheckBox)checkBoxArraySkinNavelSkinAndDiaperRegion.getCheckBoxItem(idxValue)).Checked;
-            obj.Haemangiom = ((CheckBox)ctrlCheckBoxArraySkinNavelHaemangiom.getCheckBoxItem(idxValue)).Checked;
-            obj.Navel = ((CheckBox)cbaSkinNavelNavel.getCheckBoxItem(idxValue)).Checked;
-            obj.Troeske=((CheckBox)ctrlCheckBoxArraySkinNavelTroeske.getCheckBoxItem(idxValue)).Checked;
-            obj.DrySkin = ((CheckBox)cbaSkinNavelDrySkin.getCheckBoxItem(idxValue)).Checked;
-            obj.Eczema= ((CheckBox)cbaSkinNavelEczema.getCheckBoxItem(idxValue)).Checked;
-            obj.CradleCap = ((CheckBox)cbaSkinNavelCradleCap.getCheckBoxItem(idxValue)).Checked;
+            obj.NormalConditionsSkinNavel = cbaSkinAndNavelNormal.getCheckBoxItem(idxValue).Checked;
+            obj.Colours= cbaSkinNavelColours.getCheckBoxItem(idxValue).Checked;
+            obj.Gulsot=  ctrlCheckBoxArraySkinNavelGulsot.getCheckBoxItem(idxValue).Checked;
+            obj.SkinInDiaperRegion = checkBoxArraySkinNavelSkinAndDiaperRegion.getCheckBoxItem(idxValue).Checked;
+            obj.Haemangiom = ctrlCheckBoxArraySkinNavelHaemangiom.getCheckBoxItem(idxValue).Checked;
+            obj.Navel = cbaSkinNavelNavel.getCheckBoxItem(idxValue).Checked;
+            obj.Troeske=ctrlCheckBoxArraySkinNavelTroeske.getCheckBoxItem(idxValue).Checked;
+            obj.DrySkin = cbaSkinNavelDrySkin.getCheckBoxItem(idxValue).Checked;
+            obj.Eczema= cbaSkinNavelEczema.getCheckBoxItem(idxValue).Checked;
+            obj.CradleCap = cbaSkinNavelCradleCap.getCheckBoxItem(idxValue).Checked;
 
             // The motor skills group starts here. As with every group, its Normal box is copied as
             // a separate flag and does not override the specific findings.
-            obj.NormalConditionsMotorSkills= ((CheckBox)cbaMotorSkillsNormal.getCheckBoxItem(idxValue)).Checked;
-            obj.Tonus= ((CheckBox)ctrlCheckBoxArrayMotorSkillsTonis.getCheckBoxItem(idxValue)).Checked;
-            obj.HeadControlWhileSitting= ((CheckBox)ctrlCheckBoxArrayMotorSkillsHeadControlWhileSitting.getCheckBoxItem(idxValue)).Checked;
-            obj.MovesThingsBetweenHands= ((CheckBox)ctrlCheckBoxArrayMotorSkillsMovesThingsBetweenHands.getCheckBoxItem(idxValue)).Checked;
-            obj.HoldsHeadInMidPosition = ((CheckBox)cbaMotorSkillsHoldHeadInPos.getCheckBoxItem(idxValue)).Checked;
-            obj.RaisesHeadAndShouldersInStomachPosition = ((CheckBox)cbaMotorSkillRaisesHeadInShoulderStomachPos.getCheckBoxItem(idxValue)).Checked;
-            obj.SupportsSelfOnStretchedArmsInStomachPosition = ((CheckBox)cbaMotorSkillRestOnStrechedArmsInStomachPos.getCheckBoxItem(idxValue)).Checked;
-            obj.RollsFromStomachToBack = ((CheckBox)cbaMotorSkillRollsOverFromStomachToBack.getCheckBoxItem(idxValue)).Checked;
-            obj.RollsFromBackToStomach = ((CheckBox)cbaMotorSkillRollsOverFromBackToStomach.getCheckBoxItem(idxValue)).Checked;
-            obj.PullsUpByArmsFromSittingPosition = ((CheckBox)cbaMotorSkillPullOneSelfbyArms.getCheckBoxItem(idxValue)).Checked;
-            obj.StandsOnFlatFoot = ((CheckBox)cbaMotorSkillStandOnFlatFoot.getCheckBoxItem(idxValue)).Checked;
-            obj.SitSteadilyWithoutSupport = ((CheckBox)cbaMotorSkillSitsSteadilyWithoutSupport.getCheckBoxItem(idxValue)).Checked;
-            obj.IsPreparingToCrawl = ((CheckBox)cbaMotorSkillIsPreparingToCrawl.getCheckBoxItem(idxValue)).Checked;
-            obj.IsPreparingToStandUpWithSupport = ((CheckBox)cbaMotorSkillIsPreparingToStandWithSupport.getCheckBoxItem(idxValue)).Checked;
+            obj.NormalConditionsMotorSkills= cbaMotorSkillsNormal.getCheckBoxItem(idxValue).Checked;
+            obj.Tonus= ctrlCheckBoxArrayMotorSkillsTonis.getCheckBoxItem(idxValue).Checked;
+            obj.HeadControlWhileSitting= ctrlCheckBoxArrayMotorSkillsHeadControlWhileSitting.getCheckBoxItem(idxValue).Checked;
+            obj.MovesThingsBetweenHands= ctrlCheckBoxArrayMotorSkillsMovesThingsBetweenHands.getCheckBoxItem(idxValue).Checked;
+            obj.HoldsHeadInMidPosition = cbaMotorSkillsHoldHeadInPos.getCheckBoxItem(idxValue).Checked;
+            obj.RaisesHeadAndShouldersInStomachPosition = cbaMotorSkillRaisesHeadInShoulderStomachPos.getCheckBoxItem(idxValue).Checked;
+            obj.SupportsSelfOnStretchedArmsInStomachPosition = cbaMotorSkillRestOnStrechedArmsInStomachPos.getCheckBoxItem(idxValue).Checked;
+            obj.RollsFromStomachToBack = cbaMotorSkillRollsOverFromStomachToBack.getCheckBoxItem(idxValue).Checked;
+            obj.RollsFromBackToStomach = cbaMotorSkillRollsOverFromBackToStomach.getCheckBoxItem(idxValue).Checked;
+            obj.PullsUpByArmsFromSittingPosition = cbaMotorSkillPullOneSelfbyArms.getCheckBoxItem(idxValue).Checked;
+            obj.StandsOnFlatFoot = cbaMotorSkillStandOnFlatFoot.getCheckBoxItem(idxValue).Checked;
+            obj.SitSteadilyWithoutSupport = cbaMotorSkillSitsSteadilyWithoutSupport.getCheckBoxItem(idxValue).Checked;
+            obj.IsPreparingToCrawl = cbaMotorSkillIsPreparingToCrawl.getCheckBoxItem(idxValue).Checked;
+            obj.IsPreparingToStandUpWithSupport = cbaMotorSkillIsPreparingToStandWithSupport.getCheckBoxItem(idxValue).Checked;
             // The caller's object is filled in place and also returned.
             return obj;
         }
