@@ -29,18 +29,18 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
                 case DevelopmentSchema.enumVisitationType.A1:
                     // An area is checked only when its normal box is shown for this column and
                     // left unticked. If the normal box is hidden or ticked, the area is skipped.
-                    if (cbaEyeHandCordinationNormal.ShowADash && ((CheckBox)cbaEyeHandCordinationNormal.getCheckBoxItem(idx)).Checked == false)
+                    if (cbaEyeHandCordinationNormal.ShowADash && cbaEyeHandCordinationNormal.getCheckBoxItem(idx).Checked == false)
                     {
                         // Each term is true when that finding is hidden or ticked. The error fires
                         // only if all six terms are true, so a single shown, unticked finding lets
                         // the area pass. For example, SeesHand shown and unticked gives no error,
                         // but all six ticked or hidden gives the error.
-                        if (!(cbaEyeHandConditionPutHandsInMouth.ShowADash && ((CheckBox)cbaEyeHandConditionPutHandsInMouth.getCheckBoxItem(idx)).Checked == false)
-                            && !(cbaEyeHandConditionSeesHand.ShowADash && ((CheckBox)cbaEyeHandConditionSeesHand.getCheckBoxItem(idx)).Checked == false)
-                            && !(cbaEyeHandConditionGrasps.ShowADash && ((CheckBox)cbaEyeHandConditionGrasps.getCheckBoxItem(idx)).Checked == false)
-                            && !(cbaEyeHandConditionHoldsOn.ShowADash && ((CheckBox)cbaEyeHandConditionHoldsOn.getCheckBoxItem(idx)).Checked == false)
-                            && !(cbaEyeHandConditionReleases.ShowADash && ((CheckBox)cbaEyeHandConditionReleases.getCheckBoxItem(idx)).Checked == false)
-                            && !(cbaEyeHandConditionPinserGrasp.ShowADash && ((CheckBox)cbaEyeHandConditionPinserGrasp.getCheckBoxItem(idx)).Checked == false))
+                        if (!(cbaEyeHandConditionPutHandsInMouth.ShowADash && cbaEyeHandConditionPutHandsInMouth.getCheckBoxItem(idx).Checked == false)
+                            && !(cbaEyeHandConditionSeesHand.ShowADash && cbaEyeHandConditionSeesHand.getCheckBoxItem(idx).Checked == false)
+                            && !(cbaEyeHandConditionGrasps.ShowADash && cbaEyeHandConditionGrasps.getCheckBoxItem(idx).Checked == false)
+                            && !(cbaEyeHandConditionHoldsOn.ShowADash && cbaEyeHandConditionHoldsOn.getCheckBoxItem(idx).Checked == false)
+                            && !(cbaEyeHandConditionReleases.ShowADash && cbaEyeHandConditionReleases.getCheckBoxItem(idx).Checked == false)
+                            && !(cbaEyeHandConditionPinserGrasp.ShowADash && cbaEyeHandConditionPinserGrasp.getCheckBoxItem(idx).Checked == false))
                         {
                             // The method returns here, so the later areas are not checked. Only
                             // this label gets an error in the call.
@@ -50,15 +50,15 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
                     }
 
                     //vision
-                    if (cbaVisionNormal.ShowADash && ((CheckBox)cbaVisionNormal.getCheckBoxItem(idx)).Checked == false)
+                    if (cbaVisionNormal.ShowADash && cbaVisionNormal.getCheckBoxItem(idx).Checked == false)
                     {
                         // Same rule for vision across five findings. The error fires only if none
                         // of them is both shown and unticked.
-                        if (!(cbaVisionEyeContact.ShowADash && ((CheckBox)cbaVisionEyeContact.getCheckBoxItem(idx)).Checked == false)
-                            && !(cbaVisionFixates.ShowADash && ((CheckBox)cbaVisionFixates.getCheckBoxItem(idx)).Checked == false)
-                            && !(cbaVisionFollows90Deg.ShowADash && ((CheckBox)cbaVisionFollows90Deg.getCheckBoxItem(idx)).Checked == false)
-                            && !(cbaVisionFollows180Deg.ShowADash && ((CheckBox)cbaVisionFollows180Deg.getCheckBoxItem(idx)).Checked == false)
-                            && !(cbaVisionSquints.ShowADash && ((CheckBox)cbaVisionSquints.getCheckBoxItem(idx)).Checked == false))
+                        if (!(cbaVisionEyeContact.ShowADash && cbaVisionEyeContact.getCheckBoxItem(idx).Checked == false)
+                            && !(cbaVisionFixates.ShowADash && cbaVisionFixates.getCheckBoxItem(idx).Checked == false)
+                            && !(cbaVisionFollows90Deg.ShowADash && cbaVisionFollows90Deg.getCheckBoxItem(idx).Checked == false)
+                            && !(cbaVisionFollows180Deg.ShowADash && cbaVisionFollows180Deg.getCheckBoxItem(idx).Checked == false)
+                            && !(cbaVisionSquints.ShowADash && cbaVisionSquints.getCheckBoxItem(idx).Checked == false))
                         {
                             devChartErrorProvider.SetError(this.validatingSightLabel, "Mangler at udfylde");
                             return false;
@@ -66,13 +66,13 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
                     }
 
                     //communication
-                    if (cbaCommunicationNormal.ShowADash && ((CheckBox)cbaCommunicationNormal.getCheckBoxItem(idx)).Checked == false)
+                    if (cbaCommunicationNormal.ShowADash && cbaCommunicationNormal.getCheckBoxItem(idx).Checked == false)
                     {
                         // Communication has three findings. The third is a differently named
                         // control but follows the same Show flag and column rule.
-                        if (!(cbaCommunicationSmiles.ShowADash && ((CheckBox)cbaCommunicationSmiles.getCheckBoxItem(idx)).Checked == false)
-                            && !(cbaCommunicationBables.ShowADash && ((CheckBox)cbaCommunicationBables.getCheckBoxItem(idx)).Checked == false)
-                            && !(ctrlCheckBoxArrayCommunicationBabblesVaried.ShowADash && ((CheckBox)ctrlCheckBoxArrayCommunicationBabblesVaried.getCheckBoxItem(idx)).Checked == false))
+                        if (!(cbaCommunicationSmiles.ShowADash && cbaCommunicationSmiles.getCheckBoxItem(idx).Checked == false)
+                            && !(cbaCommunicationBables.ShowADash && cbaCommunicationBables.getCheckBoxItem(idx).Checked == false)
+                            && !(ctrlCheckBoxArrayCommunicationBabblesVaried.ShowADash && ctrlCheckBoxArrayCommunicationBabblesVaried.getCheckBoxItem(idx).Checked == false))
                         {
                             devChartErrorProvider.SetError(this.validatingCommunicationLabel, "Mangler at udfylde");
                             return false;
@@ -80,11 +80,11 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
                     }
 
                     //touch
-                    if (cbaTaktilSansNormal.ShowADash && ((CheckBox)cbaTaktilSansNormal.getCheckBoxItem(idx)).Checked == false)
+                    if (cbaTaktilSansNormal.ShowADash && cbaTaktilSansNormal.getCheckBoxItem(idx).Checked == false)
                     {
                         // Touch has one finding. The error fires when TouchComfort is hidden or
                         // ticked for this column.
-                        if (!(cbaTaktilSansTouchComfort.ShowADash && ((CheckBox)cbaTaktilSansTouchComfort.getCheckBoxItem(idx)).Checked == false))
+                        if (!(cbaTaktilSansTouchComfort.ShowADash && cbaTaktilSansTouchComfort.getCheckBoxItem(idx).Checked == false))
                         {
                             devChartErrorProvider.SetError(this.validatingTactileSenseLabel, "Mangler at udfylde");
                             return false;
@@ -92,15 +92,15 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
                     }
 
                     //malformations
-                    if (cbaMalformationsNormal.ShowADash && ((CheckBox)cbaMalformationsNormal.getCheckBoxItem(idx)).Checked == false)
+                    if (cbaMalformationsNormal.ShowADash && cbaMalformationsNormal.getCheckBoxItem(idx).Checked == false)
                     {
                         // Malformations has five findings with the same rule. This is the last
                         // area checked, so reaching its end means the visit passes.
-                        if (!(cbaMalformationsEars.ShowADash && ((CheckBox)cbaMalformationsEars.getCheckBoxItem(idx)).Checked == false)
-                            && !(cbaMalformationsEyes.ShowADash && ((CheckBox)cbaMalformationsEyes.getCheckBoxItem(idx)).Checked == false)
-                            && !(cbaMalformationsOralCavity.ShowADash && ((CheckBox)cbaMalformationsOralCavity.getCheckBoxItem(idx)).Checked == false)
-                            && !(cbaMalformationsExtremities.ShowADash && ((CheckBox)cbaMalformationsExtremities.getCheckBoxItem(idx)).Checked == false)
-                            && !(cbaMalformationsGenitals.ShowADash && ((CheckBox)cbaMalformationsGenitals.getCheckBoxItem(idx)).Checked == false))
+                        if (!(cbaMalformationsEars.ShowADash && cbaMalformationsEars.getCheckBoxItem(idx).Checked == false)
+                            && !(cbaMalformationsEyes.ShowADash && cbaMalformationsEyes.getCheckBoxItem(idx).Checked == false)
+                            && !(cbaMalformationsOralCavity.ShowADash && cbaMalformationsOralCavity.getCheckBoxItem(idx).Checked == false)
+                            && !(cbaMalformationsExtremities.ShowADash && cbaMalformationsExtremities.getCheckBoxItem(idx).Checked == false)
+                            && !(cbaMalformationsGenitals.ShowADash && cbaMalformationsGenitals.getCheckBoxItem(idx).Checked == false))
                         {
                             devChartErrorProvider.SetError(this.validatingMalformLabel, "Mangler at udfylde");
                             return false;
@@ -109,14 +109,14 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
                     break;
                 // Same checks as A1, using ShowBDash for the B1 column.
                 case DevelopmentSchema.enumVisitationType.B1:
-                    if (cbaEyeHandCordinationNormal.ShowBDash && ((CheckBox)cbaEyeHandCordinationNormal.getCheckBoxItem(idx)).Checked == false)
+                    if (cbaEyeHandCordinationNormal.ShowBDash && cbaEyeHandCordinationNormal.getCheckBoxItem(idx).Checked == false)
                     {
-                        if (!(cbaEyeHandConditionPutHandsInMouth.ShowBDash && ((CheckBox)cbaEyeHandConditionPutHandsInMouth.getCheckBoxItem(idx)).Checked == false)
-                            && !(cbaEyeHandConditionSeesHand.ShowBDash && ((CheckBox)cbaEyeHandConditionSeesHand.getCheckBoxItem(idx)).Checked == false)
-                            && !(cbaEyeHandConditionGrasps.ShowBDash && ((CheckBox)cbaEyeHandConditionGrasps.getCheckBoxItem(idx)).Checked == false)
-                            && !(cbaEyeHandConditionHoldsOn.ShowBDash && ((CheckBox)cbaEyeHandConditionHoldsOn.getCheckBoxItem(idx)).Checked == false)
-                            && !(cbaEyeHandConditionReleases.ShowBDash && ((CheckBox)cbaEyeHandConditionReleases.getCheckBoxItem(idx)).Checked == false)
-                            && !(cbaEyeHandConditionPinserGrasp.ShowBDash && ((CheckBox)cbaEyeHandConditionPinserGrasp.getCheckBoxItem(idx)).Checked == false))
+                        if (!(cbaEyeHandConditionPutHandsInMouth.ShowBDash && cbaEyeHandConditionPutHandsInMouth.getCheckBoxItem(idx).Checked == false)
+                            && !(cbaEyeHandConditionSeesHand.ShowBDash && cbaEyeHandConditionSeesHand.getCheckBoxItem(idx).Checked == false)
+                            && !(cbaEyeHandConditionGrasps.ShowBDash && cbaEyeHandConditionGrasps.getCheckBoxItem(idx).Checked == false)
+                            && !(cbaEyeHandConditionHoldsOn.ShowBDash && cbaEyeHandConditionHoldsOn.getCheckBoxItem(idx).Checked == false)
+                            && !(cbaEyeHandConditionReleases.ShowBDash && cbaEyeHandConditionReleases.getCheckBoxItem(idx).Checked == false)
+                            && !(cbaEyeHandConditionPinserGrasp.ShowBDash && cbaEyeHandConditionPinserGrasp.getCheckBoxItem(idx).Checked == false))
                         {
                             devChartErrorProvider.SetError(this.validatingHandEyeCoordinationLabel, "Mangler at udfylde");
                             return false;
@@ -124,13 +124,13 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
                     }
 
                     //vision
-                    if (cbaVisionNormal.ShowBDash && ((CheckBox)cbaVisionNormal.getCheckBoxItem(idx)).Checked == false)
+                    if (cbaVisionNormal.ShowBDash && cbaVisionNormal.getCheckBoxItem(idx).Checked == false)
                     {
-                        if (!(cbaVisionEyeContact.ShowBDash && ((CheckBox)cbaVisionEyeContact.getCheckBoxItem(idx)).Checked == false)
-                            && !(cbaVisionFixates.ShowBDash && ((CheckBox)cbaVisionFixates.getCheckBoxItem(idx)).Checked == false)
-                            && !(cbaVisionFollows90Deg.ShowBDash && ((CheckBox)cbaVisionFollows90Deg.getCheckBoxItem(idx)).Checked == false)
-                            && !(cbaVisionFollows180Deg.ShowBDash && ((CheckBox)cbaVisionFollows180Deg.getCheckBoxItem(idx)).Checked == false)
-                            && !(cbaVisionSquints.ShowBDash && ((CheckBox)cbaVisionSquints.getCheckBoxItem(idx)).Checked == false))
+                        if (!(cbaVisionEyeContact.ShowBDash && cbaVisionEyeContact.getCheckBoxItem(idx).Checked == false)
+                            && !(cbaVisionFixates.ShowBDash && cbaVisionFixates.getCheckBoxItem(idx).Checked == false)
+                            && !(cbaVisionFollows90Deg.ShowBDash && cbaVisionFollows90Deg.getCheckBoxItem(idx).Checked == false)
+                            && !(cbaVisionFollows180Deg.ShowBDash && cbaVisionFollows180Deg.getCheckBoxItem(idx).Checked == false)
+                            && !(cbaVisionSquints.ShowBDash && cbaVisionSquints.getCheckBoxItem(idx).Checked == false))
                         {
                             devChartErrorProvider.SetError(this.validatingSightLabel, "Mangler at udfylde");
                             return false;
@@ -138,11 +138,11 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
                     }
 
                     //communication
-                    if (cbaCommunicationNormal.ShowBDash && ((CheckBox)cbaCommunicationNormal.getCheckBoxItem(idx)).Checked == false)
+                    if (cbaCommunicationNormal.ShowBDash && cbaCommunicationNormal.getCheckBoxItem(idx).Checked == false)
                     {
-                        if (!(cbaCommunicationSmiles.ShowBDash && ((CheckBox)cbaCommunicationSmiles.getCheckBoxItem(idx)).Checked == false)
-                            && !(cbaCommunicationBables.ShowBDash && ((CheckBox)cbaCommunicationBables.getCheckBoxItem(idx)).Checked == false)
-                            && !(ctrlCheckBoxArrayCommunicationBabblesVaried.ShowBDash && ((CheckBox)ctrlCheckBoxArrayCommunicationBabblesVaried.getCheckBoxItem(idx)).Checked == false))
+                        if (!(cbaCommunicationSmiles.ShowBDash && cbaCommunicationSmiles.getCheckBoxItem(idx).Checked == false)
+                            && !(cbaCommunicationBables.ShowBDash && cbaCommunicationBables.getCheckBoxItem(idx).Checked == false)
+                            && !(ctrlCheckBoxArrayCommunicationBabblesVaried.ShowBDash && ctrlCheckBoxArrayCommunicationBabblesVaried.getCheckBoxItem(idx).Checked == false))
                         {
                             devChartErrorProvider.SetError(this.validatingCommunicationLabel, "Mangler at udfylde");
                             return false;
@@ -150,9 +150,9 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
                     }
 
                     //touch
-                    if (cbaTaktilSansNormal.ShowBDash && ((CheckBox)cbaTaktilSansNormal.getCheckBoxItem(idx)).Checked == false)
+                    if (cbaTaktilSansNormal.ShowBDash && cbaTaktilSansNormal.getCheckBoxItem(idx).Checked == false)
                     {
-                        if (!(cbaTaktilSansTouchComfort.ShowBDash && ((CheckBox)cbaTaktilSansTouchComfort.getCheckBoxItem(idx)).Checked == false))
+                        if (!(cbaTaktilSansTouchComfort.ShowBDash && cbaTaktilSansTouchComfort.getCheckBoxItem(idx).Checked == false))
                         {
                             devChartErrorProvider.SetError(this.validatingTactileSenseLabel, "Mangler at udfylde");
                             return false;
@@ -160,13 +160,13 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
                     }
 
                     //malformations
-                    if (cbaMalformationsNormal.ShowBDash && ((CheckBox)cbaMalformationsNormal.getCheckBoxItem(idx)).Checked == false)
+                    if (cbaMalformationsNormal.ShowBDash && cbaMalformationsNormal.getCheckBoxItem(idx).Checked == false)
                     {
-                        if (!(cbaMalformationsEars.ShowBDash && ((CheckBox)cbaMalformationsEars.getCheckBoxItem(idx)).Checked == false)
-                            && !(cbaMalformationsEyes.ShowBDash && ((CheckBox)cbaMalformationsEyes.getCheckBoxItem(idx)).Checked == false)
-                            && !(cbaMalformationsOralCavity.ShowBDash && ((CheckBox)cbaMalformationsOralCavity.getCheckBoxItem(idx)).Checked == false)
-                            && !(cbaMalformationsExtremities.ShowBDash && ((CheckBox)cbaMalformationsExtremities.getCheckBoxItem(idx)).Checked == false)
-                            && !(cbaMalformationsGenitals.ShowBDash && ((CheckBox)cbaMalformationsGenitals.getCheckBoxItem(idx)).Checked == false))
+                        if (!(cbaMalformationsEars.ShowBDash && cbaMalformationsEars.getCheckBoxItem(idx).Checked == false)
+                            && !(cbaMalformationsEyes.ShowBDash && cbaMalformationsEyes.getCheckBoxItem(idx).Checked == false)
+                            && !(cbaMalformationsOralCavity.ShowBDash && cbaMalformationsOralCavity.getCheckBoxItem(idx).Checked == false)
+                            && !(cbaMalformationsExtremities.ShowBDash && cbaMalformationsExtremities.getCheckBoxItem(idx).Checked == false)
+                            && !(cbaMalformationsGenitals.ShowBDash && cbaMalformationsGenitals.getCheckBoxItem(idx).Checked == false))
                         {
                             devChartErrorProvider.SetError(this.validatingMalformLabel, "Mangler at udfylde");
                             return false;
@@ -175,14 +175,14 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
                     break;
                 // Same checks as A1, using ShowCDash for the C1 column.
                 case DevelopmentSchema.enumVisitationType.C1:
-                    if (cbaEyeHandCordinationNormal.ShowCDash && ((CheckBox)cbaEyeHandCordinationNormal.getCheckBoxItem(idx)).Checked == false)
+                    if (cbaEyeHandCordinationNormal.ShowCDash && cbaEyeHandCordinationNormal.getCheckBoxItem(idx).Checked == false)
                     {
-                        if (!(cbaEyeHandConditionPutHandsInMouth.ShowCDash && ((CheckBox)cbaEyeHandConditionPutHandsInMouth.getCheckBoxItem(idx)).Checked == false)
-                            && !(cbaEyeHandConditionSeesHand.ShowCDash && ((CheckBox)cbaEyeHandConditionSeesHand.getCheckBoxItem(idx)).Checked == false)
-                            && !(cbaEyeHandConditionGrasps.ShowCDash && ((CheckBox)cbaEyeHandConditionGrasps.getCheckBoxItem(idx)).Checked == false)
-                            && !(cbaEyeHandConditionHoldsOn.ShowCDash && ((CheckBox)cbaEyeHandConditionHoldsOn.getCheckBoxItem(idx)).Checked == false)
-                            && !(cbaEyeHandConditionReleases.ShowCDash && ((CheckBox)cbaEyeHandConditionReleases.getCheckBoxItem(idx)).Checked == false)
-                            && !(cbaEyeHandConditionPinserGrasp.ShowCDash && ((CheckBox)cbaEyeHandConditionPinserGrasp.getCheckBoxItem(idx)).Checked == false))
+                        if (!(cbaEyeHandConditionPutHandsInMouth.ShowCDash && cbaEyeHandConditionPutHandsInMouth.getCheckBoxItem(idx).Checked == false)
+                            && !(cbaEyeHandConditionSeesHand.ShowCDash && cbaEyeHandConditionSeesHand.getCheckBoxItem(idx).Checked == false)
+                            && !(cbaEyeHandConditionGrasps.ShowCDash && cbaEyeHandConditionGrasps.getCheckBoxItem(idx).Checked == false)
+                            && !(cbaEyeHandConditionHoldsOn.ShowCDash && cbaEyeHandConditionHoldsOn.getCheckBoxItem(idx).Checked == false)
+                            && !(cbaEyeHandConditionReleases.ShowCDash && cbaEyeHandConditionReleases.getCheckBoxItem(idx).Checked == false)
+                            && !(cbaEyeHandConditionPinserGrasp.ShowCDash && cbaEyeHandConditionPinserGrasp.getCheckBoxItem(idx).Checked == false))
                         {
                             devChartErrorProvider.SetError(this.validatingHandEyeCoordinationLabel, "Mangler at udfylde");
                             return false;
@@ -190,13 +190,13 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
                     }
 
                     //vision
-                    if (cbaVisionNormal.ShowCDash && ((CheckBox)cbaVisionNormal.getCheckBoxItem(idx)).Checked == false)
+                    if (cbaVisionNormal.ShowCDash && cbaVisionNormal.getCheckBoxItem(idx).Checked == false)
                     {
-                        if (!(cbaVisionEyeContact.ShowCDash && ((CheckBox)cbaVisionEyeContact.getCheckBoxItem(idx)).Checked == false)
-                            && !(cbaVisionFixates.ShowCDash && ((CheckBox)cbaVisionFixates.getCheckBoxItem(idx)).Checked == false)
-                            && !(cbaVisionFollows90Deg.ShowCDash && ((CheckBox)cbaVisionFollows90Deg.getCheckBoxItem(idx)).Checked == false)
-                            && !(cbaVisionFollows180Deg.ShowCDash && ((CheckBox)cbaVisionFollows180Deg.getCheckBoxItem(idx)).Checked == false)
-                            && !(cbaVisionSquints.ShowCDash && ((CheckBox)cbaVisionSquints.getCheckBoxItem(idx)).Checked == false))
+                        if (!(cbaVisionEyeContact.ShowCDash && cbaVisionEyeContact.getCheckBoxItem(idx).Checked == false)
+                            && !(cbaVisionFixates.ShowCDash && cbaVisionFixates.getCheckBoxItem(idx).Checked == false)
+                            && !(cbaVisionFollows90Deg.ShowCDash && cbaVisionFollows90Deg.getCheckBoxItem(idx).Checked == false)
+                            && !(cbaVisionFollows180Deg.ShowCDash && cbaVisionFollows180Deg.getCheckBoxItem(idx).Checked == false)
+                            && !(cbaVisionSquints.ShowCDash && cbaVisionSquints.getCheckBoxItem(idx).Checked == false))
                         {
                             devChartErrorProvider.SetError(this.validatingSightLabel, "Mangler at udfylde");
                             return false;
@@ -204,11 +204,11 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
                     }
 
                     //communication
-                    if (cbaCommunicationNormal.ShowCDash && ((CheckBox)cbaCommunicationNormal.getCheckBoxItem(idx)).Checked == false)
+                    if (cbaCommunicationNormal.ShowCDash && cbaCommunicationNormal.getCheckBoxItem(idx).Checked == false)
                     {
-                        if (!(cbaCommunicationSmiles.ShowCDash && ((CheckBox)cbaCommunicationSmiles.getCheckBoxItem(idx)).Checked == false)
-                            && !(cbaCommunicationBables.ShowCDash && ((CheckBox)cbaCommunicationBables.getCheckBoxItem(idx)).Checked == false)
-                            && !(ctrlCheckBoxArrayCommunicationBabblesVaried.ShowCDash && ((CheckBox)ctrlCheckBoxArrayCommunicationBabblesVaried.getCheckBoxItem(idx)).Checked == false))
+                        if (!(cbaCommunicationSmiles.ShowCDash && cbaCommunicationSmiles.getCheckBoxItem(idx).Checked == false)
+                            && !(cbaCommunicationBables.ShowCDash && cbaCommunicationBables.getCheckBoxItem(idx).Checked == false)
+                            && !(ctrlCheckBoxArrayCommunicationBabblesVaried.ShowCDash && ctrlCheckBoxArrayCommunicationBabblesVaried.getCheckBoxItem(idx).Checked == false))
                         {
                             devChartErrorProvider.SetError(this.validatingCommunicationLabel, "Mangler at udfylde");
                             return false;
@@ -216,9 +216,9 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
                     }
 
                     //touch
-                    if (cbaTaktilSansNormal.ShowCDash && ((CheckBox)cbaTaktilSansNormal.getCheckBoxItem(idx)).Checked == false)
+                    if (cbaTaktilSansNormal.ShowCDash && cbaTaktilSansNormal.getCheckBoxItem(idx).Checked == false)
                     {
-                        if (!(cbaTaktilSansTouchComfort.ShowCDash && ((CheckBox)cbaTaktilSansTouchComfort.getCheckBoxItem(idx)).Checked == false))
+                        if (!(cbaTaktilSansTouchComfort.ShowCDash && cbaTaktilSansTouchComfort.getCheckBoxItem(idx).Checked == false))
                         {
                             devChartErrorProvider.SetError(this.validatingTactileSenseLabel, "Mangler at udfylde");
                             return false;
@@ -226,13 +226,13 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
                     }
 
                     //malformations
-                    if (cbaMalformationsNormal.ShowCDash && ((CheckBox)cbaMalformationsNormal.getCheckBoxItem(idx)).Checked == false)
+                    if (cbaMalformationsNormal.ShowCDash && cbaMalformationsNormal.getCheckBoxItem(idx).Checked == false)
                     {
-                        if (!(cbaMalformationsEars.ShowCDash && ((CheckBox)cbaMalformationsEars.getCheckBoxItem(idx)).Checked == false)
-                            && !(cbaMalformationsEyes.ShowCDash && ((CheckBox)cbaMalformationsEyes.getCheckBoxItem(idx)).Checked == false)
-                            && !(cbaMalformationsOralCavity.ShowCDash && ((CheckBox)cbaMalformationsOralCavity.getCheckBoxItem(idx)).Checked == false)
-                            && !(cbaMalformationsExtremities.ShowCDash && ((CheckBox)cbaMalformationsExtremities.getCheckBoxItem(idx)).Checked == false)
-                            && !(cbaMalformationsGenitals.ShowCDash && ((CheckBox)cbaMalformationsGenitals.getCheckBoxItem(idx)).Checked == false))
+                        if (!(cbaMalformationsEars.ShowCDash && cbaMalformationsEars.getCheckBoxItem(idx).Checked == false)
+                            && !(cbaMalformationsEyes.ShowCDash && cbaMalformationsEyes.getCheckBoxItem(idx).Checked == false)
+                            && !(cbaMalformationsOralCavity.ShowCDash && cbaMalformationsOralCavity.getCheckBoxItem(idx).Checked == false)
+                            && !(cbaMalformationsExtremities.ShowCDash && cbaMalformationsExtremities.getCheckBoxItem(idx).Checked == false)
+                            && !(cbaMalformationsGenitals.ShowCDash && cbaMalformationsGenitals.getCheckBoxItem(idx).Checked == false))
                         {
                             devChartErrorProvider.SetError(this.validatingMalformLabel, "Mangler at udfylde");
                             return false;
@@ -241,14 +241,14 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
                     break;
                 // Same checks as A1, using ShowDDash for the D1 column.
                 case DevelopmentSchema.enumVisitationType.D1:
-                    if (cbaEyeHandCordinationNormal.ShowDDash && ((CheckBox)cbaEyeHandCordinationNormal.getCheckBoxItem(idx)).Checked == false)
+                    if (cbaEyeHandCordinationNormal.ShowDDash && cbaEyeHandCordinationNormal.getCheckBoxItem(idx).Checked == false)
                     {
-                        if (!(cbaEyeHandConditionPutHandsInMouth.ShowDDash && ((CheckBox)cbaEyeHandConditionPutHandsInMouth.getCheckBoxItem(idx)).Checked == false)
-                            && !(cbaEyeHandConditionSeesHand.ShowDDash && ((CheckBox)cbaEyeHandConditionSeesHand.getCheckBoxItem(idx)).Checked == false)
-                            && !(cbaEyeHandConditionGrasps.ShowDDash && ((CheckBox)cbaEyeHandConditionGrasps.getCheckBoxItem(idx)).Checked == false)
-                            && !(cbaEyeHandConditionHoldsOn.ShowDDash && ((CheckBox)cbaEyeHandConditionHoldsOn.getCheckBoxItem(idx)).Checked == false)
-                            && !(cbaEyeHandConditionReleases.ShowDDash && ((CheckBox)cbaEyeHandConditionReleases.getCheckBoxItem(idx)).Checked == false)
-                            && !(cbaEyeHandConditionPinserGrasp.ShowDDash && ((CheckBox)cbaEyeHandConditionPinserGrasp.getCheckBoxItem(idx)).Checked == false))
+                        if (!(cbaEyeHandConditionPutHandsInMouth.ShowDDash && cbaEyeHandConditionPutHandsInMouth.getCheckBoxItem(idx).Checked == false)
+                            && !(cbaEyeHandConditionSeesHand.ShowDDash && cbaEyeHandConditionSeesHand.getCheckBoxItem(idx).Checked == false)
+                            && !(cbaEyeHandConditionGrasps.ShowDDash && cbaEyeHandConditionGrasps.getCheckBoxItem(idx).Checked == false)
+                            && !(cbaEyeHandConditionHoldsOn.ShowDDash && cbaEyeHandConditionHoldsOn.getCheckBoxItem(idx).Checked == false)
+                            && !(cbaEyeHandConditionReleases.ShowDDash && cbaEyeHandConditionReleases.getCheckBoxItem(idx).Checked == false)
+                            && !(cbaEyeHandConditionPinserGrasp.ShowDDash && cbaEyeHandConditionPinserGrasp.getCheckBoxItem(idx).Checked == false))
                         {
                             devChartErrorProvider.SetError(this.validatingHandEyeCoordinationLabel, "Mangler at udfylde");
                             return false;
@@ -256,13 +256,13 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
                     }
 
                     //vision
-                    if (cbaVisionNormal.ShowDDash && ((CheckBox)cbaVisionNormal.getCheckBoxItem(idx)).Checked == false)
+                    if (cbaVisionNormal.ShowDDash && cbaVisionNormal.getCheckBoxItem(idx).Checked == false)
                     {
-                        if (!(cbaVisionEyeContact.ShowDDash && ((CheckBox)cbaVisionEyeContact.getCheckBoxItem(idx)).Checked == false)
-                            && !(cbaVisionFixates.ShowDDash && ((CheckBox)cbaVisionFixates.getCheckBoxItem(idx)).Checked == false)
-                            && !(cbaVisionFollows90Deg.ShowDDash && ((CheckBox)cbaVisionFollows90Deg.getCheckBoxItem(idx)).Checked == false)
-                            && !(cbaVisionFollows180Deg.ShowDDash && ((CheckBox)cbaVisionFollows180Deg.getCheckBoxItem(idx)).Checked == false)
-                            && !(cbaVisionSquints.ShowDDash && ((CheckBox)cbaVisionSquints.getCheckBoxItem(idx)).Checked == false))
+                        if (!(cbaVisionEyeContact.ShowDDash && cbaVisionEyeContact.getCheckBoxItem(idx).Checked == false)
+                            && !(cbaVisionFixates.ShowDDash && cbaVisionFixates.getCheckBoxItem(idx).Checked == false)
+                            && !(cbaVisionFollows90Deg.ShowDDash && cbaVisionFollows90Deg.getCheckBoxItem(idx).Checked == false)
+                            && !(cbaVisionFollows180Deg.ShowDDash && cbaVisionFollows180Deg.getCheckBoxItem(idx).Checked == false)
+                            && !(cbaVisionSquints.ShowDDash && cbaVisionSquints.getCheckBoxItem(idx).Checked == false))
                         {
                             devChartErrorProvider.SetError(this.validatingSightLabel, "Mangler at udfylde");
                             return false;
@@ -270,11 +270,11 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
                     }
 
                     //communication
-                    if (cbaCommunicationNormal.ShowDDash && ((CheckBox)cbaCommunicationNormal.getCheckBoxItem(idx)).Checked == false)
+                    if (cbaCommunicationNormal.ShowDDash && cbaCommunicationNormal.getCheckBoxItem(idx).Checked == false)
                     {
-                        if (!(cbaCommunicationSmiles.ShowDDash && ((CheckBox)cbaCommunicationSmiles.getCheckBoxItem(idx)).Checked == false)
-                            && !(cbaCommunicationBables.ShowDDash && ((CheckBox)cbaCommunicationBables.getCheckBoxItem(idx)).Checked == false)
-                            && !(ctrlCheckBoxArrayCommunicationBabblesVaried.ShowDDash && ((CheckBox)ctrlCheckBoxArrayCommunicationBabblesVaried.getCheckBoxItem(idx)).Checked == false))
+                        if (!(cbaCommunicationSmiles.ShowDDash && cbaCommunicationSmiles.getCheckBoxItem(idx).Checked == false)
+                            && !(cbaCommunicationBables.ShowDDash && cbaCommunicationBables.getCheckBoxItem(idx).Checked == false)
+                            && !(ctrlCheckBoxArrayCommunicationBabblesVaried.ShowDDash && ctrlCheckBoxArrayCommunicationBabblesVaried.getCheckBoxItem(idx).Checked == false))
                         {
                             devChartErrorProvider.SetError(this.validatingCommunicationLabel, "Mangler at udfylde");
                             return false;
@@ -282,9 +282,9 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
                     }
 
                     //touch
-                    if (cbaTaktilSansNormal.ShowDDash && ((CheckBox)cbaTaktilSansNormal.getCheckBoxItem(idx)).Checked == false)
+                    if (cbaTaktilSansNormal.ShowDDash && cbaTaktilSansNormal.getCheckBoxItem(idx).Checked == false)
                     {
-                        if (!(cbaTaktilSansTouchComfort.ShowDDash && ((CheckBox)cbaTaktilSansTouchComfort.getCheckBoxItem(idx)).Checked == false))
+                        if (!(cbaTaktilSansTouchComfort.ShowDDash && cbaTaktilSansTouchComfort.getCheckBoxItem(idx).Checked == false))
                         {
                             devChartErrorProvider.SetError(this.validatingTactileSenseLabel, "Mangler at udfylde");
                             return false;
@@ -292,13 +292,13 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
                     }
 
                     //malformations
-                    if (cbaMalformationsNormal.ShowDDash && ((CheckBox)cbaMalformationsNormal.getCheckBoxItem(idx)).Checked == false)
+                    if (cbaMalformationsNormal.ShowDDash && cbaMalformationsNormal.getCheckBoxItem(idx).Checked == false)
                     {
-                        if (!(cbaMalformationsEars.ShowDDash && ((CheckBox)cbaMalformationsEars.getCheckBoxItem(idx)).Checked == false)
-                            && !(cbaMalformationsEyes.ShowDDash && ((CheckBox)cbaMalformationsEyes.getCheckBoxItem(idx)).Checked == false)
-                            && !(cbaMalformationsOralCavity.ShowDDash && ((CheckBox)cbaMalformationsOralCavity.getCheckBoxItem(idx)).Checked == false)
-                            && !(cbaMalformationsExtremities.ShowDDash && ((CheckBox)cbaMalformationsExtremities.getCheckBoxItem(idx)).Checked == false)
-                            && !(cbaMalformationsGenitals.ShowDDash && ((CheckBox)cbaMalformationsGenitals.getCheckBoxItem(idx)).Checked == false))
+                        if (!(cbaMalformationsEars.ShowDDash && cbaMalformationsEars.getCheckBoxItem(idx).Checked == false)
+                            && !(cbaMalformationsEyes.ShowDDash && cbaMalformationsEyes.getCheckBoxItem(idx).Checked == false)
+                            && !(cbaMalformationsOralCavity.ShowDDash && cbaMalformationsOralCavity.getCheckBoxItem(idx).Checked == false)
+                            && !(cbaMalformationsExtremities.ShowDDash && cbaMalformationsExtremities.getCheckBoxItem(idx).Checked == false)
+                            && !(cbaMalformationsGenitals.ShowDDash && cbaMalformationsGenitals.getCheckBoxItem(idx).Checked == false))
                         {
                             devChartErrorProvider.SetError(this.validatingMalformLabel, "Mangler at udfylde");
                             return false;
@@ -357,35 +357,35 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
             // column index for every checkbox row.
             int idxINT = (int)idx;
 
-            ((CheckBox)cbaEyeHandCordinationNormal.getCheckBoxItem(idxINT)).Checked = !obj.NormalConditionsEyeHandCoordination.IsNull && (bool)obj.NormalConditionsEyeHandCoordination;
-            ((CheckBox)cbaEyeHandConditionSeesHand.getCheckBoxItem(idxINT)).Checked = !obj.SeesHand.IsNull && (bool)obj.SeesHand;
-            ((CheckBox)cbaEyeHandConditionPutHandsInMouth.getCheckBoxItem(idxINT)).Checked = !obj.PutsHandInMouth.IsNull && (bool)obj.PutsHandInMouth;
-            ((CheckBox)cbaEyeHandConditionGrasps.getCheckBoxItem(idxINT)).Checked = !obj.Grasps.IsNull && (bool)obj.Grasps;
-            ((CheckBox)cbaEyeHandConditionHoldsOn.getCheckBoxItem(idxINT)).Checked = !obj.HoldsOn.IsNull && (bool)obj.HoldsOn;
-            ((CheckBox)cbaEyeHandConditionReleases.getCheckBoxItem(idxINT)).Checked = !obj.Releases.IsNull && (bool)obj.Releases;
-            ((CheckBox)cbaEyeHandConditionPinserGrasp.getCheckBoxItem(idxINT)).Checked = !obj.PincerGrip.IsNull && (bool)obj.PincerGrip;
+            cbaEyeHandCordinationNormal.getCheckBoxItem(idxINT).Checked = !obj.NormalConditionsEyeHandCoordination.IsNull && (bool)obj.NormalConditionsEyeHandCoordination;
+            cbaEyeHandConditionSeesHand.getCheckBoxItem(idxINT).Checked = !obj.SeesHand.IsNull && (bool)obj.SeesHand;
+            cbaEyeHandConditionPutHandsInMouth.getCheckBoxItem(idxINT).Checked = !obj.PutsHandInMouth.IsNull && (bool)obj.PutsHandInMouth;
+            cbaEyeHandConditionGrasps.getCheckBoxItem(idxINT).Checked = !obj.Grasps.IsNull && (bool)obj.Grasps;
+            cbaEyeHandConditionHoldsOn.getCheckBoxItem(idxINT).Checked = !obj.HoldsOn.IsNull && (bool)obj.HoldsOn;
+            cbaEyeHandConditionReleases.getCheckBoxItem(idxINT).Checked = !obj.Releases.IsNull && (bool)obj.Releases;
+            cbaEyeHandConditionPinserGrasp.getCheckBoxItem(idxINT).Checked = !obj.PincerGrip.IsNull && (bool)obj.PincerGrip;
 
-            ((CheckBox)cbaVisionNormal.getCheckBoxItem(idxINT)).Checked = !obj.NormalConditionsVision.IsNull && (bool)obj.NormalConditionsVision;
-            ((CheckBox)cbaVisionEyeContact.getCheckBoxItem(idxINT)).Checked = !obj.EyeContact.IsNull && (bool)obj.EyeContact;
-            ((CheckBox)cbaVisionFixates.getCheckBoxItem(idxINT)).Checked = !obj.Fixates.IsNull && (bool)obj.Fixates;
-            ((CheckBox)cbaVisionFollows90Deg.getCheckBoxItem(idxINT)).Checked = !obj.Follows90Degree.IsNull && (bool)obj.Follows90Degree;
-            ((CheckBox)cbaVisionFollows180Deg.getCheckBoxItem(idxINT)).Checked = !obj.Follows180Degree.IsNull && (bool)obj.Follows180Degree;
-            ((CheckBox)cbaVisionSquints.getCheckBoxItem(idxINT)).Checked = !obj.Squints.IsNull && (bool)obj.Squints;
+            cbaVisionNormal.getCheckBoxItem(idxINT).Checked = !obj.NormalConditionsVision.IsNull && (bool)obj.NormalConditionsVision;
+            cbaVisionEyeContact.getCheckBoxItem(idxINT).Checked = !obj.EyeContact.IsNull && (bool)obj.EyeContact;
+            cbaVisionFixates.getCheckBoxItem(idxINT).Checked = !obj.Fixates.IsNull && (bool)obj.Fixates;
+            cbaVisionFollows90Deg.getCheckBoxItem(idxINT).Checked = !obj.Follows90Degree.IsNull && (bool)obj.Follows90Degree;
+            cbaVisionFollows180Deg.getCheckBoxItem(idxINT).Checked = !obj.Follows180Degree.IsNull && (bool)obj.Follows180Degree;
+            cbaVisionSquints.getCheckBoxItem(idxINT).Checked = !obj.Squints.IsNull && (bool)obj.Squints;
 
-            ((CheckBox)cbaCommunicationNormal.getCheckBoxItem(idxINT)).Checked = !obj.NormalConditionsCommunication.IsNull && (bool)obj.NormalConditionsCommunication;
-            ((CheckBox)cbaCommunicationSmiles.getCheckBoxItem(idxINT)).Checked = !obj.Smiles.IsNull && (bool)obj.Smiles;
-            ((CheckBox)cbaCommunicationBables.getCheckBoxItem(idxINT)).Checked = !obj.Babbles.IsNull && (bool)obj.Babbles;
-            ((CheckBox)ctrlCheckBoxArrayCommunicationBabblesVaried.getCheckBoxItem(idxINT)).Checked = obj.BabblesVaried.HasValue && (bool)obj.BabblesVaried;
+            cbaCommunicationNormal.getCheckBoxItem(idxINT).Checked = !obj.NormalConditionsCommunication.IsNull && (bool)obj.NormalConditionsCommunication;
+            cbaCommunicationSmiles.getCheckBoxItem(idxINT).Checked = !obj.Smiles.IsNull && (bool)obj.Smiles;
+            cbaCommunicationBables.getCheckBoxItem(idxINT).Checked = !obj.Babbles.IsNull && (bool)obj.Babbles;
+            ctrlCheckBoxArrayCommunicationBabblesVaried.getCheckBoxItem(idxINT).Checked = obj.BabblesVaried.HasValue && (bool)obj.BabblesVaried;
 
-            ((CheckBox)cbaTaktilSansNormal.getCheckBoxItem(idxINT)).Checked = !obj.NormalConditionsTactileSense.IsNull && (bool)obj.NormalConditionsTactileSense;
-            ((CheckBox)cbaTaktilSansTouchComfort.getCheckBoxItem(idxINT)).Checked = !obj.TouchIsComfort.IsNull && (bool)obj.TouchIsComfort;
+            cbaTaktilSansNormal.getCheckBoxItem(idxINT).Checked = !obj.NormalConditionsTactileSense.IsNull && (bool)obj.NormalConditionsTactileSense;
+            cbaTaktilSansTouchComfort.getCheckBoxItem(idxINT).Checked = !obj.TouchIsComfort.IsNull && (bool)obj.TouchIsComfort;
 
-            ((CheckBox)cbaMalformationsNormal.getCheckBoxItem(idxINT)).Checked = !obj.NormalConditionsMalformations.IsNull && (bool)obj.NormalConditionsMalformations;
-            ((CheckBox)cbaMalformationsEars.getCheckBoxItem(idxINT)).Checked = !obj.Ears.IsNull && (bool)obj.Ears;
-            ((CheckBox)cbaMalformationsEyes.getCheckBoxItem(idxINT)).Checked = !obj.Eyes.IsNull && (bool)obj.Eyes;
-            ((CheckBox)cbaMalformationsOralCavity.getCheckBoxItem(idxINT)).Checked = !obj.OralCavity.IsNull && (bool)obj.OralCavity;
-            ((CheckBox)cbaMalformationsExtremities.getCheckBoxItem(idxINT)).Checked = !obj.Extremities.IsNull && (bool)obj.Extremities;
-            ((CheckBox)cbaMalformationsGenitals.getCheckBoxItem(idxINT)).Checked = !obj.Genitals.IsNull && (bool)obj.Genitals;
+            cbaMalformationsNormal.getCheckBoxItem(idxINT).Checked = !obj.NormalConditionsMalformations.IsNull && (bool)obj.NormalConditionsMalformations;
+            cbaMalformationsEars.getCheckBoxItem(idxINT).Checked = !obj.Ears.IsNull && (bool)obj.Ears;
+            cbaMalformationsEyes.getCheckBoxItem(idxINT).Checked = !obj.Eyes.IsNull && (bool)obj.Eyes;
+            cbaMalformationsOralCavity.getCheckBoxItem(idxINT).Checked = !obj.OralCavity.IsNull && (bool)obj.OralCavity;
+            cbaMalformationsExtremities.getCheckBoxItem(idxINT).Checked = !obj.Extremities.IsNull && (bool)obj.Extremities;
+            cbaMalformationsGenitals.getCheckBoxItem(idxINT).Checked = !obj.Genitals.IsNull && (bool)obj.Genitals;
         }
     }
 }
