@@ -3,7 +3,6 @@ using PrireRel.ObdeRa.Child.BM;
 using PrireRel.ObdeRa.Child.BM.DevelopmentSchema;
 using PrireRel.ObdeRa.Controls;
 using PrireRel.ObdeRa.Framework;
-using CheckBox = System.Windows.Forms.CheckBox;
 
 namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
 {
@@ -343,15 +342,13 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
                     if (cbaParentsObsMainChildReactToSound.ShowADash)
                     {
                         // A Main tick answers the observation. The secondary array is read only
-                        // when the Main box is unticked. The cast is to
-                        // System.Windows.Forms.CheckBox through the alias at the top of the file,
-                        // not to the project's own CheckBox.
-                        if (!((CheckBox)cbaParentsObsMainChildReactToSound.getCheckBoxItem(index)).Checked)
+                        // when the Main box is unticked.
+                        if (!cbaParentsObsMainChildReactToSound.getCheckBoxItem(index).Checked)
                         {
                             // A secondary tick counts only if that array also shows the A dash. A
                             // tick in an array without the dash is ignored and the observation is
                             // reported missing.
-                            if (!cbaParentsObsChildReactToSound.ShowADash || !((CheckBox)cbaParentsObsChildReactToSound.getCheckBoxItem(index)).Checked)
+                            if (!cbaParentsObsChildReactToSound.ShowADash || !cbaParentsObsChildReactToSound.getCheckBoxItem(index).Checked)
                             {
                                 // The sound observation reports on validatingResponseToLightLabel.
                                 // All four observations use the same message text.
@@ -368,9 +365,9 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
                     // validatingChildIsSeeingLabel.
                     if (cbaParentsObsMainChildCanSee.ShowADash)
                     {
-                        if (!((CheckBox)cbaParentsObsMainChildCanSee.getCheckBoxItem(index)).Checked)
+                        if (!cbaParentsObsMainChildCanSee.getCheckBoxItem(index).Checked)
                         {
-                            if (!cbaParentsObsChildCanSee.ShowADash || !((CheckBox)cbaParentsObsChildCanSee.getCheckBoxItem(index)).Checked)
+                            if (!cbaParentsObsChildCanSee.ShowADash || !cbaParentsObsChildCanSee.getCheckBoxItem(index).Checked)
                             {
                                 devChart3ErrorProvider.SetError(validatingChildIsSeeingLabel, "Mangler at udfylde");
                                 return false;
@@ -381,9 +378,9 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
                     // Squint follows the same rule and reports on validatingCrossEyedLabel.
                     if (cbaParentsObsMainChildCanSquint.ShowADash)
                     {
-                        if (!((CheckBox)cbaParentsObsMainChildCanSquint.getCheckBoxItem(index)).Checked)
+                        if (!cbaParentsObsMainChildCanSquint.getCheckBoxItem(index).Checked)
                         {
-                            if (!cbaParentsObsChildCanSquint.ShowADash || !((CheckBox)cbaParentsObsChildCanSquint.getCheckBoxItem(index)).Checked)
+                            if (!cbaParentsObsChildCanSquint.ShowADash || !cbaParentsObsChildCanSquint.getCheckBoxItem(index).Checked)
                             {
                                 devChart3ErrorProvider.SetError(validatingCrossEyedLabel, "Mangler at udfylde");
                                 return false;
@@ -394,9 +391,9 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
                     // Discharge follows the same rule and reports on validatingDischargeLabel.
                     if (cbaParentsObsMainDischarge.ShowADash)
                     {
-                        if (!((CheckBox)cbaParentsObsMainDischarge.getCheckBoxItem(index)).Checked)
+                        if (!cbaParentsObsMainDischarge.getCheckBoxItem(index).Checked)
                         {
-                            if (!cbaParentsObsDischarge.ShowADash || !((CheckBox)cbaParentsObsDischarge.getCheckBoxItem(index)).Checked)
+                            if (!cbaParentsObsDischarge.ShowADash || !cbaParentsObsDischarge.getCheckBoxItem(index).Checked)
                             {
                                 devChart3ErrorProvider.SetError(validatingDischargeLabel, "Mangler at udfylde");
                                 return false;
@@ -409,9 +406,9 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
                 case enumVisitationType.B1:
                     if (cbaParentsObsMainChildReactToSound.ShowBDash)
                     {
-                        if (!((CheckBox)cbaParentsObsMainChildReactToSound.getCheckBoxItem(index)).Checked)
+                        if (!cbaParentsObsMainChildReactToSound.getCheckBoxItem(index).Checked)
                         {
-                            if (!cbaParentsObsChildReactToSound.ShowBDash || !((CheckBox)cbaParentsObsChildReactToSound.getCheckBoxItem(index)).Checked)
+                            if (!cbaParentsObsChildReactToSound.ShowBDash || !cbaParentsObsChildReactToSound.getCheckBoxItem(index).Checked)
                             {
                                 devChart3ErrorProvider.SetError(validatingResponseToLightLabel, "Mangler at udfylde");
 
@@ -422,9 +419,9 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
 
                     if (cbaParentsObsMainChildCanSee.ShowBDash)
                     {
-                        if (!((CheckBox)cbaParentsObsMainChildCanSee.getCheckBoxItem(index)).Checked)
+                        if (!cbaParentsObsMainChildCanSee.getCheckBoxItem(index).Checked)
                         {
-                            if (!cbaParentsObsChildCanSee.ShowBDash || !((CheckBox)cbaParentsObsChildCanSee.getCheckBoxItem(index)).Checked)
+                            if (!cbaParentsObsChildCanSee.ShowBDash || !cbaParentsObsChildCanSee.getCheckBoxItem(index).Checked)
                             {
                                 devChart3ErrorProvider.SetError(validatingChildIsSeeingLabel, "Mangler at udfylde");
                                 return false;
@@ -434,9 +431,9 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
 
                     if (cbaParentsObsMainChildCanSquint.ShowBDash)
                     {
-                        if (!((CheckBox)cbaParentsObsMainChildCanSquint.getCheckBoxItem(index)).Checked)
+                        if (!cbaParentsObsMainChildCanSquint.getCheckBoxItem(index).Checked)
                         {
-                            if (!cbaParentsObsChildCanSquint.ShowBDash || !((CheckBox)cbaParentsObsChildCanSquint.getCheckBoxItem(index)).Checked)
+                            if (!cbaParentsObsChildCanSquint.ShowBDash || !cbaParentsObsChildCanSquint.getCheckBoxItem(index).Checked)
                             {
                                 devChart3ErrorProvider.SetError(validatingCrossEyedLabel, "Mangler at udfylde");
                                 return false;
@@ -446,9 +443,9 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
 
                     if (cbaParentsObsMainDischarge.ShowBDash)
                     {
-                        if (!((CheckBox)cbaParentsObsMainDischarge.getCheckBoxItem(index)).Checked)
+                        if (!cbaParentsObsMainDischarge.getCheckBoxItem(index).Checked)
                         {
-                            if (!cbaParentsObsDischarge.ShowBDash || !((CheckBox)cbaParentsObsDischarge.getCheckBoxItem(index)).Checked)
+                            if (!cbaParentsObsDischarge.ShowBDash || !cbaParentsObsDischarge.getCheckBoxItem(index).Checked)
                             {
                                 devChart3ErrorProvider.SetError(validatingDischargeLabel, "Mangler at udfylde");
                                 return false;
@@ -461,9 +458,9 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
                 case enumVisitationType.C1:
                     if (cbaParentsObsMainChildReactToSound.ShowCDash)
                     {
-                        if (!((CheckBox)cbaParentsObsMainChildReactToSound.getCheckBoxItem(index)).Checked)
+                        if (!cbaParentsObsMainChildReactToSound.getCheckBoxItem(index).Checked)
                         {
-                            if (!cbaParentsObsChildReactToSound.ShowCDash || !((CheckBox)cbaParentsObsChildReactToSound.getCheckBoxItem(index)).Checked)
+                            if (!cbaParentsObsChildReactToSound.ShowCDash || !cbaParentsObsChildReactToSound.getCheckBoxItem(index).Checked)
                             {
                                 devChart3ErrorProvider.SetError(validatingResponseToLightLabel, "Mangler at udfylde");
 
@@ -474,9 +471,9 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
 
                     if (cbaParentsObsMainChildCanSee.ShowCDash)
                     {
-                        if (!((CheckBox)cbaParentsObsMainChildCanSee.getCheckBoxItem(index)).Checked)
+                        if (!cbaParentsObsMainChildCanSee.getCheckBoxItem(index).Checked)
                         {
-                            if (!cbaParentsObsChildCanSee.ShowCDash || !((CheckBox)cbaParentsObsChildCanSee.getCheckBoxItem(index)).Checked)
+                            if (!cbaParentsObsChildCanSee.ShowCDash || !cbaParentsObsChildCanSee.getCheckBoxItem(index).Checked)
                             {
                                 devChart3ErrorProvider.SetError(validatingChildIsSeeingLabel, "Mangler at udfylde");
                                 return false;
@@ -486,9 +483,9 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
 
                     if (cbaParentsObsMainChildCanSquint.ShowCDash)
                     {
-                        if (!((CheckBox)cbaParentsObsMainChildCanSquint.getCheckBoxItem(index)).Checked)
+                        if (!cbaParentsObsMainChildCanSquint.getCheckBoxItem(index).Checked)
                         {
-                            if (!cbaParentsObsChildCanSquint.ShowCDash || !((CheckBox)cbaParentsObsChildCanSquint.getCheckBoxItem(index)).Checked)
+                            if (!cbaParentsObsChildCanSquint.ShowCDash || !cbaParentsObsChildCanSquint.getCheckBoxItem(index).Checked)
                             {
                                 devChart3ErrorProvider.SetError(validatingCrossEyedLabel, "Mangler at udfylde");
                                 return false;
@@ -498,9 +495,9 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
 
                     if (cbaParentsObsMainDischarge.ShowCDash)
                     {
-                        if (!((CheckBox)cbaParentsObsMainDischarge.getCheckBoxItem(index)).Checked)
+                        if (!cbaParentsObsMainDischarge.getCheckBoxItem(index).Checked)
                         {
-                            if (!cbaParentsObsDischarge.ShowCDash || !((CheckBox)cbaParentsObsDischarge.getCheckBoxItem(index)).Checked)
+                            if (!cbaParentsObsDischarge.ShowCDash || !cbaParentsObsDischarge.getCheckBoxItem(index).Checked)
                             {
                                 devChart3ErrorProvider.SetError(validatingDischargeLabel, "Mangler at udfylde");
                                 return false;
@@ -513,9 +510,9 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
                 case enumVisitationType.D1:
                     if (cbaParentsObsMainChildReactToSound.ShowDDash)
                     {
-                        if (!((CheckBox)cbaParentsObsMainChildReactToSound.getCheckBoxItem(index)).Checked)
+                        if (!cbaParentsObsMainChildReactToSound.getCheckBoxItem(index).Checked)
                         {
-                            if (!cbaParentsObsChildReactToSound.ShowDDash || !((CheckBox)cbaParentsObsChildReactToSound.getCheckBoxItem(index)).Checked)
+                            if (!cbaParentsObsChildReactToSound.ShowDDash || !cbaParentsObsChildReactToSound.getCheckBoxItem(index).Checked)
                             {
                                 devChart3ErrorProvider.SetError(validatingResponseToLightLabel, "Mangler at udfylde");
 
@@ -526,9 +523,9 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
 
                     if (cbaParentsObsMainChildCanSee.ShowDDash)
                     {
-                        if (!((CheckBox)cbaParentsObsMainChildCanSee.getCheckBoxItem(index)).Checked)
+                        if (!cbaParentsObsMainChildCanSee.getCheckBoxItem(index).Checked)
                         {
-                            if (!cbaParentsObsChildCanSee.ShowDDash || !((CheckBox)cbaParentsObsChildCanSee.getCheckBoxItem(index)).Checked)
+                            if (!cbaParentsObsChildCanSee.ShowDDash || !cbaParentsObsChildCanSee.getCheckBoxItem(index).Checked)
                             {
                                 devChart3ErrorProvider.SetError(validatingChildIsSeeingLabel, "Mangler at udfylde");
                                 return false;
@@ -538,9 +535,9 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
 
                     if (cbaParentsObsMainChildCanSquint.ShowDDash)
                     {
-                        if (!((CheckBox)cbaParentsObsMainChildCanSquint.getCheckBoxItem(index)).Checked)
+                        if (!cbaParentsObsMainChildCanSquint.getCheckBoxItem(index).Checked)
                         {
-                            if (!cbaParentsObsChildCanSquint.ShowDDash || !((CheckBox)cbaParentsObsChildCanSquint.getCheckBoxItem(index)).Checked)
+                            if (!cbaParentsObsChildCanSquint.ShowDDash || !cbaParentsObsChildCanSquint.getCheckBoxItem(index).Checked)
                             {
                                 devChart3ErrorProvider.SetError(validatingCrossEyedLabel, "Mangler at udfylde");
                                 return false;
@@ -550,9 +547,9 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
 
                     if (cbaParentsObsMainDischarge.ShowDDash)
                     {
-                        if (!((CheckBox)cbaParentsObsMainDischarge.getCheckBoxItem(index)).Checked)
+                        if (!cbaParentsObsMainDischarge.getCheckBoxItem(index).Checked)
                         {
-                            if (!cbaParentsObsDischarge.ShowDDash || !((CheckBox)cbaParentsObsDischarge.getCheckBoxItem(index)).Checked)
+                            if (!cbaParentsObsDischarge.ShowDDash || !cbaParentsObsDischarge.getCheckBoxItem(index).Checked)
                             {
                                 devChart3ErrorProvider.SetError(validatingDischargeLabel, "Mangler at udfylde");
                                 return false;
