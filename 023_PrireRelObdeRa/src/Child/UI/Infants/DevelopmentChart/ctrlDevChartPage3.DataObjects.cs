@@ -90,17 +90,17 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
         {
             int index = (int)visType;
 
-            cbaParentsObsChildCanSee.getCheckBoxItem((int)index).Enabled = enabled;
-            cbaParentsObsChildCanSquint.getCheckBoxItem((int)index).Enabled = enabled;
-            cbaParentsObsChildReactToSound.getCheckBoxItem((int)index).Enabled = enabled;
+            cbaParentsObsChildCanSee.getCheckBoxItem(index).Enabled = enabled;
+            cbaParentsObsChildCanSquint.getCheckBoxItem(index).Enabled = enabled;
+            cbaParentsObsChildReactToSound.getCheckBoxItem(index).Enabled = enabled;
 
-            cbaParentsObsDischarge.getCheckBoxItem((int)index).Enabled = enabled;
+            cbaParentsObsDischarge.getCheckBoxItem(index).Enabled = enabled;
 
             // Hovedchecks for normal condition det vil sige i parentheses.
-            cbaParentsObsMainChildCanSee.getCheckBoxItem((int)index).Enabled = enabled;
-            cbaParentsObsMainChildCanSquint.getCheckBoxItem((int)index).Enabled = enabled;
-            cbaParentsObsMainChildReactToSound.getCheckBoxItem((int)index).Enabled = enabled;
-            cbaParentsObsMainDischarge.getCheckBoxItem((int)index).Enabled = enabled;
+            cbaParentsObsMainChildCanSee.getCheckBoxItem(index).Enabled = enabled;
+            cbaParentsObsMainChildCanSquint.getCheckBoxItem(index).Enabled = enabled;
+            cbaParentsObsMainChildReactToSound.getCheckBoxItem(index).Enabled = enabled;
+            cbaParentsObsMainDischarge.getCheckBoxItem(index).Enabled = enabled;
 
             // The check box items above have already been switched before this switch runs. An
             // index outside 0 to 3 therefore throws only after those columns have changed, if
