@@ -378,19 +378,19 @@ namespace PrireRel.ObdeRa.Child.UI.School.IntroductorySchooling
         /// Sets the enabled state of the eleven motor function 1 skill boxes. Referral, class level
         /// and setting boxes are not included.
         /// </summary>
-        private void setCheckBoxes1(bool t)
+        private void setCheckBoxes1(bool enabled)
         {
-            checkBoxIntroductorySchoolingMotorFunction1Walking.Enabled = t;
-            checkBoxIntroductorySchoolingMotorFunction1Jumping.Enabled = t;
-            checkBoxIntroductorySchoolingMotorFunction1Balance.Enabled = t;
-            checkBoxIntroductorySchoolingMotorFunction1Running.Enabled = t;
-            checkBoxIntroductorySchoolingMotorFunction1RightLegStanding.Enabled = t;
-            checkBoxIntroductorySchoolingMotorFunction1LeftLegStanding.Enabled = t;
-            checkBoxIntroductorySchoolingMotorFunction1RightHandThrowing.Enabled = t;
-            checkBoxIntroductorySchoolingMotorFunction1LeftHandThrowing.Enabled = t;
-            checkBoxIntroductorySchoolingMotorFunction1CatchBall.Enabled = t;
-            checkBoxIntroductorySchoolingMotorFunction1HandChosen.Enabled = t;
-            checkBoxIntroductorySchoolingMotorFunction1HandGrip.Enabled = t;
+            checkBoxIntroductorySchoolingMotorFunction1Walking.Enabled = enabled;
+            checkBoxIntroductorySchoolingMotorFunction1Jumping.Enabled = enabled;
+            checkBoxIntroductorySchoolingMotorFunction1Balance.Enabled = enabled;
+            checkBoxIntroductorySchoolingMotorFunction1Running.Enabled = enabled;
+            checkBoxIntroductorySchoolingMotorFunction1RightLegStanding.Enabled = enabled;
+            checkBoxIntroductorySchoolingMotorFunction1LeftLegStanding.Enabled = enabled;
+            checkBoxIntroductorySchoolingMotorFunction1RightHandThrowing.Enabled = enabled;
+            checkBoxIntroductorySchoolingMotorFunction1LeftHandThrowing.Enabled = enabled;
+            checkBoxIntroductorySchoolingMotorFunction1CatchBall.Enabled = enabled;
+            checkBoxIntroductorySchoolingMotorFunction1HandChosen.Enabled = enabled;
+            checkBoxIntroductorySchoolingMotorFunction1HandGrip.Enabled = enabled;
         }
 
         /// <summary>
@@ -436,19 +436,19 @@ namespace PrireRel.ObdeRa.Child.UI.School.IntroductorySchooling
         /// <summary>
         /// Counterpart of setCheckBoxes1 for motor function 2, covering the same eleven skills.
         /// </summary>
-        private void setCheckBoxes2(bool t)
+        private void setCheckBoxes2(bool enabled)
         {
-            checkBoxIntroductorySchoolingMotorFunction2Walking.Enabled = t;
-            checkBoxIntroductorySchoolingMotorFunction2Jumping.Enabled = t;
-            checkBoxIntroductorySchoolingMotorFunction2Balance.Enabled = t;
-            checkBoxIntroductorySchoolingMotorFunction2Running.Enabled = t;
-            checkBoxIntroductorySchoolingMotorFunction2RightLegStanding.Enabled = t;
-            checkBoxIntroductorySchoolingMotorFunction2LeftLegStanding.Enabled = t;
-            checkBoxIntroductorySchoolingMotorFunction2RightHandThrowing.Enabled = t;
-            checkBoxIntroductorySchoolingMotorFunction2LeftHandThrowing.Enabled = t;
-            checkBoxIntroductorySchoolingMotorFunction2CatchBall.Enabled = t;
-            checkBoxIntroductorySchoolingMotorFunction2HandChosen.Enabled = t;
-            checkBoxIntroductorySchoolingMotorFunction2HandGrip.Enabled = t;
+            checkBoxIntroductorySchoolingMotorFunction2Walking.Enabled = enabled;
+            checkBoxIntroductorySchoolingMotorFunction2Jumping.Enabled = enabled;
+            checkBoxIntroductorySchoolingMotorFunction2Balance.Enabled = enabled;
+            checkBoxIntroductorySchoolingMotorFunction2Running.Enabled = enabled;
+            checkBoxIntroductorySchoolingMotorFunction2RightLegStanding.Enabled = enabled;
+            checkBoxIntroductorySchoolingMotorFunction2LeftLegStanding.Enabled = enabled;
+            checkBoxIntroductorySchoolingMotorFunction2RightHandThrowing.Enabled = enabled;
+            checkBoxIntroductorySchoolingMotorFunction2LeftHandThrowing.Enabled = enabled;
+            checkBoxIntroductorySchoolingMotorFunction2CatchBall.Enabled = enabled;
+            checkBoxIntroductorySchoolingMotorFunction2HandChosen.Enabled = enabled;
+            checkBoxIntroductorySchoolingMotorFunction2HandGrip.Enabled = enabled;
         }
         #endregion
         #region Group toggle events
