@@ -131,7 +131,7 @@ namespace PrireRel.ObdeRa.Child.UI.EditChild
             checkBoxMultipleBirth.Checked = childDetails.MultipleBirth != null && (int)childDetails.MultipleBirth == 1;
 
             /* Is archived or live? */
-            if ((bool)child.Archived)
+            if (child.Archived)
             {
                 this.checkBoxArchived.Checked = true;
             }
