@@ -171,14 +171,14 @@ namespace PrireRel.ObdeRa.Child.UI.HealthChart
             // against oldObj.Note.
             if (oldObj == null)
             {
-                if (((string)textBoxNote.Text).Length > 0 && ((string)textBoxNote.Text) != "")
+                if (textBoxNote.Text.Length > 0 && textBoxNote.Text != "")
                 {
                     return true;
                 }
             }
             else
             {
-                if (((string)textBoxNote.Text).Length > 0 && ((string)textBoxNote.Text) != oldObj.Note)
+                if (textBoxNote.Text.Length > 0 && textBoxNote.Text != oldObj.Note)
                 {
                     return true;
                 }
@@ -335,7 +335,7 @@ namespace PrireRel.ObdeRa.Child.UI.HealthChart
 
             // An empty picker text means no date was entered. It is stored as
             // NullableDateTime.Null rather than whatever the picker's Value holds.
-            if (((string)simpleDateTimePickerVaccinationReactionsDate1.Text).ToString().Length == 0)
+            if (simpleDateTimePickerVaccinationReactionsDate1.Text.Length == 0)
             {
                 obj.VaccinationsReactionsVisitChartDate1 = NullableDateTime.Null;
             }
@@ -345,7 +345,7 @@ namespace PrireRel.ObdeRa.Child.UI.HealthChart
                     (NullableDateTime)simpleDateTimePickerVaccinationReactionsDate1.Value;
             }
 
-            if (((string)simpleDateTimePickerVaccinationReactionsDate2.Text).ToString().Length == 0)
+            if (simpleDateTimePickerVaccinationReactionsDate2.Text.Length == 0)
             {
                 obj.VaccinationsReactionsVisitChartDate2 = NullableDateTime.Null;
             }
@@ -354,7 +354,7 @@ namespace PrireRel.ObdeRa.Child.UI.HealthChart
                 obj.VaccinationsReactionsVisitChartDate2 =
                     (NullableDateTime)simpleDateTimePickerVaccinationReactionsDate2.Value;
             }
-            if (((string) simpleDateTimePickerVaccinationReactionsDate3.Text).ToString().Length == 0)
+            if (simpleDateTimePickerVaccinationReactionsDate3.Text.Length == 0)
             {
                 obj.VaccinationsReactionsVisitChartDate3 = NullableDateTime.Null;
             }
@@ -363,7 +363,7 @@ namespace PrireRel.ObdeRa.Child.UI.HealthChart
                 obj.VaccinationsReactionsVisitChartDate3 =
                     (NullableDateTime) simpleDateTimePickerVaccinationReactionsDate3.Value;
             }
-            if (((string) simpleDateTimePickerVaccinationReactionsDate4.Text).ToString().Length == 0)
+            if (simpleDateTimePickerVaccinationReactionsDate4.Text.Length == 0)
             {
                 obj.VaccinationsReactionsVisitChartDate4 = NullableDateTime.Null;
             }
