@@ -241,7 +241,7 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
             // The null test keeps the raise from throwing a NullReferenceException when nothing
             // has subscribed. In that case the call does nothing.
             if (EditVisitation != null)
-                EditVisitation((enumVisitationType)visitation);
+                EditVisitation(visitation);
         }
         protected void OnSaveVisitation()
         {
@@ -263,7 +263,7 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
             // This is raised through its own event, so handlers of EditVisitation are not called
             // when a visit is only selected.
             if (VisitationSelectedForEditing != null)
-                VisitationSelectedForEditing((enumVisitationType)visitation);
+                VisitationSelectedForEditing(visitation);
         }
         
         
