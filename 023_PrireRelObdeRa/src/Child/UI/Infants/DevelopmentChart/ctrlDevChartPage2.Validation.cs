@@ -21,7 +21,7 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
             int idx = (int)visType;
 
             // Only A1 to D1 have a case. Any other value skips all checks and returns true.
-            switch ((DevelopmentSchema.enumVisitationType)(idx))
+            switch (visType)
             {
                 // A1 reads the ShowADash flags, B1 ShowBDash, C1 ShowCDash and D1 ShowDDash. The
                 // four cases are otherwise identical, so a change to one area must be made in all
