@@ -59,9 +59,9 @@ namespace PrireRel.Calendar
                 // change it; a 64-pixel-wide column gives a 33-point font.
                 TimeLineHourFont = new Font("Verdana", Convert.ToSingle(Width / 2 + 1));
             }
-            int num3 = 0;
-            ArrayList list = new ArrayList();
-            int num4 = 0;
+            int colorIndex = 0;
+            ArrayList hourRowTops = new ArrayList();
+            int lastHourY = 0;
             int bottom = Height - TopOffSet;
             // With no minute positions there is nothing to draw, so painting stops after the base
             // paint.
@@ -74,58 +74,58 @@ namespace PrireRel.Calendar
             x = 0;
             while (x <= (Cal.MinutePixels.Values.Count - 1))
             {
-                int num7 = Convert.ToInt32(Cal.MinutePixels[x]);
+                int rowTop = Convert.ToInt32(Cal.MinutePixels[x]);
                 // Reads the position one interval ahead to get the row height; the last row needs
                 // an entry past the final minute, or the lookup fails.
-                int num8 = Convert.ToInt32(Cal.MinutePixels[(int)(x + Cal.DrawMinuteInterval)]);
+                int nextRowTop = Convert.ToInt32(Cal.MinutePixels[x + Cal.DrawMinuteInterval]);
                 // Only rows that start on the interval are drawn, and each full hour gets a grey
                 // fill and an hour label.
                 if ((x % Cal.DrawMinuteInterval) == 0)
                 {
-                    Rectangle rect = new Rectangle(0, num7, Width, num8 - num7);
+                    Rectangle rect = new Rectangle(0, rowTop, Width, nextRowTop - rowTop);
                     if ((x % 60) == 0)
                     {
                         graphics.FillRectangle(new SolidBrush(Color.FromArgb(0xf1, 0xf1, 0xf1)), rect);
-                        list.Add(rect.Y);
+                        hourRowTops.Add(rect.Y);
                         // Remembers the last hour row so its label can be lifted above the line.
-                        num4 = rect.Y;
+                        lastHourY = rect.Y;
                     }
                     else
                     {
                         graphics.FillRectangle(new SolidBrush(Color.White), rect);
                     }
-                    num3++;
+                    colorIndex++;
                     // Wraps the colour index back to zero past the last entry of the colour array.
-                    if (num3 > Cal.ColorsUnselected.GetUpperBound(0))
+                    if (colorIndex > Cal.ColorsUnselected.GetUpperBound(0))
                     {
-                        num3 = 0;
+                        colorIndex = 0;
                     }
-                    graphics.DrawLine(Cal.PenGrid, 0, num7, Width, num7);
+                    graphics.DrawLine(Cal.PenGrid, 0, rowTop, Width, rowTop);
                 }
                 x += Cal.DrawMinuteInterval;
             }
             // Labels count up one hour per full-hour row from the start hour, so the first row
             // must fall on a full hour.
-            int num10 = Cal._StartHour;
-            foreach (int num11 in list)
+            int hour = Cal._StartHour;
+            foreach (int hourY in hourRowTops)
             {
-                string s = num10.ToString();
+                string s = hour.ToString();
                 // Pads one-digit hours to two digits, so 8 shows as "08".
                 if (s.Length == 1)
                 {
                     s = "0" + s;
                 }
                 // The last hour label is drawn above its line so it stays inside the column.
-                if (num11 == num4)
+                if (hourY == lastHourY)
                 {
-                    graphics.DrawString(s, TimeLineHourFont, Brushes.Black, new PointF(-2f, (float)((num11 - TimeLineHourFont.Height) + 1)));
+                    graphics.DrawString(s, TimeLineHourFont, Brushes.Black, new PointF(-2f, (float)((hourY - TimeLineHourFont.Height) + 1)));
                 }
                 else
                 {
-                    graphics.DrawString(s, TimeLineHourFont, Brushes.Black, new PointF(-2f, (float)num11));
+                    graphics.DrawString(s, TimeLineHourFont, Brushes.Black, new PointF(-2f, (float)hourY));
                 }
-                graphics.DrawLine(Pens.Black, 0, num11, Width, num11);
-                num10++;
+                graphics.DrawLine(Pens.Black, 0, hourY, Width, hourY);
+                hour++;
             }
         }
     }
