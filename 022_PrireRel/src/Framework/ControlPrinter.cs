@@ -17,7 +17,7 @@ namespace PrireRel.Framework
 {
     public class ControlPrinter : IDisposable
     {
-        public static bool EnableWorkaroundForBug24072 = true;
+        public static bool EnableParentResizeWorkaround = true;
 
         private static log4net.ILog log = log4net.LogManager.GetLogger(System.Reflection.MethodBase.GetCurrentMethod().DeclaringType);
 
@@ -848,9 +848,9 @@ namespace PrireRel.Framework
                             // If the container refuses the new height, its parent two levels up is
                             // resized directly; the old heights are saved so Revert can restore
                             // them.
-                            if (EnableWorkaroundForBug24072 && e.control.Height != totalnewheight)
+                            if (EnableParentResizeWorkaround && e.control.Height != totalnewheight)
                             {
-                                // Workaround for bug 24072
+                                // Workaround
                                 log.Debug("Setting new small size on textbox because content is printed elsewhere, did not work, we will have to use a workaround.");
                                 try
                                 {
@@ -1428,7 +1428,7 @@ namespace PrireRel.Framework
             {
                 this.textBox.Text = this.origText;
                 // The text box height is only restored when the workaround flag is on.
-                if (EnableWorkaroundForBug24072)
+                if (EnableParentResizeWorkaround)
                 {
                     if (parentParentOrigHeight != null)
                     {
