@@ -801,7 +801,7 @@ namespace PrireRel.Controls
 
                 // The DC from GetWindowDC must be released after the Graphics using it is
                 // disposed.
-                PlatformInvokeUSER32.ReleaseDC((System.IntPtr)m.HWnd, (System.IntPtr)dc);
+                PlatformInvokeUSER32.ReleaseDC(m.HWnd, dc);
                 m.Result = IntPtr.Zero;
             }
             else

@@ -152,7 +152,7 @@ namespace PrireRel.Controls {
         public void SetIsEmail(Control control, bool value) {
             ValidationSchema vs;
             if (controls.ContainsKey(control)) {
-                vs = (ValidationSchema)controls[control];
+                vs = controls[control];
             } else vs = this.AddTextBox(control);
 
             vs.IsEmail = value;
@@ -172,7 +172,7 @@ namespace PrireRel.Controls {
         public void SetIsBlankAllowed(Control control, bool value) {
             ValidationSchema vs;
             if (controls.ContainsKey(control)) {
-                vs = (ValidationSchema)controls[control];
+                vs = controls[control];
             } else vs = this.AddTextBox(control);
 
             vs.IsRequired = !value;
@@ -192,7 +192,7 @@ namespace PrireRel.Controls {
         public void SetIsCPR(Control control, bool value) {
             ValidationSchema vs;
             if (controls.ContainsKey(control)) {
-                vs = (ValidationSchema)controls[control];
+                vs = controls[control];
             } else vs = this.AddTextBox(control);
 
             vs.IsCpr = value;
@@ -213,7 +213,7 @@ namespace PrireRel.Controls {
         public void SetIsZIP(Control control, bool value) {
             ValidationSchema vs;
             if (controls.ContainsKey(control)) {
-                vs = (ValidationSchema)controls[control];
+                vs = controls[control];
             } else vs = this.AddTextBox(control);
 
             vs.IsZip = value;
@@ -237,7 +237,7 @@ namespace PrireRel.Controls {
             ValidationSchema vs;
             if (controls.ContainsKey(control))
             {
-                vs = (ValidationSchema)controls[control];
+                vs = controls[control];
             }
             else vs = this.AddTextBox(control);
 
@@ -264,7 +264,7 @@ namespace PrireRel.Controls {
             ValidationSchema vs;
             if (controls.ContainsKey(control))
             {
-                vs = (ValidationSchema)controls[control];
+                vs = controls[control];
             }
             else vs = this.AddTextBox(control);
 
@@ -291,7 +291,7 @@ namespace PrireRel.Controls {
             ValidationSchema vs;
             if (controls.ContainsKey(control))
             {
-                vs = (ValidationSchema)controls[control];
+                vs = controls[control];
             }
             else vs = this.AddTextBox(control);
 
@@ -316,7 +316,7 @@ namespace PrireRel.Controls {
             ValidationSchema vs;
             if (controls.ContainsKey(control))
             {
-                vs = (ValidationSchema)controls[control];
+                vs = controls[control];
             }
             else vs = this.AddTextBox(control);
 
@@ -354,7 +354,7 @@ namespace PrireRel.Controls {
         // returns validation schema of a particular textbox or other input item
         public ValidationSchema GetValidationSchema(Control control) {
             if (controls.ContainsKey(control)) {
-                return (ValidationSchema)(controls[control]);
+                return controls[control];
             } else return null;
         }
 

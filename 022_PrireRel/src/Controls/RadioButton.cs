@@ -136,12 +136,12 @@ namespace PrireRel.Controls
 					// Height 17 gives 8, then Y = 8 - 6 = 2.
 					decimal L1 = (decimal)(R.Height / 2);
 						
-					R.Y = System.Convert.ToInt32((decimal)(this.ClientRectangle.Y + System.Math.Ceiling(L1) - 6));
+					R.Y = System.Convert.ToInt32(this.ClientRectangle.Y + System.Math.Ceiling(L1) - 6);
 					break;
 				case ContentAlignment.MiddleRight:
 					decimal L2 = (decimal)(R.Height / 2);
 					
-					R.Y = System.Convert.ToInt32((decimal)(this.ClientRectangle.Y + System.Math.Ceiling(L2) - 6));
+					R.Y = System.Convert.ToInt32(this.ClientRectangle.Y + System.Math.Ceiling(L2) - 6);
 					// Width - 12 keeps the 11-pixel frame one pixel inside the right edge.
 					R.X = this.Width - 12;
 					break;

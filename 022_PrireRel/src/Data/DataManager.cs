@@ -102,7 +102,7 @@ namespace PrireRel.Data
             {
                 if (DC.ContainsKey(DataObj.UniqueKey))
                 {
-                    CacheHeader ch = (CacheHeader)DC[DataObj.UniqueKey];
+                    CacheHeader ch = DC[DataObj.UniqueKey];
                     ch.LastChecked = 0;
                 }
             }
@@ -474,7 +474,7 @@ namespace PrireRel.Data
 
             if (Criteria == null)
             {
-                Criteria = (DataObject)GetNewCriteriaDataObject();
+                Criteria = GetNewCriteriaDataObject();
             }
             // Read lock only: if any cached criterion supersedes this one, the cache already holds
             // the answer and no request is sent.
@@ -692,7 +692,7 @@ namespace PrireRel.Data
 
             if (Criteria == null)
             {
-                Criteria = (DataObject)GetNewCriteriaDataObject();
+                Criteria = GetNewCriteriaDataObject();
             }
             getCritMutex("Find - Step 2");
             try
@@ -864,7 +864,7 @@ namespace PrireRel.Data
             {
                 // Every key in the list must be in DC; a missing key makes the indexer throw
                 // KeyNotFoundException.
-                ch = (CacheHeader)DC[key];
+                ch = DC[key];
                 retval.Add(ch);
             }
 
@@ -908,7 +908,7 @@ namespace PrireRel.Data
                 // If the object is already present
                 if (DC.ContainsKey(DataObj.UniqueKey))
                 {
-                    CacheHeader ch = (CacheHeader)DC[DataObj.UniqueKey];
+                    CacheHeader ch = DC[DataObj.UniqueKey];
                     // The cached instance keeps its identity; only its Items are replaced, so
                     // DataLists and controls holding the old reference see the new values.
                     if (validSince == 0)
@@ -973,7 +973,7 @@ namespace PrireRel.Data
             {
                 if (DC.ContainsKey(key))
                 {
-                    CacheHeader CH = (CacheHeader)DC[key];
+                    CacheHeader CH = DC[key];
                     DataObject DataObj = CH.DataObject;
                     if (DataObj != null)
                     {

@@ -48,9 +48,9 @@ namespace PrireRel.General
     public override bool IsIncluded(PrireRel.Data.DataObject DataObj)
     {
       BookingObject c = null;
-      c = (BookingObject)(object)DataObj;
+      c = (BookingObject)DataObj;
       DateTime Start = DateTime.MinValue;
-      Start = Convert.ToDateTime((object)DataObj.GetItemDateTime("startTime"));
+      Start = Convert.ToDateTime(DataObj.GetItemDateTime("startTime"));
 
       // Both bounds are inclusive; only the booking's start time is tested, not its end.
       if (Start >= _StartDate && Start <= _EndDate)

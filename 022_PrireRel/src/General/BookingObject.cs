@@ -465,7 +465,7 @@ namespace PrireRel.General
 				// unknown types matches every booking on the date.
 				if( typeof( ChairObject ).IsAssignableFrom( cr.GetType() ) )
 				{
-					ICalendarResource c = ( ICalendarResource )cr;
+					ICalendarResource c = cr;
 					// ChairIds must not be null when a chair resource is passed, or this throws
 					// NullReferenceException.
 					if( !this.ChairIds.Contains( c.CalendarResourceId ) )
@@ -475,7 +475,7 @@ namespace PrireRel.General
 				}
 				if( typeof( DentistObject ).IsAssignableFrom( cr.GetType() ) )
 				{
-					ICalendarResource d = ( ICalendarResource )cr;
+					ICalendarResource d = cr;
 					// Dentist resources are matched against OtherDentistIds only, not
 					// PrimaryDentistId.
 					if( !this.OtherDentistIds.Contains( d.CalendarResourceId ) )

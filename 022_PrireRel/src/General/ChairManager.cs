@@ -146,7 +146,7 @@ namespace PrireRel.General
         public IEnumerable<ICalendarResource> GetCalendarResourcesByParentId(int id)
         {
             // Chairs are the calendar's child resources of a clinic, found by clinicId.
-            return this.GetDataList(new SingleFieldFilter("clinicId" , (object)id)).ToList<ChairObject>();
+            return this.GetDataList(new SingleFieldFilter("clinicId" , id)).ToList<ChairObject>();
         }
 
         #endregion

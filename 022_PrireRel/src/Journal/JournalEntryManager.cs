@@ -196,7 +196,7 @@ namespace PrireRel.Journal
 
             if (Symbols.ContainsKey(klassId))
             {
-                return Symbols[klassId] as JournalSymbolObject;
+                return Symbols[klassId];
             }
             return null;
         }

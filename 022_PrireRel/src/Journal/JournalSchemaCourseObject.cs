@@ -128,7 +128,7 @@ namespace PrireRel.Journal
 
             // The intervention status is written before the diagnosis status. If the second write
             // fails, the intervention keeps its new status.
-            JournalUtils.SetSequenceStatus(DeciderID, klassId, (JournalEntryObject) _JEO);
+            JournalUtils.SetSequenceStatus(DeciderID, klassId, _JEO);
 
             if (diagnosenodeStatus != "")
             {

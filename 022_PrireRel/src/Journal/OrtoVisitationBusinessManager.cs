@@ -135,9 +135,7 @@ namespace PrireRel.Journal
 
             JEM.Note = Title;
 
-            // The cast requires _JEM to be a DataManagerSimple at runtime, otherwise an
-            // InvalidCastException is thrown here.
-            JEM = (JournalEntryObject)(((DataManagerSimple)_JEM).Create(JEM));
+            JEM = (JournalEntryObject)_JEM.Create(JEM);
 
             // The course is read back by its two new Gepj ids so that the returned object holds
             // the row as stored, not the object that was built locally.

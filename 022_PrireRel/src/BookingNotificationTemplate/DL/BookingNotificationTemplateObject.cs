@@ -25,7 +25,7 @@ namespace PrireRel.BookingNotificationTemplate.DL
 		/// Reads the id through ToString, so the key is text even though the id is stored as an
 		/// int.
 		/// </summary>
-		public override string UniqueKey {get {return (string)Items[ITEM_BOOKING_NOTIFICATION_TEMPLATE_ID].ToString();} set {Items[ITEM_BOOKING_NOTIFICATION_TEMPLATE_ID] = int.Parse(value);}}
+		public override string UniqueKey {get {return Items[ITEM_BOOKING_NOTIFICATION_TEMPLATE_ID].ToString();} set {Items[ITEM_BOOKING_NOTIFICATION_TEMPLATE_ID] = int.Parse(value);}}
 
 		public override string EntityTag() { return XMLTAG_ENTITY; }
 

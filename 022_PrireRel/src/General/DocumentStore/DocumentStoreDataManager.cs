@@ -26,7 +26,7 @@ namespace PrireRel.General.DocumentStore {
                 DocumentStoreObject documentStore = DataObj as DocumentStoreObject;
 
                 if (documentStore.Status[0] != null) {
-                    DocumentStoreStatusObject status = documentStore.Status[0] as DocumentStoreStatusObject;
+                    DocumentStoreStatusObject status = documentStore.Status[0];
                     if (Value != null) {
                         // Value is parsed from its string form on every call, so a non-numeric
                         // filter value throws FormatException here rather than excluding nothing.

@@ -12,12 +12,12 @@ namespace PrireRel.Journal.XMLCommands
 		private string _Command;
 		public AddJournalNoteToDiagCommand(string Command)
 		{
-			_Command = (string) Command;
+			_Command = Command;
 		}
 		
 		public XmlDocument BuildXML(DataObject DataObj)
 		{
-			return this.Build(DataObj, (string) this._Command);
+			return this.Build(DataObj, this._Command);
 		}
 	}
 }

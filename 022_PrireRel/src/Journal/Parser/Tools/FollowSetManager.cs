@@ -274,7 +274,7 @@ namespace PrireRel.Journal.Parser.Tools
 			Hashtable result = new Hashtable();
 
 			DataTable dataTable = ds.Tables["Items"];
-			DataTable tokenTable = (DataTable)ds.Tables["Tokens"];
+			DataTable tokenTable = ds.Tables["Tokens"];
 			for (int i = 0; i < tokenTable.Rows.Count; i++)
 			{
 				DataRow currentRow = tokenTable.Rows[i];
