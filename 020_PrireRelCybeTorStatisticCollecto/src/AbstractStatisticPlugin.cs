@@ -413,7 +413,7 @@ namespace PrireRel.CybeTor.StatisticCollector
                 // To speed up processing : if we have previously fetched the PatientObject, we store it in a cache, since this object does not change.
                 if (!this.patientCache.ContainsKey(pId))
                 {
-                    patient = ((DataManager)DataManagerFactory.PatientDataManager).GetObjectByID(pId.ToString()) as PatientObject;
+                    patient = DataManagerFactory.PatientDataManager.GetObjectByID(pId.ToString()) as PatientObject;
                     this.patientCache.Add(pId, patient);
                 }
                 else
@@ -450,7 +450,7 @@ namespace PrireRel.CybeTor.StatisticCollector
         protected List<Int32> getPatientsWithJournalChanges(DateTime monthToRun)
         {
             List<Int32> pIdList = new List<int>();
-            DataManager dentimgr = (DataManager)DataManagerFactory.DentistDataManager;
+            DataManager dentimgr = DataManagerFactory.DentistDataManager;
             dentimgr.GetDataList();
 
 
@@ -460,7 +460,7 @@ namespace PrireRel.CybeTor.StatisticCollector
             // The range starts on the first day of monthToRun's month: AddDays(-Day + 1) on 17
             // March gives 1 March, so the range is 1 March to 17 March, not the whole month unless
             // the last day is passed.
-            List<Int32> modList = ((JournalEntryManager)DataManagerFactory.JournalEntryDataManager).GetAllPatientsChanged(monthToRun.AddDays(-1 * monthToRun.Day + 1), monthToRun);
+            List<Int32> modList = DataManagerFactory.JournalEntryDataManager.GetAllPatientsChanged(monthToRun.AddDays(-1 * monthToRun.Day + 1), monthToRun);
 
             return modList;
         }
@@ -861,7 +861,7 @@ namespace PrireRel.CybeTor.StatisticCollector
                 // laterality prefix.
                 for (int i = wholeTooth; i < wholeTooth + 5; ++i)
                 {
-                    JournalLocationObject jlot = (JournalLocationObject)((JournalEntryManager)DataManagerFactory.JournalEntryDataManager).Locations[i.ToString()];
+                    JournalLocationObject jlot = (JournalLocationObject)DataManagerFactory.JournalEntryDataManager.Locations[i.ToString()];
                     if (jlot.FocusSksCode.Equals(lok.FocusSksCode, StringComparison.OrdinalIgnoreCase) && lateral.Equals(jlot.LateralitySksCode, StringComparison.OrdinalIgnoreCase))
                     {
                         return jlot.AnatomyId;

@@ -416,7 +416,7 @@ namespace PrireRel.CybeTor.StatisticCollector
                     // Looks up to five consecutive anatomy ids starting at the whole tooth, e.g.
                     // tooth id 40 checks 40 to 44, and returns the first entry with the same focus
                     // code whose laterality code equals the first eight characters of this one.
-                    var jlocel = (JournalLocationObject)((JournalEntryManager)DataManagerFactory.JournalEntryDataManager).Locations[anaid + ""];
+                    var jlocel = (JournalLocationObject)DataManagerFactory.JournalEntryDataManager.Locations[anaid + ""];
                     if (jlocel.FocusSksCode.Equals(lok.FocusSksCode, StringComparison.OrdinalIgnoreCase)
                         && sks.Equals(jlocel.LateralitySksCode, StringComparison.OrdinalIgnoreCase))
                     {

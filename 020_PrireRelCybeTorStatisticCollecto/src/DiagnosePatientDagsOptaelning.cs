@@ -160,7 +160,7 @@ namespace PrireRel.CybeTor.StatisticCollector
 				/* PATIENT ITEMS */
 				//Patient status
 				string pData;
-				pData = patient.PatientStatus != null ? ((KeywordManager)DataManagerFactory.KeywordDataManager).GetKeyword("patientStatus").GetItemText(((int)patient.PatientStatus).ToString()) : null;
+				pData = patient.PatientStatus != null ? DataManagerFactory.KeywordDataManager.GetKeyword("patientStatus").GetItemText(((int)patient.PatientStatus).ToString()) : null;
 
 				//Stamklinik
 				mySqlCommand.Parameters["@stamklinik"].IsNullable = true;
@@ -211,7 +211,7 @@ namespace PrireRel.CybeTor.StatisticCollector
 					mySqlCommand.Parameters["@kommunekode"].Value = (int)patient.HomeCountyCode;
 				}
 
-				pData = patient.PatientStatus != null ? ((KeywordManager)DataManagerFactory.KeywordDataManager).GetKeyword("patientStatus").GetItemText(((int)patient.PatientStatus).ToString()) : null;
+				pData = patient.PatientStatus != null ? DataManagerFactory.KeywordDataManager.GetKeyword("patientStatus").GetItemText(((int)patient.PatientStatus).ToString()) : null;
 				mySqlCommand.Parameters["@patientstatus"].Value = (object)pData ?? System.DBNull.Value;
 				mySqlCommand.Parameters["@cpr"].Value = patient.Cpr;
 				mySqlCommand.Parameters["@foedselsdato"].Value = patient.BirthDay;

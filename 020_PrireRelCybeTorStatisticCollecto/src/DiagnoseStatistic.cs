@@ -128,7 +128,7 @@ namespace PrireRel.CybeTor.StatisticCollector
             try
             {
                 this.updateStatus("Processing patient " + patient.PatientId + " - " + patient.Firstname + " " + patient.Lastname);
-                Keyword km = ((PrireRel.General.KeywordManager)PrireRel.CybeTor.Data.DataManagerFactory.KeywordDataManager).GetKeyword("patientStatus");
+                Keyword km = PrireRel.CybeTor.Data.DataManagerFactory.KeywordDataManager.GetKeyword("patientStatus");
                 string ptStatus = patient.PatientStatus != null ? km.GetItemText(Convert.ToString(patient.PatientStatus.Value)) : null;
                 // default value is to be saved
                 myCommand.Parameters["@stamklinik"].IsNullable = true;
@@ -140,7 +140,7 @@ namespace PrireRel.CybeTor.StatisticCollector
                 {
                     // The id is stored even when no clinic is found for it. In that case the name
                     // stays DBNull.
-                    clinic = ((PrireRel.CybeTor.Clinic.DL.ClinicDataManager)PrireRel.CybeTor.Data.DataManagerFactory.ClinicDataManager).GetObjectByID(Convert.ToString(patient.PreferredDentalClinicid)) as PrireRel.General.ClinicObject;
+                    clinic = PrireRel.CybeTor.Data.DataManagerFactory.ClinicDataManager.GetObjectByID(Convert.ToString(patient.PreferredDentalClinicid)) as PrireRel.General.ClinicObject;
                     myCommand.Parameters["@stamklinikid"].IsNullable = false;
                     myCommand.Parameters["@stamklinikid"].Value = patient.PreferredDentalClinicid.Value;
                     if (clinic != null)
@@ -158,7 +158,7 @@ namespace PrireRel.CybeTor.StatisticCollector
                 {
                     // The clinic variable is reused for the ortho clinic and, later, for the
                     // patient's clinic.
-                    clinic = ((PrireRel.CybeTor.Clinic.DL.ClinicDataManager)PrireRel.CybeTor.Data.DataManagerFactory.ClinicDataManager).GetObjectByID(Convert.ToString(patient.PreferredOrthoClinicid)) as PrireRel.General.ClinicObject;
+                    clinic = PrireRel.CybeTor.Data.DataManagerFactory.ClinicDataManager.GetObjectByID(Convert.ToString(patient.PreferredOrthoClinicid)) as PrireRel.General.ClinicObject;
                     myCommand.Parameters["@ortoklinikid"].Value = patient.PreferredOrthoClinicid.Value;
                     if (clinic != null)
                     {
@@ -175,7 +175,7 @@ namespace PrireRel.CybeTor.StatisticCollector
                     myCommand.Parameters["@kommunekode"].Value = patient.HomeCountyCode.Value;
                 }
                 // The keyword lookup is repeated here, and this ptStatus is what gets written.
-                km = ((PrireRel.General.KeywordManager)PrireRel.CybeTor.Data.DataManagerFactory.KeywordDataManager).GetKeyword("patientStatus");
+                km = PrireRel.CybeTor.Data.DataManagerFactory.KeywordDataManager.GetKeyword("patientStatus");
                 ptStatus = patient.PatientStatus != null ? km.GetItemText(Convert.ToString(patient.PatientStatus.Value)) : null;
                 myCommand.Parameters["@patientstatus"].Value = (object)ptStatus ?? DBNull.Value;
                 myCommand.Parameters["@cpr"].Value = patient.Cpr;
@@ -292,7 +292,7 @@ namespace PrireRel.CybeTor.StatisticCollector
                             {
                                 myCommand.Parameters["@klinikid"].IsNullable = false;
                                 myCommand.Parameters["@klinikid"].Value = patient.ClinicId.Value;
-                                clinic = ((PrireRel.CybeTor.Clinic.DL.ClinicDataManager)PrireRel.CybeTor.Data.DataManagerFactory.ClinicDataManager).GetObjectByID(Convert.ToString(patient.ClinicId)) as PrireRel.General.ClinicObject;
+                                clinic = PrireRel.CybeTor.Data.DataManagerFactory.ClinicDataManager.GetObjectByID(Convert.ToString(patient.ClinicId)) as PrireRel.General.ClinicObject;
 
                                 if (clinic != null)
                                 {

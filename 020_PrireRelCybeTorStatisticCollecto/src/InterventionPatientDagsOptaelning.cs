@@ -179,7 +179,7 @@ namespace PrireRel.CybeTor.StatisticCollector
 				}
 
 				// A patient without a PatientStatus is stored with DBNull as status.
-				string status = patient.PatientStatus != null ? ((PrireRel.General.KeywordManager)DataManagerFactory.KeywordDataManager).GetKeyword("patientStatus").GetItemText(patient.PatientStatus.Value.ToString()) : null;
+				string status = patient.PatientStatus != null ? DataManagerFactory.KeywordDataManager.GetKeyword("patientStatus").GetItemText(patient.PatientStatus.Value.ToString()) : null;
 				mySqlCommand.Parameters["@patientstatus"].Value = (object)status ?? DBNull.Value;
 				mySqlCommand.Parameters["@cpr"].Value = patient.Cpr;
 				mySqlCommand.Parameters["@foedselsdato"].Value = patient.BirthDay;

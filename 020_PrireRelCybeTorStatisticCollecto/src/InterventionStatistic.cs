@@ -187,7 +187,7 @@ namespace PrireRel.CybeTor.StatisticCollector {
 				}
 				
 				// A patient without a PatientStatus is stored with DBNull as status.
-				string patientStatus = patient.PatientStatus != null ? (((PrireRel.General.KeywordManager)DataManagerFactory.KeywordDataManager).GetKeyword("patientStatus")).GetItemText(patient.PatientStatus.Value.ToString()) : null;
+				string patientStatus = patient.PatientStatus != null ? (DataManagerFactory.KeywordDataManager.GetKeyword("patientStatus")).GetItemText(patient.PatientStatus.Value.ToString()) : null;
 				mySqlCommandDestination.Parameters["@patientstatus"].Value = (object)patientStatus ?? DBNull.Value;
 				mySqlCommandDestination.Parameters["@cpr"].Value = patient.Cpr;
 				mySqlCommandDestination.Parameters["@foedselsdato"].Value = patient.BirthDay;

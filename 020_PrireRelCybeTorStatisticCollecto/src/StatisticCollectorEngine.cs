@@ -214,7 +214,7 @@ public class StatisticCollectorEngine
       monthToRun.Month + "/" + monthToRun.Year);
       // The start is the first day of the month: for 17 March, AddDays(-16) gives 1 March. The end
       // is the given date itself, so only changes up to that day and time are found.
-      return ((JournalEntryManager)DataManagerFactory.JournalEntryDataManager)
+      return DataManagerFactory.JournalEntryDataManager
         .GetAllPatientsChanged(monthToRun.AddDays(-1*monthToRun.Day + 1),
                                monthToRun);
     }
@@ -231,7 +231,7 @@ public class StatisticCollectorEngine
       log.Info("Finder alle patienter med journalrettelser i perioden : " +
                startdate + " til " + enddate);
       return
-        ((JournalEntryManager)DataManagerFactory.JournalEntryDataManager)
+        DataManagerFactory.JournalEntryDataManager
         .GetAllPatientsChanged(startdate, enddate);
     }
 }
