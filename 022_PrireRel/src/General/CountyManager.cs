@@ -34,9 +34,9 @@ namespace PrireRel.General
     protected override PrireRel.Data.XMLCommands.CreateCommand GetCreateCommand()
     {
       // The same text is logged at debug level and used as the exception message.
-      object obj = "Creating counties codes not supported";
-      log.Debug(obj);
-      throw new System.NotSupportedException(Convert.ToString(obj));
+      string message = "Creating counties codes not supported";
+      log.Debug(message);
+      throw new System.NotSupportedException(message);
     }
 
 

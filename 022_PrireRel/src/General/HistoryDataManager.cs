@@ -22,9 +22,9 @@ namespace PrireRel.General
 		{
 			// Only finding is supported; creating, removing and updating all throw
 			// NotSupportedException.
-			object obj = "Creating history is not supported";
-			log.Debug(obj);
-			throw new System.NotSupportedException(System.Convert.ToString(obj));
+			string message = "Creating history is not supported";
+			log.Debug(message);
+			throw new System.NotSupportedException(message);
 		}
 		protected override FindCommand GetFindCommand()
 		{

@@ -32,9 +32,9 @@ namespace PrireRel.General
 		protected override CreateCommand GetCreateCommand()
 		{
 			// The same text is logged and then used as the exception message.
-			object structuredResult = "Creating zip codes not supported";
-			log.Debug(structuredResult);
-			throw new System.NotSupportedException(Convert.ToString(structuredResult));
+			string message = "Creating zip codes not supported";
+			log.Debug(message);
+			throw new System.NotSupportedException(message);
 		}
 
 		protected override FindCommand GetFindCommand()
