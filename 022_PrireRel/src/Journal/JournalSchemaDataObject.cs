@@ -136,9 +136,8 @@ namespace PrireRel.Journal
                     // untagged member throws here.
                     SKSCodeAttribute[] act_new = (SKSCodeAttribute[])myName[0].GetCustomAttributes(typeof(SKSCodeAttribute), false);
                     SKSCodeAttribute atr = act_new[0];
-                    string s1 = atr.Code;
 
-                    x.Add(new PrireRel.Journal.ArcheTypes.KlassSimple(act[0].Code, s1).Result  );
+                    x.Add(new PrireRel.Journal.ArcheTypes.KlassSimple(act[0].Code, atr.Code).Result  );
                     continue;
                 }
 
