@@ -775,7 +775,7 @@ namespace PrireRel.Controls
             // 0x85 is WM_NCPAINT. The base paints the non-client area first, then the frame is
             // drawn over it through the window DC, which covers the whole window including the
             // border.
-            if (m.Msg == Convert.ToDouble(0X85))
+            if (m.Msg == 0X85)
             {
                 base.WndProc(ref m);
 

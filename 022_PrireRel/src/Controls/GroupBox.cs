@@ -336,7 +336,7 @@ namespace PrireRel.Controls {
         protected override void WndProc (ref Message m) {
 
             // Handle NC Calc Size
-            if (m.Msg == Convert.ToDouble(131) && m.WParam != IntPtr.Zero) {
+            if (m.Msg == 131 && m.WParam != IntPtr.Zero) {
 
                 base.WndProc(ref m);
 

@@ -102,7 +102,7 @@ namespace PrireRel.Controls
 		{
             // Let the base paint the non-client area first, so the two frame lines drawn after it
             // end up on top.
-            if (m.Msg == Convert.ToDouble(133)) // WM_NCPAINT
+            if (m.Msg == 133) // WM_NCPAINT
             {
                 base.WndProc(ref m);
 
