@@ -28,8 +28,8 @@ namespace PrireRel.Calendar
             AvailabilityObject newObject = null;
             AvailabilityObject objStart = (AvailabilityObject)_DataObjects[0];
 
-            DateTime oldValidStart = Convert.ToDateTime(objStart.ValidFrom);
-            DateTime oldStart = Convert.ToDateTime(objStart.StartTime);
+            DateTime oldValidStart = objStart.ValidFrom;
+            DateTime oldStart = objStart.StartTime;
 
             // Keeps the first entry's date but takes DT's time, so the shift is in time of day
             // only; e.g. 08:00 pasted at 10:30 shifts every entry by +150 minutes.
@@ -55,7 +55,7 @@ namespace PrireRel.Calendar
                 {
                     System.Globalization.CultureInfo ci = new System.Globalization.CultureInfo("da-DK");
                     System.Globalization.Calendar calendar = ci.Calendar;
-                    int currentWeek = calendar.GetWeekOfYear(Convert.ToDateTime(newObject.StartTime), CalendarWeekRule.FirstFourDayWeek, DayOfWeek.Monday);
+                    int currentWeek = calendar.GetWeekOfYear(newObject.StartTime, CalendarWeekRule.FirstFourDayWeek, DayOfWeek.Monday);
 
                     if (currentWeek % 2 == 0)
                     { // Even
@@ -74,8 +74,8 @@ namespace PrireRel.Calendar
                     newObject.DayOfWeek = Convert.ToInt32(DT.DayOfWeek) + 1;
                 }
                 
-                DateTime oldStartDate = Convert.ToDateTime(newObject.ValidFrom);
-                DateTime oldEndDate = Convert.ToDateTime(newObject.ValidTo);
+                DateTime oldStartDate = newObject.ValidFrom;
+                DateTime oldEndDate = newObject.ValidTo;
                 // A single-day entry moves to DT; a range is moved only when DT falls outside it,
                 // keeping its length, e.g. a 6-day range pasted on the 20th runs from the 20th to
                 // the 26th.
@@ -97,8 +97,8 @@ namespace PrireRel.Calendar
 
                 // StartTime and EndTime shift by the same number of minutes, so duration is
                 // unchanged.
-                newObject.StartTime = Convert.ToDateTime(newObject.StartTime).AddMinutes(minutesDifference);
-                newObject.EndTime = Convert.ToDateTime(newObject.EndTime).AddMinutes(minutesDifference);
+                newObject.StartTime = newObject.StartTime.AddMinutes(minutesDifference);
+                newObject.EndTime = newObject.EndTime.AddMinutes(minutesDifference);
 
                 if (Resources != null)
                 {
@@ -182,8 +182,8 @@ namespace PrireRel.Calendar
 
             AvailabilityObject objStart = (AvailabilityObject)_DataObjects[0];
 
-            DateTime oldValidStart = Convert.ToDateTime(objStart.ValidFrom);
-            DateTime oldStart = Convert.ToDateTime(objStart.StartTime);
+            DateTime oldValidStart = objStart.ValidFrom;
+            DateTime oldStart = objStart.StartTime;
 
             DateTime newStart = new DateTime(oldStart.Year, oldStart.Month, oldStart.Day, DT.Hour, DT.Minute, DT.Second);
             TimeSpan differenceStart = newStart.Subtract(oldStart);
@@ -203,7 +203,7 @@ namespace PrireRel.Calendar
                 {
                     System.Globalization.CultureInfo ci = new System.Globalization.CultureInfo("da-DK");
                     System.Globalization.Calendar calendar = ci.Calendar;
-                    int currentWeek = calendar.GetWeekOfYear(Convert.ToDateTime(newObject.StartTime), CalendarWeekRule.FirstFourDayWeek, DayOfWeek.Monday);
+                    int currentWeek = calendar.GetWeekOfYear(newObject.StartTime, CalendarWeekRule.FirstFourDayWeek, DayOfWeek.Monday);
 
                     if (currentWeek % 2 == 0)
                     { // Even
@@ -220,8 +220,8 @@ namespace PrireRel.Calendar
                     newObject.DayOfWeek = Convert.ToInt32(DT.DayOfWeek) + 1;
                 }
 
-                DateTime oldStartDate = Convert.ToDateTime(newObject.ValidFrom);
-                DateTime oldEndDate = Convert.ToDateTime(newObject.ValidTo);
+                DateTime oldStartDate = newObject.ValidFrom;
+                DateTime oldEndDate = newObject.ValidTo;
                 if (oldStartDate.Date == oldEndDate.Date)
                 {
                     // Validity on a single day
@@ -238,8 +238,8 @@ namespace PrireRel.Calendar
                     }
                 }
 
-                newObject.StartTime = Convert.ToDateTime(newObject.StartTime).AddMinutes(minutesDifference);
-                newObject.EndTime = Convert.ToDateTime(newObject.EndTime).AddMinutes(minutesDifference);
+                newObject.StartTime = newObject.StartTime.AddMinutes(minutesDifference);
+                newObject.EndTime = newObject.EndTime.AddMinutes(minutesDifference);
 
                 // No null check here, unlike the other overload; passing null throws.
                 foreach (object resource in Resources)

@@ -41,7 +41,7 @@ namespace PrireRel.Calendar
 
             // Both ends are inclusive; a ValidTo with a time part after midnight still includes
             // that day.
-            if (DateTime.Compare(_CurrentDate, Convert.ToDateTime(o.ValidFrom)) >= 0 && DateTime.Compare(_CurrentDate, Convert.ToDateTime(o.ValidTo)) <= 0)
+            if (DateTime.Compare(_CurrentDate, o.ValidFrom) >= 0 && DateTime.Compare(_CurrentDate, o.ValidTo) <= 0)
             {
                 return true;
             }

@@ -184,11 +184,11 @@ namespace PrireRel.Calendar
             // First test environment related determinants
             // If the date of the appointment is outside the validity of the availability 
             // we should not continue eligibility checks regarding the duration and the time slot
-            if (DateTime.Compare(DT, Convert.ToDateTime(ValidFrom).Date) < 0)
+            if (DateTime.Compare(DT, ValidFrom.Date) < 0)
             {
                 return false;
             }
-            else if (DateTime.Compare(DT.Date, Convert.ToDateTime(ValidTo).Date) > 0)
+            else if (DateTime.Compare(DT.Date, ValidTo.Date) > 0)
             {
                 return false;
             }

@@ -200,11 +200,11 @@ namespace PrireRel.Controls
 							DrawShadow(g);
 							if (this.Enabled) {
 								using (Brush myBrush = FontBrush()) {
-									g.DrawString(this.Text, VFont, myBrush, Convert.ToSingle(x), Convert.ToSingle(y), sf);
+									g.DrawString(this.Text, VFont, myBrush, x, y, sf);
 								}
 							} else {
 								using (Brush disabledBrush = this.DisabledFontBrush()) {
-									g.DrawString(this.Text, VFont, disabledBrush, Convert.ToSingle(x), Convert.ToSingle(y), sf);
+									g.DrawString(this.Text, VFont, disabledBrush, x, y, sf);
 								}
 							}
 						}
@@ -213,7 +213,7 @@ namespace PrireRel.Controls
 								g.FillRegion(mouseOverBGBrush, this.Region);
 							}
 							using (Brush mouseOverBrush = MOFontBrush()) {
-								g.DrawString(this.Text, VFont, mouseOverBrush, Convert.ToSingle(x), Convert.ToSingle(y), sf);
+								g.DrawString(this.Text, VFont, mouseOverBrush, x, y, sf);
 							}
 						}
 						if (state == States.Pushed) {
@@ -221,7 +221,7 @@ namespace PrireRel.Controls
 								g.FillRegion(mouseOverBGBrush, this.Region);
 							}
 							using (Brush mouseOverBrush = MOFontBrush()) {
-								g.DrawString(this.Text, MOFont, mouseOverBrush, Convert.ToSingle(x), Convert.ToSingle(y), sf);
+								g.DrawString(this.Text, MOFont, mouseOverBrush, x, y, sf);
 							}
 						}
 						// Painting is completed, now draw the frame.

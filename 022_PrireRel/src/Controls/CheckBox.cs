@@ -123,7 +123,7 @@ namespace PrireRel.Controls
 
 
 			// Centres an 11-pixel glyph box vertically. A client height of 17 gives Y = 3.
-			checkRect.Y = Convert.ToInt32(this.ClientRectangle.Y + (checkRect.Height - 11) / 2);
+			checkRect.Y = this.ClientRectangle.Y + (checkRect.Height - 11) / 2;
 
 			switch (this.CheckAlign) {
 				case ContentAlignment.MiddleLeft:

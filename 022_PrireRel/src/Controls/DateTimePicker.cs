@@ -343,8 +343,8 @@ namespace PrireRel.Controls
 		{
 			// Integer division gives the centre. For X=102 and width 17, the centre x is 102+8 =
 			// 110.
-			int iButtonCenter = Convert.ToInt32(rcButton.X + (rcButton.Width / 2));
-			int jButtonCenter = Convert.ToInt32(rcButton.Y + (rcButton.Height / 2));
+			int iButtonCenter = rcButton.X + (rcButton.Width / 2);
+			int jButtonCenter = rcButton.Y + (rcButton.Height / 2);
 			using (Drawing.Pen p = new Pen(theColor, (float) 1))
 			{
 				// These draw two chevrons, each four pixels wide: an upper one from y-2 to y and a

@@ -221,12 +221,12 @@ namespace PrireRel.Controls
             {
                 R.Height += 1;
             }
-            p.AddLine(R.X, R.Y + R.Height - TmpSpacer, R.X, R.Y + System.Convert.ToInt32(TmpRect.Height / 2));
+            p.AddLine(R.X, R.Y + R.Height - TmpSpacer, R.X, R.Y + (TmpRect.Height / 2));
             p.AddArc(TmpRect, 180, 90);
             p.AddLine(R.X + TmpRect.Width, R.Y, R.X + R.Width - TmpRect.Width, R.Y);
             TmpRect.X += R.Width - TmpRect.Width;
             p.AddArc(TmpRect, 270, 90);
-            p.AddLine(TmpRect.X + TmpRect.Width, TmpRect.Y + System.Convert.ToInt32(TmpRect.Height / 2), TmpRect.X + TmpRect.Width, R.Y + R.Height - TmpSpacer);
+            p.AddLine(TmpRect.X + TmpRect.Width, TmpRect.Y + (TmpRect.Height / 2), TmpRect.X + TmpRect.Width, R.Y + R.Height - TmpSpacer);
             // The selected frame is left open at the bottom, so no line separates it from the
             // page. Unselected frames are closed.
             if (!Selected)

@@ -114,7 +114,7 @@ namespace PrireRel.Controls
             int avgwidth = 0;
             if (Children.Count > 1)
             {
-                avgwidth = System.Convert.ToInt32(parentwidth / Children.Count);
+                avgwidth = parentwidth / Children.Count;
             }
             else
             {

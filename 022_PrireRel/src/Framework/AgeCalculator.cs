@@ -177,12 +177,12 @@ namespace PrireRel.Framework
                 // DateDiff by year only counts calendar-year boundaries, so one year is subtracted
                 // below if the birthday has not yet been reached in AtDate's year.
                 Age = Microsoft.VisualBasic.DateAndTime.DateDiff(Microsoft.VisualBasic.DateInterval.Year, birthdate, AtDate, Microsoft.VisualBasic.FirstDayOfWeek.Monday, Microsoft.VisualBasic.FirstWeekOfYear.FirstFourDays);
-                if (AtDate.Month < Convert.ToInt32(birthdate.Month)) {
+                if (AtDate.Month < birthdate.Month) {
                     Age--;
                 } else {
                     // The non-short-circuit & evaluates both sides; both are side-effect free, so
                     // the result matches &&.
-                    if ((AtDate.Day < Convert.ToInt32(birthdate.Day)) & AtDate.Month == Convert.ToInt32(birthdate.Month)) {
+                    if ((AtDate.Day < birthdate.Day) & AtDate.Month == birthdate.Month) {
                         Age--;
                     }
                 }

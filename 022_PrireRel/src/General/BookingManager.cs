@@ -289,9 +289,9 @@ namespace PrireRel.General
 
       // Trims the merged list, since each chair alone may return up to Count slots; e.g. three
       // chairs with Count 5 can give 15 before trimming.
-      if (result.Count > Convert.ToInt32(criteria.Count))
+      if (result.Count > criteria.Count)
       {
-        result.RemoveRange(Convert.ToInt32(criteria.Count), result.Count - Convert.ToInt32(criteria.Count));
+        result.RemoveRange(criteria.Count, result.Count - criteria.Count);
       }
 
       return result.ToArray();

@@ -520,7 +520,7 @@ namespace PrireRel.General
                 return null;
             }
 
-            return Convert.ToInt32(cob.ClinicId);
+            return cob.ClinicId;
         }
 
         [DatabaseField(ITEM_CURRENT_BOOKING_NOTIFICATION_STATUS)]

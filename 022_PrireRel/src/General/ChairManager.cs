@@ -121,7 +121,7 @@ namespace PrireRel.General
             ChairObject theChair = (ChairObject)GetObjectByID(Id);
             if (theChair != null)
             {
-                return Convert.ToString(theChair.Name);
+                return theChair.Name;
             }
             else
             {

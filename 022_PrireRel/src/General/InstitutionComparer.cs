@@ -21,7 +21,7 @@ public class InstitutionComparer : IComparer  {
         else
             {
             // SortOrder is already an int, so this comparison is purely numeric.
-            return (Convert.ToInt32(a.SortOrder)).CompareTo(Convert.ToInt32(b.SortOrder));
+            return a.SortOrder.CompareTo(b.SortOrder);
             }
 
         }

@@ -15,10 +15,10 @@ namespace PrireRel.General
             // The item's Tag must hold an InstitutionObject, or the cast throws.
             InstitutionObject inst = (InstitutionObject)CLVI.Tag;
 
-			CLVI.Text = Convert.ToString(inst.Name);
+			CLVI.Text = inst.Name;
 			// Sub-item order gives the columns short name and then sort order, after the name in
 			// the item text.
-			CLVI.SubItems.AddRange(new string[]	{Convert.ToString(inst.ShortName),
+			CLVI.SubItems.AddRange(new string[]	{inst.ShortName,
 												Convert.ToString(inst.SortOrder)});
 		}
 

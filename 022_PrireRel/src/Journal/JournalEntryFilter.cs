@@ -30,7 +30,7 @@ namespace PrireRel.Journal
             JournalVisualMetaDataObject journalVisualMetaDataObject = null;
 
             journalVisualMetaDataObject = Statics.TMCJournalEntryManager.GetJournalVisualMetaDataObject(
-                Convert.ToString(jeo.DiagnosisClassId));
+                jeo.DiagnosisClassId);
             // An entry with no visual metadata for its diagnosis class id is always shown.
             if (journalVisualMetaDataObject == null)
                 return true;

@@ -177,7 +177,7 @@ namespace PrireRel.Journal
             JournalSymbolObject JSO =GetSymbol(klassId);
             if (JSO == null)
                 return "-";
-            return Convert.ToString(JSO.Term);
+            return JSO.Term;
         }
 
         /// <summary>
@@ -1112,7 +1112,7 @@ namespace PrireRel.Journal
 
             foreach (JournalSymbolObject obj in AL)
             {
-                if (Convert.ToString(obj.ClassId).StartsWith(KlassGruppeId))
+                if (obj.ClassId.StartsWith(KlassGruppeId))
                     ret.Add(obj);
             }
             if (AddWildcard)

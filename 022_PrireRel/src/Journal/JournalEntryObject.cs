@@ -97,7 +97,7 @@ namespace PrireRel.Journal
                 // The parts are joined with '|'. EventId "E7", DiagnosisGepjId 3 and
                 // InterventionGepjId 45 give "E7|3|45". A null EventId adds nothing, and the key
                 // then starts with the separator.
-                return System.Convert.ToString(EventId) + "|" + DiagnosisGepjId + "|" + InterventionGepjId;
+                return EventId + "|" + DiagnosisGepjId + "|" + InterventionGepjId;
             }
 
             set

@@ -10,7 +10,7 @@ namespace PrireRel.Journal
 		public int Compare(JournalSymbolObject x, JournalSymbolObject y)
 		{
 			// Orders symbols by class id as strings, so "10" sorts before "9".
-			return (Convert.ToString(x.ClassId).CompareTo(y.ClassId));
+			return (x.ClassId.CompareTo(y.ClassId));
 		}
 	}
 }

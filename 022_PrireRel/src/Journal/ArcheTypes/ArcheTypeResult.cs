@@ -50,7 +50,7 @@ namespace PrireRel.Journal.ArcheTypes
 				// not stop at the first.
 				foreach (JournalRInfoElementObject e in ELS)
 				{
-					if (Convert.ToString(e.Meaning) == token)
+					if (e.Meaning == token)
 					{ // FINDING_12345
 						ELE = e;
 						found = true;
@@ -91,7 +91,7 @@ namespace PrireRel.Journal.ArcheTypes
 				ELE = null;
 				foreach (JournalRInfoElementObject e in ELS)
 				{ // FINDING_12345
-					if (Convert.ToString(e.Meaning) == token)
+					if (e.Meaning == token)
 					{ // FINDING_12345
 						ELE = e;
 						NELS = e.RinfoElements;

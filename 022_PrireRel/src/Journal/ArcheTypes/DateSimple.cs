@@ -29,7 +29,7 @@ namespace PrireRel.Journal.ArcheTypes
 				string retDateString = null;
 				try
 				{
-					retDateString = Convert.ToString(getSingleValue(JournalRInfoBuilder.RINFO_FINDING + "/" + this.Jiro.ResultType).Value);
+					retDateString = getSingleValue(JournalRInfoBuilder.RINFO_FINDING + "/" + this.Jiro.ResultType).Value;
 					// The space becomes "T" so the text parses as an ISO-style date.
 					retDateString = retDateString.Replace(" ", "T");
 					try

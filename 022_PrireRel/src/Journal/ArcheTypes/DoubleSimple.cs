@@ -27,7 +27,7 @@ namespace PrireRel.Journal.ArcheTypes
 			{
 				try
 				{
-					string stringvalue = Convert.ToString(getSingleValue(JournalRInfoBuilder.RINFO_FINDING + "/" + Jiro.ResultType).Value);
+					string stringvalue = getSingleValue(JournalRInfoBuilder.RINFO_FINDING + "/" + Jiro.ResultType).Value;
 					return double.Parse(stringvalue.Replace(".", Thread.CurrentThread.CurrentCulture.NumberFormat.NumberDecimalSeparator));
 				}
 				catch (Exception)

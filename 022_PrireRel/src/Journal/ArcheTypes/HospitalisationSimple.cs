@@ -112,7 +112,7 @@ namespace PrireRel.Journal.ArcheTypes
                 {
                     // "12" reads as 12. Empty or non-numeric text reads as 0. Text beyond the int
                     // range throws OverflowException, which is not caught here.
-                    return int.Parse(Convert.ToString(getSingleValue(JournalRInfoBuilder.RINFO_FINDING + "/" + JournalRInfoBuilder.RINFO_HOSP_HOSPITALISATIONDURATION).Value));
+                    return int.Parse(getSingleValue(JournalRInfoBuilder.RINFO_FINDING + "/" + JournalRInfoBuilder.RINFO_HOSP_HOSPITALISATIONDURATION).Value);
                 }
                 catch (FormatException fe)
                 {

@@ -25,7 +25,7 @@ namespace PrireRel.Journal.ArcheTypes
 			{
 				try
 				{
-					return int.Parse(Convert.ToString(getSingleValue(JournalRInfoBuilder.RINFO_FINDING + "/" + Jiro.ResultType).Value));
+					return int.Parse(getSingleValue(JournalRInfoBuilder.RINFO_FINDING + "/" + Jiro.ResultType).Value);
 				}
 				catch (FormatException)
 				{
