@@ -51,7 +51,7 @@ namespace PrireRel.Calendar
                 // will now remain the same - the way it is saved
                 // in the database was changed to minimize hardcoding
                 //
-                if (Convert.ToDouble(newObject.Period) != 3)
+                if (newObject.Period != 3)
                 {
                     System.Globalization.CultureInfo ci = new System.Globalization.CultureInfo("da-DK");
                     System.Globalization.Calendar calendar = ci.Calendar;
@@ -69,7 +69,7 @@ namespace PrireRel.Calendar
 
                 // Day 0 means every day and is kept; otherwise the entry moves to DT's weekday on
                 // a 1-based scale with Sunday as 1.
-                if (Convert.ToDouble(newObject.DayOfWeek) > 0)
+                if (newObject.DayOfWeek > 0)
                 {
                     newObject.DayOfWeek = Convert.ToInt32(DT.DayOfWeek) + 1;
                 }
@@ -199,7 +199,7 @@ namespace PrireRel.Calendar
                 // will now remain the same - the way it is saved
                 // in the database was changed to minimize hardcoding
                 //
-                if (Convert.ToDouble(newObject.Period) != 3)
+                if (newObject.Period != 3)
                 {
                     System.Globalization.CultureInfo ci = new System.Globalization.CultureInfo("da-DK");
                     System.Globalization.Calendar calendar = ci.Calendar;
@@ -215,7 +215,7 @@ namespace PrireRel.Calendar
                     }
                 }
 
-                if (Convert.ToDouble(newObject.DayOfWeek) > 0)
+                if (newObject.DayOfWeek > 0)
                 {
                     newObject.DayOfWeek = Convert.ToInt32(DT.DayOfWeek) + 1;
                 }

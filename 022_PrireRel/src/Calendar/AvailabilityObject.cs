@@ -216,21 +216,21 @@ namespace PrireRel.Calendar
                     }
                 }
 
-                if (Convert.ToDouble(DayOfWeek) != 0)
+                if (DayOfWeek != 0)
                 {
-                    if (!(((int)DT.DayOfWeek) + 1 == Convert.ToDouble(this.DayOfWeek)))
+                    if (!(((int)DT.DayOfWeek) + 1 == this.DayOfWeek))
                     {
                         return false;
                     }
                 }
 
-                if (Convert.ToDouble(Period) != 0 && Convert.ToDouble(Period) != 3)
+                if (Period != 0 && Period != 3)
                 {
                     GregorianCalendar c = new GregorianCalendar();
                     // Week 1 holds the first Thursday with Monday starts; (week % 2) + 1 gives 1
                     // for even and 2 for odd, e.g. week 10 matches Period 1.
                     int currentWeek = c.GetWeekOfYear(DT, CalendarWeekRule.FirstFourDayWeek, System.DayOfWeek.Monday);
-                    if (!((currentWeek % 2) + 1 == Convert.ToDouble(Period)))
+                    if (!((currentWeek % 2) + 1 == Period))
                     {
                         return false;
                     }

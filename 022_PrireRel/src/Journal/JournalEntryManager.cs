@@ -999,7 +999,7 @@ namespace PrireRel.Journal
                 }
                 else
                 {
-                    if (Convert.ToDouble(JSO.IsUsed) != 0)
+                    if (JSO.IsUsed)
                     {
                         o[0] = JSO.ClassId;
                         o[1] = JSO.Term;
@@ -1281,7 +1281,7 @@ namespace PrireRel.Journal
             {
                 // Ids that are empty or zero are skipped. Material ids get no such check, so a
                 // material with id 0 is still sent.
-                if (Convert.ToString(jeo.DiagnosisGepjId) != "" && Convert.ToDouble(jeo.DiagnosisGepjId) != 0)
+                if (Convert.ToString(jeo.DiagnosisGepjId) != "" && jeo.DiagnosisGepjId != 0)
                 {
                     // ArrayList.Contains compares the boxed values, so the same number is sent
                     // only once, even when it appears as both a diagnosis id and an intervention
@@ -1294,7 +1294,7 @@ namespace PrireRel.Journal
                         searchcriterias.Add(jec);
                     }
                 }
-                if (Convert.ToString(jeo.InterventionGepjId) != "" && Convert.ToDouble(jeo.InterventionGepjId) != 0)
+                if (Convert.ToString(jeo.InterventionGepjId) != "" && jeo.InterventionGepjId != 0)
                 {
                     if (!ids.Contains(jeo.InterventionGepjId))
                     {
