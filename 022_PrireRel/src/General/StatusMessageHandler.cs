@@ -27,7 +27,7 @@ namespace PrireRel.General
         /// <summary>
         /// Caps the history at 19 entries; adding the 20th removes the oldest.
         /// </summary>
-        private const int MAX_STATUS_MESSAGES_COUNT = 19; // Hotfix 0010711 2006.07.04 Changed 20 to 19
+        private const int MAX_STATUS_MESSAGES_COUNT = 19; // 2006.07.04 Changed 20 to 19
 
         /// <summary>
         /// sets a statustext on all listeners
@@ -186,7 +186,7 @@ namespace PrireRel.General
                 {
                     return; // Don't remove. Don't want to hang here
                 }
-                if (Listeners.Contains(Listener)) // Hotfix 0010711 2006.07.04 Changed .Count to .Contains(<object>)
+                if (Listeners.Contains(Listener)) // 2006.07.04 Changed .Count to .Contains(<object>)
                 {
                     Listeners.Remove(Listener);
                     log.Debug("removed a statusbar as listener");
