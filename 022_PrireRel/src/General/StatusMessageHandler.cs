@@ -34,7 +34,6 @@ namespace PrireRel.General
         /// </summary>
         public void SetStatusMessage(string Msg, bool KeepInHistory)
         {
-            StatusBarMain tmp = null;
             // If the lock is not acquired in time, the status text is not shown and is not added
             // to history either.
             if (!lockIdent.WaitOne(CONST_TIMEOUT, false))
@@ -43,10 +42,9 @@ namespace PrireRel.General
             }
             // Every listener is cast to StatusBarMain, so a listener of any other
             // IStatusMessageListener type throws here while the mutex is held.
-            foreach (StatusBarMain qqq in Listeners)
+            foreach (StatusBarMain statusBar in Listeners)
             {
-                tmp = qqq;
-                tmp.SetStatusbarText(Msg);
+                statusBar.SetStatusbarText(Msg);
             }
             lockIdent.ReleaseMutex();
             // An empty message still clears the status bars but is never stored in history.
@@ -112,15 +110,13 @@ namespace PrireRel.General
         /// </summary>
         public void ShowNetwork(bool ShowNetworkActivity)
         {
-            StatusBarMain tmp = null;
             if (!lockIdent.WaitOne(CONST_TIMEOUT, false))
             {
                 return;// Don't do it. Don't want to hang here
             }
-            foreach (StatusBarMain qqq in Listeners)
+            foreach (StatusBarMain statusBar in Listeners)
             {
-                tmp = qqq;
-                tmp.ShowNetwork(ShowNetworkActivity);
+                statusBar.ShowNetwork(ShowNetworkActivity);
             }
             lockIdent.ReleaseMutex();
         }
