@@ -70,12 +70,12 @@ namespace PrireRel.Controls
                     // Tricky: will show mixed fonts as one
                     if (this.SelectionFont != null)
                     {
-                        System.Drawing.Font f2; 
-                        f2 = this.SelectionFont;
+                        System.Drawing.Font selectionFont; 
+                        selectionFont = this.SelectionFont;
                         // XOR flips only the Bold flag and keeps the rest: Bold | Italic becomes
                         // Italic, and Italic becomes Bold | Italic.
                         System.Drawing.FontStyle fs = this.SelectionFont.Style ^ System.Drawing.FontStyle.Bold;
-                        this.SelectionFont = new System.Drawing.Font(f2.FontFamily, f2.Size, fs);
+                        this.SelectionFont = new System.Drawing.Font(selectionFont.FontFamily, selectionFont.Size, fs);
                     }
                 }
 
@@ -87,10 +87,10 @@ namespace PrireRel.Controls
                     // Tricky: will show mixed fonts as one
                     if (this.SelectionFont != null)
                     {
-                        System.Drawing.Font f2; 
-                        f2 = this.SelectionFont;
+                        System.Drawing.Font selectionFont; 
+                        selectionFont = this.SelectionFont;
                         System.Drawing.FontStyle fs = this.SelectionFont.Style ^ System.Drawing.FontStyle.Italic;
-                        this.SelectionFont = new System.Drawing.Font(f2.FontFamily, f2.Size, fs);
+                        this.SelectionFont = new System.Drawing.Font(selectionFont.FontFamily, selectionFont.Size, fs);
                     }
                 }
 
@@ -102,10 +102,10 @@ namespace PrireRel.Controls
                     // Tricky: will show mixed fonts as one
                     if (this.SelectionFont != null)
                     {
-                        System.Drawing.Font f2; 
-                        f2 = this.SelectionFont;
+                        System.Drawing.Font selectionFont; 
+                        selectionFont = this.SelectionFont;
                         System.Drawing.FontStyle fs = this.SelectionFont.Style ^ System.Drawing.FontStyle.Underline;
-                        this.SelectionFont = new System.Drawing.Font(f2.FontFamily, f2.Size, fs);
+                        this.SelectionFont = new System.Drawing.Font(selectionFont.FontFamily, selectionFont.Size, fs);
                     }
                 }
             }

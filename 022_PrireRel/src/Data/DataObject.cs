@@ -160,20 +160,20 @@ namespace PrireRel.Data
         {
             DataObject DO = this.GetNewInstance();
             DO.ReplaceItems((Hashtable)this.Items.Clone());
-            ArrayList keyList1 = new ArrayList(DO.Items.Keys);
+            ArrayList keys = new ArrayList(DO.Items.Keys);
 
-            foreach (object key in keyList1)
+            foreach (object key in keys)
             {
                 object o = DO.Items[key];
                 if (o != null)
                     if (o.GetType().Equals(typeof(System.Collections.ArrayList)))
                     {
-                        ArrayList o2 = (ArrayList)o;
-                        if (o2.Count != 0)
+                        ArrayList list = (ArrayList)o;
+                        if (list.Count != 0)
                         {
-                            ArrayList o3 = new ArrayList();
-                            o3.AddRange(o2.ToArray());
-                            DO.Items[key] = o3;
+                            ArrayList copy = new ArrayList();
+                            copy.AddRange(list.ToArray());
+                            DO.Items[key] = copy;
                         }
                     }
             }

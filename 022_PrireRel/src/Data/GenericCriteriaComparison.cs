@@ -453,13 +453,13 @@ namespace PrireRel.Data
 			
 			if(orig.Length.Equals(1) && other.Length.Equals(1))
 			{				
-				System.Type type2 = origCrit.ResolvePropertyType(key);
-				if(type2 == null)
+				System.Type propertyType = origCrit.ResolvePropertyType(key);
+				if(propertyType == null)
 				{
 					return false;
 				}
 				
-				if(type2.Equals(typeof(int)))
+				if(propertyType.Equals(typeof(int)))
 				{			
 					List<int> origValueMultiCompare = new List<int>();
 					// int.Parse throws when the item value or any listed entry is not numeric, so
@@ -505,7 +505,7 @@ namespace PrireRel.Data
 					}
 					return true;
 				}
-				else if(type2.Equals(typeof(string)))
+				else if(propertyType.Equals(typeof(string)))
 				{
 					List<string> origValueMultiCompare = new List<string>();
 					origValueMultiCompare.Add(origValue.ToString());
@@ -569,12 +569,12 @@ namespace PrireRel.Data
 			
 			if(orig.Length.Equals(1))
 			{				
-				System.Type type2 = origCrit.ResolvePropertyType(key);
-				if(type2 == null)
+				System.Type propertyType = origCrit.ResolvePropertyType(key);
+				if(propertyType == null)
 				{
 					return false;
 				}
-				if(type2.Equals(typeof(int)))
+				if(propertyType.Equals(typeof(int)))
 				{			
 					List<int> origValueMultiCompare = new List<int>();
 					origValueMultiCompare.Add(int.Parse(origValue.ToString()));
@@ -603,7 +603,7 @@ namespace PrireRel.Data
 					}
 					return true;
 				}
-				else if(type2.Equals(typeof(string)))
+				else if(propertyType.Equals(typeof(string)))
 				{
 					List<string> origValueMultiCompare = new List<string>();
 					origValueMultiCompare.Add(origValue.ToString());

@@ -54,11 +54,11 @@ namespace PrireRel.Data
 			{
 				if(DataObj.Items.ContainsKey(key))
 				{
-					object oVC1 = Items[key];
-					object oVC2 = DataObj.Items[key];
+					object ownValue = Items[key];
+					object otherValue = DataObj.Items[key];
 					
 					//Handling of ArrayLists for the comparing of two criterias					
-					if(oVC2 == null || !(oVC1.GetType().ToString().Equals(oVC2.GetType().ToString())))
+					if(otherValue == null || !(ownValue.GetType().ToString().Equals(otherValue.GetType().ToString())))
 					{
 						return false;
 					}
@@ -66,17 +66,17 @@ namespace PrireRel.Data
 					// For ArrayLists the remaining keys are still checked afterwards.
 					// The criteria list must be strictly longer than the record's list,
 					// and then only the first elements are compared as text.
-					if(oVC1.GetType().ToString().Equals(new System.Collections.ArrayList().GetType().ToString()))
+					if(ownValue.GetType().ToString().Equals(new System.Collections.ArrayList().GetType().ToString()))
 					{
-						if(!(((System.Collections.ArrayList)oVC1).Count>((System.Collections.ArrayList)oVC2).Count))
+						if(!(((System.Collections.ArrayList)ownValue).Count>((System.Collections.ArrayList)otherValue).Count))
 						{
 							return false;
 						}
-						if(((System.Collections.ArrayList)oVC1).Count==0)
+						if(((System.Collections.ArrayList)ownValue).Count==0)
 						{
 							continue;
 						}
-						if(((System.Collections.ArrayList)oVC1)[0].ToString()==((System.Collections.ArrayList)oVC2)[0].ToString())
+						if(((System.Collections.ArrayList)ownValue)[0].ToString()==((System.Collections.ArrayList)otherValue)[0].ToString())
 						{
 							continue;
 						}

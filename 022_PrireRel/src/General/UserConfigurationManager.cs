@@ -62,16 +62,16 @@ namespace PrireRel.General
 				UserConfigurationObject uco = new UserConfigurationObject();
 				System.Xml.XmlDocument CommandXml = null;
 				System.Xml.XmlDocument retValue = null;
-				ArrayList ar7 = null;
+				ArrayList configurations = null;
 
 				uco.UserId = UserId;
 
 				CommandXml = cmd.Build(uco, XML_COMMAND_GET_CONFIGURATION);
 				retValue = PrireRel.Data.Statics.TMCRequest.DoRequest(CommandXml);
-				ar7 = ParseResultToObjects(retValue, new UserConfigurationObject());
-				if(ar7.Count > 0)
+				configurations = ParseResultToObjects(retValue, new UserConfigurationObject());
+				if(configurations.Count > 0)
 				{
-					uco = (UserConfigurationObject)ar7[0];
+					uco = (UserConfigurationObject)configurations[0];
 					if(uco != null)
 					{
 						return uco.Configuration;

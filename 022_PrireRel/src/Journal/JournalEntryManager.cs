@@ -1087,9 +1087,9 @@ namespace PrireRel.Journal
             XmlDocument doc = (new AbstractCommand()).Build(JSRO, XML_COMMAND_FIND_SCOR_REGISTRATIONS);
             log.Debug("-----------FindSCORRegistration---------------");
             log.Debug(doc.InnerXml);
-            XmlDocument doc2 = TMCRequest.DoRequest(doc);
+            XmlDocument response = TMCRequest.DoRequest(doc);
 
-            DataObject[] ALDO = ParseResultToObjects(doc2, JSRO);
+            DataObject[] ALDO = ParseResultToObjects(response, JSRO);
 
             if (ALDO == null)
             {
@@ -1141,7 +1141,7 @@ namespace PrireRel.Journal
         {
             XmlDocument doc = (new AbstractCommand()).Build(JSRO, XML_COMMAND_CREATE_SCOR_REGISTRATION);
 
-            XmlDocument doc2 = TMCRequest.DoRequest(doc);
+            XmlDocument response = TMCRequest.DoRequest(doc);
 
             // The event is static, so every subscriber is notified for every manager instance. It
             // fires after the request, whatever the server replies.
