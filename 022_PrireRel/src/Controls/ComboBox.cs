@@ -287,8 +287,8 @@ namespace PrireRel.Controls
 								}
 								if (p!=null)
 								{
-									object oo=p.GetValue(o,null);
-									if (oo != null && oo.ToString().ToLower().StartsWith(searchstring.ToLower()))
+									object propertyValue=p.GetValue(o,null);
+									if (propertyValue != null && propertyValue.ToString().ToLower().StartsWith(searchstring.ToLower()))
 									{
 										this.SelectedItem=o;
 										break;

@@ -235,7 +235,7 @@ namespace PrireRel.Framework
         }
 
         public static string AgeToString(string cpr, DateTime atDate) {
-            string B1 = "";
+            string ageText = "";
             try {
                 DateTime birthdate = CprToDate(cpr);
                 // Only the months past the last whole year are shown, e.g. 14 months gives 2.
@@ -243,15 +243,15 @@ namespace PrireRel.Framework
 
                 // Any exception, such as an unparsable cpr, yields an empty string rather than
                 // propagating.
-                B1 = CalcAge(cpr, atDate) + " år og " + agemonths;
+                ageText = CalcAge(cpr, atDate) + " år og " + agemonths;
                 if (agemonths == 1)
-                    B1 += " md";
+                    ageText += " md";
                 else
-                    B1 += " mdr";
+                    ageText += " mdr";
             } catch {
-                B1 = "";
+                ageText = "";
             }
-            return B1;
+            return ageText;
         }
 
         public static int CprToAgeInMonths(string cpr, DateTime atDate) {

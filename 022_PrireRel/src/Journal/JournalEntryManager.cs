@@ -140,18 +140,18 @@ namespace PrireRel.Journal
         {
                 // Locations is keyed by UniqueKey, so the int is turned into a string here; an int
                 // key would never match a string key in the Hashtable.
-                JournalLocationObject JBO2 = ((JournalLocationObject) Locations[anatomyId + ""] );
-            if (JBO2 != null)
+                JournalLocationObject location = ((JournalLocationObject) Locations[anatomyId + ""] );
+            if (location != null)
             {
-                string key2 = JBO2.FocusSksCode;
+                string focusCode = location.FocusSksCode;
                     // Codes of 8 characters or fewer are used as they are, because wholeteeth only
                     // holds codes of that length (see GetLocations).
-                    if(key2.Length > 8) 
+                    if(focusCode.Length > 8) 
                     {
-                        key2 = key2.Substring(0,8);
+                        focusCode = focusCode.Substring(0,8);
                     }
-                JBO2 = ((JournalLocationObject) wholeteeth[key2]);
-                    return JBO2;    
+                location = ((JournalLocationObject) wholeteeth[focusCode]);
+                    return location;    
             }
             return null;
         }
