@@ -60,9 +60,9 @@ namespace PrireRel.CybeTor.PRIDANIA.Export.Client.Tasks.MedCom
                 return false;
             }
 
-            var vv = 0;
-            var vvv = 0;
-            var vvvv = 0;
+            var processedLines = 0;
+            var usedLines = 0;
+            var skippedLines = 0;
             List<int> letterInvoices = new List<int>();
             
             foreach( DataRow invoiceRow in sentInvoices.Rows )
@@ -99,7 +99,7 @@ namespace PrireRel.CybeTor.PRIDANIA.Export.Client.Tasks.MedCom
                 int ydelsescounter = 0;
                 foreach( DataRow invoiceLine in invoiceLines.Rows )
                 {
-                    vv++;
+                    processedLines++;
                     // Starts a new EDIRegning every 15 counted services. The counter only moves on
                     // public lines, so a private line that arrives at a multiple of 15 opens a
                     // further bill.
@@ -128,11 +128,11 @@ namespace PrireRel.CybeTor.PRIDANIA.Export.Client.Tasks.MedCom
                         }
                         ydelsescounter++;
 
-                        vvv++;
+                        usedLines++;
                     }
                     else
                     {
-                        vvvv++;
+                        skippedLines++;
                     }
                 }
 
@@ -149,9 +149,9 @@ namespace PrireRel.CybeTor.PRIDANIA.Export.Client.Tasks.MedCom
 
             }
 
-            log.DebugFormat( "Total invoice lines processed : {0}", vv );
-            log.DebugFormat( "Invoice lines used : {0}", vvv );
-            log.DebugFormat( "Invoice lines skipped due to productCode(Ydelsesnr)>=5000 : {0}", vvvv );
+            log.DebugFormat( "Total invoice lines processed : {0}", processedLines );
+            log.DebugFormat( "Invoice lines used : {0}", usedLines );
+            log.DebugFormat( "Invoice lines skipped due to productCode(Ydelsesnr)>=5000 : {0}", skippedLines );
 
             // With every invoice skipped there is no letter to write, as when none was found.
             if( letterInvoices.Count == 0 )
