@@ -226,7 +226,7 @@ namespace PrireRel.General
 
         public override string ToString()
         {
-            if (PhraseId == Convert.ToDouble((string)null) || PhraseText == null)
+            if (PhraseId == 0 || PhraseText == null)
             {
                 return base.ToString();
             }
