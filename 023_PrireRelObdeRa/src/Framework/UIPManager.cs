@@ -437,7 +437,7 @@ namespace PrireRel.ObdeRa.Framework
         /// </summary>
         public bool functionCompleteEventHandler(IUIProcess sender, FunctionCompleteEventArgs returnValues)
         {
-            //bug 16575: if the uip is the welcomepage then it cannot be closed.
+            //if the uip is the welcomepage then it cannot be closed.
             if (sender.GetType().Equals(typeof(WelcomeUIP)))
             {
                 return false;
@@ -615,7 +615,7 @@ namespace PrireRel.ObdeRa.Framework
             // collection.
             foreach (IUIProcess uip in new ArrayList(this._hstWindows.Values))
             {
-                //bug 16575: if the uip is the welcomepage then it cannot be closed.
+                //if the uip is the welcomepage then it cannot be closed.
                 if (!uip.GetType().Equals(typeof(WelcomeUIP)))
                 {
 
@@ -693,7 +693,6 @@ namespace PrireRel.ObdeRa.Framework
             // loop runs.
             foreach (IUIProcess uip in new ArrayList(this._hstWindows.Values))
             {
-                //debug 16575
                 //if window should not closed: just skip it and move on.
                 if (IsUIPIgnoredWhenClosingAll(uip))
                 {

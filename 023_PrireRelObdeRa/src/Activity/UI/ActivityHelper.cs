@@ -31,7 +31,7 @@ namespace PrireRel.ObdeRa.Activity.UI
             bool firstViewPort = true;
             foreach (ActivityObject item in acts)    
             { 
-                //FTOA-846/FTOA-654/FTOA-625: viewport is is actually only applicable to child for now
+                //viewport is is actually only applicable to child for now
                 if (item.EntityId.HasValue)
                 {
                     // EntityType.Value is read without a check, so an activity with an id but no
@@ -41,7 +41,7 @@ namespace PrireRel.ObdeRa.Activity.UI
                         LaunchFunctionEventAgrs args = new LaunchFunctionEventAgrs("F1100");
                         ChildObject childObject = (ChildObject)DataManagerFactory.childDataManager.GetObjectByID(item.EntityId.Value.ToString());
                         args.FuncArgs.Add("childObject", childObject);
-                        //FTOA-654: this was wrongly applied to parent and person in FTO
+                        //this was wrongly applied to parent and person
                         args.ViewPort = uip.ViewPortProvider.getNewViewPort(childObject.Cpr, firstViewPort, true);
                         if (args.ViewPort != null)
                             uip.OnFunctionLaunchRequest(uip, args);
@@ -91,7 +91,7 @@ namespace PrireRel.ObdeRa.Activity.UI
         }
 
         /// <summary>
-        /// the new way of implementing Notifications #1875
+        /// the new way of implementing Notifications
         /// </summary>
         public static void CreateAndShowNotifications(BaseUIP uip, ActivityObject activity)
         {

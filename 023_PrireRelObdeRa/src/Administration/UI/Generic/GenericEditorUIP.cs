@@ -263,7 +263,7 @@ namespace PrireRel.ObdeRa.Administration.UI.Generic
         /// </summary>
         private void menuItemDelete_Click(object sender, EventArgs e)
         {
-            log.Debug("handle menuitem delete"); //prompt if user really wants to delete (see tfsbug ticket #18.06).
+            log.Debug("handle menuitem delete"); //prompt if user really wants to delete.
             int selectedCount = ctrl.CLV.SelectedItems.Count;
             // With no selection the method returns without asking anything; the message text
             // switches between the singular and the plural form.
@@ -286,7 +286,7 @@ namespace PrireRel.ObdeRa.Administration.UI.Generic
                 log.Debug("deleting objects");
 
                 TMCStatusMessageHandler.Info("Sletter...", true);
-                //delete the dataobjects form the datalist and database (#1140)
+                //delete the dataobjects form the datalist and database
                 foreach (DataObject dataobject in ctrl.CLV.SelectedObjects)
                 {
                     ctrlEdit.DataManager.Remove(dataobject);
@@ -333,13 +333,13 @@ namespace PrireRel.ObdeRa.Administration.UI.Generic
 
         private void CLV_SelectedIndexChanged(object sender, EventArgs e)
         {
-            //ignore this event due to the FWTCO-273 error message
+            //ignore this event due to the error message
             if (ctrl.CLV.SelectedItems.Count == 0)
                 return;
 
             // Reselecting the row already being edited only re-enables the editor, so no
             // unsaved-changes prompt appears and the form is not reloaded.
-            if ((ctrl.CLV.SelectedItems.Count != 0) && (ctrl.CLV.SelectedItems[0].Tag == LastTag)) //already selected row. TFSBug 22.06
+            if ((ctrl.CLV.SelectedItems.Count != 0) && (ctrl.CLV.SelectedItems[0].Tag == LastTag)) //already selected row.
             {
                 ctrlEdit.editControl.Enabled = true;
                 return;
@@ -389,7 +389,7 @@ namespace PrireRel.ObdeRa.Administration.UI.Generic
                     watcher.ContentChanged -= GUIWatcher_ContentChanged;
                 }
                 ctrlEdit.DataObject = dataobject;
-                LastTag = dataobject; //Fix TFSBug 22.06
+                LastTag = dataobject;
                 if (watcher != null)
                 {
                     watcher.ContentChanged += GUIWatcher_ContentChanged;
