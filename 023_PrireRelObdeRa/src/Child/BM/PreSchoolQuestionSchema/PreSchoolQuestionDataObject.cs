@@ -576,101 +576,101 @@ namespace PrireRel.ObdeRa.Child.BM.PreSchoolQuestionSchema
 
 
                 //DATE:
-                mainNode.SubResults.Add(((DateSimple)new DateSimple(ELEM_PRESCHOOL_VISITATION_DATE, this.PreSchoolVisitationDate)).Result);
+                mainNode.SubResults.Add((new DateSimple(ELEM_PRESCHOOL_VISITATION_DATE, this.PreSchoolVisitationDate)).Result);
 
                 //Present at visitation (multiple):
                 if (MotherPresent.IsTrue)
-                    mainNode.SubResults.Add(((KlassSimple)new KlassSimple(ELEM_PRESENT_AT_VISITATION,CONST_MOTHER_PRESENT)).Result);
+                    mainNode.SubResults.Add((new KlassSimple(ELEM_PRESENT_AT_VISITATION,CONST_MOTHER_PRESENT)).Result);
                 if (FatherPresent.IsTrue)
-                    mainNode.SubResults.Add(((KlassSimple)new KlassSimple(ELEM_PRESENT_AT_VISITATION,CONST_FATHER_PRESENT)).Result);
+                    mainNode.SubResults.Add((new KlassSimple(ELEM_PRESENT_AT_VISITATION,CONST_FATHER_PRESENT)).Result);
                 if (OthersPresent.IsTrue)
-                    mainNode.SubResults.Add(((KlassSimple)new KlassSimple(ELEM_PRESENT_AT_VISITATION,CONST_OTHERS_PRESENT)).Result);
+                    mainNode.SubResults.Add((new KlassSimple(ELEM_PRESENT_AT_VISITATION,CONST_OTHERS_PRESENT)).Result);
                 if (ChildAlone.IsTrue)
-                    mainNode.SubResults.Add(((KlassSimple)new KlassSimple(ELEM_PRESENT_AT_VISITATION,CONST_CHILD_ALONE)).Result);
+                    mainNode.SubResults.Add((new KlassSimple(ELEM_PRESENT_AT_VISITATION,CONST_CHILD_ALONE)).Result);
 
                 // Only a null string is skipped here. An empty string is still written as an
                 // entry.
                 if (ClassLevel != null)
-                    mainNode.SubResults.Add(((StrSimple)new StrSimple(ELEM_CLASS_LEVEL,this.ClassLevel)).Result);
+                    mainNode.SubResults.Add((new StrSimple(ELEM_CLASS_LEVEL,this.ClassLevel)).Result);
 
                 // Yes and No are separate flags, and nothing here stops both from being true at
                 // once. If both are set, both entries are written, and a later load sets both
                 // flags again.
                 if (YesPartnerContactPrior.IsTrue)
-                    mainNode.SubResults.Add(((KlassSimple)new KlassSimple(ELEM_PARTNER_CONTACT_PRIOR,CONST_YES_PARTNER_CONTACT_PRIOR)).Result);
+                    mainNode.SubResults.Add((new KlassSimple(ELEM_PARTNER_CONTACT_PRIOR,CONST_YES_PARTNER_CONTACT_PRIOR)).Result);
                 if (NoPartnerContactPrior.IsTrue)
-                    mainNode.SubResults.Add(((KlassSimple)new KlassSimple(ELEM_PARTNER_CONTACT_PRIOR,CONST_NO_PARTNER_CONTACT_PRIOR)).Result);
+                    mainNode.SubResults.Add((new KlassSimple(ELEM_PARTNER_CONTACT_PRIOR,CONST_NO_PARTNER_CONTACT_PRIOR)).Result);
                 if (WhoPartnerContactPrior != null)
-                    mainNode.SubResults.Add(((StrSimple)new StrSimple(ELEM_WHO_PARTNER_CONTACT_PRIOR,this.WhoPartnerContactPrior)).Result);
+                    mainNode.SubResults.Add((new StrSimple(ELEM_WHO_PARTNER_CONTACT_PRIOR,this.WhoPartnerContactPrior)).Result);
 
                 if (YesPartnerContactAfter.IsTrue)
-                    mainNode.SubResults.Add(((KlassSimple)new KlassSimple(ELEM_PARTNER_CONTACT_AFTER,CONST_YES_PARTNER_CONTACT_AFTER)).Result);
+                    mainNode.SubResults.Add((new KlassSimple(ELEM_PARTNER_CONTACT_AFTER,CONST_YES_PARTNER_CONTACT_AFTER)).Result);
                 if (NoPartnerContactAfter.IsTrue)
-                    mainNode.SubResults.Add(((KlassSimple)new KlassSimple(ELEM_PARTNER_CONTACT_AFTER,CONST_NO_PARTNER_CONTACT_AFTER)).Result);
+                    mainNode.SubResults.Add((new KlassSimple(ELEM_PARTNER_CONTACT_AFTER,CONST_NO_PARTNER_CONTACT_AFTER)).Result);
                 if (WhoPartnerContactAfter != null)
-                    mainNode.SubResults.Add(((StrSimple)new StrSimple(ELEM_WHO_PARTNER_CONTACT_AFTER,this.WhoPartnerContactAfter)).Result);
+                    mainNode.SubResults.Add((new StrSimple(ELEM_WHO_PARTNER_CONTACT_AFTER,this.WhoPartnerContactAfter)).Result);
 
 
                 // Partner information is a multi-select group. "No comments" is its own option and
                 // is written alongside any other options that are ticked, with no check that the
                 // choices are exclusive.
                 if (PartnerInformationNoComments.IsTrue)
-                    mainNode.SubResults.Add(((KlassSimple)new KlassSimple(ELEM_PARTNER_INFORMATION,CONST_PARTNER_INFORMATION_NO_COMMENTS)).Result);
+                    mainNode.SubResults.Add((new KlassSimple(ELEM_PARTNER_INFORMATION,CONST_PARTNER_INFORMATION_NO_COMMENTS)).Result);
                 if (PartnerInformationInteraction.IsTrue)
-                    mainNode.SubResults.Add(((KlassSimple)new KlassSimple(ELEM_PARTNER_INFORMATION,CONST_PARTNER_INFORMATION_INTERACTION)).Result);
+                    mainNode.SubResults.Add((new KlassSimple(ELEM_PARTNER_INFORMATION,CONST_PARTNER_INFORMATION_INTERACTION)).Result);
                 if (PartnerInformationSchoolReadiness.IsTrue)
-                    mainNode.SubResults.Add(((KlassSimple)new KlassSimple(ELEM_PARTNER_INFORMATION,CONST_PARTNER_INFORMATION_SCHOOL_READINESS)).Result);
+                    mainNode.SubResults.Add((new KlassSimple(ELEM_PARTNER_INFORMATION,CONST_PARTNER_INFORMATION_SCHOOL_READINESS)).Result);
                 if (PartnerInformationMotorFunction.IsTrue)
-                    mainNode.SubResults.Add(((KlassSimple)new KlassSimple(ELEM_PARTNER_INFORMATION,CONST_PARTNER_INFORMATION_MOTOR_FUNCTION)).Result);
+                    mainNode.SubResults.Add((new KlassSimple(ELEM_PARTNER_INFORMATION,CONST_PARTNER_INFORMATION_MOTOR_FUNCTION)).Result);
                 if (PartnerInformationLanguage.IsTrue)
-                    mainNode.SubResults.Add(((KlassSimple)new KlassSimple(ELEM_PARTNER_INFORMATION,CONST_PARTNER_INFORMATION_LANGUAGE)).Result);
+                    mainNode.SubResults.Add((new KlassSimple(ELEM_PARTNER_INFORMATION,CONST_PARTNER_INFORMATION_LANGUAGE)).Result);
                 if (PartnerInformationOther.IsTrue)
-                    mainNode.SubResults.Add(((KlassSimple)new KlassSimple(ELEM_PARTNER_INFORMATION,CONST_PARTNER_INFORMATION_OTHER)).Result);
+                    mainNode.SubResults.Add((new KlassSimple(ELEM_PARTNER_INFORMATION,CONST_PARTNER_INFORMATION_OTHER)).Result);
                 if (PartnerInformationComments != null)
-                    mainNode.SubResults.Add(((StrSimple)new StrSimple(ELEM_PARTNER_INFORMATION_COMMENTS,this.PartnerInformationComments)).Result);
+                    mainNode.SubResults.Add((new StrSimple(ELEM_PARTNER_INFORMATION_COMMENTS,this.PartnerInformationComments)).Result);
 
 
                 // The survey topics are written as one entry for each ticked topic, all under
                 // ELEM_SURVEYCONTROL. This group's free-text comment goes under a separate
                 // element, ELEM_SURVEYCONTROL_COMMENTS.
                 if (SurveyControlNoComments.IsTrue)
-                    mainNode.SubResults.Add(((KlassSimple)new KlassSimple(ELEM_SURVEYCONTROL, CONST_SURVEYCONTROL_NOCOMMENTS)).Result);
+                    mainNode.SubResults.Add((new KlassSimple(ELEM_SURVEYCONTROL, CONST_SURVEYCONTROL_NOCOMMENTS)).Result);
                 if (SurveyControlFamily.IsTrue)
-                    mainNode.SubResults.Add(((KlassSimple)new KlassSimple(ELEM_SURVEYCONTROL, CONST_SURVEYCONTROL_FAMILY)).Result);
+                    mainNode.SubResults.Add((new KlassSimple(ELEM_SURVEYCONTROL, CONST_SURVEYCONTROL_FAMILY)).Result);
                 if (SurveyControlHearing.IsTrue)
-                    mainNode.SubResults.Add(((KlassSimple)new KlassSimple(ELEM_SURVEYCONTROL, CONST_SURVEYCONTROL_HEARING)).Result);
+                    mainNode.SubResults.Add((new KlassSimple(ELEM_SURVEYCONTROL, CONST_SURVEYCONTROL_HEARING)).Result);
                 if (SurveyControlMedicine.IsTrue)
-                    mainNode.SubResults.Add(((KlassSimple)new KlassSimple(ELEM_SURVEYCONTROL, CONST_SURVEYCONTROL_MEDICINE)).Result);
+                    mainNode.SubResults.Add((new KlassSimple(ELEM_SURVEYCONTROL, CONST_SURVEYCONTROL_MEDICINE)).Result);
                 if (SurveyControlVaccination.IsTrue)
-                    mainNode.SubResults.Add(((KlassSimple)new KlassSimple(ELEM_SURVEYCONTROL, CONST_SURVEYCONTROL_VACCINATION)).Result);
+                    mainNode.SubResults.Add((new KlassSimple(ELEM_SURVEYCONTROL, CONST_SURVEYCONTROL_VACCINATION)).Result);
                 if (SurveyControlRecreationScheme.IsTrue)
-                    mainNode.SubResults.Add(((KlassSimple)new KlassSimple(ELEM_SURVEYCONTROL, CONST_SURVEYCONTROL_RECREATION_SCHEME)).Result);
+                    mainNode.SubResults.Add((new KlassSimple(ELEM_SURVEYCONTROL, CONST_SURVEYCONTROL_RECREATION_SCHEME)).Result);
                 if (SurveyControlIncontinence.IsTrue)
-                    mainNode.SubResults.Add(((KlassSimple)new KlassSimple(ELEM_SURVEYCONTROL, CONST_SURVEYCONTROL_INCONTINENCE)).Result);
+                    mainNode.SubResults.Add((new KlassSimple(ELEM_SURVEYCONTROL, CONST_SURVEYCONTROL_INCONTINENCE)).Result);
                 if (SurveyControlContactProfessionalGroup.IsTrue)
-                    mainNode.SubResults.Add(((KlassSimple)new KlassSimple(ELEM_SURVEYCONTROL, CONST_SURVEYCONTROL_CONTACT_PROFESSIONAL_GROUP)).Result);
+                    mainNode.SubResults.Add((new KlassSimple(ELEM_SURVEYCONTROL, CONST_SURVEYCONTROL_CONTACT_PROFESSIONAL_GROUP)).Result);
                 if (SurveyControlChildDevelopmentObservation.IsTrue)
-                    mainNode.SubResults.Add(((KlassSimple)new KlassSimple(ELEM_SURVEYCONTROL, CONST_SURVEYCONTROL_CHILD_DEVELOPMENT_OBSERVATION)).Result);
+                    mainNode.SubResults.Add((new KlassSimple(ELEM_SURVEYCONTROL, CONST_SURVEYCONTROL_CHILD_DEVELOPMENT_OBSERVATION)).Result);
                 if (SurveyControlGrowth.IsTrue)
-                    mainNode.SubResults.Add(((KlassSimple)new KlassSimple(ELEM_SURVEYCONTROL, CONST_SURVEYCONTROL_GROWTH)).Result);
+                    mainNode.SubResults.Add((new KlassSimple(ELEM_SURVEYCONTROL, CONST_SURVEYCONTROL_GROWTH)).Result);
                 if (SurveyControlAdmissions.IsTrue)
-                    mainNode.SubResults.Add(((KlassSimple)new KlassSimple(ELEM_SURVEYCONTROL, CONST_SURVEYCONTROL_ADMISSIONS)).Result);
+                    mainNode.SubResults.Add((new KlassSimple(ELEM_SURVEYCONTROL, CONST_SURVEYCONTROL_ADMISSIONS)).Result);
                 if (SurveyControlChildHandicaps.IsTrue)
-                    mainNode.SubResults.Add(((KlassSimple)new KlassSimple(ELEM_SURVEYCONTROL, CONST_SURVEYCONTROL_CHILD_HANDICAPS)).Result);
+                    mainNode.SubResults.Add((new KlassSimple(ELEM_SURVEYCONTROL, CONST_SURVEYCONTROL_CHILD_HANDICAPS)).Result);
                 if (SurveyControlSight.IsTrue)
-                    mainNode.SubResults.Add(((KlassSimple)new KlassSimple(ELEM_SURVEYCONTROL, CONST_SURVEYCONTROL_SIGHT)).Result);
+                    mainNode.SubResults.Add((new KlassSimple(ELEM_SURVEYCONTROL, CONST_SURVEYCONTROL_SIGHT)).Result);
                 if (SurveyControlFamilyDiseases.IsTrue)
-                    mainNode.SubResults.Add(((KlassSimple)new KlassSimple(ELEM_SURVEYCONTROL, CONST_SURVEYCONTROL_FAMILY_DISEASES)).Result);
+                    mainNode.SubResults.Add((new KlassSimple(ELEM_SURVEYCONTROL, CONST_SURVEYCONTROL_FAMILY_DISEASES)).Result);
                 if (SurveyControlSmokingInHome.IsTrue)
-                    mainNode.SubResults.Add(((KlassSimple)new KlassSimple(ELEM_SURVEYCONTROL, CONST_SURVEYCONTROL_SMOKING_IN_HOME)).Result);
+                    mainNode.SubResults.Add((new KlassSimple(ELEM_SURVEYCONTROL, CONST_SURVEYCONTROL_SMOKING_IN_HOME)).Result);
                 if (SurveyControlOther.IsTrue)
-                    mainNode.SubResults.Add(((KlassSimple)new KlassSimple(ELEM_SURVEYCONTROL, CONST_SURVEYCONTROL_OTHER)).Result);
+                    mainNode.SubResults.Add((new KlassSimple(ELEM_SURVEYCONTROL, CONST_SURVEYCONTROL_OTHER)).Result);
                 if (SurveyControlAllergies.IsTrue)
-                    mainNode.SubResults.Add(((KlassSimple)new KlassSimple(ELEM_SURVEYCONTROL, CONST_SURVEYCONTROL_ALLERGIES)).Result);
+                    mainNode.SubResults.Add((new KlassSimple(ELEM_SURVEYCONTROL, CONST_SURVEYCONTROL_ALLERGIES)).Result);
                 if (SurveyControlFamilyAllergies.IsTrue)
-                    mainNode.SubResults.Add(((KlassSimple)new KlassSimple(ELEM_SURVEYCONTROL, CONST_SURVEYCONTROL_FAMILY_ALLERGIES)).Result);
+                    mainNode.SubResults.Add((new KlassSimple(ELEM_SURVEYCONTROL, CONST_SURVEYCONTROL_FAMILY_ALLERGIES)).Result);
                 if (SurveyControlComments != null)
-                    mainNode.SubResults.Add(((StrSimple)new StrSimple(ELEM_SURVEYCONTROL_COMMENTS, this.SurveyControlComments)).Result);
+                    mainNode.SubResults.Add((new StrSimple(ELEM_SURVEYCONTROL_COMMENTS, this.SurveyControlComments)).Result);
 
 
                 // For each statement the nurse ticks false, partly true or true, and each answer
@@ -678,53 +678,53 @@ namespace PrireRel.ObdeRa.Child.BM.PreSchoolQuestionSchema
                 // are told apart only by the element code. If more than one flag of the same
                 // statement is set, all of them are written.
                 if (LonerTrue.IsTrue)
-                    mainNode.SubResults.Add(((KlassSimple)new KlassSimple(ELEM_LONER, CONST_STATEMENT_TRUE)).Result);
+                    mainNode.SubResults.Add((new KlassSimple(ELEM_LONER, CONST_STATEMENT_TRUE)).Result);
                 if (LonerPartly.IsTrue)
-                    mainNode.SubResults.Add(((KlassSimple)new KlassSimple(ELEM_LONER, CONST_STATEMENT_PARTLY_TRUE)).Result);
+                    mainNode.SubResults.Add((new KlassSimple(ELEM_LONER, CONST_STATEMENT_PARTLY_TRUE)).Result);
                 if (LonerFalse.IsTrue)
-                    mainNode.SubResults.Add(((KlassSimple)new KlassSimple(ELEM_LONER, CONST_STATEMENT_FALSE)).Result);
+                    mainNode.SubResults.Add((new KlassSimple(ELEM_LONER, CONST_STATEMENT_FALSE)).Result);
 
 
                 if (AtLeastOneFriendTrue.IsTrue)
-                    mainNode.SubResults.Add(((KlassSimple)new KlassSimple(ELEM_AT_LEAST_ONE_FRIEND, CONST_STATEMENT_TRUE)).Result);
+                    mainNode.SubResults.Add((new KlassSimple(ELEM_AT_LEAST_ONE_FRIEND, CONST_STATEMENT_TRUE)).Result);
                 if (AtLeastOneFriendPartly.IsTrue)
-                    mainNode.SubResults.Add(((KlassSimple)new KlassSimple(ELEM_AT_LEAST_ONE_FRIEND, CONST_STATEMENT_PARTLY_TRUE)).Result);
+                    mainNode.SubResults.Add((new KlassSimple(ELEM_AT_LEAST_ONE_FRIEND, CONST_STATEMENT_PARTLY_TRUE)).Result);
                 if (AtLeastOneFriendFalse.IsTrue)
-                    mainNode.SubResults.Add(((KlassSimple)new KlassSimple(ELEM_AT_LEAST_ONE_FRIEND, CONST_STATEMENT_FALSE)).Result);
+                    mainNode.SubResults.Add((new KlassSimple(ELEM_AT_LEAST_ONE_FRIEND, CONST_STATEMENT_FALSE)).Result);
             
 
                 if (PopularTrue.IsTrue)
-                    mainNode.SubResults.Add(((KlassSimple)new KlassSimple(ELEM_POPULAR, CONST_STATEMENT_TRUE)).Result);
+                    mainNode.SubResults.Add((new KlassSimple(ELEM_POPULAR, CONST_STATEMENT_TRUE)).Result);
                 if (PopularPartly.IsTrue)
-                    mainNode.SubResults.Add(((KlassSimple)new KlassSimple(ELEM_POPULAR, CONST_STATEMENT_PARTLY_TRUE)).Result);
+                    mainNode.SubResults.Add((new KlassSimple(ELEM_POPULAR, CONST_STATEMENT_PARTLY_TRUE)).Result);
                 if (PopularFalse.IsTrue)
-                    mainNode.SubResults.Add(((KlassSimple)new KlassSimple(ELEM_POPULAR, CONST_STATEMENT_FALSE)).Result);
+                    mainNode.SubResults.Add((new KlassSimple(ELEM_POPULAR, CONST_STATEMENT_FALSE)).Result);
 
 
                 if (BulliedTrue.IsTrue)
-                    mainNode.SubResults.Add(((KlassSimple)new KlassSimple(ELEM_BULLIED, CONST_STATEMENT_TRUE)).Result);
+                    mainNode.SubResults.Add((new KlassSimple(ELEM_BULLIED, CONST_STATEMENT_TRUE)).Result);
                 if (BulliedPartly.IsTrue)
-                    mainNode.SubResults.Add(((KlassSimple)new KlassSimple(ELEM_BULLIED, CONST_STATEMENT_PARTLY_TRUE)).Result);
+                    mainNode.SubResults.Add((new KlassSimple(ELEM_BULLIED, CONST_STATEMENT_PARTLY_TRUE)).Result);
                 if (BulliedFalse.IsTrue)
-                    mainNode.SubResults.Add(((KlassSimple)new KlassSimple(ELEM_BULLIED, CONST_STATEMENT_FALSE)).Result);
+                    mainNode.SubResults.Add((new KlassSimple(ELEM_BULLIED, CONST_STATEMENT_FALSE)).Result);
 
 
                 if (TurnToGrownUpsTrue.IsTrue)
-                    mainNode.SubResults.Add(((KlassSimple)new KlassSimple(ELEM_TURN_TO_GROWN_UPS, CONST_STATEMENT_TRUE)).Result);
+                    mainNode.SubResults.Add((new KlassSimple(ELEM_TURN_TO_GROWN_UPS, CONST_STATEMENT_TRUE)).Result);
                 if (TurnToGrownUpsPartly.IsTrue)
-                    mainNode.SubResults.Add(((KlassSimple)new KlassSimple(ELEM_TURN_TO_GROWN_UPS, CONST_STATEMENT_PARTLY_TRUE)).Result);
+                    mainNode.SubResults.Add((new KlassSimple(ELEM_TURN_TO_GROWN_UPS, CONST_STATEMENT_PARTLY_TRUE)).Result);
                 if (TurnToGrownUpsFalse.IsTrue)
-                    mainNode.SubResults.Add(((KlassSimple)new KlassSimple(ELEM_TURN_TO_GROWN_UPS, CONST_STATEMENT_FALSE)).Result);
+                    mainNode.SubResults.Add((new KlassSimple(ELEM_TURN_TO_GROWN_UPS, CONST_STATEMENT_FALSE)).Result);
            
 
                 // The referral entry is written only when the flag is true, so it always carries
                 // the value true. A referral answered as false leaves no trace in the journal and
                 // reads back as Null.
                 if(Referral.IsTrue)
-                    mainNode.SubResults.Add(((BinarySimple)new BinarySimple(ELEM_REFERRAL, Referral.Value)).Result);
+                    mainNode.SubResults.Add((new BinarySimple(ELEM_REFERRAL, Referral.Value)).Result);
 
                 if (ChildPotential != null)
-                    mainNode.SubResults.Add(((StrSimple)new StrSimple(ELEM_CHILD_POTENTIAL, this.ChildPotential)).Result);
+                    mainNode.SubResults.Add((new StrSimple(ELEM_CHILD_POTENTIAL, this.ChildPotential)).Result);
 
                 // The caller always receives either exactly one main node or none. setFromResult
                 // relies on this shape when it reads only the first element.
