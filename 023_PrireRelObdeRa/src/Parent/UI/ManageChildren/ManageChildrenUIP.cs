@@ -30,14 +30,12 @@ namespace PrireRel.ObdeRa.Parent.UI.ManageChildren {
                 {
                     if (pcr.ChildId == ((ChildObject)ctrl.cleverListViewParents.SelectedObjects[0]).ChildId)
                     {
-                        ParentChildRelationObject u = (ParentChildRelationObject)pcr;
-
-                        f.Type = u.ParentType;
-                        f.Note = u.Note;
+                        f.Type = pcr.ParentType;
+                        f.Note = pcr.Note;
                         if (f.ShowDialog(ctrl) == DialogResult.OK)
                         {
-                            u.ParentType = f.Type;
-                            u.Note = f.Note;
+                            pcr.ParentType = f.Type;
+                            pcr.Note = f.Note;
 
                             // Keeps the object returned by Update as the current parent, so later
                             // edits act on the saved copy.
