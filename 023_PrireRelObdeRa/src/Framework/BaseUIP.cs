@@ -435,7 +435,7 @@ namespace PrireRel.ObdeRa.Framework
         {
             // Dictionary indexer: an unknown guid throws KeyNotFoundException rather than
             // returning null.
-            return (IUIProcess) _hstChildUIPs[guid];
+            return _hstChildUIPs[guid];
         }
 
         public void AddChildProcess(IUIProcess uip)

@@ -36,7 +36,7 @@ namespace PrireRel.ObdeRa.Framework {
 	    public override void startFunction () {
 			// The cast picks the FunctionArguments overload; without it the call would be
 			// ambiguous or recurse into this parameterless overload.
-			startFunction((FunctionArguments)null);
+			startFunction(null);
 		}
 
 	}

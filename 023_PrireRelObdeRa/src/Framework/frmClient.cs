@@ -760,7 +760,7 @@ namespace PrireRel.ObdeRa.Framework
 
 		public void print()
 		{
-			printProvider1.print((Form)this);
+			printProvider1.print(this);
 		}
 
 		public void RecalcMenuItemAdminEnabled()

@@ -587,7 +587,7 @@ namespace PrireRel.ObdeRa.Activity.UI
 						PrireRel.ObdeRa.Data.DataManagerFactory.personDataManager.GetDataList(new SingleFieldFilter("isActive", true)).Populate(comboBoxPersons, "Name");
 					}
 
-					comboBoxBookingCategory.SelectedIndex = (int)ATO.BookingCategory;
+					comboBoxBookingCategory.SelectedIndex = ATO.BookingCategory;
 
 					checkBoxAllowNotification.Checked = ATO.AllowNotification;
 				}

@@ -586,7 +586,7 @@ namespace PrireRel.ObdeRa.DocumentStore.UI
                 {
                     // The relation is looked up by the document id; a null result means the
                     // document did not come from a mailbox pickup.
-                    dpRelationObject = (DKALMessagePickupDocumentStoreRelationObject)((DataManager)DataManagerFactory.DKALMessagePickupDocumentStoreRelationManager).GetObjectByID(Convert.ToString(dsobject.DocumentId));
+                    dpRelationObject = (DKALMessagePickupDocumentStoreRelationObject)DataManagerFactory.DKALMessagePickupDocumentStoreRelationManager.GetObjectByID(Convert.ToString(dsobject.DocumentId));
                     if (dpRelationObject != null)
                     {
                         menuItemReply.Enabled = EnableNemSMS;

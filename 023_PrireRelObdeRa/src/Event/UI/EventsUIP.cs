@@ -713,7 +713,7 @@ namespace PrireRel.ObdeRa.Event.UI
 				}
 				else if (obj.Type == this.nemSMS.EventTypeIdForDigitalPost)
 				{
-					digitalPostEvents.Add((PatientEventObject)obj);
+					digitalPostEvents.Add(obj);
 				}
 			}
 			if (DataManagerFactory.keywordManager.EnableNemSMS && digitalPostEvents.Count > 0 && MessageBox.Show(digitalPostEvents.Count + " Digital Post hændelse(r) er ikke tilknyttet et barn/forældre. Vil du i stedet åbne de(t) relatere(de) dokument(er)?", "Åbn tilknyttet dokument", MessageBoxButtons.YesNo) == DialogResult.Yes)

@@ -45,7 +45,7 @@ namespace PrireRel.ObdeRa.Event.UI
 			{
 				// Header text is matched in lower case, so "Dato" and "dato" select the same
 				// column.
-				switch ((string)ch.Text.ToLower())
+				switch (ch.Text.ToLower())
 				{
 					case "type":
 						sCols.Add(patientEventType.GetItemText(objEvent.Type.ToString()));

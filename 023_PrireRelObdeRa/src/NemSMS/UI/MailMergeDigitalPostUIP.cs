@@ -140,7 +140,7 @@ namespace PrireRel.ObdeRa.NemSMS.UI
             string subject = Merge(ctrl.textBoxSubject.Text, header, data);
             string file = PrireRel.Framework.FileHelper.SaveToTempFile(Encoding.UTF8.GetBytes(Merge(ctrl.textBoxMessageContent.Text, header, data)),
                 string.Format("DigitalPost-{0}-{1}.txt", row.Person.PersonCpr, DateTime.Now.ToString("yyyyMMdd_HHmm")));
-            PrireRel.Framework.UploadResult stored = DocumentStoreHelper.CreateDocumentStoreDocument(file, subject, ((IEntity)row.Person).EntityId, "Digital post", false);
+            PrireRel.Framework.UploadResult stored = DocumentStoreHelper.CreateDocumentStoreDocument(file, subject, row.Person.EntityId, "Digital post", false);
             row.Saved = stored.Success ? "Ja" : stored.Msg;
             List<DKALOutgoingMessageDataObject> sent = helper.CreateDocumentMessage(row.Person.PersonCpr, recipients, subject, file, null, PrireRel.Framework.Statics.TMCUser.UserId);
             if (stored.Success)

@@ -769,8 +769,8 @@ namespace PrireRel.ObdeRa.Activity.DL.OutlookSync
             }
             
             // These casts throw if the sync type or status is not configured.
-            newAppointment.TypeId = (int)outlookConfig.pDefaultSyncType;
-            newAppointment.StatusId = (int)outlookConfig.pDefaultSyncStatus;
+            newAppointment.TypeId = outlookConfig.pDefaultSyncType;
+            newAppointment.StatusId = outlookConfig.pDefaultSyncStatus;
             newAppointment.ChildId = null;
             newAppointment.NrOfParticipants = 1;
             newAppointment.StartTime = oAppt.Start;

@@ -171,8 +171,8 @@ namespace PrireRel.ObdeRa.Activity.UI.CreateMultipleActivities
             ctrl.checkBoxMeetingTime.CheckedChanged += new EventHandler(checkBoxMeetingTime_CheckedChanged);
 
             // Not available options
-            DataManagerFactory.keywordManager.Populate("preferredTime", ctrl.comboBoxHourMask, (string)null);
-            DataManagerFactory.keywordManager.Populate("preferredEqualWeeks", ctrl.comboBoxWeekMask, (string)null);
+            DataManagerFactory.keywordManager.Populate("preferredTime", ctrl.comboBoxHourMask, null);
+            DataManagerFactory.keywordManager.Populate("preferredEqualWeeks", ctrl.comboBoxWeekMask, null);
             // Default week mask entry by position; the combo keeps the keyword list's order.
             ctrl.comboBoxWeekMask.SelectedIndex = 2;
             ctrl.comboBoxHourMask.SelectedIndex = 0;

@@ -52,7 +52,7 @@ namespace PrireRel.ObdeRa.Activity.UI.NotificationList
                 // Binding by booking ID keeps the list tied to the data manager's list, so
                 // removals there show up without touching the view.
                 var dataList = DataManagerFactory.BookingNotificationDataManager.GetDataList(new SingleFieldFilter("bookingId", activityObject.BookingId.ToString()));
-                ctrl.listViewMain.Bind(dataList, (ListViewFormat)new NotificationListViewFormat());
+                ctrl.listViewMain.Bind(dataList, new NotificationListViewFormat());
 
             }
             else if (args != null && args.Contains("bookingNotificationObjects") && args["bookingNotificationObjects"] != null)
@@ -60,7 +60,7 @@ namespace PrireRel.ObdeRa.Activity.UI.NotificationList
                 IEnumerable<BookingNotificationObject> bookingNotificationObjects = (IEnumerable<BookingNotificationObject>)args["bookingNotificationObjects"];
                 // Populated lists have no DataList, so deleted rows must be removed from the view
                 // by hand.
-                ctrl.listViewMain.Populate(bookingNotificationObjects, (ListViewFormat)new NotificationListViewFormat());
+                ctrl.listViewMain.Populate(bookingNotificationObjects, new NotificationListViewFormat());
             }
             else
             {

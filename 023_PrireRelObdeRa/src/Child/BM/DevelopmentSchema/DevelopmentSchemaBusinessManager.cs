@@ -89,7 +89,7 @@ namespace PrireRel.ObdeRa.Child.BM.DevelopmentSchema
                 ContinuationItem wow = new ContinuationItem();
                 wow.ContinuationCategory = enumContinuationCategory.Healthcare;
                 wow.ContinuationType = enumContinuationType.HomeVisit;
-                wow.Text = GenerateContinuationNote((JournalSchemaDevelopmentSchemaDataObject) obj,
+                wow.Text = GenerateContinuationNote(obj,
                                                     obj.DevelopmentSchemaVisitationTypes.Value);
                 cbm.add(wow);
             } else

@@ -57,7 +57,7 @@ namespace PrireRel.ObdeRa.Child.BM.DietSchema
             ContinuationItem wow = new ContinuationItem();
             wow.ContinuationCategory = enumContinuationCategory.Healthcare;
             wow.ContinuationType = enumContinuationType.HomeVisit;
-            wow.Text = GenerateContinuationNote((JournalSchemaDietDataObject) obj);
+            wow.Text = GenerateContinuationNote(obj);
             cbm.add(wow);
         }
 

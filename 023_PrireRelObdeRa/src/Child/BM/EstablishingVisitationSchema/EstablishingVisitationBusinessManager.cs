@@ -88,7 +88,7 @@ namespace PrireRel.ObdeRa.Child.BM.EstablishingVisitationSchema {
             if( data.PlaceOfBirthHome) elements.Add( "Hjemmefødsel");
             if( data.PlaceOfBirthMaternityWard) elements.Add( "Andet");
             // Unlike the other sections, this one has no IA or comment text.
-            builder.AddSectionSimple( "Fødested og Udskrivelse", elements, (string) null);
+            builder.AddSectionSimple( "Fødested og Udskrivelse", elements, null);
 
             elements = new List<string>();
             if( data.ObservationsReferred) elements.Add( "Henvist");

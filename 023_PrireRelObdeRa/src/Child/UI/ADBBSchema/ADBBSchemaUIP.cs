@@ -46,7 +46,7 @@ namespace PrireRel.ObdeRa.Child.UI.ADBBSchema
 
         public override void startFunction()
         {
-            startFunction((FunctionArguments)null);
+            startFunction(null);
         }
 
         private void _ctrl_ContentChanged(object sender, EventArgs e)

@@ -101,7 +101,7 @@ namespace PrireRel.ObdeRa.Child.UI.NBOSchema
             JournalSchemaDataHeaderObject[] headers = this.BM.getHeaders(this.course);
             if (headers.Length > 0)
             {
-                this.header = (JournalSchemaDataHeaderObject)headers[headers.Length - 1];
+                this.header = headers[headers.Length - 1];
             }
 
             if (this.header != null)
@@ -308,7 +308,7 @@ namespace PrireRel.ObdeRa.Child.UI.NBOSchema
             }
             else
             {
-                CourseObj = (JournalSchemaCourseObject)course[0];
+                CourseObj = course[0];
             }
             obj.Course = CourseObj;
 
@@ -317,7 +317,7 @@ namespace PrireRel.ObdeRa.Child.UI.NBOSchema
             JournalSchemaDataHeaderObject[] headers = bmBirth.getHeaders(CourseObj);
             if (headers.Length > 0)
             {
-                header = (JournalSchemaDataHeaderObject)headers[headers.Length - 1];
+                header = headers[headers.Length - 1];
             }
 
             if (header != null)

@@ -33,7 +33,7 @@ namespace PrireRel.ObdeRa.Institution.UI.CreateInstitution
         /// </summary>
         private void PrepareData()
         {
-            ISynchronizeInvoke _Invoker = (ISynchronizeInvoke)ctrl;
+            ISynchronizeInvoke _Invoker = ctrl;
             // do the operation
             this.institutionType = DataManagerFactory.keywordManager.GetKeyword("institutionType");
 

@@ -35,7 +35,7 @@ namespace PrireRel.ObdeRa.Institution.UI.EditInstitution
 
         public void PrepareData()
         {
-            ISynchronizeInvoke _Invoker = (ISynchronizeInvoke)ctrl;
+            ISynchronizeInvoke _Invoker = ctrl;
             // This list holds every person, active or not; the combo boxes below are filled from a
             // separate active-only query.
             DataList healthcarePersonsData = DataManagerFactory.personDataManager.GetDataList();

@@ -31,7 +31,7 @@ namespace PrireRel.ObdeRa.MedCom.UI.Address
 
         public override void startFunction()
         {
-            this.startFunction((FunctionArguments)null);
+            this.startFunction(null);
         }
 
         public override void startFunction(FunctionArguments args)
@@ -40,7 +40,7 @@ namespace PrireRel.ObdeRa.MedCom.UI.Address
             this.MainControl = this.ctrl;
             // Favourites are loaded once at start; the browse and search lists stay empty until
             // the user asks.
-            this.ctrl.listViewFavorites.Bind(DataManagerFactory.MedComAddressDataManager.GetDataList((DataFilter)new SingleFieldFilter("favorite", "1")));
+            this.ctrl.listViewFavorites.Bind(DataManagerFactory.MedComAddressDataManager.GetDataList(new SingleFieldFilter("favorite", "1")));
             // Selection buttons depend on whether a caller waits for a result, the import button
             // on admin rights.
             this.ctrl.SetupButtons(this.IsCallbackRequired, PrireRel.Framework.Statics.CurrentUser.IsAdmin);
@@ -94,7 +94,7 @@ namespace PrireRel.ObdeRa.MedCom.UI.Address
                 if (o.Favorite)
                 {
                     o.Favorite = false;
-                    DataManagerFactory.MedComAddressDataManager.Update((DataObject)o);
+                    DataManagerFactory.MedComAddressDataManager.Update(o);
                 }
             }
         }
@@ -107,7 +107,7 @@ namespace PrireRel.ObdeRa.MedCom.UI.Address
                 if (!o.Favorite)
                 {
                     o.Favorite = true;
-                    DataManagerFactory.MedComAddressDataManager.Update((DataObject)o);
+                    DataManagerFactory.MedComAddressDataManager.Update(o);
                 }
             }
         }
@@ -154,7 +154,7 @@ namespace PrireRel.ObdeRa.MedCom.UI.Address
                 this.ctrl.listViewFilter.Bind(DataManagerFactory.MedComAddressDataManager.GetDataList(filters));
             }
             else
-                this.ctrl.listViewFilter.Bind(DataManagerFactory.MedComAddressDataManager.GetDataList((DataFilter)new SingleFieldStartsWithFilter("unitName", e.FilterString)));
+                this.ctrl.listViewFilter.Bind(DataManagerFactory.MedComAddressDataManager.GetDataList(new SingleFieldStartsWithFilter("unitName", e.FilterString)));
             Statics.TMCStatusMessageHandler.SetStatusMessage("");
         }
 

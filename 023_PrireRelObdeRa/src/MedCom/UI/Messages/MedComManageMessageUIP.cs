@@ -569,7 +569,7 @@ namespace PrireRel.ObdeRa.MedCom.UI.Messages
                 //set RTF
                 messageEditor.richTextEditorMain.Rtf =
                     converter.ConvertToRTF(MedComHelper.ConvertToRtf(responseMessageRtf.ToString()) +
-                        ((ClinicalInformationType)replyToMessageBody.ClinicalEmail[0].ClinicalInformation[0]).Text01);
+                        replyToMessageBody.ClinicalEmail[0].ClinicalInformation[0].Text01);
             }
             else
             {
@@ -638,7 +638,7 @@ namespace PrireRel.ObdeRa.MedCom.UI.Messages
                 if (mail.ClinicalEmail[0].ClinicalInformation != null)
                 {
                     medComManageMessageControl.richTextEditorMain.Rtf =
-                        converter.ConvertToRTF(((ClinicalInformationType)mail.ClinicalEmail[0].ClinicalInformation[0]).Text01);
+                        converter.ConvertToRTF(mail.ClinicalEmail[0].ClinicalInformation[0].Text01);
                 }
                 medComManageMessageControl.richTextEditorMain.Update();
             }

@@ -154,7 +154,7 @@ namespace PrireRel.ObdeRa.Parent.UI.EPDSSchema
                     // are copied onto it before saving.
                     obj = (PrireRel.ObdeRa.Parent.BM.EPDSSchema.EPDSJournalSchemaDataObject)this.BM.EnsureObject(childObject.ChildId);
                     obj.hasChanges = true;
-                    obj = _ctrl.fillDataObj((PrireRel.ObdeRa.Parent.BM.EPDSSchema.EPDSJournalSchemaDataObject)obj);
+                    obj = _ctrl.fillDataObj(obj);
                     this.BM.save(obj);
                     FunctionArguments args = new FunctionArguments();
                     args["guid"] = this.TaskID;

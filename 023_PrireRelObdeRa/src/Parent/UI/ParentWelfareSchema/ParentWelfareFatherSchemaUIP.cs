@@ -27,7 +27,7 @@ namespace PrireRel.ObdeRa.Parent.UI.ParentWelfareSchema
 
         public override void startFunction()
         {
-            startFunction((FunctionArguments)null);
+            startFunction(null);
         }
 
         public override void startFunction(FunctionArguments args)
@@ -229,7 +229,7 @@ namespace PrireRel.ObdeRa.Parent.UI.ParentWelfareSchema
 
             if (course != null)
             {
-                var headers = ((ParentWelfareFatherJournalSchemaBusinessManager)this.BM).getHeaders(course);
+                var headers = this.BM.getHeaders(course);
             
                 // The first header seeds both dates so the loop can find the earliest and latest.
                 if (headers.Length != 0)

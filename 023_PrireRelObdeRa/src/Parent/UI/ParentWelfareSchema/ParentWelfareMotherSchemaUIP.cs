@@ -27,7 +27,7 @@ namespace PrireRel.ObdeRa.Parent.UI.ParentWelfareSchema
 
         public override void startFunction()
         {
-            startFunction((FunctionArguments)null);
+            startFunction(null);
         }
 
         public override void startFunction(FunctionArguments args)

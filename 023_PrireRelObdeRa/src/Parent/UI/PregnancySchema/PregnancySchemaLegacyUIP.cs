@@ -129,7 +129,7 @@ namespace PrireRel.ObdeRa.Parent.UI.PregnancySchema
                 obj.hasChanges = true;
                 // A false result means nothing was sent, so the saved state, creator label and due
                 // date stay unchanged.
-                if ((bool)pregnancyBM.save((JournalSchemaDataObject)obj))
+                if ((bool)pregnancyBM.save(obj))
                 {
                     _ctrl.FillSaveInfo(obj);
 

@@ -315,7 +315,7 @@ namespace PrireRel.ObdeRa.Statistics.UI.LocalStatistics
                 // picker's current value.
                 if (!ctrl.simpleDateTimePickerBirthDayIntervalFrom.Text.Equals(""))
                 {
-                    DateTime tempbirthfrom = (DateTime)ctrl.simpleDateTimePickerBirthDayIntervalFrom.Value;
+                    DateTime tempbirthfrom = ctrl.simpleDateTimePickerBirthDayIntervalFrom.Value;
 
                     // The time is reset to midnight so the lower bound includes the whole first
                     // day; e.g. a picked 5 March 14:20 becomes 5 March 00:00:00.000.
@@ -326,7 +326,7 @@ namespace PrireRel.ObdeRa.Statistics.UI.LocalStatistics
 
                 if (!ctrl.simpleDateTimePickerBirthDayIntervalTo.Text.Equals(""))
                 {
-                    DateTime tempbirthto = (DateTime)ctrl.simpleDateTimePickerBirthDayIntervalTo.Value;
+                    DateTime tempbirthto = ctrl.simpleDateTimePickerBirthDayIntervalTo.Value;
 
                     // The upper bound is pushed to the last millisecond of the day so children
                     // born on the end date are included; e.g. 31 December becomes 31 December
@@ -339,7 +339,7 @@ namespace PrireRel.ObdeRa.Statistics.UI.LocalStatistics
 
                 if (!ctrl.simpleDateTimePickerActivityIntervalFrom.Text.Equals(""))
                 {
-                    DateTime tempActivityFrom = (DateTime)ctrl.simpleDateTimePickerActivityIntervalFrom.Value;
+                    DateTime tempActivityFrom = ctrl.simpleDateTimePickerActivityIntervalFrom.Value;
 
                     tempActivityFrom = new DateTime(tempActivityFrom.Year, tempActivityFrom.Month, tempActivityFrom.Day, 0, 0, 0, 0); //tidspunktet 0000 kan ikke angives fra brugeren
 
@@ -348,7 +348,7 @@ namespace PrireRel.ObdeRa.Statistics.UI.LocalStatistics
 
                 if (!ctrl.simpleDateTimePickerActivityIntervalTo.Text.Equals(""))
                 {
-                    DateTime tempActivityTo = (DateTime)ctrl.simpleDateTimePickerActivityIntervalTo.Value;
+                    DateTime tempActivityTo = ctrl.simpleDateTimePickerActivityIntervalTo.Value;
 
                     tempActivityTo = new DateTime(tempActivityTo.Year, tempActivityTo.Month, tempActivityTo.Day, 23, 59, 59, 999); //tidspunktet 23.59 kan ikke angives fra brugeren
 

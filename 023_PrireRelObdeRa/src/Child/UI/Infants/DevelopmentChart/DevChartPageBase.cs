@@ -51,7 +51,7 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
             // without reading its checkbox.
             if (!this.ShowByVisitationType(ctrl, visType))
                 return true;
-            return ((PrireRel.ObdeRa.Controls.CheckBox)ctrl.getCheckBoxItem(idx)).Checked == false;
+            return ctrl.getCheckBoxItem(idx).Checked == false;
         }
 
         /// <summary>
@@ -91,8 +91,8 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
                 // index can be claimed by one array only.
                 if (x != sender)
                 {
-                    ((PrireRel.ObdeRa.Controls.CheckBox)x.getCheckBoxItem(e.ElementIndex)).Checked = false;
-                    ((PrireRel.ObdeRa.Controls.CheckBox)x.getCheckBoxItem(e.ElementIndex)).Enabled = false;
+                    x.getCheckBoxItem(e.ElementIndex).Checked = false;
+                    x.getCheckBoxItem(e.ElementIndex).Enabled = false;
                     x.Enabled = false;
                 }
             }
@@ -107,7 +107,7 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
             // below then decide which whole arrays are usable again.
             foreach (var x in UIHelper.GetControlsOfType(parent, typeof(ctrlCheckBoxArray)))
             {
-                ((PrireRel.ObdeRa.Controls.CheckBox)((ctrlCheckBoxArray)x).getCheckBoxItem(e.ElementIndex)).Enabled = true;
+                ((ctrlCheckBoxArray)x).getCheckBoxItem(e.ElementIndex).Enabled = true;
             }
 
             // Then apply "showlogic".
@@ -145,7 +145,7 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
         protected void StandardCheckedChangeHandling(object sender, ArrayEventArgs e, System.Windows.Forms.Panel p)
         {
             // Do we need to disable all other elements with same index?
-            if (((PrireRel.ObdeRa.Controls.CheckBox)((ctrlCheckBoxArray)sender).getCheckBoxItem(e.ElementIndex)).Checked)
+            if (((ctrlCheckBoxArray)sender).getCheckBoxItem(e.ElementIndex).Checked)
             {
                 // Checking claims the index for the sender alone. sender must be a
                 // ctrlCheckBoxArray, or the cast in the condition throws.

@@ -278,7 +278,7 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart {
 		}
 		
 		private void showPage(int pageNo) {
-			int minIndex = (int) 0;
+			int minIndex = 0;
 			// With no pages maxIndex is -1, so any request clamps to -1. While nothing is shown it
 			// then equals _intCurrentPage and returns below.
 			int maxIndex = this._arlPages.Count- 1;

@@ -218,7 +218,7 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.EightMonthVisit
 
         private ParentObject ShouldShowParentWelfareFatherPopup()
         {
-            if (((System.Windows.Forms.CheckBox)_ctrl.checkBoxctrlEightMonthVisitationFatherPresent).Checked)
+            if (_ctrl.checkBoxctrlEightMonthVisitationFatherPresent.Checked)
             {
                 return RelationHelper.Father(_objChild.ChildId);
             }
@@ -228,7 +228,7 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.EightMonthVisit
 
         private ParentObject ShouldShowParentWelfareMotherPopup()
         {
-            if (((System.Windows.Forms.CheckBox)_ctrl.checkBoxctrlEightMonthVisitationMotherPresent).Checked)
+            if (_ctrl.checkBoxctrlEightMonthVisitationMotherPresent.Checked)
             {
                 return RelationHelper.Mother(_objChild.ChildId);
             }
@@ -355,11 +355,11 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.EightMonthVisit
             {
                 return;
             }
-            if (((System.Windows.Forms.Control)_ctrl.textBoxctrlEightMonthVisitExaminationObservationComments).Text.Trim().Length > 0)
+            if (_ctrl.textBoxctrlEightMonthVisitExaminationObservationComments.Text.Trim().Length > 0)
             {
                 return;
             }
-            if (((System.Windows.Forms.CheckBox)_ctrl.checkBoxctrlEightMonthVisitExaminationObservationNoComments).Checked)
+            if (_ctrl.checkBoxctrlEightMonthVisitExaminationObservationNoComments.Checked)
             {
                 return;
             }
@@ -373,7 +373,7 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.EightMonthVisit
                 return;
             }
 
-            ((System.Windows.Forms.Control)_ctrl.textBoxctrlEightMonthVisitExaminationObservationComments).Text = DevelopmentSchemaHelper.GenerateStringFromDevelopmentSchema(obj);
+            _ctrl.textBoxctrlEightMonthVisitExaminationObservationComments.Text = DevelopmentSchemaHelper.GenerateStringFromDevelopmentSchema(obj);
         }
 
 
