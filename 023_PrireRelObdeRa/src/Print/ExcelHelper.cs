@@ -74,62 +74,62 @@ namespace PrireRel.ObdeRa.Print
             HSSFWorkbook wb = PrepareWorkBook(r);
             // Callers rely on sheet 0. Both a template and the blank workbook must provide at
             // least one sheet.
-            ISheet dat1 = wb.GetSheetAt(0);
+            ISheet sheet = wb.GetSheetAt(0);
 
-            SetCellValue(dat1, 0, 0, "Renmeno Sund lokalstatistik");
-            SetCellValue(dat1, 0, 1, DateTime.Now.ToString("dd-MM-yyyy"));
+            SetCellValue(sheet, 0, 0, "Renmeno Sund lokalstatistik");
+            SetCellValue(sheet, 0, 1, DateTime.Now.ToString("dd-MM-yyyy"));
 
-            SetCellValue(dat1, 1, 0, "Generelle Oplysninger");
-            SetCellValue(dat1, 2, 0, "Lokalområde");
-            SetCellValue(dat1, 2, 1, localAreaName);
+            SetCellValue(sheet, 1, 0, "Generelle Oplysninger");
+            SetCellValue(sheet, 2, 0, "Lokalområde");
+            SetCellValue(sheet, 2, 1, localAreaName);
 
-            SetCellValue(dat1, 3, 0, "Distrikt");
-            SetCellValue(dat1, 3, 1, districtName);
+            SetCellValue(sheet, 3, 0, "Distrikt");
+            SetCellValue(sheet, 3, 1, districtName);
 
-            SetCellValue(dat1, 4, 0, "Sundhedsplejerske");
-            SetCellValue(dat1, 4, 1, healthcarePersonName);
+            SetCellValue(sheet, 4, 0, "Sundhedsplejerske");
+            SetCellValue(sheet, 4, 1, healthcarePersonName);
 
-            SetCellValue(dat1, 5, 0, "Børn født i periode");
+            SetCellValue(sheet, 5, 0, "Børn født i periode");
             // DateTime.MinValue is the "no date chosen" marker. Writing an explicit empty string
             // also replaces any placeholder a template may hold in that cell.
             if(birthRangeStart != DateTime.MinValue)
-                SetCellValue(dat1, 5, 1, birthRangeStart.ToString("dd-MM-yyyy"));
+                SetCellValue(sheet, 5, 1, birthRangeStart.ToString("dd-MM-yyyy"));
             else
-                SetCellValue(dat1, 5, 1, "");
+                SetCellValue(sheet, 5, 1, "");
 
             if (birthRangeEnd != DateTime.MinValue)
-                SetCellValue(dat1, 5, 2, birthRangeEnd.ToString("dd-MM-yyyy"));
+                SetCellValue(sheet, 5, 2, birthRangeEnd.ToString("dd-MM-yyyy"));
             else
-                SetCellValue(dat1, 5, 2, "");
+                SetCellValue(sheet, 5, 2, "");
 
-            SetCellValue(dat1, 6, 0, "Aktivitetsperiode");
+            SetCellValue(sheet, 6, 0, "Aktivitetsperiode");
             if (activityRangeStart != DateTime.MinValue)
-                SetCellValue(dat1, 6, 1, activityRangeStart.ToString("dd-MM-yyyy"));
+                SetCellValue(sheet, 6, 1, activityRangeStart.ToString("dd-MM-yyyy"));
             else
-                SetCellValue(dat1, 6, 1, "");
+                SetCellValue(sheet, 6, 1, "");
 
             if (activityRangeEnd != DateTime.MinValue)
-                SetCellValue(dat1, 6, 2, activityRangeEnd.ToString("dd-MM-yyyy"));
+                SetCellValue(sheet, 6, 2, activityRangeEnd.ToString("dd-MM-yyyy"));
             else
-                SetCellValue(dat1, 6, 2, "");
+                SetCellValue(sheet, 6, 2, "");
 
-            SetCellValue(dat1, 8, 0, r.Name);
+            SetCellValue(sheet, 8, 0, r.Name);
             int row = 9;
 
             // The result columns start at row 10, below the report name on row 8. This leaves row
             // 9 free for the description.
-            AddStatisticSpecificColumnsAndRows(res, dat1);
+            AddStatisticSpecificColumnsAndRows(res, sheet);
 
-            SetCellValue(dat1, row, 0, "");
+            SetCellValue(sheet, row, 0, "");
 
             // Auto-sizing runs before the description is written to row 9, so a long description
             // does not widen column 0. Moving the description write above these calls would change
             // the column widths.
-            dat1.AutoSizeColumn(0);
-            dat1.AutoSizeColumn(1);
-            dat1.AutoSizeColumn(2);
+            sheet.AutoSizeColumn(0);
+            sheet.AutoSizeColumn(1);
+            sheet.AutoSizeColumn(2);
 
-            SetCellValue(dat1, row, 0, r.Description);
+            SetCellValue(sheet, row, 0, r.Description);
 
             ExcelHelper.SaveAndOpenWorkBook(wb);
         }
@@ -226,68 +226,68 @@ namespace PrireRel.ObdeRa.Print
         public static void ExportHealthcareStatistics(Report r, ChildStatisticResult cs, string localAreaName, string districtName, string healthcarePersonName, string municipalCode, DateTime birthRangeStart, DateTime birthRangeEnd)
         {
             HSSFWorkbook wb = PrepareWorkBook(r);
-            ISheet dat1 = wb.GetSheetAt(0);
+            ISheet sheet = wb.GetSheetAt(0);
 
             int i = 0;
-            SetCellValue(dat1, i, 0, "Aktivitetsstatistik");
-            SetCellValue(dat1, i, 1, DateTime.Now.ToString("dd-MM-yyyy"));
+            SetCellValue(sheet, i, 0, "Aktivitetsstatistik");
+            SetCellValue(sheet, i, 1, DateTime.Now.ToString("dd-MM-yyyy"));
 
             i++;
-            SetCellValue(dat1, i, 0, "Sundhedsplejerskens indberetning for perioden");
+            SetCellValue(sheet, i, 0, "Sundhedsplejerskens indberetning for perioden");
             if (birthRangeStart != DateTime.MinValue)
-                SetCellValue(dat1, i, 1, birthRangeStart.ToString("dd-MM-yyyy"));
+                SetCellValue(sheet, i, 1, birthRangeStart.ToString("dd-MM-yyyy"));
             else
-                SetCellValue(dat1, i, 1, "");
+                SetCellValue(sheet, i, 1, "");
 
             if(birthRangeEnd != DateTime.MinValue)
-                SetCellValue(dat1, i, 2, birthRangeEnd.ToString("dd-MM-yyyy"));
+                SetCellValue(sheet, i, 2, birthRangeEnd.ToString("dd-MM-yyyy"));
             else
-                SetCellValue(dat1, i, 2, "");
+                SetCellValue(sheet, i, 2, "");
 
             i++;
-            SetCellValue(dat1, i, 0, "Udført for:");
+            SetCellValue(sheet, i, 0, "Udført for:");
             i++;
-            SetCellValue(dat1, i, 0, "Kommunenummer");
-            SetCellValue(dat1, i, 1, municipalCode);
+            SetCellValue(sheet, i, 0, "Kommunenummer");
+            SetCellValue(sheet, i, 1, municipalCode);
             i++;
-            SetCellValue(dat1, i, 0, "Lokalområde");
-            SetCellValue(dat1, i, 1, localAreaName);
+            SetCellValue(sheet, i, 0, "Lokalområde");
+            SetCellValue(sheet, i, 1, localAreaName);
             i++;
-            SetCellValue(dat1, i, 0, "Distrikt");
-            SetCellValue(dat1, i, 1, districtName);
+            SetCellValue(sheet, i, 0, "Distrikt");
+            SetCellValue(sheet, i, 1, districtName);
             i++;
-            SetCellValue(dat1, i, 0, "Sundhedsplejerske");
-            SetCellValue(dat1, i, 1, healthcarePersonName);
+            SetCellValue(sheet, i, 0, "Sundhedsplejerske");
+            SetCellValue(sheet, i, 1, healthcarePersonName);
 
             i++;
             i++;
-            SetCellValue(dat1, i, 0, r.Name);
+            SetCellValue(sheet, i, 0, r.Name);
             i++;
             // Reserves the row after the report name. The report description is written here last,
             // once the rest of the sheet is filled.
-            int row2 = i;
+            int descriptionRow = i;
             i++;
 
-            SetCellValue(dat1, i, 0, "Børn i førskolealderen / gravide");
+            SetCellValue(sheet, i, 0, "Børn i førskolealderen / gravide");
             i++;
-            SetCellValue(dat1, i, 0, "Graviditetsbesøg");
+            SetCellValue(sheet, i, 0, "Graviditetsbesøg");
             // The pregnancy-visit count sits in column 2 of the same row as the home-visit and
             // referral group headers. The two header rows together form a two-level heading over
             // columns 2 to 8.
-            SetCellValue(dat1, i, 2, cs.AmountsOfVisit);
-            SetCellValue(dat1, i, 3, "Antal hjemmebesøg");
-            SetCellValue(dat1, i, 5, "Børn");
-            SetCellValue(dat1, i, 6, "Henvisninger");
+            SetCellValue(sheet, i, 2, cs.AmountsOfVisit);
+            SetCellValue(sheet, i, 3, "Antal hjemmebesøg");
+            SetCellValue(sheet, i, 5, "Børn");
+            SetCellValue(sheet, i, 6, "Henvisninger");
             i++;
 
-            SetCellValue(dat1, i, 0, "Konsultationer");
-            SetCellValue(dat1, i, 2, "Barsel / Tidligtbesøg");
-            SetCellValue(dat1, i, 3, "Hjemmebesøg");
-            SetCellValue(dat1, i, 4, "Hjemmebesøg behov");
-            SetCellValue(dat1, i, 5, "Yderligere indsats");
-            SetCellValue(dat1, i, 6, "Sundhedsplejerskens egen indsats");
-            SetCellValue(dat1, i, 7, "Henvisning til andre");
-            SetCellValue(dat1, i, 8, "Tværfaglige grupper");
+            SetCellValue(sheet, i, 0, "Konsultationer");
+            SetCellValue(sheet, i, 2, "Barsel / Tidligtbesøg");
+            SetCellValue(sheet, i, 3, "Hjemmebesøg");
+            SetCellValue(sheet, i, 4, "Hjemmebesøg behov");
+            SetCellValue(sheet, i, 5, "Yderligere indsats");
+            SetCellValue(sheet, i, 6, "Sundhedsplejerskens egen indsats");
+            SetCellValue(sheet, i, 7, "Henvisning til andre");
+            SetCellValue(sheet, i, 8, "Tværfaglige grupper");
             i++;
 
             // Column numbers for the data grids. Column 0 always holds the row label. The
@@ -297,329 +297,329 @@ namespace PrireRel.ObdeRa.Print
 
             // One row per age from 0 to 6, in that order, each reading the cs fields with the
             // matching age suffix.
-            SetCellValue(dat1, i, 0, "0 - årige");
-            SetCellValue(dat1, i, column1, cs.Consultations0);
-            SetCellValue(dat1, i, column2, cs.MaternityVisit0);
-            SetCellValue(dat1, i, column3, cs.Homevisit0);
-            SetCellValue(dat1, i, column4, cs.HomevisitNeed0);
-            SetCellValue(dat1, i, column5, cs.AdditionalEffort0);
-            SetCellValue(dat1, i, column6, cs.HealthcarePersonOwnEffort0);
-            SetCellValue(dat1, i, column7, cs.ReferredToOther0);
-            SetCellValue(dat1, i, column8, cs.CrossGroup0);
+            SetCellValue(sheet, i, 0, "0 - årige");
+            SetCellValue(sheet, i, column1, cs.Consultations0);
+            SetCellValue(sheet, i, column2, cs.MaternityVisit0);
+            SetCellValue(sheet, i, column3, cs.Homevisit0);
+            SetCellValue(sheet, i, column4, cs.HomevisitNeed0);
+            SetCellValue(sheet, i, column5, cs.AdditionalEffort0);
+            SetCellValue(sheet, i, column6, cs.HealthcarePersonOwnEffort0);
+            SetCellValue(sheet, i, column7, cs.ReferredToOther0);
+            SetCellValue(sheet, i, column8, cs.CrossGroup0);
             i++;
-            SetCellValue(dat1, i, 0, "1 - årige");
-            SetCellValue(dat1, i, column1, cs.Consultations1);
-            SetCellValue(dat1, i, column2, cs.MaternityVisit1);
-            SetCellValue(dat1, i, column3, cs.Homevisit1);
-            SetCellValue(dat1, i, column4, cs.HomevisitNeed1);
-            SetCellValue(dat1, i, column5, cs.AdditionalEffort1);
-            SetCellValue(dat1, i, column6, cs.HealthcarePersonOwnEffort1);
-            SetCellValue(dat1, i, column7, cs.ReferredToOther1);
-            SetCellValue(dat1, i, column8, cs.CrossGroup1);
+            SetCellValue(sheet, i, 0, "1 - årige");
+            SetCellValue(sheet, i, column1, cs.Consultations1);
+            SetCellValue(sheet, i, column2, cs.MaternityVisit1);
+            SetCellValue(sheet, i, column3, cs.Homevisit1);
+            SetCellValue(sheet, i, column4, cs.HomevisitNeed1);
+            SetCellValue(sheet, i, column5, cs.AdditionalEffort1);
+            SetCellValue(sheet, i, column6, cs.HealthcarePersonOwnEffort1);
+            SetCellValue(sheet, i, column7, cs.ReferredToOther1);
+            SetCellValue(sheet, i, column8, cs.CrossGroup1);
             i++;
-            SetCellValue(dat1, i, 0, "2 - årige");
-            SetCellValue(dat1, i, column1, cs.Consultations2);
-            SetCellValue(dat1, i, column2, cs.MaternityVisit2);
-            SetCellValue(dat1, i, column3, cs.Homevisit2);
-            SetCellValue(dat1, i, column4, cs.HomevisitNeed2);
-            SetCellValue(dat1, i, column5, cs.AdditionalEffort2);
-            SetCellValue(dat1, i, column6, cs.HealthcarePersonOwnEffort2);
-            SetCellValue(dat1, i, column7, cs.ReferredToOther2);
-            SetCellValue(dat1, i, column8, cs.CrossGroup2);
+            SetCellValue(sheet, i, 0, "2 - årige");
+            SetCellValue(sheet, i, column1, cs.Consultations2);
+            SetCellValue(sheet, i, column2, cs.MaternityVisit2);
+            SetCellValue(sheet, i, column3, cs.Homevisit2);
+            SetCellValue(sheet, i, column4, cs.HomevisitNeed2);
+            SetCellValue(sheet, i, column5, cs.AdditionalEffort2);
+            SetCellValue(sheet, i, column6, cs.HealthcarePersonOwnEffort2);
+            SetCellValue(sheet, i, column7, cs.ReferredToOther2);
+            SetCellValue(sheet, i, column8, cs.CrossGroup2);
             i++;
-            SetCellValue(dat1, i, 0, "3 - årige");
-            SetCellValue(dat1, i, column1, cs.Consultations3);
-            SetCellValue(dat1, i, column2, cs.MaternityVisit3);
-            SetCellValue(dat1, i, column3, cs.Homevisit3);
-            SetCellValue(dat1, i, column4, cs.HomevisitNeed3);
-            SetCellValue(dat1, i, column5, cs.AdditionalEffort3);
-            SetCellValue(dat1, i, column6, cs.HealthcarePersonOwnEffort3);
-            SetCellValue(dat1, i, column7, cs.ReferredToOther3);
-            SetCellValue(dat1, i, column8, cs.CrossGroup3);
+            SetCellValue(sheet, i, 0, "3 - årige");
+            SetCellValue(sheet, i, column1, cs.Consultations3);
+            SetCellValue(sheet, i, column2, cs.MaternityVisit3);
+            SetCellValue(sheet, i, column3, cs.Homevisit3);
+            SetCellValue(sheet, i, column4, cs.HomevisitNeed3);
+            SetCellValue(sheet, i, column5, cs.AdditionalEffort3);
+            SetCellValue(sheet, i, column6, cs.HealthcarePersonOwnEffort3);
+            SetCellValue(sheet, i, column7, cs.ReferredToOther3);
+            SetCellValue(sheet, i, column8, cs.CrossGroup3);
             i++;
-            SetCellValue(dat1, i, 0, "4 - årige");
-            SetCellValue(dat1, i, column1, cs.Consultations4);
-            SetCellValue(dat1, i, column2, cs.MaternityVisit4);
-            SetCellValue(dat1, i, column3, cs.Homevisit4);
-            SetCellValue(dat1, i, column4, cs.HomevisitNeed4);
-            SetCellValue(dat1, i, column5, cs.AdditionalEffort4);
-            SetCellValue(dat1, i, column6, cs.HealthcarePersonOwnEffort4);
-            SetCellValue(dat1, i, column7, cs.ReferredToOther4);
-            SetCellValue(dat1, i, column8, cs.CrossGroup4);
+            SetCellValue(sheet, i, 0, "4 - årige");
+            SetCellValue(sheet, i, column1, cs.Consultations4);
+            SetCellValue(sheet, i, column2, cs.MaternityVisit4);
+            SetCellValue(sheet, i, column3, cs.Homevisit4);
+            SetCellValue(sheet, i, column4, cs.HomevisitNeed4);
+            SetCellValue(sheet, i, column5, cs.AdditionalEffort4);
+            SetCellValue(sheet, i, column6, cs.HealthcarePersonOwnEffort4);
+            SetCellValue(sheet, i, column7, cs.ReferredToOther4);
+            SetCellValue(sheet, i, column8, cs.CrossGroup4);
             i++;
-            SetCellValue(dat1, i, 0, "5 - årige");
-            SetCellValue(dat1, i, column1, cs.Consultations5);
-            SetCellValue(dat1, i, column2, cs.MaternityVisit5);
-            SetCellValue(dat1, i, column3, cs.Homevisit5);
-            SetCellValue(dat1, i, column4, cs.HomevisitNeed5);
-            SetCellValue(dat1, i, column5, cs.AdditionalEffort5);
-            SetCellValue(dat1, i, column6, cs.HealthcarePersonOwnEffort5);
-            SetCellValue(dat1, i, column7, cs.ReferredToOther5);
-            SetCellValue(dat1, i, column8, cs.CrossGroup5);
+            SetCellValue(sheet, i, 0, "5 - årige");
+            SetCellValue(sheet, i, column1, cs.Consultations5);
+            SetCellValue(sheet, i, column2, cs.MaternityVisit5);
+            SetCellValue(sheet, i, column3, cs.Homevisit5);
+            SetCellValue(sheet, i, column4, cs.HomevisitNeed5);
+            SetCellValue(sheet, i, column5, cs.AdditionalEffort5);
+            SetCellValue(sheet, i, column6, cs.HealthcarePersonOwnEffort5);
+            SetCellValue(sheet, i, column7, cs.ReferredToOther5);
+            SetCellValue(sheet, i, column8, cs.CrossGroup5);
             i++;
-            SetCellValue(dat1, i, 0, "6 - årige");
-            SetCellValue(dat1, i, column1, cs.Consultations6);
-            SetCellValue(dat1, i, column2, cs.MaternityVisit6);
-            SetCellValue(dat1, i, column3, cs.Homevisit6);
-            SetCellValue(dat1, i, column4, cs.HomevisitNeed6);
-            SetCellValue(dat1, i, column5, cs.AdditionalEffort6);
-            SetCellValue(dat1, i, column6, cs.HealthcarePersonOwnEffort6);
-            SetCellValue(dat1, i, column7, cs.ReferredToOther6);
-            SetCellValue(dat1, i, column8, cs.CrossGroup6);
+            SetCellValue(sheet, i, 0, "6 - årige");
+            SetCellValue(sheet, i, column1, cs.Consultations6);
+            SetCellValue(sheet, i, column2, cs.MaternityVisit6);
+            SetCellValue(sheet, i, column3, cs.Homevisit6);
+            SetCellValue(sheet, i, column4, cs.HomevisitNeed6);
+            SetCellValue(sheet, i, column5, cs.AdditionalEffort6);
+            SetCellValue(sheet, i, column6, cs.HealthcarePersonOwnEffort6);
+            SetCellValue(sheet, i, column7, cs.ReferredToOther6);
+            SetCellValue(sheet, i, column8, cs.CrossGroup6);
             i++;
-            SetCellValue(dat1, i, 0, "Kontaktstatus ved 1 - årsalderen og uopfyldte servicemål");
+            SetCellValue(sheet, i, 0, "Kontaktstatus ved 1 - årsalderen og uopfyldte servicemål");
             i++;
-            SetCellValue(dat1, i, 0, "Kontaktstatus ved 1 - årsalderen");
+            SetCellValue(sheet, i, 0, "Kontaktstatus ved 1 - årsalderen");
             // The long description text sits in column 1 and the count beside it in column 2,
             // unlike the age grids where column 1 holds data.
-            SetCellValue(dat1, i, column1, "Antal børn, der har modtaget ét eller ingen besøg af sundhedsplejersken i løbet af det første leveår (registreres ved udgangen af den måned, barnet fylder 1 år)");
-            SetCellValue(dat1, i, column2, cs.OneOrNoVisit);
+            SetCellValue(sheet, i, column1, "Antal børn, der har modtaget ét eller ingen besøg af sundhedsplejersken i løbet af det første leveår (registreres ved udgangen af den måned, barnet fylder 1 år)");
+            SetCellValue(sheet, i, column2, cs.OneOrNoVisit);
             i++;
-            SetCellValue(dat1, i, column1, "Antal børn, der ikke har fået foretaget BOEL-test (registreret enten ved udgangen af den måned, barnet fylder 1 år, eller når BOEL-test burde været foretaget)");
-            SetCellValue(dat1, i, column2, cs.BoelVisit);
+            SetCellValue(sheet, i, column1, "Antal børn, der ikke har fået foretaget BOEL-test (registreret enten ved udgangen af den måned, barnet fylder 1 år, eller når BOEL-test burde været foretaget)");
+            SetCellValue(sheet, i, column2, cs.BoelVisit);
             i++;
-            SetCellValue(dat1, i, 0, "Antal gravide/børn der har haft færre besøg end de skulle have haft iht. kommunens servicemål");
+            SetCellValue(sheet, i, 0, "Antal gravide/børn der har haft færre besøg end de skulle have haft iht. kommunens servicemål");
             // Age headers for the unmet service-goal counts: ages 0 to 6 in columns 1 to 7, one
             // column to the left of the age grid above.
-            SetCellValue(dat1, i, 1, "0-årige");
-            SetCellValue(dat1, i, 2, "1-årige");
-            SetCellValue(dat1, i, 3, "2-årige");
-            SetCellValue(dat1, i, 4, "3-årige");
-            SetCellValue(dat1, i, 5, "4-årige");
-            SetCellValue(dat1, i, 6, "5-årige");
-            SetCellValue(dat1, i, 7, "6-årige");
+            SetCellValue(sheet, i, 1, "0-årige");
+            SetCellValue(sheet, i, 2, "1-årige");
+            SetCellValue(sheet, i, 3, "2-årige");
+            SetCellValue(sheet, i, 4, "3-årige");
+            SetCellValue(sheet, i, 5, "4-årige");
+            SetCellValue(sheet, i, 6, "5-årige");
+            SetCellValue(sheet, i, 7, "6-årige");
             i++;
             // The row under those headers is written as empty strings, which clears any values a
             // template holds in those cells. No cs values are written here.
-            SetCellValue(dat1, i, 1, "");
-            SetCellValue(dat1, i, 2, "");
-            SetCellValue(dat1, i, 3, "");
-            SetCellValue(dat1, i, 4, "");
-            SetCellValue(dat1, i, 5, "");
-            SetCellValue(dat1, i, 6, "");
-            SetCellValue(dat1, i, 7, "");
+            SetCellValue(sheet, i, 1, "");
+            SetCellValue(sheet, i, 2, "");
+            SetCellValue(sheet, i, 3, "");
+            SetCellValue(sheet, i, 4, "");
+            SetCellValue(sheet, i, 5, "");
+            SetCellValue(sheet, i, 6, "");
+            SetCellValue(sheet, i, 7, "");
             i++;
 
-            SetCellValue(dat1, i, 0, "Børn i skolealderen");
+            SetCellValue(sheet, i, 0, "Børn i skolealderen");
             i++;
-            SetCellValue(dat1, i, 0, "Antal gennemførte samtaler/undersøgelser");
+            SetCellValue(sheet, i, 0, "Antal gennemførte samtaler/undersøgelser");
             // School headers are also on two rows. Here column 4 carries "Børn" and column 5
             // carries "Henvisninger", which is one column to the left of the matching preschool
             // headers.
-            SetCellValue(dat1, i, 2, "Samtale / u.søgelse");
-            SetCellValue(dat1, i, 3, "Samtale / u.søgelse behov");
-            SetCellValue(dat1, i, 4, "Børn");
-            SetCellValue(dat1, i, 5, "Henvisninger");
+            SetCellValue(sheet, i, 2, "Samtale / u.søgelse");
+            SetCellValue(sheet, i, 3, "Samtale / u.søgelse behov");
+            SetCellValue(sheet, i, 4, "Børn");
+            SetCellValue(sheet, i, 5, "Henvisninger");
             i++;
-            SetCellValue(dat1, i, 0, "Konsultationer");
-            SetCellValue(dat1, i, 4, "Yderligere indsats");
-            SetCellValue(dat1, i, 5, "Sundhedsplejerskens egen indsats");
-            SetCellValue(dat1, i, 6, "Henvisning til andre");
-            SetCellValue(dat1, i, 7, "Tværfaglige grupper");
+            SetCellValue(sheet, i, 0, "Konsultationer");
+            SetCellValue(sheet, i, 4, "Yderligere indsats");
+            SetCellValue(sheet, i, 5, "Sundhedsplejerskens egen indsats");
+            SetCellValue(sheet, i, 6, "Henvisning til andre");
+            SetCellValue(sheet, i, 7, "Tværfaglige grupper");
             i++;
 
             // One row each for the preschool class, grades 1 to 10, and children with no class
             // level, in that order.
-            SetCellValue(dat1, i, 0, "Bh.kl.");
-            SetCellValue(dat1, i, column1, cs.SchoolKidsConsultationsPreSchool);
-            SetCellValue(dat1, i, column2, cs.SchoolKidsConversationExaminationPreSchool);
-            SetCellValue(dat1, i, column3, cs.SchoolKidsConversationExaminationNeedPreSchool);
-            SetCellValue(dat1, i, column4, cs.SchoolKidsExtendedEffortPreSchool);
-            SetCellValue(dat1, i, column5, cs.SchoolKidsOwnEffortPreSchool);
-            SetCellValue(dat1, i, column6, cs.SchoolKidsReferredPreSchool);
-            SetCellValue(dat1, i, column7, cs.SchoolKidsGroupPreSchool);
+            SetCellValue(sheet, i, 0, "Bh.kl.");
+            SetCellValue(sheet, i, column1, cs.SchoolKidsConsultationsPreSchool);
+            SetCellValue(sheet, i, column2, cs.SchoolKidsConversationExaminationPreSchool);
+            SetCellValue(sheet, i, column3, cs.SchoolKidsConversationExaminationNeedPreSchool);
+            SetCellValue(sheet, i, column4, cs.SchoolKidsExtendedEffortPreSchool);
+            SetCellValue(sheet, i, column5, cs.SchoolKidsOwnEffortPreSchool);
+            SetCellValue(sheet, i, column6, cs.SchoolKidsReferredPreSchool);
+            SetCellValue(sheet, i, column7, cs.SchoolKidsGroupPreSchool);
             i++;
-            SetCellValue(dat1, i, 0, "1.kl.");
-            SetCellValue(dat1, i, column1, cs.SchoolKidsConsultations1);
-            SetCellValue(dat1, i, column2, cs.SchoolKidsConversationExamination1);
-            SetCellValue(dat1, i, column3, cs.SchoolKidsConversationExaminationNeed1);
-            SetCellValue(dat1, i, column4, cs.SchoolKidsExtendedEffort1);
-            SetCellValue(dat1, i, column5, cs.SchoolKidsOwnEffort1);
-            SetCellValue(dat1, i, column6, cs.SchoolKidsReferred1);
-            SetCellValue(dat1, i, column7, cs.SchoolKidsGroup1);
+            SetCellValue(sheet, i, 0, "1.kl.");
+            SetCellValue(sheet, i, column1, cs.SchoolKidsConsultations1);
+            SetCellValue(sheet, i, column2, cs.SchoolKidsConversationExamination1);
+            SetCellValue(sheet, i, column3, cs.SchoolKidsConversationExaminationNeed1);
+            SetCellValue(sheet, i, column4, cs.SchoolKidsExtendedEffort1);
+            SetCellValue(sheet, i, column5, cs.SchoolKidsOwnEffort1);
+            SetCellValue(sheet, i, column6, cs.SchoolKidsReferred1);
+            SetCellValue(sheet, i, column7, cs.SchoolKidsGroup1);
             i++;
-            SetCellValue(dat1, i, 0, "2.kl.");
-            SetCellValue(dat1, i, column1, cs.SchoolKidsConsultations2);
-            SetCellValue(dat1, i, column2, cs.SchoolKidsConversationExamination2);
-            SetCellValue(dat1, i, column3, cs.SchoolKidsConversationExaminationNeed2);
-            SetCellValue(dat1, i, column4, cs.SchoolKidsExtendedEffort2);
-            SetCellValue(dat1, i, column5, cs.SchoolKidsOwnEffort2);
-            SetCellValue(dat1, i, column6, cs.SchoolKidsReferred2);
-            SetCellValue(dat1, i, column7, cs.SchoolKidsGroup2);
+            SetCellValue(sheet, i, 0, "2.kl.");
+            SetCellValue(sheet, i, column1, cs.SchoolKidsConsultations2);
+            SetCellValue(sheet, i, column2, cs.SchoolKidsConversationExamination2);
+            SetCellValue(sheet, i, column3, cs.SchoolKidsConversationExaminationNeed2);
+            SetCellValue(sheet, i, column4, cs.SchoolKidsExtendedEffort2);
+            SetCellValue(sheet, i, column5, cs.SchoolKidsOwnEffort2);
+            SetCellValue(sheet, i, column6, cs.SchoolKidsReferred2);
+            SetCellValue(sheet, i, column7, cs.SchoolKidsGroup2);
             i++;
-            SetCellValue(dat1, i, 0, "3.kl.");
-            SetCellValue(dat1, i, column1, cs.SchoolKidsConsultations3);
-            SetCellValue(dat1, i, column2, cs.SchoolKidsConversationExamination3);
-            SetCellValue(dat1, i, column3, cs.SchoolKidsConversationExaminationNeed3);
-            SetCellValue(dat1, i, column4, cs.SchoolKidsExtendedEffort3);
-            SetCellValue(dat1, i, column5, cs.SchoolKidsOwnEffort3);
-            SetCellValue(dat1, i, column6, cs.SchoolKidsReferred3);
-            SetCellValue(dat1, i, column7, cs.SchoolKidsGroup3);
+            SetCellValue(sheet, i, 0, "3.kl.");
+            SetCellValue(sheet, i, column1, cs.SchoolKidsConsultations3);
+            SetCellValue(sheet, i, column2, cs.SchoolKidsConversationExamination3);
+            SetCellValue(sheet, i, column3, cs.SchoolKidsConversationExaminationNeed3);
+            SetCellValue(sheet, i, column4, cs.SchoolKidsExtendedEffort3);
+            SetCellValue(sheet, i, column5, cs.SchoolKidsOwnEffort3);
+            SetCellValue(sheet, i, column6, cs.SchoolKidsReferred3);
+            SetCellValue(sheet, i, column7, cs.SchoolKidsGroup3);
             i++;
-            SetCellValue(dat1, i, 0, "4.kl.");
-            SetCellValue(dat1, i, column1, cs.SchoolKidsConsultations4);
-            SetCellValue(dat1, i, column2, cs.SchoolKidsConversationExamination4);
-            SetCellValue(dat1, i, column3, cs.SchoolKidsConversationExaminationNeed4);
-            SetCellValue(dat1, i, column4, cs.SchoolKidsExtendedEffort4);
-            SetCellValue(dat1, i, column5, cs.SchoolKidsOwnEffort4);
-            SetCellValue(dat1, i, column6, cs.SchoolKidsReferred4);
-            SetCellValue(dat1, i, column7, cs.SchoolKidsGroup4);
+            SetCellValue(sheet, i, 0, "4.kl.");
+            SetCellValue(sheet, i, column1, cs.SchoolKidsConsultations4);
+            SetCellValue(sheet, i, column2, cs.SchoolKidsConversationExamination4);
+            SetCellValue(sheet, i, column3, cs.SchoolKidsConversationExaminationNeed4);
+            SetCellValue(sheet, i, column4, cs.SchoolKidsExtendedEffort4);
+            SetCellValue(sheet, i, column5, cs.SchoolKidsOwnEffort4);
+            SetCellValue(sheet, i, column6, cs.SchoolKidsReferred4);
+            SetCellValue(sheet, i, column7, cs.SchoolKidsGroup4);
             i++;
-            SetCellValue(dat1, i, 0, "5.kl.");
-            SetCellValue(dat1, i, column1, cs.SchoolKidsConsultations5);
-            SetCellValue(dat1, i, column2, cs.SchoolKidsConversationExamination5);
-            SetCellValue(dat1, i, column3, cs.SchoolKidsConversationExaminationNeed5);
-            SetCellValue(dat1, i, column4, cs.SchoolKidsExtendedEffort5);
-            SetCellValue(dat1, i, column5, cs.SchoolKidsOwnEffort5);
-            SetCellValue(dat1, i, column6, cs.SchoolKidsReferred5);
-            SetCellValue(dat1, i, column7, cs.SchoolKidsGroup5);
+            SetCellValue(sheet, i, 0, "5.kl.");
+            SetCellValue(sheet, i, column1, cs.SchoolKidsConsultations5);
+            SetCellValue(sheet, i, column2, cs.SchoolKidsConversationExamination5);
+            SetCellValue(sheet, i, column3, cs.SchoolKidsConversationExaminationNeed5);
+            SetCellValue(sheet, i, column4, cs.SchoolKidsExtendedEffort5);
+            SetCellValue(sheet, i, column5, cs.SchoolKidsOwnEffort5);
+            SetCellValue(sheet, i, column6, cs.SchoolKidsReferred5);
+            SetCellValue(sheet, i, column7, cs.SchoolKidsGroup5);
             i++;
-            SetCellValue(dat1, i, 0, "6.kl.");
-            SetCellValue(dat1, i, column1, cs.SchoolKidsConsultations6);
-            SetCellValue(dat1, i, column2, cs.SchoolKidsConversationExamination6);
-            SetCellValue(dat1, i, column3, cs.SchoolKidsConversationExaminationNeed6);
-            SetCellValue(dat1, i, column4, cs.SchoolKidsExtendedEffort6);
-            SetCellValue(dat1, i, column5, cs.SchoolKidsOwnEffort6);
-            SetCellValue(dat1, i, column6, cs.SchoolKidsReferred6);
-            SetCellValue(dat1, i, column7, cs.SchoolKidsGroup6);
+            SetCellValue(sheet, i, 0, "6.kl.");
+            SetCellValue(sheet, i, column1, cs.SchoolKidsConsultations6);
+            SetCellValue(sheet, i, column2, cs.SchoolKidsConversationExamination6);
+            SetCellValue(sheet, i, column3, cs.SchoolKidsConversationExaminationNeed6);
+            SetCellValue(sheet, i, column4, cs.SchoolKidsExtendedEffort6);
+            SetCellValue(sheet, i, column5, cs.SchoolKidsOwnEffort6);
+            SetCellValue(sheet, i, column6, cs.SchoolKidsReferred6);
+            SetCellValue(sheet, i, column7, cs.SchoolKidsGroup6);
             i++;
-            SetCellValue(dat1, i, 0, "7.kl.");
-            SetCellValue(dat1, i, column1, cs.SchoolKidsConsultations7);
-            SetCellValue(dat1, i, column2, cs.SchoolKidsConversationExamination7);
-            SetCellValue(dat1, i, column3, cs.SchoolKidsConversationExaminationNeed7);
-            SetCellValue(dat1, i, column4, cs.SchoolKidsExtendedEffort7);
-            SetCellValue(dat1, i, column5, cs.SchoolKidsOwnEffort7);
-            SetCellValue(dat1, i, column6, cs.SchoolKidsReferred7);
-            SetCellValue(dat1, i, column7, cs.SchoolKidsGroup7);
+            SetCellValue(sheet, i, 0, "7.kl.");
+            SetCellValue(sheet, i, column1, cs.SchoolKidsConsultations7);
+            SetCellValue(sheet, i, column2, cs.SchoolKidsConversationExamination7);
+            SetCellValue(sheet, i, column3, cs.SchoolKidsConversationExaminationNeed7);
+            SetCellValue(sheet, i, column4, cs.SchoolKidsExtendedEffort7);
+            SetCellValue(sheet, i, column5, cs.SchoolKidsOwnEffort7);
+            SetCellValue(sheet, i, column6, cs.SchoolKidsReferred7);
+            SetCellValue(sheet, i, column7, cs.SchoolKidsGroup7);
             i++;
-            SetCellValue(dat1, i, 0, "8.kl.");
-            SetCellValue(dat1, i, column1, cs.SchoolKidsConsultations8);
-            SetCellValue(dat1, i, column2, cs.SchoolKidsConversationExamination8);
-            SetCellValue(dat1, i, column3, cs.SchoolKidsConversationExaminationNeed8);
-            SetCellValue(dat1, i, column4, cs.SchoolKidsExtendedEffort8);
-            SetCellValue(dat1, i, column5, cs.SchoolKidsOwnEffort8);
-            SetCellValue(dat1, i, column6, cs.SchoolKidsReferred8);
-            SetCellValue(dat1, i, column7, cs.SchoolKidsGroup8);
+            SetCellValue(sheet, i, 0, "8.kl.");
+            SetCellValue(sheet, i, column1, cs.SchoolKidsConsultations8);
+            SetCellValue(sheet, i, column2, cs.SchoolKidsConversationExamination8);
+            SetCellValue(sheet, i, column3, cs.SchoolKidsConversationExaminationNeed8);
+            SetCellValue(sheet, i, column4, cs.SchoolKidsExtendedEffort8);
+            SetCellValue(sheet, i, column5, cs.SchoolKidsOwnEffort8);
+            SetCellValue(sheet, i, column6, cs.SchoolKidsReferred8);
+            SetCellValue(sheet, i, column7, cs.SchoolKidsGroup8);
             i++;
-            SetCellValue(dat1, i, 0, "9.kl.");
-            SetCellValue(dat1, i, column1, cs.SchoolKidsConsultations9);
-            SetCellValue(dat1, i, column2, cs.SchoolKidsConversationExamination9);
-            SetCellValue(dat1, i, column3, cs.SchoolKidsConversationExaminationNeed9);
-            SetCellValue(dat1, i, column4, cs.SchoolKidsExtendedEffort9);
-            SetCellValue(dat1, i, column5, cs.SchoolKidsOwnEffort9);
-            SetCellValue(dat1, i, column6, cs.SchoolKidsReferred9);
-            SetCellValue(dat1, i, column7, cs.SchoolKidsGroup9);
+            SetCellValue(sheet, i, 0, "9.kl.");
+            SetCellValue(sheet, i, column1, cs.SchoolKidsConsultations9);
+            SetCellValue(sheet, i, column2, cs.SchoolKidsConversationExamination9);
+            SetCellValue(sheet, i, column3, cs.SchoolKidsConversationExaminationNeed9);
+            SetCellValue(sheet, i, column4, cs.SchoolKidsExtendedEffort9);
+            SetCellValue(sheet, i, column5, cs.SchoolKidsOwnEffort9);
+            SetCellValue(sheet, i, column6, cs.SchoolKidsReferred9);
+            SetCellValue(sheet, i, column7, cs.SchoolKidsGroup9);
             i++;
-            SetCellValue(dat1, i, 0, "10.kl.");
-            SetCellValue(dat1, i, column1, cs.SchoolKidsConsultations10);
-            SetCellValue(dat1, i, column2, cs.SchoolKidsConversationExamination10);
-            SetCellValue(dat1, i, column3, cs.SchoolKidsConversationExaminationNeed10);
-            SetCellValue(dat1, i, column4, cs.SchoolKidsExtendedEffort10);
-            SetCellValue(dat1, i, column5, cs.SchoolKidsOwnEffort10);
-            SetCellValue(dat1, i, column6, cs.SchoolKidsReferred10);
-            SetCellValue(dat1, i, column7, cs.SchoolKidsGroup10);
+            SetCellValue(sheet, i, 0, "10.kl.");
+            SetCellValue(sheet, i, column1, cs.SchoolKidsConsultations10);
+            SetCellValue(sheet, i, column2, cs.SchoolKidsConversationExamination10);
+            SetCellValue(sheet, i, column3, cs.SchoolKidsConversationExaminationNeed10);
+            SetCellValue(sheet, i, column4, cs.SchoolKidsExtendedEffort10);
+            SetCellValue(sheet, i, column5, cs.SchoolKidsOwnEffort10);
+            SetCellValue(sheet, i, column6, cs.SchoolKidsReferred10);
+            SetCellValue(sheet, i, column7, cs.SchoolKidsGroup10);
             i++;
-            SetCellValue(dat1, i, 0, "Uden klassetrin");
-            SetCellValue(dat1, i, column1, cs.SchoolKidsConsultationsNoClassLevel);
-            SetCellValue(dat1, i, column2, cs.SchoolKidsConversationExaminationNoClassLevel);
-            SetCellValue(dat1, i, column3, cs.SchoolKidsConversationExaminationNeedNoClassLevel);
-            SetCellValue(dat1, i, column4, cs.SchoolKidsExtendedEffortNoClassLevel);
-            SetCellValue(dat1, i, column5, cs.SchoolKidsOwnEffortNoClassLevel);
-            SetCellValue(dat1, i, column6, cs.SchoolKidsReferredNoClassLevel);
-            SetCellValue(dat1, i, column7, cs.SchoolKidsGroupNoClassLevel);
+            SetCellValue(sheet, i, 0, "Uden klassetrin");
+            SetCellValue(sheet, i, column1, cs.SchoolKidsConsultationsNoClassLevel);
+            SetCellValue(sheet, i, column2, cs.SchoolKidsConversationExaminationNoClassLevel);
+            SetCellValue(sheet, i, column3, cs.SchoolKidsConversationExaminationNeedNoClassLevel);
+            SetCellValue(sheet, i, column4, cs.SchoolKidsExtendedEffortNoClassLevel);
+            SetCellValue(sheet, i, column5, cs.SchoolKidsOwnEffortNoClassLevel);
+            SetCellValue(sheet, i, column6, cs.SchoolKidsReferredNoClassLevel);
+            SetCellValue(sheet, i, column7, cs.SchoolKidsGroupNoClassLevel);
             i++;
 
             // Group activities use three value columns: groups started, adult participants, and
             // meetings attended.
-            SetCellValue(dat1, i, 0, "Gruppeaktiviteter");
+            SetCellValue(sheet, i, 0, "Gruppeaktiviteter");
             i++;
-            SetCellValue(dat1, i, column1, "Antal grupper påbegyndt i løbet af registreringsåret");
-            SetCellValue(dat1, i, column2, "Antal deltagende voksne");
-            SetCellValue(dat1, i, column3, "Antal møder sundhedsplejersken har deltaget i");
+            SetCellValue(sheet, i, column1, "Antal grupper påbegyndt i løbet af registreringsåret");
+            SetCellValue(sheet, i, column2, "Antal deltagende voksne");
+            SetCellValue(sheet, i, column3, "Antal møder sundhedsplejersken har deltaget i");
             i++;
-            SetCellValue(dat1, i, 0, "Vordende forældre");
-            SetCellValue(dat1, i, column1, cs.GroupActivitiesAwaitingParentsStarted);
-            SetCellValue(dat1, i, column2, cs.GroupActivitiesAwaitingParentsParticipants);
-            SetCellValue(dat1, i, column3, cs.GroupActivitiesAwaitingParentsMeetings);
+            SetCellValue(sheet, i, 0, "Vordende forældre");
+            SetCellValue(sheet, i, column1, cs.GroupActivitiesAwaitingParentsStarted);
+            SetCellValue(sheet, i, column2, cs.GroupActivitiesAwaitingParentsParticipants);
+            SetCellValue(sheet, i, column3, cs.GroupActivitiesAwaitingParentsMeetings);
             i++;
-            SetCellValue(dat1, i, 0, "Mødregrupper");
-            SetCellValue(dat1, i, column1, cs.GroupActivitiesMotherGroupsStarted);
-            SetCellValue(dat1, i, column2, cs.GroupActivitiesMotherGroupsParticipants);
-            SetCellValue(dat1, i, column3, cs.GroupActivitiesMotherGroupsMeetings);
+            SetCellValue(sheet, i, 0, "Mødregrupper");
+            SetCellValue(sheet, i, column1, cs.GroupActivitiesMotherGroupsStarted);
+            SetCellValue(sheet, i, column2, cs.GroupActivitiesMotherGroupsParticipants);
+            SetCellValue(sheet, i, column3, cs.GroupActivitiesMotherGroupsMeetings);
             i++;
-            SetCellValue(dat1, i, 0, "Fædregrupper");
-            SetCellValue(dat1, i, column1, cs.GroupActivitiesFatherGroupsStarted);
-            SetCellValue(dat1, i, column2, cs.GroupActivitiesFatherGroupsParticipants);
-            SetCellValue(dat1, i, column3, cs.GroupActivitiesFatherGroupsMeetings);
+            SetCellValue(sheet, i, 0, "Fædregrupper");
+            SetCellValue(sheet, i, column1, cs.GroupActivitiesFatherGroupsStarted);
+            SetCellValue(sheet, i, column2, cs.GroupActivitiesFatherGroupsParticipants);
+            SetCellValue(sheet, i, column3, cs.GroupActivitiesFatherGroupsMeetings);
             i++;
-            SetCellValue(dat1, i, 0, "Forældregrupper");
-            SetCellValue(dat1, i, column1, cs.GroupActivitiesParentGroupsStarted);
-            SetCellValue(dat1, i, column2, cs.GroupActivitiesParentGroupsParticipants);
-            SetCellValue(dat1, i, column3, cs.GroupActivitiesParentGroupsMeetings);
+            SetCellValue(sheet, i, 0, "Forældregrupper");
+            SetCellValue(sheet, i, column1, cs.GroupActivitiesParentGroupsStarted);
+            SetCellValue(sheet, i, column2, cs.GroupActivitiesParentGroupsParticipants);
+            SetCellValue(sheet, i, column3, cs.GroupActivitiesParentGroupsMeetings);
             i++;
-            SetCellValue(dat1, i, 0, "Specialgrupper");
-            SetCellValue(dat1, i, column1, cs.GroupActivitiesSpecialGroupsStarted);
-            SetCellValue(dat1, i, column2, cs.GroupActivitiesSpecialGroupsParticipants);
-            SetCellValue(dat1, i, column3, cs.GroupActivitiesSpecialGroupsMeetings);
+            SetCellValue(sheet, i, 0, "Specialgrupper");
+            SetCellValue(sheet, i, column1, cs.GroupActivitiesSpecialGroupsStarted);
+            SetCellValue(sheet, i, column2, cs.GroupActivitiesSpecialGroupsParticipants);
+            SetCellValue(sheet, i, column3, cs.GroupActivitiesSpecialGroupsMeetings);
             i++;
 
             // Other family events use only two value columns: meetings and adults who attended.
-            SetCellValue(dat1, i, 0, "Øvrige arrangementer for familierne med deltagelse af sundhedsplejersken");
+            SetCellValue(sheet, i, 0, "Øvrige arrangementer for familierne med deltagelse af sundhedsplejersken");
             i++;
-            SetCellValue(dat1, i, column1, "Antal aftalte arrangementer/ møder");
-            SetCellValue(dat1, i, column2, "Antal fremmødte voksne");
+            SetCellValue(sheet, i, column1, "Antal aftalte arrangementer/ møder");
+            SetCellValue(sheet, i, column2, "Antal fremmødte voksne");
             i++;
-            SetCellValue(dat1, i, 0, "Vordende forældre");
-            SetCellValue(dat1, i, column1, cs.OtherMeetingsAwaitingParentsMeetings);
-            SetCellValue(dat1, i, column2, cs.OtherMeetingsAwaitingParentsParticipants);
+            SetCellValue(sheet, i, 0, "Vordende forældre");
+            SetCellValue(sheet, i, column1, cs.OtherMeetingsAwaitingParentsMeetings);
+            SetCellValue(sheet, i, column2, cs.OtherMeetingsAwaitingParentsParticipants);
             i++;
-            SetCellValue(dat1, i, 0, "Åbent hus");
-            SetCellValue(dat1, i, column1, cs.OtherMeetingsOpenHouseMeetings);
-            SetCellValue(dat1, i, column2, cs.OtherMeetingsOpenHouseParticipants);
+            SetCellValue(sheet, i, 0, "Åbent hus");
+            SetCellValue(sheet, i, column1, cs.OtherMeetingsOpenHouseMeetings);
+            SetCellValue(sheet, i, column2, cs.OtherMeetingsOpenHouseParticipants);
             i++;
-            SetCellValue(dat1, i, 0, "Andre initiativer overfor familier");
-            SetCellValue(dat1, i, column1, cs.OtherMeetingsOtherInitiativeMeetings);
-            SetCellValue(dat1, i, column2, cs.OtherMeetingsOtherInitiativeParticipants);
+            SetCellValue(sheet, i, 0, "Andre initiativer overfor familier");
+            SetCellValue(sheet, i, column1, cs.OtherMeetingsOtherInitiativeMeetings);
+            SetCellValue(sheet, i, column2, cs.OtherMeetingsOtherInitiativeParticipants);
             i++;
 
             // Assistance rows split their counts by setting: day care in column 1, institutions in
             // column 2, schools in column 3.
-            SetCellValue(dat1, i, 0, "Bistand til dagpleje, daginstitutioner og skoler");
+            SetCellValue(sheet, i, 0, "Bistand til dagpleje, daginstitutioner og skoler");
             i++;
-            SetCellValue(dat1, i, column1, "Dagpleje");
-            SetCellValue(dat1, i, column2, "Daginstitutioner");
-            SetCellValue(dat1, i, column3, "Skoler");
+            SetCellValue(sheet, i, column1, "Dagpleje");
+            SetCellValue(sheet, i, column2, "Daginstitutioner");
+            SetCellValue(sheet, i, column3, "Skoler");
             i++;
-            SetCellValue(dat1, i, 0, "Antal rutinemæssige besøg");
-            SetCellValue(dat1, i, column1, cs.AssistVisitDaycare);
-            SetCellValue(dat1, i, column2, cs.AssistVisitInstitution);
-            SetCellValue(dat1, i, column3, cs.AssistVisitSchool);
+            SetCellValue(sheet, i, 0, "Antal rutinemæssige besøg");
+            SetCellValue(sheet, i, column1, cs.AssistVisitDaycare);
+            SetCellValue(sheet, i, column2, cs.AssistVisitInstitution);
+            SetCellValue(sheet, i, column3, cs.AssistVisitSchool);
             i++;
-            SetCellValue(dat1, i, 0, "Konsulent: sundhed og trivsel");
-            SetCellValue(dat1, i, column1, cs.AssistConsultantHealthDaycare);
-            SetCellValue(dat1, i, column2, cs.AssistConsultantHealthInstitution);
-            SetCellValue(dat1, i, column3, cs.AssistConsultantHealthSchool);
+            SetCellValue(sheet, i, 0, "Konsulent: sundhed og trivsel");
+            SetCellValue(sheet, i, column1, cs.AssistConsultantHealthDaycare);
+            SetCellValue(sheet, i, column2, cs.AssistConsultantHealthInstitution);
+            SetCellValue(sheet, i, column3, cs.AssistConsultantHealthSchool);
             i++;
-            SetCellValue(dat1, i, 0, "Konsulent: hygiejne");
-            SetCellValue(dat1, i, column1, cs.AssistConsultantHygeneDaycare);
-            SetCellValue(dat1, i, column2, cs.AssistConsultantHygeneInstitution);
-            SetCellValue(dat1, i, column3, cs.AssistConsultantHygeneSchool);
+            SetCellValue(sheet, i, 0, "Konsulent: hygiejne");
+            SetCellValue(sheet, i, column1, cs.AssistConsultantHygeneDaycare);
+            SetCellValue(sheet, i, column2, cs.AssistConsultantHygeneInstitution);
+            SetCellValue(sheet, i, column3, cs.AssistConsultantHygeneSchool);
             i++;
-            SetCellValue(dat1, i, 0, "Konsulent:konkret rådgivning børn");
-            SetCellValue(dat1, i, column1, cs.AssistConsultantAdviceDaycare);
-            SetCellValue(dat1, i, column2, cs.AssistConsultantAdviceInstitution);
-            SetCellValue(dat1, i, column3, cs.AssistConsultantAdviceSchool);
+            SetCellValue(sheet, i, 0, "Konsulent:konkret rådgivning børn");
+            SetCellValue(sheet, i, column1, cs.AssistConsultantAdviceDaycare);
+            SetCellValue(sheet, i, column2, cs.AssistConsultantAdviceInstitution);
+            SetCellValue(sheet, i, column3, cs.AssistConsultantAdviceSchool);
             i++;
-            SetCellValue(dat1, i, 0, "Sundhedspædagogisk aktivitet");
-            SetCellValue(dat1, i, column1, cs.AssistActivityDaycare);
-            SetCellValue(dat1, i, column2, cs.AssistActivityInstitution);
-            SetCellValue(dat1, i, column3, cs.AssistActivitySchool);
+            SetCellValue(sheet, i, 0, "Sundhedspædagogisk aktivitet");
+            SetCellValue(sheet, i, column1, cs.AssistActivityDaycare);
+            SetCellValue(sheet, i, column2, cs.AssistActivityInstitution);
+            SetCellValue(sheet, i, column3, cs.AssistActivitySchool);
 
             // The reserved row is first cleared and then given the description, so any template
             // content there is replaced. An empty description still leaves the cell written.
-            SetCellValue(dat1, row2, 0, "");
+            SetCellValue(sheet, descriptionRow, 0, "");
 
-            SetCellValue(dat1, row2, 0, r.Description);
+            SetCellValue(sheet, descriptionRow, 0, r.Description);
 
             // Saving and opening is the final step, so every cell must be written before this
             // call.
