@@ -103,15 +103,15 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.TwoMonthVisit
 		/// </summary>
 		private void checkBoxMotherMentalConditionNoComments_CheckedChanged(object sender, EventArgs e)
 		{
-			bool flag = !((System.Windows.Forms.CheckBox)sender).Checked;
-			textBoxMentalConditionComments.Enabled = flag;
-			checkBoxMentalConditionAnxiety.Enabled = flag;
-			checkBoxMentalConditionSad.Enabled = flag;
-			checkBoxMentalConditionSleep.Enabled = flag;
-			checkBoxMentalConditionTroubleFree.Enabled = flag;
-			checkBoxMentalConditionOther.Enabled = flag;
-			checkBoxMentalConditionReferred.Enabled = flag;
-			if (!flag)
+			bool fieldsEnabled = !((System.Windows.Forms.CheckBox)sender).Checked;
+			textBoxMentalConditionComments.Enabled = fieldsEnabled;
+			checkBoxMentalConditionAnxiety.Enabled = fieldsEnabled;
+			checkBoxMentalConditionSad.Enabled = fieldsEnabled;
+			checkBoxMentalConditionSleep.Enabled = fieldsEnabled;
+			checkBoxMentalConditionTroubleFree.Enabled = fieldsEnabled;
+			checkBoxMentalConditionOther.Enabled = fieldsEnabled;
+			checkBoxMentalConditionReferred.Enabled = fieldsEnabled;
+			if (!fieldsEnabled)
 			{
 				textBoxMentalConditionComments.Text = "";
 				checkBoxMentalConditionAnxiety.Checked = false;

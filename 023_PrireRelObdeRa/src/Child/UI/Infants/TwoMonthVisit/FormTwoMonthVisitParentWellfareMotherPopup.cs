@@ -99,16 +99,16 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.TwoMonthVisit
 		/// </summary>
 		private void checkBoxMotherMentalConditionNoComments_CheckedChanged(object sender, EventArgs e)
 		{
-			bool flag = !((CheckBox)sender).Checked;
-			this.textBoxMentalConditionComments.Enabled = flag;
-			this.checkBoxMentalConditionAnxiety.Enabled = flag;
-			this.checkBoxMentalConditionSad.Enabled = flag;
-			this.checkBoxMentalConditionSleep.Enabled = flag;
-			this.checkBoxMentalConditionTroubleFree.Enabled = flag;
-			this.checkBoxMentalConditionOther.Enabled = flag;
-			this.checkBoxMentalConditionReferred.Enabled = flag;
+			bool fieldsEnabled = !((CheckBox)sender).Checked;
+			this.textBoxMentalConditionComments.Enabled = fieldsEnabled;
+			this.checkBoxMentalConditionAnxiety.Enabled = fieldsEnabled;
+			this.checkBoxMentalConditionSad.Enabled = fieldsEnabled;
+			this.checkBoxMentalConditionSleep.Enabled = fieldsEnabled;
+			this.checkBoxMentalConditionTroubleFree.Enabled = fieldsEnabled;
+			this.checkBoxMentalConditionOther.Enabled = fieldsEnabled;
+			this.checkBoxMentalConditionReferred.Enabled = fieldsEnabled;
 			// Clearing happens only on check, so an unchecked box never wipes the user's input.
-			if (!flag)
+			if (!fieldsEnabled)
 			{
 				this.textBoxMentalConditionComments.Text = "";
 				this.checkBoxMentalConditionAnxiety.Checked = false;
