@@ -86,12 +86,12 @@ namespace PrireRel.ObdeRa.Child.BM.DevelopmentSchema
             if (obj.DevelopmentSchemaVisitationTypes.HasValue)
             {
                 ContinuationBusinessManager cbm = new ContinuationBusinessManager(_entityId);
-                ContinuationItem wow = new ContinuationItem();
-                wow.ContinuationCategory = enumContinuationCategory.Healthcare;
-                wow.ContinuationType = enumContinuationType.HomeVisit;
-                wow.Text = GenerateContinuationNote(obj,
+                ContinuationItem continuationItem = new ContinuationItem();
+                continuationItem.ContinuationCategory = enumContinuationCategory.Healthcare;
+                continuationItem.ContinuationType = enumContinuationType.HomeVisit;
+                continuationItem.Text = GenerateContinuationNote(obj,
                                                     obj.DevelopmentSchemaVisitationTypes.Value);
-                cbm.add(wow);
+                cbm.add(continuationItem);
             } else
             {
                 log.Warn("Unable to add journalContinuation items. Dev Schema Visit type are not resolved.");

@@ -54,11 +54,11 @@ namespace PrireRel.ObdeRa.Child.BM.DietSchema
         private void AddJournalContinuationItems(JournalSchemaDietDataObject obj)
         {
             ContinuationBusinessManager cbm = new ContinuationBusinessManager(_entityId);
-            ContinuationItem wow = new ContinuationItem();
-            wow.ContinuationCategory = enumContinuationCategory.Healthcare;
-            wow.ContinuationType = enumContinuationType.HomeVisit;
-            wow.Text = GenerateContinuationNote(obj);
-            cbm.add(wow);
+            ContinuationItem continuationItem = new ContinuationItem();
+            continuationItem.ContinuationCategory = enumContinuationCategory.Healthcare;
+            continuationItem.ContinuationType = enumContinuationType.HomeVisit;
+            continuationItem.Text = GenerateContinuationNote(obj);
+            cbm.add(continuationItem);
         }
 
         /// <summary>
