@@ -57,8 +57,8 @@ namespace PrireRel.ObdeRa.Child.UI.ADBBSchema
             JournalSchemaCourseObject existingCourse = bm1.FindCourse();
             if (existingCourse != null && (bm1.getHeaders(existingCourse).Length > 0))
             {
-                ChildSchemaWrapperListItem item2 = this.CreateSchemaListItem(null, bm1, existingCourse);
-                list.Add(item2);
+                ChildSchemaWrapperListItem listItem = this.CreateSchemaListItem(null, bm1, existingCourse);
+                list.Add(listItem);
             }
         }
 
@@ -85,34 +85,34 @@ namespace PrireRel.ObdeRa.Child.UI.ADBBSchema
                 itemCount++;
             }
 
-            ChildSchemaWrapperListItem item2;
+            ChildSchemaWrapperListItem newItem;
             switch (itemCount)
             {
                 // No parent object is passed when listing, but one is passed here because the item
                 // is new.
                 case 0:
                     ADBB1JournalSchemaBusinessManager bm1 = new ADBB1JournalSchemaBusinessManager(childObject.ChildId, DataManagerFactory.journalInterventionResultManager, DataManagerFactory.journalEntryManager);
-                    item2 = this.CreateSchemaListItem(parentObject, bm1, null);
+                    newItem = this.CreateSchemaListItem(parentObject, bm1, null);
                     break;
                 case 1:
                     ADBB2JournalSchemaBusinessManager bm2 = new ADBB2JournalSchemaBusinessManager(childObject.ChildId, DataManagerFactory.journalInterventionResultManager, DataManagerFactory.journalEntryManager);
-                    item2 = this.CreateSchemaListItem(parentObject, bm2, null);
+                    newItem = this.CreateSchemaListItem(parentObject, bm2, null);
                     break;
                 case 2:
                     ADBB3JournalSchemaBusinessManager bm3 = new ADBB3JournalSchemaBusinessManager(childObject.ChildId, DataManagerFactory.journalInterventionResultManager, DataManagerFactory.journalEntryManager);
-                    item2 = this.CreateSchemaListItem(parentObject, bm3, null);
+                    newItem = this.CreateSchemaListItem(parentObject, bm3, null);
                     break;
                 case 3:
                     ADBB4JournalSchemaBusinessManager bm4 = new ADBB4JournalSchemaBusinessManager(childObject.ChildId, DataManagerFactory.journalInterventionResultManager, DataManagerFactory.journalEntryManager);
-                    item2 = this.CreateSchemaListItem(parentObject, bm4, null);
+                    newItem = this.CreateSchemaListItem(parentObject, bm4, null);
                     break;
                 case 4:
                     ADBB5JournalSchemaBusinessManager bm5 = new ADBB5JournalSchemaBusinessManager(childObject.ChildId, DataManagerFactory.journalInterventionResultManager, DataManagerFactory.journalEntryManager);
-                    item2 = this.CreateSchemaListItem(parentObject, bm5, null);
+                    newItem = this.CreateSchemaListItem(parentObject, bm5, null);
                     break;
                 case 5:
                     ADBB6JournalSchemaBusinessManager bm6 = new ADBB6JournalSchemaBusinessManager(childObject.ChildId, DataManagerFactory.journalInterventionResultManager, DataManagerFactory.journalEntryManager);
-                    item2 = this.CreateSchemaListItem(parentObject, bm6, null);
+                    newItem = this.CreateSchemaListItem(parentObject, bm6, null);
                     break;
                 // Once six forms exist no more can be created. Returning null signals that nothing
                 // was created, just as the same-day check does.
@@ -121,7 +121,7 @@ namespace PrireRel.ObdeRa.Child.UI.ADBBSchema
                     return null;
             }
 
-            return item2;
+            return newItem;
         }
     }
 }

@@ -171,9 +171,9 @@ namespace PrireRel.ObdeRa.Child.UI.ChildSchemaWrapper
         private IEnumerable<ChildSchemaWrapperListItem> GetExistingItems()
         {
             List<ChildSchemaWrapperListItem> existingItems = new List<ChildSchemaWrapperListItem>();
-            foreach (ChildSchemaWrapperListItem item2 in ctrl.listBoxSchemas.Items)
+            foreach (ChildSchemaWrapperListItem item in ctrl.listBoxSchemas.Items)
             {
-                existingItems.Add(item2);
+                existingItems.Add(item);
             }
             return existingItems;
         }
