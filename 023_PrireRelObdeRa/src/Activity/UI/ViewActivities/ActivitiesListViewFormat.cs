@@ -179,14 +179,14 @@ namespace PrireRel.ObdeRa.Activity.UI.ViewActivities
                         data.Add(DO.LastModifiedDateTime);
                         break;
                     case "lokalområde":
-                        DistrictObject do1 = (DistrictObject)districts.GetDataObjectByKey(DO.PrimaryDistrictId.ToString());
+                        DistrictObject areaDistrict = (DistrictObject)districts.GetDataObjectByKey(DO.PrimaryDistrictId.ToString());
                         // The local area is found through the district's ClinicId; with no
                         // district both cells are empty.
-                        if (do1 != null)
+                        if (areaDistrict != null)
                         {
-                            LocalAreaObject do2 = (LocalAreaObject)localAreas.GetDataObjectByKey(do1.ClinicId.ToString());
-                            text.Add(do2.Name);
-                            data.Add(do2.Name);
+                            LocalAreaObject localArea = (LocalAreaObject)localAreas.GetDataObjectByKey(areaDistrict.ClinicId.ToString());
+                            text.Add(localArea.Name);
+                            data.Add(localArea.Name);
                         }
                         else
                         {
@@ -195,11 +195,11 @@ namespace PrireRel.ObdeRa.Activity.UI.ViewActivities
                         }
                         break;
                     case "distrikt":
-                        DistrictObject do3 = (DistrictObject)districts.GetDataObjectByKey(DO.PrimaryDistrictId.ToString());
-                        if (do3 != null)
+                        DistrictObject district = (DistrictObject)districts.GetDataObjectByKey(DO.PrimaryDistrictId.ToString());
+                        if (district != null)
                         {
-                            text.Add(do3.Name);
-                            data.Add(do3.Name);
+                            text.Add(district.Name);
+                            data.Add(district.Name);
                         }
                         else {
                             text.Add("");

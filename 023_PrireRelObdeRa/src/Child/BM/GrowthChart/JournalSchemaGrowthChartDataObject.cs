@@ -135,14 +135,14 @@ namespace PrireRel.ObdeRa.Child.BM.GrowthChart
         public override void setFromResult(JournalInterventionResultObject[] JIRO)
         {
             //1
-            List<JournalInterventionResultObject> l1 = JIRO[0].SubResults;
+            List<JournalInterventionResultObject> subResults = JIRO[0].SubResults;
             // Sorts the caller's list in place, so the order of JIRO[0].SubResults is changed as a
             // side effect.
-            l1.Sort(new InterventionResultSorter());
+            subResults.Sort(new InterventionResultSorter());
 
             // Sub-results with an unknown code are ignored, and a field with no sub-result keeps
             // its current value; if a code repeats, the last one after sorting wins.
-            foreach (JournalInterventionResultObject l in l1)
+            foreach (JournalInterventionResultObject l in subResults)
             {
                 //1.1
                 //TransferToContinuation

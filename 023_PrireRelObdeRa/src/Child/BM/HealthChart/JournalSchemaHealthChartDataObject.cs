@@ -1522,10 +1522,10 @@ namespace PrireRel.ObdeRa.Child.BM.HealthChart
 
 
 			// Every entry must be a HospitalisationWrapper, or the foreach cast throws.
-			foreach (HospitalisationWrapper item2 in Hospitalisations)
+			foreach (HospitalisationWrapper hospitalisation in Hospitalisations)
 			{
-				string diagnoseText = item2.Diagnose;
-				DateTime hospitalisationFrom = item2.HospitalisationDate;
+				string diagnoseText = hospitalisation.Diagnose;
+				DateTime hospitalisationFrom = hospitalisation.HospitalisationDate;
 				// Hospitalisations are always saved as inactive, with an empty code id and
 				// diagnose type 0.
 				bool active = false;

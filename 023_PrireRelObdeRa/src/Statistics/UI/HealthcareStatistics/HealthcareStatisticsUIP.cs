@@ -368,11 +368,11 @@ namespace PrireRel.ObdeRa.Statistics.UI.HealthcareStatistics
 
                 // The lookup uses the property value, not the parameter. The parameter is only
                 // used in the log lines.
-                var r2 = reportDetails.GetReportByFileName(HealthcareStatisticsReportFileName);
-                if (r2 != null)
+                var foundReport = reportDetails.GetReportByFileName(HealthcareStatisticsReportFileName);
+                if (foundReport != null)
                 {
                     log.DebugFormat("Report information found for HealthcareStatiscsReport file {0} in detailsfile {1}.", healthcareStatisticsReportFileName, reportDetailsFile);
-                    r = r2;
+                    r = foundReport;
                 }
                 else
                 {
