@@ -453,33 +453,33 @@ namespace PrireRel.ObdeRa.Framework
 
 				this.setProgress( "Forbindelse oprettet", 15 );
 
-				string str1 = "Henter generelle data - ";
+				string progressPrefix = "Henter generelle data - ";
 
 				this.setProgress( "Opsætter databehandlere", 20 );
 				// The data managers must be set up before any of the GetDataList calls below.
 				UtilityFunctions.setupDataManagerFactory();
 
-				this.setProgress( str1 + "kommuner", 40 );
+				this.setProgress( progressPrefix + "kommuner", 40 );
 				DataManagerFactory.countyDataManager.GetDataList(); ;
-				this.setProgress( str1 + "personer", 42 );
+				this.setProgress( progressPrefix + "personer", 42 );
 				DataManagerFactory.personDataManager.GetDataList();
-				this.setProgress( str1 + "institutioner", 44 );
+				this.setProgress( progressPrefix + "institutioner", 44 );
 				DataManagerFactory.institutionDataManager.GetDataList();
-				this.setProgress( str1 + "distrikter", 46 );
+				this.setProgress( progressPrefix + "distrikter", 46 );
 				DataManagerFactory.districtDataManager.GetDataList();
-				this.setProgress( str1 + "lokalområder", 48 );
+				this.setProgress( progressPrefix + "lokalområder", 48 );
 				DataManagerFactory.localAreaDataManager.GetDataList();
-				this.setProgress( str1 + "aktivitetstyper", 50 );
+				this.setProgress( progressPrefix + "aktivitetstyper", 50 );
 				DataManagerFactory.activityTypeDataManager.GetDataList();
-				this.setProgress( str1 + "klasser", 52 );
+				this.setProgress( progressPrefix + "klasser", 52 );
 				DataManagerFactory.classDataManager.GetDataList();
-				this.setProgress( str1 + "lande", 54 );
+				this.setProgress( progressPrefix + "lande", 54 );
 				DataManagerFactory.countryDataManager.GetDataList();
-				this.setProgress( str1 + "sprog", 56 );
+				this.setProgress( progressPrefix + "sprog", 56 );
 				DataManagerFactory.languageDataManager.GetDataList();
-				this.setProgress( str1 + "postnumre", 58 );
+				this.setProgress( progressPrefix + "postnumre", 58 );
 				DataManagerFactory.zipDataManager.GetDataList();
-				this.setProgress( str1 + "hjælpetekster", 60 );
+				this.setProgress( progressPrefix + "hjælpetekster", 60 );
 				DataManagerFactory.HelpTextDataManager.GetDataList();
 
 				this.setProgress( "Henter funktioner", 65 );

@@ -57,8 +57,8 @@ namespace PrireRel.ObdeRa.Person.UI
         internal MenuItem menuItemShowActive = new MenuItem("Aktiv&e");
         internal MenuItem menuItemShowInactive = new MenuItem("I&naktive");
 
-        private string t1 = "Alle lokalområder";
-        private string t2 = "Tilknyttet til følgende";
+        private string allLocalAreasTitle = "Alle lokalområder";
+        private string assignedLocalAreasTitle = "Tilknyttet til følgende";
 
         public ctrlPersonAdmin()
 		{
@@ -595,7 +595,7 @@ namespace PrireRel.ObdeRa.Person.UI
                             availableLocalAreas.Add(lao);
                         }
                     }
-                    GenericListSelector1.Bind(t1, availableLocalAreas, "Name", "ClinicId", t2, new ArrayList(data.LocalAreas),
+                    GenericListSelector1.Bind(allLocalAreasTitle, availableLocalAreas, "Name", "ClinicId", assignedLocalAreasTitle, new ArrayList(data.LocalAreas),
                                               "Name", "ClinicId", true);
                 }
                 else
@@ -612,7 +612,7 @@ namespace PrireRel.ObdeRa.Person.UI
                     // A new person is offered every local area, inactive ones included, unlike the
                     // edit path.
                     ArrayList availableLocalAreas = new ArrayList(localAreas);
-                    GenericListSelector1.Bind(t1, availableLocalAreas, "Name", "ClinicId", t2, new ArrayList(),
+                    GenericListSelector1.Bind(allLocalAreasTitle, availableLocalAreas, "Name", "ClinicId", assignedLocalAreasTitle, new ArrayList(),
                               "Name", "ClinicId", true);
                     // New persons start active, with notifications and reminders switched on.
                     checkBoxAllowNotifications.Checked = true;
