@@ -31,8 +31,8 @@ namespace PrireRel.ObdeRa.Parent.UI.ManageChildren
 		public override void Populate(CleverListViewItem CLVI)
 		{
 			ChildObject objChild = (ChildObject)CLVI.Tag;
-			List<string> list1 = new List<string>();
-			List<object> list2 = new List<object>();
+			List<string> displayValues = new List<string>();
+			List<object> sortValues = new List<object>();
 			// One entry is added per column in header order, keeping both lists aligned with the
 			// columns; the second list holds the values used for sorting.
 			foreach (ColumnHeader column in base.ColumnHeaders)
@@ -42,20 +42,20 @@ namespace PrireRel.ObdeRa.Parent.UI.ManageChildren
 				switch (column.Text.ToLower())
 				{
 					case "cpr-nr.":
-                        list1.Add(Formatter.MassageCPRString(objChild.Cpr));
-                        list2.Add(Formatter.MassageCPRString(objChild.Cpr));
+                        displayValues.Add(Formatter.MassageCPRString(objChild.Cpr));
+                        sortValues.Add(Formatter.MassageCPRString(objChild.Cpr));
 						continue;
 					case "fornavn":
-						list1.Add(objChild.FirstName);
-						list2.Add(objChild.FirstName);
+						displayValues.Add(objChild.FirstName);
+						sortValues.Add(objChild.FirstName);
 						continue;
 					case "efternavn":
-						list1.Add(objChild.LastName);
-						list2.Add(objChild.LastName);
+						displayValues.Add(objChild.LastName);
+						sortValues.Add(objChild.LastName);
 						continue;
                     case "telefon":
-                        list1.Add(objChild.PrimaryPhone);
-                        list2.Add(objChild.PrimaryPhone);
+                        displayValues.Add(objChild.PrimaryPhone);
+                        sortValues.Add(objChild.PrimaryPhone);
                         continue;
 					case "type":
                         string strParentType = "";
@@ -70,27 +70,27 @@ namespace PrireRel.ObdeRa.Parent.UI.ManageChildren
                                 break;
                             }
                         }
-                        list1.Add(strParentType);
-                        list2.Add(strParentType);
+                        displayValues.Add(strParentType);
+                        sortValues.Add(strParentType);
 						continue;
 					case "skole":
                         string strClass = getSchoolName(objChild);
-                        list1.Add(strClass);
-                        list2.Add(strClass);
+                        displayValues.Add(strClass);
+                        sortValues.Add(strClass);
 						continue;
 					case "institution":
                         string strInst = getInstitutionName(objChild);
-                        list1.Add(strInst);
-                        list2.Add(strInst);
+                        displayValues.Add(strInst);
+                        sortValues.Add(strInst);
 						continue;
                     case "status":
                         string strStatus = getCategoryText(objChild.Status);
-                        list1.Add(strStatus);
-                        list2.Add(strStatus);
+                        displayValues.Add(strStatus);
+                        sortValues.Add(strStatus);
                         continue;
 					default:
-						list1.Add("?");
-						list2.Add("?");
+						displayValues.Add("?");
+						sortValues.Add("?");
 						continue;
 				}
 			}
@@ -101,7 +101,7 @@ namespace PrireRel.ObdeRa.Parent.UI.ManageChildren
             {
                 CLVI.ForeColor = Colors.SundMarineBlue;
             }
-            CLVI.Populate(list1, list2);
+            CLVI.Populate(displayValues, sortValues);
 		}
 
         #region data
