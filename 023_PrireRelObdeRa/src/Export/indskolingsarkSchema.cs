@@ -270,37 +270,37 @@ namespace PrireRel.ObdeRa.Export
 		{
 			var result = new StringBuilder("");
 
-			var tmp1 = "0";
-			var tmp2 = "0";
+			var moodCode = "0";
+			var schoolMoodCode = "0";
 
 			if (pshd != null)
 			{
 				if (pshd.ChildMostlyFeelUnhappy.IsTrue)
-					tmp1 = "4";
+					moodCode = "4";
 				if (pshd.ChildMostlyFeelNeutral.IsTrue)
-					tmp1 = "3";
+					moodCode = "3";
 				if (pshd.ChildMostlyFeelHappy.IsTrue)
-					tmp1 = "2";
+					moodCode = "2";
 				// The checks run from least to most happy, and each later match overwrites the
 				// earlier one. If several answers are set, the happiest one wins. For example,
 				// Neutral and VeryHappy both true give "1".
 				if (pshd.ChildMostlyFeelVeryHappy.IsTrue)
-					tmp1 = "1";
+					moodCode = "1";
 			}
-			result.Append(tmp1 + separator);
+			result.Append(moodCode + separator);
 
 			if (pshd != null)
 			{
 				if (pshd.ChildInSchoolMostlyFeelUnhappy.IsTrue)
-					tmp2 = "4";
+					schoolMoodCode = "4";
 				if (pshd.ChildInSchoolMostlyFeelNeutral.IsTrue)
-					tmp2 = "3";
+					schoolMoodCode = "3";
 				if (pshd.ChildInSchoolMostlyFeelHappy.IsTrue)
-					tmp2 = "2";
+					schoolMoodCode = "2";
 				if (pshd.ChildInSchoolMostlyFeelVeryHappy.IsTrue)
-					tmp2 = "1";
+					schoolMoodCode = "1";
 			}
-			result.Append(tmp2 + separator);
+			result.Append(schoolMoodCode + separator);
 
 			return result.ToString();
 		}
