@@ -514,12 +514,12 @@ namespace PrireRel.ObdeRa.Print.DataSets
             // A single header row carries the four schema texts. Its column names include a
             // superscript one character, and they must match the SchemaHeadersDataTable columns
             // exactly.
-            DataRow row1 = schemaHeadersDataTable.NewRow();
-            row1["A¹"] = SchemaUIHelper.SchemaTextA1;
-            row1["B¹"] = SchemaUIHelper.SchemaTextB1;
-            row1["C¹"] = SchemaUIHelper.SchemaTextC1;
-            row1["D¹"] = SchemaUIHelper.SchemaTextD1;
-            schemaHeadersDataTable.Rows.Add(row1);
+            DataRow headerRow = schemaHeadersDataTable.NewRow();
+            headerRow["A¹"] = SchemaUIHelper.SchemaTextA1;
+            headerRow["B¹"] = SchemaUIHelper.SchemaTextB1;
+            headerRow["C¹"] = SchemaUIHelper.SchemaTextC1;
+            headerRow["D¹"] = SchemaUIHelper.SchemaTextD1;
+            schemaHeadersDataTable.Rows.Add(headerRow);
 
             // Maternity visit schema
             ((MaternityVisitDataTable)ds.Tables[new MaternityVisitDataTable().TableName]).GenerateRow(FormatHelper.GetMaternityVisitSchema(childObject));

@@ -61,14 +61,14 @@ namespace PrireRel.ObdeRa.Print.DataSets
             DataSet thisDataSet = this;
 
             DataTable headers = thisDataSet.Tables[thisDataSet.Tables.IndexOf(TABLE_HEADERS)];
-            DataRow row1 = headers.NewRow();
+            DataRow headerRow = headers.NewRow();
             int i = 0;
             foreach (ChildStatisticResultObject obj in res)
             {
-                row1[i] = obj.Name;
+                headerRow[i] = obj.Name;
                 i++;
             }
-            headers.Rows.Add(row1);
+            headers.Rows.Add(headerRow);
 
             DataTable content = thisDataSet.Tables[thisDataSet.Tables.IndexOf(TABLE_CONTENT)];
             for (int j = 0; j < res[0].Data.Count; j++)
