@@ -67,8 +67,8 @@ namespace PrireRel.ObdeRa.MedCom.UI.Messages
             ctrl.comboBoxMessagetype.DataSource =
                 new List<object>
                 {
-                    new d<string, string>("XDIS91", MedComMessageType.GetNameFromType("XDIS91")),
-                    new d<string, string>("XDIS01", MedComMessageType.GetNameFromType("XDIS01"))
+                    new ComboItem<string, string>("XDIS91", MedComMessageType.GetNameFromType("XDIS91")),
+                    new ComboItem<string, string>("XDIS01", MedComMessageType.GetNameFromType("XDIS01"))
                 };
 
             // Args may be null or hold exactly one key, and that key must be IPerson,
