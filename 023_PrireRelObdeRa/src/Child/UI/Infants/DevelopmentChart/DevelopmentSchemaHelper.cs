@@ -59,9 +59,9 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.DevelopmentChart
 
 			foreach (JournalSchemaDataHeaderObject header in headers)
 			{
-				// The cast goes through object, so a data object of another type throws
+				// The cast makes a data object of another type throw
 				// InvalidCastException here instead of being skipped.
-				JournalSchemaDevelopmentSchemaDataObject journalData = (JournalSchemaDevelopmentSchemaDataObject)(object)bm.getDataObject(header);
+				JournalSchemaDevelopmentSchemaDataObject journalData = (JournalSchemaDevelopmentSchemaDataObject)bm.getDataObject(header);
 				if(journalData.ControlVisitType == ebType)
 				{
 					log.Debug("Found a JournalSchemaDevelopmentSchemaDataObject, now checking if it is created today...");
