@@ -383,10 +383,10 @@ namespace PrireRel.CybeTor.Journal.UI.XRaySchema
 			System.Diagnostics.Process.Start(FileHelper.FindFileInSubDirs(_arionCatalogPath, detail._imageFileName));
 		}
 
-		private void OnArionBeforeSavePicture(int x, int y, string str, ref bool JK)
+		private void OnArionBeforeSavePicture(int patientNr, int pictureNr, string pictureName, ref bool canSave)
 		{
 			// necessary for arion to work
-			JK = true;
+			canSave = true;
 		}
 
 		/// <summary>
@@ -395,26 +395,26 @@ namespace PrireRel.CybeTor.Journal.UI.XRaySchema
 		/// catalog name, otherwise it is empty. Failures are logged and not rethrown, so nothing
 		/// propagates back into the Arion callback, and Save then stays unchanged.
 		/// </summary>
-		private void OnArionSavePicture(int x, int y, string str, DateTime saveTime,
-			object obj1, object obj2)
+		private void OnArionSavePicture(int patientNr, int pictureNr, string pictureName, DateTime saveTime,
+			object layers, object categories)
 		{
 			try
 			{
 				string catalogPath = string.Empty;
 				ImageInfo buffer = new ImageInfo();
 
-				int i = str.IndexOf("_");
-				int j = str.IndexOf(".");
-				string imageNumber = str.Substring(i + 1, j - i - 1);
+				int i = pictureName.IndexOf("_");
+				int j = pictureName.IndexOf(".");
+				string imageNumber = pictureName.Substring(i + 1, j - i - 1);
 
 				this._imageHash[int.Parse(imageNumber)] = buffer;
 
-				foreach (ILayerObject ilo in obj1 as Array)
+				foreach (ILayerObject ilo in layers as Array)
 				{
 					Console.WriteLine(ilo.Name);
 				}
 
-				foreach (BelbeNia.IPictureCategories pictCat in obj2 as Array)
+				foreach (BelbeNia.IPictureCategories pictCat in categories as Array)
 				{
 					if (pictCat.CategoryName == this._arionCatalogName)
 					{
@@ -424,15 +424,15 @@ namespace PrireRel.CybeTor.Journal.UI.XRaySchema
 					buffer._categoryNumbers.Add(pictCat.CategoryNr);
 				}
 
-				buffer._imageFileName = str;
+				buffer._imageFileName = pictureName;
 				buffer._imageDateTime = saveTime;
 				buffer._note = null;
 				this._ctrl.AddImage(catalogPath, buffer);
 				this.MenuItemSave.Enabled = true;
 			}
-			catch (Exception x1)
+			catch (Exception ex)
 			{
-				log.Fatal("Unable to process the save event from Arion", x1);
+				log.Fatal("Unable to process the save event from Arion", ex);
 			}
 		}
 
