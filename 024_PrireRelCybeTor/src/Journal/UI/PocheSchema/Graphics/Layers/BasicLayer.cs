@@ -83,7 +83,7 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Graphics.Layers
 		{
 			//action can be targeted against layer-type or specific layer instance
 			//check if action was for this layer.
-			if (e.Target == this.GetLayerType() || e.Target == (LayerType) 0)
+			if (e.Target == this.GetLayerType() || e.Target == LayerType.Unassigned)
 			{
 				if (e.ActionData.ContainsKey("deleteTooth"))
 				{
