@@ -53,10 +53,10 @@ namespace PrireRel.CybeTor.Journal.UI.ClinicalPatientDataCard
 
 		BelbeNia.BelbeNiaObj arion;
 
-		// Task 11567: Tilpasning af bygningen af M51
+		// Tilpasning af bygningen af M51
 		ContinuationBusinessManager cbm;
 
-		// Task 11567: Tilpasning af bygningen af M51
+		// Tilpasning af bygningen af M51
 		IJournalItemFilter _jifAndFilter;
 		private FilterJournalItemsByDeptJournal _jifDeptJournalFilter;
 		ImportedJournalItemsFilter _importedJournalItemsFilter;
@@ -102,11 +102,11 @@ namespace PrireRel.CybeTor.Journal.UI.ClinicalPatientDataCard
 		/// </summary>
 		public override void startFunction()
 		{
-			// Task 11567: Tilpasning af bygningen af M51
+			// Tilpasning af bygningen af M51
 			throw new UnableToStartUIPException("parameters required");
 		}
 
-		// Task 11567: Tilpasning af bygningen af M51
+		// Tilpasning af bygningen af M51
 		public override void startFunction(FunctionArguments args)
 		{
 			this.MenuItemPrint.Click += new EventHandler(MenuItemPrint_Click);
@@ -123,7 +123,7 @@ namespace PrireRel.CybeTor.Journal.UI.ClinicalPatientDataCard
 
 			if (_jifAndFilter == null)
 			{
-				// Task 11567: Tilpasning af bygningen af M51
+				// Tilpasning af bygningen af M51
 				_jifAndFilter = new JournalItemFilterAND();
 			}
 
@@ -233,7 +233,7 @@ namespace PrireRel.CybeTor.Journal.UI.ClinicalPatientDataCard
 			this.MenuItemCreate.Click += new EventHandler(MenuItemCreate_Click);
 			this.MenuItemCreate.Text = "&Opret journal";
 
-			// Task 11567: Tilpasning af bygningen af M51
+			// Tilpasning af bygningen af M51
 			cbm = BusinessManagers.continuationBusinessManager(PatientObject);
 			cbm.refresh(false);
 		
@@ -242,7 +242,7 @@ namespace PrireRel.CybeTor.Journal.UI.ClinicalPatientDataCard
 			// listed journal.
 			cbm.Diagnoses.ItemAdded += new DiagnoseAdded(Diagnoses_ItemAdded);   
 
-			// Task 11567: Tilpasning af bygningen af M51
+			// Tilpasning af bygningen af M51
 			this.guidTasks = this.loadChildUIP(this.ctrl.panelM51_A, "M51_A", CONST_FILTER_CLASS_ARGS_KEY, _jifAndFilter);
 
 			this.guidPhases = this.loadChildUIP(this.ctrl.tabPhases, "M51_B", CONST_FILTER_CLASS_ARGS_KEY, _jifAndFilter);
@@ -623,7 +623,7 @@ namespace PrireRel.CybeTor.Journal.UI.ClinicalPatientDataCard
 
 				GetChildProcess(guidM70).NotifyEnvironmentChange(args);
 
-				// Task 10701: Advarsel ved genåbning af lukket journal
+				// Advarsel ved genåbning af lukket journal
 				if (DataManagerFactory.KeywordDataManager.ShowClosedJournalWarning && cbi.DepartmentJournal != null && !containsOpenStatus)
 				{
 					MessageBox.Show(this.ctrl.FindForm(), "Bemærk at du har valgt en afsluttet journal.", "Advarsel", MessageBoxButtons.OK, MessageBoxIcon.Warning);
@@ -645,7 +645,7 @@ namespace PrireRel.CybeTor.Journal.UI.ClinicalPatientDataCard
 			JournalComboboxItem cbi = this.ctrl.cmbDepartmentJournals.SelectedItem as JournalComboboxItem;
 			if (cbi != null)
 			{
-				// Task 10874: Nyt option: Fælles 'Import fra Patientjournal' knap
+				// Nyt option: Fælles 'Import fra Patientjournal' knap
 				_importedJournalItemsFilter.DepartmentJournal = cbi.DepartmentJournal;
 				// A fresh collection is assigned on every call, so the journals from an earlier
 				// "Alle" selection do not accumulate.
@@ -671,7 +671,7 @@ namespace PrireRel.CybeTor.Journal.UI.ClinicalPatientDataCard
 				this._jifDeptJournalFilter.DeptJournal = null;
 			}
 
-			// Task 11567: Tilpasning af bygningen af M51
+			// Tilpasning af bygningen af M51
 			if (_arlSelectedTasks != null)
 			{
 				args[CONST_SELECTED_TASKS] = _arlSelectedTasks;
@@ -743,7 +743,7 @@ namespace PrireRel.CybeTor.Journal.UI.ClinicalPatientDataCard
 				alSelectedInterventions = als;		
 			}
 
-			// Task 11567: Tilpasning af bygningen af M51
+			// Tilpasning af bygningen af M51
 			if (objects.PushedObjects.Contains("interventionInvalidated") && this.ctrl.tabControl1.SelectedTab != this.ctrl.tabPhases)
 			{
 				ApplyDepartmentFilter();
@@ -756,7 +756,7 @@ namespace PrireRel.CybeTor.Journal.UI.ClinicalPatientDataCard
 			_arlSelectedSchemas = null;
 			_arlSelectedTasks = null;
 
-			// Task 11567: Tilpasning af bygningen af M51
+			// Tilpasning af bygningen af M51
 			if (this.ctrl.tabControl1.SelectedTab == this.ctrl.tabTasks)
 			{
 				if (objects.PushedObjects.Contains(CONST_SELECTED_TASKS))
@@ -767,7 +767,7 @@ namespace PrireRel.CybeTor.Journal.UI.ClinicalPatientDataCard
 				return;
 			}
 
-			// Task 11567: Tilpasning af bygningen af M51
+			// Tilpasning af bygningen af M51
 			if (this.ctrl.tabControl1.SelectedTab == this.ctrl.tabPhases)
 			{
 				if (objects.PushedObjects.Contains(CONST_SELECTED_PHASES))
@@ -778,7 +778,7 @@ namespace PrireRel.CybeTor.Journal.UI.ClinicalPatientDataCard
 				return;
 			}
 
-			// Task 11567: Tilpasning af bygningen af M51
+			// Tilpasning af bygningen af M51
 			if (this.ctrl.tabControl1.SelectedTab == this.ctrl.tabMaterials)
 			{
 				if (objects.PushedObjects.Contains(CONST_SELECTED_MATERIALS))
@@ -789,7 +789,7 @@ namespace PrireRel.CybeTor.Journal.UI.ClinicalPatientDataCard
 				return;
 			}
 
-			// Task 11567: Tilpasning af bygningen af M51
+			// Tilpasning af bygningen af M51
 			if (this.ctrl.tabControl1.SelectedTab == this.ctrl.tabSchemas)
 			{
 				if (objects.PushedObjects.Contains(CONST_SELECTED_SCHEMAS))
@@ -800,7 +800,7 @@ namespace PrireRel.CybeTor.Journal.UI.ClinicalPatientDataCard
 				return;
 			}
 
-			// Task 11567: Tilpasning af bygningen af M51
+			// Tilpasning af bygningen af M51
 			if (this.ctrl.tabControl1.SelectedTab == this.ctrl.tabPageNotes)
 			{
 				_arlSelectedTasks = (ArrayList)objects.PushedObjects[CONST_SELECTED_TASKS];
