@@ -283,7 +283,7 @@ namespace PrireRel.CybeTor.Framework
 				throw new InvalidOperationException("Dialog Results can not be enqued if the UIP is not in test env.");
 			}
 
-			_qDialogResults.Enqueue((DialogResult)res);
+			_qDialogResults.Enqueue(res);
 		}
 
 		public DialogResult DequeueDialogResult()

@@ -113,7 +113,7 @@ namespace PrireRel.CybeTor.Framework
             try
             {
                 // Instantiate the PosCommon Instance
-                PosCommon pc = (PosCommon)posexplorer.CreateInstance(di);
+                PosCommon pc = posexplorer.CreateInstance(di);
                 this.activeScanner             = new PosDevice(di);
                 this.activeScanner.PosCommon   = pc;
 

@@ -640,7 +640,7 @@ namespace PrireRel.CybeTor.Journal
             string dynamicOrtoSKSCode = "";
             PrireRel.General.Keyword KeywordDynamicJournalSKS = PrireRel.CybeTor.Data.DataManagerFactory.KeywordDataManager.GetKeyword("DynamicJournalSKSKode");
             if (null != KeywordDynamicJournalSKS) {
-                dynamicOrtoSKSCode = ((PrireRel.General.Keyword)KeywordDynamicJournalSKS).GetItemValue("OrtoJournal");
+                dynamicOrtoSKSCode = KeywordDynamicJournalSKS.GetItemValue("OrtoJournal");
             }
             // The warning does not stop anything. Callers still get an empty string and must
             // handle it.

@@ -137,7 +137,7 @@ namespace PrireRel.CybeTor.Printing {
 				// A missing decided date leaves the cell empty instead of writing a placeholder
 				// date.
 				if (diagnoseStatusDecidedDate.HasValue) {
-					newRow[this.diagnoseStatusDecidedDateColumn] = (System.DateTime)diagnoseStatusDecidedDate.Value;
+					newRow[this.diagnoseStatusDecidedDateColumn] = diagnoseStatusDecidedDate.Value;
 				}
 				newRow[this.noteColumn] = note;
 				newRow[this.noteFontStrikethroughColumn] = noteFontStrikethrough;
@@ -336,15 +336,15 @@ namespace PrireRel.CybeTor.Printing {
 				newRow[this.interventionStatusDocumentedDateColumn] = interventionStatusDocumentedDate;
 				newRow[this.interventionStatusDecidedByColumn] = interventionStatusDecidedBy;
 				if (interventionStatusDecidedDate.HasValue) {
-					newRow[this.interventionStatusDecidedDateColumn] = (System.DateTime)interventionStatusDecidedDate.Value;
+					newRow[this.interventionStatusDecidedDateColumn] = interventionStatusDecidedDate.Value;
 				}
 				newRow[this.noteColumn] = note;
 				newRow[this.noteFontStrikethroughColumn] = noteFontStrikethrough;
 				if (expectedStart.HasValue) {
-					newRow[this.expectedStartColumn] = (System.DateTime)expectedStart.Value;
+					newRow[this.expectedStartColumn] = expectedStart.Value;
 				}
 				if (expectedDuration.HasValue) {
-					newRow[this.expectedDurationColumn] = (System.Int32)expectedDuration.Value;
+					newRow[this.expectedDurationColumn] = expectedDuration.Value;
 				}
 				newRow[this.departmentColumn] = department;
 				Rows.Add(newRow);

@@ -18,7 +18,7 @@ namespace PrireRel.CybeTor.Controls.Graph
 		{
 			// Lookup goes by label text. AddCurve never checks for an existing label, so two
 			// curves may share one.
-			get { return (CurveItem)CurveList[label]; }
+			get { return CurveList[label]; }
 		}
 
 		/// <summary>

@@ -289,7 +289,7 @@ namespace PrireRel.CybeTor.DocumentStore.UI
                     // and skipped while the rest are still sent.
                     try
                     {
-                        DocumentStoreStatusObject sobj = (DocumentStoreStatusObject)item.Status[0];
+                        DocumentStoreStatusObject sobj = item.Status[0];
                         string path = dav.DownloadFileToTempDir(item);
                         // The temp path is the key; two documents that download to the same path
                         // make Add throw, which is caught as a failed download for the second one.

@@ -631,7 +631,7 @@ namespace PrireRel.CybeTor.Journal.BM {
 
                             int oldids = bjo.GepjId;
                             int newids = bjo.AssocId;
-                            String journalOperation = (String)bjo.GetItemString("journalOperation");
+                            String journalOperation = bjo.GetItemString("journalOperation");
 
                             if (log.IsDebugEnabled) { log.Debug("Rewriting GEPJ-IDs (" + oldids + "  -> " + newids + " for operation " + journalOperation + ")"); }
 
@@ -1200,7 +1200,7 @@ namespace PrireRel.CybeTor.Journal.BM {
         private void mergeWithTop(BaseJournalOperation op) {
             BaseJournalOperation top = null;
             if (ChangeSet.Count > 0) {
-                top = (BaseJournalOperation)ChangeSet[ChangeSet.Count - 1];
+                top = ChangeSet[ChangeSet.Count - 1];
 
             }
             if (top != null) {

@@ -63,7 +63,7 @@ namespace PrireRel.CybeTor.Journal.BM
 
             foreach (PrireRel.Journal.JournalInterventionResultObject result in subResults)
             {
-                PrireRel.Journal.JournalInterventionResultObject jiro = (PrireRel.Journal.JournalInterventionResultObject)result;
+                PrireRel.Journal.JournalInterventionResultObject jiro = result;
                 LocationStrSimple lss = new LocationStrSimple(jiro);
 
                 // Routing uses the result type, which is also the row's code. Unknown codes are

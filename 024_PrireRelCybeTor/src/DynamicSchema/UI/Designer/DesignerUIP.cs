@@ -1168,7 +1168,7 @@ namespace PrireRel.CybeTor.DynamicSchema.UI.Designer
                 {
                     // The property to set is the one the grid item is editing, taken by name from
                     // its descriptor.
-                    ITypeDescriptorContext context = DesignerUIPSingleton._gi as ITypeDescriptorContext;
+                    ITypeDescriptorContext context = DesignerUIPSingleton._gi;
                     DynamicSchemaHelper.SetProperty(DesignerUIPSingleton._gi.Instance, context.PropertyDescriptor.Name, sksCode);
                 }
             }
@@ -1190,7 +1190,7 @@ namespace PrireRel.CybeTor.DynamicSchema.UI.Designer
                 // A cancelled or empty pick leaves the property unchanged.
                 if (DesignerUIPSingleton._gi != null && schema!=null)
                 {
-                    ITypeDescriptorContext context = DesignerUIPSingleton._gi as ITypeDescriptorContext;
+                    ITypeDescriptorContext context = DesignerUIPSingleton._gi;
                     DynamicSchemaHelper.SetProperty(DesignerUIPSingleton._gi.Instance, context.PropertyDescriptor.Name, schema);
                     // The grid is refreshed so the new schema value shows at once.
                     if (DesignerUIPSingleton._grid != null)
@@ -1213,7 +1213,7 @@ namespace PrireRel.CybeTor.DynamicSchema.UI.Designer
                 iconCode = iconCode == null ? "" : iconCode;
                 if (DesignerUIPSingleton._gi != null)
                 {
-                    ITypeDescriptorContext context = DesignerUIPSingleton._gi as ITypeDescriptorContext;
+                    ITypeDescriptorContext context = DesignerUIPSingleton._gi;
                     DynamicSchemaHelper.SetProperty(DesignerUIPSingleton._gi.Instance, context.PropertyDescriptor.Name, iconCode);
                 }
             }

@@ -90,7 +90,7 @@ namespace PrireRel.CybeTor.DynamicSchema.UI.Print
 						}
 						if ( footerText != null )
 						{
-							currentFooter = (string)pageSetup.GetValue("footer", 0).ToString();
+							currentFooter = pageSetup.GetValue("footer", 0).ToString();
 							pageSetup.SetValue( "footer", footerText );
 						}
 					}

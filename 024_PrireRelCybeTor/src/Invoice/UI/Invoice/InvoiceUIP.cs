@@ -2264,13 +2264,13 @@ namespace PrireRel.CybeTor.Invoice.UI.Invoice
                                             }
                                             else
                                             {
-                                                patientInfo.CurrentGrantBalance = (double)newBalance;
+                                                patientInfo.CurrentGrantBalance = newBalance;
                                                 patientInfo.LastYearGrantBalance = 0;
                                             }
                                         }
                                         else
                                         {
-                                            patientInfo.CurrentGrantBalance = (double)newBalance;
+                                            patientInfo.CurrentGrantBalance = newBalance;
                                         }
                                     }
 

@@ -66,7 +66,7 @@ namespace PrireRel.CybeTor.Journal.BM.Model
 			{
 				return null;
 			}
-			return (BaseStatusItem)this[index];
+			return this[index];
 		}
 
 		private void item_ContextIdChanged(object sender, EventArgs e)

@@ -152,10 +152,7 @@ namespace PrireRel.CybeTor.Journal.BM.Trauma
 
             foreach (var sub in sorted)
             {
-                // This cast assumes every sub-result is a JournalInterventionResultObject; any
-                // other type throws InvalidCastException partway through the load, leaving the
-                // lists partly filled.
-                var jr = (JournalInterventionResultObject)sub;
+                var jr = sub;
 
                 var lss = new PrireRel.Journal.ArcheTypes.LocationStrSimple(jr);
 

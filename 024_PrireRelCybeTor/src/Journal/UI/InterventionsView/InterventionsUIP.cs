@@ -802,7 +802,7 @@ namespace PrireRel.CybeTor.Journal.UI.InterventionsView
 						// Locations are reduced to a whole tooth first, so a diagnosis on one part
 						// of a tooth still matches an intervention on another part of the same
 						// tooth.
-						var anatomyID = JournalHelper.LastWholeTooth((int)loc.AnatomyId);
+						var anatomyID = JournalHelper.LastWholeTooth(loc.AnatomyId);
 						if (!affectedTeeth.Contains(anatomyID)) {
 							affectedTeeth.Add(anatomyID);
 						}
@@ -819,7 +819,7 @@ namespace PrireRel.CybeTor.Journal.UI.InterventionsView
 				if (acDx.Status != null
 					&& acDx.Status.SKScode == "TMTABA01") {
 					foreach (var loc in acDx.Location.Locations) {
-						var anatomyID = JournalHelper.LastWholeTooth((int)loc.AnatomyId);
+						var anatomyID = JournalHelper.LastWholeTooth(loc.AnatomyId);
 						// The contains check keeps a diagnosis from being added twice. That can
 						// happen when it was already found directly, or when it spans several of
 						// the affected teeth.

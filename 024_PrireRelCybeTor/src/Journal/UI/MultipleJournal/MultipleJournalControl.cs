@@ -121,7 +121,7 @@ namespace PrireRel.CybeTor.Journal.UI.MultipleJournal
             {
                 foreach (PatientObject patient in patients)
                 {
-                    patientList.Add(new PatientComboBoxWrapper(patient as PatientObject));
+                    patientList.Add(new PatientComboBoxWrapper(patient));
                 }
                 // Called directly so the first patient is handed on even if the combo raises no
                 // event for it.
@@ -136,11 +136,11 @@ namespace PrireRel.CybeTor.Journal.UI.MultipleJournal
 
                 if (ComboBoxPatient.SelectedIndex != -1)
                 {
-                    patientList.Insert(ComboBoxPatient.SelectedIndex, new PatientComboBoxWrapper(patient as PatientObject));
+                    patientList.Insert(ComboBoxPatient.SelectedIndex, new PatientComboBoxWrapper(patient));
                 }
                 else
                 {
-                    patientList.Add(new PatientComboBoxWrapper(patient as PatientObject));
+                    patientList.Add(new PatientComboBoxWrapper(patient));
                 }
 
 

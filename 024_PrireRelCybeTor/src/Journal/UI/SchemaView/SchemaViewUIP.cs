@@ -674,7 +674,7 @@ namespace PrireRel.CybeTor.Journal.UI.SchemaView
         public void PrintSchema()
         {
             // Requires at least one selected row. Only the first selected row is printed.
-            SchemaItem schemaItem = ((ListViewItem)_ctrl.listViewSchemas.SelectedItems[0]).Tag as SchemaItem;
+            SchemaItem schemaItem = _ctrl.listViewSchemas.SelectedItems[0].Tag as SchemaItem;
             currentInterventionForSchemaPrint = schemaItem.InterventionItem;
             ResultItem rItem = schemaItem.ResultItem;
             /**

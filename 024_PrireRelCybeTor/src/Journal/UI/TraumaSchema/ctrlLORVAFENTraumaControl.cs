@@ -539,7 +539,7 @@ namespace PrireRel.CybeTor.Journal.UI.TraumaSchema
         {
             for (int i = 0; i < cols.Length; i++)
             {
-                if (ToothName == (string)cols[i])
+                if (ToothName == cols[i])
                 {
                     return i;
                 }

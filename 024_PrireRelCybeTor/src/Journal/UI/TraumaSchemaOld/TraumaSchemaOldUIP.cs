@@ -261,7 +261,7 @@ namespace PrireRel.CybeTor.Journal.UI.TraumaSchemaOld
 				if (LoggedUserProfile.IsInRole(enumUserRoles.Dentist))
 				{
 					ContinuationBM.Edit();
-					((ResultItem)ResultI).Status.Approve(LoggedUserProfile.UserId);
+					ResultI.Status.Approve(LoggedUserProfile.UserId);
 				}
 				// Commit is called even for a non-dentist, when no Edit was started.
 				ContinuationBM.Commit();

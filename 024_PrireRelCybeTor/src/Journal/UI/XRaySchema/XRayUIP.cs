@@ -107,7 +107,7 @@ namespace PrireRel.CybeTor.Journal.UI.XRaySchema
 			foreach (KeywordItem it in
 				DataManagerFactory.KeywordDataManager.GetKeyword("ArionCatalogName").Items)
 			{
-				ki = (KeywordItem)it;
+				ki = it;
 				this._arionCatalogName = ki.Value;
 			}
 			if (this._arionCatalogName == string.Empty)
@@ -119,7 +119,7 @@ namespace PrireRel.CybeTor.Journal.UI.XRaySchema
 			foreach (KeywordItem it in
 				DataManagerFactory.KeywordDataManager.GetKeyword("ArionCatalogPath").Items)
 			{
-				ki = (KeywordItem)it;
+				ki = it;
 				this._arionCatalogPath = ki.Value;
 			}
 			if (this._arionCatalogPath == string.Empty)
@@ -289,7 +289,7 @@ namespace PrireRel.CybeTor.Journal.UI.XRaySchema
 			foreach (KeywordItem it in
 				DataManagerFactory.KeywordDataManager.GetKeyword("ArionPath").Items)
 			{
-				ki = (KeywordItem)it;
+				ki = it;
 				this._arionPath = ki.Value;
 				break;
 			}
@@ -302,7 +302,7 @@ namespace PrireRel.CybeTor.Journal.UI.XRaySchema
 			foreach (KeywordItem it in
 				DataManagerFactory.KeywordDataManager.GetKeyword("ArionUser").Items)
 			{
-				ki = (KeywordItem)it;
+				ki = it;
 				this._username = ki.Value;
 				break;
 			}
@@ -315,7 +315,7 @@ namespace PrireRel.CybeTor.Journal.UI.XRaySchema
 			foreach (KeywordItem it in
 				DataManagerFactory.KeywordDataManager.GetKeyword("ArionPassword").Items)
 			{
-				ki = (KeywordItem)it;
+				ki = it;
 				this._password = ki.Value;
 				break;
 			}
@@ -328,7 +328,7 @@ namespace PrireRel.CybeTor.Journal.UI.XRaySchema
 			foreach (KeywordItem it in
 				DataManagerFactory.KeywordDataManager.GetKeyword("ArionDefaultLogin").Items)
 			{
-				ki = (KeywordItem)it;
+				ki = it;
 				this._defaultLogin = ki.Value;
 				break;
 			}

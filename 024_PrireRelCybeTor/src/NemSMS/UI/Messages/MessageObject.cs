@@ -94,7 +94,7 @@ namespace PrireRel.CybeTor.NemSMS.UI.Messages
             Identification = ResolveIdentification(bookingNotification);
             Subject = "";
             Text = bookingNotification.Message;
-            Status = ResolveNotificationStatus((int)bookingNotification.Status);
+            Status = ResolveNotificationStatus(bookingNotification.Status);
             BookingId = bookingNotification.BookingId;
             Type = ResolveNotificationType(bookingNotification);
             UserName = ResolveUserName(bookingNotification.CreatedBy, dentistDL);

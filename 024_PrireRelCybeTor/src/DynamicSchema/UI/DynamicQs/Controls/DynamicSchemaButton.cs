@@ -116,7 +116,7 @@ namespace PrireRel.CybeTor.DynamicSchema.UI.DynamicQs.Controls
 
                 this.button1.Text = ep.Caption;
 
-                this.SchemaSKS = (string)ep.SchemaSKS;
+                this.SchemaSKS = ep.SchemaSKS;
 
             }
 

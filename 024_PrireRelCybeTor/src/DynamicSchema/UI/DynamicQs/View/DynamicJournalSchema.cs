@@ -241,7 +241,7 @@ namespace PrireRel.CybeTor.DynamicSchema.UI.DynamicQs.View
 
 				foreach (string sksCode in ctrlDQ.SksCodesCollection)
 				{
-					string key = (string)lastResult.getStringValue(sksCode);
+					string key = lastResult.getStringValue(sksCode);
 					System.Console.WriteLine("{0} {1}",sksCode, key);
 					Answer a = new Answer();
 					a.SKSCode =sksCode;

@@ -48,7 +48,7 @@ namespace PrireRel.CybeTor.DynamicSchema.UI.DynamicQs.Controls.PropertyHelpers
         {
             // The default is black as an ARGB int, for example -16777216. SetColorValue stores an
             // int, so the colour is written to XML as a number and parsed back from that text.
-            get { return GetColorValue( "PenColor", (int)Color.Black.ToArgb()); }
+            get { return GetColorValue( "PenColor", Color.Black.ToArgb()); }
             set { SetColorValue( "PenColor", value); }
         }
         [Description("Icon List"), Category("Data"),

@@ -12,7 +12,7 @@ namespace PrireRel.CybeTor.Journal.Transfer.UI.Schema.SimpleTypes {
 
         public UInt32 Value {
             get { return value; }
-            set { this.value = (uint)value; }
+            set { this.value = value; }
         }
 
         public NonNegativeIntegerType() {
