@@ -218,8 +218,8 @@ namespace PrireRel.CybeTor.Journal.UI.AddDeleteMaterial
             string _varighed = string.Empty;
             string _dosering = string.Empty;
             string _enhed = string.Empty;
-            string _udskrivningsdato = string.Empty;
-            string _lægemiddel = string.Empty;
+            string _forventetStart = string.Empty;
+            string _behandler = string.Empty;
             string _bemaerkninger = string.Empty;
 
             // The locals carry over between iterations; each one is overwritten per material
@@ -243,20 +243,20 @@ namespace PrireRel.CybeTor.Journal.UI.AddDeleteMaterial
                         _dosering = string.Empty;
                     _enhed = materialeitem.DrugUnitName;
                     if (materialeitem.Status.ExpectedStart.HasValue)
-                        _udskrivningsdato = Convert.ToString(materialeitem.Status.ExpectedStart.Value);
+                        _forventetStart = Convert.ToString(materialeitem.Status.ExpectedStart.Value);
                     else
-                        _udskrivningsdato = string.Empty;
+                        _forventetStart = string.Empty;
 
                     if (materialeitem.Status.Decided != null)
                     {
                         // The approver's initials come from the dentist lookup keyed by the
                         // decided user id; a failed lookup also lands in the catch and omits the
                         // row.
-                        _lægemiddel = ((DentistObject)(object)((DataManager)DataManagerFactory.DentistDataManager).GetObjectByID(materialeitem.Status.Decided.UserId.ToString())).Initials.ToUpper();
+                        _behandler = ((DentistObject)(object)((DataManager)DataManagerFactory.DentistDataManager).GetObjectByID(materialeitem.Status.Decided.UserId.ToString())).Initials.ToUpper();
                     }
                     else
                     {
-                        _lægemiddel = string.Empty;
+                        _behandler = string.Empty;
                     }
                     _bemaerkninger = materialeitem.Status.Note;
 
@@ -271,8 +271,8 @@ namespace PrireRel.CybeTor.Journal.UI.AddDeleteMaterial
                                 _handling,
                                 _dosering,
                                 _enhed,
-                                _udskrivningsdato,
-                                _lægemiddel,
+                                _forventetStart,
+                                _behandler,
                                 _bemaerkninger
                            });
                     // Tag keeps the model object so context-menu actions can edit the material
