@@ -1337,7 +1337,7 @@ namespace PrireRel.CybeTor.Invoice.UI.Invoice
                     // column is cleared.
                     if (inputNum != "")
                     {
-                        double num = helperItem.GetFieldAsDouble(InvoiceField.Count);
+                        double count = helperItem.GetFieldAsDouble(InvoiceField.Count);
 
                         // Get values of product
                         double labExpense = helperItem.GetFieldAsDouble(InvoiceField.LabExpenses);
@@ -1511,7 +1511,7 @@ namespace PrireRel.CybeTor.Invoice.UI.Invoice
                                         // example, a count of 3 with a group grant of 100 gives
                                         // 300, or 100 when the grant is one-time. Group "5" uses
                                         // the product's third group values.
-                                        helperItem.MaxGrantFromDanmark = (num * product.Grp1Grant).ToString("0.00");
+                                        helperItem.MaxGrantFromDanmark = (count * product.Grp1Grant).ToString("0.00");
                                         break;
                                     case "2":
                                         if (product.IsOneTimeGrant)
@@ -1519,7 +1519,7 @@ namespace PrireRel.CybeTor.Invoice.UI.Invoice
                                             helperItem.MaxGrantFromDanmark = (product.Grp2Grant).ToString("0.00");
                                             break;
                                         }
-                                        helperItem.MaxGrantFromDanmark = (num * product.Grp2Grant).ToString("0.00");
+                                        helperItem.MaxGrantFromDanmark = (count * product.Grp2Grant).ToString("0.00");
                                         break;
                                     case "5":
                                         if (product.IsOneTimeGrant)
@@ -1527,7 +1527,7 @@ namespace PrireRel.CybeTor.Invoice.UI.Invoice
                                             helperItem.MaxGrantFromDanmark = (product.Grp3Grant).ToString("0.00");
                                             break;
                                         }
-                                        helperItem.MaxGrantFromDanmark = (num * product.Grp3Grant).ToString("0.00");
+                                        helperItem.MaxGrantFromDanmark = (count * product.Grp3Grant).ToString("0.00");
                                         break;
                                     default:
                                         helperItem.MaxGrantFromDanmark = "";
@@ -1704,11 +1704,11 @@ namespace PrireRel.CybeTor.Invoice.UI.Invoice
                                                     {
                                                         if (productPriceIsEditable == false)
                                                         {
-                                                            helperItem.PatientShareWithPubHealthInsuranceGrant = (num * currJob.PatientShare).ToString("0.00");
+                                                            helperItem.PatientShareWithPubHealthInsuranceGrant = (count * currJob.PatientShare).ToString("0.00");
                                                         } 
                                                         else if( productPriceIsEditable == true && helperItem.PatientShareWithPubHealthInsuranceGrant == "")
                                                         {
-                                                            helperItem.PatientShareWithPubHealthInsuranceGrant = (num * currJob.PatientShare).ToString("0.00");
+                                                            helperItem.PatientShareWithPubHealthInsuranceGrant = (count * currJob.PatientShare).ToString("0.00");
                                                         }
                                                     }
                                                     else
@@ -1735,7 +1735,7 @@ namespace PrireRel.CybeTor.Invoice.UI.Invoice
                                                 {
                                                     if (AllowCalc(prodCode))
                                                     {
-                                                        helperItem.PatientShareWithoutPubHealthInsuranceGrant = (num * currJob.PatientShare).ToString("0.00");
+                                                        helperItem.PatientShareWithoutPubHealthInsuranceGrant = (count * currJob.PatientShare).ToString("0.00");
                                                     }
                                                     
                                                 }
@@ -1806,7 +1806,7 @@ namespace PrireRel.CybeTor.Invoice.UI.Invoice
                                     }
                                     else if (productCode != "")
                                     {
-                                        helperItem.PublicHealthInsuranceShare = (num * currJob.InsuaranceGrant).ToString("0.00");
+                                        helperItem.PublicHealthInsuranceShare = (count * currJob.InsuaranceGrant).ToString("0.00");
                                     }
                                     else
                                     {
@@ -1819,7 +1819,7 @@ namespace PrireRel.CybeTor.Invoice.UI.Invoice
                                 }
                                 else if (productCode != "")
                                 {
-                                    helperItem.PublicHealthInsuranceShare = string.Format("{0:0.00}", num * currJob.InsuaranceGrant);
+                                    helperItem.PublicHealthInsuranceShare = string.Format("{0:0.00}", count * currJob.InsuaranceGrant);
                                 }
                                 else
                                 {
