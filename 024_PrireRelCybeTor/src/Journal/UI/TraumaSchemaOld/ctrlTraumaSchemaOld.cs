@@ -1271,10 +1271,10 @@ namespace PrireRel.CybeTor.Journal.UI.TraumaSchemaOld
 
 			int t = 0;
 			// Renumbers the tab order to match the panel's Controls order, for example 0, 1, 2 for
-			// three consultations. Each pass raises t by one, and the Max result is discarded.
+			// three consultations. Each pass raises t by one.
 			foreach (System.Windows.Forms.Control c in PanelConsultations.Controls) {
 				c.TabIndex = t;
-				System.Math.Max(System.Threading.Interlocked.Increment(ref t), t - 1);
+				t++;
 			}
 
 			newControl.guiWatcher1.ContentChanged += guiWatcher1_ContentChanged;
@@ -1312,7 +1312,7 @@ namespace PrireRel.CybeTor.Journal.UI.TraumaSchemaOld
 			int t = 0;
 			foreach (System.Windows.Forms.Control c in PanelConsultations.Controls) {
 				c.TabIndex = t;
-				System.Math.Max(System.Threading.Interlocked.Increment(ref t), t - 1);
+				t++;
 			}
 
 			newControl.guiWatcher1.ContentChanged += guiWatcher1_ContentChanged;
