@@ -114,7 +114,7 @@ namespace PrireRel.CybeTor.Journal.UI.MaterialSchema
             gridQuestions.GetCell(1, ROW_OTHER_X_RAY_2).Value = obj.Material_a_15;
             gridQuestions.GetCell(1, ROW_OTHER_X_RAY_3).Value = obj.Material_a_16;
             // Row 16 is the fourth other x-ray row and follows ROW_OTHER_X_RAY_3.
-            gridQuestions.GetCell(1, 16).Value = obj.Material_a_17;
+            gridQuestions.GetCell(1, ROW_OTHER_X_RAY_4).Value = obj.Material_a_17;
             gridQuestions.GetCell(1, ROW_FACE).Value = obj.Material_a_12;
             gridQuestions.GetCell(1, ROW_MOUTH).Value = obj.Material_a_13;
 
@@ -132,7 +132,7 @@ namespace PrireRel.CybeTor.Journal.UI.MaterialSchema
             gridQuestions.GetCell(2, ROW_OTHER_X_RAY_1).Value = obj.Material_b_14;
             gridQuestions.GetCell(2, ROW_OTHER_X_RAY_2).Value = obj.Material_b_15;
             gridQuestions.GetCell(2, ROW_OTHER_X_RAY_3).Value = obj.Material_b_16;
-            gridQuestions.GetCell(2, 16).Value = obj.Material_b_17;
+            gridQuestions.GetCell(2, ROW_OTHER_X_RAY_4).Value = obj.Material_b_17;
             gridQuestions.GetCell(2, ROW_FACE).Value = obj.Material_b_12;
             gridQuestions.GetCell(2, ROW_MOUTH).Value = obj.Material_b_13;
 
@@ -150,7 +150,7 @@ namespace PrireRel.CybeTor.Journal.UI.MaterialSchema
             gridQuestions.GetCell(3, ROW_OTHER_X_RAY_1).Value = obj.Material_c_14;
             gridQuestions.GetCell(3, ROW_OTHER_X_RAY_2).Value = obj.Material_c_15;
             gridQuestions.GetCell(3, ROW_OTHER_X_RAY_3).Value = obj.Material_c_16;
-            gridQuestions.GetCell(3, 16).Value = obj.Material_c_17;
+            gridQuestions.GetCell(3, ROW_OTHER_X_RAY_4).Value = obj.Material_c_17;
             gridQuestions.GetCell(3, ROW_FACE).Value = obj.Material_c_12;
             gridQuestions.GetCell(3, ROW_MOUTH).Value = obj.Material_c_13;
 
@@ -168,7 +168,7 @@ namespace PrireRel.CybeTor.Journal.UI.MaterialSchema
             gridQuestions.GetCell(4, ROW_OTHER_X_RAY_1).Value = obj.Material_d_14;
             gridQuestions.GetCell(4, ROW_OTHER_X_RAY_2).Value = obj.Material_d_15;
             gridQuestions.GetCell(4, ROW_OTHER_X_RAY_3).Value = obj.Material_d_16;
-            gridQuestions.GetCell(4, 16).Value = obj.Material_d_17;
+            gridQuestions.GetCell(4, ROW_OTHER_X_RAY_4).Value = obj.Material_d_17;
             gridQuestions.GetCell(4, ROW_FACE).Value = obj.Material_d_12;
             gridQuestions.GetCell(4, ROW_MOUTH).Value = obj.Material_d_13;
 
@@ -186,7 +186,7 @@ namespace PrireRel.CybeTor.Journal.UI.MaterialSchema
             gridQuestions.GetCell(5, ROW_OTHER_X_RAY_1).Value = obj.Material_e_14;
             gridQuestions.GetCell(5, ROW_OTHER_X_RAY_2).Value = obj.Material_e_15;
             gridQuestions.GetCell(5, ROW_OTHER_X_RAY_3).Value = obj.Material_e_16;
-            gridQuestions.GetCell(5, 16).Value = obj.Material_e_17;
+            gridQuestions.GetCell(5, ROW_OTHER_X_RAY_4).Value = obj.Material_e_17;
             gridQuestions.GetCell(5, ROW_FACE).Value = obj.Material_e_12;
             gridQuestions.GetCell(5, ROW_MOUTH).Value = obj.Material_e_13;
 
@@ -208,7 +208,7 @@ namespace PrireRel.CybeTor.Journal.UI.MaterialSchema
             gridQuestions.GetCell(0, ROW_OTHER_X_RAY_1).Value = obj.Material_beskrivelse_12;
             gridQuestions.GetCell(0, ROW_OTHER_X_RAY_2).Value = obj.Material_beskrivelse_13;
             gridQuestions.GetCell(0, ROW_OTHER_X_RAY_3).Value = obj.Material_beskrivelse_14;
-            gridQuestions.GetCell(0, 16).Value = obj.Material_beskrivelse_15;
+            gridQuestions.GetCell(0, ROW_OTHER_X_RAY_4).Value = obj.Material_beskrivelse_15;
             gridQuestions.GetCell(0, ROW_FACE).Value = obj.Material_beskrivelse_16;
             gridQuestions.GetCell(0, ROW_MOUTH).Value = obj.Material_beskrivelse_17;
         }
@@ -235,7 +235,7 @@ namespace PrireRel.CybeTor.Journal.UI.MaterialSchema
             obj.Material_beskrivelse_12 = gridQuestions.GetCell(0, ROW_OTHER_X_RAY_1).Value;
             obj.Material_beskrivelse_13 = gridQuestions.GetCell(0, ROW_OTHER_X_RAY_2).Value;
             obj.Material_beskrivelse_14 = gridQuestions.GetCell(0, ROW_OTHER_X_RAY_3).Value;
-            obj.Material_beskrivelse_15 = gridQuestions.GetCell(0, 16).Value;
+            obj.Material_beskrivelse_15 = gridQuestions.GetCell(0, ROW_OTHER_X_RAY_4).Value;
             obj.Material_beskrivelse_16 = gridQuestions.GetCell(0, ROW_FACE).Value;
             obj.Material_beskrivelse_17 = gridQuestions.GetCell(0, ROW_MOUTH).Value;
 
@@ -260,7 +260,7 @@ namespace PrireRel.CybeTor.Journal.UI.MaterialSchema
             obj.Material_a_14 = gridQuestions.GetCell(1, ROW_OTHER_X_RAY_1).Value;
             obj.Material_a_15 = gridQuestions.GetCell(1, ROW_OTHER_X_RAY_2).Value;
             obj.Material_a_16 = gridQuestions.GetCell(1, ROW_OTHER_X_RAY_3).Value;
-            obj.Material_a_17 = gridQuestions.GetCell(1, 16).Value;
+            obj.Material_a_17 = gridQuestions.GetCell(1, ROW_OTHER_X_RAY_4).Value;
 
             obj.Material_b_1 = gridQuestions.GetCell(2, 0).Value;
             obj.Material_b_2 = gridQuestions.GetCell(2, 1).Value;
@@ -278,7 +278,7 @@ namespace PrireRel.CybeTor.Journal.UI.MaterialSchema
             obj.Material_b_14 = gridQuestions.GetCell(2, ROW_OTHER_X_RAY_1).Value;
             obj.Material_b_15 = gridQuestions.GetCell(2, ROW_OTHER_X_RAY_2).Value;
             obj.Material_b_16 = gridQuestions.GetCell(2, ROW_OTHER_X_RAY_3).Value;
-            obj.Material_b_17 = gridQuestions.GetCell(2, 16).Value;
+            obj.Material_b_17 = gridQuestions.GetCell(2, ROW_OTHER_X_RAY_4).Value;
 
             obj.Material_c_1 = gridQuestions.GetCell(3, 0).Value;
             obj.Material_c_2 = gridQuestions.GetCell(3, 1).Value;
@@ -296,7 +296,7 @@ namespace PrireRel.CybeTor.Journal.UI.MaterialSchema
             obj.Material_c_14 = gridQuestions.GetCell(3, ROW_OTHER_X_RAY_1).Value;
             obj.Material_c_15 = gridQuestions.GetCell(3, ROW_OTHER_X_RAY_2).Value;
             obj.Material_c_16 = gridQuestions.GetCell(3, ROW_OTHER_X_RAY_3).Value;
-            obj.Material_c_17 = gridQuestions.GetCell(3, 16).Value;
+            obj.Material_c_17 = gridQuestions.GetCell(3, ROW_OTHER_X_RAY_4).Value;
 
             obj.Material_d_1 = gridQuestions.GetCell(4, 0).Value;
             obj.Material_d_2 = gridQuestions.GetCell(4, 1).Value;
@@ -314,7 +314,7 @@ namespace PrireRel.CybeTor.Journal.UI.MaterialSchema
             obj.Material_d_14 = gridQuestions.GetCell(4, ROW_OTHER_X_RAY_1).Value;
             obj.Material_d_15 = gridQuestions.GetCell(4, ROW_OTHER_X_RAY_2).Value;
             obj.Material_d_16 = gridQuestions.GetCell(4, ROW_OTHER_X_RAY_3).Value;
-            obj.Material_d_17 = gridQuestions.GetCell(4, 16).Value;
+            obj.Material_d_17 = gridQuestions.GetCell(4, ROW_OTHER_X_RAY_4).Value;
 
             obj.Material_e_1 = gridQuestions.GetCell(5, 0).Value;
             obj.Material_e_2 = gridQuestions.GetCell(5, 1).Value;
@@ -332,7 +332,7 @@ namespace PrireRel.CybeTor.Journal.UI.MaterialSchema
             obj.Material_e_14 = gridQuestions.GetCell(5, ROW_OTHER_X_RAY_1).Value;
             obj.Material_e_15 = gridQuestions.GetCell(5, ROW_OTHER_X_RAY_2).Value;
             obj.Material_e_16 = gridQuestions.GetCell(5, ROW_OTHER_X_RAY_3).Value;
-            obj.Material_e_17 = gridQuestions.GetCell(5, 16).Value;
+            obj.Material_e_17 = gridQuestions.GetCell(5, ROW_OTHER_X_RAY_4).Value;
         }
     }
 }
