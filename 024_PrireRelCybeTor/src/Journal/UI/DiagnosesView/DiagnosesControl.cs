@@ -805,8 +805,7 @@ namespace PrireRel.CybeTor.Journal.UI.DiagnosesView
                     displayList.Add(treated);
                     dataList.Add(treated);
                     break;
-                // This literal must equal H_PRIORITY and the text of columnHeaderPriority.
-                case "P": // Priority
+                case H_PRIORITY:
                     // 1000 means no priority and shows as an empty cell. For example, a priority
                     // of 3 shows "3", and 1000 shows "".
                     string priority = continuation.Status.Priority == 1000 ?
