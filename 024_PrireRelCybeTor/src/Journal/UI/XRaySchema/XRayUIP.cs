@@ -573,7 +573,7 @@ namespace PrireRel.CybeTor.Journal.UI.XRaySchema
 			wgraphics.DrawString(LoggedUserProfile.DisplayName, printfont, brush, rect, StringFormat.GenericDefault);
 			f = wgraphics.MeasureString(DateTime.Today.ToShortDateString(), printfont);
 			rect = new RectangleF(xrayImage.Width - f.Width, xrayImage.Height + 25,
-				xrayImage.Width, xrayImage.Height + 25 + 20);
+				xrayImage.Width, xrayImage.Height + 25 + footerHeight);
 			wgraphics.DrawString(DateTime.Today.ToShortDateString(), printfont, brush, rect, StringFormat.GenericDefault);
 			xrayWatermark.Save(sfdDialog.FileName, System.Drawing.Imaging.ImageFormat.Bmp);
 			brush.Dispose();
