@@ -2452,7 +2452,7 @@ namespace PrireRel.CybeTor.Invoice.UI.Invoice
             }
             catch
             {
-                invoice.HealthInsPerc = (double)0.0;
+                invoice.HealthInsPerc = 0.0;
             }
 
             //combo box
@@ -2507,7 +2507,7 @@ namespace PrireRel.CybeTor.Invoice.UI.Invoice
             }
             catch
             {
-                invoice.BalanceBeforeBill = (double)0.0;
+                invoice.BalanceBeforeBill = 0.0;
             }
             try
             {
@@ -2515,7 +2515,7 @@ namespace PrireRel.CybeTor.Invoice.UI.Invoice
             }
             catch
             {
-                invoice.CurrentShareWithInsShare = (double)0.0;
+                invoice.CurrentShareWithInsShare = 0.0;
             }
             try
             {
@@ -2523,7 +2523,7 @@ namespace PrireRel.CybeTor.Invoice.UI.Invoice
             }
             catch
             {
-                invoice.CurrentShareWithoutInsShare = (double)0.0;
+                invoice.CurrentShareWithoutInsShare = 0.0;
             }
             try
             {
@@ -2531,7 +2531,7 @@ namespace PrireRel.CybeTor.Invoice.UI.Invoice
             }
             catch
             {
-                invoice.BkGrantWithTCard = (double)0.0;
+                invoice.BkGrantWithTCard = 0.0;
             }
             try
             {
@@ -2539,7 +2539,7 @@ namespace PrireRel.CybeTor.Invoice.UI.Invoice
             }
             catch
             {
-                invoice.BkGrantWithoutTCard = (double)0.0;
+                invoice.BkGrantWithoutTCard = 0.0;
             }
             try
             {
@@ -2547,7 +2547,7 @@ namespace PrireRel.CybeTor.Invoice.UI.Invoice
             }
             catch
             {
-                invoice.GrantFromTCard = (double)0.0;
+                invoice.GrantFromTCard = 0.0;
             }
             try
             {
@@ -2555,7 +2555,7 @@ namespace PrireRel.CybeTor.Invoice.UI.Invoice
             }
             catch
             {
-                invoice.Total = (double)0.0;
+                invoice.Total = 0.0;
             }
             try
             {
@@ -2563,7 +2563,7 @@ namespace PrireRel.CybeTor.Invoice.UI.Invoice
             }
             catch
             {
-                invoice.ExpectedDanmarkSubsidy = (double)0.0;
+                invoice.ExpectedDanmarkSubsidy = 0.0;
             }
             try
             {
@@ -2571,7 +2571,7 @@ namespace PrireRel.CybeTor.Invoice.UI.Invoice
             }
             catch
             {
-                invoice.ActualPayment = (double)0.0;
+                invoice.ActualPayment = 0.0;
             }
             try
             {
@@ -2579,7 +2579,7 @@ namespace PrireRel.CybeTor.Invoice.UI.Invoice
             }
             catch
             {
-                invoice.CurrentBalance = (double)0.0;
+                invoice.CurrentBalance = 0.0;
             }
             invoice.Rate = ctrl.checkBoxRate.Checked;
             #endregion
@@ -2833,7 +2833,7 @@ namespace PrireRel.CybeTor.Invoice.UI.Invoice
             }
             catch
             {
-                iio.LabExpenses = (double)0.0;
+                iio.LabExpenses = 0.0;
             }
 
             try
@@ -2842,7 +2842,7 @@ namespace PrireRel.CybeTor.Invoice.UI.Invoice
             }
             catch
             {
-                iio.PatientShareWPubIns = (double)0.0;
+                iio.PatientShareWPubIns = 0.0;
             }
 
             try
@@ -2851,7 +2851,7 @@ namespace PrireRel.CybeTor.Invoice.UI.Invoice
             }
             catch
             {
-                iio.PatientShareWOPubIns = (double)0.0;
+                iio.PatientShareWOPubIns = 0.0;
             }
 
             try
@@ -2860,7 +2860,7 @@ namespace PrireRel.CybeTor.Invoice.UI.Invoice
             }
             catch
             {
-                iio.PublicInsShare = (double)0.0;
+                iio.PublicInsShare = 0.0;
             }
             try
             {
@@ -2868,7 +2868,7 @@ namespace PrireRel.CybeTor.Invoice.UI.Invoice
             }
             catch
             {
-                iio.DanmarkShare = (double)0.0;
+                iio.DanmarkShare = 0.0;
             }
 
             try
@@ -2877,7 +2877,7 @@ namespace PrireRel.CybeTor.Invoice.UI.Invoice
             }
             catch
             {
-                iio.GrantWOTcard = (double)0.0;
+                iio.GrantWOTcard = 0.0;
             }
 
             try
@@ -2886,7 +2886,7 @@ namespace PrireRel.CybeTor.Invoice.UI.Invoice
             }
             catch
             {
-                iio.GrantWTCard = (double)0.0;
+                iio.GrantWTCard = 0.0;
             }
 
             try
@@ -2895,7 +2895,7 @@ namespace PrireRel.CybeTor.Invoice.UI.Invoice
             }
             catch
             {
-                iio.MaxGrantFromTCard = (double)0.0;
+                iio.MaxGrantFromTCard = 0.0;
             }
 
             try
@@ -2904,7 +2904,7 @@ namespace PrireRel.CybeTor.Invoice.UI.Invoice
             }
             catch
             {
-                iio.MaxGrantFromDanmark = (double)0.0;
+                iio.MaxGrantFromDanmark = 0.0;
             }
             try
             {
@@ -2912,7 +2912,7 @@ namespace PrireRel.CybeTor.Invoice.UI.Invoice
             }
             catch
             {
-                iio.PatientShareMulPercDanmarkSceme1 = (double)0.0;
+                iio.PatientShareMulPercDanmarkSceme1 = 0.0;
             }
 
             try
@@ -2921,7 +2921,7 @@ namespace PrireRel.CybeTor.Invoice.UI.Invoice
             }
             catch
             {
-                iio.PatientShareMulPercDanmarkSceme2 = (double)0.0;
+                iio.PatientShareMulPercDanmarkSceme2 = 0.0;
             }
         }
 
