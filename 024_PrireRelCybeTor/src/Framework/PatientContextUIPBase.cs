@@ -263,7 +263,7 @@ namespace PrireRel.CybeTor.Framework
             FunctionArguments args = new FunctionArguments();
             args.Add("patientObject", this.PatientObject);
 
-            PrireRel.Data.DataList schemaDef = ((PrireRel.Data.DataManager)DataManagerFactory.SchemaDefinitionDataManager).GetDataList(
+            PrireRel.Data.DataList schemaDef = DataManagerFactory.SchemaDefinitionDataManager.GetDataList(
                 new PrireRel.Data.Filters.SingleFieldStartsWithFilter("sKSKode", SKSCode ));
             if (schemaDef.Count == 1)
             {

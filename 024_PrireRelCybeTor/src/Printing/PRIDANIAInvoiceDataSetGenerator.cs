@@ -135,7 +135,7 @@ namespace PrireRel.CybeTor.Printing
             // leaves the matching row with empty fields.
             PrireRel.CybeTor.Patient.DL.PatientObject patientObj = patientDataManager.GetObjectByID(InvoiceObj.PatientId.ToString()) as PrireRel.CybeTor.Patient.DL.PatientObject;
             PrireRel.CybeTor.Clinic.DL.ClinicDataManager clinicDataManager = PrireRel.CybeTor.Data.DataManagerFactory.ClinicDataManager;
-            PrireRel.CybeTor.Clinic.DL.ClinicObject ClinicObj = ((PrireRel.Data.DataManager)clinicDataManager).GetObjectByID(InvoiceObj.ClinicId.ToString()) as PrireRel.CybeTor.Clinic.DL.ClinicObject;
+            PrireRel.CybeTor.Clinic.DL.ClinicObject ClinicObj = clinicDataManager.GetObjectByID(InvoiceObj.ClinicId.ToString()) as PrireRel.CybeTor.Clinic.DL.ClinicObject;
             
             System.Data.DataRow patientRow = patientTable.NewRow();
             System.Data.DataRow invoiceRow = invoiceTable.NewRow();
@@ -264,7 +264,7 @@ namespace PrireRel.CybeTor.Printing
                 {
                     // Prints the provider's Name rather than the id, using an extra lookup per
                     // invoice.
-                    invoiceRow["TreatmentProviderId"] = ((PrireRel.CybeTor.Dentist.DL.DentistObject)((PrireRel.Data.DataManager)PrireRel.CybeTor.Data.DataManagerFactory.DentistDataManager).GetObjectByID(InvoiceObj.TreatmentProviderId.ToString())).Name;
+                    invoiceRow["TreatmentProviderId"] = ((PrireRel.CybeTor.Dentist.DL.DentistObject)PrireRel.CybeTor.Data.DataManagerFactory.DentistDataManager.GetObjectByID(InvoiceObj.TreatmentProviderId.ToString())).Name;
                 }
                 // A null Rate prints "Nej", the same as false.
                 if (InvoiceObj.Rate != null && (bool)InvoiceObj.Rate)

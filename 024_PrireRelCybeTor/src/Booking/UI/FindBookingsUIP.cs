@@ -480,7 +480,7 @@ namespace PrireRel.CybeTor.Booking.UI
             {
                 // The clinic id is turned into a string by concatenating it with an empty string,
                 // because the filter takes the id as text.
-                filters.Add(new BookingClinicFilter(this.findBookingsControl.controlClinicSelector2.Clinic.ClinicId + "", DataManagerFactory.ChairDataManager as ICalendarResourceProvider));
+                filters.Add(new BookingClinicFilter(this.findBookingsControl.controlClinicSelector2.Clinic.ClinicId + "", DataManagerFactory.ChairDataManager));
             }
             // Index 0 is the "Alle" entry added by Bind, so only a real dentist choice adds a
             // filter.

@@ -127,7 +127,7 @@ namespace PrireRel.CybeTor.Dentist.UI
 
 			// The list is bound to every record the dentist data manager returns, with no
 			// filtering.
-			DataList objs = ((PrireRel.Data.DataManager)DataManagerFactory.DentistDataManager).GetDataList();
+			DataList objs = DataManagerFactory.DentistDataManager.GetDataList();
 
 			ctrl.cleverListViewDentists.Bind(objs, new FindDentistListViewFormat());
 

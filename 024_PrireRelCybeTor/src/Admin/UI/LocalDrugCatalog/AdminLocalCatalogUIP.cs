@@ -222,7 +222,7 @@ namespace PrireRel.CybeTor.Admin.UI.LocalDrugCatalog
         {
             public override void Populate(CleverListViewItem CLVI)
             {
-                PrireRel.Data.Drug.DrugDescriptorObject drug = (PrireRel.Data.Drug.DrugDescriptorObject)((ListViewItem)CLVI).Tag;
+                PrireRel.Data.Drug.DrugDescriptorObject drug = (PrireRel.Data.Drug.DrugDescriptorObject)CLVI.Tag;
                 ArrayList values = new ArrayList();
 
                 foreach (ColumnHeader col in ListView.Columns)

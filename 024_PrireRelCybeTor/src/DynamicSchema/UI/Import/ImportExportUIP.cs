@@ -74,7 +74,7 @@ namespace PrireRel.CybeTor.DynamicSchema.UI.Import
 			DataList schemaTypeList = PrireRel.CybeTor.Data.DataManagerFactory.SchemaTypeDataManager.GetDataList();
 			ctrl.comboBoxSchemaType.Bind(schemaTypeList, "Name", "<none>");
 		
-			((System.Windows.Forms.ComboBox)(ctrl.comboBoxSchemaType)).SelectedIndexChanged +=
+			ctrl.comboBoxSchemaType.SelectedIndexChanged +=
 				new EventHandler(comboBoxSchemaType_SelectedIndexChanged);
 						
 		}

@@ -27,8 +27,8 @@ namespace PrireRel.CybeTor.Invoice.UI.InvoiceOverview
 			this.invoiceStatus = DataManagerFactory.KeywordDataManager.GetKeyword("invoiceStatus");
 			this.patientStatus = DataManagerFactory.KeywordDataManager.GetKeyword("patientStatus");
 
-			this.dentists = ((DataManager)DataManagerFactory.DentistDataManager).GetDataList();
-			this.clinics = ((DataManager)DataManagerFactory.ClinicDataManager).GetDataList();
+			this.dentists = DataManagerFactory.DentistDataManager.GetDataList();
+			this.clinics = DataManagerFactory.ClinicDataManager.GetDataList();
 		}
 
 		public override void Dispose()
@@ -261,7 +261,7 @@ namespace PrireRel.CybeTor.Invoice.UI.InvoiceOverview
 							// The treating dentist is fetched through the data manager per row
 							// rather than from the cached dentist list, and any failure leaves
 							// "-".
-							dentist = ((DentistObject)((DataManager)DataManagerFactory.DentistDataManager).GetObjectByID(invoice.TreatmentProviderId.ToString())).Name;
+							dentist = ((DentistObject)DataManagerFactory.DentistDataManager.GetObjectByID(invoice.TreatmentProviderId.ToString())).Name;
 						}
 						catch {}
 

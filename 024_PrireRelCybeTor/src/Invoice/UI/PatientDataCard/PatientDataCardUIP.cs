@@ -89,7 +89,7 @@ namespace PrireRel.CybeTor.Invoice.UI.PatientDataCard {
             this.MenuItemOK = null;
 
             DataManagerFactory.KeywordDataManager.Populate("patientStatus", this.ctrl.comboBoxPatientStatus, "");
-            ((DataManager)DataManagerFactory.DentistDataManager).GetDataList().Populate(this.ctrl.comboBoxPriTreatProv, "Name", "(ingen valgt)");
+            DataManagerFactory.DentistDataManager.GetDataList().Populate(this.ctrl.comboBoxPriTreatProv, "Name", "(ingen valgt)");
 
             // History, control values and then the event subscription, in that order. The
             // Update(ipio) inside InitControlValues therefore runs before ipio_Changed is
@@ -116,7 +116,7 @@ namespace PrireRel.CybeTor.Invoice.UI.PatientDataCard {
                     DataFilterList filters = new DataFilterList();
                     filters.Add(new SingleFieldFilter("entityId", ipio.PatientId.ToString()));
                     filters.Add(new SingleFieldFilter("entityType", 12));
-                    historyDataList = ((DataManager)DataManagerFactory.HistoryDataManager).GetDataList(filters);
+                    historyDataList = DataManagerFactory.HistoryDataManager.GetDataList(filters);
                 } else {
                     historyDataList.Refresh();
                 }
@@ -207,7 +207,7 @@ namespace PrireRel.CybeTor.Invoice.UI.PatientDataCard {
             // A null clinic leaves the dentist list as it was.
             if (Clinic != null) {
                 DentistClinicFilter dentistClinicFilter = new DentistClinicFilter(Clinic.ClinicId);
-                DataList dentistObjectList = ((DataManager)DataManagerFactory.DentistDataManager).GetDataList(dentistClinicFilter);
+                DataList dentistObjectList = DataManagerFactory.DentistDataManager.GetDataList(dentistClinicFilter);
                 dentistObjectList.Populate(ComboBox, "Name", "(ingen valgt)");
             }
         }

@@ -252,7 +252,7 @@ namespace PrireRel.CybeTor.Journal.UI.AddDeleteMaterial
                         // The approver's initials come from the dentist lookup keyed by the
                         // decided user id; a failed lookup also lands in the catch and omits the
                         // row.
-                        _behandler = ((DentistObject)(object)((DataManager)DataManagerFactory.DentistDataManager).GetObjectByID(materialeitem.Status.Decided.UserId.ToString())).Initials.ToUpper();
+                        _behandler = ((DentistObject)(object)DataManagerFactory.DentistDataManager.GetObjectByID(materialeitem.Status.Decided.UserId.ToString())).Initials.ToUpper();
                     }
                     else
                     {

@@ -357,13 +357,13 @@ namespace PrireRel.CybeTor.Journal.UI.DiagnoseProperties
                 // Documented and Decided may be null; the column then stays empty.
                 if (dsi.Documented != null)
                     {
-                    _documentedBy = ((DentistObject)((DataManager)DataManagerFactory.DentistDataManager).GetObjectByID(dsi.Documented.UserId.ToString())).Initials
+                    _documentedBy = ((DentistObject)DataManagerFactory.DentistDataManager.GetObjectByID(dsi.Documented.UserId.ToString())).Initials
                                     + " - " + dsi.Documented.Date.ToShortDateString() + " " + dsi.Documented.Date.ToShortTimeString();
                     }
 
                 if (dsi.Decided != null)
                     {
-                    _approvedBy = ((DentistObject)((DataManager)DataManagerFactory.DentistDataManager).GetObjectByID(dsi.Decided.UserId.ToString())).Initials
+                    _approvedBy = ((DentistObject)DataManagerFactory.DentistDataManager.GetObjectByID(dsi.Decided.UserId.ToString())).Initials
                                     + " - " + dsi.Decided.Date.ToShortDateString() + " " + dsi.Decided.Date.ToShortTimeString();
                     }
 

@@ -72,7 +72,7 @@ namespace PrireRel.CybeTor.Journal.UI.Epicrise
             // Title is "Epikrise", the logged-in dentist's initials in upper case, then the
             // current date and time, so each opened letter gets a title distinct to the second.
             this.FunctionName = "Epikrise " + 
-                ((DentistObject)((PrireRel.Data.DataManager)DataManagerFactory.DentistDataManager).GetObjectByID(LoggedUserProfile.UserId.ToString())).Initials.ToUpper() + 
+                ((DentistObject)DataManagerFactory.DentistDataManager.GetObjectByID(LoggedUserProfile.UserId.ToString())).Initials.ToUpper() + 
                     " " + DateTime.Now.ToShortDateString() + " " + DateTime.Now.ToLongTimeString();
 
             // GenerateContent reads diagnoses[0], so the list must hold at least one item.
@@ -160,7 +160,7 @@ namespace PrireRel.CybeTor.Journal.UI.Epicrise
             {
                 if (!zip.HasValue)
                     return "";
-                var dataList = ((PrireRel.Data.DataManager)DataManagerFactory.ZipDataManager).GetDataList(new PrireRel.Data.Filters.SingleFieldFilter("zipId", zip.ToString()));
+                var dataList = DataManagerFactory.ZipDataManager.GetDataList(new PrireRel.Data.Filters.SingleFieldFilter("zipId", zip.ToString()));
                 if (dataList.Count == 0)
                     return "";
                 else
@@ -724,7 +724,7 @@ namespace PrireRel.CybeTor.Journal.UI.Epicrise
 
                 if (diagnoses != null)
                 {
-                    UploadResult ret = wd.UploadStringToWebDavServer(ctrl.richTextBoxEpicrisisText.Rtf, "Epikrise.rtf", ((IEntity)this.patient).EntityId.ToString(), "Epikrise", "rtf", false);
+                    UploadResult ret = wd.UploadStringToWebDavServer(ctrl.richTextBoxEpicrisisText.Rtf, "Epikrise.rtf", this.patient.EntityId.ToString(), "Epikrise", "rtf", false);
 
                     if (ret.Success)
                     {

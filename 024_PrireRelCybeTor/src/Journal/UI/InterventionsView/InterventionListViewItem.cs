@@ -147,7 +147,7 @@ namespace PrireRel.CybeTor.Journal.UI.InterventionsView
 
 				Fill(ht, htSort, listview);
 				JournalHelper.addStyleToListViewItem(this, ii);
-				((System.Windows.Forms.ListView)listview).Sort();
+				listview.Sort();
 
 				return true;
 			}

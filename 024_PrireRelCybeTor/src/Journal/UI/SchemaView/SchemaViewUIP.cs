@@ -62,7 +62,7 @@ namespace PrireRel.CybeTor.Journal.UI.SchemaView
             base.startFunction(args);
             // Schema definitions are loaded once at start, and Show and DisplaySchema match
             // against this list.
-            SchemaDefinitionsDL = (DataManagerFactory.SchemaDefinitionDataManager as DataManager).GetDataList();
+            SchemaDefinitionsDL = DataManagerFactory.SchemaDefinitionDataManager.GetDataList();
 
             _patient = args["patientObject"] as Interfaces.IPatient;
             if (_patient == null)
@@ -189,7 +189,7 @@ namespace PrireRel.CybeTor.Journal.UI.SchemaView
         }
         private void MenuAddGeneralNote_Click(object sender, System.EventArgs e)
         {
-            NewPatientNote notesfrm = new NewPatientNote(new List<int> { ((Interfaces.IEntity)PatientObject).EntityId }, departmentJournal?.SKSCode);
+            NewPatientNote notesfrm = new NewPatientNote(new List<int> { PatientObject.EntityId }, departmentJournal?.SKSCode);
             notesfrm.ShowDialog();
             notesfrm.Dispose();
         }
@@ -631,7 +631,7 @@ namespace PrireRel.CybeTor.Journal.UI.SchemaView
             FunctionArguments args = new FunctionArguments();
             // The evaluating dentist is found by the name on the documented status, and the first
             // match's login is used. With no match, nothing is launched.
-            ArrayList _dentists = ((PrireRel.Data.DataManager)DataManagerFactory.DentistDataManager).GetDataList(new SingleFieldFilter("name", schemaItem.ResultItem.Status.Item.Status.Documented.Name)).ToArrayList();
+            ArrayList _dentists = DataManagerFactory.DentistDataManager.GetDataList(new SingleFieldFilter("name", schemaItem.ResultItem.Status.Item.Status.Documented.Name)).ToArrayList();
 
             if (_dentists.Count > 0)
             {
@@ -680,7 +680,7 @@ namespace PrireRel.CybeTor.Journal.UI.SchemaView
             /**
              * notice the reason we are using a startfeld filter here is to get the XXX0 aall SKS codes 
              */
-            DataList schemaDefinitions = (DataManagerFactory.SchemaDefinitionDataManager as DataManager).GetDataList(new SingleFieldStartsWithFilter("sKSKode", rItem.SKSCode));
+            DataList schemaDefinitions = DataManagerFactory.SchemaDefinitionDataManager.GetDataList(new SingleFieldStartsWithFilter("sKSKode", rItem.SKSCode));
 
             if (schemaDefinitions.First != null)
             {
@@ -706,7 +706,7 @@ namespace PrireRel.CybeTor.Journal.UI.SchemaView
                     qPanel.Width = 2;
                     qPanel.Height = 2;
                     _ctrl.Controls.Add(qPanel);
-                    string xmldata = ((SchemaDataObject)((DataManager)DataManagerFactory.SchemaDataDataManager).GetObjectByID(sdObject.Id.ToString())).ConfigData;
+                    string xmldata = ((SchemaDataObject)DataManagerFactory.SchemaDataDataManager.GetObjectByID(sdObject.Id.ToString())).ConfigData;
                     qPanel.LoadXML(xmldata);
 
                     // Answers are loaded after the XML, because the question list that

@@ -371,7 +371,7 @@ namespace PrireRel.CybeTor.Journal.UI.XRaySchema
 				this._arion.CareGiverName = LoggedUserProfile.UserName;
 			}
 
-			this._arion.SetActivePatient(int.Parse(((IPerson)_patient).PersonCpr), true);
+			this._arion.SetActivePatient(int.Parse(_patient.PersonCpr), true);
 		}
 
 		/// <summary>
@@ -564,7 +564,7 @@ namespace PrireRel.CybeTor.Journal.UI.XRaySchema
 			Font printfont = new Font("Times New Roman", printextsize);
 			SolidBrush brush = new SolidBrush(Color.White);
 			RectangleF rect = new RectangleF(1, 1, 200, headerHeight);
-			wgraphics.DrawString("CPR: " + ((IPerson)_patient).PersonCpr, printfont, brush, rect, StringFormat.GenericDefault);
+			wgraphics.DrawString("CPR: " + _patient.PersonCpr, printfont, brush, rect, StringFormat.GenericDefault);
 			SizeF f = wgraphics.MeasureString(detail._imageDateTime.ToShortDateString(), printfont);
 			rect = new RectangleF(xrayImage.Width - f.Width, 1, xrayImage.Width, headerHeight);
 			wgraphics.DrawString(detail._imageDateTime.ToShortDateString(), printfont, brush, rect, StringFormat.GenericDefault);

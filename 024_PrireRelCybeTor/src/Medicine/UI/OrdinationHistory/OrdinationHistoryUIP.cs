@@ -627,7 +627,7 @@ namespace PrireRel.CybeTor.Medicine.UI.OrdinationHistory
 			private string GetCreatedByInitials(int dentistID)
 			{
 				// The dentist is looked up by the id converted to text.
-				PrireRel.General.DentistObject dentist = ((PrireRel.Data.DataManager)DataManagerFactory.DentistDataManager).GetObjectByID(dentistID.ToString()) as PrireRel.General.DentistObject;
+				PrireRel.General.DentistObject dentist = DataManagerFactory.DentistDataManager.GetObjectByID(dentistID.ToString()) as PrireRel.General.DentistObject;
 				return dentist.Initials;
 			}
 
@@ -638,7 +638,7 @@ namespace PrireRel.CybeTor.Medicine.UI.OrdinationHistory
 			/// <returns></returns>
 			private string GetDrugApproverName(int? dentistID)
 			{
-				PrireRel.General.DentistObject dentist = ((PrireRel.Data.DataManager)DataManagerFactory.DentistDataManager).GetObjectByID(dentistID.ToString()) as PrireRel.General.DentistObject;
+				PrireRel.General.DentistObject dentist = DataManagerFactory.DentistDataManager.GetObjectByID(dentistID.ToString()) as PrireRel.General.DentistObject;
 				return dentist.Name;
 			}
 

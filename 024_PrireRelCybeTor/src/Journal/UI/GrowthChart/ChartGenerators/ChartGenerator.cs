@@ -23,7 +23,7 @@ namespace PrireRel.CybeTor.Journal.UI.GrowthChart.ChartGenerators
 		/// 
 		/// </summary>
 		/// <param name="patient"></param>
-		public ChartGenerator(PrireRel.Interfaces.IPatient patient) : this (((PrireRel.Interfaces.IPerson)patient).PersonCpr)
+		public ChartGenerator(PrireRel.Interfaces.IPatient patient) : this (patient.PersonCpr)
 		{
 			
 		}
