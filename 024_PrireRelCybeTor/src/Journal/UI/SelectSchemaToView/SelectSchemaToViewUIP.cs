@@ -181,8 +181,7 @@ namespace PrireRel.CybeTor.Journal.UI.SelectSchemaToView
                 // example, clinics A and B give "A, B, ".
                 foreach (int clinicId in schemaDefinition.ClinicIds)
                 {
-                    object objond = (clinicId);
-                    clinicList = DataManagerFactory.ClinicDataManager.GetDataList(new SingleFieldFilter("clinicId", objond.ToString())); 
+                    clinicList = DataManagerFactory.ClinicDataManager.GetDataList(new SingleFieldFilter("clinicId", clinicId.ToString())); 
                     // A clinic id with no clinic record is skipped.
                     if (clinicList.Count > 0)
                         sb += ((ClinicObject)clinicList.First).ShortName + ", ";
