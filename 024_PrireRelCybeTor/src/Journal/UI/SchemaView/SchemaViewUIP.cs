@@ -264,23 +264,23 @@ namespace PrireRel.CybeTor.Journal.UI.SchemaView
                     }
                 }
                 //add child interventions
-                foreach (InterventionItem item2 in _CBM.Interventions)
+                foreach (InterventionItem childIntervention in _CBM.Interventions)
                 {
                     // Every intervention the business manager holds is scanned for each parent,
                     // which costs parents times all interventions.
-                    if (item2.ParentIntervention == item)
+                    if (childIntervention.ParentIntervention == item)
                     {
                         intCounterHack++;
-                        foreach (ResultItem result in item2.Results)
+                        foreach (ResultItem result in childIntervention.Results)
                         {
                             // Child keys use "##" and a counter that keeps rising across all
                             // parents in this call, so they never match a parent key that uses
                             // "#". For example, the third child found gives "...##3".
-                            string mapKey = item2.GepjId.ToString() + result.SKSCode + "##" + intCounterHack;
+                            string mapKey = childIntervention.GepjId.ToString() + result.SKSCode + "##" + intCounterHack;
                             if (!filteredCollection.ContainsKey(mapKey) || !(filteredCollection[mapKey].Status.Documented.Date > result.Status.Documented.Date))
                             {
                                 filteredCollection[mapKey] = result;
-                                _matchingInterventions[mapKey] = item2;
+                                _matchingInterventions[mapKey] = childIntervention;
                             }
                         }
                     }
