@@ -398,13 +398,12 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Data
         /// E.g. 300,000 characters give "[000]" and "[001]" with 122,880 each, and "[002]" with
         /// 54,240. Empty text gives an empty list.
         /// </summary>
-        public static ArrayList ConvertToArrayList(string s1)
+        public static ArrayList ConvertToArrayList(string text)
         {
             ArrayList acceptedLines = new ArrayList();
 
-            string str = s1;
             StringBuilder sb = new StringBuilder(MAX_STRING_LEN);
-            CharEnumerator en = str.GetEnumerator();
+            CharEnumerator en = text.GetEnumerator();
             while (en.MoveNext())
             {
                 sb.Append(en.Current);
