@@ -212,7 +212,7 @@ namespace PrireRel.CybeTor.Admin.UI.BookingType
 				TextBoxPrinterExplanation.Text = BookingType.PrinterExplanation;
 				// string.Concat turns the category id into its text form, because the keyword
 				// combo's values are compared as strings.
-				ComboBoxKeyword.SelectedValue = string.Concat((object)BookingType.BookingCategory);
+				ComboBoxKeyword.SelectedValue = string.Concat(BookingType.BookingCategory);
 				CheckBoxAllowMultiBook.Checked = BookingType.AllowMultiBook;
 				CheckBoxAllowCitizenAccess.Checked = BookingType.AllowCitizenAccess;
 				CheckBoxAllowCitizenEditing.Checked = BookingType.AllowCitizenEditing;

@@ -103,8 +103,8 @@ namespace PrireRel.CybeTor.DynamicSchema.UI.Import
 				SchemaDefinitionObject sdo = (SchemaDefinitionObject)lvi.Tag;
 
 				filterList = new DataFilterList();			
-				filterList.Add(new SingleFieldFilter("isDynamic", (object)true));
-				filterList.Add(new SingleFieldFilter("isActive", (object)true));
+				filterList.Add(new SingleFieldFilter("isDynamic", true));
+				filterList.Add(new SingleFieldFilter("isActive", true));
 				filterList.Add(new SingleFieldFilter("name", sdo.Name));
 				// An active dynamic form with the same name and a version at or after the file's
 				// version blocks the import of that file.
@@ -121,8 +121,8 @@ namespace PrireRel.CybeTor.DynamicSchema.UI.Import
 					// Otherwise, an older active form with the same name gives its code to the new
 					// one, so versions share one code.
 					filterList = new DataFilterList();
-					filterList.Add(new SingleFieldFilter("isDynamic"     , (object)true));
-					filterList.Add(new SingleFieldFilter("isActive",(object)true));
+					filterList.Add(new SingleFieldFilter("isDynamic"     , true));
+					filterList.Add(new SingleFieldFilter("isActive",true));
 					filterList.Add(new SingleFieldFilter("name", sdo.Name));
 				
 					schemaDefDataList = PrireRel.CybeTor.Data.DataManagerFactory.SchemaDefinitionDataManager.GetDataList(filterList);

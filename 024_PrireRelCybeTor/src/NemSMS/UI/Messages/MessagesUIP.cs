@@ -78,7 +78,7 @@ namespace PrireRel.CybeTor.NemSMS.UI.Messages
             dkalDataList.DataListChanged += PopulateMessageList;
 
             DataFilterList bnFilter = new DataFilterList();
-            bnFilter.Add(new SingleFieldFilter("entityId", (object)((IPerson)dataObject).EntityId));
+            bnFilter.Add(new SingleFieldFilter("entityId", ((IPerson)dataObject).EntityId));
             // Only Email and SMS notifications are fetched.
             bnFilter.Add(new SingleFieldMultiValueFilter("bookingNotificationType", new List<int> {(int) BookingNotificationType.Email, (int) BookingNotificationType.SMS })); 
             notificationDataList = DataManagerFactory.BookingNotificationDataManager.GetDataList(bnFilter);
