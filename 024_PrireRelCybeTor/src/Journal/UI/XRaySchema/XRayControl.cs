@@ -152,7 +152,7 @@ namespace PrireRel.CybeTor.Journal.UI.XRaySchema
 		/// </summary>
 		public event EventHandler _M41clicked;
 
-		public delegate void ImageEvent(object obj, UicEventArgs args);
+		public delegate void ImageEvent(object sender, UicEventArgs args);
 
 		/// <summary>
 		/// Event sent when a request to open a range of images 

@@ -377,7 +377,7 @@ namespace PrireRel.CybeTor.Journal.UI.XRaySchema
 		/// <summary>
 		/// Opens the image file in the program that shows such files.
 		/// </summary>
-		private void OpenImage(object obj, UicEventArgs args)
+		private void OpenImage(object sender, UicEventArgs args)
 		{
 			ImageInfo detail = args.InfoPack as ImageInfo;
 			System.Diagnostics.Process.Start(FileHelper.FindFileInSubDirs(_arionCatalogPath, detail._imageFileName));
@@ -496,7 +496,7 @@ namespace PrireRel.CybeTor.Journal.UI.XRaySchema
 		/// <summary>
 		/// Removes the image only from the hash, so the next save leaves it out of the stored list.
 		/// </summary>
-		private void DeleteImage(object obj, UicEventArgs args)
+		private void DeleteImage(object sender, UicEventArgs args)
 		{
 			ImageInfo detail = args.InfoPack as ImageInfo;
 			int i = detail._imageFileName.IndexOf("_");
@@ -527,7 +527,7 @@ namespace PrireRel.CybeTor.Journal.UI.XRaySchema
 		/// height + 25 holds the user name and today's date. For a 400 px high image the output is
 		/// 445 px high, with the footer on rows 425 to 444.
 		/// </summary>
-		private void ExportImage(object obj, UicEventArgs args)
+		private void ExportImage(object sender, UicEventArgs args)
 		{
 			ImageInfo detail = args.InfoPack as ImageInfo;
 			SaveFileDialog sfdDialog = new SaveFileDialog();
