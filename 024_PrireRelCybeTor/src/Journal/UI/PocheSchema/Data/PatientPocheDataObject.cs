@@ -195,8 +195,8 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Data
                 foreach (DictionaryEntry de in DefaultValues.GetHolePositions(v))
                 {
                     var holeName = (string)de.Key;
-                    var array = (Point[]) de.Value;
-                    foreach (Point position in array)
+                    var positions = (Point[]) de.Value;
+                    foreach (Point position in positions)
                     {
                         hoc.AddHole(holeName, position);
                     }
