@@ -106,7 +106,7 @@ namespace PrireRel.CybeTor.Controls.Graph
         /// survive the copy.
         /// </summary>
         public TMGraphPointPair(TMGraphPointPair pair)
-            : base((ZedGraph.PointPair)pair)
+            : base(pair)
         {
             this.XFormat = pair.XFormat;
             this.YFormat = pair.YFormat;
