@@ -496,7 +496,6 @@ Public Class ControlPatientRecordGeneralInfo
 
             CalculateAge()
 
-            'Jira FEA-84
             If P.MobilePhonenumber IsNot Nothing Then
                 TextBoxMobileShow.Text = P.MobilePhonenumber
             Else
@@ -702,7 +701,7 @@ Public Class ControlPatientRecordGeneralInfo
             ControlPatientRecord.SetControlReadOnly(Me.TextPatientCprNumber, False)
         End If
 
-        'Jira AUG-39: Yellow note field now editable
+        'Yellow note field now editable
         Me.Note = P.InternalNote
 
         ToolNote.Enabled = True
@@ -728,7 +727,6 @@ Public Class ControlPatientRecordGeneralInfo
             ControlClinicSelectorPatientClinicOrtho.Enabled = True
         End If
 
-        'Jira FEA-84
         If P.MobilePhonenumber IsNot Nothing Then
             TextBoxMobileShow.Text = P.MobilePhonenumber
         Else
@@ -933,7 +931,7 @@ Public Class ControlPatientRecordGeneralInfo
     ''' </summary>
     Private Sub ResolveNemSMSOption()
 
-        'M1100 Indstillinger for beskedtekst / M1110 Afsend NemSMS #910
+        'M1100 Indstillinger for beskedtekst / M1110 Afsend NemSMS
         Dim enableNemSMS As Boolean = DataManagerFactory.KeywordDataManager.IsPositive("GlobalSettings", "enableNemSMS")
 
         ButtonSendNemSMS.Enabled = False

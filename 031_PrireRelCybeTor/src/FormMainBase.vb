@@ -315,7 +315,7 @@ Public Class FormMainBase
 		' If other forms refuse to close, quitting is still allowed when exactly two forms are
 		' tracked and one of them is a FormFindPatients.
 		If Not Main.CloseAllFormsButFront Then
-			'#6653 Opgavedukser vil ikke lukke til close
+			'Opgavedukser vil ikke lukke til close
 			If PrireRel.CybeTor.Framework.Statics.LORVAFENFormContainer.Count = 2 AndAlso PrireRel.Framework.Tools.ContainsType(PrireRel.CybeTor.Framework.Statics.LORVAFENFormContainer, GetType(FormFindPatients), False) Then
 				Return True
 			End If

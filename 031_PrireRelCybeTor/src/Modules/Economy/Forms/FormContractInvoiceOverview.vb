@@ -47,7 +47,7 @@ Namespace Modules.Economy.Forms
                 ' zero dates from the designer and no list is loaded.
                 InvoiceControl1.IntervalStartFilter = DateTimePickerFromDate.Value
                 InvoiceControl1.IntervalEndFilter = DateTimePickerToDate.Value
-                'FIN-206 - Loads fra dato and til dato.
+                'Loads fra dato and til dato.
 
                 InvoiceControl1.RefreshListView()
             End If
