@@ -534,7 +534,7 @@ Partial Public Class FormJournalEntryOpen
             RefreshInstanceJEO()
             SetFormData()
         Else
-            newJEO = DirectCast(CType(InstanceJEO.Clone, JournalEntryObject), JournalEntryObject)
+            newJEO = CType(InstanceJEO.Clone, JournalEntryObject)
 
             newJEO.DiagnosisStatusDecided = DateTime.Now
             newJEO.DiagnosisStatusDocumented = DateTime.Now
@@ -583,7 +583,7 @@ Partial Public Class FormJournalEntryOpen
             Else
                 Dim JEO As JournalEntryObject
 
-                JEO = DirectCast(CType(InstanceJEO.Clone, JournalEntryObject), JournalEntryObject)
+                JEO = CType(InstanceJEO.Clone, JournalEntryObject)
                 JEO.DiagnosisStatusDocumented = Now
 
                 RemoveHandler DataProvider.DataOutOfSyncEvent, AddressOf JEM_DataOutOfSyncEvent
@@ -679,7 +679,7 @@ Partial Public Class FormJournalEntryOpen
                 If Not DiagnoseIdList.Contains(JournalEntryObjectTempVar.DiagnosisGepjId) Then
 
                     tempJEO = New JournalEntryObject
-                    tempJEO = DirectCast(CType(JournalEntryObjectTempVar.Clone, JournalEntryObject), JournalEntryObject)
+                    tempJEO = CType(JournalEntryObjectTempVar.Clone, JournalEntryObject)
                     tempJEO.DiagnosisStatusClassId = "TMTABA05"
                     tempJEO.DiagnosisStatusDocumented = Nothing
                     tempJEO.InterventionGepjId = 0 'SIC !!!
@@ -693,7 +693,7 @@ Partial Public Class FormJournalEntryOpen
                         If Not InterventionIdList.Contains(JournalEntryObjectTempVar.InterventionGepjId) Then
 
                             tempJEO = New JournalEntryObject
-                            tempJEO = DirectCast(CType(JournalEntryObjectTempVar.Clone, JournalEntryObject), JournalEntryObject)
+                            tempJEO = CType(JournalEntryObjectTempVar.Clone, JournalEntryObject)
                             tempJEO.DiagnosisGepjId = 0
                             tempJEO.DiagnosisStatusDocumented = Nothing
                             tempJEO.DiagnosisStatusDecidedBy = _DeciderId

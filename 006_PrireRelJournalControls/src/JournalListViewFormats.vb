@@ -298,7 +298,7 @@ Public Class JournalEntryViewFormat
     ''' JournalEntryObject.
     ''' </summary>
     Public Overrides Sub Populate(ByVal CLVI As PrireRel.Controls.CleverListViewItem)
-        If CType(CLVI.Tag, Object).GetType Is GetType(JournalEntryObjectCollated) Then
+        If CLVI.Tag.GetType Is GetType(JournalEntryObjectCollated) Then
             JEO = CType(CLVI.Tag.List.Item(0), JournalEntryObject)
         Else
             JEO = CType(CLVI.Tag, JournalEntryObject)
@@ -306,7 +306,7 @@ Public Class JournalEntryViewFormat
 
         Dim locationText As String
         Dim col As JournalEntryObjectCollated
-        If CType(CLVI.Tag, Object).GetType Is GetType(JournalEntryObjectCollated) Then
+        If CLVI.Tag.GetType Is GetType(JournalEntryObjectCollated) Then
             col = CType(CLVI.Tag, JournalEntryObjectCollated)
             locationText = LocationCollated(col)
         Else

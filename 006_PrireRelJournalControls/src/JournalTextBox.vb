@@ -104,7 +104,7 @@ Public Class JournalTextBox
 			Dim strcfm As New WinAPI.RichEditControl.CharFormat2()
 			strcfm.cbSize = Marshal.SizeOf(strcfm)
 			strcfm.dwMask = CFM_UNDERLINETYPE
-			strcfm.bUnderlineType = CByte(CByte(value) Or CByte(cText))
+			strcfm.bUnderlineType = CByte(value) Or CByte(cText)
 			WinAPI.RichEditControl.SendMessageA(Handle.ToInt32(), EM_SETCHARFORMAT, SCF_SELECTION, strcfm)
 		End Set
 	End Property
@@ -125,7 +125,7 @@ Public Class JournalTextBox
 			Dim strcfm As New WinAPI.RichEditControl.CharFormat2()
 			strcfm.cbSize = Marshal.SizeOf(strcfm)
 			strcfm.dwMask = CFM_UNDERLINETYPE
-			strcfm.bUnderlineType = CByte(CByte(underStyle) Or CByte(value))
+			strcfm.bUnderlineType = CByte(underStyle) Or CByte(value)
 			WinAPI.RichEditControl.SendMessageA(Handle.ToInt32(), EM_SETCHARFORMAT, SCF_SELECTION, strcfm)
 		End Set
 	End Property
