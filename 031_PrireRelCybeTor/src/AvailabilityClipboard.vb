@@ -71,7 +71,7 @@ Public Class AvailabilityClipboard
                         ' A DayOfWeek of 0 is left alone. Otherwise it becomes 1-based from
                         ' Sunday, so Sunday gives 1 and Saturday gives 7.
                         If row.DayOfWeek > 0 Then
-                            row.DayOfWeek = CType(validFrom.DayOfWeek() + 1, Integer)
+                            row.DayOfWeek = validFrom.DayOfWeek() + 1
                         End If
 
                         'Move ValidFrom/ValidTo

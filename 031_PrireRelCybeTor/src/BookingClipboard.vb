@@ -466,7 +466,7 @@ Public Class BookingClipboard
                                 ' to, but not including, NewEndHour. For example 8 to 16 sets
                                 ' bits 8..15, which gives 2^16 - 2^8 = 65280. If NewEndHour <=
                                 ' NewStartHour the mask is 0.
-                                For i As Integer = CInt(NewStartHour) To CInt(NewEndHour) - 1
+                                For i As Integer = NewStartHour To NewEndHour - 1
                                     tmpHourMask += CType(2 ^ i, Integer)
                                 Next
                                 tsc.HourMask = tmpHourMask
@@ -838,7 +838,7 @@ Public Class BookingClipboard
 
         For Each b As BookingObject In Objects
 
-            startTime = CDate(b.StartTime)
+            startTime = b.StartTime
             startTime = startTime.AddDays(Offset)
 
             startTime = startTime.AddMinutes(CDbl(minuteDiff))
@@ -855,7 +855,7 @@ Public Class BookingClipboard
 
             ' End times get the same day and minute shift and the same weekend roll, checked
             ' against their own date.
-            startTime = CDate(b.EndTime)
+            startTime = b.EndTime
             startTime = startTime.AddDays(Offset)
 
             startTime = startTime.AddMinutes(CDbl(minuteDiff))

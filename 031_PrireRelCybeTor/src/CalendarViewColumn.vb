@@ -417,10 +417,10 @@ Public MustInherit Class CalendarViewColumn
                 X = _CCV._GridX
             Else
                 If _CCV.ColumnsArrayList.Contains(Me) Then
-                    OtherCVC = CType(_CCV.ColumnsArrayList(_CCV.ColumnsArrayList.IndexOf(Me) - 1), CalendarViewColumn)
+                    OtherCVC = _CCV.ColumnsArrayList(_CCV.ColumnsArrayList.IndexOf(Me) - 1)
                     X = OtherCVC.X + OtherCVC.Width + 1
                 Else
-                    OtherCVC = CType(_CCV.ColumnsArrayList(_CCV.ColumnsArrayList.Count - 1), CalendarViewColumn)
+                    OtherCVC = _CCV.ColumnsArrayList(_CCV.ColumnsArrayList.Count - 1)
                     X = OtherCVC.X + OtherCVC.Width + 1
                 End If
             End If
@@ -450,7 +450,7 @@ Public MustInherit Class CalendarViewColumn
             ' drawn just below it. Selected slots are collected and drawn afterwards, and the
             ' focused slot is drawn last so it lies on top of the others.
             For Counter = _Slots.Count - 1 To 0 Step -1
-                DS = CType(_Slots(Counter), CalendarViewDataSlot)
+                DS = _Slots(Counter)
                 If DS.Focus Then
                     FS = DS
                     LLeft = DS.Rect.Top
@@ -662,7 +662,7 @@ Public MustInherit Class CalendarViewColumn
                 End If
                 If CCV.SelectedColumn Is Me AndAlso _Slots.Count > 0 Then
                     If Index > 0 Then Index -= 1
-                    CCV.SelectedColumn.FocusedSlot = CType(_Slots(Index), CalendarViewDataSlot)
+                    CCV.SelectedColumn.FocusedSlot = _Slots(Index)
                 End If
                 Exit Sub
             End If

@@ -30,7 +30,7 @@ Public Class CalendarViewColumnDetails
             For Each s As String In Headers
                 Dim c As New ColumnHeader
                 c = New ColumnHeader
-                c.Text = CType(s, String)
+                c.Text = s
                 Columns.Add(c)
             Next
             FullRowSelect = True

@@ -284,12 +284,12 @@ Public MustInherit Class CalendarViewDataSlot
                         Dim number_size As Integer = g.MeasureString(ConflictingSlots.Count & "", Column.CCV.SlotFont).ToSize.Width
                         Dim number_height As Integer = g.MeasureString(ConflictingSlots.Count & "", Column.CCV.SlotFont).ToSize.Height
 
-                        Dim triangle_count As Object = System.Math.Floor(CInt(Width - SidebarWidth) / CInt(triangle_side + 2))
+                        Dim triangle_count As Object = System.Math.Floor((Width - SidebarWidth) / (triangle_side + 2))
                         ' With more conflicts than markers fit, room is given up for the count
                         ' text. Example: 12 conflicts and a text width of 14 remove floor(14/8) =
                         ' 1 marker, so 9 markers plus "12" are drawn.
                         If triangle_count < ConflictingSlots.Count Then
-                            triangle_count -= System.Math.Floor(CInt(number_size) / CInt(triangle_side + 2))
+                            triangle_count -= System.Math.Floor(number_size / (triangle_side + 2))
                         Else
                             triangle_count = ConflictingSlots.Count
                         End If

@@ -281,7 +281,7 @@ Partial Public Class ControlAdmin
         DataGrid.SetDataBinding(DV, "") 'sets the source of data for the datagrid.
 
         ' Lets the grid show the new-row line at the bottom.
-        CType(CType(CType(Me.DataGrid.BindingContext.Item(Me.DataGrid.DataSource, Me.DataGrid.DataMember), CurrencyManager).List, System.Data.DataView), System.Data.DataView).AllowNew = True
+        CType(CType(Me.DataGrid.BindingContext.Item(Me.DataGrid.DataSource, Me.DataGrid.DataMember), CurrencyManager).List, System.Data.DataView).AllowNew = True
         ' Hook for derived screens to change the view's sort after binding.
         Sort(DV)
 

@@ -154,7 +154,7 @@ Public Class ControlBookingBase
 
         For Each Bo In AL
             If Status = 600 Then
-                If CType(Bo.Status, Integer) <> 600 Then
+                If Bo.Status <> 600 Then
                     Dim StatusOK As TimeSpan = Bo.StartTime.Subtract(Now)
                     If ((StatusOK.TotalMinutes > Statics.LORVAFENConfiguration.BookingWarningStatusChangeFutureOffset)) = True Then
                         If MsgBox("Er du sikker på at du vil skifte status til udeblevet, da en eller flere aftaler er i fremtiden ? ", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
@@ -171,7 +171,7 @@ Public Class ControlBookingBase
         ' Any booking whose status is already above the chosen one triggers this prompt, even if
         ' it passed the earlier checks.
         For Each Bo In AL
-            If CType(Bo.Status, Integer) > Status Then
+            If Bo.Status > Status Then
                 If MsgBox("En eller flere aftaler har allerede højere status end den valgte. Vil du fortsætte ? ", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                     Exit For
                 Else
@@ -197,7 +197,7 @@ Public Class ControlBookingBase
             Dim IdList As New ArrayList
 
             For Each Bo In AL
-                If CheckStatusClearJournalCache(CType(Bo.Status, Integer), NewBooking) = True Then
+                If CheckStatusClearJournalCache(Bo.Status, NewBooking) = True Then
                     If Not IdList.Contains(Bo.PatientId) Then IdList.Add(Bo.PatientId)
                 End If
             Next
@@ -235,7 +235,7 @@ Public Class ControlBookingBase
 
             Dim Bo As Booking.DL.BookingObject
             For Each Bo In AL
-                Dim Oldstatus As Integer = CType(Bo.Status, Integer)
+                Dim Oldstatus As Integer = Bo.Status
 
                 Bo.SetItem("status", Status)
 

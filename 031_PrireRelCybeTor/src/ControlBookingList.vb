@@ -996,8 +996,8 @@ Public Class ControlBookingList
                     log.WarnFormat("unable to resolve patient from defaultpatientid:{0}", DefaultPatientId.Value)
                 End If
             End If
-            If CType(ControlClinicSelector1, ControlClinicSelectorCalendar).ClinicSelected Then
-                functionArguments.Add("clinicObject", CType(ControlClinicSelector1, ControlClinicSelectorCalendar).Clinic)
+            If ControlClinicSelector1.ClinicSelected Then
+                functionArguments.Add("clinicObject", ControlClinicSelector1.Clinic)
             End If
 
             Dim LFEA As LaunchFunctionEventAgrs = New LaunchFunctionEventAgrs("M212", functionArguments)

@@ -499,7 +499,7 @@ Partial Public MustInherit Class ControlCalendarView
         Get
             ' Looked up once, then kept for the control's lifetime.
             If _BookingStatus Is Nothing Then
-                _BookingStatus = CType(DataManagerFactory.KeywordDataManager, PrireRel.CybeTor.Data.KeywordManager).GetKeyword("bookingStatus")
+                _BookingStatus = DataManagerFactory.KeywordDataManager.GetKeyword("bookingStatus")
             End If
             Return _BookingStatus
         End Get

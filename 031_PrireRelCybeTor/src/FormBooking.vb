@@ -333,9 +333,9 @@ Public Class FormBooking
         Dim index1 As Integer = TabControlBooking.TabPages.IndexOf(TP)
         Dim index2 As Integer = TabControlBooking.TabPages.IndexOf(TP2)
 
-        TabControlBooking.TabPages(index1) = CType(TP2, TabPage)
-        TabControlBooking.TabPages(index2) = CType(TP, TabPage)
-        TabControlBooking.SelectedTab = CType(TP, TabPage)
+        TabControlBooking.TabPages(index1) = TP2
+        TabControlBooking.TabPages(index2) = TP
+        TabControlBooking.SelectedTab = TP
 
     End Sub
 
@@ -346,9 +346,9 @@ Public Class FormBooking
         Dim index1 As Integer = TabControlBooking.TabPages.IndexOf(TP)
         Dim index2 As Integer = TabControlBooking.TabPages.IndexOf(TP2)
 
-        TabControlBooking.TabPages(index1) = CType(TP2, TabPage)
-        TabControlBooking.TabPages(index2) = CType(TP, TabPage)
-        TabControlBooking.SelectedTab = CType(TP, TabPage)
+        TabControlBooking.TabPages(index1) = TP2
+        TabControlBooking.TabPages(index2) = TP
+        TabControlBooking.SelectedTab = TP
 
     End Sub
 
@@ -496,7 +496,7 @@ Public Class FormBooking
             ' ignored.
             Dim idx As Integer = e.KeyValue - &H30
             If (idx >= 1 And idx <= 9) AndAlso idx <= TabControlBooking.TabPages.Count Then
-                TabControlBooking.SelectedTab = CType(TabControlBooking.TabPages(idx - 1), TabPage)
+                TabControlBooking.SelectedTab = TabControlBooking.TabPages(idx - 1)
             End If
 
         Else

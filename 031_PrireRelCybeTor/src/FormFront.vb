@@ -806,7 +806,7 @@ Public Class FormFront
         End If
         ' The default clinic's name is added to the greeting when one is configured.
         If Not IsNothing(LORVAFENConfiguration.GetDefaultClinic) Then
-            klinikteskt = "Velkommen til " & CType(LORVAFENConfiguration.GetDefaultClinic, PrireRel.CybeTor.Clinic.DL.ClinicObject).Name & vbNewLine & vbNewLine & kioskTekst
+            klinikteskt = "Velkommen til " & LORVAFENConfiguration.GetDefaultClinic.Name & vbNewLine & vbNewLine & kioskTekst
         Else
             klinikteskt = "Velkommen" & vbNewLine & vbNewLine & kioskTekst
         End If

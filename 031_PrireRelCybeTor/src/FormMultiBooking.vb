@@ -135,7 +135,7 @@ Public Class FormMultiBooking
             If timeSlots.Length = 0 Then
                 MsgBox("Kunne ikke finde nogen ledige tider for behandler " & CType(ComboBoxDentist.SelectedItem, DentistObject).Name & " på stol " & CType(ComboBoxChair.SelectedItem, PrireRel.General.ChairObject).Name & ".")
                 Return False
-            ElseIf timeSlots.Length < CInt(ListViewPatients.CheckedItems.Count) And Not CheckBoxSameStartTime.Checked Then
+            ElseIf timeSlots.Length < ListViewPatients.CheckedItems.Count And Not CheckBoxSameStartTime.Checked Then
                 MsgBox("Kunne ikke finde nok ledige tider for behandler " & CType(ComboBoxDentist.SelectedItem, DentistObject).Name & " på stol " & CType(ComboBoxChair.SelectedItem, PrireRel.General.ChairObject).Name & ".  (Fandt " & timeSlots.Length & " - skulle bruge " & ListViewPatients.CheckedItems.Count)
                 Return False
             Else

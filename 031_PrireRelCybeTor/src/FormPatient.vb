@@ -351,7 +351,7 @@ Public Class FormPatient
         toPrint.Add(P)
         Dim F As FormProgress = New FormProgress
         F.SetProgress(0, toPrint.Count, 0, "Klargører data til print")
-        Dim doc As Xml.XmlDocument = CType(New PatientPrintDataGenerator, PatientPrintDataGenerator).PrepareDataForPrint(toPrint, F)
+        Dim doc As Xml.XmlDocument = (New PatientPrintDataGenerator).PrepareDataForPrint(toPrint, F)
         Printing.PrintHelper.PrintJournal(P, doc, Nothing, Nothing)
 
     End Sub

@@ -576,8 +576,8 @@ Public Class JournalUtils
 			'' find the result object
 			For Each interv As InterventionItem In CBM.Interventions
                    ' Returns the first intervention that holds the result, or Nothing.
-                   If CType(interv, InterventionItem).Results.Contains(RI) Then
-                       Return DirectCast(interv, InterventionItem)
+                   If interv.Results.Contains(RI) Then
+                       Return interv
                    End If
 			Next
 			Return Nothing

@@ -553,7 +553,7 @@ Public Class ChairViewFormatAdmin
         Dim sHasXray As String
 
         'Clinic
-        Dim ClinicName As String = CType(CType(DataManagerFactory.ClinicDataManager.GetDataList(New SingleFieldFilter("clinicId", CDO.ClinicId)), DataList)(CType(CDO.ClinicId, String)), Clinic.DL.ClinicObject).Name
+        Dim ClinicName As String = CType(DataManagerFactory.ClinicDataManager.GetDataList(New SingleFieldFilter("clinicId", CDO.ClinicId))(CType(CDO.ClinicId, String)), Clinic.DL.ClinicObject).Name
         If CDO.HasXray Then
             sHasXray = "Ja"
         Else

@@ -78,7 +78,7 @@ Public Class InvoiceDataGrid
                         dt.Rows.Add(healthcareRow)
                     End If
                     'Insert the selected Healthcare
-                    Dim selectedRow As HealthcareObject = CType(frm.SelectedItem, HealthcareObject)
+                    Dim selectedRow As HealthcareObject = frm.SelectedItem
                     Dim value As String = selectedRow.GetItemString("healthcareId")
                     Me.Item(dg_cell.RowNumber, dg_cell.ColumnNumber) = value
                     ' Keeps the open editor showing the same code as the cell.

@@ -645,7 +645,7 @@ Public Class InvoiceLineControl
             Dim SpecialKW As Keyword
 
             ' Get the special keyword from the keywordmanager
-            SpecialKW = CType(DataManagerFactory.KeywordDataManager, PrireRel.CybeTor.Data.KeywordManager).GetKeyword("healthcareSpecialType")
+            SpecialKW = DataManagerFactory.KeywordDataManager.GetKeyword("healthcareSpecialType")
             If SpecialKW Is Nothing Then
                 MessageBox.Show("Mangler keyword: healthcareSpecialType")
             Else
@@ -664,12 +664,12 @@ Public Class InvoiceLineControl
         If RowIndex >= 0 Then
             DataGridInvoiceLines.Item(RowIndex, COLUMN_HEALTHCARE_ID) = ""
             DataGridInvoiceLines.Item(RowIndex, COLUMN_DESCRIPTION) = ""
-            DataGridInvoiceLines.Item(RowIndex, COLUMN_CORRECTION) = CStr(ColumnDefaults(COLUMN_CORRECTION))
+            DataGridInvoiceLines.Item(RowIndex, COLUMN_CORRECTION) = ColumnDefaults(COLUMN_CORRECTION)
             DataGridInvoiceLines.Item(RowIndex, COLUMN_SPECIAL) = ""
-            DataGridInvoiceLines.Item(RowIndex, COLUMN_TOTAL) = CStr(ColumnDefaults(COLUMN_TOTAL))
-            DataGridInvoiceLines.Item(RowIndex, COLUMN_UNIT_PRICE) = CStr(ColumnDefaults(COLUMN_UNIT_PRICE))
-            DataGridInvoiceLines.Item(RowIndex, COLUMN_OWN_PAYMENT) = CStr(ColumnDefaults(COLUMN_UNIT_PRICE))
-            DataGridInvoiceLines.Item(RowIndex, COLUMN_PUBLIC_PAYMENT) = CStr(ColumnDefaults(COLUMN_UNIT_PRICE))
+            DataGridInvoiceLines.Item(RowIndex, COLUMN_TOTAL) = ColumnDefaults(COLUMN_TOTAL)
+            DataGridInvoiceLines.Item(RowIndex, COLUMN_UNIT_PRICE) = ColumnDefaults(COLUMN_UNIT_PRICE)
+            DataGridInvoiceLines.Item(RowIndex, COLUMN_OWN_PAYMENT) = ColumnDefaults(COLUMN_UNIT_PRICE)
+            DataGridInvoiceLines.Item(RowIndex, COLUMN_PUBLIC_PAYMENT) = ColumnDefaults(COLUMN_UNIT_PRICE)
             DataGridInvoiceLines.Item(RowIndex, COLUMN_WARNINGS) = ""
         End If
     End Sub
@@ -770,7 +770,7 @@ Public Class InvoiceLineControl
             ' this pass computes with 0.
             price = Double.Parse(GetGridItem(RowIndex, COLUMN_AMOUNT))
         Catch
-            DataGridInvoiceLines.Item(RowIndex, COLUMN_AMOUNT) = CStr(ColumnDefaults(COLUMN_AMOUNT))
+            DataGridInvoiceLines.Item(RowIndex, COLUMN_AMOUNT) = ColumnDefaults(COLUMN_AMOUNT)
             NotifyRowError(String.Format(Statics.LORVAFENResourcePool.GetString("ERR_INVOICE_AMOUNT_NOT_NUMERIC"), RowIndex + 1))
         End Try
 
@@ -780,7 +780,7 @@ Public Class InvoiceLineControl
             newtp = price * HealthcarePrice + correction
             DataGridInvoiceLines.Item(RowIndex, COLUMN_CORRECTION) = FormatNumber(correction, 2)
         Catch
-            DataGridInvoiceLines.Item(RowIndex, COLUMN_CORRECTION) = CStr(ColumnDefaults(COLUMN_CORRECTION))
+            DataGridInvoiceLines.Item(RowIndex, COLUMN_CORRECTION) = ColumnDefaults(COLUMN_CORRECTION)
             NotifyRowError(String.Format(Statics.LORVAFENResourcePool.GetString("ERR_INVOICE_CORRECTION_NOT_NUMERIC"), RowIndex + 1))
         End Try
 
@@ -833,7 +833,7 @@ Public Class InvoiceLineControl
                 ' NOTE: When sending invoices, WM doesn't care about the first time.
                 SI = Nothing
                 If Me.InvoiceHeaderControl.SpecialDates.ContainsKey(Special) Then
-                    SI = CType(Me.InvoiceHeaderControl.SpecialDates(Special), SpecialInfoBag)
+                    SI = Me.InvoiceHeaderControl.SpecialDates(Special)
                     If SI IsNot Nothing Then
                         Me.DataGridInvoiceLines.Item(RowIndex, COLUMN_WARNINGS) = "Flere førstegangsydelser."
                         FoundError = True
@@ -860,7 +860,7 @@ Public Class InvoiceLineControl
                 'Code for special 2 (only one per year) and 3 (first additional service (Tilskudsberettiget)
                 SI = Nothing
                 If Me.InvoiceHeaderControl.SpecialDates.ContainsKey(2) Then
-                    SI = CType(Me.InvoiceHeaderControl.SpecialDates(2), SpecialInfoBag)
+                    SI = Me.InvoiceHeaderControl.SpecialDates(2)
                     If Not SI Is Nothing Then
                         ' Measured against the current clock, not the treatment date. An entry
                         ' created 11 months ago warns, one created 13 months ago does not.
@@ -878,7 +878,7 @@ Public Class InvoiceLineControl
 
                     ' Check if the first additional service has been delivered within the last year
                     If Me.InvoiceHeaderControl.SpecialDates.ContainsKey(3) Then
-                        SI = CType(Me.InvoiceHeaderControl.SpecialDates(3), SpecialInfoBag)
+                        SI = Me.InvoiceHeaderControl.SpecialDates(3)
 
                         If SI IsNot Nothing Then
                             If SI.Created.AddYears(1) > DateTime.Now() Then
@@ -906,7 +906,7 @@ Public Class InvoiceLineControl
     Friend Sub ProcessComputedValues()
         'Calculates the computed values of the fields of the data grid
 
-        Dim specialKeyword As Keyword = CType(CybeTor.Data.DataManagerFactory.KeywordDataManager, PrireRel.CybeTor.Data.KeywordManager).GetKeyword("healthcareSpecialType")
+        Dim specialKeyword As Keyword = CybeTor.Data.DataManagerFactory.KeywordDataManager.GetKeyword("healthcareSpecialType")
         Dim warnings As HashSet(Of String) = New HashSet(Of String)
         Dim total As Double = 0.0 'GrandTotal
         Dim currentValue As String
@@ -1022,7 +1022,7 @@ Public Class InvoiceLineControl
         Dim reStatus As String
         ' The keyword value for the transaction id is appended to the fiscal year as "year /
         ' value" when present.
-        Dim claimStatus As String = CType(CybeTor.Data.DataManagerFactory.KeywordDataManager, PrireRel.CybeTor.Data.KeywordManager).GetKeyword("G19_NumRetriesForErrorCode").GetItemValue(Me.Invoice.TransactionId)
+        Dim claimStatus As String = CybeTor.Data.DataManagerFactory.KeywordDataManager.GetKeyword("G19_NumRetriesForErrorCode").GetItemValue(Me.Invoice.TransactionId)
 
         If String.IsNullOrEmpty(claimStatus) Then
             reStatus = Me.Invoice.FiscalYear
@@ -1128,7 +1128,7 @@ Public Class InvoiceLineControl
         Dim invoiceId As Integer
         Dim invoiceInfo As String
         Dim ErrorMsg As String
-        Dim specialKeyword As Keyword = CType(CybeTor.Data.DataManagerFactory.KeywordDataManager, PrireRel.CybeTor.Data.KeywordManager).GetKeyword("healthcareSpecialType")
+        Dim specialKeyword As Keyword = CybeTor.Data.DataManagerFactory.KeywordDataManager.GetKeyword("healthcareSpecialType")
         Dim rowCount As Integer = CurrentRowCount()
 
         For Ctr As Integer = 0 To CurrentRowCount() - 1

@@ -43,7 +43,7 @@ Namespace Modules.Economy.Data
             If (DataManagerFactory.KeywordDataManager Is Nothing) Then
                 Return Special.ToString()
             End If
-            Dim keywordsDM As PrireRel.CybeTor.Data.KeywordManager = CType(DataManagerFactory.KeywordDataManager, PrireRel.CybeTor.Data.KeywordManager)
+            Dim keywordsDM As PrireRel.CybeTor.Data.KeywordManager = DataManagerFactory.KeywordDataManager
             Dim specialType As Keyword = keywordsDM.GetKeyword("healthcareSpecialType")
             If specialType Is Nothing Then
                 MessageBox.Show("Mangler keyword: healthcareSpecialType")

@@ -92,17 +92,17 @@ Public Class ControlAdminClinicEdit
             If Clinic.MinorContractId.HasValue Then
                 ComboBoxMinorContractId.SelectedValue = Clinic.MinorContractId.Value
             Else
-                ComboBoxMinorContractId.SelectedValue = CInt(0)
+                ComboBoxMinorContractId.SelectedValue = 0
             End If
             If Clinic.TeenContractId.HasValue Then
                 ComboBoxTeenContractId.SelectedValue = Clinic.TeenContractId.Value
             Else
-                ComboBoxTeenContractId.SelectedValue = CInt(0)
+                ComboBoxTeenContractId.SelectedValue = 0
             End If
             If Clinic.DisabilitiWelfareContractId.HasValue Then
                 ComboBoxDisabilityWelfareContractId.SelectedValue = Clinic.DisabilitiWelfareContractId.Value
             Else
-                ComboBoxDisabilityWelfareContractId.SelectedValue = CInt(0)
+                ComboBoxDisabilityWelfareContractId.SelectedValue = 0
             End If
             TextBoxVatId.Text = Clinic.VatId
             TextBoxEan.Text = Clinic.DisabilitiWelfareEan
@@ -149,7 +149,7 @@ Public Class ControlAdminClinicEdit
 
         ' Starts from 0, so an ID text that does not parse is saved as 0 instead of keeping the
         ' previous value.
-        Clinic.ClinicId = CInt(0)
+        Clinic.ClinicId = 0
         Try
 
 
