@@ -44,8 +44,8 @@ namespace PrireRel.CybeTor.UnitTest.Tests.Journal.UI
 		
 			// The order of the two kept items is not fixed, so each position may hold either home
 			// journal id.
-			Assert.IsTrue(((DiagnoseItem)diagnosesWithNotes[0]).GepjId == ID_OF_HOME_JOURNAL_NO_1 || ((DiagnoseItem)diagnosesWithNotes[0]).GepjId == ID_OF_HOME_JOURNAL_NO_2);
-			Assert.IsTrue(((DiagnoseItem)diagnosesWithNotes[1]).GepjId == ID_OF_HOME_JOURNAL_NO_1 || ((DiagnoseItem)diagnosesWithNotes[1]).GepjId == ID_OF_HOME_JOURNAL_NO_2);
+			Assert.IsTrue(diagnosesWithNotes[0].GepjId == ID_OF_HOME_JOURNAL_NO_1 || diagnosesWithNotes[0].GepjId == ID_OF_HOME_JOURNAL_NO_2);
+			Assert.IsTrue(diagnosesWithNotes[1].GepjId == ID_OF_HOME_JOURNAL_NO_1 || diagnosesWithNotes[1].GepjId == ID_OF_HOME_JOURNAL_NO_2);
 			Assert.IsTrue(diagnosesWithNotes.Count == 2);
 		}
 

@@ -13,7 +13,7 @@ namespace PrireRel.CybeTor.UnitTest.Tests
 	/// the form's own size, but passes a larger request through unchanged.
 	/// </summary>
 	[TestFixture]
-	public class Story50687
+	public class GenerateValidSizeTest
 	{
 		private static readonly log4net.ILog log = log4net.LogManager.GetLogger(System.Reflection.MethodBase.GetCurrentMethod().DeclaringType);
 
