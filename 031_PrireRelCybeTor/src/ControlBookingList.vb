@@ -1387,7 +1387,7 @@ Public Class ControlBookingList
                         ' Accepted keys are the numeric keypad (96 to 105), the digit row (48 to
                         ' 57), the letters A to Z (65 to 90), and three OEM keys. Each key both
                         ' opens the search box and adds a character.
-                        If ((e.KeyCode >= 96 And e.KeyCode <= 105) Or (e.KeyCode >= 48 And e.KeyCode <= 57) Or (e.KeyCode >= 65 And e.KeyCode <= 90) Or e.KeyCode = Keys.Oemtilde Or e.KeyCode = Keys.OemQuotes Or e.KeyCode = Keys.OemCloseBrackets) Then
+                        If ((e.KeyCode >= Keys.NumPad0 And e.KeyCode <= Keys.NumPad9) Or (e.KeyCode >= Keys.D0 And e.KeyCode <= Keys.D9) Or (e.KeyCode >= Keys.A And e.KeyCode <= Keys.Z) Or e.KeyCode = Keys.Oemtilde Or e.KeyCode = Keys.OemQuotes Or e.KeyCode = Keys.OemCloseBrackets) Then
                             'Normal key, letter or digit
                             Dim Character As String
 

@@ -1919,12 +1919,12 @@ Public Class FormPatient
         If (Main.IsRunning) Then
             ' &H100 is WM_KEYDOWN; &H75 is F6 and &H74 is F5. F6 works only on the journal tab,
             ' compared by Name. Returning True consumes the key.
-            If (m.WParam.ToInt32 = &H75 And m.Msg = &H100) AndAlso TabMain.SelectedTab.Name = TabPageJournal.Name Then ' F6 was pressed
+            If (m.WParam.ToInt32 = Keys.F6 And m.Msg = &H100) AndAlso TabMain.SelectedTab.Name = TabPageJournal.Name Then ' F6 was pressed
                 panelselector()
                 Return True
-            ElseIf (m.WParam.ToInt32 = &H74 And m.Msg = &H100) Then ' F5 was pressed
+            ElseIf (m.WParam.ToInt32 = Keys.F5 And m.Msg = &H100) Then ' F5 was pressed
                 ' Only F5 pressed
-                If (m.WParam.ToInt32 = &H74) Then
+                If (m.WParam.ToInt32 = Keys.F5) Then
                     ' F5 works on any tab. It clears the invoice and journal caches, reloads the
                     ' continuation data and refreshes.
                     DataManagerFactory.ContractInvoiceDataManager.ClearCache()

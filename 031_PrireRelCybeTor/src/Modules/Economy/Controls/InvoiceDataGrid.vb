@@ -56,7 +56,7 @@ Public Class InvoiceDataGrid
         _HasBeenEdited = True
         ' Message 256 is WM_KEYDOWN and key 13 is Enter, so this branch handles only Enter being
         ' pressed down.
-        If m.WParam.ToInt32() = 13 And m.Msg = 256 Then
+        If m.WParam.ToInt32() = Keys.Enter And m.Msg = 256 Then
             Dim dataGridTextBox As DataGridTextBoxColumn = CType(Me.TableStyles(0).GridColumnStyles(0), DataGridTextBoxColumn)
             Dim tb As TextBox = dataGridTextBox.TextBox
             Dim dg_cell As DataGridCell = Me.CurrentCell
@@ -113,13 +113,13 @@ Public Class InvoiceDataGrid
             Else
                 Select Case m.WParam.ToInt32()
 
-                    Case 13 ' Pga. pkt kodeindtastning. Dette 'virke'.
+                    Case Keys.Enter ' Pga. pkt kodeindtastning. Dette 'virke'.
                         TriggerRowUpdate()
                 End Select
             End If
         Else
             Select Case m.WParam.ToInt32()
-                Case 38, 40 ' Up, down
+                Case Keys.Up, Keys.Down ' Up, down
                     TriggerRowUpdate()
             End Select
         End If
