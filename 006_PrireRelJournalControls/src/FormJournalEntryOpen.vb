@@ -174,18 +174,18 @@ Partial Public Class FormJournalEntryOpen
         Dim LS As LocationSorter = New LocationSorter
 
         If InstanceJEO.GetType Is GetType(JournalEntryObjectCollated) Then
-            Dim Temp As New ArrayList
+            Dim locations As New ArrayList
             For Each JEO2 As JournalEntryObject In DirectCast(InstanceJEO, JournalEntryObjectCollated).List
                 Dim JLO As JournalLocationObject = DataProvider.GetLocation(JEO2.DiagnosisLocation.Value)
-                ' BinarySearch needs a list sorted by the same comparer, so Temp is resorted after
+                ' BinarySearch needs a list sorted by the same comparer, so locations is resorted after
                 ' every add. Locations with an AnatomyId already present are skipped.
-                If Temp.BinarySearch(JLO, LS) < 0 Then
-                    Temp.Add(JLO)
-                    Temp.Sort(LS)
+                If locations.BinarySearch(JLO, LS) < 0 Then
+                    locations.Add(JLO)
+                    locations.Sort(LS)
                 End If
             Next
-            Temp.Sort(LS)
-            strDiagnose &= " " & collateLocationNames(Temp)
+            locations.Sort(LS)
+            strDiagnose &= " " & collateLocationNames(locations)
         Else
             Dim locationName As String
             Dim JLO As JournalLocationObject = DataProvider.GetLocation(JEO.DiagnosisLocation.Value)
@@ -506,7 +506,7 @@ Partial Public Class FormJournalEntryOpen
     Private Sub AppendNoteToDiagnosis(ByVal note As String)
         Dim newJEO As JournalEntryObject = InstanceJEO
         If InstanceJEO.GetType Is GetType(JournalEntryObjectCollated) Then
-            Dim temp As New ArrayList
+            Dim doneDiagnosisIds As New ArrayList
 
             ' Detaching the handler keeps any DataOutOfSyncEvent raised by these writes from
             ' running RefreshInstanceJEO, which replaces InstanceJEO while this loop still indexes
@@ -515,7 +515,7 @@ Partial Public Class FormJournalEntryOpen
             For i As Integer = 0 To DirectCast(InstanceJEO, JournalEntryObjectCollated).List.Count - 1
                 Dim JEO As JournalEntryObject = DirectCast(InstanceJEO, JournalEntryObjectCollated).List(i)
 
-                If Not temp.Contains(JEO.DiagnosisGepjId) Then
+                If Not doneDiagnosisIds.Contains(JEO.DiagnosisGepjId) Then
                     Dim newJEObj As JournalEntryObject = DirectCast(JEO.Clone(), JournalEntryObject)
 
                     newJEObj.DiagnosisStatusDecided = DateTime.Now
@@ -526,7 +526,7 @@ Partial Public Class FormJournalEntryOpen
 
                     newJEObj.Note = note
                     DataProvider.AddJournalNoteToDiag(newJEObj)
-                    temp.Add(JEO.DiagnosisGepjId)
+                    doneDiagnosisIds.Add(JEO.DiagnosisGepjId)
                 End If
             Next
             AddHandler DataProvider.DataOutOfSyncEvent, AddressOf JEM_DataOutOfSyncEvent
@@ -562,7 +562,7 @@ Partial Public Class FormJournalEntryOpen
 		response = MsgBox("Vil du markere denne diagnose, samt alle påførte interventioner og materialer som en fejlindtastning?" & vbCrLf & "Hvis du svarer 'Ja' vil diagnosen ikke længere være synlig på patienten", MsgBoxStyle.YesNoCancel)
 		If response = MsgBoxResult.Yes Then
             If InstanceJEO.GetType Is GetType(JournalEntryObjectCollated) Then
-                Dim temp As New ArrayList
+                Dim doneDiagnosisIds As New ArrayList
 
                 ' The handler is not reattached on this path. Setting DialogResult below closes a
                 ' dialog shown with ShowDialog, so no refresh is wanted.
@@ -575,9 +575,9 @@ Partial Public Class FormJournalEntryOpen
                     JEO.DiagnosisStatusDocumented = Now
 
                     ' Invalidation is sent once per distinct diagnosis id.
-                    If Not temp.Contains(JEO.DiagnosisGepjId) Then
+                    If Not doneDiagnosisIds.Contains(JEO.DiagnosisGepjId) Then
                         DataProvider.InvalidateGepjId(JEO)
-                        temp.Add(JEO.DiagnosisGepjId)
+                        doneDiagnosisIds.Add(JEO.DiagnosisGepjId)
                     End If
                 Next
             Else

@@ -946,9 +946,9 @@ Public Class ParserInput
         LabelHelp.Show()
 
         ' Send list of keywords to combo control
-        Dim temp As DataView = followSet.ValidTokenValuesView
+        Dim validTokens As DataView = followSet.ValidTokenValuesView
         ' The combo lists the Text column of the view of tokens valid after the last match.
-        ComboBoxCompletion.DataSource = temp
+        ComboBoxCompletion.DataSource = validTokens
         ComboBoxCompletion.DisplayMember = "Text"
 
         Dim lastMatch As String = followSet.LastMatchedTokenValue
