@@ -57,12 +57,12 @@ Public Class CalendarViewColumnDetails
             If Not Value Is Nothing Then
                 ' A column without slots leaves the list empty and skips resizing.
                 If Value._Slots.Count <= 0 Then Exit Property
-                Dim Temp As New ArrayList
+                Dim slotData As New ArrayList
                 For Each Slot As CalendarViewDataSlot In Column._Slots
-                    Temp.Add(Slot.Data)
+                    slotData.Add(Slot.Data)
                 Next
                 ' Items must exist before the selected slots can be checked in the loop below.
-                Populate(Temp, CCV.GetDetailViewFormat)
+                Populate(slotData, CCV.GetDetailViewFormat)
                 For Each Slot As CalendarViewDataSlot In Column._Slots
                     If Slot.Selected Then CheckDataObject(Slot.Data, True)
                 Next

@@ -359,10 +359,10 @@ Public MustInherit Class CalendarViewDataSlot
         Dim d As Date = StartTime
         ' Pixels are divided by pixels per minute and rounded up to give minutes after the start
         ' hour. With 2 pixels per minute, Y 150 gives 75 minutes, i.e. start hour + 1, minute 15.
-        Dim Temp As Double = Math.Ceiling(Y / Column.CCV.MinuteInPixels)
-        Dim H As Integer = CInt(Math.Floor(Temp / 60))
+        Dim minutes As Double = Math.Ceiling(Y / Column.CCV.MinuteInPixels)
+        Dim H As Integer = CInt(Math.Floor(minutes / 60))
         H += Column.CCV._StartHour
-        Dim M As Integer = CInt(Temp Mod 60)
+        Dim M As Integer = CInt(minutes Mod 60)
         If M = 60 Then
             M = 0
             H += 1
@@ -430,10 +430,10 @@ Public MustInherit Class CalendarViewDataSlot
     ''' their length.
     ''' </summary>
     Public Overridable Function CompareTo(obj As Object) As Integer Implements System.IComparable.CompareTo
-        Dim Temp As CalendarViewDataSlot = CType(obj, CalendarViewDataSlot)
-        If _MinuteOnDay < Temp._MinuteOnDay Then
+        Dim other As CalendarViewDataSlot = CType(obj, CalendarViewDataSlot)
+        If _MinuteOnDay < other._MinuteOnDay Then
             CompareTo = -1
-        ElseIf _MinuteOnDay > Temp._MinuteOnDay Then
+        ElseIf _MinuteOnDay > other._MinuteOnDay Then
             CompareTo = 1
         Else
             CompareTo = 0

@@ -1487,12 +1487,12 @@ Public Class ControlBookingList
     ''' </summary>
     Private Sub RestoreAll(ByVal pos As Integer)
         Dim key As System.Windows.Forms.ListViewItem
-        Dim tmp As Object
+        Dim savedSorter As Object
 
-        Dim list2 As ArrayList
+        Dim restoredItems As ArrayList
         If oldAL.Count <> 0 Then
             '/* Temporary store current sort and stop any sorting */
-            tmp = CL.ListViewItemSorter
+            savedSorter = CL.ListViewItemSorter
             CL.ListViewItemSorter = Nothing
 
             If pos = -1 Then
@@ -1501,21 +1501,21 @@ Public Class ControlBookingList
                 Next key
                 oldAL.Clear()
             Else
-                list2 = New ArrayList
+                restoredItems = New ArrayList
                 For Each key In oldAL.Keys
                     If oldAL(key) = pos Then
                         CL.Items.Add(key)
-                        list2.Add(key)
+                        restoredItems.Add(key)
                     End If
                 Next key
                 ' Removal is done from a second list because the Hashtable keys cannot be changed
                 ' while they are being enumerated.
-                For Each key In list2
+                For Each key In restoredItems
                     oldAL.Remove(key)
                 Next key
             End If
             CL.SelectItem(0)
-            CL.ListViewItemSorter = tmp
+            CL.ListViewItemSorter = savedSorter
         End If
     End Sub
 

@@ -11,15 +11,15 @@ Public Class InstitutionViewFormatAdmin
 
         Dim InstitutionObj As InstitutionObject = DirectCast(DirectCast(CLVI, ListViewItem).Tag, InstitutionObject)
 
-        Dim Temp As New ArrayList
+        Dim columnValues As New ArrayList
 
-        Temp.Add(InstitutionObj.InstitutionId.ToString)
-        Temp.Add(InstitutionObj.Name)
-        Temp.Add(InstitutionObj.ShortName)
+        columnValues.Add(InstitutionObj.InstitutionId.ToString)
+        columnValues.Add(InstitutionObj.Name)
+        columnValues.Add(InstitutionObj.ShortName)
 
         Dim strSortOrder As String = InstitutionObj.SortOrder
 
-        Temp.Add(strSortOrder)
-        CLVI.Populate(Temp)
+        columnValues.Add(strSortOrder)
+        CLVI.Populate(columnValues)
     End Sub
 End Class

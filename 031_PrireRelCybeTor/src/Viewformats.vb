@@ -609,14 +609,14 @@ Public Class BookingCalendarViewFormat
     ''' gives green.
     ''' </summary>
     Private Function getColor(ByVal bdo As Booking.DL.BookingObject) As Color
-        Dim tmp As BookingTypeObject
+        Dim bookingType As BookingTypeObject
 
         Dim btId As Integer = bdo.BookingTypeId
-        tmp = CType(_BookingTypes.GetDataObjectByKey(btId.ToString), BookingTypeObject)
-        If CObj(tmp) IsNot Nothing Then
+        bookingType = CType(_BookingTypes.GetDataObjectByKey(btId.ToString), BookingTypeObject)
+        If CObj(bookingType) IsNot Nothing Then
             Dim cc As New ColorConverter
             Try
-                Return cc.ConvertFromString("&H" & tmp.Color)
+                Return cc.ConvertFromString("&H" & bookingType.Color)
             Catch ex As Exception
                 Return Color.White
 
