@@ -344,7 +344,6 @@ Partial Public Class ControlAdmin
         ' for its own change. EditMode is cleared during delete so rows changed there are not
         ' marked.
         If Not Me.DesignMode AndAlso (EditMode And e.Column.ColumnName <> COLUMN_NAME_EDIT And e.Column.ColumnName <> COLUMN_NAME_ISOLD) Then
-            Dim dt2 As DataTable = CType(sender, DataTable)
             e.Row.Item(Column_Edit) = True
         End If
     End Sub

@@ -613,7 +613,7 @@ Public Class BookingCalendarViewFormat
 
         Dim btId As Integer = bdo.BookingTypeId
         bookingType = CType(_BookingTypes.GetDataObjectByKey(btId.ToString), BookingTypeObject)
-        If CObj(bookingType) IsNot Nothing Then
+        If bookingType IsNot Nothing Then
             Dim cc As New ColorConverter
             Try
                 Return cc.ConvertFromString("&H" & bookingType.Color)
