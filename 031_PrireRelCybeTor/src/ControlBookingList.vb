@@ -782,13 +782,13 @@ Public Class ControlBookingList
     ''' the same text wins.
     ''' </summary>
     Private Sub Click_MenuItem(ByVal sender As Object, ByVal e As System.EventArgs)
-        Dim I1 As System.Windows.Forms.MenuItem
+        Dim clickedItem As System.Windows.Forms.MenuItem
         Dim KI As PrireRel.General.KeywordItem
 
         If Main.IsRunning Then
-            I1 = CType(sender, System.Windows.Forms.MenuItem)
+            clickedItem = CType(sender, System.Windows.Forms.MenuItem)
             For Each KI In Me.BookingStatus.Items
-                If I1.Text = KI.Text Then
+                If clickedItem.Text = KI.Text Then
                     Me.HandleChangeStatusOnBookings(CL.SelectedDataObjects, CInt(KI.Value))
                     Exit Sub
                 End If
@@ -1280,7 +1280,6 @@ Public Class ControlBookingList
     ''' through AverythingElse_KeyDown.
     ''' </summary>
     Private Sub ControlBookingDay_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CL.KeyDown, Me.KeyDown
-        Dim MI As System.Windows.Forms.MenuItem
         Dim L1 As System.Windows.Forms.ListViewItem
         If Main.IsRunning Then
 
