@@ -214,7 +214,7 @@ Partial Public Class ControlToothCard
     ''' </summary>
     Private Sub DoResize()
         ' Calculate new size
-        Dim ToothWidth As Single = ((PanelMain.Width - 1) / 16) - 0
+        Dim ToothWidth As Single = ((PanelMain.Width - 1) / CONST_ELEMENTS_IN_A_ROW) - 0
         ToothHeight = ToothWidth * CONST_ROWS
         Dim AroundTeeth As Single = 0
         If (ToothHeight * CONST_ROWS) + CONST_SPACE_BETWEEN_ROWS >= PanelMain.Height Then
@@ -227,7 +227,7 @@ Partial Public Class ControlToothCard
         ' Counting down puts indices 31 and 15 in the leftmost column. ToothIdxFromAnatomyId
         ' relies on this, so grid column 0 is drawn at the left.
         For Cnt As Integer = CONST_ELEMENTS_IN_A_ROW - 1 To 0 Step -1
-            With Elements(Cnt + 16)
+            With Elements(Cnt + CONST_ELEMENTS_IN_A_ROW)
                 .Y = 0
                 .X = OffsetX
                 .Width = ToothWidth

@@ -245,7 +245,7 @@ Public Class FormFindClinics
 
     Sub LoadClinicTypes()
 
-        PrireRel.CybeTor.Data.DataManagerFactory.KeywordDataManager.Populate("clinicType", ComboBoxType, "")
+        PrireRel.CybeTor.Data.DataManagerFactory.KeywordDataManager.Populate(KWD_CLINIC_TYPE, ComboBoxType, "")
 
     End Sub
 
