@@ -2187,9 +2187,9 @@ Partial Public MustInherit Class ControlCalendarView
             Dim I As Integer
             I = MoveModeToTimeMinuteOffSet
             pasteValues.Add("SpecialParams_MinuteOffset", I)
-            Dim obj As ArrayList
-            obj = GetClipboard.Paste(pasteValues)
-            If Not obj Is Nothing Then
+            Dim pasted As ArrayList
+            pasted = GetClipboard.Paste(pasteValues)
+            If Not pasted Is Nothing Then
                 If Not SelectedColumn Is Nothing Then
                     ' Remembered so the next InitView reselects this column position.
                     LastSelectedColumn = ColumnsArrayList.IndexOf(SelectedColumn)
@@ -2380,10 +2380,10 @@ Partial Public MustInherit Class ControlCalendarView
         If Not GetClipboard() Is Nothing AndAlso GetClipboard.ElementCount <> 0 Then
             If Not SelectedColumn Is Nothing Then
                 Dim pasteValues As Hashtable = GeneratePasteValues()
-                Dim obj As ArrayList
-                obj = GetClipboard.Paste(pasteValues)
+                Dim pasted As ArrayList
+                pasted = GetClipboard.Paste(pasteValues)
                 Me.Focus()
-                If Not obj Is Nothing Then
+                If Not pasted Is Nothing Then
                     ' A successful paste clears all selections, and the column position is kept
                     ' for the next rebuild.
                     RemoveAllSelections()

@@ -91,9 +91,9 @@ Public Class FormMultiPatientsInvoiceLines
         ' Gem fakturalinjerne
         If Me.InvoiceLineControl1.Enabled Then
             If Me.InvoiceLineControl1.SaveInvoice() Then
-                Dim obj As Modules.Economy.Data.ContractInvoiceObject
-                obj = Me.InvoiceLineControl1.Invoice
-                obj = Data.DataManagerFactory.ContractInvoiceDataManager.Create(obj)
+                Dim invoice As Modules.Economy.Data.ContractInvoiceObject
+                invoice = Me.InvoiceLineControl1.Invoice
+                invoice = Data.DataManagerFactory.ContractInvoiceDataManager.Create(invoice)
                 Me.TextBoxCpr.Select()
                 ' Disabled before the CPR is cleared, so the TextChanged that clearing raises
                 ' skips the save prompt and only blanks the name.
