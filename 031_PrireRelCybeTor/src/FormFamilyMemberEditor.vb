@@ -79,10 +79,10 @@ Public Class FormFamilyMemberEditor
         Me.Member = Member
 
         OldId = TextBoxCpr.Text
-        Dim CprNumber As Patient.DL.PatientObject = CType(PrireRel.CybeTor.Data.DataManagerFactory.PatientDataManager.GetObjectByID(Member.PatientId.ToString), Patient.DL.PatientObject)
-        If Not CprNumber Is Nothing Then
-            TextBoxCpr.Text = Main.LORVAFENTools.MassageCPRString(CprNumber.PersonCpr)
-            TextBoxCpr.Tag = CprNumber
+        Dim memberPatient As Patient.DL.PatientObject = CType(PrireRel.CybeTor.Data.DataManagerFactory.PatientDataManager.GetObjectByID(Member.PatientId.ToString), Patient.DL.PatientObject)
+        If Not memberPatient Is Nothing Then
+            TextBoxCpr.Text = Main.LORVAFENTools.MassageCPRString(memberPatient.PersonCpr)
+            TextBoxCpr.Tag = memberPatient
         End If
         TextBoxRelationId.Text = Main.LORVAFENTools.MassageCPRString(Member.RelationId)
         ' An existing relation id cannot be changed. ReadOnly also decides whether the lookup on
