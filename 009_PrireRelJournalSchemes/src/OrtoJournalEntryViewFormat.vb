@@ -50,16 +50,16 @@ Public Class OrtoJournalEntryViewFormat
         If (JEO.Note.Length > 0) Then
             Try
                 Dim lines() As String = JEO.Note.Split(vbCr)
-                Dim tmp As String
-                ' Walking backwards, tmp ends up as the line just after the last "=======" line,
+                Dim nextLine As String
+                ' Walking backwards, nextLine ends up as the line just after the last "=======" line,
                 ' so only that first line of the latest section is shown. With no separator, or on
                 ' any error, the result is "?".
                 For i As Integer = lines.GetUpperBound(0) To 0 Step -1
                     Dim l As String = lines(i)
                     If (l.IndexOf("=======") <> -1) Then
-                        Return tmp.Substring(1)
+                        Return nextLine.Substring(1)
                     Else
-                        tmp = l
+                        nextLine = l
                     End If
                 Next
                 Return "?"
