@@ -4,7 +4,6 @@ using Microsoft.VisualBasic.CompilerServices;
 using System;
 using System.CodeDom.Compiler;
 using System.Reflection;
-using System.Runtime.CompilerServices;
 using System.Runtime.InteropServices;
 using System.Threading;
 using PrireRel.CybeTor;
@@ -36,8 +35,7 @@ namespace PrireRel.CybeTor.Plugin.Digora
 
             public DigoraException(int type)
             {
-                int num = type;
-                switch (num)
+                switch (type)
                 {
                     case 999:
                         this.Message_ = "InvalidCommandLine";
@@ -80,9 +78,8 @@ namespace PrireRel.CybeTor.Plugin.Digora
             this.Mutex_.WaitOne();
             try
             {
-                IntPtr intPtr = default(IntPtr);
-                var diagoraObject = RuntimeHelpers.GetObjectValue(Interaction.CreateObject("Digora.Patient", ""));
-                if (RuntimeHelpers.GetObjectValue(diagoraObject) != null)
+                var diagoraObject = Interaction.CreateObject("Digora.Patient", "");
+                if (diagoraObject != null)
                 {
                     NewLateBinding.LateSet(diagoraObject, null, "strPatientCode", new object[]
                     {
@@ -153,39 +150,32 @@ namespace PrireRel.CybeTor.Plugin.Digora
                         {
                             throw new DigoraException(returnCode);
                         }
-                        IntPtr zero = IntPtr.Zero;
                         string lpWindowName = "Digora for Windows";
-                        intPtr = Diagora.FindWindow(zero, ref lpWindowName);
-                        if (intPtr.ToInt32() != 0)
+                        IntPtr window = Diagora.FindWindow(IntPtr.Zero, ref lpWindowName);
+                        if (window.ToInt32() != 0)
                         {
-                            if (Diagora.IsIconic(intPtr))
+                            if (Diagora.IsIconic(window))
                             {
-                                Diagora.ShowWindow(intPtr, 9);
+                                Diagora.ShowWindow(window, 9);
                             }
                             else
                             {
-                                Diagora.BringWindowToTop(intPtr);
+                                Diagora.BringWindowToTop(window);
                             }
                         }
                         diagoraObject = null;
                     }
                 }
             }
-            catch (DigoraException ex)
+            catch (DigoraException e)
             {
-                ProjectData.SetProjectError(ex);
-                DigoraException e = ex;
                 log.Error("Fejl modtaget fra Digora", e);
                 Interaction.MsgBox("Fejl modtaget fra Digora: " + e.Message + "\r\nKontakt din lokale system administrator", MsgBoxStyle.Critical, null);
-                ProjectData.ClearProjectError();
             }
-            catch (Exception ex2)
+            catch (Exception e)
             {
-                ProjectData.SetProjectError(ex2);
-                Exception e2 = ex2;
-                log.Error("Digora integration fejlede", e2);
-                Interaction.MsgBox("Digora integration fejlede med følgende fejl: " + e2.Message + "\r\nKontakt din lokale system administrator", MsgBoxStyle.OkOnly, null);
-                ProjectData.ClearProjectError();
+                log.Error("Digora integration fejlede", e);
+                Interaction.MsgBox("Digora integration fejlede med følgende fejl: " + e.Message + "\r\nKontakt din lokale system administrator", MsgBoxStyle.OkOnly, null);
             }
             this.Mutex_.ReleaseMutex();
         }
@@ -221,13 +211,10 @@ namespace PrireRel.CybeTor.Plugin.Digora
                 thread.Start();
                 thread.Join();
             }
-            catch (Exception ex)
+            catch (Exception e)
             {
-                ProjectData.SetProjectError(ex);
-                Exception e = ex;
                 log.Error("Digora integration fejlede", e);
                 Interaction.MsgBox("Ukendt exception under kaldet af Digora: " + e.ToString() + "\r\nKontakt din lokale system administrator", MsgBoxStyle.OkOnly, null);
-                ProjectData.ClearProjectError();
             }
             return null;
         }
