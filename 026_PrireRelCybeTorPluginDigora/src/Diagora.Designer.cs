@@ -137,7 +137,7 @@ namespace PrireRel.CybeTor.Plugin.Digora
                     {
                         throw new DigoraException(returnCode);
                     }
-                    if (returnCode == 0 | returnCode == 1)
+                    if (returnCode == (int)ReturnValueOk.Ok | returnCode == (int)ReturnValueOk.OpenManyFoundOk)
                     {
                         returnCode = Conversions.ToInteger(NewLateBinding.LateGet(diagoraObject, null, "ChangePatient", new object[]
                         {
