@@ -125,26 +125,26 @@ namespace PrireRel.CybeTor.Plugin.Romexis
 			}
 
 			// The cast throws if the value exists but is not a string.
-			string patch1 = (string)regKey.GetValue(value);
-            if (patch1 == null) {
+			string installFolder = (string)regKey.GetValue(value);
+            if (installFolder == null) {
                 AppendSummary(stringBuilderLog, "Registry value not found. (" + value + ")");
                 return null;
             }
 
             // The registry value is taken as a folder with no trailing backslash, and append
             // starts with one.
-            string patch2 = patch1 + append;
-		    AppendSummary(stringBuilderLog, "Resolved path for PmBridge.dll : " + patch2);
+            string dllPath = installFolder + append;
+		    AppendSummary(stringBuilderLog, "Resolved path for PmBridge.dll : " + dllPath);
 
-            if (File.Exists(patch2)) {
-                AppendSummary(stringBuilderLog, "File found. (" + patch2 + ")");
+            if (File.Exists(dllPath)) {
+                AppendSummary(stringBuilderLog, "File found. (" + dllPath + ")");
             }
             else {
-                AppendSummary(stringBuilderLog, "File not found. (" + patch2 + ")");
+                AppendSummary(stringBuilderLog, "File not found. (" + dllPath + ")");
                 return null;
             }
 
-		    return patch2;
+		    return dllPath;
 		}
 
         void AppendSummary(StringBuilder stringBuilderLog, string message)
