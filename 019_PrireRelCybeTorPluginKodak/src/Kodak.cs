@@ -83,8 +83,7 @@ namespace PrireRel.CybeTor.Plugin.Kodak
         public override string GetMenuName()
         {
             // The ampersand marks K as the menu access key.
-            var name = "Åbn i " + "&Kodak";
-            return name;
+            return "Åbn i " + "&Kodak";
         }
     }
 }
