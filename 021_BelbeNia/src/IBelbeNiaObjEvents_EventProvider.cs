@@ -18,7 +18,7 @@ namespace BelbeNia
 			// The connection point is found by the ID of the event interface.
 			Guid g = new Guid(new byte[] {93,209,59,37,54,199,175,77,183,141,104,167,227,169,145,99});
 			m_ConnectionPointContainer.FindConnectionPoint(ref g, out cp);
-			m_ConnectionPoint = (UCOMIConnectionPoint)cp;
+			m_ConnectionPoint = cp;
 			m_aEventSinkHelpers = new System.Collections.ArrayList();
 		}
 		public void add_OnDeletePicture(BelbeNia.IBelbeNiaObjEvents_OnDeletePictureEventHandler h) 
