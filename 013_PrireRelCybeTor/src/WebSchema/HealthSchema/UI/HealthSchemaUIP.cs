@@ -43,7 +43,7 @@ namespace PrireRel.CybeTor.WebSchema.HealthSchema.UI
             // keeps health schema results and takes the newest by documented date. First throws
             // InvalidOperationException when no such result exists. On equal dates the stable sort
             // keeps the one enumerated first.
-            var y = continuationBusinessManager.Interventions
+            var latest = continuationBusinessManager.Interventions
                 .Cast<InterventionItem>()
                 .Where(ii => !JournalHelper.IsInterventionStoppedSCHEMAMANAGER(ii))
                 .SelectMany(ii => ii.Results.Cast<ResultItem>(), (ii, ri) => new { ii, ri })
@@ -52,8 +52,8 @@ namespace PrireRel.CybeTor.WebSchema.HealthSchema.UI
                 .OrderByDescending(z => z.ri.Status.Documented.Date).First();
 
             return new Dictionary<string, object>() {
-                {"interventionItem", y.ii},
-                {"resultItem", y.ri}
+                {"interventionItem", latest.ii},
+                {"resultItem", latest.ri}
             };
         }
 
@@ -149,10 +149,9 @@ namespace PrireRel.CybeTor.WebSchema.HealthSchema.UI
         {
             // A new form is edited when there is no current result or when the current result is
             // not a health schema result. A health schema result opens the view URL for its GepjId.
-            var url = (CurrentResultItem == null || CurrentResultItem.SKSCode != HEALTHSCHEMA_SKS)
+            return (CurrentResultItem == null || CurrentResultItem.SKSCode != HEALTHSCHEMA_SKS)
                 ? GetEditUrl()
                 : GetViewUrl(CurrentResultItem.GepjId);
-            return url;
         }
 
         private string GetEditUrl()
