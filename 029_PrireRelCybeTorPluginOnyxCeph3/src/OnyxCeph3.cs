@@ -30,7 +30,7 @@ namespace PrireRel.CybeTor.Plugin.OnyxCeph3
             var patientDm = DataManagerFactory.PatientDataManager;
             // PatientId is matched against the cpr field, and only the first hit is used.
             var patient = (PatientObject)patientDm.GetDataList(new SingleFieldFilter("cpr", PatientId)).First;
-            GenericAttribute[] ga = new GenericAttribute[] { new GenericAttribute("PatientId", PatientId) };
+            GenericAttribute[] logItems = new GenericAttribute[] { new GenericAttribute("PatientId", PatientId) };
 
             log.Debug("Reading config setting 'OnyxCeph3CprDash'");
 
@@ -74,7 +74,7 @@ namespace PrireRel.CybeTor.Plugin.OnyxCeph3
                 int sexDigit;
                 if (patient.Cpr.Length < 10 || !Int32.TryParse(patient.Cpr.Substring(9), out sexDigit))
                 {
-                    LogClientPluginAccess(-1, ga);
+                    LogClientPluginAccess(-1, logItems);
                     MessageBox.Show("Der opstod en fejl ved opstarten Onyx Ceph3.\n Patientens CPR-nummer er ugyldigt.");
                     log.Error("Der opstod en fejl ved opstarten af Onyx Ceph3. Patientens CPR-nummer er ugyldigt.");
                     return null;
@@ -141,13 +141,13 @@ namespace PrireRel.CybeTor.Plugin.OnyxCeph3
                     Process.Start(execPath, arguments.ToString());
 
                     // Access is logged as 0 on success and -1 on failure.
-                    LogClientPluginAccess(0, ga);
+                    LogClientPluginAccess(0, logItems);
                     log.Debug("Finished starting OnyxCeph3.");
 
                 }
                 catch (Exception ex)
                 {
-                    LogClientPluginAccess(-1, ga);
+                    LogClientPluginAccess(-1, logItems);
                     MessageBox.Show("Der opstod en fejl ved opstarten Onyx Ceph3.\n Husk at tilføje stien til 'OnyxCeph.exe' i konfigurationsfilen (<add key=\"OnyxCeph3Path\" value=\"[ApplikationsSti]\"/>)\n" + ex.Message);
                     log.Error("Der opstod en fejl ved opstarten af Onyx Ceph3.", ex);
                 }
