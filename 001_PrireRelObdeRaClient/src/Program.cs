@@ -23,7 +23,7 @@ namespace PrireRel.ObdeRa.Client
         static private DateTime clientStartTime = System.DateTime.Now;
         private static ClientUIP clientUIP;
         private static bool mutCreated = false;
-        private static Mutex m;
+        private static Mutex instanceMutex;
         private const string CONST_AL_ENABLE_AUTO_LOGIN_KEY = "AL_EnableAutoLogin";
         private const string CONST_AL_USER_NAME_KEY = "AL_UserName";
         private const string CONST_AL_PASSWORD_KEY = "AL_Password";
@@ -50,7 +50,7 @@ namespace PrireRel.ObdeRa.Client
             clientStartTime = System.DateTime.Now;
 
             //Application mutex
-            m = new System.Threading.Mutex(true, appExeName, out mutCreated);
+            instanceMutex = new System.Threading.Mutex(true, appExeName, out mutCreated);
             // The mutex is named after the executable's file name, so only a second copy with the
             // same file name is refused. The static field keeps the mutex alive until the exit
             // handler releases it.
@@ -220,7 +220,7 @@ namespace PrireRel.ObdeRa.Client
             log.Info("### CLIENT CLOSED ###");
             // ReleaseMutex must run on the thread that created the mutex, which is the main UI
             // thread here, both on cancelled login and on normal exit.
-            m.ReleaseMutex();
+            instanceMutex.ReleaseMutex();
         }
     }
 }
