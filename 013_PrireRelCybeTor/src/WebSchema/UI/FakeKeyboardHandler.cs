@@ -17,8 +17,8 @@ namespace PrireRel.CybeTor.WebSchema.UI
             var handled = false;
             isKeyboardShortcut = false;
 
-            // Virtual key 9 is Tab. It is left to the browser so focus moves between form fields.
-            if (windowsKeyCode == 9)
+            // Tab is left to the browser so focus moves between form fields.
+            if (windowsKeyCode == (int)Keys.Tab)
             {
                 return false;
             }
