@@ -265,11 +265,11 @@ namespace PrireRel.CybeTor.WebSchema.PocheSchema.UI
         {
             get
             {
-                var cpr = CurrentResultItem?.getStringValue(CITIZEN_NAME_SKS);
-                var initials = CurrentResultItem?.getStringValue(CITIZEN_SSN_SKS);
+                var citizenName = CurrentResultItem?.getStringValue(CITIZEN_NAME_SKS);
+                var citizenSsn = CurrentResultItem?.getStringValue(CITIZEN_SSN_SKS);
                 // Falls back to the documenting user's initials unless both values are present.
-                // When both are present it shows "cpr (initials)".
-                return cpr==null || initials==null ? CurrentResultItem?.Status.Documented.Initials : $"{cpr} ({initials})";
+                // When both are present it shows "name (CPR number)".
+                return citizenName==null || citizenSsn==null ? CurrentResultItem?.Status.Documented.Initials : $"{citizenName} ({citizenSsn})";
             }
         }
 
