@@ -84,15 +84,15 @@ namespace PrireRel.ObdeRa.Parent.UI.BrilatoSchema
         /// </summary>
         private int GetScoreFromQuestion(int question)
         {
-            var i2 = 0;
+            var position = 0;
             var questionCheckBoxes = Question(question).Checkboxes;
             foreach (var checkbox in questionCheckBoxes)
             {
                 if (checkbox.Checked)
                 {
-                    return i2;
+                    return position;
                 }
-                i2++;
+                position++;
             }
 
             return -1;
