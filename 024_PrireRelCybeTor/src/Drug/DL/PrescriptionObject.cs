@@ -1,5 +1,4 @@
 using System;
-using System.Collections;
 using PrireRel.Data;
 using static PrireRel.Data.Statics;
 
@@ -25,11 +24,11 @@ namespace PrireRel.CybeTor.Drug.DL
     {
       get
       {
-        return (string)((Hashtable)Items)[ITEM_PRESCRIPTION_NO];
+        return (string)Items[ITEM_PRESCRIPTION_NO];
       }
       set
       {
-        ((Hashtable)Items)[ITEM_PRESCRIPTION_NO] = value;
+        Items[ITEM_PRESCRIPTION_NO] = value;
       }
     }
 
@@ -38,11 +37,11 @@ namespace PrireRel.CybeTor.Drug.DL
     {
       get
       {
-        return (string)((Hashtable)Items)[ITEM_DOCTOR];
+        return (string)Items[ITEM_DOCTOR];
       }
       set
       {
-        ((Hashtable)Items)[ITEM_DOCTOR] = value;
+        Items[ITEM_DOCTOR] = value;
       }
     }
 
@@ -51,11 +50,11 @@ namespace PrireRel.CybeTor.Drug.DL
     {
       get
       {
-        return (int)((Hashtable)Items)[ITEM_DOCTOR_ID];
+        return (int)Items[ITEM_DOCTOR_ID];
       }
       set
       {
-        ((Hashtable)Items)[ITEM_DOCTOR_ID] = value;
+        Items[ITEM_DOCTOR_ID] = value;
       }
     }
 
@@ -64,11 +63,11 @@ namespace PrireRel.CybeTor.Drug.DL
     {
       get
       {
-        return (DateTime)((Hashtable)Items)[ITEM_SIGNED];
+        return (DateTime)Items[ITEM_SIGNED];
       }
       set
       {
-        ((Hashtable)Items)[ITEM_SIGNED] = value;
+        Items[ITEM_SIGNED] = value;
       }
     }
 
@@ -77,11 +76,11 @@ namespace PrireRel.CybeTor.Drug.DL
     {
       get
       {
-        return (DateTime?)((Hashtable)Items)[ITEM_SENT];
+        return (DateTime?)Items[ITEM_SENT];
       }
       set
       {
-        ((Hashtable)Items)[ITEM_SENT] = value;
+        Items[ITEM_SENT] = value;
       }
     }
 
@@ -90,11 +89,11 @@ namespace PrireRel.CybeTor.Drug.DL
     {
       get
       {
-        return (DateTime)((Hashtable)Items)[ITEM_PRESCRIPTION_DATE];
+        return (DateTime)Items[ITEM_PRESCRIPTION_DATE];
       }
       set
       {
-        ((Hashtable)Items)[ITEM_PRESCRIPTION_DATE] = value;
+        Items[ITEM_PRESCRIPTION_DATE] = value;
       }
     }
 
@@ -106,11 +105,11 @@ namespace PrireRel.CybeTor.Drug.DL
     {
       get
       {
-        return (DateTime?)((Hashtable)Items)[ITEM_REMOVED];
+        return (DateTime?)Items[ITEM_REMOVED];
       }
       set
       {
-        ((Hashtable)Items)[ITEM_REMOVED] = value;
+        Items[ITEM_REMOVED] = value;
       }
     }
 
@@ -119,11 +118,11 @@ namespace PrireRel.CybeTor.Drug.DL
     {
       get
       {
-        return (int?)((Hashtable)Items)[ITEM_REMOVED_BY];
+        return (int?)Items[ITEM_REMOVED_BY];
       }
       set
       {
-        ((Hashtable)Items)[ITEM_REMOVED_BY] = value;
+        Items[ITEM_REMOVED_BY] = value;
       }
     }
 
