@@ -38,7 +38,7 @@ namespace PrireRel.CybeTor.Journal.BM.Model
 		/// </summary>
 		private void interventionCollection_ItemAdded(JournalBaseItem sender, InterventionItem intervention)
 		{
-			if ((object)sender != (object)this)
+			if (sender != this)
 			{
 				log.Error("Wrongfully delivered event");
 				return;

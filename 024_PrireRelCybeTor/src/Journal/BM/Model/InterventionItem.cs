@@ -56,7 +56,7 @@ namespace PrireRel.CybeTor.Journal.BM.Model
 		/// </summary>
 		private void diagnoseCollection_ItemAdded(InterventionItem sender, DiagnoseItem diagnose)
 		{
-			if ((object)sender != (object)this)
+			if (sender != this)
 			{
 				log.Error("Wrongfully delivered event");
 				return;
@@ -73,7 +73,7 @@ namespace PrireRel.CybeTor.Journal.BM.Model
 
 		private void materialCollection_ItemAdded(InterventionItem sender, MaterialItem material)
 		{
-			if ((object)sender != (object)this)
+			if (sender != this)
 			{
 				log.Error("Wrongfully delivered event");
 				return;
