@@ -55,7 +55,7 @@ Partial Public Class ctrlFindPatients
 
         RecalcButtons()
         Me.CLV.HideSelection = False
-        Me.JEDM = CType(DataManagerFactory.JournalEntryDataManager, JournalEntryManager)
+        Me.JEDM = DataManagerFactory.JournalEntryDataManager
         Me.Text = "Patientsøgning"
 
         Dim IO As New InstitutionObject
