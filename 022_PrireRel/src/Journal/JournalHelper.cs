@@ -239,7 +239,7 @@ public class JournalHelper {
 	public static bool IsAnatomyIdFrontTooth (int AnatomyId)
 	{
 
-		object Last = LastWholeTooth(AnatomyId);
+		int Last = LastWholeTooth(AnatomyId);
 
 
 		if (Convert.ToDouble(Last) == CalcAnatomiIdFromToothName("3+")) {
@@ -378,22 +378,22 @@ public class JournalHelper {
 		// It is a not a new permanent tooth (not in line with the others)
 		if (anatomiId < 1000) {
 			int idx = 0;
-			object tmp = Math.DivRem((anatomiId - 1), 6, out idx);
-			LastWholeTooth = 6 * Convert.ToInt32(tmp) + 1;
+			int toothIndex = Math.DivRem((anatomiId - 1), 6, out idx);
+			LastWholeTooth = 6 * toothIndex + 1;
 		}
 
 		if (anatomiId >= 1000 && anatomiId <= 3339) {
-			int tmp = anatomiId - 1000;
-			int tmp1 = Convert.ToInt32(tmp / 52);
-			int tmp2 = tmp - (tmp1 * 52);
-			LastWholeTooth = 1 + tmp2 * 6;
+			int offset = anatomiId - 1000;
+			int block = offset / 52;
+			int position = offset - (block * 52);
+			LastWholeTooth = 1 + position * 6;
 		}
 
 		if (anatomiId >= 3340 && anatomiId <= 27207) {
 			const int MagicNumber = 3340;
-			int tmp = anatomiId - MagicNumber;
-			int tmp1 = Convert.ToInt32(tmp / 459);
-			LastWholeTooth = 1 + tmp1 * 6;
+			int offset = anatomiId - MagicNumber;
+			int block = offset / 459;
+			LastWholeTooth = 1 + block * 6;
 		}
 		return LastWholeTooth;
 	}
@@ -425,11 +425,11 @@ public class JournalHelper {
 	{
 		// Returns null for a whole tooth (offset 0), otherwise the offset as text, for example "3"
 		// for 124.
-		int tmp = AnatomyId - LastWholeTooth(AnatomyId);
-		if (tmp == 0) {
+		int offset = AnatomyId - LastWholeTooth(AnatomyId);
+		if (offset == 0) {
 			return null;
 		} else {
-			return Convert.ToString(tmp);
+			return Convert.ToString(offset);
 		}
 	}
 
