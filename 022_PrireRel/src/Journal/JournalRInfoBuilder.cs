@@ -295,12 +295,12 @@ namespace PrireRel.Journal
 			string fileName = null;
 			Type t = null;
 			Type tt = null;
-			bool b = false;
+			bool holdsSchema = false;
 
 			foreach (string oFile in DllList) {
 
 				fileName = oFile;
-				b = false;
+				holdsSchema = false;
 				assembly = null;
 
 				try {
@@ -314,15 +314,15 @@ namespace PrireRel.Journal
 						foreach(Type types in t.GetInterfaces()) {
 							tt = types;
 							if (tt.Equals(typeof(IJournalSchema))) {
-								b = true;
+								holdsSchema = true;
 								break;
 							}
 						}
-						if (b) {
+						if (holdsSchema) {
 							break;
 						}
 					}
-					if (b) {
+					if (holdsSchema) {
 						assembly = System.Reflection.Assembly.LoadFile(fileName);
 
 						foreach (Type type in assembly.GetTypes()) {
