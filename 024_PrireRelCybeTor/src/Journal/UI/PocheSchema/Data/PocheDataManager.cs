@@ -57,7 +57,7 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Data
 
         public void InsertBlankDataSet()
         {
-            var newSet = PatientPocheDataObject.CreateInstance((PatientPocheDataObject) null);
+            var newSet = PatientPocheDataObject.CreateInstance(null);
             unsavedData.Add(newSet);
             ActiveDataSet = newSet;
         }
