@@ -14,6 +14,10 @@ Public Class VixWin
             ApplicationPath = ConfigurationManager.AppSettings.Get("VixWinPath")
             ImageDir = ConfigurationManager.AppSettings.Get("VixWinImageDir")
 
+            If ApplicationPath Is Nothing OrElse ImageDir Is Nothing Then
+                Throw New InvalidOperationException("VixWinPath eller VixWinImageDir mangler i konfigurationsfilen.")
+            End If
+
             ' The trailing backslash is needed because the paths below are joined by plain
             ' concatenation.
             If Not ApplicationPath.EndsWith("\") Then
@@ -37,7 +41,7 @@ Public Class VixWin
         Dim PatientName As String = FirstName + "^" + LastName
 
         ' Spaces also become ^, so the name reaches the program as one argument, since
-        ' Arguments adds no quotes.
+        ' the name is passed without quotes.
         PatientName = Replace(PatientName, " ", "^")
 
         Dim Path As String
@@ -60,7 +64,9 @@ Public Class VixWin
             Directory.CreateDirectory(Path)
         End If
 
-        Arguments = " -I " + PatientId + " -N " + PatientName + " -P " + Path
+        ' A backslash before the closing quote would escape it, so the trailing ones that an
+        ' empty PatientId leaves are trimmed.
+        Arguments = " -I " + PatientId + " -N " + PatientName + " -P """ + Path.TrimEnd("\"c) + """"
 
         System.Diagnostics.Process.Start(ApplicationPath + "vixwin.exe", Arguments)
 
