@@ -71,13 +71,15 @@ Public Class CompletionComboBox
                     ' The ItemHeight property must be greater than the height
                     ' of the font used to draw the item to accomodate the focus
                     ' rectangle. (The font height plus 2 is a good rule of thumb.)
-                    e.DrawFocusRectangle()
                     e.DrawBackground()
+                    e.DrawFocusRectangle()
                     textColor = itemColor
                 Else
                     textColor = SystemColors.GrayText
                 End If
-                e.Graphics.DrawString(text, itemFont, New SolidBrush(textColor), x, y)
+                Using textBrush As New SolidBrush(textColor)
+                    e.Graphics.DrawString(text, itemFont, textBrush, x, y)
+                End Using
             Else
                 ' Let the base control draw if it is not a DataRowView
                 MyBase.OnDrawItem(e)
@@ -86,7 +88,9 @@ Public Class CompletionComboBox
         Catch
             ' A missing "Text" or "Type" column or any drawing error shows "?" at the item's
             ' corner rather than failing the paint.
-            e.Graphics.DrawString("?", New Font("Verdana", 8, FontStyle.Regular), New SolidBrush(e.ForeColor), x, y)
+            Using fallbackFont As New Font("Verdana", 8, FontStyle.Regular), fallbackBrush As New SolidBrush(e.ForeColor)
+                e.Graphics.DrawString("?", fallbackFont, fallbackBrush, x, y)
+            End Using
         End Try
         ' The base handler runs after the custom drawing. The earlier Return keeps it from
         ' running twice for other items.
