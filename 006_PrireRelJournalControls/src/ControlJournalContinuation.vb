@@ -200,9 +200,9 @@ Public Class ControlJournalContinuation
                 Dim line As String
                 For Each line In jeo.Note.Split(Chr(13))
                     ' Splitting on CR leaves the LF of each CRLF pair at the start of every
-                    ' following piece, so the first character is dropped before the label is
+                    ' following piece, so a leading LF is trimmed before the label is
                     ' matched.
-                    line = line.Substring(1)
+                    line = line.TrimStart(Chr(10))
                     If line.StartsWith("BookingID:") Then
                         Try
                             ' "BookingID:" is 10 characters, so Substring(11) also skips the space
