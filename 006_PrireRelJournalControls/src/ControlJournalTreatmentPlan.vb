@@ -81,7 +81,9 @@ Public Class ControlJournalTreatmentPlan
 
                 'Sidst rettet
                 SidstRedigeretStr = ""
-                SidstRedigeretStr = CJEO.InterventionStatusDocumented.Value & " / " & CJEO.InterventionStatusDocumentedBy
+                If CJEO.InterventionStatusDocumented.HasValue Then
+                    SidstRedigeretStr = CJEO.InterventionStatusDocumented.Value & " / " & CJEO.InterventionStatusDocumentedBy
+                End If
 
                 'opret listviewitem
                 Dim LVI As New ListViewItem( _
