@@ -14,6 +14,33 @@ Public Class FormFindKlassID
     Private TargetHandler As SearchKlassHandler = AddressOf GetKlassResults
     Private CallbackHandler As AsyncCallback = AddressOf CollectSearchKlassResults
 
+    ' Only the result of the newest search is shown.
+    Private SearchGeneration As Integer = 0
+
+    Private Shared Function EscapeLikeValue(ByVal value As String) As String
+        Dim sb As New System.Text.StringBuilder(value.Length)
+        For Each c As Char In value
+            If c = "["c OrElse c = "]"c OrElse c = "*"c OrElse c = "%"c Then
+                sb.Append("[").Append(c).Append("]")
+            Else
+                sb.Append(c)
+            End If
+        Next
+        Return sb.ToString()
+    End Function
+
+    Private Shared Function EscapeSendKeysText(ByVal text As String) As String
+        Dim sb As New System.Text.StringBuilder(text.Length)
+        For Each c As Char In text
+            If "+^%~(){}[]".IndexOf(c) >= 0 Then
+                sb.Append("{").Append(c).Append("}")
+            Else
+                sb.Append(c)
+            End If
+        Next
+        Return sb.ToString()
+    End Function
+
     Public Sub New(ByVal ParserInputControl As PrireRel.Journal.Controls.ParserInput, _
                 ByVal UnidentifiedText As String, _
                 ByVal dp As IJournalSearchDataProvider)
@@ -90,7 +117,7 @@ Public Class FormFindKlassID
         If Len(Me.txtSearchKlassID.Text) Then
             ' Single quotes are doubled so that text such as a'b becomes a''b inside the quoted
             ' LIKE pattern and cannot end the literal early.
-            Dim tmptext As String = Replace(Me.txtSearchKlassID.Text, "'", "''")
+            Dim tmptext As String = Replace(EscapeLikeValue(Me.txtSearchKlassID.Text), "'", "''")
             ' The clause starts with a term that is always present, so every checked field can be
             ' appended with a leading OR. Example: text "a'b" with only Begreb checked and all
             ' types shown gives (Begreb='' OR Begreb LIKE '%a''b%' ) AND (KlassTypeID='TMTAA01' OR
@@ -140,7 +167,8 @@ Public Class FormFindKlassID
 
         ' Delegate populering af resultater til ThreadPool og send callbackmetode.
         ' Callbackmetoden bliver eksekveret, så snart der foreligger et resultat.
-        TargetHandler.BeginInvoke(tmpSQLCriteria, CallbackHandler, Nothing)
+        SearchGeneration += 1
+        TargetHandler.BeginInvoke(tmpSQLCriteria, CallbackHandler, SearchGeneration)
 
     End Sub
 
@@ -156,7 +184,7 @@ Public Class FormFindKlassID
             'Collect asynchronous result
             Dim ResultRows As DataRow() = TargetHandler.EndInvoke(iAR)
             'Use the result to update UI elements
-            UpdateUI(ResultRows)
+            If CInt(iAR.AsyncState) = SearchGeneration Then UpdateUI(ResultRows)
         Catch ex As Exception
             MessageBox.Show("Asyncronous task 'GetKlassResults' failed: " & ex.Message)
         End Try
@@ -231,7 +259,7 @@ Public Class FormFindKlassID
                     ' SendKeys sends keystrokes to whichever control has focus, so the combo box
                     ' must receive focus before the term text is sent.
                     ComboBox1.Focus()
-                    SendKeys.Send(lsvKlassSearchResults.SelectedItems.Item(0).Text)
+                    SendKeys.Send(EscapeSendKeysText(lsvKlassSearchResults.SelectedItems.Item(0).Text))
                 End If
                 ComboBox1.DroppedDown = True
             End If
