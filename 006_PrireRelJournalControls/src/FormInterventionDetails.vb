@@ -40,9 +40,12 @@ Public Class FormInterventionDetails
                 ' Measure and unit are shown only when a unit is set. Each part gets a leading
                 ' space, so measure 2 gives " 2 <unit> <drug>".
                 If Not jmo.DrugUnit Is Nothing AndAlso jmo.DrugUnit <> "" Then
-                    description = description & " " & jmo.DrugMeasure & " " & DataProvider.GetSymbol(jmo.DrugUnit).Term
+                    Dim unitSymbol As JournalSymbolObject = DataProvider.GetSymbol(jmo.DrugUnit)
+                    description = description & " " & jmo.DrugMeasure
+                    If Not unitSymbol Is Nothing Then description = description & " " & unitSymbol.Term
                 End If
-                description = description & " " & DataProvider.GetSymbol(jmo.DrugId).Term
+                Dim drugSymbol As JournalSymbolObject = DataProvider.GetSymbol(jmo.DrugId)
+                If Not drugSymbol Is Nothing Then description = description & " " & drugSymbol.Term
 
                 tNodeM.Tag = jmo.GepjID
                 tNodeM.Text = description
@@ -80,6 +83,7 @@ Public Class FormInterventionDetails
                     _DataProvider.InvalidateGepjId(JEO)
                     Close()
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message)
                 End Try
             End If
         End If
