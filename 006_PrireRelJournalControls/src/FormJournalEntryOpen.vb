@@ -94,7 +94,7 @@ Partial Public Class FormJournalEntryOpen
             DirectCast(InstanceJEO, JournalEntryObjectCollated).List = ALJEO
         Else
             Dim list() As JournalEntryObject = DataProvider.GetData(PatientId.ToString, New SingleFieldFilter("diagGepjId", InstanceJEO.DiagnosisGepjId))
-            If list.Length = 0 Then
+            If list Is Nothing OrElse list.Length = 0 Then
                 Me.Close()
                 Exit Function
             End If
