@@ -54,10 +54,16 @@ Public Class FormJournalParserPhrases
             ' Only Yes deletes; No and Cancel both leave the list unchanged.
             If (MsgBox("Vil du slette ' " & ItemToDelete.SubItems(0).Text & "' ?", MsgBoxStyle.YesNoCancel, "Bekræft") = MsgBoxResult.Yes) Then
 
+                Dim DeletePosition As Integer = ItemToDelete.Index
                 Me.ListViewPhrases.SelectedItems.Clear()
                 Me.ListViewPhrases.Items.Remove(ItemToDelete)
 
-                SavePhraseList()
+                Try
+                    SavePhraseList()
+                Catch SaveEx As Exception
+                    Me.ListViewPhrases.Items.Insert(DeletePosition, ItemToDelete)
+                    MsgBox("Kunne ikke gemme: " & SaveEx.Message, MsgBoxStyle.Exclamation, "Fejl")
+                End Try
             End If
 
         Catch ex As Exception
@@ -71,15 +77,24 @@ Public Class FormJournalParserPhrases
             ' With nothing selected this index throws; the Catch only writes to the console.
             Dim ItemToEdit As ListViewItem = Me.ListViewPhrases.SelectedItems(0)
             Dim FormPhraseEdit As New FormJournalParserPhrasesEdit(DataProvider)
-            FormPhraseEdit.JournalPhrase = ItemToEdit.SubItems(0).Text
+            Try
+                FormPhraseEdit.JournalPhrase = ItemToEdit.SubItems(0).Text
 
-            If FormPhraseEdit.ShowDialog = DialogResult.OK Then
-                ItemToEdit.SubItems(0).Text = FormPhraseEdit.JournalPhrase
-                SavePhraseList()
+                If FormPhraseEdit.ShowDialog = DialogResult.OK Then
+                    Dim OldText As String = ItemToEdit.SubItems(0).Text
+                    ItemToEdit.SubItems(0).Text = FormPhraseEdit.JournalPhrase
+                    Try
+                        SavePhraseList()
+                    Catch SaveEx As Exception
+                        ItemToEdit.SubItems(0).Text = OldText
+                        MsgBox("Kunne ikke gemme: " & SaveEx.Message, MsgBoxStyle.Exclamation, "Fejl")
+                    End Try
 
-            End If
-            FormPhraseEdit.Dispose()
-            FormPhraseEdit = Nothing
+                End If
+            Finally
+                FormPhraseEdit.Dispose()
+                FormPhraseEdit = Nothing
+            End Try
         Catch ex As Exception
             Console.Write("Edit failed " & ex.Message)
 
