@@ -24,7 +24,11 @@ Public Class InterventionViewFormat
             For Each Jmo As JournalMaterialObject In JEO.MaterialList
                 If Materials <> "" Then Materials &= ", "
                 If Jmo.DrugUnit Is Nothing = False AndAlso Jmo.DrugUnit <> "" Then
-                    Materials &= " " & Jmo.DrugMeasure & " " & J.GetSymbol(Jmo.DrugUnit).Term
+                    If J.GetSymbol(Jmo.DrugUnit) Is Nothing = False Then
+                        Materials &= " " & Jmo.DrugMeasure & " " & J.GetSymbol(Jmo.DrugUnit).Term
+                    Else
+                        Materials &= " " & Jmo.DrugMeasure & " ?" & Jmo.DrugUnit & "?"
+                    End If
                 End If
                 If J.GetSymbol(Jmo.DrugId) Is Nothing = False Then
                     Materials &= " " & J.GetSymbol(Jmo.DrugId).Term
