@@ -58,7 +58,7 @@ Public Class JournalEntryViewFormat
                         CLVI.ForeColor = c
                     End If
 
-                    If Not vismeta.ToothStatus Is Nothing AndAlso CBool(CStr(CInt(vismeta.ToothStatus)) & CStr(16)) Then
+                    If vismeta.IsBoldContinuationLineSKSCode() Then
                         CLVI.Font = New System.Drawing.Font(CLVI.Font, System.Drawing.FontStyle.Bold)
                         Exit Sub
                     End If
@@ -77,7 +77,7 @@ Public Class JournalEntryViewFormat
                         CLVI.ForeColor = c
                     End If
 
-                    If Not vismeta.ToothStatus Is Nothing AndAlso CBool(CStr(CInt(vismeta.ToothStatus)) & CStr(16)) Then
+                    If vismeta.IsBoldContinuationLineSKSCode() Then
                         CLVI.Font = New System.Drawing.Font(CLVI.Font, System.Drawing.FontStyle.Bold)
                     End If
                 End If
@@ -100,7 +100,7 @@ Public Class JournalEntryViewFormat
                     End If
                     LineTextContent = lines(i)
                     If LineTextContent.IndexOf("=======") <> -1 Then
-                        Ret = LineText.Substring(1)
+                        Ret = If(i > 0, LineText.Substring(0, LineText.Length - 1), "")
                         Return Ret
                     Else
                         LineText = LineText & LineTextContent
@@ -146,7 +146,7 @@ Public Class JournalEntryViewFormat
     ''' </summary>
     Private Function NewestDate() As Date
         If JEO.DiagnosisStatusDocumented Is Nothing Then
-            Return CType(JEO.InterventionStatusDocumented, Date)
+            Return JEO.InterventionStatusDocumented.GetValueOrDefault()
         End If
         If JEO.InterventionStatusDocumented Is Nothing Then
             Return CType(JEO.DiagnosisStatusDocumented, Date)
@@ -221,10 +221,10 @@ Public Class JournalEntryViewFormat
     Private Function LocationCollated(ByVal col As JournalEntryObjectCollated) As String
         Dim comp As LocationSorter = New LocationSorter
         Dim L1 As ArrayList = New ArrayList
+        Dim savedJEO As JournalEntryObject = JEO
 
-        ' The loop variable is the JEO field, not a local. After this method JEO is the last entry
-        ' of col.List. Populate reads every other column after this call, so those columns come
-        ' from that entry.
+        ' The loop variable is the JEO field, not a local. JEO is set back to its earlier entry
+        ' before this method returns, because Populate reads every other column after this call.
         For Each JEO In col.List
             Dim loc As JournalLocationObject = DataProvider.GetLocation(CStr(JEO.DiagnosisLocation))
             ' BinarySearch needs a sorted list, so the list is re-sorted after every Add. This
@@ -269,6 +269,7 @@ Public Class JournalEntryViewFormat
             RetString += CONST_SEPERATOR & collateLocationNames(L2)
         End If
 
+        JEO = savedJEO
         Return RetString
     End Function
     Private Function Location() As String
@@ -416,7 +417,8 @@ Public Class JournalEntryViewFormatSequenceView
         'Diagnose
         Dim strDiagnose As String = "?"
         If Not JEO.DiagnosisClassId Is Nothing Then
-            strDiagnose = DataProvider.GetSymbol(JEO.DiagnosisClassId).Term.ToString
+            Dim diagSymbol As JournalSymbolObject = DataProvider.GetSymbol(JEO.DiagnosisClassId)
+            If Not diagSymbol Is Nothing AndAlso Not diagSymbol.Term Is Nothing Then strDiagnose = diagSymbol.Term.ToString
             ' A non-empty note replaces the diagnosis term with the note's last line. This only
             ' happens when a diagnosis class is set.
             If Not JEO.Note = "" Then
@@ -428,7 +430,8 @@ Public Class JournalEntryViewFormatSequenceView
         'status for intervention
         Dim strInterventionStatus As Object = "?"
         If Not JEO.InterventionStatusClassId Is Nothing Then
-            strInterventionStatus = DataProvider.GetSymbol(JEO.InterventionStatusClassId).Term
+            Dim statusSymbol As JournalSymbolObject = DataProvider.GetSymbol(JEO.InterventionStatusClassId)
+            If Not statusSymbol Is Nothing AndAlso Not statusSymbol.Term Is Nothing Then strInterventionStatus = statusSymbol.Term
         End If
         DisplayList.Add(strInterventionStatus)
 
