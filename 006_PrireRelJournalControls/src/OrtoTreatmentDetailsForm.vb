@@ -64,7 +64,7 @@ Public Class OrtoTreatmentDetailsForm
                 Dim mat As String = DataProvider.GetSymbol(material.DrugId).Term
 
                 If material.DrugUnit <> "" Then
-                    mat = material.DrugMeasure & " " & DataProvider.GetSymbol(material.DrugUnit).Term & mat
+                    mat = material.DrugMeasure & " " & DataProvider.GetSymbol(material.DrugUnit).Term & " " & mat
                 End If
 
                 ' The second column always shows "-".
