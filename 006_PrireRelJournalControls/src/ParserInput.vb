@@ -214,9 +214,11 @@ Public Class ParserInput
         Try
             Dim entry As Parser.Model.JournalEntry = parser.parseEntry(Me.RichTextBoxInput.Text)
             System.Windows.Forms.Help.ShowPopup(Me.RichTextBoxInput, "Alt OK: " & Environment.NewLine & entry.ToString, GetHelpPopupPosition())
+            Return True
 
         Catch ex As Exceptions.JournalParserException
             DisplayErrorMessage(ex)
+            Return False
         End Try
     End Function
 
@@ -259,7 +261,7 @@ Public Class ParserInput
 
         End If
 
-        GoToLineAndColumn(Me.RichTextBoxInput, ex.Line, Me.RichTextBoxInput.SelectionStart)
+        GoToLineAndColumn(Me.RichTextBoxInput, ex.Line, 0)
         ' GetHelpPopupPosition reads the caret, so the popup follows the caret moved just above.
         System.Windows.Forms.Help.ShowPopup(Me.RichTextBoxInput, semantError.Message, GetHelpPopupPosition)
 
@@ -433,12 +435,12 @@ Public Class ParserInput
 
         Dim pos As Integer = Me.wordPositionBeforeDropDown.Column
 
-        ' Removes the trimmed length of the stored word, unlike ReturnControlFromCombo, which
-        ' removes the full stored length before inserting.
+        ' Removes the full stored length of the word, like ReturnControlFromCombo, before
+        ' inserting.
         If Me.wordPositionBeforeDropDown.Word.Length > 0 Then
             ' Remove the unknown text behind current position before
             ' adding the selected text
-            Dim remove As Integer = Me.wordPositionBeforeDropDown.Word.Trim().Length
+            Dim remove As Integer = Me.wordPositionBeforeDropDown.Word.Length
             Me.RichTextBoxInput.Text = Me.RichTextBoxInput.Text.Remove(pos, remove)
         End If
 
@@ -458,6 +460,7 @@ Public Class ParserInput
                 If ret = Windows.Forms.DialogResult.OK Then
                     InsertTextAtPosition(frm.Phrase, Me.RichTextBoxInput.SelectionStart)
                 End If
+                frm.Dispose()
             Else
                 ' GetUnidentifiedText also stores wordPositionBeforeDropDown, which
                 ' ReturnFromFormFindKlassID reads. The argument is evaluated before the dialog is
@@ -592,7 +595,7 @@ Public Class ParserInput
             Console.WriteLine(ex.Message)
         End Try
 
-        Dim lastMatch As String = followSet.LastMatchedTokenValue
+        Dim lastMatch As String = If(followSet IsNot Nothing, followSet.LastMatchedTokenValue, Nothing)
         Me.wordPositionBeforeDropDown = GetWordAfterLastMatch(absText, lastMatch, 0)
 
         ' Only leading spaces are trimmed.
@@ -752,7 +755,7 @@ Public Class ParserInput
                     startInd = Me.RichTextBoxInput.SelectionStart - 1
                     While (startInd >= 1)
 
-                        If Me.RichTextBoxInput.Text(startInd) = vbCrLf Then
+                        If Me.RichTextBoxInput.Text(startInd) = vbLf Then
                             startInd = startInd + 1
                             Exit While
                         End If
@@ -763,7 +766,7 @@ Public Class ParserInput
 
                 For stopInd = RichTextBoxInput.SelectionStart To Me.RichTextBoxInput.Text.Length - 1
 
-                    If Me.RichTextBoxInput.Text(stopInd) = vbCrLf Then
+                    If Me.RichTextBoxInput.Text(stopInd) = vbLf Then
                         Exit For
                     End If
 
@@ -939,6 +942,7 @@ Public Class ParserInput
             followSet = parser.partialParse(absText)
         Catch ex As Exception
             Console.WriteLine(ex.Message)
+            Return
         End Try
 
         LabelHelp.Text = "Tilladt: " & GetHelpString(followSet.ValidDisplayTokens)
@@ -1104,6 +1108,7 @@ Public Class ParserInput
         If e.Control AndAlso (e.KeyValue = Keys.B) Then
             Dim frm As New FormFindKlassID(Me.ComboBoxCompletion, JournalSearchDataProvider)
             frm.ShowDialog()
+            frm.Dispose()
         End If
 
     End Sub
