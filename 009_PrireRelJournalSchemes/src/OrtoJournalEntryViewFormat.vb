@@ -12,7 +12,8 @@ Public Class OrtoJournalEntryViewFormat
     Private LVI As System.Windows.Forms.ListViewItem
 
     Public Function AsLVItem() As System.Windows.Forms.ListViewItem
-        Dim strDate As String = NewestDate()
+        Dim strDate As String = ""
+        If JEO.DiagnosisStatusDocumented.HasValue OrElse JEO.InterventionStatusDocumented.HasValue Then strDate = NewestDate()
         Dim strDiagnose As String = Diagnose()
         Dim strIntervention As String = Intervention()
         Dim strLoc As String = Location()
