@@ -69,8 +69,6 @@ Public Class TraumaSchema
         toplevel.SubResults.Add(arche.Result)
         arche = New StrSimple("TMTDBAC004", TextBoxPladsforhold.Text)
         toplevel.SubResults.Add(arche.Result)
-        arche = New StrSimple("TMTDBAC004", TextBoxPladsforhold.Text)
-        toplevel.SubResults.Add(arche.Result)
 
         'Forsikring
         arche = New AddressSimple("TMTDBAA001", TextBoxForsikingNavn.Text, TextBoxForsikringAdresse.Text, "0000", TextBoxForsikringTlf.Text)
@@ -365,6 +363,7 @@ Public Class TraumaSchema
         ctlcoll.AddRange(PanelConsultations.Controls)
         For Each ctrl As Control In ctlcoll
             PanelConsultations.Controls.Remove(ctrl)
+            Me.Height -= 200
             ctrl.Dispose()
         Next
 
