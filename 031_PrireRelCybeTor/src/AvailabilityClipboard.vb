@@ -58,7 +58,7 @@ Public Class AvailabilityClipboard
                     Dim diff As TimeSpan = newDate.Subtract(startTime) 'Time to move 
 
                     For Each row As AvailabilityObject In Objects
-                        If row.Period <> PeriodEnum.Periodic AndAlso CType(NewValues(key), Date).Date <= row.ValidFrom.Date AndAlso CType(NewValues(key), Date).Date >= row.ValidTo.Date Then
+                        If row.Period <> PeriodEnum.Periodic AndAlso CType(NewValues(key), Date).Date >= row.ValidFrom.Date AndAlso CType(NewValues(key), Date).Date <= row.ValidTo.Date Then
                             ' Weeks start Monday and the first week must have four days. Even week
                             ' numbers map to Period1 and odd ones to Period2.
                             If New GregorianCalendar().GetWeekOfYear(NewValues(key), System.Globalization.CalendarWeekRule.FirstFourDayWeek, System.DayOfWeek.Monday) Mod 2 = 0 Then
