@@ -149,9 +149,11 @@ Public Class BookingClipboard
                         o.EndTime = date1
 
                         Dim dateTime1 As Nullable(Of DateTime) = o.MeetingTime
-                        date1 = dateTime1.Value
-                        date1 = date1.AddMinutes(offset)
-                        o.MeetingTime = New Nullable(Of DateTime)(date1)
+                        If dateTime1.HasValue Then
+                            date1 = dateTime1.Value
+                            date1 = date1.AddMinutes(offset)
+                            o.MeetingTime = New Nullable(Of DateTime)(date1)
+                        End If
                     Next
 
 
@@ -527,6 +529,10 @@ Public Class BookingClipboard
                                 ' The head of the sorted list is always taken. The used slot
                                 ' is removed below, so each booking gets the next remaining
                                 ' slot.
+                                If TempTS.Count = 0 Then
+                                    log.Debug("No remaining timeslots for this group")
+                                    Exit For
+                                End If
                                 Dim timeslot As TimeSlotObject = CType(TempTS(0), TimeSlotObject)
                                 Dim updatedbooking As BookingObject = CType(Objects(Objects.IndexOf(oldbooking1)), BookingObject)
                                 updatedbooking.StartTime = timeslot.StartTime
