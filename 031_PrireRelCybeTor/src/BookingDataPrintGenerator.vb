@@ -110,6 +110,7 @@ Partial Public Class BookingDataPrintGenerator
 
             ' The full booking type list is tried first. A single filtered lookup is only made
             ' when the id is not in that list.
+            bookingTypeObject = Nothing
             If Not BookingTypeDataList Is Nothing Then
                 If BookingTypeDataList.ContainsDataObjectWithKey(BookingObject.BookingTypeId.ToString) Then
                     bookingTypeObject = BookingTypeDataList.GetDataObjectByKey(BookingObject.BookingTypeId.ToString)
@@ -333,12 +334,12 @@ Partial Public Class BookingDataPrintGenerator
             Next
         End If
 
-        ' Writes the first "Mor" member into the parent element. Later "Mor" members are
-        ' ignored even if one of them is the address match.
+        ' Writes the first "Mor" member sharing the patient's street address into the parent
+        ' element.
         If FatherAddedFromAddress Then
             For i As Integer = 0 To Members.Length - 1
                 CurrentMember = Members(i)
-                If GetRelationType(CurrentMember.RelationType.Value) = "Mor" And Not FatherAdded Then
+                If GetRelationType(CurrentMember.RelationType.Value) = "Mor" And CurrentMember.StreetAddress = Patient.Streetaddress1 And Not FatherAdded Then
                     FatherAdded = True
                     AddPrintElement(doc, Father, "patientId", CurrentMember.PatientId)
                     AddPrintElement(doc, Father, "relationType", GetRelationType(CurrentMember.RelationType.Value))
@@ -355,7 +356,7 @@ Partial Public Class BookingDataPrintGenerator
         ElseIf MotherAddedFromAddress Then
             For i As Integer = 0 To Members.Length - 1
                 CurrentMember = Members(i)
-                If GetRelationType(CurrentMember.RelationType.Value) = "Far" And Not MotherAdded Then
+                If GetRelationType(CurrentMember.RelationType.Value) = "Far" And CurrentMember.StreetAddress = Patient.Streetaddress1 And Not MotherAdded Then
                     MotherAdded = True
                     AddPrintElement(doc, Father, "patientId", CurrentMember.PatientId)
                     AddPrintElement(doc, Father, "relationType", GetRelationType(CurrentMember.RelationType.Value))
