@@ -212,13 +212,14 @@ Public Class BookingHelperVB
             searchOnOpen = True
         End If
 
-        Dim frmFind As New FormFindPatients(PrireRel.CybeTor.Patient.UI.ctrlFindPatients.Modes.SelectSingleAndClose, Name, Cpr, searchOnOpen)
-        frmFind.ShowDialog(owner)
-        If frmFind.DialogResult = Windows.Forms.DialogResult.OK Then
-            Return frmFind.SelectedPatientObject
-        Else
-            Return Nothing
-        End If
+        Using frmFind As New FormFindPatients(PrireRel.CybeTor.Patient.UI.ctrlFindPatients.Modes.SelectSingleAndClose, Name, Cpr, searchOnOpen)
+            frmFind.ShowDialog(owner)
+            If frmFind.DialogResult = Windows.Forms.DialogResult.OK Then
+                Return frmFind.SelectedPatientObject
+            Else
+                Return Nothing
+            End If
+        End Using
 
     End Function
 
