@@ -46,6 +46,7 @@ Public Class CalendarViewAvailabilitySlot
         ' less the margin. Its measured width then sets the overlay width.
         font = Main.LORVAFENTools.ReturnFontThatWillFitInPixel(_Column.CCV.GetGraphics(), "", "00:00", _Column.CCV.MinuteInPixels * 5, Column.Width - minimumspace)
         _Width = g.MeasureString("00:00", font).Width
+        font.Dispose()
         ' The overlay is a narrow strip against the right edge of the column.
         _X = Column.X + Column.Width - _Width
 
@@ -64,6 +65,8 @@ Public Class CalendarViewAvailabilitySlot
         brush = New Drawing.SolidBrush(Drawing.Color.FromArgb(40, _Color.R, _Color.G, _Color.B))
 
         g.FillRectangle(brush, New Drawing.Rectangle(_X, _Y, _Width, _Height))
+        brush.Dispose()
+        font.Dispose()
 
     End Function
 
@@ -301,6 +304,9 @@ Public Class CalendarViewBookingDay
                 If Not bookinColumn.Type = CalendarViewColumn.Types.Joker AndAlso bookinColumn._Slots.Count = 0 AndAlso bookinColumn._AvailabilitySlots.Count = 0 Then
                     If CCV.SelectedColumn Is bookinColumn Then
                         Columns.Remove(bookinColumn)
+                        If Columns.Count <> 0 Then
+                            CCV.SelectedColumn = Columns.Item(0)
+                        End If
                     Else
                         Columns.Remove(bookinColumn)
                     End If
@@ -349,7 +355,7 @@ Public Class CalendarViewBookingSlot
     Public Sub New(ByRef D As PrireRel.Data.DataObject, ByRef Column As CalendarViewColumn)
         MyBase.New(D, Column)
         Me.Data = D
-        ' _StartTime is set only here. WriteDetails prints this value, while the StartTime
+        ' _StartTime is set here and in setBooking. WriteDetails prints this value, while the StartTime
         ' property reads the booking on each call.
         If getBooking IsNot Nothing Then
             _StartTime = getBooking.StartTime
@@ -449,6 +455,9 @@ Public Class CalendarViewBookingSlot
 
     Public Sub setBooking(ByRef Booking As Booking.DL.BookingObject)
         Me.Data = Booking
+        If getBooking IsNot Nothing Then
+            _StartTime = getBooking.StartTime
+        End If
         RecalcSlotInfo()
     End Sub
 
@@ -472,7 +481,9 @@ Public Class CalendarViewBookingSlot
             End If
         End If
         ' An InstitutionId of "0" or empty means no school. In that case _SchoolName and
-        ' _SchoolClass keep their previous values.
+        ' _SchoolClass stay empty.
+        _SchoolName = ""
+        _SchoolClass = ""
         If Not (InstitutionId = "0" Or InstitutionId = "") Then
             ' The control's loaded institutions are tried first, and the data manager only
             ' when the school is missing there.
