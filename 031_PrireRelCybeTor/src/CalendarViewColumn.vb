@@ -356,7 +356,6 @@ Public MustInherit Class CalendarViewColumn
 
     Sub DrawTitle(ByVal g As Graphics)
         Dim S As String = Title
-        Dim TitleFont As Font
         If TitleFont Is Nothing Then
             TitleFont = New Font(LORVAFENConfiguration.CalendarFont, 8, FontStyle.Regular)
         End If
@@ -373,13 +372,12 @@ Public MustInherit Class CalendarViewColumn
             Next
             S = SS
         End If
+        Dim DrawFont As Font = TitleFont
         If Selected And CCV.HasFocus Then
-            TitleFont = New Font(TitleFont, FontStyle.Bold)
-        Else
-            TitleFont = New Font(TitleFont, FontStyle.Regular)
+            DrawFont = New Font(TitleFont, FontStyle.Bold)
         End If
         Dim bX As Integer
-        bX = CInt(X + (TitleRect.Width / 2) - (g.MeasureString(S, TitleFont).Width / 2))
+        bX = CInt(X + (TitleRect.Width / 2) - (g.MeasureString(S, DrawFont).Width / 2))
         ' Keeps text wider than the column from starting left of 2 px.
         If bX < 2 Then
             bX = 2
@@ -387,12 +385,15 @@ Public MustInherit Class CalendarViewColumn
         If Selected And CCV.HasFocus Then
             g.FillRectangle(Colors.BrushCalendarColumnFrameSelected, TitleRect)
             g.DrawRectangle(Colors.PenCalendarColumnFrameSelected, TitleRect)
-            g.DrawString(S, TitleFont, Colors.BrushCalendarColumnTitleFontSelected, bX, TitleRect.Y + 2)
+            g.DrawString(S, DrawFont, Colors.BrushCalendarColumnTitleFontSelected, bX, TitleRect.Y + 2)
             ' Shows the full title, since the drawn text may be shortened.
             CCV.ToolTip1.SetToolTip(CCV.PanelGrid, Title)
         Else
             g.DrawRectangle(Colors.PenCalendarColumnFrame, TitleRect)
-            g.DrawString(S, TitleFont, Colors.BrushCalendarColumnTitleFont, bX, TitleRect.Y + 2)
+            g.DrawString(S, DrawFont, Colors.BrushCalendarColumnTitleFont, bX, TitleRect.Y + 2)
+        End If
+        If Not DrawFont Is TitleFont Then
+            DrawFont.Dispose()
         End If
     End Sub
     Public Sub DrawFrame()
