@@ -56,7 +56,7 @@ Public Class CalendarViewColumnDetails
             Items.Clear()
             If Not Value Is Nothing Then
                 ' A column without slots leaves the list empty and skips resizing.
-                If Value._Slots.Count <= 0 Then Exit Property
+                If Value._Slots.Count <= 0 Then FillMode = False : Exit Property
                 Dim slotData As New ArrayList
                 For Each Slot As CalendarViewDataSlot In Column._Slots
                     slotData.Add(Slot.Data)
