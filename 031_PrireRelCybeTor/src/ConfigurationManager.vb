@@ -297,7 +297,7 @@ Public Class ConfigurationManager
         Dim ShouldOpenPatient As Boolean
         Dim getAUH As String = "OpenPatientOnSingleHit"
         Dim Value As String
-        Value = Tools.GetValueByTagName(getAUH, XMLServer)
+        Value = Tools.GetValueByTagName(getAUH, XMLConfig)
         If Value IsNot Nothing AndAlso Value = "1" Then
             ShouldOpenPatient = True
         Else
