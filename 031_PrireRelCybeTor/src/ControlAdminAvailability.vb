@@ -258,6 +258,7 @@ Public Class ControlAdminAvailability
         Dim T As New ArrayList
         Dim I, Q, C, Inserts, Updates As Integer
         Dim IsNew As Boolean
+        Dim Created As New Hashtable
 
         C = 0
         Inserts = 0
@@ -287,25 +288,37 @@ Public Class ControlAdminAvailability
                         Updates = Updates + 1
                         S = DataManagerFactory.AvailabilityDataManager.Update(E)
                     End If
-                    ' The key is recorded even when the save failed, so a duplicate row is not
-                    ' retried in this pass.
-                    T.Add(E.UniqueKey)
+                    ' The key of an existing row is recorded even when the save failed, so a
+                    ' duplicate row is not retried in this pass.
+                    If Not IsNew Then T.Add(E.UniqueKey)
 
                     If Not S Is Nothing Then
                         C = C + 1
                         ' After success, every row with this key is unflagged and marked old, so
-                        ' later saves update it.
-                        For Q = 0 To MaxRowsToLoop()
-                            If DataGrid(Q, 1).ToString = E.UniqueKey Then
-                                DataGrid(Q, Column_Edit) = False
-                                DataGrid(Q, Column_IsOld) = True
-                            End If
-                        Next
+                        ' later saves update it. A created row gets its new ID after the loop,
+                        ' as the grid is sorted on the ID and the row would move under I.
+                        If IsNew Then
+                            DataGrid(I, Column_Edit) = False
+                            DataGrid(I, Column_IsOld) = True
+                            Created.Add(CType(DataGrid.DataSource, DataView)(I).Row, S)
+                        Else
+                            For Q = 0 To MaxRowsToLoop()
+                                If DataGrid(Q, 1).ToString = E.UniqueKey Then
+                                    DataGrid(Q, Column_Edit) = False
+                                    DataGrid(Q, Column_IsOld) = True
+                                End If
+                            Next
+                        End If
                     Else
                         SetStatusMessage(MSG_ERROR_SAVE)
                     End If
                 End If
             End If
+        Next
+        ' Writing the ID ticks the row again, so it is unticked last.
+        For Each Row As DataRow In Created.Keys
+            Row(COLUMN_NUMBER_KEY) = CType(Created(Row), AvailabilityObject).IndexId
+            Row(Column_Edit) = False
         Next
         If C = 1 Then
             SetStatusMessage(C.ToString & " " & Me.Text_One_Element & " gemt (" & Inserts.ToString & " oprettet, " & Updates.ToString & " modificeret).")
