@@ -204,6 +204,7 @@ Public Class ControlAdminContract
                         ' later saves update it.
                         For Q = 0 To MaxRowsToLoop()
                             If DataGrid(Q, 1).ToString = E.ContractId Then
+                                DataGrid(Q, Column_Tag) = S
                                 DataGrid(Q, Column_Edit) = False
                                 DataGrid(Q, Column_IsOld) = True
                             End If
