@@ -29,6 +29,7 @@ Partial Public MustInherit Class ControlAdminDataManager
     Protected ColumnsOnlyNumbers As New ArrayList
     Protected ColumnsOnlyDates As New ArrayList
     Protected ColumnsOnlyBools As New ArrayList
+    Private SelectedRowsValid As Boolean = True
 
     Public MustOverride Sub DeleteSelectedRows()
 
@@ -415,7 +416,8 @@ Partial Public MustInherit Class ControlAdminDataManager
             DataGrid.CurrentRowIndex = 0
             DataGrid.CurrentRowIndex = r
 
-            If ValidateSelectedRows() Then
+            SelectedRowsValid = ValidateSelectedRows()
+            If SelectedRowsValid Then
                 SaveSelectedRows()
             End If
         End If
@@ -470,7 +472,8 @@ Partial Public MustInherit Class ControlAdminDataManager
         Return CType(DataGrid.BindingContext(DataGrid.DataSource, DataGrid.DataMember).Current, DataRowView).Row
     End Function
     ''' <summary>
-    ''' The Save button's state stands for unsaved changes. Yes saves first and returns Yes, while
+    ''' The Save button's state stands for unsaved changes. Yes saves first and returns Yes, or
+    ''' Cancel when a ticked row fails validation and nothing is saved, while
     ''' No and Cancel are returned for the caller to act on. With Save disabled nothing is asked and
     ''' DialogResult.None is returned.
     ''' </summary>
@@ -483,7 +486,11 @@ Partial Public MustInherit Class ControlAdminDataManager
                                              MessageBoxIcon.Question)
             If Result = DialogResult.Yes Then
                 'Save data
+                SelectedRowsValid = True
                 AbstractSaveSelectedRows()
+                If Not SelectedRowsValid Then
+                    Result = DialogResult.Cancel
+                End If
             End If
             CloseQuery = Result
         End If
