@@ -165,11 +165,11 @@ Public MustInherit Class ControlAdminDataManagerBind
         Me.DL = Me.GetDataList()
 
 
-        Dim BO As General.BookingTypeObject
-        BO = Me.DL.Item(1)
+        Dim BO As PrireRel.Data.DataObject
+        BO = Me.GetObject()
 
         Dim Properties() As String
-        Properties = BO.AdminProperties
+        Properties = Me.GetProperties()
         Dim width As Integer
 
 
