@@ -58,7 +58,7 @@ Public Class ControlAdminDentistEdit
             Me.TextBoxId.ReadOnly = False
             Me.TextBoxInitials.Text = ""
             Me.TextBoxLoginId.Text = ""
-
+            Me.TextBoxJobTitle.Text = ""
             Me.TextBoxEdiLogin.Text = ""
             Me.TextBoxEdiPassword.Text = ""
             Me.TextBoxCpr.Text = ""
