@@ -231,10 +231,10 @@ Partial Public Class ControlAdminHealthcare
     ''' </remarks>
     Public Overrides Sub SaveSelectedRows()
         Dim _AlreadySaved As ArrayList = New ArrayList
-        Dim _HealthcareToSave As PrireRel.General.BookingTypeObject = Nothing
+        Dim _HealthcareToSave As HealthcareObject = Nothing
         Dim _Row As Integer
         Dim j As Integer
-        Dim _Created As PrireRel.General.BookingTypeObject = Nothing
+        Dim _Created As HealthcareObject = Nothing
         Dim savedCount As Integer = 0
         Dim createdCount As Integer = 0
         Dim modifiedCount As Integer = 0
@@ -264,13 +264,13 @@ Partial Public Class ControlAdminHealthcare
                     modifiedCount = modifiedCount + 1
                     _Created = Manager.Update(_HealthcareToSave)
                 End If
-                _AlreadySaved.Add(_HealthcareToSave.BookingTypeId)
+                _AlreadySaved.Add(_HealthcareToSave.HealthcareId)
 
                 If _Created IsNot Nothing Then
                     savedCount = savedCount + 1
                     ' Mark as not to save
                     For j = 0 To MaxRowsToLoop()
-                        If DataGrid.Item(j, COLUMN_NUMBER_KEY).ToString = _HealthcareToSave.BookingTypeId Then
+                        If DataGrid.Item(j, COLUMN_NUMBER_KEY).ToString = _HealthcareToSave.HealthcareId Then
                             DataGrid.Item(j, Column_Edit) = False
                             DataGrid.Item(j, Column_IsOld) = True
                         End If
