@@ -187,7 +187,12 @@ Public Class ControlAdminHealthcare_New
             MessageBox.Show("Periode-start ligger efter Periode-slut. Ændringerne kunne ikke gemmes.")
             Exit Sub
         End If
-        pio.Price = TextBoxPris.Text
+        Dim parsedPrice As Decimal
+        If Not Decimal.TryParse(TextBoxPris.Text, parsedPrice) Then
+            MessageBox.Show("Prisen er ikke et gyldigt tal. Ændringerne kunne ikke gemmes.")
+            Exit Sub
+        End If
+        pio.Price = parsedPrice
         ControlAdminHealthCareCodes2.Save()
         setupPriceLB()
     End Sub
