@@ -57,7 +57,7 @@ Public Class ControlAdminInstitutionEdit
         End If
 
         Dim Id As Integer
-        If Integer.TryParse(TextBoxId.Text, Id) Then
+        If Integer.TryParse(TextBoxId.Text, Id) AndAlso Id <> 0 Then
             Institution.InstitutionId = Id
         Else
             MsgBox("ID skal være udfyldt, og være forskelligt fra '0'")
