@@ -60,7 +60,7 @@ Partial Public Class ControlAdminWaitCategoryEdit
             'new object
             WLCobject = New WaitingListCategoryObject
             textBoxName.Text = String.Empty
-            comboBoxDepartment.Enabled = False
+            comboBoxDepartment.Enabled = True
 
             ' A new category counts as unsaved from the start.
             HasChanges = True
