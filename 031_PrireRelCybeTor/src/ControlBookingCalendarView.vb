@@ -138,6 +138,7 @@ Public Class ControlBookingCalendarView
             If Main.LORVAFENBookingClipboard.ElementCount = 0 Then
                 amenu.Enabled = False
             End If
+            AddHandler amenu.Click, AddressOf Me.HandlePaste
         Else
             amenu = CMItem.MenuItems.Add("Indsæt")
             amenu.DefaultItem = True
@@ -620,7 +621,7 @@ Public Class ControlBookingCalendarView
         '''
         Dim BenchmarkEnd As Date = Date.Now()
         Dim us As TimeSpan = BenchmarkEnd.Subtract(BenchmarkStart)
-        log.Debug(Main.log_state + ",ShowBookings," + us.Milliseconds.ToString())
+        log.Debug(Main.log_state + ",ShowBookings," + CLng(us.TotalMilliseconds).ToString())
 
         '' Sort columns on each day
         ''
