@@ -80,6 +80,8 @@ Public Class ControlBookingList
     Dim PanelSearch As PrireRel.Controls.Panel = New PrireRel.Controls.Panel
     Dim _ViewMode As ViewModeOptions = ViewModeOptions.NothingSelected
     Dim SkipRefresh As Boolean = False
+    Private StatusShortcutF7Handler As EventHandler = Nothing
+    Private StatusShortcutF8Handler As EventHandler = Nothing
     Public ShouldSaveFromDate As Boolean = True
     Public NextValidCounter As Integer = 0
     Public DefaultPatientId As Nullable(Of Integer) = Nothing
@@ -297,6 +299,10 @@ Public Class ControlBookingList
                     End If
 
                     ControlClinicSelector1.Enabled = True
+                    RemoveHandler ComboBoxStatusShortcutF7.SelectedValueChanged, StatusShortcutF7Handler
+                    RemoveHandler ComboBoxStatusShortcutF8.SelectedValueChanged, StatusShortcutF8Handler
+                    StatusShortcutF7Handler = Nothing
+                    StatusShortcutF8Handler = Nothing
                     Data.DataManagerFactory.KeywordDataManager.Populate("bookingStatus", ComboBoxStatusShortcutF7)
                     Data.DataManagerFactory.KeywordDataManager.Populate("bookingStatus", ComboBoxStatusShortcutF8)
 
@@ -346,8 +352,10 @@ Public Class ControlBookingList
                             ' back through mode-specific helpers.
                             Booking.BookingStatusComboBoxHelper.SetDefaultStatusForComboBoxF7(ComboBoxStatusShortcutF7, Main.LORVAFENUserConfiguration.BookingListStatusComboSingleDayF7)
                             Booking.BookingStatusComboBoxHelper.SetDefaultStatusForComboBoxF8(ComboBoxStatusShortcutF8, Main.LORVAFENUserConfiguration.BookingListStatusComboSingleDayF8)
-                            AddHandler ComboBoxStatusShortcutF7.SelectedValueChanged, Sub(sender As Object, args As EventArgs) Booking.BookingStatusComboBoxHelper.HandleF7ComboBoxChangeSingleDay(Main.LORVAFENUserConfiguration, CType(sender, PrireRel.Controls.ComboBox))
-                            AddHandler ComboBoxStatusShortcutF8.SelectedValueChanged, Sub(sender As Object, args As EventArgs) Booking.BookingStatusComboBoxHelper.HandleF8ComboBoxChangeSingleDay(Main.LORVAFENUserConfiguration, CType(sender, PrireRel.Controls.ComboBox))
+                            StatusShortcutF7Handler = Sub(sender As Object, args As EventArgs) Booking.BookingStatusComboBoxHelper.HandleF7ComboBoxChangeSingleDay(Main.LORVAFENUserConfiguration, CType(sender, PrireRel.Controls.ComboBox))
+                            StatusShortcutF8Handler = Sub(sender As Object, args As EventArgs) Booking.BookingStatusComboBoxHelper.HandleF8ComboBoxChangeSingleDay(Main.LORVAFENUserConfiguration, CType(sender, PrireRel.Controls.ComboBox))
+                            AddHandler ComboBoxStatusShortcutF7.SelectedValueChanged, StatusShortcutF7Handler
+                            AddHandler ComboBoxStatusShortcutF8.SelectedValueChanged, StatusShortcutF8Handler
 
                         Case ViewModeOptions.MultiplePatientsDateSpan
                             CL.AllowColumnToggling = True
@@ -369,8 +377,10 @@ Public Class ControlBookingList
                             CL.ListViewFormat = New BookingViewFormat(Me)
                             Booking.BookingStatusComboBoxHelper.SetDefaultStatusForComboBoxF7(ComboBoxStatusShortcutF7, Main.LORVAFENUserConfiguration.BookingListStatusComboDateSpanF7)
                             Booking.BookingStatusComboBoxHelper.SetDefaultStatusForComboBoxF8(ComboBoxStatusShortcutF8, Main.LORVAFENUserConfiguration.BookingListStatusComboDateSpanF8)
-                            AddHandler ComboBoxStatusShortcutF7.SelectedValueChanged, Sub(sender As Object, args As EventArgs) Booking.BookingStatusComboBoxHelper.HandleF7ComboBoxChangeDateSpan(Main.LORVAFENUserConfiguration, CType(sender, PrireRel.Controls.ComboBox))
-                            AddHandler ComboBoxStatusShortcutF8.SelectedValueChanged, Sub(sender As Object, args As EventArgs) Booking.BookingStatusComboBoxHelper.HandleF8ComboBoxChangeDateSpan(Main.LORVAFENUserConfiguration, CType(sender, PrireRel.Controls.ComboBox))
+                            StatusShortcutF7Handler = Sub(sender As Object, args As EventArgs) Booking.BookingStatusComboBoxHelper.HandleF7ComboBoxChangeDateSpan(Main.LORVAFENUserConfiguration, CType(sender, PrireRel.Controls.ComboBox))
+                            StatusShortcutF8Handler = Sub(sender As Object, args As EventArgs) Booking.BookingStatusComboBoxHelper.HandleF8ComboBoxChangeDateSpan(Main.LORVAFENUserConfiguration, CType(sender, PrireRel.Controls.ComboBox))
+                            AddHandler ComboBoxStatusShortcutF7.SelectedValueChanged, StatusShortcutF7Handler
+                            AddHandler ComboBoxStatusShortcutF8.SelectedValueChanged, StatusShortcutF8Handler
 
                         Case ViewModeOptions.SinglePatientDateSpan
                             CL.AllowColumnToggling = True
