@@ -406,7 +406,7 @@ Public Class ControlCalendar
             ' which ends the load with False.
             If Not String.IsNullOrEmpty(chairFilter) Then
                 ChairsToShowInClinicView = New List(Of General.ChairObject)
-                Dim chairIds As List(Of Integer) = node.InnerText.Split(","c).Select(Function(x) Integer.Parse(x)).ToList()
+                Dim chairIds As List(Of Integer) = chairFilter.Split(","c).Select(Function(x) Integer.Parse(x)).ToList()
                 For Each chair As General.ChairObject In ChairDL
                     If chairIds.Contains(chair.ChairId) Then
                         ChairsToShowInClinicView.Add(chair)
@@ -418,6 +418,7 @@ Public Class ControlCalendar
         Catch ex As Exception
             log.Error("------error in control callendar, setting it up from the configuration------")
             log.Error(ex.StackTrace)
+            CalendarView._InitMode = False
             Return False
         End Try
 
