@@ -690,7 +690,7 @@ Partial Public MustInherit Class ControlCalendarView
     End Sub
 
 
-    Public Sub ControlCalendar_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown, PanelBody.KeyDown, PanelBody.KeyDown
+    Public Sub ControlCalendar_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown, PanelBody.KeyDown, PanelGrid.KeyDown
 
         If Not Main.IsRunning Then
             Return
@@ -1035,15 +1035,15 @@ Partial Public MustInherit Class ControlCalendarView
         SelectedIndex -= 1
         IndexOfFocusedSlotInRow = -1
         If SelectedIndex < 0 Then
-            ' MaxTimeSlotIndex is read before the zoom switch below, so it is the last index of
-            ' the half being left.
-            SelectedIndex = MaxTimeSlotIndex
+            ' MaxTimeSlotIndex is read after the zoom switch below, so it is the last index of
+            ' the half being entered.
             Select Case ZoomMode
                 Case ControlCalendarView.ZoomModeOptions.AM
                     ZoomMode = ZoomModeOptions.PM
                 Case ControlCalendarView.ZoomModeOptions.PM
                     ZoomMode = ControlCalendarView.ZoomModeOptions.AM
             End Select
+            SelectedIndex = MaxTimeSlotIndex
         End If
         If SlotsInIndex.Count > 0 Then
             IndexOfFocusedSlotInRow = SlotsInIndex.Count - 1
@@ -1269,6 +1269,7 @@ Partial Public MustInherit Class ControlCalendarView
         PanelBody.Controls.Add(P)
         PanelBody.ScrollControlIntoView(P)
         PanelBody.Controls.Remove(P)
+        P.Dispose()
         Me.Focus()
     End Sub
 
@@ -1830,7 +1831,7 @@ Partial Public MustInherit Class ControlCalendarView
             Case Keys.Shift Or Keys.Down
                 Return True
             Case Else
-                MyBase.IsInputKey(keyData)
+                Return MyBase.IsInputKey(keyData)
         End Select
     End Function
 
@@ -1945,9 +1946,13 @@ Partial Public MustInherit Class ControlCalendarView
         Select Case _SpanMode
             Case SpanModeOptions.DayAll
                 NewDate = _ScopeBegin.AddDays(-1)
-                ' Stepping back from Monday lands on Sunday, which is turned into Friday.
-                If NewDate.DayOfWeek = DayOfWeek.Sunday Then
-                    NewDate = NewDate.AddDays(-2)
+                ' Hidden weekend days are skipped. From Monday with both days hidden: Sunday,
+                ' then Saturday, then Friday.
+                If NewDate.DayOfWeek = DayOfWeek.Sunday And Not Statics.LORVAFENConfiguration.ShowSunday Then
+                    NewDate = NewDate.AddDays(-1)
+                End If
+                If NewDate.DayOfWeek = DayOfWeek.Saturday And Not Statics.LORVAFENConfiguration.ShowSaturday Then
+                    NewDate = NewDate.AddDays(-1)
                 End If
             Case SpanModeOptions.WeekAll
                 NewDate = SelectedColumn._Date.AddDays(-7)
@@ -2030,10 +2035,12 @@ Partial Public MustInherit Class ControlCalendarView
     End Sub
 
     Public Sub PostGotoLastColumn(ByVal O As Object)
+        If ColumnsArrayList.Count = 0 Then Exit Sub
         SelectedColumn = ColumnsArrayList()(ColumnsArrayList.Count - 1)
     End Sub
 
     Public Sub PostGotoFirstColumn(ByVal O As Object)
+        If ColumnsArrayList.Count = 0 Then Exit Sub
         SelectedColumn = ColumnsArrayList()(0)
     End Sub
 
