@@ -135,6 +135,8 @@ Partial Public Class ControlCommandACL
 
         ' The loop runs backwards because rows are deleted along the way.
         For i = DT.Rows.Count - 1 To 0 Step -1
+            ' Rows of a command may have been removed below this index in an earlier pass.
+            If i >= DT.Rows.Count Then Continue For
             Dim _Row As DataRow = DT.Rows(i)
             If CBool(_Row.Item(Column_Edit)) Then
                 ' Each command is handled once per run. RemovedACLs holds the ids already done.
