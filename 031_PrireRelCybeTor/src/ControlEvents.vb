@@ -57,6 +57,7 @@ Public Class ControlEvents
             For Each ClinicNameEntry As String In CL
                 ClinicId = CIL(cnum)
                 ClinicName = ClinicNameEntry
+                cnum += 1
 
                 If Not ClinicId.Equals("") Then
 
@@ -72,7 +73,6 @@ Public Class ControlEvents
                     ' UpdateTree copes with a Nothing list: GetEventCounts returns an empty table
                     ' for it, and the clinic node then shows [0].
                     UpdateTree(ClinicId, ClinicName, CEL)
-                    cnum += 1
 
                     If Not CEL Is Nothing Then
                         ' Hashtable.Add throws if a clinic id occurs twice in the Tag.
@@ -582,6 +582,8 @@ Public Class ControlEvents
             ' The item entries sit under the keyword node's second child. Each has text, value and
             ' sortNo children, and a non-numeric sortNo is stored as -1.
             For Each ets In ETK.ChildNodes(1)
+                Text = ""
+                Value = ""
                 For Each ete In ets.ChildNodes
                     If ete.Name = "text" Then Text = ete.InnerText
                     If ete.Name = "value" Then Value = ete.InnerText
