@@ -118,6 +118,7 @@ Partial Public Class ControlKeywords
         ' Get the result
 
         EditMode = False
+        DT.Rows.Clear()
 
         ' The first pass only collects keywords to know the total for the progress text. The
         ' second pass builds the rows.
@@ -236,10 +237,11 @@ Partial Public Class ControlKeywords
             SetStatusMessage(MSG_ERROR_SAVE)
         Else
             If savedCount > 0 Then
-                ' After a save without failure, every row is marked old, including unchecked rows
-                ' that were not saved.
+                ' After a save without failure, every row of a saved keyword is marked old.
                 For j = 0 To MaxRowsToLoop()
-                    DataGrid.Item(j, Column_IsOld) = True
+                    If _AlreadySaved.Contains(DataGrid.Item(j, COLUMN_NUMBER_KEY).ToString) Then
+                        DataGrid.Item(j, Column_IsOld) = True
+                    End If
                 Next
             End If
             If savedCount = 1 Then
@@ -259,6 +261,7 @@ Partial Public Class ControlKeywords
 
         Dim RemovedKeywords As ArrayList = New ArrayList
         Dim RolesToDelete As ArrayList = New ArrayList
+        Dim FailedKeywords As ArrayList = New ArrayList
 
         Dim j As Integer
         Dim countDeleted As Integer = 0
@@ -290,13 +293,16 @@ Partial Public Class ControlKeywords
                         End If
                     Next
                     ' No remaining items removes the keyword; otherwise it is saved with only the
-                    ' kept items. Return values are not checked, so the counts go up either way.
+                    ' kept items. A keyword the server refuses is not counted and its rows stay.
                     If KeywordToDelete.Items.Count = 0 Then
                         DataManagerFactory.KeywordDataManager.RemoveKeyword(KeywordToDelete.KeywordId)
                         countDeleted = countDeleted + 1
                     Else
-                        DataManagerFactory.KeywordDataManager.SaveKeyword(KeywordToDelete)
-                        countModified = countModified + 1
+                        If DataManagerFactory.KeywordDataManager.SaveKeyword(KeywordToDelete) Then
+                            countModified = countModified + 1
+                        Else
+                            FailedKeywords.Add(KeywordToDelete.KeywordId)
+                        End If
                     End If
                     RemovedKeywords.Add(KeywordToDelete.KeywordId)
                 End If
@@ -306,7 +312,7 @@ Partial Public Class ControlKeywords
         ' The second pass runs backwards, so deleting does not shift the rows still to be visited.
         For i As Integer = DT.Rows.Count - 1 To 0 Step -1
             Dim _Row As DataRow = DT.Rows(i)
-            If CBool(_Row.Item(Column_Edit)) Then
+            If CBool(_Row.Item(Column_Edit)) AndAlso Not FailedKeywords.Contains(_Row.Item(COLUMN_NUMBER_KEY).ToString) Then
                 _Row.Delete()
             End If
         Next
@@ -314,6 +320,9 @@ Partial Public Class ControlKeywords
             SetStatusMessage(countDeleted & " " & Text_One_Element & " slettet, " & countModified & " opdateret.")
         Else
             SetStatusMessage(countDeleted & " " & Text_Multiple_Elements & " slettet, " & countModified & " opdateret.")
+        End If
+        If FailedKeywords.Count > 0 Then
+            SetStatusMessage(MSG_ERROR_DELETE)
         End If
     End Sub
 
