@@ -41,6 +41,7 @@ Public Class ControlMagistral
     End Sub
 
     Protected Overrides Sub OnVisibleChanged(ByVal e As System.EventArgs)
+        MyBase.OnVisibleChanged(e)
         ' The loaded flag launches the module only once, on first show; later visibility changes
         ' keep the same editor.
         If Me.Visible AndAlso Not loaded Then
