@@ -104,6 +104,7 @@ Public Class ControlPatientMiniSearch
                     RaiseEvent PatientSelectionChanged(f.CheckedAndSelectedObjects)
                 End If
             End If
+            f.Dispose()
         Else
             Dim f As FormFindPatients = New FormFindPatients(Patient.UI.ctrlFindPatients.Modes.SelectSingleAndClose, TextBoxPatientName.Text, TextBoxCpr.Text, q)
             If f.ShowDialog(Me.FindForm) = Windows.Forms.DialogResult.OK Then
@@ -112,6 +113,7 @@ Public Class ControlPatientMiniSearch
                 ' and raises PatientSelectionChanged, so single mode has no RaiseEvent of its own.
                 TextBoxCpr.Text = PatientObject.Cpr
             End If
+            f.Dispose()
         End If
     End Sub
 
