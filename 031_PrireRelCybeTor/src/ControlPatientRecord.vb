@@ -218,6 +218,7 @@ Public Class ControlPatientRecord
                     vbCrLf & vbCrLf & String.Join(vbCrLf, missingNemSms.ToArray())
             End If
             If missingDigitalPost.Any Then
+                If warning.Length > 0 Then warning &= vbCrLf & vbCrLf
                 warning &= "Du har valgt at advisere flg. personer, hvorpå der mangler enten E-mail eller Digital Post angivelse for at der kan sendes besked:" &
                     vbCrLf & vbCrLf & String.Join(vbCrLf, missingDigitalPost.ToArray())
             End If
