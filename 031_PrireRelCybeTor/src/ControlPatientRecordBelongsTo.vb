@@ -136,6 +136,9 @@ Public Class ControlPatientRecordBelongsTo
                 ' if the patient has a private clinic set
                 If P.PrivateClinicid.HasValue Then
                     .ControlClinicSelectorPatientPrivateDentist.Clinic = PrireRel.CybeTor.Data.DataManagerFactory.ClinicDataManager.GetObjectByID(P.PrivateClinicid.Value)
+                Else
+                    .ControlClinicSelectorPatientPrivateDentist.Clinic = Nothing
+                    GetClinicDetails()
                 End If
 
 
