@@ -96,6 +96,7 @@ Public Class ControlPatientRecordBookings
         ' BeginInvoke queues the call on the label's thread and returns without waiting.
         If Me.LabelCaveWarning.InvokeRequired Then
             Me.LabelCaveWarning.BeginInvoke(New CaveWarningDelegate(AddressOf Me.HideCaveWarning))
+            Return
         End If
         Me.LabelCaveWarning.Visible = False
     End Sub
@@ -103,6 +104,7 @@ Public Class ControlPatientRecordBookings
     Private Sub ShowCaveWarning()
         If Me.LabelCaveWarning.InvokeRequired Then
             Me.LabelCaveWarning.BeginInvoke(New CaveWarningDelegate(AddressOf Me.ShowCaveWarning))
+            Return
         End If
         Me.LabelCaveWarning.Visible = True
     End Sub
