@@ -85,7 +85,8 @@ Public Class ControlPatientRecordEvents
 
     Public Sub DataObjectSynced(ByRef P As PatientObject) Implements IPatientControl.DataObjectSynced
 
-        ' The first sync only sets the flag. OldIsArchived is not read and the list is not loaded
+        ' The first sync only sets the flag and stores the archive state. OldIsArchived is not
+        ' read and the list is not loaded
         ' until the second call.
         If HasBeenUpdated Then
 
@@ -142,6 +143,7 @@ Public Class ControlPatientRecordEvents
 
         End If
 
+        OldIsArchived = P.IsArchived
         HasBeenUpdated = True
 
     End Sub
@@ -250,6 +252,11 @@ Public Class ControlPatientRecordEvents
         ' patient is set.
         If Enabled Then
 
+            If EventsHasBeenModified Then
+                EventsHasBeenModified = False
+                SavePatientEvents()
+            End If
+
             If DL IsNot Nothing Then
                 DL = Nothing
             End If
@@ -318,7 +325,7 @@ Public Class ControlPatientRecordEvents
     End Sub
 
     ''' <summary>
-    ''' Label edits are written only when the handle is destroyed, and every checked row is saved,
+    ''' Label edits are written when the list is reloaded or the handle is destroyed, and every checked row is saved,
     ''' not only the edited ones.
     ''' </summary>
     Private Sub ControlPatientRecordEvents_HandleDestroyed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.HandleDestroyed
