@@ -146,9 +146,10 @@ Public Class ControlPatientRecordPersonalInfo
             P.Streetaddress1 = Me.TextPatientAddress.Text
             P.Coname1 = Me.TextPatientAddressOther.Text
             ' Typing is limited to digits and at most 4 characters, so a typed value is at most
-            ' 9999. An empty box is stored as 9999.
-            If (Me.TextPatientZip.Text.Length > 0) Then
-                P.Zip1 = CInt(Me.TextPatientZip.Text)
+            ' 9999. An empty or unparsable box is stored as 9999.
+            Dim zip As Integer
+            If ((Me.TextPatientZip.Text.Length > 0) AndAlso Integer.TryParse(Me.TextPatientZip.Text, zip)) Then
+                P.Zip1 = zip
             Else
                 P.Zip1 = 9999
             End If
