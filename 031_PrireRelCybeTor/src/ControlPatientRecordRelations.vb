@@ -136,12 +136,11 @@ Partial Public Class ControlPatientRecordRelations
         ' This does not load the list; GetData must be called afterwards.
         PatientId = P.PatientId
 
-        If entityRalations Is Nothing Then
-            ' The relation list is loaded and subscribed only on the first call, filtered on the
-            ' masterId of that patient. Dispose removes the handler.
-            entityRalations = DataManagerFactory.EntityRelationDataManager.GetDataList(New SingleFieldFilter("masterId", P.PatientId))
-            AddHandler entityRalations.DataListChanged, AddressOf DataListUpdated
-        End If
+        If entityRalations IsNot Nothing Then RemoveHandler entityRalations.DataListChanged, AddressOf DataListUpdated
+        ' The relation list is loaded and subscribed on each call, filtered on the masterId of
+        ' the current patient. Dispose removes the handler.
+        entityRalations = DataManagerFactory.EntityRelationDataManager.GetDataList(New SingleFieldFilter("masterId", P.PatientId))
+        AddHandler entityRalations.DataListChanged, AddressOf DataListUpdated
 
     End Sub
 
@@ -204,7 +203,7 @@ Partial Public Class ControlPatientRecordRelations
             Dim FMO As CybeTor.FamilyMember.DL.FamilyMemberObject = item.Tag
             ' Non-removable relations are locked by the integration module, as the message says.
             If FMO.IsRemovable Then
-                If MsgBox("Ønsker du at slette valgte relation?", MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.Critical, "Slet relation") = MsgBoxResult.Yes Then
+                If MsgBox("Ønsker du at slette valgte relation?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Slet relation") = MsgBoxResult.Yes Then
                     Main.LORVAFENStatusMessageHandler.SetStatusMessage("Sletter: " & FMO.FirstName)
                     DataManagerFactory.FamilyMemberDataManager.Remove(FMO)
                     Main.LORVAFENStatusMessageHandler.SetStatusMessage(FMO.FirstName & " slettet.")
