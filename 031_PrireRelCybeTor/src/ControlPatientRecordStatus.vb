@@ -137,6 +137,8 @@ Public Class ControlPatientRecordStatus
                 log.Debug("invalid PreferredDayEqualWeeks value found in patient with id : " + P.PatientId.ToString() + ", selecting blank and detecting later.")
             End If
             ComboBoxWeekMask.SelectedValue = P.PreferredDayEqualWeeks.ToString()
+        Else
+            ComboBoxWeekMask.SelectedIndex = -1
         End If
 
         If P.PreferredTime IsNot Nothing Then
@@ -144,6 +146,8 @@ Public Class ControlPatientRecordStatus
                 log.Debug("invalid PreferredTime value found in patient with id : " + P.PatientId.ToString() + ", selecting blank and detecting later.")
             End If
             ComboBoxHourMask.SelectedValue = P.PreferredTime.ToString()
+        Else
+            ComboBoxHourMask.SelectedIndex = -1
         End If
 
         'get induction media id
@@ -296,7 +300,7 @@ Public Class ControlPatientRecordStatus
         ' here.
         If ComboBoxRiskProfile.SelectedIndex = 0 Then
             P.RiskProfile = Nothing
-        Else
+        ElseIf ComboBoxRiskProfile.SelectedValue IsNot Nothing Then
             P.RiskProfile = Integer.Parse(ComboBoxRiskProfile.SelectedValue.ToString())
         End If
 
