@@ -95,6 +95,9 @@ Public Class ControlProduct
             ColumnsEmptyNotAllowed.Add(COLUMNS.ProductVersion)
             ColumnsEmptyNotAllowed.Add(COLUMNS.Tekst)
             ColumnsEmptyNotAllowed.Add(COLUMNS.Ptandel)
+            ' Added as an Integer: the check looks up the Integer column index, which a boxed COLUMNS
+            ' value never equals.
+            ColumnsEmptyNotAllowed.Add(CInt(COLUMNS.Ssikr))
             ColumnsEmptyNotAllowed.Add(COLUMNS.Ssikrminus1)
             ColumnsEmptyNotAllowed.Add(COLUMNS.Group1)
             ColumnsEmptyNotAllowed.Add(COLUMNS.Group2)
@@ -243,9 +246,9 @@ Public Class ControlProduct
             row = DT.Rows(index)
             If CBool(row(Column_Edit)) Then
                 element = New ProductObject()
-                ' Remove only gets the id; no other field is filled.
-                element.ProductId = Integer.Parse(row(COLUMNS.ProductId).ToString)
                 Try
+                    ' Remove only gets the id; no other field is filled.
+                    element.ProductId = Integer.Parse(row(COLUMNS.ProductId).ToString)
                     ' The grid row is deleted and counted only after Remove returns. A failed
                     ' removal stays visible and selected.
                     DataManagerFactory.productDataManager.Remove(element)
@@ -290,8 +293,8 @@ Public Class ControlProduct
                         updated += 1
                         returnObj = DataManagerFactory.productDataManager.Update(element)
                     End If
-                    edited.Add(returnObj.ProductId)
                     If Not returnObj Is Nothing Then
+                        edited.Add(returnObj.ProductId.ToString)
                         saved += 1
                         ' Every grid row with the same code and version takes the returned id and
                         ' is marked as saved, unchecked. For example, two rows with code 1234 and
