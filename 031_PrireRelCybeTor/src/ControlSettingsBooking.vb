@@ -50,7 +50,7 @@ Public Class ControlSettingsBooking
             ComboBoxDefaultBookingType.SelectedValue = Statics.LORVAFENConfiguration.DefaultBookingType.ToString
         End If
 
-        ComboBoxDefaultBookingType.Enabled = CheckBoxUseDefaultBookingType.Checked
+        ComboBoxDefaultBookingType.Enabled = CheckBoxUseDefaultBookingType.Checked AndAlso PrireRel.Framework.Statics.TMCUser.Authenticated
 
         CheckBoxUseDefaultBookingStatus.Checked = Statics.LORVAFENConfiguration.UseDefaultBookingStatus
 
@@ -58,7 +58,7 @@ Public Class ControlSettingsBooking
             ComboBoxDefaultBookingStatus.SelectedValue = Statics.LORVAFENConfiguration.DefaultBookingStatus.ToString
         End If
 
-        ComboBoxDefaultBookingStatus.Enabled = CheckBoxUseDefaultBookingStatus.Checked
+        ComboBoxDefaultBookingStatus.Enabled = CheckBoxUseDefaultBookingStatus.Checked AndAlso PrireRel.Framework.Statics.TMCUser.Authenticated
 
         TextBoxWarningStatusChangeFutureOffset.Text = CType(Statics.LORVAFENConfiguration.BookingWarningStatusChangeFutureOffset, String)
     End Sub
