@@ -63,16 +63,20 @@ Public Class ControlSettingsClient
         Dim Clinic As PrireRel.General.ClinicObject
         Clinic = New PrireRel.General.ClinicObject
         ' With no clinic selected, the stored default clinic is cleared to Nothing.
-        If ControlClinicSelector1.Clinic Is Nothing Then
+        If Not ControlClinicSelector1.Enabled Then
+            ' A disabled selector was never loaded, so the stored default clinic is kept.
+        ElseIf ControlClinicSelector1.Clinic Is Nothing Then
             Statics.LORVAFENConfiguration.DefaultClinicId = Nothing
         Else
             Statics.LORVAFENConfiguration.DefaultClinicId = CType(ControlClinicSelector1.Clinic, PrireRel.General.ClinicObject).ClinicId
         End If
 
         Statics.LORVAFENConfiguration.UseAlternateIcon = CheckBoxAlternateIcon.Checked
-        ' Empty or non-numeric text makes CInt throw, and the settings already assigned above stay
-        ' changed.
-        Statics.LORVAFENConfiguration.UndoCount = CInt(TextBoxUndoCount.Text)
+        ' Empty or non-numeric text keeps the stored undo count.
+        Dim UndoCountValue As Integer
+        If Integer.TryParse(TextBoxUndoCount.Text, UndoCountValue) Then
+            Statics.LORVAFENConfiguration.UndoCount = UndoCountValue
+        End If
     End Sub
 
     Private Sub CheckBoxAutoUpdate_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBoxAutoUpdate.CheckedChanged
