@@ -55,9 +55,8 @@ Public Class ControlSettingsOffice
 
             If System.IO.File.Exists(Too) Then
                 If MsgBox("Filen findes allerede. Skal den overskrives?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Overskrive makro skabelon") = Microsoft.VisualBasic.MsgBoxResult.Yes Then
-                    ' File.Copy without the overwrite flag throws when the target exists, so the
-                    ' old file must be deleted first.
-                    System.IO.File.Delete(Too)
+                    ' The copy below overwrites the old file, so it is kept until the new one is
+                    ' written.
                 Else
                     Exit Sub
                 End If
@@ -67,9 +66,18 @@ Public Class ControlSettingsOffice
             Dim O As String = Me.ButtonCopyOfficeTemplateTo.Text
             Me.ButtonCopyOfficeTemplateTo.Text = "Kopierer..."
             Me.ButtonCopyOfficeTemplateTo.Enabled = False
-            System.IO.File.Copy(From, Too)
-            Me.ButtonCopyOfficeTemplateTo.Enabled = True
-            Me.ButtonCopyOfficeTemplateTo.Text = O
+            Try
+                System.IO.File.Copy(From, Too, True)
+            Catch ex As UnauthorizedAccessException
+                MsgBox("Kunne ikke kopiere makro skabelon til: " & Too & ". " & ex.Message, MsgBoxStyle.Critical, "Kopiering af makro skabelon")
+                Exit Sub
+            Catch ex As System.IO.IOException
+                MsgBox("Kunne ikke kopiere makro skabelon til: " & Too & ". " & ex.Message, MsgBoxStyle.Critical, "Kopiering af makro skabelon")
+                Exit Sub
+            Finally
+                Me.ButtonCopyOfficeTemplateTo.Enabled = True
+                Me.ButtonCopyOfficeTemplateTo.Text = O
+            End Try
             MsgBox("Makro skabelon kopieret til: " & Too & ". ", MsgBoxStyle.Information, "Kopiering af makro skabelon")
         End If
     End Sub
