@@ -40,7 +40,7 @@ Partial Public Class ControlSettingsScanner
         Dim dlg As New CommonDialogClass()
         Dim selectedDevice As Device
         Try
-            selectedDevice = dlg.ShowSelectDevice(WiaDeviceType.ScannerDeviceType, True, True)
+            selectedDevice = dlg.ShowSelectDevice(WiaDeviceType.ScannerDeviceType, True, False)
         Catch ex As COMException
             ' This error code is handled as "no WIA scanner attached": it is logged, the user is
             ' warned and the previous choice is kept. Other COM errors are logged and rethrown.
