@@ -108,8 +108,9 @@ Public Class ControlStatisticsConfig
         ' Needs a parent control. Without one this throws before the Try block.
         Dim caption As String = MyBase.Parent.Text & " - Forbindelsestest"
         Try
-            Dim conn As New SqlConnection(sb.ConnectionString)
-            conn.Open()
+            Using conn As New SqlConnection(sb.ConnectionString)
+                conn.Open()
+            End Using
             Framework.Statics.MessageHandler.ShowMessage("Forbindelsen virker!", caption, MessageBoxIcon.Information)
         Catch ex As Exception
             log.Warn("Connection error", ex)
