@@ -84,7 +84,7 @@ Public Class ExternalVendorForm : Inherits PrireRel.CybeTor.Controls.FormSuper
 
 
         Catch ex As Exception
-            'gulp
+            MsgBox("Klinikken kunne ikke tilføjes: " & ex.Message, MsgBoxStyle.Exclamation)
         End Try
 
     End Sub
