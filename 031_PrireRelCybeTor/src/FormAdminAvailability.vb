@@ -36,6 +36,8 @@ Public Class FormAdminAvailability
         ' Index 0 means all days; 1 to 7 are Sunday to Saturday.
         Me.ComboBoxDayOfWeek.SelectedIndex = Element.DayOfWeek
         Me.ComboBoxPeriod.SelectedIndex = Element.Period
+        Me.ComboBoxDentist.SelectedValue = Element.DentistId
+        Me.ComboBoxChair.SelectedValue = Element.ChairId
         Me.DateTimePickerStartTime.Value = Element.StartTime
         Me.DateTimePickerEndTime.Value = Element.EndTime
         Me.DateTimePickerValidFrom.Value = Element.ValidFrom
@@ -50,6 +52,7 @@ Public Class FormAdminAvailability
         Element.DentistId = ComboBoxDentist.SelectedValue
         Element.ChairId = ComboBoxChair.SelectedValue
         Element.DayOfWeek = ComboBoxDayOfWeek.SelectedIndex
+        Element.Period = ComboBoxPeriod.SelectedIndex
         Element.AllocationType = ComboBoxAllocationType.SelectedIndex + 1 ' 1 to 4  index  0 to 3 - kun til txt.
         Element.StartTime = DateTimePickerStartTime.Value
         Element.EndTime = DateTimePickerEndTime.Value
