@@ -155,7 +155,7 @@ Public Class FormAvailabilityOpen
             Else
                 'No point in selecting the dentist in the dentist selector if the dentist is not even available from the selected clinic
                 log.WarnFormat("Unable to select dentist {0} when clinic {1} is selected due to chair {2}. Reverting to no clinic.",
-                    _AO.DentistId, oChair.ClinicId, _AO.ChairId)
+                    _AO.DentistId, If(oChair Is Nothing, Nothing, CObj(oChair.ClinicId)), _AO.ChairId)
                 ' Clearing the clinic widens the chair and dentist lists so the stored chair and
                 ' dentist can be selected.
                 ControlClinicSelectorClinic.Clinic = Nothing
@@ -204,8 +204,8 @@ Public Class FormAvailabilityOpen
                 .ValidFrom = dValidFrom
                 .ValidTo = dValidTo
             Else
-                .ValidFrom = dValidTo
-                .ValidTo = dValidFrom
+                .ValidFrom = dValidTo1
+                .ValidTo = New Date(dValidFrom.Year, dValidFrom.Month, dValidFrom.Day, 23, 59, 59)
                 DateTimePickerValidTo.Value = dValidFrom
                 DateTimePickerValidFrom.Value = dValidTo
             End If
