@@ -58,11 +58,10 @@ Public Class FormBooking
             ' The timing log is best effort; any error here is ignored.
             Try
                 If (log_units.ContainsKey("StartupBookingManager")) Then
-                    ' Milliseconds is only the millisecond part of the span, so a 2.3 s startup
-                    ' logs 300.
+                    ' TotalMilliseconds covers the whole span, so a 2.3 s startup logs 2300.
                     Dim msg As TimeSpan = Date.Now.Subtract(log_units.Item("StartupBookingManager"))
 
-                    log.Debug(Main.log_state & ",BookingStartup," & msg.Milliseconds)
+                    log.Debug(Main.log_state & ",BookingStartup," & CLng(msg.TotalMilliseconds))
 
                 End If
             Catch ex As Exception
@@ -98,7 +97,7 @@ Public Class FormBooking
     End Sub
 
     ''' <summary>
-    ''' An empty name does nothing. Any load or parse error is swallowed, and
+    ''' An empty name does nothing. Any load or parse error is shown in a message, and
     ''' LastSuccessfullyLoadedConfigFile is set only after parsing succeeds.
     ''' </summary>
     Public Sub LoadConfig(ByVal Filename As String)
@@ -123,7 +122,7 @@ Public Class FormBooking
 
                 xml = Nothing
             Catch ex As Exception
-
+                Framework.Statics.MessageHandler.ShowMessage("Der opstod en fejl ved indlæsning af konfigurationen!", "Fejl", MessageBoxIcon.Error)
             End Try
 
         End If
@@ -300,8 +299,6 @@ Public Class FormBooking
 
     Private Sub LoadConfigurationPrompt(ByVal sender As Object, ByVal e As EventArgs)
 
-        Dim xml As XmlDocument = GenerateConfig()
-
         Dim objFD As New OpenFileDialog
 
         If Statics.LORVAFENConfiguration.BookingSettingsFilename <> "" Then
@@ -317,7 +314,6 @@ Public Class FormBooking
             If objFD.ShowDialog <> DialogResult.OK Then Exit Sub
             If objFD.FileName <> "" Then
                 LoadConfig(objFD.FileName)
-                xml.Save(objFD.FileName)
             End If
 
         Catch ex As Exception
@@ -465,8 +461,12 @@ Public Class FormBooking
     Private Function IsConfigFile(ByVal FileName As String) As Boolean
 
         Dim XML As New XmlDocument
-        ' Load throws on a file that is not well-formed XML, and the exception goes to the caller.
-        XML.Load(FileName)
+        ' A file that is not well-formed XML is not a config file.
+        Try
+            XML.Load(FileName)
+        Catch ex As XmlException
+            Return False
+        End Try
 
         If XML.GetElementsByTagName(XMLTAG_HEADER).Count = 0 Then
             Return False
