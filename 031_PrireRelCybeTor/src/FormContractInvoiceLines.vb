@@ -99,7 +99,7 @@ Public Class FormContractInvoiceLines
                 Text += " (Data kan ikke ændres. Bruger er ikke regnskabsansvarlig)"
             End If
 
-            ButtonOK.Enabled = InvoiceLineControl.InvoiceHeaderControl.IsValid()
+            ButtonOK.Enabled = (_Invoice Is Nothing OrElse _Invoice.IsEditable) AndAlso InvoiceLineControl.InvoiceHeaderControl.IsValid()
         End If
     End Sub
 
