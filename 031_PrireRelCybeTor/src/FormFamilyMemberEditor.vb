@@ -98,7 +98,7 @@ Public Class FormFamilyMemberEditor
         TextBoxWorkPhoneNumber.Text = Member.WorkPhoneNumber
         If Not Member.RelationNote Is Nothing Then
             ' A multiline TextBox needs CRLF to show line breaks, so stored LF is widened here.
-            TextBoxNote.Text = Member.RelationNote.Replace(vbLf, vbCrLf)
+            TextBoxNote.Text = Member.RelationNote.Replace(vbCrLf, vbLf).Replace(vbLf, vbCrLf)
         End If
         TextBoxMobilePhone.Text = Member.MobilePhoneNumber
         Dim count As Integer = ComboBoxType.Items.Count
@@ -184,7 +184,7 @@ Public Class FormFamilyMemberEditor
         If TextBoxRelationId.Text <> "" AndAlso Not Me.TextBoxRelationId.ReadOnly Then
             ' If any records share this id, the first one's contact data is copied and locked
             ' here. Otherwise the fields are unlocked for entry.
-            Dim FamilyDataObjectsList As PrireRel.Data.DataList = PrireRel.CybeTor.Data.DataManagerFactory.FamilyMemberDataManager.GetDataList(New PrireRel.Data.Filters.SingleFieldFilter("relationId", TextBoxRelationId.Text))
+            Dim FamilyDataObjectsList As PrireRel.Data.DataList = PrireRel.CybeTor.Data.DataManagerFactory.FamilyMemberDataManager.GetDataList(New PrireRel.Data.Filters.SingleFieldFilter("relationId", TextBoxRelationId.Text.Replace("-", "")))
             If FamilyDataObjectsList.Count > 0 Then
                 Dim member As FamilyMember.DL.FamilyMemberObject = CType(FamilyDataObjectsList.Item(0), FamilyMember.DL.FamilyMemberObject)
                 TextBoxFirstName.Text = member.FirstName
