@@ -6,7 +6,7 @@ Partial Class FormFront
             If disposing Then
                 If Not IsNothing(activeScanner) Then
                     HookUpEvents(activeScanner.PosCommon, False)
-                    If Not (activeScanner.PosCommon.State = Microsoft.PointOfService.ControlState.Closed) And Not (activeScanner.PosCommon.State = Microsoft.PointOfService.ControlState.Idle) Then
+                    If Not (activeScanner.PosCommon.State = Microsoft.PointOfService.ControlState.Closed) Then
                         activeScanner.PosCommon.Release()
                         activeScanner.PosCommon.Close()
                     End If
