@@ -581,6 +581,10 @@ Public Class FormFront
     End Sub
 
     Private Sub co_OnDataEvent(ByVal source As Object, ByVal d As Microsoft.PointOfService.DataEventArgs)
+        If Me.InvokeRequired Then
+            Me.Invoke(New Microsoft.PointOfService.DataEventHandler(AddressOf co_OnDataEvent), New Object() {source, d})
+            Exit Sub
+        End If
         Dim encoding As New System.Text.ASCIIEncoding()
         Dim pc As Microsoft.PointOfService.PosCommon = TryCast(source, Microsoft.PointOfService.PosCommon)
         Try
@@ -750,9 +754,10 @@ Public Class FormFront
     Protected Overrides Sub OnClosing(ByVal e As System.ComponentModel.CancelEventArgs)
         If Main.IsRunning Then
             If Not forceShutDown Then
-                MyBase.OnClosing(e)
                 If Not ValidateQuit() Then
                     e.Cancel = True
+                Else
+                    MyBase.OnClosing(e)
                 End If
             End If
         End If
@@ -815,6 +820,9 @@ Public Class FormFront
     End Function
 
     Private Sub FormFront_Closing(sender As Object, e As ComponentModel.CancelEventArgs) Handles MyBase.Closing
+        If e.Cancel Then
+            Exit Sub
+        End If
         Dispose(True)
         ' Client mode is reset and saved on close, so the next start opens in staff mode.
         LORVAFENConfiguration.SimpleClient = False
