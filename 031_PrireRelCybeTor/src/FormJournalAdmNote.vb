@@ -42,7 +42,7 @@ Public Class FormJournalAdmNote
 
     Private Sub ButtonAddAdmJournalNote_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonAddAdmJournalNote.Click
         For Each pe In patientEventObjects
-            Dim cbm As ContinuationBusinessManager
+            Dim cbm As ContinuationBusinessManager = Nothing
             ' Each patient is handled on its own. A failure cancels that patient's pending edit
             ' and the loop goes on to the next one.
             Try
@@ -58,10 +58,12 @@ Public Class FormJournalAdmNote
                     End With
                     cbm.Commit()
                 End If
-            Catch
-                If cbm.InEditMode Then
+            Catch ex As Exception
+                log.Error("Unable to add journal note for patient event " & pe.EntityId.ToString(), ex)
+                If cbm IsNot Nothing AndAlso cbm.InEditMode Then
                     cbm.Cancel()
                 End If
+                MsgBox("Journalnotatet blev ikke tilføjet for " & pe.PatientCpr & ".")
             End Try
         Next
     End Sub
@@ -101,7 +103,7 @@ Public Class FormJournalAdmNote
             Else
                 'Hvis afdelingsjournalen findes fortsætter vi i den 
                 For Each diag As Journal.BM.Model.DiagnoseItem In CBM.Diagnoses
-                    If diag.SKSCode = SKSKode Then
+                    If diag.SKSCode = SKSKode AndAlso diag.Status.SKScode = "TMTABA01" Then
                         Return diag
                     End If
                 Next
