@@ -131,9 +131,9 @@ Partial Class FormJournalPatientNote
         Me.LabelCount.BackColor = System.Drawing.Color.Transparent
         Me.LabelCount.Font = New System.Drawing.Font("Verdana", 8.0!)
         Me.LabelCount.ForeColor = System.Drawing.Color.FromArgb(CType(CType(85, Byte), Integer), CType(CType(85, Byte), Integer), CType(CType(85, Byte), Integer))
-        Me.LabelCount.Location = New System.Drawing.Point(141, 251)
+        Me.LabelCount.Location = New System.Drawing.Point(141, 199)
         Me.LabelCount.Name = "LabelCount"
-        Me.LabelCount.Size = New System.Drawing.Size(124, 21)
+        Me.LabelCount.Size = New System.Drawing.Size(28, 21)
         Me.LabelCount.TabIndex = 67
         '
         'LabelSave
