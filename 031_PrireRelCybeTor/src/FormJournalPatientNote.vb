@@ -21,7 +21,7 @@ Public Class FormJournalPatientNote
 
         If arrPatientID.Count = 0 Then
             MessageBox.Show("Du skal vælge mindst én patient fot at kunne tilføje et notat.")
-            Me.Close()
+            AddHandler Me.Load, Sub(s As Object, ev As EventArgs) Me.Close()
         End If
 
     End Sub
@@ -35,6 +35,7 @@ Public Class FormJournalPatientNote
     Private Sub AddPatientJournalNote()
         Dim cbm As ContinuationBusinessManager = Nothing
         Dim diag As DiagnoseItem = Nothing
+        Dim failedCount As Integer = 0
         Dim ClinicId As Integer
         ClinicId = PrireRel.Configuration.Statics.TMCGeneralConfig.DefaultClinicId
         Dim clinicObj As PrireRel.CybeTor.Clinic.DL.ClinicObject = PrireRel.CybeTor.Data.DataManagerFactory.ClinicDataManager.GetObjectByID(ClinicId.ToString)
@@ -69,9 +70,11 @@ Public Class FormJournalPatientNote
 
                     End If
 
-                Catch
+                Catch ex As Exception
+                    log.Error("Unable to add note for patient " & ID.ToString, ex)
+                    failedCount += 1
 
-                    If cbm.InEditMode Then
+                    If cbm IsNot Nothing AndAlso cbm.InEditMode Then
                         cbm.Cancel()
 
                     End If
@@ -79,6 +82,10 @@ Public Class FormJournalPatientNote
                 End Try
 
             Next
+
+            If failedCount > 0 Then
+                MessageBox.Show("Notatet blev ikke gemt for " & failedCount.ToString & " patient(er).")
+            End If
         Else
             MessageBox.Show("Du har ikke valgt en standard klinik!")
         End If
@@ -118,7 +125,7 @@ Public Class FormJournalPatientNote
 
             'for each item in continuation 
             For Each item As DiagnoseItem In CBM.Diagnoses
-                If item.SKSCode = SKSKode Then
+                If item.SKSCode = SKSKode AndAlso item.Status.SKScode = "TMTABA01" Then
                     Return item
                 End If
             Next
