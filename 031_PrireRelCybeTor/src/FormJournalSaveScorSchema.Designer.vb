@@ -108,7 +108,7 @@ Partial Class FormJournalSaveScorSchema
         Me.AcceptButton = Me.ButtonAddAdmJournalNote
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.BackColor = System.Drawing.Color.White
-        Me.CancelButton = Me.ButtonDiscardAdmJournalNote
+        Me.CancelButton = Me.Button2
         Me.ClientSize = New System.Drawing.Size(392, 278)
         Me.Controls.Add(Me.Button1)
         Me.Controls.Add(Me.Button2)
