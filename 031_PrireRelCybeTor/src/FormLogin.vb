@@ -284,7 +284,13 @@ Public Class FormLogin
         If Not PrireRel.Configuration.Statics.RenmenoCareApiConfig.AllowPasswordLogin Then
 
             Dim client = New IdentityClient(PrireRel.Configuration.Statics.RenmenoCareApiConfig.IdentityServerUrl, "WinClient", "String", "openid RenmenoCareApi")
-            loginAuthData = Await client.LoginAsync()
+            Try
+                loginAuthData = Await client.LoginAsync()
+            Catch ex As Exception
+                log.Error("Identity server login failed.", ex)
+                LORVAFENMessageHandler.ShowMessage(Statics.LORVAFENResourcePool.GetString("ERR_BAD_LOGIN"), Statics.LORVAFENResourcePool.GetString("WTL_ERR_LOGIN"), MessageBoxIcon.Exclamation)
+                Exit Sub
+            End Try
 
             TextBoxToken.Text = loginAuthData?.AccessToken
         End If
