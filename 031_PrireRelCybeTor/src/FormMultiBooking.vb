@@ -221,6 +221,9 @@ Public Class FormMultiBooking
         ElseIf CheckedListBoxChair.CheckedItems.Count = 0 Then
             Statics.LORVAFENMessageHandler.ShowMessage("Der er ikke valgt nogen stol(e)", "", MessageBoxIcon.Information)
             Return False
+        ElseIf TextBoxDuration.Text = "" Then
+            Statics.LORVAFENMessageHandler.ShowMessage("Varighed på søgningen skal være større end 0 minutter!", "Søgning", MessageBoxIcon.Information)
+            Return False
         Else
             Dim UseDate As Date = DateTimePickerDate.Value
             Dim UseTime As Date = DateTimePickerTime.Value
@@ -313,6 +316,7 @@ Public Class FormMultiBooking
 
         FO.Width = 600
         FO.ShowDialog(Me)
+        FO.Dispose()
     End Sub
 
     ''' <summary>
