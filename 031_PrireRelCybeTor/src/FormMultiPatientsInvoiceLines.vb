@@ -116,12 +116,14 @@ Public Class FormMultiPatientsInvoiceLines
 
     Protected Overrides Sub OnLoad(e As EventArgs)
         Me.InvoiceLineControl1.Header.SavePatientOnSet = True
+        MyBase.OnLoad(e)
     End Sub
 
     ''' <summary>
     ''' KeyPreview is on, so Escape closes the form even while a child control has focus.
     ''' </summary>
     Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
+        MyBase.OnKeyDown(e)
         If e.KeyData = Keys.Escape Then
             Me.Close()
         End If
@@ -140,8 +142,11 @@ Public Class FormMultiPatientsInvoiceLines
             End If
             If result = MsgBoxResult.Yes Then
                 SaveInvoice()
+                ' The control stays enabled only when the save did not go through.
+                e.Cancel = Me.InvoiceLineControl1.Enabled
             End If
         End If
+        MyBase.OnClosing(e)
     End Sub
 
 End Class
