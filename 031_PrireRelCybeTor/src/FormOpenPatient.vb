@@ -10,10 +10,12 @@ Public Class FormOpenPatient
     End Function
 
     Private Sub TextBoxCpr_TextChanged(sender As Object, e As EventArgs) Handles TextBoxCpr.TextChanged
-        ' Ten characters enable OK and clear any error; nothing here disables it again.
-        If TextBoxCpr.Text.Length >= 10 Then
+        ' Ten characters, not counting dashes, enable OK and clear any error; fewer disable it again.
+        If GetPatientCpr().Length >= 10 Then
             ErrorProvider.SetError(TextBoxCpr, "")
             ButtonOk.Enabled = True
+        Else
+            ButtonOk.Enabled = False
         End If
     End Sub
 
