@@ -129,9 +129,9 @@ Public Class FormPatient
                     ' logged and does not stop the form from opening.
                     If log.IsInfoEnabled And (log_units.Item("FormPatient") IsNot Nothing) Then
                         Dim TS As TimeSpan = Now.Subtract(CDate(log_units.Item("FormPatient")))
-                        ' Milliseconds is only the 0–999 part of the span, so an opening time of
-                        ' 2.3 seconds is logged as 300.
-                        log.Debug(log_state & ",FormPatient->Open," & TS.Milliseconds)
+                        ' TotalMilliseconds covers the whole span, so an opening time of
+                        ' 2.3 seconds is logged as 2300.
+                        log.Debug(log_state & ",FormPatient->Open," & CLng(TS.TotalMilliseconds))
                     End If
                 Catch ex As Exception
                     log.Error("Error trying to get do 'log_state' logic ", ex)
@@ -1323,6 +1323,7 @@ Public Class FormPatient
 
                 ' Clearing PatientIsNew also enables the PRIDANIA menu items.
                 PatientIsNew = False
+                RecalcTitle()
 
                 ' Nullable Equals counts two empty values as equal. Example: 3 to 7 logs a
                 ' departure at 3 and an arrival at 7; none to 7 logs only the arrival; 3 to none
@@ -1402,9 +1403,11 @@ Public Class FormPatient
                 DataObjectSynced()
                 SetStatusMessage("Patient er gemt.")
 
-                ' OldClinic keeps its previous value when the patient now has no clinic.
+                ' OldClinic is cleared when the patient now has no clinic.
                 If P.PreferredDentalClinicid.HasValue Then
                     OldClinic = P.PreferredDentalClinicid
+                Else
+                    OldClinic = Nothing
                 End If
                 OldIsArchived = P.IsArchived
             Else
