@@ -28,7 +28,7 @@ Public Class FormPatientEvents
             Return
         End If
 
-        Dim printprofile As XmlDocument = CreateEvenPrintDocument(ItemList, CType(Me.ComboBoxEventType, System.Windows.Forms.ComboBox).Text, _clinic.Name)
+        Dim printprofile As XmlDocument = CreateEvenPrintDocument(ItemList, CType(Me.ComboBoxEventType, System.Windows.Forms.ComboBox).Text, If(_clinic Is Nothing, "", _clinic.Name))
 
         ' Get the template from the versions settings
         Dim templateFile = Data.DataManagerFactory.KeywordDataManager.GetKeyword("eventPrintingTemplate").GetItemValue("Default")
