@@ -31,6 +31,7 @@ Public Class FormSelectDentist
         End Set
     End Property
     Protected Overrides Sub OnLoad(ByVal e As EventArgs)
+        MyBase.OnLoad(e)
         'activate dentistcombo
         If Me.CheckBoxShowClinicRelatedDentists.Checked Then
             FilterDentistList(enmDentistFilter.OnlyClinicRelated)
