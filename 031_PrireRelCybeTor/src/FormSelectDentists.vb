@@ -22,6 +22,7 @@ Public Class FormSelectDentists
     End Sub
 
     Protected Overrides Sub OnLoad(ByVal e As System.EventArgs)
+        MyBase.OnLoad(e)
         ListBoxDentists.DataSource = _SelectorList
         If _SelectorList.Count > 0 Then
             ListBoxDentists.ValueMember = "DentistId"
