@@ -88,6 +88,7 @@ Public Class FormSettings
         ' The calendar page sits under the general booking page, beside the booking and list
         ' pages.
         n1 = AddNode(Me.SettingsPageBookingCalendar, n1)
+        AddNode(Me.SettingsPageBookingCalendarColors, n1)
         AddNode(Me.SettingsPageOffice, Nothing)
         AddNode(Me.SettingsPagePrinter, Nothing)
         AddNode(Me.SettingsPageJournal, Nothing)
