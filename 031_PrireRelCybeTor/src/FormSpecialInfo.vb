@@ -26,6 +26,7 @@ Public Class FormSpecialInfo
         ' The count is reset on each refill, so the label shows only the conflicts of the list
         ' just assigned.
         ConflictCount = 0
+        ListViewSpecials.Items.Clear()
 
         For Each SPI In _Specials
             LVI = New ListViewItem(New String() {SPI.Created.ToShortDateString, SPI.Special.ToString, SPI.SpecialText, SPI.InvoiceId, SPI.ExternalInvoiceId})
