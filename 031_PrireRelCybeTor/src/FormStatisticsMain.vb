@@ -46,13 +46,15 @@ Public Class FormStatisticsMain
             ReportKeys.Add(CType(CheckedListViewItem.Tag, String))
         Next
         Try
-            ' Both buttons stay disabled until OnExecutionComplete re-enables them, so a second
-            ' run or a refresh cannot start meanwhile.
+            ' Both buttons stay disabled until OnExecutionComplete re-enables them (or the start
+            ' fails), so a second run or a refresh cannot start meanwhile.
             ControlStatisticsFront_.ButtonExecute.Enabled = False
             ControlStatisticsFront_.ButtonRefresh.Enabled = False
             LorviLin_.Execute(ReportKeys)
 
         Catch ex As Exception
+            ControlStatisticsFront_.ButtonExecute.Enabled = True
+            ControlStatisticsFront_.ButtonRefresh.Enabled = True
             Statics.LORVAFENMessageHandler.ShowMessageAndError(Statics.LORVAFENResourcePool.GetString("ERR_STATISTICS_EXECUTE"), ex, MsgBoxStyle.Critical)
         End Try
     End Sub
