@@ -75,7 +75,7 @@ Public Class FormUserInfo
 #End Region
 
     Private Sub ButtonChangeDeciderDentist_Click(sender As Object, e As EventArgs) Handles ButtonChangeDeciderDentist.Click
-        Dim newDecider As New FormSelectDentist
+        Using newDecider As New FormSelectDentist
 
         ' Cancelling keeps the current decider and labels.
         If newDecider.ShowDialog() = Windows.Forms.DialogResult.OK Then
@@ -89,5 +89,6 @@ Public Class FormUserInfo
                 LabelTextDeciderLoginId.Text = .UserName
             End With
         End If
+        End Using
     End Sub
 End Class
