@@ -180,10 +180,15 @@ Public Class JournalDataPrintGenerator
         ' diagnose and intervention statusses
         Dim JEListeForDiagnoseStatusser As New List(Of JournalEntryObject)
 
-        ' Only entries with a non-zero intervention id are passed to GetStatusHistory. The one
+        ' The entries of both dictionaries are passed to GetStatusHistory, each entry once. The one
         ' status list is then split below by whether StatusGepjid is a diagnosis id or an
         ' intervention id. An id found in both dictionaries is written in both sections.
         JEListeForDiagnoseStatusser.AddRange(INTDict.Values)
+        For Each DJEO As JournalEntryObject In DIADict.Values
+            If Not JEListeForDiagnoseStatusser.Contains(DJEO) Then
+                JEListeForDiagnoseStatusser.Add(DJEO)
+            End If
+        Next
         JEN = doc.CreateElement("DiagnoseStatuses")
 
         Dim SL() As JournalEntryStatusObject = JEM.GetStatusHistory(JEListeForDiagnoseStatusser.ToArray)
