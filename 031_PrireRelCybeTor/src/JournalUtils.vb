@@ -128,12 +128,13 @@ Public Class JournalUtils
 		Dim dummyDomain As AppDomain = AppDomain.CreateDomain("DummyDomain")
 		Dim fileNames As ArrayList = Main.LORVAFENTools.DirSearch(runningpath, "*.dll")
 		Dim filter As ArrayList = New ArrayList()
+		Try
 
 		For Each Filename As String In fileNames
 
 			Dim result As Boolean = False
 
-			Dim a As System.Reflection.Assembly
+			Dim a As System.Reflection.Assembly = Nothing
 			Try
 				a = dummyDomain.Load(Filename)
 			Catch ex As Exception
@@ -174,7 +175,9 @@ Public Class JournalUtils
 			End If
 		Next
 
+		Finally
 		AppDomain.Unload(dummyDomain)
+		End Try
 
 		Return filter
 	End Function
