@@ -92,7 +92,7 @@ Public Class MailMergeUtil
 
     Shared Sub CreateMergeFile(Optional ByVal PatientIds As IEnumerable(Of Integer) = Nothing, Optional ByVal BookingObjects As IEnumerable(Of Booking.DL.BookingObject) = Nothing)
         Try
-            Dim frmMM As New FormMailMerge
+            Using frmMM As New FormMailMerge
             If frmMM.ShowDialog = DialogResult.OK Then
                 Dim MergeFileName As String = PrireRel.Framework.Statics.TMCUser.TempFolder & "\" & LORVAFENConfiguration.GetMergeFileName
 
@@ -115,6 +115,7 @@ Public Class MailMergeUtil
                     mm.MergePatients(PatientIds, BookingObjects, TemplateFileName, MergeFileName)
                 End If
             End If
+            End Using
         Catch ex As System.Threading.ThreadAbortException
             log.Error("Thread was aborted somehow. ", ex)
         Finally
