@@ -115,6 +115,10 @@ Public Module Main
 
         ' Must run after ParseCmdLine, because it reads AltConfigPath.
         LoadConfiguration()
+        If LORVAFENConfiguration Is Nothing Then
+            Application_ApplicationExit(Nothing, Nothing)
+            Exit Sub
+        End If
 
         msgFilter = New MessageFilterGlobal
         msgLogoutFilter = New MessageFilterLogout
