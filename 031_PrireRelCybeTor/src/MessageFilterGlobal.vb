@@ -13,7 +13,7 @@ Public Class MessageFilterGlobal
         Dim WM_KEYUP = &H101
 
         ' For key messages, the low 16 bits of WParam hold the virtual-key code.
-        Dim key As System.Windows.Forms.Keys = m.WParam.ToInt32() And &HFFFF
+        Dim key As System.Windows.Forms.Keys = CInt(m.WParam.ToInt64() And &HFFFF)
         If (m.Msg = WM_KEYDOWN) And (key = Keys.ShiftKey) Then
             shiftdown = True
         End If
