@@ -19,7 +19,7 @@ Public Class MessageFilterLogout
         Dim WM_KEYDOWN = &H100
         Dim WM_KEYUP = &H101
 
-        Dim key As System.Windows.Forms.Keys = m.WParam.ToInt32() And &HFFFF
+        Dim key As System.Windows.Forms.Keys = CType(CInt(m.WParam.ToInt64() And &HFFFFL), System.Windows.Forms.Keys)
         ' The modifier flags are updated before the IsRunning and user checks. This keeps them in
         ' step with the keyboard even before anyone logs in.
         If (m.Msg = WM_KEYDOWN) And (key = Keys.ShiftKey) Then
@@ -94,12 +94,13 @@ Public Class MessageFilterLogout
             End If
         End If
         If (m.Msg = WM_KEYDOWN) And (key = Keys.F11) Then
-            Dim fsd As New FormSelectDentist
-            If fsd.ShowDialog() = DialogResult.OK Then
-                SetDecider(fsd.SelectedDeciderDentist)
-                Framework.Statics.UIPLinker.DisplayLoginFunction()
-                InitUIPSystem()
-            End If
+            Using fsd As New FormSelectDentist
+                If fsd.ShowDialog() = DialogResult.OK Then
+                    SetDecider(fsd.SelectedDeciderDentist)
+                    Framework.Statics.UIPLinker.DisplayLoginFunction()
+                    InitUIPSystem()
+                End If
+            End Using
             Return True
         End If
 
