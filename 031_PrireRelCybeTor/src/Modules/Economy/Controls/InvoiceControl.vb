@@ -432,9 +432,9 @@ Namespace Modules.Economy.Controls
                 IntervalFilter._StartDate = IntervalStartFilter
                 IntervalFilter._EndDate = IntervalEndFilter
 
-                ' The list and its filter are built only once. Later changes of Patient or Mode do
-                ' not rebuild it. They only call Refresh on the list made with the first patient
-                ' id or with the interval filter.
+                ' The list and its filter are built once per assigned Patient. Later changes of
+                ' Mode do not rebuild it. They only call Refresh on the list made with the current
+                ' patient id or with the interval filter.
                 If _ContractInvoiceList Is Nothing Then
                     Dim filters As New DataFilterList
 
@@ -626,9 +626,10 @@ Namespace Modules.Economy.Controls
                     End If
 
                 Catch ex As Exception
-                    ' Any failure during the dialog, create or refresh is only logged at debug
-                    ' level. The user gets no message.
-                    log.Debug(ex.StackTrace)
+                    ' Any failure during the dialog, create or refresh is logged and shown to the
+                    ' user.
+                    log.Error(ex.Message, ex)
+                    MessageBox.Show(ex.Message, "Opret faktura", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
 
                 FormContractInvoiceLines.Dispose()
@@ -656,6 +657,7 @@ Namespace Modules.Economy.Controls
                 Dim FormMultiPatientsInvoiceLines As New FormMultiPatientsInvoiceLines
                 FormMultiPatientsInvoiceLines.HeaderInfo.IsSpecialTreatement = isSpecial
                 FormMultiPatientsInvoiceLines.ShowDialog()
+                FormMultiPatientsInvoiceLines.Dispose()
 
                 RefreshListView()
                 Exit Sub
@@ -690,6 +692,7 @@ Namespace Modules.Economy.Controls
                 Dim clinic As PrireRel.General.ClinicObject = PrireRel.CybeTor.Data.DataManagerFactory.ClinicDataManager.GetObjectByID(_Patient.PrivateClinicid.GetValueOrDefault)
                 If String.IsNullOrEmpty(clinic.DisabilitiWelfareEan) Then
                     MessageBox.Show("Den tilknyttede privatklinik '" & clinic.Name & "' har ikke en specialtandpleje")
+                    FormContractInvoiceLines.Dispose()
                     Exit Sub
                 Else
                     ' OpenInvoice treats any invoice carrying this EAN as special.
@@ -699,36 +702,38 @@ Namespace Modules.Economy.Controls
 
             FormContractInvoiceLines.HeaderInfo = HeaderInfo
 
-            If FormContractInvoiceLines.ShowDialog(Me) = DialogResult.OK Then
-                With FormContractInvoiceLines
-                    ProcessComputedValues(.Invoice)
+            Try
+                If FormContractInvoiceLines.ShowDialog(Me) = DialogResult.OK Then
+                    With FormContractInvoiceLines
+                        ProcessComputedValues(.Invoice)
 
-                    If Not PrireRel.CybeTor.Data.DataManagerFactory.ContractInvoiceDataManager Is Nothing Then
-                        Try
+                        If Not PrireRel.CybeTor.Data.DataManagerFactory.ContractInvoiceDataManager Is Nothing Then
+                            Try
 
-                            ' This check runs only after the dialog has returned OK. Its exception
-                            ' is caught by the general handler below and rethrown wrapped in the
-                            ' creation-failed message.
-                            If FormContractInvoiceLines.Invoice.ClinicStreetaddress Is Nothing OrElse FormContractInvoiceLines.Invoice.ClinicStreetaddress.ToString.Length = 0 Then
-                                Throw New Exception("Den tilknyttede privatklinik SKAL have en gyldig adresse angivet. En gyldig adresse kan angives i administrationsmodulet.")
-                            End If
+                                ' This check runs only after the dialog has returned OK. Its exception
+                                ' is caught by the general handler below and rethrown wrapped in the
+                                ' creation-failed message.
+                                If FormContractInvoiceLines.Invoice.ClinicStreetaddress Is Nothing OrElse FormContractInvoiceLines.Invoice.ClinicStreetaddress.ToString.Length = 0 Then
+                                    Throw New Exception("Den tilknyttede privatklinik SKAL have en gyldig adresse angivet. En gyldig adresse kan angives i administrationsmodulet.")
+                                End If
 
-                            'create and save object
-                            PrireRel.CybeTor.Data.DataManagerFactory.ContractInvoiceDataManager.Create(FormContractInvoiceLines.Invoice)
-                        Catch ex2 As PrireRel.Data.Exceptions.DatabaseConstraintViolationException
-                            ' The first matching Catch wins, so this handler must stay above the
-                            ' general one.
-                            Throw New Exception("Fakturaen kunne ikke oprettes, da følgende overtrædelse af database-reglerne er indtruffet: " & vbNewLine & vbNewLine & ex2.Message, ex2)
-                        Catch ex As Exception
-                            Throw New Exception("Fakturaen kunne ikke oprettes, da følgende fejl opstod: " & vbNewLine & vbNewLine & ex.Message, ex)
-                        End Try
-                        RefreshListView()
-                    End If
-                End With
+                                'create and save object
+                                PrireRel.CybeTor.Data.DataManagerFactory.ContractInvoiceDataManager.Create(FormContractInvoiceLines.Invoice)
+                            Catch ex2 As PrireRel.Data.Exceptions.DatabaseConstraintViolationException
+                                ' The first matching Catch wins, so this handler must stay above the
+                                ' general one.
+                                Throw New Exception("Fakturaen kunne ikke oprettes, da følgende overtrædelse af database-reglerne er indtruffet: " & vbNewLine & vbNewLine & ex2.Message, ex2)
+                            Catch ex As Exception
+                                Throw New Exception("Fakturaen kunne ikke oprettes, da følgende fejl opstod: " & vbNewLine & vbNewLine & ex.Message, ex)
+                            End Try
+                            RefreshListView()
+                        End If
+                    End With
 
-            End If
-
-            FormContractInvoiceLines.Dispose()
+                End If
+            Finally
+                FormContractInvoiceLines.Dispose()
+            End Try
 
         End Sub
 
@@ -826,6 +831,7 @@ Namespace Modules.Economy.Controls
 
                 ' Setting the patient does not reload the list.
                 _Patient = Value
+                _ContractInvoiceList = Nothing
 
 
                 ' Nothing is not passed on, so the header keeps the previous patient.
