@@ -99,6 +99,9 @@ Public Class InvoiceLineControl
     'makes it possible to get specialdates via the grid.
     Private _SpecialDates As Hashtable
 
+    ' The row that held the current cell before the latest cell change
+    Private PreviousRowIndex As Integer = 0
+
     ''' <summary>
     ''' Copies the header fields and the grid lines into _Invoice. Returns False, after showing a
     ''' message, when there are no usable lines, no external invoice number (except for special
@@ -413,7 +416,7 @@ Public Class InvoiceLineControl
                     Dim col As New DataGridTextBoxColumn
                     col.TextBox.Multiline = True
                     col.TextBox.Height = 50
-                    objNewCol = New DataGridTextBoxColumn
+                    objNewCol = col
             End Select
             objTableStyle.PreferredRowHeight = 5
 
@@ -968,11 +971,11 @@ Public Class InvoiceLineControl
 
                 ' Add the specials to the a string in the grid
                 Try
-                    fieldValue = Integer.Parse(currentValue)
+                    fieldValue = Integer.Parse(specialKeyword.GetItemValue(currentValue))
                 Catch 'Ignore any errors
                 End Try
 
-                currentValue = specialKeyword.GetItemText(currentValue)
+                currentValue = specialKeyword.GetItemText(fieldValue.ToString)
                 ' Each special service is listed once, comma-separated, in the order first seen.
                 If Not currentSpecials.ContainsKey(fieldValue) Then
                     currentSpecials.Add(fieldValue, currentValue)
@@ -1065,9 +1068,9 @@ Public Class InvoiceLineControl
                 Dim clinics As ArrayList = PrireRel.CybeTor.Data.DataManagerFactory.ClinicDataManager.GetDataList(New PrireRel.Data.Filters.SingleFieldFilter("clinicId", clinic.ClinicId)).ToArrayList
                 If clinics.Count > 0 Then
                     dbClinic = CType(clinics.Item(0), PrireRel.CybeTor.Clinic.DL.ClinicObject)
+                    minorContractId = dbClinic.MinorContractId
+                    teenContractId = dbClinic.TeenContractId
                 End If
-                minorContractId = dbClinic.MinorContractId
-                teenContractId = dbClinic.TeenContractId
             Else
                 minorContractId = clinic.MinorContractId
                 teenContractId = clinic.TeenContractId
@@ -1350,6 +1353,8 @@ Public Class InvoiceLineControl
         If _Invoice.IsEditable Then
             'Update the current row
             Dim RowIndex As Integer = DataGridInvoiceLines.CurrentRowIndex
+            Dim LeftRowIndex As Integer = PreviousRowIndex
+            PreviousRowIndex = RowIndex
 
             'If the column is <> 0 and the row index is zero then exit
             If DataGridInvoiceLines.CurrentCell.ColumnNumber <> 0 And RowIndex = 0 Then
@@ -1366,12 +1371,12 @@ Public Class InvoiceLineControl
                     Me.DataGridInvoiceLines.CurrentCell = New DataGridCell(0, 0)
                 Else
                     'Update the row based upon the data entered
-                    ValidateCurrentRow(RowIndex)
+                    If LeftRowIndex >= 0 AndAlso LeftRowIndex < CurrentRowCount() Then ValidateCurrentRow(LeftRowIndex)
                 End If
 
             Else
                 'No, just go ahead, you must have a proper healthcare id in order to continue
-                ValidateCurrentRow(RowIndex)
+                If LeftRowIndex >= 0 AndAlso LeftRowIndex < CurrentRowCount() Then ValidateCurrentRow(LeftRowIndex)
             End If
         End If
     End Sub
