@@ -34,6 +34,7 @@ Namespace Modules.Economy.Forms
 #Region "Event handlers"
         ''' Event handler for form load
         Protected Overrides Sub OnLoad(e As EventArgs)
+            MyBase.OnLoad(e)
             If Main.IsRunning Then
                 'Change default interval
                 Dim d As New TimeSpan(31, 0, 0, 0)
