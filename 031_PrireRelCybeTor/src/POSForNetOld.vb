@@ -32,7 +32,7 @@ Public Class POSForNetOld
             Try
                 ' The claim is released before the device is closed. A PosException from either
                 ' call is swallowed, and Finally still clears the scanner and IsOpen.
-                activeScanner.Release()
+                If activeScanner.Claimed Then activeScanner.Release()
                 activeScanner.Close()
             Catch ex As Microsoft.PointOfService.PosException
             Finally
