@@ -146,7 +146,7 @@ Namespace Patient.UI
         ''' ArgumentException is thrown.
         ''' </summary>
         Public Overrides Sub startFunction(args As Framework.FunctionArguments)
-            If args.Contains("patientObject") Then
+            If args IsNot Nothing AndAlso args.Contains("patientObject") Then
                 P = CType(args("patientObject"), Interfaces.IPatient)
 
                 ctrl = New ControlBookingList
@@ -217,7 +217,7 @@ Namespace Patient.UI
         ''' argument is required.
         ''' </summary>
         Public Overrides Sub startFunction(args As Framework.FunctionArguments)
-            If args.Contains("bookingObject") Then
+            If args IsNot Nothing AndAlso args.Contains("bookingObject") Then
                 BO = CType(args("bookingObject"), General.BookingObject)
 
                 ctrl = New FormBooking
@@ -267,7 +267,7 @@ Namespace Patient.UI
 
         Public Overrides Sub startFunction(args As Framework.FunctionArguments)
             Dim P As Patient.DL.PatientObject = Nothing
-            If args.Contains("patientObject") Then
+            If args IsNot Nothing AndAlso args.Contains("patientObject") Then
                 P = CType(args("patientObject"), Patient.DL.PatientObject)
 
                 ctrl = New FormPatient(P)
@@ -359,7 +359,7 @@ Namespace Patient.UI
         ''' </summary>
         Public Overrides Sub startFunction(args As Framework.FunctionArguments)
             Dim P As Patient.DL.PatientObject = Nothing
-            If args.Contains("patientObject") Then
+            If args IsNot Nothing AndAlso args.Contains("patientObject") Then
                 P = CType(args("patientObject"), Patient.DL.PatientObject)
                 ' Find Patient form and show this
                 ctrl = New FormPatient(P)
