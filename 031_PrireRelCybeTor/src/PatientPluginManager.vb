@@ -56,6 +56,7 @@ Public Class PatientPluginManager
             End If
         Catch ex As Exception
             'Something went wrong while loading the plug-ins...
+            log.Error("Unable to load plug-ins from path: '" & Path & "'", ex)
         End Try
     End Sub
 
