@@ -185,7 +185,11 @@ Public Class PatientPrintDataGenerator
         Dim cnty As Xml.XmlNode = doc.CreateElement("county")
         AddPrintElement(doc, cnty, "countyId", ID)
         Dim c As CountyObject = DataManagerFactory.CountyDataManager.GetObjectByID(ID)
-        AddPrintElement(doc, cnty, "name", c.Name)
+        If c IsNot Nothing Then
+            AddPrintElement(doc, cnty, "name", c.Name)
+        Else
+            AddPrintElement(doc, cnty, "name", "")
+        End If
         Return cnty
     End Function
     Protected Function PrepareDentist(doc As Xml.XmlDocument, ID As String) As Xml.XmlNode
