@@ -68,19 +68,23 @@ Public Class PrintManager
 
             'Make a progress form..
             Dim PF As New FormProgress()
-            PF.SetProgress(0, Data.Count, 0, "Klargører data til print")
+            Dim PrintDataXML As XmlDocument = Nothing
+            Dim SchemaXML As XmlDocument = Nothing
+            Try
+                PF.SetProgress(0, Data.Count, 0, "Klargører data til print")
 
-            'Prepare the printdata..
-            Dim PrintDataXML As XmlDocument = PDG.PrepareDataForPrint(Data, PF)
-            Dim SchemaXML As XmlDocument = PDG.GetSchema()
+                'Prepare the printdata..
+                PrintDataXML = PDG.PrepareDataForPrint(Data, PF)
+                SchemaXML = PDG.GetSchema()
 
-            'make sure the user didn't cancel..
-            If PF.StepIt() Then
+                'make sure the user didn't cancel..
+                If PF.StepIt() Then
+                    Exit Sub
+                End If
+            Finally
+                'We're done with the progress form...
                 PF.Dispose()
-                Exit Sub
-            End If
-            'We're done with the progress form...
-            PF.Dispose()
+            End Try
 
             ' Print it..
             Try
