@@ -27,6 +27,11 @@ Public Class PrinterPreview
     ''' </summary>
     Public Sub ShowTemplate(ByVal TemplateName As String, ByVal DataSource As XmlDocument, ByVal usePreview As Boolean, ByVal AsCards As Boolean, ByVal subReportNames() As String, Optional ByVal Schema As XmlDocument = Nothing)
 
+        If Not crReportDocument Is Nothing Then
+            CrystalReportViewer.ReportSource = Nothing
+            crReportDocument.Close()
+            crReportDocument.Dispose()
+        End If
         crReportDocument = New ReportDocument
         crReportDocument.Load(TemplateName, OpenReportMethod.OpenReportByTempCopy)
 
@@ -88,6 +93,7 @@ Public Class PrinterPreview
         If AsCards Then
             If LORVAFENConfiguration.CardPrinterName <> "" Then
                 crReportDocument.PrintOptions.PrinterName = LORVAFENConfiguration.CardPrinterName
+                Settings.PrinterName = LORVAFENConfiguration.CardPrinterName
                 ' If several sources share the configured name the last one wins; if none matches,
                 ' the paper source is left as it was.
                 For Each source As PaperSource In Settings.PaperSources
@@ -99,6 +105,7 @@ Public Class PrinterPreview
         Else
             If LORVAFENConfiguration.PrinterName <> "" Then
                 crReportDocument.PrintOptions.PrinterName = LORVAFENConfiguration.PrinterName
+                Settings.PrinterName = LORVAFENConfiguration.PrinterName
                 For Each source As PaperSource In Settings.PaperSources
                     If source.SourceName = LORVAFENConfiguration.PrinterPaperSource Then
                         crReportDocument.PrintOptions.CustomPaperSource = source
@@ -164,6 +171,9 @@ Public Class PrinterPreview
 
     Protected Overrides Sub OnClosing(ByVal e As System.ComponentModel.CancelEventArgs)
         If Not Me.crReportDocument Is Nothing Then
+            CrystalReportViewer.ReportSource = Nothing
+            crReportDocument.Close()
+            crReportDocument.Dispose()
             crReportDocument = Nothing
         End If
     End Sub

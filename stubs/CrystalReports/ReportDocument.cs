@@ -68,6 +68,15 @@ namespace CrystalDecisions.CrystalReports.Engine
         }
 
         /// <summary>
+        /// Unloads the template and its data.
+        /// </summary>
+        public void Close()
+        {
+            FileName = null;
+            DataSource = null;
+        }
+
+        /// <summary>
         /// Every subreport name is accepted and gets its own document.
         /// </summary>
         public ReportDocument OpenSubreport(string subreportName)
