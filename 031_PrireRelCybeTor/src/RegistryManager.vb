@@ -19,7 +19,11 @@ Public Class RegistryManager
             Return Nothing
         End If
         ' The App Paths key keeps the executable path in its default, unnamed value.
-        Return CStr(lo_rkWinWord.GetValue(""))
+        Try
+            Return CStr(lo_rkWinWord.GetValue(""))
+        Finally
+            lo_rkWinWord.Close()
+        End Try
     End Function
 
 End Class
