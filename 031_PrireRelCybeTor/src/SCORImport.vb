@@ -41,7 +41,8 @@ Public Class SCORImport
 
                 If Not line Is Nothing Then
                     Dim Id As String = GetPatientId(line)
-                    If Id.Equals(PatientId) Then
+                    Dim parsedId As Integer
+                    If Integer.TryParse(Id, parsedId) AndAlso parsedId = PatientId Then
                         recordList.Add(line)
                         log.Debug("Found line for patient: " & Id)
                     End If
