@@ -389,10 +389,10 @@ Public Class Tools
 
   Public Function DateTimeToXML(ByVal dt As Date) As String
     Dim s As String = ""
-    ' No part is zero-padded, and a space separates date from time; XMLToDateTime turns that
+    ' Only the milliseconds are zero-padded, and a space separates date from time; XMLToDateTime turns that
     ' space back into T.
     s = s & dt.Year.ToString & "-" & dt.Month.ToString & "-" & dt.Day.ToString
-    s = s & " " & dt.Hour.ToString & ":" & dt.Minute.ToString & ":" & dt.Second.ToString & "." & dt.Millisecond.ToString
+    s = s & " " & dt.Hour.ToString & ":" & dt.Minute.ToString & ":" & dt.Second.ToString & "." & dt.Millisecond.ToString("000")
 
     Return s
   End Function
@@ -426,6 +426,7 @@ Public Class Tools
         log.Debug("AAAAAAAAAAAAAAAAAAAAAAAAARG")
         Exit For
       End Try
+      If n > 2 Then f.Dispose()
     Next
 
     Return f
