@@ -166,6 +166,7 @@ Public Class ToothCardTooth
             Center.AddPath(West, True)
 
             RetVal.Add(Center)
+            North.Dispose() : East.Dispose() : South.Dispose() : West.Dispose()
             Return RetVal
         End If
 
@@ -232,6 +233,8 @@ Public Class ToothCardTooth
             Center.AddPath(iWest, True)
             RetVal.Add(Center)
 
+            iNorth.Dispose() : iEast.Dispose() : iSouth.Dispose() : iWest.Dispose()
+            North.Dispose() : East.Dispose() : South.Dispose() : West.Dispose()
             Return RetVal
         End If
 
@@ -263,6 +266,7 @@ Public Class ToothCardTooth
         Center.CloseFigure()
         RetVal.Add(Center)
 
+        North.Dispose() : East.Dispose() : South.Dispose() : West.Dispose()
         Return RetVal
     End Function
 
@@ -333,7 +337,9 @@ Public Class ToothCardTooth
 
             If Not InfoColor Is Nothing Then
                 Dim B As Brush = New SolidBrush(CType(InfoColor, Color))
-                G.FillPath(B, GetRoundedRectanglePath(RectInfoGlobal, 10))
+                Dim InfoPath As Drawing2D.GraphicsPath = GetRoundedRectanglePath(RectInfoGlobal, 10)
+                G.FillPath(B, InfoPath)
+                InfoPath.Dispose() : InfoPath = Nothing
                 B.Dispose() : B = Nothing
             End If
 
