@@ -166,11 +166,16 @@ Public Class BookingViewFormat
                         End If
                     Else
                         If BDO.LastModifiedDateTime.HasValue Then
+                            Dim modifiedByDentist As Dentist.DL.DentistObject = CType(CBS.Dentists.GetDataObjectByKey(BDO.LastModifiedByUserId.ToString), Dentist.DL.DentistObject)
+                            Dim modifiedByLogin As String = "ukendt"
+                            If modifiedByDentist IsNot Nothing Then
+                                modifiedByLogin = modifiedByDentist.LoginId
+                            End If
                             SubItems.Add(
                                 BDO.LastModifiedDateTime.Value.ToShortDateString() & " " _
                                   & BDO.LastModifiedDateTime.Value.Hour.ToString("00") _
                                   & ":" & BDO.LastModifiedDateTime.Value.Minute.ToString("00") _
-                                  & " (" & CType(CBS.Dentists.GetDataObjectByKey(BDO.LastModifiedByUserId.ToString), Dentist.DL.DentistObject).LoginId & ")"
+                                  & " (" & modifiedByLogin & ")"
                             )
                             SubItemObjects.Add(BDO.LastModifiedDateTime.Value)
                         Else
