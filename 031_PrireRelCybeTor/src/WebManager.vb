@@ -8,10 +8,12 @@ Public Class WebManager
         Try
             ' Any exception, such as an HTTP error status or a malformed URL, makes this return
             ' False.
-            client.OpenRead(Url)
+            client.OpenRead(Url).Close()
             Return True
         Catch ex As Exception
             Return False
+        Finally
+            client.Dispose()
         End Try
     End Function
 
