@@ -43,9 +43,9 @@ Public Class ControlJournalTreatmentPlan
                             MaterialeStr &= ","
                         End If
                         If MAT.DrugUnit <> "" Then
-                            MaterialeStr &= "" & MAT.DrugMeasure & " " & (DataProvider.GetSymbol(MAT.DrugUnit).Term) & " "
+                            MaterialeStr &= "" & MAT.DrugMeasure & " " & (DataProvider.GetSymbolTerm(MAT.DrugUnit)) & " "
                         End If
-                        MaterialeStr &= (DataProvider.GetSymbol(MAT.DrugId).Term)
+                        MaterialeStr &= (DataProvider.GetSymbolTerm(MAT.DrugId))
                     Next
                 End If
 
