@@ -41,9 +41,9 @@ Public Class JournalEntryStatusViewFormat
                         For Each JMO1 As JournalMaterialObject In JEO.MaterialList
                             If C <> "" Then C &= ","
                             If JMO1.DrugUnit <> "" Then
-                                C &= JMO1.DrugMeasure & " " & _DataProvider.GetSymbol(JMO1.DrugUnit).Term & " "
+                                C &= JMO1.DrugMeasure & " " & _DataProvider.GetSymbolTerm(JMO1.DrugUnit) & " "
                             End If
-                            C &= _DataProvider.GetSymbol(JMO1.DrugId).Term
+                            C &= _DataProvider.GetSymbolTerm(JMO1.DrugId)
                         Next
                         Compressed = C
                         ' GoTo leaves both loops at once, since Exit For would leave only the
