@@ -61,10 +61,10 @@ Public Class OrtoTreatmentDetailsForm
         If JEO.MaterialList IsNot Nothing Then
             For Each material As JournalMaterialObject In JEO.MaterialList
 
-                Dim mat As String = DataProvider.GetSymbol(material.DrugId).Term
+                Dim mat As String = DataProvider.GetSymbolTerm(material.DrugId)
 
                 If material.DrugUnit <> "" Then
-                    mat = material.DrugMeasure & " " & DataProvider.GetSymbol(material.DrugUnit).Term & " " & mat
+                    mat = material.DrugMeasure & " " & DataProvider.GetSymbolTerm(material.DrugUnit) & " " & mat
                 End If
 
                 ' The second column always shows "-".
