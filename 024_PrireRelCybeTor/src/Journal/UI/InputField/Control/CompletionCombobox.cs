@@ -91,8 +91,8 @@ namespace PrireRel.CybeTor.Journal.UI.InputField.Control
 		        // color
 		        if (selected != 0)
 		        {
-					e.DrawFocusRectangle();
 					e.DrawBackground();
+					e.DrawFocusRectangle();
 		            itemColor = textColor;
 		        }
                 else
@@ -100,13 +100,16 @@ namespace PrireRel.CybeTor.Journal.UI.InputField.Control
 		            itemColor = SystemColors.GrayText;
 		        }
 		        // color
-		        e.Graphics.DrawString(DisplayMember, itemFont, new SolidBrush(itemColor), xPos, yPos);
+		        using (SolidBrush textBrush = new SolidBrush(itemColor))
+		            e.Graphics.DrawString(DisplayMember, itemFont, textBrush, xPos, yPos);
 		    }
             catch
 		    {
 		        // A missing colour or font mapping makes the unboxing cast throw; the item is then
 		        // drawn as "?".
-		        e.Graphics.DrawString("?", new Font("Verdana", 8, FontStyle.Regular), new SolidBrush(e.ForeColor), xPos, yPos);
+		        using (Font fallbackFont = new Font("Verdana", 8, FontStyle.Regular))
+		        using (SolidBrush fallbackBrush = new SolidBrush(e.ForeColor))
+		            e.Graphics.DrawString("?", fallbackFont, fallbackBrush, xPos, yPos);
 		    }
 
             base.OnDrawItem(e);
