@@ -289,7 +289,7 @@ namespace PrireRel.CybeTor.Journal.UI.InputField.Control
 			} else {
 				UnderlineSelection(ex.Line, 0, currentLine.Length);
 			}
-			GoToLineAndColumn(RichTextBoxInput, ex.Line, RichTextBoxInput.SelectionStart);
+			GoToLineAndColumn(RichTextBoxInput, ex.Line, 0);
 
 			ShowHelpPopup(diserr.Message);
 		}
