@@ -315,8 +315,9 @@ Public Class ControlAdminAvailability
                 End If
             End If
         Next
-        ' Writing the ID ticks the row again, so it is unticked last.
+        ' Writing the ID and the tag ticks the row again, so it is unticked last.
         For Each Row As DataRow In Created.Keys
+            Row(Column_Tag) = Created(Row)
             Row(COLUMN_NUMBER_KEY) = CType(Created(Row), AvailabilityObject).IndexId
             Row(Column_Edit) = False
         Next
