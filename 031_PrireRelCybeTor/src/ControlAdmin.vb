@@ -35,6 +35,7 @@ Partial Public Class ControlAdmin
     Protected ColumnsOnlyNumbers As New System.Collections.ArrayList
     Protected ColumnsOnlyDates As New System.Collections.ArrayList
     Protected ColumnsOnlyBools As New System.Collections.ArrayList
+    Private SelectedRowsValid As Boolean = True
     Protected ColumnsTypeNumber As New List(Of Integer)
     Protected IdentityColumn As Integer? 'This column is primary key and should be forbidden to update
     Protected AllowSort As Boolean = True
@@ -488,7 +489,8 @@ Partial Public Class ControlAdmin
             DataGrid.CurrentRowIndex = 0
             DataGrid.CurrentRowIndex = r
 
-            If ValidateSelectedRows() Then
+            SelectedRowsValid = ValidateSelectedRows()
+            If SelectedRowsValid Then
                 'Gemmer, opdaterer og sletter linier i databasen som bruger har valgt til 
                 SaveSelectedRows()
             End If
@@ -558,15 +560,19 @@ Partial Public Class ControlAdmin
 
     ''' <summary>
     ''' Without unsaved changes (Save disabled) this returns DialogResult.None. Yes saves and
-    ''' returns Yes even if validation stops the save. No and Cancel are returned for the caller to
-    ''' act on.
+    ''' returns Yes, or Cancel when validation stops the save. No and Cancel are returned for the
+    ''' caller to act on.
     ''' </summary>
     Public Function CloseQuery() As DialogResult Implements Admin.UI.IAdminInterface.CloseQuery
         If ButtonSave.Enabled Then
             Dim dlgresult As DialogResult = MessageBox.Show("Der er ændringer der ikke er gemt. Vil du gemme ændringer først?", "Administration", _
                                 MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
             If dlgresult = DialogResult.Yes Then
+                SelectedRowsValid = True
                 Call AbstractSaveSelectedRows()
+                If Not SelectedRowsValid Then
+                    dlgresult = DialogResult.Cancel
+                End If
             End If
             Return dlgresult
         End If
