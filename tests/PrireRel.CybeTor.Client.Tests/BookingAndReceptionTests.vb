@@ -144,6 +144,25 @@ Public Class BookingAndReceptionTests
     End Sub
 
     <Test>
+    Public Sub ABookingWithoutMeetingTimeMovesByMinutes()
+        LoginTests.LogInAsAdmin()
+        Dim day As Date = Date.Today.AddDays(7)
+        Dim booking As Booking.DL.BookingObject = DataManagerFactory.BookingDataManager.Create(New Booking.DL.BookingObject With {
+            .PatientId = 1, .ChairIds = New List(Of Integer) From {1}, .PrimaryDentistId = 1, .StartTime = day.AddHours(10), .EndTime = day.AddHours(10.5), .Status = 300})
+
+        ' Alt+Down in the booking calendar: a cut pasted with a minute offset, the move answered Yes.
+        Dim answer As New Timer With {.Interval = 100}
+        AddHandler answer.Tick, Sub() Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Text = "Advarsel").SelectMany(Function(f) f.Controls.OfType(Of Button)()).Where(Function(b) b.Text = "Yes").ToList().ForEach(Sub(b) b.PerformClick())
+        Dim clipboard As New BookingClipboard()
+        clipboard.Add(PrireRel.CybeTor.Clipboard.Modes.Cut, New ArrayList From {booking})
+        answer.Start()
+        clipboard.Paste(New Hashtable From {{CalendarClipboard.SpecialParams_MinuteOffset, 30}})
+        answer.Stop()
+
+        Assert.AreEqual(day.AddHours(10.5), CType(DataManagerFactory.BookingDataManager.GetObjectByID(booking.UniqueKey), Booking.DL.BookingObject).StartTime)
+    End Sub
+
+    <Test>
     Public Sub NeutralizingADayOfAnAvailabilityKeepsTheRestOfItsPeriod()
         LoginTests.LogInAsAdmin()
         Dim monday As Date = Date.Today.AddDays(7 - (Date.Today.DayOfWeek + 6) Mod 7)
