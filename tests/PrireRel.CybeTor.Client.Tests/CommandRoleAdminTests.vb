@@ -54,6 +54,30 @@ Public Class CommandRoleAdminTests
         End Using
     End Sub
 
+    <Test>
+    Public Sub ClosingWithARowThatCannotBeSavedStaysOpen()
+        LoginTests.LogInAsAdmin()
+
+        Using form As New Form
+            Dim tab As New ControlCommandACL
+            Dim grid As DataGrid = ShowTab(form, tab)
+            ' Only the role typed on the new-row line, though the command must be filled in.
+            Dim row As Integer = grid.BindingContext(grid.DataSource, grid.DataMember).Count
+            grid.CurrentCell = New DataGridCell(row, 2)
+            CType(grid.TableStyles(0).GridColumnStyles(2), DataGridTextBoxColumn).TextBox.Text = "admin"
+            grid.CurrentCell = New DataGridCell(row, 3)
+
+            ' Closing the Administration window: its question answered Yes, the empty-field message closed.
+            Dim answer As New Timer With {.Interval = 100}
+            AddHandler answer.Tick, Sub() Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Text = "Administration" OrElse f.Text = "Fejl").SelectMany(Function(f) f.Controls.OfType(Of Button)()).Where(Function(b) b.Text = "Yes" OrElse b.Text = "OK").ToList().ForEach(Sub(b) b.PerformClick())
+            answer.Start()
+            Dim result As DialogResult = tab.CloseQuery()
+            answer.Stop()
+
+            Assert.AreEqual(DialogResult.Cancel, result)
+        End Using
+    End Sub
+
     ''' <summary>A tab's control, shown as the Administration window shows it; its grid.</summary>
     Friend Shared Function ShowTab(form As Form, tab As ControlAdmin) As DataGrid
         tab.Dock = DockStyle.Fill
