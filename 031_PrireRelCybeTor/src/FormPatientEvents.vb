@@ -444,10 +444,12 @@ Public Class FormPatientEvents
         f.ShowDialog(Me.FindForm)
         ' Cancelling the search leaves all events unchanged.
         If f.DialogResult <> DialogResult.OK Then
+            f.Dispose()
             MessageBox.Show("Ingen patient valgt.")
             Exit Sub
         End If
         Dim po As Patient.DL.PatientObject = f.SelectedPatientObject
+        f.Dispose()
 
         For Each pe As General.PatientEventObject In Me.CLV.SelectedDataObjects
             ' Every selected event gets the same patient, including any that were already linked.
