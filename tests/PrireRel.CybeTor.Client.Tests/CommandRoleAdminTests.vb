@@ -78,6 +78,34 @@ Public Class CommandRoleAdminTests
         End Using
     End Sub
 
+    <Test>
+    Public Sub DeletingEveryRoleOfTheLastListedCommandRemovesIt()
+        LoginTests.LogInAsAdmin()
+        Dim entry As New PrireRel.General.CommandACLEntry With {.CommandId = "T" & Guid.NewGuid().ToString("N").Substring(0, 8)}
+        entry.Roles.Add("admin")
+        entry.Roles.Add("user")
+        PrireRel.CybeTor.Data.DataManagerFactory.SystemRequestDataManager.CreateCommandACLEntry(entry)
+
+        Using form As New Form
+            Dim tab As New ControlCommandACL
+            Dim grid As DataGrid = ShowTab(form, tab)
+            CType(form.Controls.Find("ButtonGet", True)(0), PrireRel.Controls.Button).PerformClick()
+            grid.CurrentCell = New DataGridCell(0, 1)
+            Dim last As Integer = tab.MaxRowsToLoop()
+            ' The server lists the command created last as the last rows of the table, one per role.
+            Dim rows As Integer() = Enumerable.Range(0, last + 1).Where(Function(i) grid(i, 1).ToString() = entry.CommandId).ToArray()
+            Assert.That(rows.Length, [Is].EqualTo(2))
+            For Each i As Integer In rows
+                grid(i, 0) = True
+            Next
+            ' As the delete button does once the user has answered Yes.
+            tab.DeleteSelectedRows()
+
+            Assert.That(Main.LORVAFENStatusMessageHandler.GetHistory().Cast(Of String)().Last(), [Does].EndWith(" - 1 kommando/rolle relation slettet, 0 opdateret."))
+            Assert.That(tab.MaxRowsToLoop(), [Is].EqualTo(last - 2))
+        End Using
+    End Sub
+
     ''' <summary>A tab's control, shown as the Administration window shows it; its grid.</summary>
     Friend Shared Function ShowTab(form As Form, tab As ControlAdmin) As DataGrid
         tab.Dock = DockStyle.Fill
