@@ -73,6 +73,25 @@ Public Class DentalClinicWorkTests
     End Sub
 
     <Test>
+    Public Sub APatientWhoseRiskProfileIsNotListedIsSavedWithIt()
+        LoginTests.LogInAsAdmin()
+        ' The server seeds no risk profiles, so profile 2 is not in the status tab's list.
+        Dim patient As New PatientObject With {.Cpr = "0202154236", .FirstName = "Ida", .LastName = "Holm", .ManualEditingAllowed = True, .RiskProfile = 2}
+        Main.IsRunning = True
+        Try
+            Using form As New Form, status As New ControlPatientRecordStatus()
+                form.Controls.Add(status)
+                form.Show()
+                status.UpdateControl(patient)
+                status.UpdateDataObject(patient)
+            End Using
+        Finally
+            Main.IsRunning = False
+        End Try
+        Assert.AreEqual(2, patient.RiskProfile)
+    End Sub
+
+    <Test>
     Public Sub ANewInvoiceIsDatedToday()
         Dim header As New InvoiceHeaderControl()
         header.Invoice = New ContractInvoiceObject()
