@@ -114,6 +114,28 @@ Public Class DentalClinicWorkTests
     End Sub
 
     <Test>
+    Public Sub AProductWithAnEmptyInsuranceGrantIsNotSaved()
+        LoginTests.LogInAsAdmin()
+        Using form As New Form, ok As New Timer With {.Interval = 100}
+            Dim products As New ControlProduct()
+            Dim grid As DataGrid = CommandRoleAdminTests.ShowTab(form, products)
+            ' A new product row, marked for saving, with its S. sikr. left empty.
+            Dim table As DataTable = CType(grid.DataSource, DataView).Table
+            Dim product As DataRow = table.NewRow()
+            product(ControlProduct.COLUMNS.ProductCode) = 1234
+            product(ControlProduct.COLUMNS.ProductVersion) = 1
+            product(ControlProduct.COLUMNS.Tekst) = "Tandrensning"
+            product(ControlProduct.COLUMNS.Ptandel) = "100"
+            table.Rows.Add(product)
+            ' OK to "Et felt i kolonnen S. SIKR. er tomt."
+            AddHandler ok.Tick, Sub() Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Text = "Fejl").ToList().ForEach(Sub(f) f.DialogResult = DialogResult.OK)
+            ok.Start()
+
+            Assert.IsFalse(products.ValidateSelectedRows())
+        End Using
+    End Sub
+
+    <Test>
     Public Sub TheBlankUserBrugereOpensWithCountsAsUnchanged()
         LoginTests.LogInAsAdmin()
         Using form As New Form
