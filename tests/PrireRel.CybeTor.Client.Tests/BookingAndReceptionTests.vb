@@ -42,6 +42,42 @@ Public Class BookingAndReceptionTests
     End Sub
 
     <Test>
+    Public Sub AnAvailabilityGivenItsDaysInReverseKeepsBothWholeDays()
+        LoginTests.LogInAsAdmin()
+        Dim saved As AvailabilityObject = DataManagerFactory.AvailabilityDataManager.Create(New AvailabilityObject With {
+            .DentistId = 1, .ChairId = 1, .StartTime = #1/1/1970 8:00#, .EndTime = #1/1/1970 12:00#,
+            .ValidFrom = Date.Today, .ValidTo = Date.Today, .DayOfWeek = 0, .AllocationType = 1, .Period = 3})
+
+        Main.IsRunning = True
+        Using form As New FormAvailabilityOpen(saved, Nothing, Nothing, Nothing)
+            form.Show()
+            CType(form.Controls.Find("DateTimePickerValidFrom", True)(0), DateTimePicker).Value = Date.Today.AddDays(5)
+            CType(form.Controls.Find("DateTimePickerValidTo", True)(0), DateTimePicker).Value = Date.Today.AddDays(2)
+            CType(form.Controls.Find("ButtonOk", True)(0), PrireRel.Controls.Button).PerformClick()
+        End Using
+        Main.IsRunning = False
+
+        Dim reread As AvailabilityObject = New AvailabilityManager().GetObjectByID(saved.UniqueKey)
+        Assert.AreEqual(Date.Today.AddDays(2), reread.ValidFrom)
+        Assert.AreEqual(Date.Today.AddDays(5).Add(New TimeSpan(23, 59, 59)), reread.ValidTo)
+    End Sub
+
+    <Test>
+    Public Sub AnAvailabilityEditedInTheAdminListKeepsItsChair()
+        LoginTests.LogInAsAdmin()
+        Dim chair As PrireRel.General.ChairObject = DataManagerFactory.ChairDataManager.Create(New PrireRel.General.ChairObject With {.ClinicId = 1, .Name = "zz Stol " & Guid.NewGuid().ToString("N"), .IsActive = True})
+        Dim element As AvailabilityObject = DataManagerFactory.AvailabilityDataManager.Create(New AvailabilityObject With {
+            .DentistId = 1, .ChairId = chair.ChairId, .StartTime = #1/1/1970 8:00#, .EndTime = #1/1/1970 12:00#,
+            .ValidFrom = Date.Today, .ValidTo = Date.Today, .DayOfWeek = 0, .AllocationType = 1, .Period = 3})
+
+        Using form As New FormAdminAvailability(element)
+            form.Show()
+            CType(form.Controls.Find("ButtonOK", True)(0), Button).PerformClick()
+            Assert.AreEqual(chair.ChairId, form.Element.ChairId)
+        End Using
+    End Sub
+
+    <Test>
     Public Sub ACancelledBookingLeavesItsTimeFree()
         LoginTests.LogInAsAdmin()
         Dim chair As PrireRel.General.ChairObject = DataManagerFactory.ChairDataManager.Create(New PrireRel.General.ChairObject With {.ClinicId = 1, .Name = "Stol " & Guid.NewGuid().ToString("N"), .IsActive = True})
