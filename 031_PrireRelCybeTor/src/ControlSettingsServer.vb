@@ -49,9 +49,11 @@ Public Class ControlSettingsServer
     End Sub
 
     Public Sub SaveItems() Implements ISettingsControl.SaveItems
-        ' CType throws on empty or non-numeric text, and because the timeout is set first, the URL
-        ' is then not saved either.
-        Statics.LORVAFENConfiguration.SetServerTimeout(CType(TextBoxServerTimeout.Text, Integer))
+        ' Empty or non-numeric text keeps the stored timeout.
+        Dim ServerTimeoutValue As Integer
+        If Integer.TryParse(TextBoxServerTimeout.Text, ServerTimeoutValue) Then
+            Statics.LORVAFENConfiguration.SetServerTimeout(ServerTimeoutValue)
+        End If
         Statics.LORVAFENConfiguration.SetServerURL(ComboBoxServerURL.Text)
 
         'Update history
