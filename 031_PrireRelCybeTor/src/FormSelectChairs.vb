@@ -25,6 +25,7 @@ Public Class FormSelectChairs
     End Sub
 
     Protected Overloads Overrides Sub OnLoad(ByVal e As System.EventArgs)
+        MyBase.OnLoad(e)
         ' bind selector list
         ListBoxChairs.DataSource = _SelectorList
         ' Value and display members are set only when the list has chairs.
