@@ -9,6 +9,7 @@ Public Class ExternalVendorForm : Inherits PrireRel.CybeTor.Controls.FormSuper
     End Sub
 
     Protected Overrides Sub OnLoad(ByVal e As System.EventArgs)
+        MyBase.OnLoad(e)
         ' Vendors come from the list named "DefaultExternalVendorList" under the application
         ' startup folder.
         Dim ExternalVendorProvider As New PrireRel.CybeTor.IExternalVendor.ExternalVendorProvider(Application.StartupPath, "DefaultExternalVendorList")
