@@ -45,6 +45,7 @@ Public Class FormJournalParserPhrasesEdit
     End Property
 
     Protected Overrides Sub OnLoad(ByVal e As System.EventArgs)
+        MyBase.OnLoad(e)
         PIStd.RichTextBoxInput.Focus()
     End Sub
 End Class
