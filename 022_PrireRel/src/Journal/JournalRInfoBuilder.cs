@@ -297,6 +297,7 @@ namespace PrireRel.Journal
 			Type tt = null;
 			bool holdsSchema = false;
 
+			try {
 			foreach (string oFile in DllList) {
 
 				fileName = oFile;
@@ -337,7 +338,9 @@ namespace PrireRel.Journal
 					}
 				}
 			}
-			AppDomain.Unload(newDomain);
+			} finally {
+				AppDomain.Unload(newDomain);
+			}
 
 			return returnList;
 		}
