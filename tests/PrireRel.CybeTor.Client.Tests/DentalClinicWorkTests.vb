@@ -92,6 +92,35 @@ Public Class DentalClinicWorkTests
     End Sub
 
     <Test>
+    Public Sub APatientSavedTwiceWithoutItsClinicLogsOneDeparture()
+        LoginTests.LogInAsAdmin()
+        Main.LORVAFENPatientPluginManager = New PatientPluginManager()
+        ' The record's tabs open their views through the UIP system, as after Main's login.
+        Main.LORVAFENUserConfiguration = New Config.UserConfiguration
+        Main.LORVAFENUserConfiguration.Load()
+        Main.InitUIPSystem()
+        DataManagerFactory.ContractInvoiceDataManager = New ContractInvoiceManager()
+        DataManagerFactory.ContractDatamanager = New ContractManager()
+        DataManagerFactory.HealthcareDataManager = New HealthcareManager()
+        UtilityFunctions.InitUIPModules()
+        Dim patient As PatientObject = DataManagerFactory.PatientDataManager.Create(New PatientObject With {.Cpr = "0202154236", .FirstName = "Ida", .LastName = "Holm", .PatientStatus = 1, .IsArchived = False, .ManualEditingAllowed = True, .Zip1 = 8000, .PreferredDentalClinicid = 1})
+        Main.IsRunning = True
+        Using window As New FormPatient(patient)
+            ' The clinic removed in the window, then Gem pressed twice.
+            CType(window.Controls.Find("ControlClinicSelectorPatientClinicReg", True)(0), PrireRel.CybeTor.Controls.ClinicSelector).Clinic = Nothing
+            Dim save As Reflection.MethodInfo = GetType(FormPatient).GetMethod("Save", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+            save.Invoke(window, Nothing)
+            save.Invoke(window, Nothing)
+        End Using
+        Main.IsRunning = False
+
+        Dim filters As New PrireRel.Data.DataFilterList
+        filters.Add(New PrireRel.Data.Filters.SingleFieldFilter("entityId", patient.EntityId))
+        filters.Add(New PrireRel.Data.Filters.SingleFieldFilter("type", CInt(PrireRel.General.PatientEventObject.EventType.atDeparture)))
+        Assert.AreEqual(1, DataManagerFactory.PatientEventDataManager.GetDataList(filters).Count)
+    End Sub
+
+    <Test>
     Public Sub ANewInvoiceIsDatedToday()
         Dim header As New InvoiceHeaderControl()
         header.Invoice = New ContractInvoiceObject()
