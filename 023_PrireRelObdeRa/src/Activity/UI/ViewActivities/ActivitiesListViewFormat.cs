@@ -168,7 +168,7 @@ namespace PrireRel.ObdeRa.Activity.UI.ViewActivities
                             // "05-03-2021 14:30 (AB)", while the data keeps the nullable DateTime
                             // for sorting.
                             PersonObject last_modified_by = (PersonObject)persons.GetDataObjectByKey(DO.LastModifiedByUserId.ToString());
-                            text.Add($"{DO.LastModifiedDateTime.Value.ToString("dd-MM-yyyy HH:mm")} ({last_modified_by.Initials})");
+                            text.Add($"{DO.LastModifiedDateTime.Value.ToString("dd-MM-yyyy HH:mm")} ({(last_modified_by != null ? last_modified_by.Initials : "ukendt")})");
                         }
                         else
                         {
