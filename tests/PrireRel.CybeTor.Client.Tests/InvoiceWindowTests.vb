@@ -33,4 +33,30 @@ Public Class InvoiceWindowTests
         End Using
     End Sub
 
+    <Test>
+    Public Sub ACorrectionTypedInALineIsInItsTotalOnceTheNextLineIsChosen()
+        LoginTests.LogInAsAdmin()
+        PrireRel.CybeTor.Data.DataManagerFactory.HealthcareDataManager = New HealthcareManager
+        Dim invoice As New ContractInvoiceObject()
+        invoice.ContractInvoiceLines = New List(Of ContractInvoiceLineObject) From {
+            New ContractInvoiceLineObject With {.HealthcareId = 1101, .Amount = 1, .UnitPrice = 250},
+            New ContractInvoiceLineObject With {.HealthcareId = 1101, .Amount = 1, .UnitPrice = 250}}
+        Dim clinic As Clinic.DL.ClinicObject = CType(PrireRel.CybeTor.Data.DataManagerFactory.ClinicDataManager.GetObjectByID("1"), Clinic.DL.ClinicObject)
+
+        Using window As New FormContractInvoiceLines
+            window.HeaderInfo = New InvoiceHeaderInfo With {.Invoice = invoice, .Clinic = clinic,
+                .Patient = New Patient.DL.PatientObject With {.Cpr = "0303154236", .PrivateClinicid = 1}}
+            window.Show()
+
+            ' A correction of 15 typed in the first line's Korrektion, then the second line chosen.
+            Dim grid As DataGrid = CType(window.Controls.Find("DataGridInvoiceLines", True)(0), DataGrid)
+            grid.CurrentCell = New DataGridCell(0, 4)
+            grid(0, 4) = "15"
+            grid.CurrentCell = New DataGridCell(1, 4)
+
+            ' Ialt of the line left: amount times price plus the correction.
+            Assert.That(grid(0, 7), [Is].EqualTo(FormatNumber(CDbl(grid(0, 3)) + 15, 2)))
+        End Using
+    End Sub
+
 End Class
