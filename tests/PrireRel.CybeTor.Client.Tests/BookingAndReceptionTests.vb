@@ -225,4 +225,25 @@ Public Class BookingAndReceptionTests
         Assert.AreEqual(monday.AddDays(7), CType(New AvailabilityManager().GetObjectByID(original.UniqueKey), AvailabilityObject).ValidTo.Date)
     End Sub
 
+    <Test>
+    Public Sub ABookingLastChangedByAUserWhoIsNoDentistIsListedInThePatientsBookings()
+        LoginTests.LogInAsAdmin()
+        Main.IsRunning = True
+        Using window As New Form(), bookings As New ControlBookingList()
+            window.Controls.Add(bookings)
+            window.Show()
+            bookings.ViewMode = ControlBookingList.ViewModeOptions.SinglePatientDateSpan
+            Dim list As PrireRel.Controls.ListView = bookings.GetType().GetProperty("CL", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(bookings)
+
+            ' A booking of the patient's Bookinger tab, last changed by user 999, who is in no dentist list.
+            Dim booking As Booking.DL.BookingObject = DataManagerFactory.BookingDataManager.Create(New Booking.DL.BookingObject With {
+                .PatientId = 1, .PrimaryDentistId = 1, .StartTime = Date.Today.AddHours(8), .EndTime = Date.Today.AddHours(9), .Status = 300,
+                .LastModifiedDateTime = Date.Today.AddHours(7), .LastModifiedByUserId = 999})
+            list.Populate({booking})
+
+            Assert.AreEqual(1, list.Items.Count)
+        End Using
+        Main.IsRunning = False
+    End Sub
+
 End Class
