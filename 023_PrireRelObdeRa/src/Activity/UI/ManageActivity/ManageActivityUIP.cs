@@ -1516,7 +1516,8 @@ namespace PrireRel.ObdeRa.Activity.UI.ManageActivity
 				_ctrlMA.textBoxParticipantCount.Text = _activityObject.NrOfParticipants + "";
 
 				_ctrlMA.comboBoxStatus.SelectedValue = _activityObject.StatusId.ToString();
-				_ctrlMA.labelCreatedByUserId.Text = ((PersonObject)DataManagerFactory.personDataManager.GetObjectByID(_activityObject.DocumentedBy.ToString())).Name;
+				PersonObject createdBy = (PersonObject)DataManagerFactory.personDataManager.GetObjectByID(_activityObject.DocumentedBy.ToString());
+				_ctrlMA.labelCreatedByUserId.Text = createdBy != null ? createdBy.Name : "ukendt";
 
 				if (_activityObject.NotificationMedia != null)
 				{
