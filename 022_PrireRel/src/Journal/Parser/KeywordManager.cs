@@ -135,16 +135,12 @@ namespace PrireRel.Journal.Parser
 				// This overload also checks isInitialized. It runs only because that flag is set
 				// after the call returns.
 				KeywordManager.initialize(doc);
+				isInitialized = true;
 				}
 				else
 				{
                     System.Console.WriteLine("Error: Keyword file '" + keywordFileName + "' not found");
 				}
-
-				// The flag is set even when the file is missing, so later calls with a valid file
-				// name are ignored and every map stays null. Lookups then throw
-				// NullReferenceException rather than returning false.
-				isInitialized = true;
 			}
 		}
 		
