@@ -163,6 +163,7 @@ Public MustInherit Class ControlAdminDataManagerBind
 
 
         Me.DL = Me.GetDataList()
+        Me.BAL = Me.DL.ToArrayList()
 
 
         Dim BO As PrireRel.Data.DataObject
