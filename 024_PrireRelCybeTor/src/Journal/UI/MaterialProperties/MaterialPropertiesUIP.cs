@@ -324,12 +324,11 @@ namespace PrireRel.CybeTor.Journal.UI.MaterialProperties
 
             if (this.IsDirty) // There might be unsaved data
             {
-                // The dirty flag is cleared before asking. If the user answers No, the window
-                // stays open and the next Close completes without asking.
-                this.IsDirty = false;
-
+                // The dirty flag is cleared only on Yes. If the user answers No, the window
+                // stays open and the next Close asks again.
                 if (DisplayUserMessage(MSG_ONCLOSE, MessageBoxButtons.YesNo) == DialogResult.Yes)
                 {
+                    this.IsDirty = false;
                     this.OnFunctionCompletion(this, new FunctionCompleteEventArgs(enumFunctionCompletionStatus.Canceled, fc));
                 }
             }
