@@ -956,14 +956,14 @@ namespace PrireRel.CybeTor.Invoice.UI.InvoiceOverview
                 // gives 500 + 200 + 150 = 850. Otherwise it gives 500 + 150 = 650.
                 if (invoice.ConsiderLastYearBalance)
                 {
-                    if (invoice.BalanceBeforeBill != null)
+                    if (invoice.BalanceBeforeBill != null && patientInfo != null)
                     {
                         newBalance = newBalance + (patientInfo.CurrentGrantBalance.Value + patientInfo.LastYearGrantBalance.Value);
                     }
                 }
                 else
                 {
-                    if (invoice.BalanceBeforeBill != null)
+                    if (invoice.BalanceBeforeBill != null && patientInfo != null)
                     {
                         newBalance = newBalance + patientInfo.CurrentGrantBalance.Value;
                     }
