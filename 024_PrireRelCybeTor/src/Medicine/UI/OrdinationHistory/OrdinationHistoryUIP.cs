@@ -133,9 +133,7 @@ namespace PrireRel.CybeTor.Medicine.UI.OrdinationHistory
 			this.userCtrl.menuNewReceipt.Click				+= new EventHandler(OnCreateNewReceipt);
 			this.userCtrl.copySelectedOrdButton.Click		+= new EventHandler(OnCopySelectedOrdination);
 			this.userCtrl.menuShowOrdinations.Click			+= new EventHandler(OnShowOrdination);
-			// Double-click and ItemActivate both open the ordination. One activation can therefore
-			// raise both events.
-			this.userCtrl.medicineHistoryCLV.DoubleClick	+= new EventHandler(OnShowOrdination);
+			// ItemActivate opens the ordination, on a double-click as on Enter.
 			this.userCtrl.medicineHistoryCLV.ItemActivate	+= new EventHandler(OnShowOrdination);
 			this.userCtrl.menuItemApprove.Click				+= new EventHandler(OnApproval);
 			this.userCtrl.menuPrintList.Click				+= new EventHandler(OnPrintList);
