@@ -264,6 +264,30 @@ namespace PrireRel.CybeTor.Tests
             Assert.AreEqual(PrireRel.CybeTor.Properties.Resources.materialPropertiesUIPConfirmClose, shownText);
         }
 
+        [Test]
+        public void AMaterialsNoteKeptAfterNoIsAskedAboutAgainOnTheNextLuk()
+        {
+            PatientObject patient = ServerLogin.LogInWithNewPatient(new PatientObject { PatientId = 0, Firstname = "Materiale" });
+            MaterialPropertiesUIP m19 = new MaterialPropertiesUIP();
+            m19.setLoggedUserProfile(new UserProfile(1, "admin", "M19", DateTime.Now));
+            MaterialItem xylocain = BusinessManagers.continuationBusinessManager(patient).createMaterialItem();
+            xylocain.SKSCode = "N01BB02";
+            m19.startFunction(new FunctionArguments { { "materialItem", xylocain }, { "patientObject", patient } });
+            new ToolContextWrapper().WrapUIP(m19);
+            ((MaterialPropertiesControl)m19.MainControl).textBoxTA.Text = "Ny note";
+            int asked = 0;
+            Timer no = new Timer { Interval = 100 };
+            no.Tick += delegate { foreach (Form box in Application.OpenForms.Cast<Form>().Where(f => f.GetType().Name == "MessageBoxForm").ToList()) { asked++; box.DialogResult = DialogResult.No; } };
+            no.Start();
+
+            m19.MenuItemEscapeKey.PerformClick();
+            m19.MenuItemEscapeKey.PerformClick();
+            no.Stop();
+
+            Assert.AreEqual(2, asked);
+            Assert.IsFalse(m19.IsCompleted);
+        }
+
         /// <summary>A DZ012 diagnose on the whole patient with its BEAO00 phase, committed, as a quick schema's button makes them.</summary>
         private static InterventionItem CommittedPhase(ContinuationBusinessManager cbm)
         {
