@@ -288,6 +288,17 @@ namespace PrireRel.CybeTor.Tests
             Assert.IsFalse(m19.IsCompleted);
         }
 
+        [Test]
+        public void AMaterialSchemaStoresOnlyTheEntriesFilledIn()
+        {
+            PrireRel.CybeTor.Journal.BM.MaterialSchema.MaterialSchemaDataObject schema = new PrireRel.CybeTor.Journal.BM.MaterialSchema.MaterialSchemaDataObject { GepjId = -1 };
+            schema.Material_a_1 = "Alginat";
+
+            schema.PrepareForSave();
+
+            Assert.AreEqual(1, schema.JournalInterventionResult.SubResults.Count);
+        }
+
         /// <summary>A DZ012 diagnose on the whole patient with its BEAO00 phase, committed, as a quick schema's button makes them.</summary>
         private static InterventionItem CommittedPhase(ContinuationBusinessManager cbm)
         {
