@@ -891,10 +891,10 @@ namespace PrireRel.CybeTor.Journal.UI.SCOR
                 {
                     if (!JournalHelper.PermanentTooth(anatoId) && !HasExistingActiveDiagnosesAtLocation("DK007R", anatoId, cbm.Diagnoses))
                     {
+                        CloseOpenDiagnosesOnTooth(anatoId, cbm);
                         LocationReference lr = new LocationReference(anatoId);
                         DiagnoseItem di = cbm.createDiagnoseItem("DK007R", lr, parentDiagnose);
                         di.Status.SKScode = "TMTABA01";
-                        CloseOpenDiagnosesOnTooth(anatoId, cbm);
                     }
                 }
             }
