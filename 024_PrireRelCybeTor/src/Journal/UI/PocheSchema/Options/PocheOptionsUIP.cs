@@ -72,6 +72,7 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema.Options
 
 				base.OnFunctionCompletion(this, ea);
 			}
+			Close();
 		}
 	}
 }
