@@ -243,6 +243,19 @@ namespace PrireRel.CybeTor.Tests
         }
 
         [Test]
+        public void ThePocheOptionsCloseOnOK()
+        {
+            PocheOptionsUIP m4006 = new PocheOptionsUIP();
+            m4006.startFunction(new FunctionArguments { { "patientObject", new PatientObject() } });
+            bool closed = false;
+            m4006.FunctionCompleted += delegate { closed = true; };
+
+            m4006.MenuItemOK.PerformClick();
+
+            Assert.IsTrue(closed);
+        }
+
+        [Test]
         public void AMaterialsNoteLeftUnaddedIsAskedAboutInWords()
         {
             PatientObject patient = ServerLogin.LogInWithNewPatient(new PatientObject { PatientId = 0, Firstname = "Materiale" });
