@@ -203,7 +203,8 @@ namespace PrireRel.CybeTor.Journal.UI.XRaySchema
 		/// <summary>
 		/// Loads the image list of _rItem into _imageHash and the control. Entries are
 		/// ';'-separated; each has the fields file name, categories joined by '|', date and note,
-		/// split on ','. Empty entries, such as the one after a trailing ';', are skipped.
+		/// split on ','; the note is the rest of the entry, its ';' and '%' written as %3B and %25.
+		/// Empty entries, such as the one after a trailing ';', are skipped.
 		/// </summary>
 		internal void ReadPictureData()
 		{
@@ -250,7 +251,7 @@ namespace PrireRel.CybeTor.Journal.UI.XRaySchema
 					continue;
 
 				// filename, "catagory names", datestamp, note
-				fields = imgInfo.Split(',');
+				fields = imgInfo.Split(new char[] { ',' }, 4);
 
 				buffer = new ImageInfo();
 				buffer._imageFileName = fields[0];
@@ -262,7 +263,7 @@ namespace PrireRel.CybeTor.Journal.UI.XRaySchema
 				// ToShortDateString, so both sides depend on the same culture.
 				buffer._imageDateTime = DateTime.Parse(fields[2]);
 
-				buffer._note = fields[3];
+				buffer._note = fields[3].Replace("%3B", ";").Replace("%25", "%");
 
 				// The hash key is the number between the first '_' and the first '.', e.g.
 				// "p_12.bmp" gives 12; two files with the same number share one key.
@@ -470,7 +471,7 @@ namespace PrireRel.CybeTor.Journal.UI.XRaySchema
 				// an empty string.
 				imageData = buffer._imageFileName + "," + catagories
 					+ "," + buffer._imageDateTime.ToShortDateString()
-					+ "," + buffer._note + ";" + imageData;
+					+ "," + (buffer._note ?? "").Replace("%", "%25").Replace(";", "%3B") + ";" + imageData;
 			}
 
 			ri.addString(XRayUIP.SKS_XRAY_IMAGE_DATA, imageData);
