@@ -110,7 +110,6 @@ namespace PrireRel.CybeTor.Journal.UI.SelectSchemaToView
             this._schemaListView.UseCompatibleStateImageBehavior = false;
             this._schemaListView.View = System.Windows.Forms.View.Details;
 
-            this._schemaListView.Enter += new System.EventHandler(this.OnEnter);
             this._schemaListView.SelectedIndexChanged += new System.EventHandler(this.OnSelectedIndexChange);
             this._schemaListView.DoubleClick += new System.EventHandler(this.OnDoubleClick);
             // 
@@ -300,8 +299,8 @@ namespace PrireRel.CybeTor.Journal.UI.SelectSchemaToView
         }
 
         /// <summary>
-        /// Focusing the list also raises _openSchema, so tabbing into it opens the selected form,
-        /// the same as a double-click.
+        /// Raises _openSchema as a double-click does. It is not hooked to the list's focus (Enter),
+        /// which would open the selected form when the list is merely tabbed or clicked into.
         /// </summary>
         private void OnEnter(object sender, EventArgs e)
         {
