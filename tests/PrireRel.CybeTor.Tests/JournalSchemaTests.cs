@@ -21,6 +21,7 @@ using PrireRel.CybeTor.Journal.UI.MaterialsView;
 using PrireRel.CybeTor.Journal.UI.PocheSchema.Data;
 using PrireRel.CybeTor.Journal.UI.PocheSchema.Options;
 using PrireRel.CybeTor.Journal.UI.SCOR;
+using PrireRel.CybeTor.Journal.UI.SelectSchemaToView;
 using PrireRel.CybeTor.Patient.DL;
 using PrireRel.Framework;
 using PrireRel.Journal.Parser.Exceptions;
@@ -253,6 +254,29 @@ namespace PrireRel.CybeTor.Tests
             m4006.MenuItemOK.PerformClick();
 
             Assert.IsTrue(closed);
+        }
+
+        [Test]
+        public void TheSchemaListOpensNoSchemaWhenItIsTabbedInto()
+        {
+            using (Form form = new Form())
+            {
+                SelectSchemaToViewControl m572 = new SelectSchemaToViewControl();
+                form.Controls.Add(m572);
+                bool opened = false;
+                m572._openSchema += delegate { opened = true; };
+                System.Windows.Forms.ListView list = (System.Windows.Forms.ListView)m572.Controls.Find("_schemaListView", true)[0];
+                list.Items.Add("Poche").Selected = true;
+                form.Show();
+                m572.Controls.Find("_deptComboBox", true)[0].Focus();
+                Application.DoEvents();
+
+                list.Focus();
+                Application.DoEvents();
+
+                Assert.IsTrue(list.Focused);
+                Assert.IsFalse(opened);
+            }
         }
 
         [Test]
