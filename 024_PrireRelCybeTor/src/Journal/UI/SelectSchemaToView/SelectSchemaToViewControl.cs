@@ -111,7 +111,6 @@ namespace PrireRel.CybeTor.Journal.UI.SelectSchemaToView
             this._schemaListView.View = System.Windows.Forms.View.Details;
 
             this._schemaListView.SelectedIndexChanged += new System.EventHandler(this.OnSelectedIndexChange);
-            this._schemaListView.DoubleClick += new System.EventHandler(this.OnDoubleClick);
             // 
             // columnHeader1
             // 
@@ -288,7 +287,8 @@ namespace PrireRel.CybeTor.Journal.UI.SelectSchemaToView
 
         /// <summary>
         /// Listeners get the list view as sender and null args, so they must read the selection
-        /// from the list themselves.
+        /// from the list themselves. It is not hooked to the list's DoubleClick: a double-click also
+        /// raises the list's ItemActivate, which the screen handles, and would open the form twice.
         /// </summary>
         private void OnDoubleClick(object sender, EventArgs e)
         {
@@ -299,7 +299,7 @@ namespace PrireRel.CybeTor.Journal.UI.SelectSchemaToView
         }
 
         /// <summary>
-        /// Raises _openSchema as a double-click does. It is not hooked to the list's focus (Enter),
+        /// Raises _openSchema as OnDoubleClick does. It is not hooked to the list's focus (Enter),
         /// which would open the selected form when the list is merely tabbed or clicked into.
         /// </summary>
         private void OnEnter(object sender, EventArgs e)
