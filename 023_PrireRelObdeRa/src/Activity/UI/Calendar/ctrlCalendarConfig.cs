@@ -72,12 +72,16 @@ namespace PrireRel.ObdeRa.Activity.UI.Calendar
 
         public void populateMemory()
         {
-            // Each int.Parse throws on empty, non-numeric or out-of-range text. A failure on a
-            // later line leaves the fields above it already changed.
-            cc.CalendarFontSize = int.Parse(this.textBoxCalendarFontSize.Text);
-            cc.WorkDayStartHour = int.Parse(this.textBoxWorkDayStartHour.Text);
-            cc.WorkDayEndHour = int.Parse(this.textBoxWorkDayEndHour.Text);
-            cc.ColumnWidthBeforeColorOnly = int.Parse(this.textBoxColumnWithBeforeColorOnly.Text);
+            // A field whose text is empty, non-numeric or out of range keeps its previous value.
+            int value;
+            if (int.TryParse(this.textBoxCalendarFontSize.Text, out value))
+                cc.CalendarFontSize = value;
+            if (int.TryParse(this.textBoxWorkDayStartHour.Text, out value))
+                cc.WorkDayStartHour = value;
+            if (int.TryParse(this.textBoxWorkDayEndHour.Text, out value))
+                cc.WorkDayEndHour = value;
+            if (int.TryParse(this.textBoxColumnWithBeforeColorOnly.Text, out value))
+                cc.ColumnWidthBeforeColorOnly = value;
             if (this.checkBoxShowSaturday.Checked)
                 cc.ShowSaturday = true;
             else
