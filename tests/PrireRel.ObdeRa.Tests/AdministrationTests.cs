@@ -7,6 +7,7 @@ using NUnit.Framework;
 using PrireRel.Configuration;
 using PrireRel.Data.Filters;
 using PrireRel.General.MedCom;
+using PrireRel.ObdeRa.Activity.UI.Calendar;
 using PrireRel.ObdeRa.Activity.UI.ManageAvailability;
 using PrireRel.ObdeRa.ActivityNotificationTemplate.DL;
 using PrireRel.ObdeRa.ActivityNotificationTemplate.UI;
@@ -194,6 +195,20 @@ namespace PrireRel.ObdeRa.Tests
                 .Invoke(uip, new object[] { null, new PrireRel.ObdeRa.MedCom.UI.Address.MedComAddressImportEventArgs(new System.IO.FileNotFoundException()) });
 
             Assert.AreEqual("Importen fejlede", uip.MainControl.Controls.Find("labelStatusValue", true).Single().Text);
+        }
+
+        [Test]
+        public void ACalendarSettingLeftEmptyKeepsItsValueWhileTheOthersAreSaved()
+        {
+            // As Fil > Indstillinger > Kalender: the font size changed, the start hour emptied, then Gem.
+            CalendarConfig calendar = (CalendarConfig)ConfigFactory.configuration(CalendarConfig.ConfigID);
+            int startHour = calendar.WorkDayStartHour;
+            ctrlCalendarConfig page = new ctrlCalendarConfig();
+            page.Controls.Find("textBoxCalendarFontSize", true).Single().Text = "9";
+            page.Controls.Find("textBoxWorkDayStartHour", true).Single().Text = "";
+            page.populateMemory();
+
+            Assert.AreEqual(new[] { 9, startHour }, new[] { calendar.CalendarFontSize, calendar.WorkDayStartHour });
         }
 
         private static void Click(Control screen, string button)
