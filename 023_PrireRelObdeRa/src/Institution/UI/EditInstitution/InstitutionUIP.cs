@@ -187,13 +187,14 @@ namespace PrireRel.ObdeRa.Institution.UI.EditInstitution
             else
                 institution.HealthcarePerson3 = null;
 
+            // Set before Update, so the stored record says it was edited since creation.
+            institution.EditedSinceCreation = true;
+
             // save the data
             DataManagerFactory.institutionDataManager.Update(institution);
 
             // update status in the UIP
             ctrl.ButtonInstitutionInformationSave.Enabled = false;
-            // Set after Update, so the stored record is the one saved before this flag is set.
-            institution.EditedSinceCreation = true;
             HasChanges = false;
             return true;
         }
