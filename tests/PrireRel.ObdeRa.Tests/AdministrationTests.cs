@@ -18,6 +18,8 @@ using PrireRel.ObdeRa.Config.UI;
 using PrireRel.ObdeRa.MedCom.UI.Messages;
 using PrireRel.ObdeRa.Data;
 using PrireRel.ObdeRa.Framework;
+using PrireRel.ObdeRa.Institution.DL;
+using PrireRel.ObdeRa.Institution.UI.EditInstitution;
 using PrireRel.ObdeRa.Parent.DL;
 using PrireRel.ObdeRa.Parent.UI.ManageChildren;
 using PrireRel.ObdeRa.Relation.DL;
@@ -209,6 +211,22 @@ namespace PrireRel.ObdeRa.Tests
             page.populateMemory();
 
             Assert.AreEqual(new[] { 9, startHour }, new[] { calendar.CalendarFontSize, calendar.WorkDayStartHour });
+        }
+
+        [Test]
+        public void AnInstitutionSavedForTheFirstTimeIsStoredAsEditedSinceItsCreation()
+        {
+            // As Fil > Opret > Institution stores it, then its record's Gem after a change.
+            InstitutionObject institution = (InstitutionObject)DataManagerFactory.institutionDataManager.Create(new InstitutionObject { Name = "Solsikken", InstitutionCode = "77", InstitutionType = 3 });
+            institution.EditedSinceCreation = false;
+            InstitutionUIP record = new InstitutionUIP();
+            record.startFunction(new FunctionArguments { { "institutionObject", institution } });
+            record.MainControl.Controls.Find("TextBoxInstitutionConcact", true).Single().Text = "Lone";
+            Click(record.MainControl, "ButtonInstitutionInformationSave");
+
+            // Read back as a new start of the client does, past the kept copy.
+            InstitutionObject stored = (InstitutionObject)new InstitutionDataManager().GetObjectByID(institution.InstitutionId.ToString());
+            Assert.AreEqual(true, stored.EditedSinceCreation);
         }
 
         private static void Click(Control screen, string button)
