@@ -1288,8 +1288,8 @@ namespace PrireRel.ObdeRa.Activity.UI.ManageActivity
 			//time opdateres kun med selected item
 			TimeSlotObject selectedTimeSlot = null;
 
-			// A single slot is applied directly. With several, the user picks one, and cancelling
-			// leaves the form unchanged. OK with nothing selected passes null on.
+			// A single slot is applied directly. With several, the user picks one, and cancelling,
+			// or OK with nothing selected, leaves the form unchanged.
 			if (tsl.Length > 1)
 			{
 				if (fgl.ShowDialog(this._ctrlMA) == DialogResult.OK)
@@ -1297,6 +1297,10 @@ namespace PrireRel.ObdeRa.Activity.UI.ManageActivity
 					if (fgl.listViewMain.SelectedItems.Count > 0)
 					{
 						selectedTimeSlot = (TimeSlotObject)fgl.listViewMain.SelectedItems[0].Tag;
+					}
+					else
+					{
+						return;
 					}
 				}
 				else
