@@ -1,5 +1,7 @@
 using System;
 using System.Collections.Generic;
+using System.Linq;
+using System.Windows.Forms;
 using NUnit.Framework;
 using PrireRel.General;
 using PrireRel.ObdeRa.Activity.DL;
@@ -63,6 +65,30 @@ namespace PrireRel.ObdeRa.Tests
             // As Aktiviteter's "Udskriv aktivitet(er)" builds its report data.
             var row = new PrireRel.ObdeRa.Print.DataSets.ActivityDataSet(new[] { saved }).Tables["activityData"].Rows[0];
             Assert.AreEqual(saved.LastModifiedDateTime.Value, row["AendretDato"]);
+        }
+
+        [Test]
+        public void OkInTheListOfFreeTimesWithNoTimeChosenLeavesTheActivityAsItWas()
+        {
+            LogIn();
+            int dentistId = PrireRel.Framework.Statics.TMCUser.UserId;
+            DateTime start = DateTime.Today.AddDays(4).AddHours(9);
+            DataManagerFactory.availabilityDataManager.Create(new AvailabilityObject { DentistId = dentistId, ChairId = 1, DayOfWeek = 0, Period = 0, AllocationType = 0,
+                StartTime = DateTime.Today.AddHours(8), EndTime = DateTime.Today.AddHours(16), ValidFrom = DateTime.Today, ValidTo = DateTime.Today.AddDays(30) });
+            ActivityObject activity = (ActivityObject)DataManagerFactory.activityDataManager.Create(new ActivityObject { StartTime = start, MeetingTime = start, EndTime = start.AddMinutes(30),
+                ChairIds = new List<int> { 1 }, PrimaryDentistId = dentistId, Status = BookingObject.STATUS_INFORMED, BookingTypeId = 600000002 });
+            ManageActivityUIP window = new ManageActivityUIP();
+            window.startFunction(new FunctionArguments { { "activityObject", activity } });
+            DateTimePicker date = (DateTimePicker)window.MainControl.Controls.Find("dateTimePickerActivityDate", true)[0];
+            DateTime shown = date.Value;
+
+            // "Find flere" lists several free times; OK is pressed with none chosen.
+            Timer ok = new Timer { Interval = 200 };
+            ok.Tick += (s, e) => { foreach (Form f in Application.OpenForms.OfType<PrireRel.ObdeRa.Controls.frmGenericList>().ToList()) { ok.Stop(); f.DialogResult = DialogResult.OK; } };
+            ok.Start();
+            ((IButtonControl)window.MainControl.Controls.Find("buttonFindMoreTimeSlots", true)[0]).PerformClick();
+
+            Assert.AreEqual(shown, date.Value);
         }
 
         /// <summary>Logs in as the client's start does, with the general configuration the booking manager reads.</summary>
