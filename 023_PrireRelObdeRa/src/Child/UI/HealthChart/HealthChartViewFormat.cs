@@ -31,11 +31,11 @@ namespace PrireRel.ObdeRa.Child.UI.HealthChart
 				}
 				else if(colHeader.Text.ToLower() == "beskrivelse")
 				{
-					a.Add("Beskrivelse");
+					a.Add(ill.Description);
 				}
 				else if(colHeader.Text.ToLower() == "dato")
 				{
-					a.Add("Dato");
+					a.Add(ill.DiagnoseDate.ToString("dd-MM-yyyy"));
 				}
 				else if(colHeader.Text.ToLower() == "kontrol dato")
 				{
