@@ -6,7 +6,9 @@ using PrireRel.Configuration;
 using PrireRel.Data;
 using PrireRel.Data.Filters;
 using PrireRel.Framework;
+using PrireRel.ObdeRa.Child.BM.HealthChart;
 using PrireRel.ObdeRa.Child.DL;
+using PrireRel.ObdeRa.Child.UI.HealthChart;
 using PrireRel.ObdeRa.Data;
 using PrireRel.ObdeRa.TemporaryCprNumber;
 
@@ -72,6 +74,18 @@ namespace PrireRel.ObdeRa.Tests
                 Assert.AreEqual(1, int.Parse(boy.Substring(6)) % 2, boy);
             }
             Assert.AreEqual("0503", generator.Generate("0503", true));
+        }
+
+        [Test]
+        public void AnIllnessListedInTheHealthChartShowsItsDescriptionAndDate()
+        {
+            PrireRel.Controls.ListView list = new PrireRel.Controls.ListView();
+            list.Columns.Add("Beskrivelse");
+            list.Columns.Add("Dato");
+            JournalSchemaHealthChartDataObject.IllnessWrapper illness = new JournalSchemaHealthChartDataObject.IllnessWrapper { Description = "Mæslinger", DiagnoseDate = new DateTime(2024, 3, 5) };
+            list.Populate(new[] { illness }, new HealthChartIllnessViewFormat());
+
+            Assert.AreEqual(new[] { "Mæslinger", "05-03-2024" }, new[] { list.Items[0].SubItems[0].Text, list.Items[0].SubItems[1].Text });
         }
 
         private class ServerConfig : IServerConfig
