@@ -147,8 +147,8 @@ namespace PrireRel.CybeTor.Admin.UI.LocalDrugCatalog
 			// 
 			// LocalDrugCatalogControl
 			// 
-			this.Controls.Add( this.panel1 );
 			this.Controls.Add( this.clvLocalDrugCatalog );
+			this.Controls.Add( this.panel1 );
 			this.Name = "ctrlAdminLocalCatalog";
 			this.Size = new System.Drawing.Size( 704, 480 );
 			this.panel1.ResumeLayout( false );
