@@ -24,7 +24,8 @@ namespace PrireRel.CybeTor.Tests
     /// is listed in its history (Historik, M650) with the login of who saved it, and the web health
     /// schema's request (M7640B) is sent; F8 in the booking search (M4500) stores the status of its
     /// shortcut box for the selected booking; these three against the application-server stand-in.
-    /// A patient window shows its screen beside its left menu, not over it.
+    /// A patient window shows its screen beside its left menu, not over it, and the local drug
+    /// catalogue (M160E) its list above its search button.
     /// </summary>
     [TestFixture]
     public class DentalClinicWorkTests
@@ -127,6 +128,18 @@ namespace PrireRel.CybeTor.Tests
 
                 Assert.IsFalse(viewPort.Bounds.IntersectsWith(frame.Controls.Find("panelLHSmenu", true)[0].Bounds));
                 Assert.AreEqual(new System.Drawing.Size(600, 400), viewPort.Size);
+            }
+        }
+
+        [Test]
+        public void TheLocalDrugCatalogsListEndsAboveItsSearchButton()
+        {
+            using (var control = new Admin.UI.LocalDrugCatalog.LocalDrugCatalogControl())
+            {
+                control.Size = new System.Drawing.Size(704, 480);
+                control.PerformLayout();
+
+                Assert.AreEqual(control.Controls.Find("panel1", true)[0].Top, control.Controls.Find("clvLocalDrugCatalog", true)[0].Bottom);
             }
         }
     }
