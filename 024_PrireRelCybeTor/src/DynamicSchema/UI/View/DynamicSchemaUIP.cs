@@ -82,6 +82,8 @@ namespace PrireRel.CybeTor.DynamicSchema.UI.View
             _intervention = (InterventionItem)args[CONST_INTERVENTION_OBJECT_KEY];
             _patient = (PrireRel.Interfaces.IPatient)args["patientObject"];
             ResultItem ri = args[CONST_RESULT_ITEM_KEY] as ResultItem;
+            // Only a bool true makes the view read-only; it is read before InitUIP enables saving.
+            viewOnly = (args.Contains("viewOnly") && args["viewOnly"] is bool && (bool)args["viewOnly"]);
             // The patient, the intervention and the schema are all required, otherwise the view
             // refuses to start.
             if (_schema != null && _intervention != null && _patient != null)
@@ -99,8 +101,6 @@ namespace PrireRel.CybeTor.DynamicSchema.UI.View
             {
                 throw new UnableToStartUIPException("M4008 cannot start without patient, intervention and a schema");
             }
-            // Only a bool true makes the view read-only.
-            viewOnly = (args.Contains("viewOnly") && args["viewOnly"] is bool && (bool)args["viewOnly"]);
         }
 
         #region IDisposable Members
