@@ -5,6 +5,8 @@ using System.Linq;
 using System.Reflection;
 using System.Windows.Forms;
 using NUnit.Framework;
+using PrireRel.CybeTor.DynamicSchema.BM;
+using PrireRel.CybeTor.DynamicSchema.UI.View;
 using PrireRel.CybeTor.Framework;
 using PrireRel.CybeTor.Framework.ContextWrappers.ToolContext;
 using PrireRel.CybeTor.Journal.BM;
@@ -31,7 +33,7 @@ namespace PrireRel.CybeTor.Tests
 {
     /// <summary>
     /// The journal's schemas as they are stored and read back, saved after a refusal and closed
-    /// unsaved, a question named by id shown as its sentence, a phase invalidated, a phase's duration shown, a SCOR report registered (M4009), a material typed for an intervention ("Tilføj/Slet materiale", M12) and listed (M14), the term
+    /// unsaved, a question named by id shown as its sentence, a phase invalidated, a dynamic schema opened read-only (M4008) offering no Gem, a phase's duration shown, a SCOR report registered (M4009), a material typed for an intervention ("Tilføj/Slet materiale", M12) and listed (M14), the term
     /// list (Begreber, M72) and a journal line's tooth; all but the first and the duration against the
     /// application-server stand-in, started as for the other server tests.
     /// </summary>
@@ -334,6 +336,30 @@ namespace PrireRel.CybeTor.Tests
             schema.PrepareForSave();
 
             Assert.AreEqual(1, schema.JournalInterventionResult.SubResults.Count);
+        }
+
+        [Test]
+        public void ADynamicSchemaOpenedReadOnlyCannotBeSaved()
+        {
+            PatientObject patient = ServerLogin.LogInWithNewPatient(new PatientObject { PatientId = 0, Firstname = "Skema" });
+            ContinuationBusinessManager cbm = BusinessManagers.continuationBusinessManager(patient);
+            // A schema as the designer (M4040) saves it, the stand-in server giving it its code.
+            string form = DQGenerator.GenerateXML(new DQObject[0], new Group[0]);
+            var schema = (PrireRel.General.SchemaDefinitionObject)PrireRel.CybeTor.Data.DataManagerFactory.SchemaDefinitionDataManager.Create(
+                new PrireRel.General.SchemaDefinitionObject { Name = "Kun læse " + patient.Cpr, TypeId = 1, ConfigData = form, IsActive = true, IsDynamic = true, SKSKode = "", Version = DateTime.Now, ModuleNumber = "" });
+            InterventionItem phase = CommittedPhase(cbm);
+            cbm.Edit();
+            ResultItem entry = cbm.createResultItem(schema.SKSKode);
+            phase.Results.Add(entry);
+            entry.Status.SKScode = "TMTABD01";
+            cbm.Commit();
+            DynamicSchemaUIP m4008 = new DynamicSchemaUIP();
+            m4008.setLoggedUserProfile(new UserProfile(1, "admin", "M4008", DateTime.Now));
+
+            // As the Skemaer tab opens an imported schema.
+            m4008.startFunction(new FunctionArguments { { "schemaDefinitionObject", schema }, { "interventionItem", phase }, { "patientObject", patient }, { "resultItem", entry }, { "viewOnly", true } });
+
+            Assert.IsFalse(m4008.MenuItemSave.Enabled);
         }
 
         /// <summary>A DZ012 diagnose on the whole patient with its BEAO00 phase, committed, as a quick schema's button makes them.</summary>
