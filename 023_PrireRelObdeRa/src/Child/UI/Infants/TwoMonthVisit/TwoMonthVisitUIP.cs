@@ -139,7 +139,7 @@ namespace PrireRel.ObdeRa.Child.UI.Infants.TwoMonthVisit
             if (activeCourses.Length == 0)
             {
 
-                // Without an active course a new one is created with status Closed, so every visit
+                // Without an active course a new one is created in progress, so every visit
                 // is recorded under a course.
                 _course = _BM.newCourseObject(PrireRel.Framework.Statics.TMCUser.UserId, JournalSchemaCourseObject.CourseStatus.InProgress, "2-3 måneders besøg");
             }
