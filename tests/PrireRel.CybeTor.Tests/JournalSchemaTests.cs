@@ -293,36 +293,18 @@ namespace PrireRel.CybeTor.Tests
             new ToolContextWrapper().WrapUIP(m19);
             ((MaterialPropertiesControl)m19.MainControl).textBoxTA.Text = "Ny note";
             // Luk asks "materialPropertiesUIP.ConfirmClose" by id; the box's text (Mono's UIAMessage) is read and answered No from its own message loop.
+            // The note is still unadded after No, so the next Luk asks again.
             string shownText = null;
-            Timer no = new Timer { Interval = 100 };
-            no.Tick += delegate { foreach (Form box in Application.OpenForms.Cast<Form>().Where(f => f.GetType().Name == "MessageBoxForm").ToList()) { no.Stop(); shownText = (string)box.GetType().GetProperty("UIAMessage", BindingFlags.Instance | BindingFlags.NonPublic).GetValue(box); box.DialogResult = DialogResult.No; } };
-            no.Start();
-
-            m19.MenuItemEscapeKey.PerformClick();
-
-            Assert.AreEqual(PrireRel.CybeTor.Properties.Resources.materialPropertiesUIPConfirmClose, shownText);
-        }
-
-        [Test]
-        public void AMaterialsNoteKeptAfterNoIsAskedAboutAgainOnTheNextLuk()
-        {
-            PatientObject patient = ServerLogin.LogInWithNewPatient(new PatientObject { PatientId = 0, Firstname = "Materiale" });
-            MaterialPropertiesUIP m19 = new MaterialPropertiesUIP();
-            m19.setLoggedUserProfile(new UserProfile(1, "admin", "M19", DateTime.Now));
-            MaterialItem xylocain = BusinessManagers.continuationBusinessManager(patient).createMaterialItem();
-            xylocain.SKSCode = "N01BB02";
-            m19.startFunction(new FunctionArguments { { "materialItem", xylocain }, { "patientObject", patient } });
-            new ToolContextWrapper().WrapUIP(m19);
-            ((MaterialPropertiesControl)m19.MainControl).textBoxTA.Text = "Ny note";
             int asked = 0;
             Timer no = new Timer { Interval = 100 };
-            no.Tick += delegate { foreach (Form box in Application.OpenForms.Cast<Form>().Where(f => f.GetType().Name == "MessageBoxForm").ToList()) { asked++; box.DialogResult = DialogResult.No; } };
+            no.Tick += delegate { foreach (Form box in Application.OpenForms.Cast<Form>().Where(f => f.GetType().Name == "MessageBoxForm").ToList()) { asked++; shownText = (string)box.GetType().GetProperty("UIAMessage", BindingFlags.Instance | BindingFlags.NonPublic).GetValue(box); box.DialogResult = DialogResult.No; } };
             no.Start();
 
             m19.MenuItemEscapeKey.PerformClick();
             m19.MenuItemEscapeKey.PerformClick();
             no.Stop();
 
+            Assert.AreEqual(PrireRel.CybeTor.Properties.Resources.materialPropertiesUIPConfirmClose, shownText);
             Assert.AreEqual(2, asked);
             Assert.IsFalse(m19.IsCompleted);
         }
