@@ -17,12 +17,10 @@ Public Class DataGridHealthcareIdColumn
 
 
         Select Case e.KeyChar
-            Case ChrW(13)
-                MessageBox.Show("YES")
-            Case ChrW(8), "0"c, "1"c, "2"c, "3"c, "4"c, "5"c, "6"c, "7"c, "8"c, "9"c
+            Case ChrW(13), ChrW(8), "0"c, "1"c, "2"c, "3"c, "4"c, "5"c, "6"c, "7"c, "8"c, "9"c
                 'Do nothing -- let these get handled normally
             Case Else
-                ' Any other key is dropped by marking it handled. Digits and backspace pass
+                ' Any other key is dropped by marking it handled. Enter, digits and backspace pass
                 ' through.
                 e.Handled = True
         End Select
