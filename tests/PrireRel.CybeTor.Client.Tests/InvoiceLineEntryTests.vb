@@ -57,6 +57,29 @@ Public Class InvoiceLineEntryTests
         Assert.That(table.Rows(0)(1), [Is].EqualTo("2"))
     End Sub
 
+    <Test>
+    Public Sub EnterInAHealthcareIdCellOpensNoDialog()
+        table.Columns.Add("2")
+        Dim column As New DataGridHealthcareIdColumn With {.MappingName = "2"}
+        grid.TableStyles(0).GridColumnStyles.Add(column)
+        Editor(0).Text = "1101"
+        grid.CurrentCell = New DataGridCell(0, 2)
+        Dim dialogs As New List(Of String)
+        Using tick As New Timer With {.Interval = 100}
+            AddHandler tick.Tick, Sub()
+                                      For Each shown As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f IsNot form).ToList()
+                                          dialogs.Add(shown.Text)
+                                          shown.Close()
+                                      Next
+                                  End Sub
+            tick.Start()
+            ' Enter typed in the cell's editor, as the grid hands it on.
+            GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(column.TextBox, New Object() {New KeyPressEventArgs(ChrW(13))})
+        End Using
+
+        Assert.That(dialogs, [Is].Empty)
+    End Sub
+
     Private Function Editor(column As Integer) As TextBox
         Return CType(grid.TableStyles(0).GridColumnStyles(column), DataGridTextBoxColumn).TextBox
     End Function
