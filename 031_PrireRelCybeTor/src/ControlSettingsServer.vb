@@ -93,7 +93,8 @@ Public Class ControlSettingsServer
         ServerHistory.Clear()
         ComboBoxServerURL.Items.Clear()
 
-        OldServer = ""
+        ' The current server stays listed; only the history is cleared.
+        ComboBoxServerURL.Items.Add(OldServer)
     End Sub
 
     Private Sub ComboBoxServerURL_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles ComboBoxServerURL.MouseDown
