@@ -218,13 +218,16 @@ Public MustInherit Class CalendarViewDataSlot
                 Width < LORVAFENConfiguration.ColumnWidthBeforeColorOnly Then
                     SlotBrush = New SolidBrush(SidebarColor)
                     g.FillRectangle(SlotBrush, New Rectangle(X, Y, Width, Height))
+                    SlotBrush.Dispose()
                 Else
                     ' In the text branch the sidebar is a fixed 10 pixels wide.
                     SidebarWidth = SidebarWidthInPercent
                     SlotBrush = New SolidBrush(Color.White)
                     g.FillRectangle(SlotBrush, New Rectangle(X + SidebarWidth, Y, Width - SidebarWidth, Height))
+                    SlotBrush.Dispose()
                     SlotBrush = New SolidBrush(SidebarColor)
                     g.FillRectangle(SlotBrush, New Rectangle(X, Y, SidebarWidth, Height))
+                    SlotBrush.Dispose()
                     SlotBrush = New SolidBrush(Color.Black)
                     Dim slottitle As String = Title
                     Dim shorttitle As String = Nothing
@@ -260,6 +263,7 @@ Public MustInherit Class CalendarViewDataSlot
                         DT = Me.StartTime
                     End If
                     g.DrawString(DT.ToString("HH:mm"), Column.CCV.SlotFont, SlotBrush, X + Width - g.MeasureString(DT.ToString("HH:mm"), Column.CCV.SlotFont).Width, Y)
+                    SlotBrush.Dispose()
                 End If
 
                 DrawRect = New Rectangle(X, Y, Width - 1, Height - 1)
@@ -304,14 +308,17 @@ Public MustInherit Class CalendarViewDataSlot
                             ' The fourth point repeats the first so the outline closes.
                             conflicting_triangle(3) = New PointF(horizontal_offset, vertical_offset - triangle_side)
 
+                            SlotBrush.Dispose()
                             ' Each marker takes the sidebar color of the conflicting slot at the
                             ' same index.
                             SlotBrush = New SolidBrush(DirectCast(ConflictingSlots(i), CalendarViewDataSlot).SidebarColor)
                             g.FillPolygon(SlotBrush, conflicting_triangle)
                             g.DrawPolygon(tpen, conflicting_triangle)
                         Next
+                        tpen.Dispose()
 
                         If triangle_count <> ConflictingSlots.Count Then
+                            SlotBrush.Dispose()
                             SlotBrush = New SolidBrush(Color.Black)
                             g.DrawString(ConflictingSlots.Count, Column.CCV.SlotFont, SlotBrush, X + Width - number_size - 4, vertical_offset - (number_height / 2) - 2)
                         End If
@@ -395,9 +402,11 @@ Public MustInherit Class CalendarViewDataSlot
         Dim cnv As New ColorConverter
         br = New SolidBrush(Color.FromArgb(50, 0, 0, 0))
         g.FillRectangle(br, ToolTipRect.X + 4, ToolTipRect.Y + 4, ToolTipRect.Width, ToolTipRect.Height)
+        br.Dispose()
 
         br = New SolidBrush(cnv.ConvertFromString("&HFFFFE1"))
         g.FillRectangle(br, ToolTipRect)
+        br.Dispose()
 
         Dim pn As New Pen(Color.Black)
         g.DrawRectangle(pn, ToolTipRect)
