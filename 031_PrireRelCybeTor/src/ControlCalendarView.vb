@@ -1419,13 +1419,17 @@ Partial Public MustInherit Class ControlCalendarView
             If min Mod Me.DrawMinuteInterval = 0 Then
                 R = New Rectangle(0, minpr, _TimeLineWidth, (minprNext - minpr))
                 TimeLinePoints.Add(R)
+                Dim RowBrush As Brush
                 If min Mod 60 = 0 Then
-                    G.FillRectangle(New SolidBrush(Color.FromArgb(241, 241, 241)), R)
+                    RowBrush = New SolidBrush(Color.FromArgb(241, 241, 241))
+                    G.FillRectangle(RowBrush, R)
                     HourPoints.Add(R.Y)
                     HourPr = R.Y
                 Else
-                    G.FillRectangle(New SolidBrush(Color.White), R)
+                    RowBrush = New SolidBrush(Color.White)
+                    G.FillRectangle(RowBrush, R)
                 End If
+                RowBrush.Dispose()
                 cnt = cnt + 1
                 ' cnt cycles from 0 to UBound(ColorsUnselected), which is 0 to 2 with three
                 ' brushes.
