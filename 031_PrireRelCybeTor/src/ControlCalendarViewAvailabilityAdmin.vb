@@ -213,6 +213,7 @@ Public Class ControlCalendarViewAvailabilityAdmin
         ' 'No' keeps the defined period and only neutralizes the marked days.
         If answer = DialogResult.No Then
             Dim result As ArrayList = New ArrayList()
+            Dim removed As ArrayList = New ArrayList()
             Dim DM As PrireRel.Data.DataManager = GetDataManager()
 
             For Each cvds As CalendarViewDataSlot In cdsList
@@ -235,19 +236,25 @@ Public Class ControlCalendarViewAvailabilityAdmin
                     If Not ItemCreated Is Nothing Then
                         result.Add(ItemCreated)
                     End If
-
-                    If result.Count > 0 Then
-                        If Not GetClipboard() Is Nothing Then
-                            GetClipboard.Clear()
-                        End If
-                        GetClipboard.UndoManager.Add(UndoManager.Actions.Copy, result, Nothing)
-                    End If
                 ElseIf NewAvailability.AllocationType = 3 Then
                     If Not DM.Remove(cvds.Data) Is Nothing Then
-                        result.Add(cvds.Data)
+                        removed.Add(cvds.Data)
                     End If
                 End If
             Next
+
+            ' One undo entry for all the records created, and one for the type 3 entries removed.
+            If result.Count > 0 Or removed.Count > 0 Then
+                If Not GetClipboard() Is Nothing Then
+                    GetClipboard.Clear()
+                End If
+            End If
+            If result.Count > 0 Then
+                GetClipboard.UndoManager.Add(UndoManager.Actions.Copy, result, Nothing)
+            End If
+            If removed.Count > 0 Then
+                GetClipboard.UndoManager.Add(UndoManager.Actions.Delete, removed, Nothing)
+            End If
         End If
 
         ' Refreshes availability after deletions or clones. This does nothing in Normal mode.
