@@ -100,15 +100,17 @@ Public Class InvoiceDataGrid
                     Return True
                 End If
             ElseIf dg_cell.ColumnNumber = 0 Then
-                ' Integer.Parse throws on non-numeric text.
-                Dim TxtID As Integer = Integer.Parse(tb.Text)
-                Dim selRow As HealthcareObject = CType(DataManagerFactory.HealthcareDataManager.GetDataList( _
-                 New SingleFieldFilter("healthcareId", TxtID) _
-                 ).GetDataObjectByKey(TxtID.ToString), HealthcareObject)
-                ' An unknown code leaves the description unchanged and commits nothing.
-                If Not selRow Is Nothing Then
-                    Me.Item(dg_cell.RowNumber, 2) = selRow.Description
-                    TriggerRowUpdate()
+                ' Non-numeric text is no code, so nothing is looked up.
+                Dim TxtID As Integer
+                If Integer.TryParse(tb.Text, TxtID) Then
+                    Dim selRow As HealthcareObject = CType(DataManagerFactory.HealthcareDataManager.GetDataList( _
+                     New SingleFieldFilter("healthcareId", TxtID) _
+                     ).GetDataObjectByKey(TxtID.ToString), HealthcareObject)
+                    ' An unknown code leaves the description unchanged and commits nothing.
+                    If Not selRow Is Nothing Then
+                        Me.Item(dg_cell.RowNumber, 2) = selRow.Description
+                        TriggerRowUpdate()
+                    End If
                 End If
             Else
                 Select Case m.WParam.ToInt32()
