@@ -226,6 +226,50 @@ Public Class BookingAndReceptionTests
     End Sub
 
     <Test>
+    Public Sub NeutralizingSeveralSlotsIsUndoneOnceAndBringsBackTheRemovedOut()
+        LoginTests.LogInAsAdmin()
+        Dim monday As Date = Date.Today.AddDays(7 - (Date.Today.DayOfWeek + 6) Mod 7 + 35)
+        ' Three availabilities (type 1) and one "Ude" (type 3) on the same Monday.
+        Dim made As New List(Of AvailabilityObject)
+        For Each hourAndType As Integer() In {({8, 1}), ({9, 1}), ({10, 1}), ({13, 3})}
+            made.Add(DataManagerFactory.AvailabilityDataManager.Create(New AvailabilityObject With {
+                .DentistId = 1, .ChairId = 1, .StartTime = New Date(1970, 1, 1, hourAndType(0), 0, 0), .EndTime = New Date(1970, 1, 1, hourAndType(0) + 1, 0, 0),
+                .ValidFrom = monday, .ValidTo = monday.AddDays(7), .DayOfWeek = 0, .AllocationType = hourAndType(1), .Period = 3}))
+        Next
+
+        ' All four selected in the Tilgængelighed window, Slet answered No (neutralize), then Ctrl+Z answered Yes until
+        ' nothing is left to undo.
+        Main.IsRunning = True
+        Main.LORVAFENAvailabilityClipboard = New AvailabilityClipboard With {.UndoManager = New UndoManager(DataManagerFactory.AvailabilityDataManager)}
+        Dim undoQuestions As Integer = 0
+        Dim answer As New Timer With {.Interval = 100}
+        AddHandler answer.Tick,
+            Sub()
+                For Each box As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Text = "Sletning" OrElse f.Text = "Fortryd").ToList()
+                    If box.Text = "Fortryd" Then undoQuestions += 1
+                    box.Controls.OfType(Of Button)().First(Function(b) b.Text = If(box.Text = "Sletning", "No", "Yes")).PerformClick()
+                Next
+            End Sub
+        Using window As New FormAdminAvailabilityEdit()
+            window.Show()
+            Dim view As ControlCalendarViewAvailabilityAdmin = window.Controls.Find("ControlCalendarView", True)(0)
+            view.GotoDate(monday)
+            view.ColumnsArrayList().ForEach(Sub(column) column._Slots.FindAll(Function(slot) made.Exists(Function(a) a.UniqueKey = slot.Data.UniqueKey)).ForEach(Sub(slot) slot.Selected = True))
+            answer.Start()
+            view.DeleteItems()
+            For undo As Integer = 1 To 5
+                If Not Main.LORVAFENAvailabilityClipboard.UndoManager.Undo() Then Exit For
+            Next
+            answer.Stop()
+        End Using
+        Main.IsRunning = False
+
+        ' One question for the three one-day records made, one for the "Ude" removed, which is back.
+        Assert.AreEqual(2, undoQuestions)
+        Assert.IsNotNull(New AvailabilityManager().GetObjectByID(made(3).UniqueKey))
+    End Sub
+
+    <Test>
     Public Sub ABookingLastChangedByAUserWhoIsNoDentistIsListedInThePatientsBookings()
         LoginTests.LogInAsAdmin()
         Main.IsRunning = True
