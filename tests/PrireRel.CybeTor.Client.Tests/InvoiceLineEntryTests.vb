@@ -80,6 +80,15 @@ Public Class InvoiceLineEntryTests
         Assert.That(dialogs, [Is].Empty)
     End Sub
 
+    <Test>
+    Public Sub EnterOnACodeThatIsNoNumberLooksNothingUp()
+        Editor(0).Text = "abc"
+
+        Dim enter As Message = Message.Create(Editor(0).Handle, &H100, New IntPtr(Keys.Enter), IntPtr.Zero)
+
+        Assert.DoesNotThrow(Sub() Editor(0).PreProcessMessage(enter))
+    End Sub
+
     Private Function Editor(column As Integer) As TextBox
         Return CType(grid.TableStyles(0).GridColumnStyles(column), DataGridTextBoxColumn).TextBox
     End Function
