@@ -230,7 +230,7 @@ namespace PrireRel.CybeTor.Journal.UI.AddDeleteMaterial
                 {
                         _materialterm = materialeitem.Term;
                         _statusterm = materialeitem.Status.Term;
-                        _placering = materialeitem.Location.Text;
+                        _placering = materialeitem.Location != null ? materialeitem.Location.Text : string.Empty;
                         // A duration with no value is shown as an empty string.
                         if (materialeitem.Status.ExpectedDuration.HasValue)
                             _varighed = materialeitem.Status.ExpectedDuration.Value.ToString();
@@ -250,9 +250,10 @@ namespace PrireRel.CybeTor.Journal.UI.AddDeleteMaterial
                     if (materialeitem.Status.Decided != null)
                     {
                         // The approver's initials come from the dentist lookup keyed by the
-                        // decided user id; a failed lookup also lands in the catch and omits the
-                        // row.
-                        _behandler = ((DentistObject)(object)DataManagerFactory.DentistDataManager.GetObjectByID(materialeitem.Status.Decided.UserId.ToString())).Initials.ToUpper();
+                        // decided user id; an unknown approver or one without initials leaves the
+                        // cell empty.
+                        DentistObject approver = (DentistObject)(object)DataManagerFactory.DentistDataManager.GetObjectByID(materialeitem.Status.Decided.UserId.ToString());
+                        _behandler = approver != null && approver.Initials != null ? approver.Initials.ToUpper() : string.Empty;
                     }
                     else
                     {
