@@ -117,9 +117,9 @@ namespace PrireRel.CybeTor.Journal.UI.GrowthChart
                     _GrowthChartDataObject = new PrireRel.CybeTor.Journal.UI.GrowthChart.ChartGenerators.GrowthChartDataObject();
 
                 // Every read copies the current control values into the same cached instance.
-                // Callers that keep the returned object will see it change on later reads.
-                GetGrowthChartDataObjectData();
-                return _GrowthChartDataObject;
+                // Callers that keep the returned object will see it change on later reads. A
+                // height that is not a number is shown to the user and gives null.
+                return GetGrowthChartDataObjectData() ? _GrowthChartDataObject : null;
             }
             set
             {
@@ -130,18 +130,22 @@ namespace PrireRel.CybeTor.Journal.UI.GrowthChart
             }
         }
 
-        private void GetGrowthChartDataObjectData()
+        private bool GetGrowthChartDataObjectData()
         {
             try
             {
+                // The height is parsed first, so a height that does not parse leaves the date and
+                // the height as they were.
+                double height = Double.Parse(textBoxHeight.Text);
                 _GrowthChartDataObject.MeasurementDate = dateTimePicker1.Value;
-                // If the height text does not parse, the date is still updated, HeightInCm keeps
-                // its previous value, and the error only goes to the console.
-                _GrowthChartDataObject.HeightInCm = Double.Parse(textBoxHeight.Text);
+                _GrowthChartDataObject.HeightInCm = height;
+                return true;
             }
             catch (Exception e)
             {
                 Console.Write(e);
+                MessageBox.Show("Højden skal være et tal.");
+                return false;
             }
         }
 
