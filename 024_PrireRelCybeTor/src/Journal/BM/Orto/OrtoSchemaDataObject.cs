@@ -171,7 +171,7 @@ namespace PrireRel.CybeTor.Journal.BM.Orto
                 private const string OUTCOME_SMENTILABIALIS      = "TMTDCBAG";
                 private const string OUTCOME_ORTOSERIE           = "TMTDCBAI";
                 private const string OUTCOME_RODRESORPTION       = "TMTDCGA";
-                private const string OUTCOME_EMALJESKADER        = "TMTDCGA";
+                private const string OUTCOME_EMALJESKADER        = "TMTDCGD";
                 private const string OUTCOME_PULPANEKROSE        = "TMTDCGG";
                 private const string OUTCOME_R_OBS               = "TMTDCGB";
                 private const string OUTCOME_E_OBS               = "TMTDCGE";
