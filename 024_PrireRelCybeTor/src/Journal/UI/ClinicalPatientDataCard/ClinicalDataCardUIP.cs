@@ -959,7 +959,7 @@ namespace PrireRel.CybeTor.Journal.UI.ClinicalPatientDataCard
 				arion.CareGiverName = base.LoggedUserProfile.UserName;
 
 				//Set active patient								
-				arion.SetActivePatient(int.Parse(PatientObject.PersonCpr), true);
+				arion.SetActivePatient(PatientObject.EntityId, true);
 			}
 			catch (Exception ex)
 			{
