@@ -372,7 +372,7 @@ namespace PrireRel.CybeTor.Journal.UI.XRaySchema
 				this._arion.CareGiverName = LoggedUserProfile.UserName;
 			}
 
-			this._arion.SetActivePatient(int.Parse(_patient.PersonCpr), true);
+			this._arion.SetActivePatient(_patient.EntityId, true);
 		}
 
 		/// <summary>
