@@ -1,9 +1,12 @@
 using System;
 using System.Collections;
 using System.Globalization;
+using System.Linq;
+using System.Reflection;
 using System.Threading;
 using NUnit.Framework;
 using PrireRel.CybeTor.Journal.BM.Model;
+using PrireRel.CybeTor.Journal.UI.GrowthChart;
 using PrireRel.CybeTor.Journal.UI.GrowthChart.ChartGenerators;
 using PrireRel.Framework;
 using ZedGraph;
@@ -47,6 +50,35 @@ namespace PrireRel.CybeTor.Tests
             Assert.AreEqual(2.5, points[1].X);
             Assert.AreEqual(92.0, points[1].Y);
             Assert.IsTrue(generator.isBoy());
+        }
+
+        /// <summary>
+        /// An entry edited (M4016_1) with a height that is not a number is refused in words, and
+        /// keeps its date and height.
+        /// </summary>
+        [Test]
+        public void AHeightThatIsNoNumberIsRefusedAndTheEntryKept()
+        {
+            GrowthChartDataObject measured = Entry(new DateTime(2020, 3, 1), 120.0);
+            using (ctrlEditGrowthChartEntry edit = new ctrlEditGrowthChartEntry())
+            {
+                edit.GrowthChartObject = measured;
+                edit.dateTimePicker1.Value = new DateTime(2021, 3, 1);
+                edit.textBoxHeight.Text = "abc";
+                // The box's text (Mono's UIAMessage) is read and closed from its own message loop.
+                string shownText = null;
+                System.Windows.Forms.Timer ok = new System.Windows.Forms.Timer { Interval = 100 };
+                ok.Tick += delegate { foreach (System.Windows.Forms.Form box in System.Windows.Forms.Application.OpenForms.Cast<System.Windows.Forms.Form>().Where(f => f.GetType().Name == "MessageBoxForm").ToList()) { ok.Stop(); shownText = (string)box.GetType().GetProperty("UIAMessage", BindingFlags.Instance | BindingFlags.NonPublic).GetValue(box); box.DialogResult = System.Windows.Forms.DialogResult.OK; } };
+                ok.Start();
+
+                GrowthChartDataObject read = edit.GrowthChartObject;
+                ok.Stop();
+
+                Assert.IsNull(read);
+                Assert.AreEqual("Højden skal være et tal.", shownText);
+                Assert.AreEqual(new DateTime(2020, 3, 1), measured.MeasurementDate);
+                Assert.AreEqual(120.0, measured.HeightInCm);
+            }
         }
 
         /// <summary>

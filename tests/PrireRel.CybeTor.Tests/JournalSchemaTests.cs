@@ -9,8 +9,10 @@ using PrireRel.CybeTor.DynamicSchema.BM;
 using PrireRel.CybeTor.DynamicSchema.UI.View;
 using PrireRel.CybeTor.Framework;
 using PrireRel.CybeTor.Framework.ContextWrappers.ToolContext;
+using PrireRel.CybeTor.Journal.UI.AddDeleteMaterial;
 using PrireRel.CybeTor.Journal.BM;
 using PrireRel.CybeTor.Journal.BM.Model;
+using PrireRel.CybeTor.Journal.BM.Orto;
 using PrireRel.CybeTor.Journal.BM.Trauma;
 using PrireRel.CybeTor.Journal.UI.Dictionary;
 using PrireRel.CybeTor.Journal.UI.Orto.OrtoSchema;
@@ -24,6 +26,7 @@ using PrireRel.CybeTor.Journal.UI.PocheSchema.Data;
 using PrireRel.CybeTor.Journal.UI.PocheSchema.Options;
 using PrireRel.CybeTor.Journal.UI.SCOR;
 using PrireRel.CybeTor.Journal.UI.SelectSchemaToView;
+using PrireRel.CybeTor.Journal.UI.XRaySchema;
 using PrireRel.CybeTor.Patient.DL;
 using PrireRel.Framework;
 using PrireRel.Journal.Parser.Exceptions;
@@ -87,6 +90,31 @@ namespace PrireRel.CybeTor.Tests
             m14.startFunction(new FunctionArguments { { "materials", new ArrayList { xylocain } }, { "patientObject", patient } });
 
             Assert.AreEqual(1, ((ctrlMaterialList)m14.MainControl).LV.Items.Count);
+        }
+
+        [Test]
+        public void AMaterialApprovedByADentistWithoutInitialsIsListed()
+        {
+            PatientObject patient = ServerLogin.LogInWithNewPatient(new PatientObject { PatientId = 0, Firstname = "Materiale" });
+            PrireRel.General.DentistObject noInitials = (PrireRel.General.DentistObject)PrireRel.CybeTor.Data.DataManagerFactory.DentistDataManager.Create(
+                new PrireRel.CybeTor.Dentist.DL.DentistObject { Name = "Uden initialer", LoginId = "u" + patient.Cpr, IsActive = true });
+            ContinuationBusinessManager cbm = BusinessManagers.continuationBusinessManager(patient);
+            cbm.Edit();
+            InterventionItem phase = cbm.createInterventionItem();
+            phase.SKSCode = "BEAO00";
+            phase.Location = new LocationReference(295);
+            cbm.Interventions.Add(phase);
+            MaterialItem xylocain = cbm.createMaterialItem();
+            xylocain.SKSCode = "N01BB02";
+            xylocain.Location = phase.Location;
+            xylocain.Status.Decided.UserId = noInitials.DentistId;
+            phase.Materials.Add(xylocain);
+            AddDeleteMaterialUIP m12 = new AddDeleteMaterialUIP { IsInTestEnv = true };
+
+            m12.startFunction(new FunctionArguments { { "interventionItem", phase }, { "patientObject", patient } });
+
+            Assert.AreEqual(1, ((ctrlAddDeleteMaterial)m12.MainControl).listViewMaterialer.Items.Count);
+            cbm.Cancel();
         }
 
         [Test]
@@ -216,6 +244,28 @@ namespace PrireRel.CybeTor.Tests
             Assert.IsTrue(closed);
         }
 
+        /// <summary>
+        /// The enamel damage list (TMTDCGD, between root resorption's TMTDCGA-GC and enamel's
+        /// observation TMTDCGE) holds its own choices, cut out of the symbol list fetched from the server.
+        /// </summary>
+        [Test]
+        public void TheEnamelDamageListOffersTheEnamelDamageChoices()
+        {
+            ServerLogin.LogIn();
+            FieldInfo symbols = typeof(OrtoSchemaDataObject).GetField("alSKSResultRanges", BindingFlags.Static | BindingFlags.NonPublic);
+            object fetched = symbols.GetValue(null);
+            try
+            {
+                symbols.SetValue(null, new[] { new PrireRel.Journal.JournalSymbolObject { ClassId = "TMTDCGA001", Term = "Rodresorption" }, new PrireRel.Journal.JournalSymbolObject { ClassId = "TMTDCGD001", Term = "Emaljeskade" } });
+
+                Assert.AreEqual(new[] { "0", "TMTDCGD001" }, OrtoSchemaDataObject.EmaljeskaderRange.Select(choice => choice.ClassId).ToArray());
+            }
+            finally
+            {
+                symbols.SetValue(null, fetched);
+            }
+        }
+
         [Test]
         public void AnOrtoSchemaWithAUnitAfterANumberIsSaved()
         {
@@ -307,6 +357,30 @@ namespace PrireRel.CybeTor.Tests
             Assert.AreEqual(PrireRel.CybeTor.Properties.Resources.materialPropertiesUIPConfirmClose, shownText);
             Assert.AreEqual(2, asked);
             Assert.IsFalse(m19.IsCompleted);
+        }
+
+        /// <summary>
+        /// "Nyt billede" in the X-ray schema (M5016) opens the patient in Arion (the stand-in, found by
+        /// CreateObject beside the tests) by the patient's number, also for a CPR number beyond int's range.
+        /// </summary>
+        [Test]
+        public void ANewXRayImageOpensAPatientBornLateInTheMonthInArion()
+        {
+            PatientObject patient = ServerLogin.LogInWithNewPatient(new PatientObject { PatientId = 0, Firstname = "Røntgen" });
+            patient.Cpr = "3112991234";
+            XRayUIP m5016 = new XRayUIP();
+            m5016.setLoggedUserProfile(new UserProfile(1, "admin", "M5016", DateTime.Now));
+            m5016.startFunction(new FunctionArguments { { "patientObject", patient }, { "interventionItem", BusinessManagers.continuationBusinessManager(patient).createInterventionItem() } });
+
+            using (Form form = new Form())
+            {
+                form.Controls.Add(m5016.MainControl);
+                form.Show();
+                ((IButtonControl)m5016.MainControl.Controls.Find("_createNewImageButton", true)[0]).PerformClick();
+            }
+
+            object arion = typeof(XRayUIP).GetField("_arion", BindingFlags.Instance | BindingFlags.NonPublic).GetValue(m5016);
+            Assert.AreEqual(patient.PatientId, arion.GetType().GetProperty("ActivePatientNr").GetValue(arion));
         }
 
         [Test]
