@@ -100,15 +100,14 @@ namespace PrireRel.CybeTor.PRIDANIA.Export.Client.Tasks.MedCom
                 foreach( DataRow invoiceLine in invoiceLines.Rows )
                 {
                     processedLines++;
+                    int productCode = int.Parse( invoiceLine["ProductCode"].ToString() );
+
                     // Starts a new EDIRegning every 15 counted services. The counter only moves on
-                    // public lines, so a private line that arrives at a multiple of 15 opens a
-                    // further bill.
-                    if( ydelsescounter % 15 == 0 )
+                    // public lines, so only a public line opens a bill.
+                    if( productCode < 5000 && ydelsescounter % 15 == 0 )
                     {
                         oRegningList.Add( new EDIRegning( oPatient ) );
                     }
-
-                    int productCode = int.Parse( invoiceLine["ProductCode"].ToString() );
 
                     //leaving out >= 5000, these are not public
                     if( productCode < 5000 )
