@@ -359,7 +359,7 @@ namespace PrireRel.CybeTor.StatisticCollector
                                     easyrecbuylinesbuy_v2.Add(getbuyactionString(sessionid, ii.SKSCode, itemdescription, userid, bdate2, "INTERVENTION"));
 
                                     // v3
-                                    itemid = ii.SKSCode + "_" + joi.Focus;
+                                    itemid = ii.SKSCode + "_" + joi.FocusSksCode;
                                     itemdescription = ii.Term + " - " + lastsksvalue;
 
                                     if (overkaebeHoejre.Contains(joi.FocusSksCode))
