@@ -169,6 +169,19 @@ namespace PrireRel.CybeTor.PRIDANIA.Export.Client.Tests
         }
 
         [Test]
+        public void APrivateProductOpensNoBillInTheLetter()
+        {
+            // Bo's invoice holds only the private product 5010, which the letter leaves out.
+            DataManager.ExecuteNonQuery("UPDATE PRIDANIAInvoiceItem SET productId = 3, publicInsShare = 0 WHERE invoiceId = 2", "PrireRel");
+
+            string exportId = (DateTime.Now - DBHelper.BATCHSTARTDATE).Days.ToString();
+            new TaskExecuter(TaskConfigWithoutShutdown()).ExecuteTasks();
+
+            string letter = File.ReadAllText(Path.Combine(outputDirectory, "MedComTask_" + exportId + ".txt"));
+            StringAssert.DoesNotContain("QTY+DET:0'", letter);
+        }
+
+        [Test]
         public void AnotherInvoiceOfTheSameDebtorTakesTheNextIndex()
         {
             DataManager.ExecuteNonQuery("UPDATE PRIDANIAInvoice SET total = 75 WHERE invoiceId = 6", "PrireRel");
