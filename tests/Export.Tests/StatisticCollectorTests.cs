@@ -123,6 +123,32 @@ namespace PrireRel.CybeTor.PRIDANIA.Export.Client.Tests
             }
         }
 
+        [Test]
+        public void EasyrecGivesAnInterventionOutsideTheQuadrantsItsFocusCodeAsV3BuyId()
+        {
+            AbstractStatisticPlugin statistic = LogIn("Easyrec");
+
+            // A diagnosis and a filling on the upper jaw (401, focus code TMTB401), which is in none
+            // of the quadrants' lists.
+            string cpr;
+            ContinuationBusinessManager cbm = NewPatient(out cpr);
+            DiagnoseItem diagnose = cbm.createDiagnoseItem("DK004Q", new LocationReference(401));
+            InterventionItem filling = cbm.createInterventionItem();
+            filling.SKSCode = "BEAO00";
+            filling.Location = new LocationReference(401);
+            diagnose.Interventions.Add(filling);
+            cbm.Commit();
+
+            DateTime now = DateTime.Now;
+            Run(statistic, now).Dispose();
+
+            // The collector writes its files into the working folder.
+            string[] buys = Array.FindAll(File.ReadAllLines(@".\easyrectbuy-V3-" + now.Year + "-" + now.Month + ".txt"),
+                                          line => line.StartsWith("itemid=BEAO00_") && line.Contains("+-+Overk%c3%a6be&"));
+            Assert.That(buys, Is.Not.Empty);
+            Assert.That(buys, Has.All.StartWith("itemid=BEAO00_TMTB401&"));
+        }
+
         /// <summary>
         /// The plugins come first, as in the collector's window: loading them loads the client
         /// settings of the machine, which the settings here then replace.
