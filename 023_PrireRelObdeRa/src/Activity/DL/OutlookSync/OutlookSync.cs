@@ -694,11 +694,11 @@ namespace PrireRel.ObdeRa.Activity.DL.OutlookSync
                 }
 
 
-                if (outlookAppointment.UserProperties.Find(_TMCAppointmentTypeName, OlUserPropertyType.olText).Value.ToString() == "Outlook")
+                if (outlookAppointment.UserProperties.Find(_TMCAppointmentTypeName, OlUserPropertyType.olText).Value.ToString() == "ObdeRa")
                 {
-                    // An "Outlook" item whose activity has left the synced status range is removed
+                    // A "ObdeRa" item whose activity has left the synced status range is removed
                     // from Outlook after the loop. The server activity stays. The pair is still
-                    // cached below, so the server pass does not delete it as missing from Outlook.
+                    // cached below, so the server pass does not show it in Outlook again.
                     if (activityObject.StatusId >= _SyncObdeRaAppMax || activityObject.StatusId < _SyncObdeRaAppMin)
                     {
                         ALToDelete.Add(outlookAppointment);
