@@ -647,9 +647,9 @@ namespace PrireRel.ObdeRa.Activity.UI.ManageActivity
 
 		private bool ValidateSearch()
 		{
-			// Only the literal text "0" or empty is rejected. Other non-numeric text reaches
-			// int.Parse in FindTimeSlots.
-			if ((_ctrlMA.textBoxFindDuration.Text == "0") | (_ctrlMA.textBoxFindDuration.Text == ""))
+			// A duration that is not a whole number of minutes above 0 is rejected before
+			// FindTimeSlots parses it.
+			if (!int.TryParse(_ctrlMA.textBoxFindDuration.Text, out int duration) || duration <= 0)
 			{
 				MessageBox.Show("Varighed på søgningen skal være større end 0 minutter!", "Søgning", MessageBoxButtons.OK, MessageBoxIcon.Asterisk);
 				return false;
