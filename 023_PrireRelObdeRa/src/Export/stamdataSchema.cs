@@ -2691,10 +2691,9 @@ namespace PrireRel.ObdeRa.Export
                 }
                 if (gc.WeightInKg != 0)
                 {
-                    // Parent weight is written in kilograms as stored, not converted to grams like
-                    // the child's weight. A weight of 68.5 kg becomes "68;5", which takes two
-                    // fields.
-                    string weightString = gc.WeightInKg.ToString();
+                    // Parent weight is written in whole kilograms, cut as the height is, not
+                    // converted to grams like the child's weight. A weight of 68.5 kg becomes "68".
+                    string weightString = ((int)gc.WeightInKg).ToString();
                     weightString = weightString.Replace(',', ';');
                     weightString = weightString.Replace('.', ';');
                     end = end + this.handleString(weightString, "").TrimStart(new char[] { '0' }) + this.separator;
@@ -2724,14 +2723,15 @@ namespace PrireRel.ObdeRa.Export
             var hojde = (gc?.HeightInCm ?? 0) == 0 ? 999 : (int)gc.HeightInCm;
             result.AddValue($"hojde {suffix}", hojde.ToString());
 
-            // When gc is null, the condition is true and (gc?.WeightInKg).ToString() yields an
+            // When gc is null, the condition is true and ((int?)gc?.WeightInKg).ToString() yields an
             // empty string, so the column is empty rather than 999. Only a record with a weight of
             // zero gets 999.
-            var weightString = gc == null || gc.WeightInKg != 0 ? (gc?.WeightInKg).ToString() : "999";
+            var weightString = gc == null || gc.WeightInKg != 0 ? ((int?)gc?.WeightInKg).ToString() : "999";
             weightString = weightString.Replace(',', ';');
             weightString = weightString.Replace('.', ';');
 
-            // TrimStart removes every leading '0'. A weight of "0;5" would therefore become ";5".
+            // The weight is in whole kilograms, as in the single-line variant. TrimStart removes
+            // every leading '0'.
             result.AddValue($"vaegt {suffix}", this.handleString(weightString, "").TrimStart('0'));
             return result;
         }
