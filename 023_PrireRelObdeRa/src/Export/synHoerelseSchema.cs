@@ -343,8 +343,7 @@ namespace PrireRel.ObdeRa.Export
         }
 
         /// <summary>
-        /// There is no referral column here, unlike the text form, so the CSV has one column fewer
-        /// than the text line for a sight examination.
+        /// The same columns as the text form, the referral last.
         /// </summary>
         public CsvRowData genSynsUndersoegelseCsv(PreSchoolSightEntry pse)
         {
@@ -359,6 +358,7 @@ namespace PrireRel.ObdeRa.Export
             res.AddValue("LeftEyeWithoutCorrection", String.IsNullOrEmpty(pse?.LeftEyeWithoutCorrection) ? "99" : pse.LeftEyeWithoutCorrection);
             res.AddValue("RightEyeWithCorrection", String.IsNullOrEmpty(pse?.RightEyeWithCorrection) ? "99" : pse.RightEyeWithCorrection);
             res.AddValue("LeftEyeWithCorrection", String.IsNullOrEmpty(pse?.LeftEyeWithCorrection) ? "99" : pse.LeftEyeWithCorrection);
+            res.AddValue("SightEntryReferral", handleBooleanNullable100(pse?.SightEntryReferral));
 
             return res;
         }
