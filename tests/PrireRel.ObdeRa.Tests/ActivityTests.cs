@@ -91,6 +91,28 @@ namespace PrireRel.ObdeRa.Tests
             Assert.AreEqual(shown, date.Value);
         }
 
+        [Test]
+        public void AFindDurationThatIsNoNumberIsRefusedInWords()
+        {
+            LogIn();
+            DateTime start = DateTime.Today.AddDays(6).AddHours(9);
+            ActivityObject activity = (ActivityObject)DataManagerFactory.activityDataManager.Create(new ActivityObject { StartTime = start, MeetingTime = start, EndTime = start.AddMinutes(30),
+                ChairIds = new List<int> { 1 }, PrimaryDentistId = PrireRel.Framework.Statics.TMCUser.UserId, Status = BookingObject.STATUS_INFORMED, BookingTypeId = 600000002 });
+            ManageActivityUIP window = new ManageActivityUIP();
+            window.startFunction(new FunctionArguments { { "activityObject", activity } });
+            window.MainControl.Controls.Find("textBoxFindDuration", true)[0].Text = "abc";
+
+            // "Første ledige" is clicked; the message box that answers it (titled Søgning) is closed.
+            string message = null;
+            Timer ok = new Timer { Interval = 200 };
+            ok.Tick += (s, e) => { foreach (Form f in Application.OpenForms.Cast<Form>().Where(f => f.GetType().Name.Contains("MessageBox")).ToList()) { ok.Stop(); message = f.Text; f.Close(); } };
+            ok.Start();
+            Assert.DoesNotThrow(() => ((IButtonControl)window.MainControl.Controls.Find("buttonFindFirstTimeSlot", true)[0]).PerformClick());
+            ok.Stop();
+
+            Assert.AreEqual("Søgning", message);
+        }
+
         /// <summary>Logs in as the client's start does, with the general configuration the booking manager reads.</summary>
         private static void LogIn()
         {
