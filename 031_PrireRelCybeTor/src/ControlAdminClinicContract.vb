@@ -23,6 +23,7 @@ Public Class ControlAdminClinicContract
             Dim Criteria As PrireRel.Data.DataObject = New ClinicNewCriteria
             ClinicNewList = ClinicManager.GetDataList(New PrireRel.Data.GenericCriteriaFilter(Criteria))
             PrireRel.Framework.Populator.Populate(ListBoxClinics, ClinicNewList, "Name", "ClinicId")
+            PrireRel.Framework.Populator.Populate(ComboBoxMinorContract, Data.DataManagerFactory.ContractDatamanager.GetDataList(), "Description", "ContractId")
             ListBoxClinics.Select()
             ' Going through -1 forces SelectedIndexChanged even if index 0 was already selected,
             ' so the first clinic is always loaded. The prompt stays off because initmode is still
