@@ -143,6 +143,37 @@ Public Class DentalClinicWorkTests
     End Sub
 
     <Test>
+    Public Sub SavingAClinicsContractsKeepsItsMinorContract()
+        LoginTests.LogInAsAdmin()
+        DataManagerFactory.ContractDatamanager = New ContractManager()
+        Dim contract As Modules.Contract.Data.ContractObject = DataManagerFactory.ContractDatamanager.Create(New Modules.Contract.Data.ContractObject With {.Description = "Fritvalg"})
+        Dim clinic As PrireRel.General.ClinicObject
+        Main.IsRunning = True
+        Using form As New Form
+            form.Controls.Add(New ControlAdminClinicContract)
+            form.Show()
+            ' The first clinic shown, read again as if it held the contract, then saved as after an edit.
+            Dim list As ListBox = form.Controls.Find("ListBoxClinics", True)(0)
+            clinic = list.SelectedItem
+            clinic.MinorContractId = contract.ContractId
+            Dim save As PrireRel.Controls.Button = form.Controls.Find("ButtonSave", True)(0)
+            save.Enabled = False
+            list.SelectedIndex = -1
+            list.SelectedIndex = 0
+            save.Enabled = True
+            save.PerformClick()
+        End Using
+        Main.IsRunning = False
+
+        ' Read back, and the clinic left without a minor contract again for the other tests.
+        Dim stored As PrireRel.General.ClinicObject = New PrireRel.CybeTor.Clinic.DL.ClinicDataManager().GetObjectByID(clinic.ClinicId.ToString())
+        Dim kept As Integer? = stored.MinorContractId
+        stored.MinorContractId = Nothing
+        DataManagerFactory.ClinicDataManager.Update(stored)
+        Assert.AreEqual(contract.ContractId, kept)
+    End Sub
+
+    <Test>
     Public Sub AProductWithAnEmptyInsuranceGrantIsNotSaved()
         LoginTests.LogInAsAdmin()
         Using form As New Form, ok As New Timer With {.Interval = 100}
