@@ -255,7 +255,7 @@ Public MustInherit Class CalendarViewDataSlot
                     ' to a multiple of 5 minutes, e.g. 09:13 becomes 09:10. The loop stops at
                     ' minute 0 at the latest.
                     If Me.Hover Then
-                        DT = PixelToTime(Y)
+                        DT = PixelToTime(Y - Column.Y)
                         While DT.Minute Mod 5 <> 0
                             DT = New DateTime(DT.Year, DT.Month, DT.Day, DT.Hour, DT.Minute - 1, 0)
                         End While
