@@ -535,7 +535,7 @@ Public Class ControlPatientRecordGeneralInfo
 
         If String.IsNullOrEmpty(ortoStatus) Then
             log.Debug("Selected index 0.")
-            ComboPatientOrtoStatus.SelectedIndex = 0
+            BindOrtoStatusNull(ComboPatientOrtoStatus)
 
             log.Debug("Trying to resolve existing ortostatus from all results.")
             ' Needs a bound P to fetch the results.
