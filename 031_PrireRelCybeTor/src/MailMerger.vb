@@ -340,9 +340,9 @@ Public Class MailMerger
             If ex.GetType.Equals(GetType(ThreadAbortException)) Then
                 Throw ex
             End If
-            ' After the message, ReturnValue holds whatever rows were built before the failure. If
-            ' the failure came before the first row, it holds Nothing.
+            ' After the message, no data is returned, also where rows were built before the failure.
             Statics.LORVAFENMessageHandler.ShowMessageAndError("Der opstod en fejl under indsamling af flette data.", ex, MessageBoxIcon.Error)
+            ReturnValue = Nothing
         End Try
 
         Return ReturnValue
