@@ -106,6 +106,8 @@ Public Class MailMergeUtil
                 If TemplateFileName.ToLower.EndsWith(".docx") Or TemplateFileName.ToLower.EndsWith(".dotx") Then
                     mm = New MailMerger(";", vbCrLf)
                     Dim MergeData As String = mm.GetAllMergeData(PatientIds, BookingObjects, ";", vbCrLf, True)
+                    ' Nothing means the merge data failed, and the user has already been told.
+                    If MergeData Is Nothing Then Exit Sub
                     Dim OMM As New MailMergeNG.MailMergeOOXML(TemplateFileName)
                     For Each MergeTarget As String In OMM.MergeCSVData(MergeData)
                         ' Mono's shell execute starts no program for a document; xdg-open opens it there.
