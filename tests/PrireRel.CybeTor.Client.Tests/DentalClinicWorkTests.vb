@@ -92,6 +92,28 @@ Public Class DentalClinicWorkTests
     End Sub
 
     <Test>
+    Public Sub APatientWithoutOrtoStatusShownAfterOneWithItIsSavedWithout()
+        LoginTests.LogInAsAdmin()
+        ' An orto status code (without a term, so no ortoStatus keyword need list it); the server seeds none.
+        Dim symbols As Dictionary(Of String, PrireRel.Journal.JournalSymbolObject()) = CType(GetType(PrireRel.Journal.JournalEntryManager).GetField("symbolList", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(DataManagerFactory.JournalEntryDataManager), Dictionary(Of String, PrireRel.Journal.JournalSymbolObject()))
+        symbols("tmtaa25") = symbols("tmtaa25").Concat({New PrireRel.Journal.JournalSymbolObject With {.ClassId = "TMTDFBA01", .Term = ""}}).ToArray()
+        Dim patient As New PatientObject With {.Cpr = "0202154236", .FirstName = "Ida", .LastName = "Holm", .ManualEditingAllowed = True, .IsArchived = False, .PatientId = 2}
+        Main.IsRunning = True
+        Try
+            Using form As New Form, info As New ControlPatientRecordGeneralInfo()
+                form.Controls.Add(info)
+                form.Show()
+                info.UpdateControl(New PatientObject With {.Cpr = "0101154231", .FirstName = "Bo", .LastName = "Holm", .ManualEditingAllowed = True, .IsArchived = False, .OrtoStatus = "TMTDFBA01"})
+                info.UpdateControl(patient)
+                info.UpdateDataObject(patient)
+            End Using
+        Finally
+            Main.IsRunning = False
+        End Try
+        Assert.IsNull(patient.OrtoStatus)
+    End Sub
+
+    <Test>
     Public Sub APatientSavedTwiceWithoutItsClinicLogsOneDeparture()
         LoginTests.LogInAsAdmin()
         Main.LORVAFENPatientPluginManager = New PatientPluginManager()
