@@ -65,6 +65,20 @@ Public Class PatientSearchTests
     End Sub
 
     <Test>
+    Public Sub AMergeWhoseLookupFailsAfterARowGivesNoData()
+        LoginTests.LogInAsAdmin()
+        ' Konsultation on the seed chair, then one on a chair that is no longer stored.
+        Dim booked As New Booking.DL.BookingObject With {.StartTime = Date.Today.AddHours(9), .EndTime = Date.Today.AddHours(10), .PrimaryDentistId = 1, .BookingTypeId = 600000002, .ChairIds = New List(Of Integer) From {1}}
+        Dim onARemovedChair As New Booking.DL.BookingObject With {.StartTime = Date.Today.AddHours(9), .EndTime = Date.Today.AddHours(10), .PrimaryDentistId = 1, .BookingTypeId = 600000002, .ChairIds = New List(Of Integer) From {999}}
+        Using ok As New Timer With {.Interval = 100}
+            ' OK to "Der opstod en fejl under indsamling af flette data."
+            AddHandler ok.Tick, Sub() Application.OpenForms.OfType(Of FormError)().ToList().ForEach(Sub(f) f.Close())
+            ok.Start()
+            Assert.IsNull(New MailMerger(";", vbCrLf).GetAllMergeData({booked, onARemovedChair}, ";", vbCrLf, True))
+        End Using
+    End Sub
+
+    <Test>
     Public Sub TheFrontWindowsBirthDateIntervalIsReadDayFirst()
         ' FormFront checks its Fra and Til birth dates so before it searches.
         Assert.IsTrue(Validator.IsDateBeforeOrEqual("01-02-2010", "25-12-2010"))
