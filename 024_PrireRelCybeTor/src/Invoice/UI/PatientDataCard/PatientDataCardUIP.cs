@@ -175,15 +175,16 @@ namespace PrireRel.CybeTor.Invoice.UI.PatientDataCard {
         }
 
         /// <summary>
-        /// Yes saves and then allows closing, No closes without saving, and Cancel or closing the
-        /// box keeps the card open. When nothing is dirty, the base class decides.
+        /// Yes saves and then allows closing unless the save was refused, No closes without saving,
+        /// and Cancel or closing the box keeps the card open. When nothing is dirty, the base class
+        /// decides.
         /// </summary>
         public override Boolean QueryClose() {
             if (this.IsDirty) {
                 DialogResult result = MessageBox.Show("Skal ændringen gemmes?", "", MessageBoxButtons.YesNoCancel);
                 if (result == DialogResult.Yes) {
                     this.buttonSave_Click(this, null);
-                    return true;
+                    return !this.IsDirty;
                 } else if (result == DialogResult.No) {
                     return true;
                 } else {
@@ -340,6 +341,8 @@ namespace PrireRel.CybeTor.Invoice.UI.PatientDataCard {
 
         private void buttonSave_Click(Object sender, EventArgs e) {
 
+            // A balance or percentage that is no number is marked on its box and nothing is saved.
+            if (!ctrl.guiValidator.IsValid(true)) return;
             DataList patientDataList;
             // The patient is looked up again by the CPR shown on the card, and only the first
             // match is updated. With no match, the patient fields are skipped but ipio is still
