@@ -348,15 +348,15 @@ namespace PrireRel.CybeTor.Journal.UI.PocheSchema
 				
 				
 				DateTime dt = ctrl.combinePocheDiagram1.PocheDataManager.ActiveDataSet.Date.Value;
-				// The date is returned in the same format that DynamicDataLoad parses. On any
-				// exception the method returns " " instead.
+				// The date is returned in the same format that DynamicDataLoad parses. An
+				// exception is passed on, so the schema is not saved as if the chart were.
 				return dt.ToString("dd-MM-yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat);
 			}
 			catch(Exception exc)
 			{
 				Console.Write(exc);
+				throw;
 			}
-			return " ";
 		}
 
 		#endregion
