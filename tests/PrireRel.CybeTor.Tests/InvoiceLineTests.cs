@@ -1,11 +1,17 @@
 using NUnit.Framework;
 using PrireRel.CybeTor.Invoice;
 using PrireRel.CybeTor.Invoice.DL;
+using PrireRel.CybeTor.Invoice.UI.InvoiceOverview;
+using PrireRel.CybeTor.Invoice.UI.PatientDataCard;
+using PrireRel.CybeTor.Patient.DL;
+using PrireRel.CybeTor.Framework;
 
 namespace PrireRel.CybeTor.Tests
 {
     /// <summary>
-    /// An invoice's print lines: the patient share follows the invoice's elder-care plan.
+    /// An invoice's print lines: the patient share follows the invoice's elder-care plan. The
+    /// patient's data card (M0010) keeps a balance that is no number unsaved, against the
+    /// application-server stand-in.
     /// </summary>
     [TestFixture]
     public class InvoiceLineTests
@@ -56,6 +62,19 @@ namespace PrireRel.CybeTor.Tests
             InvoiceHelper.PrintInvoiceItemContainer line = InvoiceHelper.CreateInvoiceItemContainer(Item(amount), Invoice(elderCarePlan));
 
             Assert.AreEqual(expectedShare, line.patientShare);
+        }
+
+        [Test]
+        public void ABalanceThatIsNoNumberIsNotSavedAsIfItWere()
+        {
+            PatientObject patient = ServerLogin.LogInWithNewPatient(new PatientObject { PatientId = 0, Firstname = "Saldo" });
+            PatientDataCardUIP card = new PatientDataCardUIP();
+            card.startFunction(new FunctionArguments { { "invoicePatientInfoObject", InvoiceOverviewUIP.GetPatientInfoObjectByCpr(patient.Cpr) } });
+            ((ctrlPatientDataCard)card.MainControl).textBoxBalanceLastYr.Text = "1OO";
+
+            ((ctrlPatientDataCard)card.MainControl).buttonSave.PerformClick();
+
+            Assert.IsTrue(card.IsDirty);
         }
     }
 }
