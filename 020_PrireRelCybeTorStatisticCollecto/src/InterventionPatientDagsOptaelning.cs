@@ -220,14 +220,15 @@ namespace PrireRel.CybeTor.StatisticCollector
 					}
 
                     // Skips interventions with no status change in the month being counted.
-                    if (getLatestInterventionStatusInMonth(item.statusHistory, date) == null) {
+                    var isi = getLatestInterventionStatusInMonth(item.statusHistory, date);
+                    if (isi == null) {
 						log.Debug(longname+" : Processing patient "+patient.PatientId + " - " + patient.Firstname + " " + patient.Lastname);
                         continue;
                     }
                     // between dates
                     if (!helper.ContainsKey(item.SKSCode)) {
 						List<int> tl = new List<int>(5);
-						tl.Add(item.Status.Decided.Date.Day);
+						tl.Add(isi.Decided.Date.Day);
 						helper.Add(item.SKSCode, tl);
 						processed = true;
 					}
@@ -235,22 +236,22 @@ namespace PrireRel.CybeTor.StatisticCollector
                         var ck = helper[item.SKSCode];
 						// Only the day number is compared, so this relies on every counted item
 						// falling within the same month.
-						if (ck.Contains(item.Status.Decided.Date.Day)) {
+						if (ck.Contains(isi.Decided.Date.Day)) {
 							// already processed this day, skipping those...
 							processed = false;
 						}
 						else {
-							ck.Add(item.Status.Decided.Date.Day);
+							ck.Add(isi.Decided.Date.Day);
 							processed = true;
 						}
 					}
 					if (processed) {
 						try {
 							mySqlCommand.Parameters["@begreb"].Value = item.Term;
-							mySqlCommand.Parameters["@tidsstempel"].Value = item.Status.Decided.Date;
-							mySqlCommand.Parameters["@behandlerid"].Value = item.Status.Decided.UserId;
-							if (item.Status.Decided.Initials != null) {
-								mySqlCommand.Parameters["@behandler"].Value = item.Status.Decided.Initials.ToLower();
+							mySqlCommand.Parameters["@tidsstempel"].Value = isi.Decided.Date;
+							mySqlCommand.Parameters["@behandlerid"].Value = isi.Decided.UserId;
+							if (isi.Decided.Initials != null) {
+								mySqlCommand.Parameters["@behandler"].Value = isi.Decided.Initials.ToLower();
 							}
 							else {
 								mySqlCommand.Parameters["@behandler"].Value = "";
