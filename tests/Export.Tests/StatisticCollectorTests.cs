@@ -98,6 +98,43 @@ namespace PrireRel.CybeTor.PRIDANIA.Export.Client.Tests
         }
 
         [Test]
+        public void InterventionDayCountDatesARowByItsStatusInTheMonth()
+        {
+            AbstractStatisticPlugin statistic = LogIn("InterventionPatientDagsOptaelning");
+            // The user decides the statuses set below, as after the client's login.
+            PrireRel.Framework.Statics.TMCApprover = PrireRel.Framework.Statics.TMCUser;
+
+            // A filling begun last month (its decision dated so, as the server stores it) and
+            // finished this month; last month is counted.
+            DateTime lastMonth = DateTime.Now.AddMonths(-1);
+            string cpr;
+            ContinuationBusinessManager cbm = NewPatient(out cpr);
+            DiagnoseItem diagnose = cbm.createDiagnoseItem("DK004Q", new LocationReference(229));
+            InterventionItem filling = cbm.createInterventionItem();
+            filling.SKSCode = "BEAO00";
+            filling.Location = new LocationReference(229);
+            diagnose.Interventions.Add(filling);
+            typeof(BaseStatusItem).GetMethod("setApproved", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance)
+                .Invoke(filling.Status, new object[] { lastMonth, PrireRel.Framework.Statics.TMCUser.UserId });
+            filling.Status.SKScode = "TMTABB07";
+            cbm.Commit();
+            cbm.Edit();
+            filling.Status.SKScode = "TMTABB02";
+            cbm.Commit();
+
+            using (NpgsqlConnection connection = Run(statistic, lastMonth))
+            using (NpgsqlCommand rows = new NpgsqlCommand("SELECT aar, maaned FROM interventiondagsoptaelning WHERE cpr = @cpr", connection))
+            {
+                rows.Parameters.AddWithValue("cpr", cpr);
+                using (NpgsqlDataReader row = rows.ExecuteReader())
+                {
+                    Assert.That(row.Read(), Is.True, "no row for the patient");
+                    Assert.That(new[] { row["aar"], row["maaned"] }, Is.EqualTo(new object[] { lastMonth.Year, lastMonth.Month }));
+                }
+            }
+        }
+
+        [Test]
         public void DiagnoseStatisticWritesARowPerToothOfADiagnosisOnTwoTeeth()
         {
             AbstractStatisticPlugin statistic = LogIn("DiagnoseStatistic");
