@@ -64,11 +64,11 @@ namespace PrireRel.Data
 					}
 					
 					// For ArrayLists the remaining keys are still checked afterwards.
-					// The criteria list must be strictly longer than the record's list,
-					// and then only the first elements are compared as text.
+					// The criteria list must be as long as the record's list, and then
+					// only the first elements are compared as text.
 					if(ownValue.GetType().ToString().Equals(new System.Collections.ArrayList().GetType().ToString()))
 					{
-						if(!(((System.Collections.ArrayList)ownValue).Count>((System.Collections.ArrayList)otherValue).Count))
+						if(!(((System.Collections.ArrayList)ownValue).Count==((System.Collections.ArrayList)otherValue).Count))
 						{
 							return false;
 						}
