@@ -60,6 +60,16 @@ namespace PrireRel.Tests
             Assert.Throws<FriendlyWebException>(() => new ChairManager().GetDataList());
         }
 
+        [Test]
+        public void CriteriaListMatchesTheSameListOnARecord()
+        {
+            GenericCriteriaFilter filter = new GenericCriteriaFilter();
+            filter.Items["ids"] = new System.Collections.ArrayList { 1, 2 };
+            ChairObject chair = new ChairObject();
+            chair.Items["ids"] = new System.Collections.ArrayList { 1, 2 };
+            Assert.IsTrue(filter.IsIncluded(chair));
+        }
+
         private class TestServerConfig : IServerConfig
         {
             public int ServerTimeout { get; set; }
