@@ -25,7 +25,7 @@ namespace PrireRel.CybeTor.PRIDANIA.Export.Client
             log.Info( "|    G68     = Udbetaling      |" );
             log.Info( "|    G69     = Bogholderi      |" );
             log.Info( "|                              |" );
-            log.Info( "| Startet: " + DateTime.Now.ToString( "dd-MM-yyyy hh:mm:ss" ) + " |" );
+            log.Info( "| Startet: " + DateTime.Now.ToString( "dd-MM-yyyy HH:mm:ss" ) + " |" );
             log.Info( "|------------------------------|" );
 
             // The handler only logs; the process still terminates after an unhandled exception.
